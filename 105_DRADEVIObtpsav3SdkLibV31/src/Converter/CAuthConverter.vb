@@ -125,7 +125,7 @@ Public Class CAuthConverter
         dest.AuthNo = Convert.ToString(source.AuthNo)
         ' AuthDataSize records the full byte count, even when only the head bytes are converted
         ' below.
-        dest.AuthDataSize = Convert.ToString(source.AuthData.Length)
+        dest.AuthDataSize = If(source.AuthData Is Nothing, "0", Convert.ToString(source.AuthData.Length))
         dest.DeviceAuthMethod = source.DeviceAuthMethod.ToString()
 
         If (Not source.AuthData Is Nothing AndAlso source.AuthData.Length > 0) Then
@@ -168,7 +168,7 @@ Public Class CAuthConverter
                                                     ByVal authData As Byte(), _
                                                     ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CUserAuthData)
 
-        dest.AuthDataSize = Convert.ToString(authData.Length)
+        dest.AuthDataSize = If(authData Is Nothing, "0", Convert.ToString(authData.Length))
         dest.DeviceAuthMethod = _deviceAuthMethod
 
         If (Not authData Is Nothing AndAlso authData.Length > 0) Then
