@@ -110,8 +110,10 @@ Public Class CBulkCopyDestinationConfirmTask
             End If
 
         Catch ex As Exception
+            m_ExecuteResult = False
+            m_ErrorCode = EErrorCode.BULK_COPY_DEST_CONFIRM_LOAD_ERROR
         Finally
-            ' This Finally runs on every path, including exceptions swallowed above. The inner Try
+            ' This Finally runs on every path, including exceptions handled above. The inner Try
             ' makes sure TaskEnd is still raised if a PauseProgress handler throws.
             Try
                 RaiseEvent PauseProgress(False)
@@ -165,7 +167,9 @@ Public Class CBulkCopyDestinationConfirmTask
                         Me.LastError = ESDKLIBERROR.CONNECT
                         Return False
                     End If
-
+                Else
+                    Me.LastError = ESDKLIBERROR.CONNECT
+                    Return False
                 End If
             End If
             ' SSLならロードした証明書を登録
@@ -234,6 +238,7 @@ Public Class CBulkCopyDestinationConfirmTask
             End If
             Return True
         Catch ex As Exception
+            Me.m_ErrorCode = EErrorCode.BULK_COPY_DEST_CONFIRM_LOAD_ERROR
             Return False
         Finally
             Try
