@@ -121,8 +121,8 @@ Namespace ExecutableTask
                 If Me.EnterDeviceLock() = False Then
                     'デバイスロックに失敗した場合は終了
                     m_ExecuteResult = False
-                    ' No LastError is set here, so the Finally block logs the failure only if
-                    ' EnterDeviceLock set one itself.
+                    ' No LastError is set here; the Finally block's footer still reports an error,
+                    ' because m_ExecuteResult is False.
                     Exit Sub
                 End If
                 '機能一覧取得
@@ -278,8 +278,8 @@ Namespace ExecutableTask
 
                 m_ExecuteResult = True
             Catch ex As Exception
-                ' LastError is left as it was, so the footer below chooses success or error from
-                ' LastError alone, not from ResultStatus.
+                ' LastError is left as it was; the footer below also reports an error when
+                ' m_ExecuteResult is False.
                 m_ExecuteResult = False
                 m_DeviceManagementInfo.ResultStatus = DeviceManagement.CDeviceManagementInfo.EResultStatus.ERRORExit
             Finally
@@ -305,7 +305,7 @@ Namespace ExecutableTask
                     '接続中の機器と切断
                     DisConnect()
 
-                    If Me.LastError = ESDKLIBERROR.NO_ERROR Then
+                    If Me.LastError = ESDKLIBERROR.NO_ERROR AndAlso m_ExecuteResult Then
                         myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Success"))
                     Else
                         myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
