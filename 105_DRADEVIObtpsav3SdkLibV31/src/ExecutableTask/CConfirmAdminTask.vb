@@ -71,7 +71,7 @@ Public Class CConfirmAdminTask
 				GetLastOpenApiError()
 
 				' Only a password mismatch opens the settings dialog and retries the connection
-				' once. On any other connect failure the code goes straight on to Login.
+				' once. Any other connect failure ends the task with CONNECT.
 				If LastOapError_ErrorDetails.Equals(DRADEVIO.bt.psa.v3.SdkLibV31.ComSequence.COapError.PasswordMismatch) Then
 
 					Dim frm As DRADEVIO.bt.psa.v3.SdkLibV31.Gui.FCommunicationSetting = New DRADEVIO.bt.psa.v3.SdkLibV31.Gui.FCommunicationSetting
@@ -98,6 +98,9 @@ Public Class CConfirmAdminTask
 						Return False
 					End If
 
+				Else
+					LastError = DRADEVIO.bt.psa.v3.SdkLibV31.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+					Return False
 				End If
 			End If
 
