@@ -48,15 +48,17 @@ Namespace PublicInterface
     ''' </summary>
     Public Sub Execute()
 
-      Dim f As Gui.FCommonProgress = New Gui.FCommonProgress()
+      Using f As Gui.FCommonProgress = New Gui.FCommonProgress()
 
-      f.ComExecutable = m_ComExecutable
+        f.ComExecutable = m_ComExecutable
 
-      ' DoEvents lets pending window messages run before the modal loop starts.
-      System.Windows.Forms.Application.DoEvents()
-      ' ShowDialog is called without an owner. Execute blocks until the dialog closes, so read
-      ' LoadResult and LastError only after it returns.
-      f.ShowDialog()
+        ' DoEvents lets pending window messages run before the modal loop starts.
+        System.Windows.Forms.Application.DoEvents()
+        ' ShowDialog is called without an owner. Execute blocks until the dialog closes, so read
+        ' LoadResult and LastError only after it returns.
+        f.ShowDialog()
+
+      End Using
 
     End Sub
 
