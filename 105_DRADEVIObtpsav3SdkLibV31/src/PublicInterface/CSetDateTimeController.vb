@@ -55,13 +55,15 @@ Namespace PublicInterface
     ''' </summary>
     Public Sub Execute()
 
-      Dim f As Gui.FCommonProgress = New Gui.FCommonProgress()
+      Using f As Gui.FCommonProgress = New Gui.FCommonProgress()
 
-      f.ComExecutable = m_ComExecutable
+        f.ComExecutable = m_ComExecutable
 
-      System.Windows.Forms.Application.DoEvents()
-      ' The dialog is owned by the given parent form, and Execute blocks until it closes.
-      f.ShowDialog(CType(m_ParentForm, IWin32Window))
+        System.Windows.Forms.Application.DoEvents()
+        ' The dialog is owned by the given parent form, and Execute blocks until it closes.
+        f.ShowDialog(CType(m_ParentForm, IWin32Window))
+
+      End Using
 
     End Sub
 
