@@ -43,9 +43,9 @@ Public Class CAbbr
         i = 0
         returnCount = 0
         With destList
-            ' destList must not be Nothing. When intStartIndex is .Count - 1 or higher, nothing is
+            ' destList must not be Nothing. When intStartIndex is .Count or higher, nothing is
             ' written and 0 is returned.
-            If (intStartIndex < (.Count - 1)) Then
+            If (intStartIndex < .Count) Then
                 ' Collects, in order, the positions of records flagged Add or Change. For example,
                 ' with intStartIndex 2 and flags Add, other, Change, Add at 2 to 5, editIndex
                 ' becomes {2, 4, 5}.
