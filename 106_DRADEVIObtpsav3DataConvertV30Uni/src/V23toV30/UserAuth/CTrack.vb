@@ -40,9 +40,9 @@ Namespace V23toV30.UserAuth
             Dim intEdditFlaggedSettingIndex As Integer = 0
             Dim intListIndex As Integer = 0
             With destList
-                ' Nothing is overwritten and 0 is returned unless intStartIndex is below Count -
-                ' 1. With a one-entry list, or a start at the last index, the body does not run.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is overwritten and 0 is returned unless intStartIndex is at or below
+                ' Count - 1, so a start at the last index still reaches that entry.
+                If intStartIndex <= .Count - 1 Then
                     'IndexがV30のCountNo以下である場合
 
                     For i = intStartIndex To .Count - 1
