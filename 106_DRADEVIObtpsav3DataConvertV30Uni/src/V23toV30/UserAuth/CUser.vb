@@ -43,9 +43,9 @@ Namespace V23toV30.UserAuth
             Dim intEdditFlaggedSettingIndex As Integer = 0
             Dim intListIndex As Integer = 0
             With destList
-                ' Nothing is overwritten and 0 is returned unless intStartIndex is below Count -
-                ' 1. A one-entry list, or a start at the last index, skips the whole body.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is overwritten and 0 is returned unless intStartIndex is at most Count -
+                ' 1, so a start past the last index skips the whole body.
+                If intStartIndex <= .Count - 1 Then
                     'IndexがV30のCountNo以下である場合
 
                     For i = intStartIndex To .Count - 1
@@ -107,7 +107,7 @@ Namespace V23toV30.UserAuth
                 ' When the source has no user setting, the destination keeps the setting it
                 ' already has, including its group list.
                 If Not source.AuthUserSetting Is Nothing Then
-                    .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing)
+                    .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, .AuthUserSetting)
                 End If
 
                 'V23にはCAuthCounterは必ず存在するが、オリジナルデータの状態でNULL
