@@ -56,9 +56,9 @@ Public Class CAbbr
         ' changes. Only destination entries from intStartIndex onward that are flagged Modify or
         ' Send_Modify serve as targets.
         With destList
-            ' When intStartIndex is the last index of destList or beyond it, nothing is converted
+            ' When intStartIndex is beyond the last index of destList, nothing is converted
             ' and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intCountItem1 = intStartIndex To .Count - 1
                     Select Case .Item(intCountItem1).EditFlag
                         Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -80,7 +80,7 @@ Public Class CAbbr
                             ' in order: the first qualifying source goes to the first collected
                             ' position.
                             Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intCount < intCountConvert Then
                                     ' A non-Nothing dest makes ConvertItem write into the existing
                                     ' V23 object in place.
                                     ConvertItem(source, destList.Item(intCountItem2(intCount)))
