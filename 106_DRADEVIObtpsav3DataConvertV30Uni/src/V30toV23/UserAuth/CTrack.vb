@@ -81,6 +81,7 @@ Namespace V30toV23.UserAuth
                                     ' into the existing list entry, a reference object. That
                                     ' entry's EditFlag is replaced by the one mapped from the
                                     ' source.
+                                    If intResultIndex >= intEditCount Then Exit For
                                     CTrack.ConvertItem(targetItem, .Item(aryIndexes(intResultIndex)))
                                     intResultIndex = intResultIndex + 1
 
