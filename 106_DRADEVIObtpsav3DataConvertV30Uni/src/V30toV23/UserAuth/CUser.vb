@@ -81,6 +81,7 @@ Namespace V30toV23.UserAuth
                                     ' The result is not needed because the existing list entry, a
                                     ' reference object, is written in place. Its EditFlag is
                                     ' overwritten with the one mapped from the source.
+                                    If intResultIndex >= intEditCount Then Exit For
                                     CUser.ConvertItem(targetItem, .Item(aryIndexes(intResultIndex)))
                                     intResultIndex = intResultIndex + 1
 
