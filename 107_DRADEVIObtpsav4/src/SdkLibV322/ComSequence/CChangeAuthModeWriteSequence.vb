@@ -147,7 +147,7 @@ Public Class CChangeAuthModeWriteSequence
         'デバイスに接続
         If Not Connect(m_DeviceManagementInfo) Then
             ' Connect, Login and the support-function read fail before the Try block. On these
-            ' paths no unlock, logout, footer or logger close is done.
+            ' paths no unlock is done; a failed connect also skips logout, footer and logger close.
             LastError = ESDKLIBERROR.CONNECT
             Return False
         End If
@@ -158,6 +158,8 @@ Public Class CChangeAuthModeWriteSequence
         'ログインし、認証情報を受け取る
         If Not Login() Then
             LastError = ESDKLIBERROR.LOGIN
+            myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+            myLogger.Close()
             Return False
         End If
 
@@ -171,6 +173,9 @@ Public Class CChangeAuthModeWriteSequence
         '先ずステータス情報を収集する。
         If Not GetDeviceInfo_SupportFunction() Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            Logout()
+            myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+            myLogger.Close()
             Return False
         End If
 
@@ -199,6 +204,7 @@ Public Class CChangeAuthModeWriteSequence
                 progressResume()
                 CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
 
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
 
             End If
@@ -462,6 +468,7 @@ Public Class CChangeAuthModeWriteSequence
 
             Return True
         Catch ex As Exception
+            If LastError = ESDKLIBERROR.NO_ERROR Then LastError = ESDKLIBERROR.SET_AUTHSETTING
             Return False
 
         Finally
