@@ -13,7 +13,7 @@ Namespace SdkLibV322.ComSequence
             Dim result As New BackupV322.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+            If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
 
             'Basicタブ
             result.AdminInfo.Password = source.AdminInfo.Password
