@@ -467,12 +467,16 @@ Namespace SdkLibV322.ComSequence
         End Function
 
         ''' <summary>
-        ''' There is no guard here. A load that returns Nothing, or an empty MFP list, ends in an
+        ''' A load that returns Nothing gives Nothing. An empty MFP list still ends in an
         ''' exception instead of Nothing.
         ''' </summary>
         Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As v4.DataObjectV322.CDevice
 
             Dim _BackupContainer As CCommonBackupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+
+            If _BackupContainer Is Nothing Then
+                Return Nothing
+            End If
 
             Return _BackupContainer.MfpDataList(0).IntegratedMfpData.Device
 
