@@ -60,7 +60,7 @@ Namespace SdkLibV322.Converter
                                     pInfo = userInfo.Copy
                                     ' For a Change entry, a user with this AuthNo must exist in
                                     ' DeviceDataB02, and AuthNo must parse as an integer for CInt.
-                                    bInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                                    bInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo)).Copy
                                     'カードパスワード比較
                                     pInfo.AuthUserSetting.CardAuthData = ""
                                     ' Both sides are blanked the same way before the compare;
@@ -164,7 +164,7 @@ Namespace SdkLibV322.Converter
                 If align.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso align.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If align.UserAuthData.AuthData Is Nothing OrElse "".Equals(align.UserAuthData.AuthData) Then
                         sourceAlign = sourceUserList.ItemByAuthNo(Convert.ToInt32(align.AuthUserSetting.AuthNo))
-                        If Not sourceAlign Is Nothing AndAlso Not sourceAlign.UserAuthData Is Nothing AndAlso Not "".Equals(sourceAlign.UserAuthData.AuthData) Then
+                        If Not sourceAlign Is Nothing AndAlso Not sourceAlign.UserAuthData Is Nothing AndAlso Not sourceAlign.UserAuthData.AuthData Is Nothing AndAlso Not "".Equals(sourceAlign.UserAuthData.AuthData) Then
                             ' The entry itself is added, not a Copy as in the register lists, so
                             ' the result shares objects with userList.
                             retUserList.Add(align)
@@ -185,7 +185,7 @@ Namespace SdkLibV322.Converter
                 If align.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso align.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If align.UserAuthData.AuthData Is Nothing OrElse "".Equals(align.UserAuthData.AuthData) Then
                         sourceAlign = sourceUserList.ItemByAuthNo(Convert.ToInt32(align.AuthUserSetting.AuthNo))
-                        If Not sourceAlign Is Nothing AndAlso Not sourceAlign.UserAuthData Is Nothing AndAlso Not "".Equals(sourceAlign.UserAuthData.AuthData) Then
+                        If Not sourceAlign Is Nothing AndAlso Not sourceAlign.UserAuthData Is Nothing AndAlso Not sourceAlign.UserAuthData.AuthData Is Nothing AndAlso Not "".Equals(sourceAlign.UserAuthData.AuthData) Then
                             retUserList.Add(align)
                         End If
                     End If
