@@ -201,8 +201,8 @@ Namespace Utility
                                            ByRef fileName As String, _
                                            ByVal userInfo As CUserInfo) As Integer
 
-            ' No Return statement is reached, so the caller always gets 0. Success must be judged
-            ' from userInfo itself.
+            ' No Return statement is reached, so the caller gets 0 unless reading the auth data
+            ' file fails, which throws. Other failures must be judged from userInfo itself.
             Dim fsb As System.IO.FileStream = Nothing
             Dim lenToRead As Integer
             Dim xmlDoc As New XmlDocument
@@ -256,6 +256,7 @@ Namespace Utility
                 End Select
 
             Catch exp As Exception
+                Throw
             Finally
                 If Not fsb Is Nothing Then
                     Try
@@ -328,6 +329,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.SmimeSetting.AddressNo = xmlDoc.SelectSingleNode("//AddressNo/text()").Value
                 abbr.SendConfiguration.AddressInfo.SmimeSetting.AddressKind = xmlDoc.SelectSingleNode("//AddressKind/text()").Value
             Catch exp As Exception
+                Throw
             Finally
                 If Not fsb Is Nothing Then
                     Try
