@@ -55,7 +55,12 @@ Namespace Utility
                 targetSerializer = New XmlSerializer(targetType)
 
                 'シリアル化し、メモリに書き込みます。
-                targetSerializer.Serialize(streamWriter, targetObject, xmlNs) ' CheckFile NameSpace指定
+                Dim xmlSettings As New System.Xml.XmlWriterSettings()
+                xmlSettings.Indent = False
+                xmlSettings.OmitXmlDeclaration = True
+                Dim xmlOut As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(streamWriter, xmlSettings)
+                targetSerializer.Serialize(xmlOut, targetObject, xmlNs) ' CheckFile NameSpace指定
+                xmlOut.Flush()
                 ' Flush must come before rewinding. Otherwise part of the XML is still in the
                 ' writer's buffer and is missing from the read.
                 streamWriter.Flush()
@@ -67,15 +72,11 @@ Namespace Utility
 
                 streamReader = New StreamReader(streamBytes)
 
-                ' XMLヘッダーをスキップ
-                streamReader.ReadLine()
+                ' XMLヘッダーは出力されない（OmitXmlDeclaration）
 
-                ' Lines are trimmed and joined with no separator, which removes indentation.
-                ' Leading or trailing spaces of any text value that starts or ends a line are lost
-                ' as well.
-                While streamReader.Peek() >= 0
-                    sb.Append(streamReader.ReadLine().Trim)
-                End While
+                ' Written without indentation, so the whole output is read as is and text values
+                ' keep their spaces and line breaks.
+                sb.Append(streamReader.ReadToEnd())
                 ' ADD STR 開発工程No.300 2013.02.26 Boolean型の値が小文字から大文字に変わってしまうため、小文字に変換する ------------------->>>>>
                 sb.Replace(">False<", ">false<")
                 ' This is a text replace: any element whose whole content is exactly True or False
