@@ -36,9 +36,9 @@ Namespace V30toV74.Address
             Dim MyConvertCount As Integer = 0
 
             With destList
-                ' When intStartIndex is not below Count - 1, nothing is overwritten and 0 is
+                ' When intStartIndex is not below Count, nothing is overwritten and 0 is
                 ' returned.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     ' Records the indexes of the reusable slots in order. Example: Count 5,
                     ' intStartIndex 1, items 2 and 4 flagged NewData gives slots {2, 4}.
                     For MyIndex As Integer = intStartIndex To .Count - 1
@@ -53,11 +53,11 @@ Namespace V30toV74.Address
                     ' With no reusable slot, MyAbbrArray stays Nothing and the source list is not
                     ' read.
                     If (MyCount > 0) Then
-                        ' Each qualifying source takes the next recorded slot. The number of
-                        ' qualifying sources must not exceed MyCount, or MyAbbrArray is indexed
-                        ' past its end. In the example, the first two qualifying sources overwrite
-                        ' items 2 and 4.
+                        ' Each qualifying source takes the next recorded slot. Once all MyCount
+                        ' slots are used, the remaining sources are not converted. In the example,
+                        ' the first two qualifying sources overwrite items 2 and 4.
                         For Each source As v3.DataObjectV30.Device.Address.CAbbr In sourceList
+                            If (MyConvertCount >= MyCount) Then Exit For
                             Select Case source.EditFlag
                                 Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered _
                                     , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified _
