@@ -49,9 +49,9 @@ Namespace V30toV74.UserAuth
             Dim intSearchIndex As Integer = 0
 
             With destList
-                ' Slots are filled only when intStartIndex is below the last index of destList, so
-                ' a start at the last index or beyond copies nothing and returns 0.
-                If intStartIndex < destList.Count - 1 Then
+                ' Slots are filled only when intStartIndex is a valid index of destList, so
+                ' a start beyond the last index copies nothing and returns 0.
+                If intStartIndex < destList.Count Then
                     '--- コピー元のフラグが有効なインデックスをListを作成する
                     For i As Integer = intStartIndex To .Count - 1
                         ' Only destination slots flagged UPDATE or NONE may receive data; slots
