@@ -38,9 +38,9 @@ Namespace V31toV74.Address
             Dim idxList() As Integer = Nothing
             Dim idxListCnt As Integer = 0
             Dim intCnt As Integer = 0
-            ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing
+            ' Runs only when intStartIndex is below destList.Count. Otherwise nothing
             ' is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Collects, in ascending order, the indices of destination slots flagged UPDATE or
                 ' DELETE. Slots with other flags are left untouched. Example: intStartIndex 2,
                 ' Count 6, UPDATE at 3 and DELETE at 5 gives idxList {3, 5}.
