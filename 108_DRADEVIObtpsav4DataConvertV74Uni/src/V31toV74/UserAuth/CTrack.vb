@@ -48,9 +48,9 @@ Namespace V31toV74.UserAuth
 
             With destList
 
-                ' Only runs when intStartIndex is below the last index of destList. Otherwise
+                ' Only runs when intStartIndex is at or below the last index of destList. Otherwise
                 ' nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For index = intStartIndex To .Count - 1
 
