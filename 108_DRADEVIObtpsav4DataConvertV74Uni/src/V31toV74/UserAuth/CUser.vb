@@ -55,9 +55,9 @@ Namespace V31toV74.UserAuth
 
             '空きの位置リストの生成
             With destList
-                ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1. For
-                ' example, with Count 5 and intStartIndex 4 the whole block is skipped.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned unless intStartIndex is at most Count - 1. For
+                ' example, with Count 5 and intStartIndex 5 the whole block is skipped.
+                If intStartIndex <= .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or Change count as slots to fill.
                         ' Their indexes are collected in ascending order, e.g. start 2 with flags
@@ -82,6 +82,9 @@ Namespace V31toV74.UserAuth
                                      DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                    If intMoveCnt >= intSourceCnt Then
+                                        Exit For
+                                    End If
                                     ' The slot object is updated in place, so the return value of
                                     ' ConvertItem is not needed here.
                                     ConvertItem(oItem, .Item(intDestIndexList(intMoveCnt)), oAppOption)
