@@ -44,9 +44,9 @@ Namespace V322toV74.Address
             Dim i As Integer
 
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1, that is, unless at
-                ' least two destination entries lie at or after intStartIndex.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written unless intStartIndex is below Count, that is, unless at
+                ' least one destination entry lies at or after intStartIndex.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only entries marked Add or Edit become slots to overwrite, and their
                         ' indexes are collected in ascending order.
@@ -68,10 +68,10 @@ Namespace V322toV74.Address
                                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    If IsEnableSendMode(iAbbrList) Then
-                                        ' Each qualifying entry takes the next collected slot, so
-                                        ' there must be at least as many slots as qualifying
-                                        ' source entries. The slot object is updated in place, and
+                                    If IsEnableSendMode(iAbbrList) AndAlso index < iCount Then
+                                        ' Each qualifying entry takes the next collected slot, and
+                                        ' qualifying source entries beyond the last slot are not
+                                        ' moved. The slot object is updated in place, and
                                         ' its Add or Edit flag is replaced by the mapped source
                                         ' flag. Fields that ConvertItem does not set keep the
                                         ' slot's earlier values.
