@@ -40,9 +40,9 @@ Namespace V322toV74.UserAuth
             nSourceCount = 0
             nDestCount = 0
 
-            ' A start index at or beyond the last entry fills nothing and returns 0. The filled
+            ' A start index beyond the last entry fills nothing and returns 0. The filled
             ' entries are changed in place, so the caller's collection itself is updated.
-            If intStartIndex < d.Count - 1 Then
+            If intStartIndex <= d.Count - 1 Then
                 For m = intStartIndex To d.Count - 1
                     Select Case d.Item(m).EditFlag
                         Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
