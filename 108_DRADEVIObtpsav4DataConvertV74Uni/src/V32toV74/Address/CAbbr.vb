@@ -48,9 +48,9 @@ Public Class CAbbr
             Dim arrayList() As Integer = Nothing
             Dim intCount As Integer = 0
             Dim i As Integer = 0
-            ' Returns 0 when intStartIndex is the last index or beyond. For example, with Count 5
-            ' and start 4, slot 4 is never examined.
-            If .Count - 1 <= intStartIndex Then
+            ' Returns 0 when intStartIndex is beyond the last index. For example, with Count 5
+            ' and start 5, no slot is examined.
+            If .Count <= intStartIndex Then
                 Return intDestListIndex
             End If
 
@@ -77,9 +77,11 @@ Public Class CAbbr
                         V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered,
                         V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Deleted source entries and unsupported send modes consume no slot. The
-                        ' eligible entries must not outnumber the collected slots, or indexing
-                        ' arrayList throws IndexOutOfRangeException.
+                        ' merge stops once every collected slot has been used.
                         If CAbbr.IsEnableSendMode(sourceItem) Then
+                            If intCount <= intDestListIndex Then
+                                Exit For
+                            End If
                             ' The existing destination entry is overwritten in place, including
                             ' its EditFlag, which takes the source entry's value.
                             CAbbr.ConvertItem(sourceItem, .Item(arrayList(intDestListIndex)))
