@@ -27,9 +27,9 @@ Public Class CTrack
         Dim indexList() As Integer = Nothing
         Dim count As Integer = 0
         Dim sourceIndex As Integer = 0
-        ' Nothing is matched unless the start index is below the last index. With Count 5, start 3
-        ' scans entries 3 and 4, but start 4 leaves the list untouched.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is matched unless the start index is at or below the last index. With Count 5, start 4
+        ' scans entry 4, but start 5 leaves the list untouched.
+        If intStartIndex <= destList.Count - 1 Then
             ' 追加部分のインデックスリストを作成する
             For i As Integer = intStartIndex To destList.Count - 1
                 If destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
