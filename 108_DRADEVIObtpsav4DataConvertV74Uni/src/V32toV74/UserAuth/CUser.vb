@@ -52,6 +52,7 @@ Namespace V32toV74.UserAuth
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'sourceItem => .Item(arr構成クラスのindex削除(j))
+                                    If (j >= i) Then Exit For
                                     CUser.ConvertItem(sourceItem, .Item(arr構成クラスのindex削除(j)), oAppOption)
                                     ' j is both the next slot to fill and the count returned to
                                     ' the caller.
