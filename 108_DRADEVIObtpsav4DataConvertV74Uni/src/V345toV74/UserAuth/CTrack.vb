@@ -40,9 +40,9 @@ Public Class CTrack
 
         Dim intIndex As Integer
         With destList
-            ' When intStartIndex is not below the last index, no slots are collected and the
+            ' When intStartIndex is past the last index, no slots are collected and the
             ' function returns 0.
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex <= .Count - 1) Then
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
                         Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
