@@ -60,9 +60,9 @@ Namespace V345toV74.UserAuth
       '開始の index はデバイス情報取り込みされた件数以降。
       With destList
 
-        ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing is
+        ' Runs only when intStartIndex is at or below the last index of destList. Otherwise nothing is
         ' written and 0 is returned.
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
 
           'Indexの位置と数量を確定。Integer()のサイズ確定
           For index As Integer = intStartIndex To .Count - 1
