@@ -38,9 +38,9 @@ Public Class CAbbr
         Dim move As Integer = 0
         Dim i As Integer
         With destList
-            ' Nothing is collected unless intStartIndex is below Count - 1. Otherwise 0 is
+            ' Nothing is collected unless intStartIndex is below Count. Otherwise 0 is
             ' returned and destList is left untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ' Only entries flagged Update or UpdateDelete become targets. Entries are
                     ' never added or removed here.
@@ -63,8 +63,8 @@ Public Class CAbbr
                                  v34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) Then
                                     ' If there are more qualifying source entries than targets,
-                                    ' chkList(move) runs past its end and throws
-                                    ' IndexOutOfRangeException. The two counts must stay in step.
+                                    ' the remaining source entries are not moved.
+                                    If move >= index Then Exit For
                                     ConvertItem(item, .Item(chkList(move)))
                                     move += 1
                                 End If
