@@ -40,9 +40,9 @@ Public Class CTrack
         '変換元コレクションのインデックス
         Dim idxArr As Integer = 0
 
-        ' Nothing is moved and 0 is returned unless intStartIndex is below the last index of
-        ' destList, so a start at the final entry or beyond is skipped.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is moved and 0 is returned unless intStartIndex is within destList, so a
+        ' start beyond the final entry is skipped.
+        If intStartIndex <= destList.Count - 1 Then
             For c1 As Integer = intStartIndex To destList.Count - 1
                 Dim destData As D.CTrackInfo
                 destData = destList(c1)
