@@ -46,9 +46,9 @@ Public Class CUser
 
         With destList
 
-            ' Runs only when intStartIndex is below .Count - 1, so with Count 5 a start of 4 or
+            ' Runs only when intStartIndex is below .Count, so with Count 5 a start of 5 or
             ' more changes nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' 検索開始インデックスが有効数未満の場合
 
                 For intCnt = intStartIndex To .Count - 1
