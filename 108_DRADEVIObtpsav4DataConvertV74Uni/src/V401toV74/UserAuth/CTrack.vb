@@ -41,10 +41,10 @@ Namespace V401toV74.UserAuth
             Dim intCount As Integer = 0
             Dim intIndex As Integer = 0
             Dim d As V74.UserAuth.CTrackInfoCollection = destList
-            ' Nothing is filled and 0 is returned unless intStartIndex is below the last index.
-            ' With 5 entries, a start index of 3 scans entries 3 and 4, but a start index of 4
-            ' scans none.
-            If intStartIndex < d.Count - 1 Then
+            ' Nothing is filled and 0 is returned unless intStartIndex is at most the last index.
+            ' With 5 entries, a start index of 3 scans entries 3 and 4, and a start index of 4
+            ' scans entry 4.
+            If intStartIndex <= d.Count - 1 Then
                 ' This collects, in list order, the indices of destination entries flagged Add or
                 ' Same. Only these entries may be overwritten.
                 For i = intStartIndex To d.Count - 1
@@ -65,7 +65,8 @@ Namespace V401toV74.UserAuth
                                 V401.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source entries with the Add, Same or Edit flag fill the
                                 ' collected destination slots in order. If there are more of them
-                                ' than slots, blnFlag(intIndex) throws IndexOutOfRangeException.
+                                ' than slots, the remaining ones are not written.
+                                If intIndex >= intCount Then Exit For
                                 ConvertItem(trackInfo, d(blnFlag(intIndex)))
                                 intIndex += 1
                         End Select
