@@ -68,6 +68,7 @@ Public Class CUser
                     For Each source In sourceList
                         Select Case source.EditFlag
                             Case 0, 1, 3
+                                If intSourceNum >= intDestNum Then Exit For
                                 ' The slot's own object is updated in place, so any field
                                 ' ConvertItem does not assign keeps its earlier value. EditFlag is
                                 ' replaced by the source's flag.
