@@ -47,7 +47,7 @@ Public Class CAbbr
 
         ' Copies edited V40 entries onto the edited V74 items that already exist, from
         ' intStartIndex onward. Nothing is done and 0 is returned unless intStartIndex is below
-        ' destList.Count - 1, so a start at the last index is skipped too.
+        ' destList.Count.
         Dim oAbbr As V40.Device.Address.CAbbr
         Dim iEdited() As Integer = Nothing
         Dim iEditedCount As Integer = 0
@@ -55,7 +55,7 @@ Public Class CAbbr
         Dim i As Integer
 
         '// 更新対象となるアイテムのインデックスを調査する
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1
                 ' Only destination items flagged Update or Change are recorded. Their positions
                 ' are kept in iEdited in ascending order.
