@@ -46,9 +46,9 @@ Public Class CTrack
 		' Create list of new item index in V74 collection
 		Dim newItemCount As Integer = 0
 		' Collects the destination slots from intStartIndex on that are flagged as added or
-		' modified. When intStartIndex is the last index or past it, nothing is collected and 0 is
+		' modified. When intStartIndex is past the last index, nothing is collected and 0 is
 		' returned.
-		If (intStartIndex < destList.Count - 1) Then
+		If (intStartIndex <= destList.Count - 1) Then
 			Dim i As Integer
 			With destList
 				For i = intStartIndex To .Count - 1
