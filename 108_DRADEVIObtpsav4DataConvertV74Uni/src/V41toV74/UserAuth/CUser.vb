@@ -89,6 +89,7 @@ Public Class CUser
 
                                 ' Passing the existing slot makes ConvertItem write into that
                                 ' object rather than return a new one.
+                                If intBuffCount >= intEtcIndexCount Then Exit For
                                 ConvertItem(oSourceUnitUserInfo, destList(intEtcIndex(intBuffCount)), oAppOption)
                                 intBuffCount += 1
 
