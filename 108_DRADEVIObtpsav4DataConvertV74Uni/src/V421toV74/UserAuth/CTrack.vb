@@ -34,9 +34,9 @@ Namespace V421toV74.UserAuth
             Dim idxCount As Integer = 0
             Dim idxFlag As Integer = 0
             With destList
-                ' Nothing is mapped and 0 is returned unless at least two items exist from
+                ' Nothing is mapped and 0 is returned unless at least one item exists from
                 ' intStartIndex to the end of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited
