@@ -43,7 +43,7 @@ Public Class CUser
 
             ' The loop variable runs from intStartIndex to the last index, so this call only sees
             ' destination entries from intStartIndex onward.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For ie = intStartIndex To destList.Count - 1
                     Select Case destList(ie).EditFlag
                         Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified,
