@@ -31,9 +31,9 @@ Public Class CTrack
         Dim sourceCount As Integer = 0
 
         With destList
-            ' Destinations are collected only when intStartIndex is below Count - 1; otherwise
+            ' Destinations are collected only when intStartIndex is below Count; otherwise
             ' nothing is collected, no source entry is converted and the function returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 Dim i As Integer
                 For i = intStartIndex To .Count - 1
                     ' Only Changed or Added destination entries are targets, kept in list order.
