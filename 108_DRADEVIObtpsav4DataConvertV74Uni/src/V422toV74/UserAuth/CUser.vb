@@ -89,6 +89,7 @@ Namespace V422toV74.UserAuth
                                     ' The existing destination row is passed in, so ConvertItem
                                     ' overwrites that object in place instead of creating a new
                                     ' one.
+                                    If intCount >= intArrIndex Then Exit For
                                     ConvertItem(tempUserInfo, .Item(arrDestIndex(intCount)), oAppOption)
                                     intCount = intCount + 1
                             End Select
