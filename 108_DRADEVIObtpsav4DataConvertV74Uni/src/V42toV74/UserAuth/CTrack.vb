@@ -27,8 +27,8 @@ Namespace V42toV74.UserAuth
 #Region "MoveCollection"
         ''' <summary>
         ''' Writes flagged source entries over destList entries from intStartIndex onward and
-        ''' returns how many were written. Nothing is converted unless intStartIndex lies before the
-        ''' last destList entry.
+        ''' returns how many were written. Nothing is converted unless intStartIndex lies within
+        ''' destList.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfoCollection, ByRef destList As Global.DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer, ByVal IsMonochrome As Boolean) As Integer
 
@@ -40,7 +40,7 @@ Namespace V42toV74.UserAuth
             Dim i As Integer
             Dim listItem As Global.DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfoCollection = destList
             '保存されているリストの件数を取得する
-            If intStartIndex < listItem.Count - 1 Then
+            If intStartIndex < listItem.Count Then
                 ' Collects, in order, the indexes of destination entries flagged as inserted or
                 ' added. These are the slots the source entries are written into.
                 For i = intStartIndex To listItem.Count - 1
