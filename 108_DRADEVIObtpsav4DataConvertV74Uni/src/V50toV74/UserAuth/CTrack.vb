@@ -55,9 +55,9 @@ Namespace V50toV74.UserAuth
             Dim destListCount As Integer = 0
 
             ' Check Dest Start Index
-            If intStartIndex < destList.Count - 1 Then
-                ' Work is done only when intStartIndex is below destList.Count - 1. With 5 items,
-                ' start index 3 scans items 3 and 4, but start index 4 returns 0 without scanning.
+            If intStartIndex <= destList.Count - 1 Then
+                ' Work is done only when intStartIndex is at most destList.Count - 1. With 5 items,
+                ' start index 4 scans item 4 only, but start index 5 returns 0 without scanning.
                 With destList
                     ' Get updated Item index
                     For i As Integer = intStartIndex To .Count - 1
