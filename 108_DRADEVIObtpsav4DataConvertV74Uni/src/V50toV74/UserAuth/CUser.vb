@@ -43,9 +43,9 @@ Namespace V50toV74.UserAuth
             ' 既存データEditFlag更新
             With destList
 
-                ' When intStartIndex is the last index or beyond, no slot is collected,
+                ' When intStartIndex is beyond the last index, no slot is collected,
                 ' intEdittedCount stays 0, and the call returns 0 without changing destList.
-                If intStartIndex >= (.Count - 1) Then
+                If intStartIndex > (.Count - 1) Then
 
                 Else
 
