@@ -183,8 +183,7 @@ Namespace UserAuth
 		End Enum
 		''' <summary>
 		''' Each settings part is copied through its own Copy, and the two edit flags are copied by
-		''' value. ServerDetailEditFlag and ServerDownEditFlag are not copied, so the copy starts
-		''' with both set to Registered.
+		''' value.
 		''' </summary>
 		Public Shadows Function Copy() As CAuthSetting
 			Dim retObj As New CAuthSetting
@@ -198,6 +197,8 @@ Namespace UserAuth
 				.AuthAndPrintSetting = Me.AuthAndPrintSetting.Copy
 				.PrintEasyAuthentication = Me.PrintEasyAuthentication.Copy
 				.ServerEditFlag = Me.ServerEditFlag
+				.ServerDetailEditFlag = Me.ServerDetailEditFlag
+				.ServerDownEditFlag = Me.ServerDownEditFlag
 			End With
 			Return retObj
 		End Function

@@ -193,6 +193,7 @@ Namespace AdminSetting.Network
                 .Wins = Wins.Copy
                 .SmbServerSetting = SmbServerSetting.Copy
                 .DirectHosting = DirectHosting
+                .Enable = Enable
             End With
 
             Return objInfo

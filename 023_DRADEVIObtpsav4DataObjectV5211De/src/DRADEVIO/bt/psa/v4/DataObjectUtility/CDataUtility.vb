@@ -45,7 +45,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 
                 ' Resolution stops at the first String-typed property, and any rest of the path is
                 ' ignored.
-                If propInfo.PropertyType.Name.Equals("String") Then
+                If pos = -1 OrElse propInfo.PropertyType.Name.Equals("String") Then
                     Return Convert.ToString(propVal)
                 End If
 
