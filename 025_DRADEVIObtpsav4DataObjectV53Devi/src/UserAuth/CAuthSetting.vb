@@ -134,8 +134,7 @@ Public Class CAuthSetting
 
     ''' <summary>
     ''' Sub-objects are copied through their own Copy; strings are shared, which is harmless because
-    ''' they are immutable. ServerDetailEditFlag and ServerDownEditFlag are not carried over, so the
-    ''' copy starts with both at Registered. A new field has to be added here and in Equals.
+    ''' they are immutable. A new field has to be added here and in Equals.
     ''' </summary>
     Public Function Copy() As CAuthSetting
         Dim objInfo As New CAuthSetting
@@ -151,6 +150,8 @@ Public Class CAuthSetting
             .PrintEasyAuthentication = Me.PrintEasyAuthentication.Copy
             .AuthDataSearch = Me.AuthDataSearch.Copy
             .ServerEditFlag = Me.ServerEditFlag
+            .ServerDetailEditFlag = Me.ServerDetailEditFlag
+            .ServerDownEditFlag = Me.ServerDownEditFlag
         End With
         Return objInfo
     End Function
@@ -405,7 +406,7 @@ Public Class CAuthSetting
                             Return EAuthMode.ErrorMode
                     End Select
 
-                Case "DeviceAndServer"
+                Case "DeviceAndServer", "DeviceAndExtServer"
 
                     Select Case Me.TrackMode.TrackType
                         Case "None"
@@ -420,11 +421,6 @@ Public Class CAuthSetting
 
                 Case "MiddleServer"
                     Return EAuthMode.MiddleServer
-
-                ' There is no Return on this branch, so the property yields the enum default,
-                ' EAuthMode.None, the same as no authentication and no tracking.
-                Case "DeviceAndExtServer"
-                    'Mode 4.0入った頃には使用しないので無視する
 
                 Case Else
                     Return EAuthMode.ErrorMode

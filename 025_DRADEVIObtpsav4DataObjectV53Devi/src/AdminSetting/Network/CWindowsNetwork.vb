@@ -156,6 +156,7 @@ Namespace AdminSetting.Network
                 .SmbServerSetting = SmbServerSetting.Copy
 
                 .DirectHosting = DirectHosting
+                .IsEnable = IsEnable
 
             End With
 

@@ -42,7 +42,7 @@ Public Class CDataUtility
 
             ' A String property ends the walk even if the path has more segments. Any other type
             ' is descended into with the rest of the path.
-            If prop.PropertyType.Name.Equals("String") = True Then
+            If index = -1 OrElse prop.PropertyType.Name.Equals("String") = True Then
                 Return Convert.ToString(prop_val)
             End If
 
