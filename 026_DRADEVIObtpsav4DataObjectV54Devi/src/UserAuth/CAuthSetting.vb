@@ -171,8 +171,7 @@ Namespace UserAuth
         ''' <remarks></remarks>
         Public Function Copy() As CAuthSetting
             ' Each sub-object is replaced by the result of its own Copy call rather than by the
-            ' shared reference. A Nothing sub-object throws here. ServerDetailEditFlag and
-            ' ServerDownEditFlag are not carried over and stay Registered in the copy.
+            ' shared reference. A Nothing sub-object throws here.
             Dim mineCopy As New CAuthSetting
             With mineCopy
                 .EditFlag = Me.EditFlag
@@ -186,6 +185,8 @@ Namespace UserAuth
                 .PrintEasyAuthentication = Me.PrintEasyAuthentication.Copy
                 .AuthDataSearch = Me.AuthDataSearch.Copy
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
             End With
             Return mineCopy
         End Function
@@ -430,7 +431,7 @@ Namespace UserAuth
                                 Case Else
                                     Return CAuthSetting.EAuthMode.ErrorMode
                             End Select
-                        Case "DeviceAndServer"
+                        Case "DeviceAndServer", "DeviceAndExtServer"
                             Select Case Me.TrackMode.TrackType
                                 Case "None"
                                     Return CAuthSetting.EAuthMode.DeviceServer
@@ -443,16 +444,11 @@ Namespace UserAuth
                             End Select
                         Case "MiddleServer"
                             Return CAuthSetting.EAuthMode.MiddleServer
-                        Case "DeviceAndExtServer"
-                            'Nothing to do
                         Case Else
                             Return CAuthSetting.EAuthMode.ErrorMode
                     End Select
 
                 End If
-                ' Reached only when AuthType is "DeviceAndExtServer" and MiddleServerUse is not
-                ' "On", because every other branch returns. functionNum is never assigned, so the
-                ' result is the zero value, EAuthMode.None.
                 Return functionNum
             End Get
         End Property
