@@ -272,8 +272,7 @@ Namespace UserAuth
 		''' <summary>デバイス認証設定情報をコピーする</summary>
 		''' <returns>デバイス認証設定情報のコピー</returns>
 		Public Function Copy() As CAuthSetting
-			' EditFlag and ServerEditFlag carry over. ServerDetailEditFlag and ServerDownEditFlag
-			' are not copied and start as Registered in the copy.
+			' EditFlag and the server edit flags carry over.
 			Dim myCopy As New CAuthSetting
 			With myCopy
 				.EditFlag = EditFlag
@@ -296,6 +295,8 @@ Namespace UserAuth
 
 				'2015/4/15再追加　複合機側更新前・後の値を保持するために必要
 				.ServerEditFlag = ServerEditFlag
+				.ServerDetailEditFlag = ServerDetailEditFlag
+				.ServerDownEditFlag = ServerDownEditFlag
 			End With
 			Return myCopy
 		End Function

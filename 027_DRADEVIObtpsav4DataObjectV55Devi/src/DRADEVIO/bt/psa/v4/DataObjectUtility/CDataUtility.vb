@@ -17,8 +17,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 			Dim tokenStartIndex As Integer
 			tokenStartIndex = path.IndexOf(".")
 			Dim propertyName As String
-			' With no dot, the whole path is the property name. Then -1 + 1 = 0 below, so the same
-			' name is passed down again to the child object.
+			' With no dot, the whole path is the property name.
 			If tokenStartIndex = -1 Then
 				propertyName = path
 			Else
@@ -35,7 +34,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 				End If
 				' Recursion stops at the first String property, and any remaining path segments
 				' are ignored. For example, "Version.Major.X" on CWsdl returns Major.
-				If p.PropertyType.Name.Equals("String") Then
+				If tokenStartIndex = -1 OrElse p.PropertyType.Name.Equals("String") Then
 					Return Convert.ToString(childObject)
 				End If
 				Dim newPath As String = path.Substring(tokenStartIndex + 1)
