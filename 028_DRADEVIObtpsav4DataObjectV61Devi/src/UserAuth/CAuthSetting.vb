@@ -247,6 +247,8 @@ Namespace UserAuth
                 .AuthDataSearch = Me.AuthDataSearch.Copy()
                 .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy()
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
                 .JobExecutionEditFlag = Me.JobExecutionEditFlag
                 .AlternateServerEditFlag = Me.AlternateServerEditFlag

@@ -121,6 +121,7 @@ Namespace AdminSetting.Network
 				.Wins = Me.Wins.Copy
 				.SmbServerSetting = Me.SmbServerSetting.Copy
 				.DirectHosting = Me.DirectHosting
+				.IsEnable = Me.IsEnable
 			End With
 			Return (_obj)
 		End Function

@@ -495,7 +495,7 @@ Namespace AdminSetting.Permanent
             .SecurityLevel = Me.SecurityLevel
             .HddPassword = Me.HddPassword
             .HddOverwriteErase = Me.HddOverwriteErase
-            .HddOverwrite = DirectCast(Me.HddOverwrite, CHddOverwrite)
+            .HddOverwrite = Me.HddOverwrite.Copy
             .HddTemporaryOverwrite = Me.HddTemporaryOverwrite.Copy
             .AdminSettingLevel = Me.AdminSettingLevel
             .PasswordAgreement = Me.PasswordAgreement
@@ -508,7 +508,7 @@ Namespace AdminSetting.Permanent
             .SslCertificate = Me.SslCertificate
             .DeleteTouchAndPrint = Me.DeleteTouchAndPrint.Copy
             .DeleteAuthAndPrint = Me.DeleteAuthAndPrint
-            .DeleteBoxDocument = DirectCast(Me.DeleteBoxDocument, CDeleteBoxDocument)
+            .DeleteBoxDocument = Me.DeleteBoxDocument.Copy
             .BoxCreatePermission = Me.BoxCreatePermission
             .SecurePrintLimited = Me.SecurePrintLimited
             .CopyGuardEnable = Me.CopyGuardEnable

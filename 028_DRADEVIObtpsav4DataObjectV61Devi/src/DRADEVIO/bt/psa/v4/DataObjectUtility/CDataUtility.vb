@@ -43,7 +43,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 
                 ' Reaching a String-typed property ends the walk. Any remaining path segments
                 ' after it are ignored.
-                If (pi.PropertyType.Name.Equals("String")) Then
+                If (ind = -1 OrElse pi.PropertyType.Name.Equals("String")) Then
                     Return Convert.ToString(value)
                 End If
 
