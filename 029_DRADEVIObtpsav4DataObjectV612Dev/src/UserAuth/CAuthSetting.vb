@@ -204,8 +204,7 @@ Namespace UserAuth
 
         ''' <summary>
         ''' Sub-objects are duplicated through their own Copy methods, and the BoxOperation string
-        ''' is assigned as is. Any sub-object left as Nothing throws here. ServerDetailEditFlag and
-        ''' ServerDownEditFlag are not assigned, so the copy holds Registered for both.
+        ''' is assigned as is. Any sub-object left as Nothing throws here.
         ''' </summary>
         Public Function Copy() As CAuthSetting
             Dim NewCopy As New CAuthSetting
@@ -223,6 +222,8 @@ Namespace UserAuth
                 .StrengthenAuthSetting = StrengthenAuthSetting.Copy
                 ' The edit flags are copied even though Equals ignores them.
                 .ServerEditFlag = ServerEditFlag
+                .ServerDetailEditFlag = ServerDetailEditFlag
+                .ServerDownEditFlag = ServerDownEditFlag
                 .ExtensionServerEditFlag = ExtensionServerEditFlag
                 .JobExecutionEditFlag = JobExecutionEditFlag
                 .ServerGroupSetting = ServerGroupSetting.Copy()
@@ -483,7 +484,7 @@ Namespace UserAuth
                             Case Else
                                 Return EAuthMode.ErrorMode
                         End Select
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case Me.TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -498,7 +499,6 @@ Namespace UserAuth
                     ' "On".
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select

@@ -529,14 +529,14 @@ Namespace AdminSetting.Permanent
         ''' <returns>コピーした自クラスインスタンス</returns>
         Public Function Copy() As CSecurity
             ' Starts from a fresh constructor-initialised instance. Strings are assigned directly.
-            ' HddTemporaryOverwrite, InspectLog, HoldBoxJob and DeleteTouchAndPrint go through
-            ' their own Copy.
+            ' HddOverwrite, HddTemporaryOverwrite, InspectLog, HoldBoxJob and DeleteTouchAndPrint go
+            ' through their own Copy.
             Dim objProperty As New CSecurity()
             With objProperty
                 .SecurityLevel = SecurityLevel
                 .HddPassword = HddPassword
                 .HddOverwriteErase = HddOverwriteErase
-                .HddOverwrite = HddOverwrite
+                .HddOverwrite = HddOverwrite.Copy()
                 .HddTemporaryOverwrite = HddTemporaryOverwrite.Copy()
                 .AdminSettingLevel = AdminSettingLevel
                 .PasswordAgreement = PasswordAgreement
