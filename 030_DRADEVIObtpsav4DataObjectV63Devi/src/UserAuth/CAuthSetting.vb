@@ -194,6 +194,8 @@ Namespace UserAuth
                 ' and alternate server flags are XmlIgnore'd, so Copy carries them but an XML
                 ' round trip resets them to Registered.
                 .ServerEditFlag = ServerEditFlag
+                .ServerDetailEditFlag = ServerDetailEditFlag
+                .ServerDownEditFlag = ServerDownEditFlag
                 .ExtensionServerEditFlag = ExtensionServerEditFlag
                 .JobExecutionEditFlag = JobExecutionEditFlag
                 .AlternateServerEditFlag = AlternateServerEditFlag
@@ -395,7 +397,7 @@ Namespace UserAuth
                                 Return EAuthMode.ErrorMode
                         End Select
 
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -412,7 +414,6 @@ Namespace UserAuth
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
 
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select

@@ -45,9 +45,9 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
                     Return ""
 
                     'partNameに該当するオブジェクトがStringの場合
-                ElseIf prop.PropertyType.Name.Equals("String") Then
-                    ' Only a property declared as String ends the walk. Any other type is
-                    ' descended into.
+                ElseIf posComma = -1 OrElse prop.PropertyType.Name.Equals("String") Then
+                    ' A property declared as String, or the last one on the path, ends the walk.
+                    ' Any other type is descended into.
                     Return Convert.ToString(newTarget)
 
                 Else
