@@ -309,6 +309,8 @@ Namespace UserAuth
                 .AuthDataSearch = Me.AuthDataSearch.Copy
                 .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
 
                 '復元のためコピーのみ
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
@@ -316,8 +318,6 @@ Namespace UserAuth
                 .AlternateServerEditFlag = Me.AlternateServerEditFlag
 
             End With
-            ' ServerDetailEditFlag and ServerDownEditFlag are not assigned above. The copy starts
-            ' them at Registered.
             Return objInfo
         End Function
 #End Region
@@ -699,7 +699,7 @@ Namespace UserAuth
                                 Return EAuthMode.ErrorMode
                         End Select
 
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case Me.TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -713,7 +713,6 @@ Namespace UserAuth
 
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select
