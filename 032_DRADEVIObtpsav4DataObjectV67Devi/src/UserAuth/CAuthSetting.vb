@@ -210,6 +210,8 @@ Namespace UserAuth
                 .AuthDataSearch = Me.AuthDataSearch.Copy()
                 .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy()
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
                 .JobExecutionEditFlag = Me.JobExecutionEditFlag
                 .AlternateServerEditFlag = Me.AlternateServerEditFlag
@@ -488,7 +490,7 @@ Namespace UserAuth
                                 ' 無し
                                 Return EAuthMode.ErrorMode
                         End Select
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -504,8 +506,6 @@ Namespace UserAuth
                     ' result as MiddleServerUse "On".
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
-                        ' 将来作成予定
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select

@@ -33,9 +33,8 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
                     ' nullの場合は""を返す
                     Return ""
                 End If
-                ' Stops at the first String property. A non-String value at the last segment looks
-                ' up the same name again on itself, so it yields "".
-                If pi.PropertyType.Name.Equals("String") Then
+                ' Stops at the first String property or at the last segment.
+                If sep = -1 OrElse pi.PropertyType.Name.Equals("String") Then
                     Return Convert.ToString(value)
                 End If
 
