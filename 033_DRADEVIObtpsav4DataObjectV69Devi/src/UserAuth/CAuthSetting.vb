@@ -908,8 +908,6 @@ Namespace UserAuth
             Dim bufObj As New CAuthSetting
 
             With bufObj
-                ' ServerDetailEditFlag and ServerDownEditFlag are not assigned, so the copy keeps
-                ' Registered for those two.
                 .EditFlag = EditFlag
                 ' Each parameter object is taken from its own Copy result. BoxOperation is a
                 ' String, which is immutable, so assigning it directly leaves nothing shared that
@@ -925,6 +923,8 @@ Namespace UserAuth
                 .AuthDataSearch = Me.AuthDataSearch.Copy
                 .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
                 .JobExecutionEditFlag = Me.JobExecutionEditFlag
                 .ServerGroupSetting = Me.ServerGroupSetting.Copy
