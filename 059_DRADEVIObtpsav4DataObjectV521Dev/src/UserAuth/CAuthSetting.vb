@@ -201,8 +201,7 @@ Namespace UserAuth
 #Region " Copy "
 		''' <summary>
 		''' Each child settings object is taken through its own Copy, while the string and enum
-		''' flags are assigned directly. ServerDetailEditFlag and ServerDownEditFlag are not carried
-		''' over, so the copy has them at Registered.
+		''' flags are assigned directly.
 		''' </summary>
 		Public Function Copy() As CAuthSetting
 			Dim P_Obj As New CAuthSetting
@@ -218,6 +217,8 @@ Namespace UserAuth
 				.PrintEasyAuthentication = PrintEasyAuthentication.Copy
 				.AuthDataSearch = AuthDataSearch.Copy
 				.ServerEditFlag = ServerEditFlag
+				.ServerDetailEditFlag = ServerDetailEditFlag
+				.ServerDownEditFlag = ServerDownEditFlag
 			End With
 
 			Return P_Obj

@@ -35,9 +35,8 @@ Public Class CDataUtility
                 '最終パラメータ用のプロパティーがNothingの場合
                 Return ""
             Else
-                ' Only String properties yield text. A Boolean or other non-string leaf finds no
-                ' further property and ends as "".
-                If pi.PropertyType.Name.Equals("String") Then
+                ' A String property or the last segment of the path yields text.
+                If rp = -1 OrElse pi.PropertyType.Name.Equals("String") Then
                     '最終パラメータ用のものだった場合
                     Return Convert.ToString(va)
                 Else
