@@ -25,7 +25,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
                 If value_obj Is Nothing Then
                     Return ""
                 Else
-                    If pInfo.PropertyType.Name.Equals("String") Then
+                    If dotIndex = -1 OrElse pInfo.PropertyType.Name.Equals("String") Then
                         Return Convert.ToString(value_obj)
                     Else
                         Dim newPath As String = path.Substring(dotIndex + 1)
