@@ -215,8 +215,7 @@ Namespace UserAuth
 
         ''' <summary>
         ''' Sub-settings are duplicated through their own Copy methods, and BoxOperation and the
-        ''' edit flags are copied by value. ServerDetailEditFlag and ServerDownEditFlag are not
-        ''' copied, so the copy starts them at Registered.
+        ''' edit flags are copied by value.
         ''' </summary>
         Public Function Copy() As CAuthSetting
             Dim wkAuthSetting As New CAuthSetting
@@ -234,6 +233,8 @@ Namespace UserAuth
                 .AuthDataSearch = Me.AuthDataSearch.Copy
                 .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
                 .JobExecutionEditFlag = Me.JobExecutionEditFlag
                 .AlternateServerEditFlag = Me.AlternateServerEditFlag
