@@ -205,8 +205,7 @@ Namespace UserAuth
 
 #Region "設定反映用"
         ''' <summary>
-        ''' Builds a copy with its own copies of the parts. ServerDetailEditFlag and
-        ''' ServerDownEditFlag are not carried over, so the copy starts with both at Registered.
+        ''' Builds a copy with its own copies of the parts.
         ''' </summary>
         Public Function Copy() As CAuthSetting
             Dim newSetting As New CAuthSetting
@@ -225,6 +224,8 @@ Namespace UserAuth
                 .PrintEasyAuthentication = Me.PrintEasyAuthentication.Copy
                 .AuthDataSearch = Me.AuthDataSearch.Copy
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
 
             End With
             Return newSetting
