@@ -41,7 +41,7 @@ Public Class CDataUtility
             End If
 
             'プロパティが文字列型の場合、そのまま値を返す
-            If info.PropertyType.Name.Equals("String") Then
+            If nIndex = -1 OrElse info.PropertyType.Name.Equals("String") Then
                 Return Convert.ToString(objChild)
             End If
 
