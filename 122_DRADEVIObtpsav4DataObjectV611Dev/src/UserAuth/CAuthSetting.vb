@@ -209,6 +209,8 @@ Namespace UserAuth
                 .AuthDataSearch = Me.AuthDataSearch.Copy
                 .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
                 .ServerEditFlag = Me.ServerEditFlag
+                .ServerDetailEditFlag = Me.ServerDetailEditFlag
+                .ServerDownEditFlag = Me.ServerDownEditFlag
                 .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
                 .JobExecutionEditFlag = Me.JobExecutionEditFlag
                 .ServerGroupSetting = Me.ServerGroupSetting.Copy
@@ -432,7 +434,7 @@ Namespace UserAuth
                             Case Else
                                 Return EAuthMode.ErrorMode
                         End Select
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -445,7 +447,6 @@ Namespace UserAuth
                         End Select
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select
