@@ -32,10 +32,8 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
                 If value Is Nothing Then
                     Return ""
                 Else
-                    ' The walk stops only at a String property. If the path ends on another type,
-                    ' childPath equals the whole path again. That name is then looked up on the
-                    ' child, and the call usually fails and returns "".
-                    If propInfo.PropertyType.Name.Equals("String") Then
+                    ' The walk stops at a String property or at the last segment of the path.
+                    If index = -1 OrElse propInfo.PropertyType.Name.Equals("String") Then
                         Return Convert.ToString(value)
                     Else
                         Dim childPath As String = path.Substring(index + 1)
