@@ -72,8 +72,8 @@ Public Class CWindowsNetwork
 #Region "Add_NTLM"
 #Region "Copy(), Equals()"
     ''' <summary>
-    ''' Copies the six public properties, with nested objects going through their own Copy.
-    ''' myEnable, exposed only through IsEnable, is not set here, so the copy keeps "False".
+    ''' Copies the six public properties and IsEnable, with nested objects going through their
+    ''' own Copy.
     ''' </summary>
     Public Function Copy() As CWindowsNetwork
         'Copy()
@@ -85,6 +85,7 @@ Public Class CWindowsNetwork
             .ScanFunction = ScanFunction.Copy
             .PrintFunction = PrintFunction.Copy
             .Wins = Wins.Copy
+            .IsEnable = IsEnable
         End With
         Copy = ret
     End Function
