@@ -143,6 +143,7 @@ Namespace AdminSetting.Network
                 .PrintFunction = PrintFunction.Copy()
                 .Wins = Wins.Copy
                 .DirectHosting = DirectHosting
+                .IsEnable = IsEnable
             End With
             Copy = objNew
         End Function

@@ -27,7 +27,7 @@ Public Class CDataUtility
             If obj Is Nothing Then
                 Return ""
             End If
-            If pinfo.PropertyType.Name.Equals("String") = True Then
+            If Index = -1 OrElse pinfo.PropertyType.Name.Equals("String") = True Then
                 Return Convert.ToString(obj)
             End If
             Dim nextPath As String = path.Substring(Index + 1)
