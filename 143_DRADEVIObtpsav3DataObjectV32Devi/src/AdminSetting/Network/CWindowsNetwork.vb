@@ -121,6 +121,7 @@ Namespace AdminSetting.Network
                 .PrintFunction = Me.PrintFunction.Copy
                 .Wins = Me.Wins.Copy
                 .DirectHosting = Me.DirectHosting
+                .IsEnable = Me.IsEnable
             End With
             Return odData
         End Function
@@ -175,7 +176,7 @@ Namespace AdminSetting.Network
         ''' <summary>Enable</summary>
         Private myEnable As String = CStr(False)
         ''' <summary>
-        ''' myEnable is never serialized and neither Copy nor Equals reads it. It starts as
+        ''' myEnable is never serialized, and Equals does not read it. It starts as
         ''' CStr(False), which is "False".
         ''' </summary>
         <XmlIgnore()> _
