@@ -176,6 +176,7 @@ Namespace AdminSetting.Network
                 .PrintFunction = Me.PrintFunction.Copy()
                 .Wins = Me.Wins.Copy()
                 .DirectHosting = Me.DirectHosting
+                .IsEnable = Me.IsEnable
             End With
 
             Return objNew

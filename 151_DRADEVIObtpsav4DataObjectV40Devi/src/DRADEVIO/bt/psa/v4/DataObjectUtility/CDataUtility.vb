@@ -28,9 +28,9 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
                 If (resultObject Is Nothing) Then
                     Return ""
                 End If
-                ' Only a property typed String ends the walk; any other type is descended into
-                ' with the rest of the path.
-                If (propertyInfo.PropertyType.Name.Equals("String")) Then
+                ' A property typed String, or the last one on the path, ends the walk; any other
+                ' type is descended into with the rest of the path.
+                If (dotPosition = -1 OrElse propertyInfo.PropertyType.Name.Equals("String")) Then
                     Return Convert.ToString(resultObject)
                 Else
                     Dim nextPath As String = path.Substring(dotPosition + 1)
