@@ -392,6 +392,8 @@ Namespace UserAuth
             .AuthDataSearch = Me.AuthDataSearch.Copy
             .StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
             .ServerEditFlag = Me.ServerEditFlag
+            .ServerDetailEditFlag = Me.ServerDetailEditFlag
+            .ServerDownEditFlag = Me.ServerDownEditFlag
             .ExtensionServerEditFlag = Me.ExtensionServerEditFlag
             .JobExecutionEditFlag = Me.JobExecutionEditFlag
             .AlternateServerEditFlag = Me.AlternateServerEditFlag
@@ -659,7 +661,7 @@ Namespace UserAuth
                     End Select
 
                 'Trackと併用必須
-                Case "DeviceAndServer"
+                Case "DeviceAndServer", "DeviceAndExtServer"
                     Select Case Me.TrackMode.TrackType
                         Case "None" : Return (EAuthMode.DeviceServer)
                         Case "AccountPassword", "UserSelect" : Return (EAuthMode.DeviceServerTrack)
@@ -671,7 +673,6 @@ Namespace UserAuth
                 ' result as MiddleServerUse "On".
                 Case "MiddleServer"
                     Return (EAuthMode.MiddleServer)
-                Case "DeviceAndExtServer"
 
                 Case Else
                     Return (EAuthMode.ErrorMode)
