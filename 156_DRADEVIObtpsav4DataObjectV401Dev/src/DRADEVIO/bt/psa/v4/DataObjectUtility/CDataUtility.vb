@@ -45,16 +45,15 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectUtility
 					'取得値がNothingの場合
 					GetValueByPath = ""
 				Else
-					' Only a property declared as String ends the walk with text. Any other type
-					' recurses into its value with the rest of the path.
-					If piInfo.PropertyType.Name.Equals("String") Then
+					' A property declared as String, or the last one on the path, ends the walk with
+					' text. Any other type recurses into its value with the rest of the path.
+					If index = -1 OrElse piInfo.PropertyType.Name.Equals("String") Then
 						'取得値の型がStringの場合
 						GetValueByPath = System.[Convert].ToString(objValue)
 					Else
 						'取得値の型がStringではない場合
 
 						Dim subPath As [String]
-						' When there is no dot, index is -1, so this yields the whole path again.
 						subPath = path.Substring(index + 1)
 
 						'再帰し次の階層を調査する
