@@ -91,6 +91,7 @@ Public Class CWindowsNetwork
             .ScanFunction = ScanFunction.Copy
             .PrintFunction = PrintFunction.Copy
             .Wins = Wins.Copy
+            .IsEnable = IsEnable
         End With
 
         Return Obj
