@@ -181,6 +181,7 @@ Public Class CWindowsNetwork
                 .PrintFunction = PrintFunction.Copy
                 .Wins = Wins.Copy
                 .DirectHosting = DirectHosting
+                .IsEnable = IsEnable
             End With
 
             Copy = cpy
