@@ -134,6 +134,7 @@ Namespace AdminSetting.Network
                 .Wins = Wins.Copy
                 .SmbServerSetting = SmbServerSetting.Copy
                 .DirectHosting = DirectHosting
+                .IsEnable = IsEnable
 
             End With
             Return wkObj
