@@ -350,6 +350,8 @@ Namespace UserAuth
                 .AuthDataSearch = AuthDataSearch.Copy
                 .StrengthenAuthSetting = StrengthenAuthSetting.Copy
                 .ServerEditFlag = ServerEditFlag
+                .ServerDetailEditFlag = ServerDetailEditFlag
+                .ServerDownEditFlag = ServerDownEditFlag
                 .ExtensionServerEditFlag = ExtensionServerEditFlag
                 .JobExecutionEditFlag = JobExecutionEditFlag
                 .AlternateServerEditFlag = AlternateServerEditFlag
@@ -513,7 +515,7 @@ Namespace UserAuth
                             Case Else
                                 Return EAuthMode.ErrorMode
                         End Select
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -526,7 +528,6 @@ Namespace UserAuth
                         End Select
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select
