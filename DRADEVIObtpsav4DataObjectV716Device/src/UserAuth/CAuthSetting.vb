@@ -280,6 +280,8 @@ Namespace UserAuth
             objCopy.AuthDataSearch = Me.AuthDataSearch.Copy()
             objCopy.StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy()
             objCopy.ServerEditFlag = Me.ServerEditFlag
+            objCopy.ServerDetailEditFlag = Me.ServerDetailEditFlag
+            objCopy.ServerDownEditFlag = Me.ServerDownEditFlag
             objCopy.ExtensionServerEditFlag = Me.ExtensionServerEditFlag
             objCopy.JobExecutionEditFlag = Me.JobExecutionEditFlag
             objCopy.ServerGroupSetting = Me.ServerGroupSetting.Copy()
@@ -529,7 +531,7 @@ Namespace UserAuth
                                 Return EAuthMode.ErrorMode
                         End Select
 
-                    Case "DeviceAndServer"
+                    Case "DeviceAndServer", "DeviceAndExtServer"
                         Select Case Me.TrackMode.TrackType
                             Case "None"
                                 Return EAuthMode.DeviceServer
@@ -543,7 +545,6 @@ Namespace UserAuth
 
                     Case "MiddleServer"
                         Return EAuthMode.MiddleServer
-                    Case "DeviceAndExtServer"
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select

@@ -213,7 +213,7 @@ Namespace UserAuth.Parameter
         ''' </summary>
         Public Function IsEdited() As Boolean
             Select Case Me.myEditFlag
-                Case EEditFlag.NotRegistered, EEditFlag.NotEdited, EEditFlag.Edited
+                Case EEditFlag.NotRegistered, EEditFlag.Edited
                     Return True
                 Case Else
                     Return False
