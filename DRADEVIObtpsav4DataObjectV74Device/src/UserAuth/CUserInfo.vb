@@ -794,7 +794,9 @@ Namespace UserAuth
             ' never shortens, so longer data is kept as is, and a DataLength left at 0 by an
             ' unmatched type leaves the data unchanged. The result is written back into
             ' UserAuthData, so building an export record changes the stored object.
-            UserAuthData.AuthData = UserAuthData.AuthData.PadRight(DataLength * 2, "F"c)
+            If Not UserAuthData.AuthData Is Nothing Then
+                UserAuthData.AuthData = UserAuthData.AuthData.PadRight(DataLength * 2, "F"c)
+            End If
 
         End Sub
 
