@@ -328,8 +328,8 @@ Namespace UserAuth
 			objNewInfo.AuthDataSearch = Me.AuthDataSearch.Copy
 			objNewInfo.StrengthenAuthSetting = Me.StrengthenAuthSetting.Copy
 			objNewInfo.ServerEditFlag = Me.ServerEditFlag
-            ' ServerDetailEditFlag and ServerDownEditFlag are not copied, so the copy starts both
-            ' at Registered. The other four edit flags carry over.
+			objNewInfo.ServerDetailEditFlag = Me.ServerDetailEditFlag
+			objNewInfo.ServerDownEditFlag = Me.ServerDownEditFlag
             objNewInfo.ExtensionServerEditFlag = Me.ExtensionServerEditFlag
             objNewInfo.JobExecutionEditFlag = Me.JobExecutionEditFlag
             objNewInfo.ServerGroupSetting = Me.ServerGroupSetting.Copy
@@ -541,8 +541,7 @@ Namespace UserAuth
 #Region "Definition of Enumerate and Property for AuthenticateMode"
 
 		''' <summary>
-		''' None must stay the first member (value 0). AuthenticateMode returns an unassigned local
-		''' for DeviceAndExtServer, and that local's value is 0.
+		''' None must stay the first member (value 0).
 		''' </summary>
 		Public Enum EAuthMode
 			None
@@ -569,9 +568,6 @@ Namespace UserAuth
 			Get
 				Select Case Me.AuthenticateMode
 
-					' This uses the detailed mode, so DeviceAndExtServer, which resolves to None
-					' there, is never a track mode. IsUserAndTrackMode uses the simple mode and
-					' does count it.
 					Case EAuthMode.DeviceTrack, EAuthMode.DeviceTrackWith, EAuthMode.ServerTrack, EAuthMode.ServerTrackWith, EAuthMode.TrackAccount, EAuthMode.TrackPasswordOnly, EAuthMode.DeviceServerTrack, EAuthMode.DeviceServerTrackWith
 						Return True
 
@@ -668,7 +664,7 @@ Namespace UserAuth
 							Case Else
 								enumAuthenticateMode = EAuthMode.ErrorMode
 						End Select
-					Case "DeviceAndServer"
+					Case "DeviceAndServer", "DeviceAndExtServer"
 						Select Case Me.TrackMode.TrackType
 							Case "None"
 								enumAuthenticateMode = EAuthMode.DeviceServer
@@ -681,11 +677,6 @@ Namespace UserAuth
 						End Select
 					Case "MiddleServer"
 						enumAuthenticateMode = EAuthMode.MiddleServer
-					' This case has an empty body, so the local keeps its default of 0, which is
-					' EAuthMode.None. For example, DeviceAndExtServer with AccountPassword returns
-					' None here, and IsTrackMode is False. SimpleAuthenticateMode returns
-					' UserAuthAndTrack for the same settings.
-					Case "DeviceAndExtServer"
 					Case Else
 						enumAuthenticateMode = EAuthMode.ErrorMode
 				End Select
