@@ -29,4 +29,23 @@ Public Class V60ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub V60DeviceAndExtensionServerAuthWithAccountTrackingIsADeviceServerTrackMode()
+        Dim setting As New V60.UserAuth.CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndExtServer"
+        setting.TrackMode.TrackType = "AccountPassword"
+
+        Assert.Equal(V60.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack, setting.AuthenticateMode)
+    End Sub
+
+    <Fact>
+    Public Sub V60SecurityCopyKeepsItsOwnHddOverwrite()
+        Dim security As New V60.AdminSetting.Permanent.CSecurity
+        Dim edited As V60.AdminSetting.Permanent.CSecurity = security.Copy()
+        edited.HddOverwrite.HddOverwrite = "On"
+
+        Assert.Equal("Off", security.HddOverwrite.HddOverwrite)
+        Assert.False(security.Equals(edited))
+    End Sub
+
 End Class
