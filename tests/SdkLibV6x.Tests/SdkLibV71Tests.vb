@@ -125,4 +125,14 @@ Public Class SdkLibV71Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, v30.DeviceDataB02.Address.AbbrCollection.Cast(Of DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr)().Select(Function(a) a.Name).Where(Function(n) Not String.IsNullOrEmpty(n)).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub DeviceAndExtensionServerAuthWithAccountTrackingIsATrackMode()
+        Dim setting As New Device.UserAuth.CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndExtServer"
+        setting.TrackMode.TrackType = "AccountPassword"
+
+        Assert.Equal(Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack, setting.AuthenticateMode)
+        Assert.True(setting.IsTrackMode)
+    End Sub
+
 End Class
