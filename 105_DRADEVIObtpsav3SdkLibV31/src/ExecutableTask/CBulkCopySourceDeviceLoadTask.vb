@@ -71,7 +71,7 @@ Namespace ExecutableTask
                     Else
                         m_ExecuteResult = True
                     End If
-                    Me.m_ResultDevice = m_targetDevice.Copy
+                    If m_targetDevice IsNot Nothing Then Me.m_ResultDevice = m_targetDevice.Copy
                 Else
                     'ローカルからのロード指示でない場合
                     If m_targetDevice Is Nothing Then m_targetDevice = New CDevice
@@ -118,7 +118,7 @@ Namespace ExecutableTask
                 ' authentication came from the device or from the file. UserAuth or NoMode gives
                 ' NotSupportUserAuth, a server auth mode gives ConflictsProfAuthSetting, and in
                 ' both cases ExecuteResult becomes False.
-                If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Authentication).DoLoad Then
+                If m_ResultDevice IsNot Nothing AndAlso m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Authentication).DoLoad Then
                     'Simple認証が使えない場合でも一括登録後に有効にする：Administarotor/ViewerのPWのみUserAuth.datに残って使われない認証データとすべきか
                     If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth OrElse _
                         m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
@@ -134,6 +134,8 @@ Namespace ExecutableTask
                 End If
 
             Catch ex As Exception
+                m_ExecuteResult = False
+                m_ErrorCode = IExecutableTask.EErrorCode.System
             Finally
                 ' TaskEnd is raised on success, failure and exception alike, because exceptions in
                 ' the body are caught without rethrowing.
@@ -168,6 +170,7 @@ Namespace ExecutableTask
                         progressSuspend()
                         If l_FCommunicationSetting.ShowDialog(CType(Me.m_Parent, Form)) = Windows.Forms.DialogResult.Cancel Then
                             progressResume()
+                            l_FCommunicationSetting.Dispose()
                             LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
                         Else
@@ -176,6 +179,7 @@ Namespace ExecutableTask
                             ' the dialog, so the retry, the later login and callers reading
                             ' DeviceManagementInfo all see them.
                             Me.m_DeviceManagementInfo = l_FCommunicationSetting.DeviceManagementInfoData
+                            l_FCommunicationSetting.Dispose()
                             ' Only one retry is made with the edited values. If it also fails, the
                             ' result is CONNECT and no further dialog is shown.
                             If Not Connect(Me.m_DeviceManagementInfo) Then
@@ -186,6 +190,9 @@ Namespace ExecutableTask
                                 Return False
                             End If
                         End If
+                    Else
+                        LastError = CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
 
                 End If
@@ -210,6 +217,7 @@ Namespace ExecutableTask
                         Me.m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
                         progressResume()
+                        l_FSSLWarning.Dispose()
                         LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
@@ -229,9 +237,11 @@ Namespace ExecutableTask
                     ' user cancel.
                     If l_FSSLNone.ShowDialog(CType(Me.m_Parent, Form)) <> Windows.Forms.DialogResult.OK Then
                         progressResume()
+                        l_FSSLNone.Dispose()
                         LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    l_FSSLNone.Dispose()
                     progressResume()
                 End If
 
@@ -258,10 +268,12 @@ Namespace ExecutableTask
                         If l_AdminPasswordInputView.ShowDialog(CType(Me.m_Parent, Form)) = Windows.Forms.DialogResult.Cancel Then
                             '一括処理時再入力時はユーザーが変わる可能性は無いので7/2400BIZHUBでも再入力しない＞５７５：課題報告書分析No.1
                             progressResume()
+                            l_AdminPasswordInputView.Dispose()
                             LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If
                         Me.m_DeviceManagementInfo = l_AdminPasswordInputView.DeviceManagementInfo
+                        l_AdminPasswordInputView.Dispose()
 
                         progressResume()
                         idCounter += 1
@@ -330,6 +342,7 @@ Namespace ExecutableTask
 
                 Return True
             Catch ex As Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.System
             Finally
                 ' The Finally block runs on every return and on exceptions, so progress 100, error
                 ' mapping, logout, disconnect and closing the logger happen on success and on
