@@ -607,6 +607,7 @@ Namespace ComSequence
             Dim _userInfo As CUserInfo
             For i As Integer = 0 To userList.Count - 1
                 _userInfo = userList(i)
+                __trackInfo = Nothing
                 ' Binaryでは [0]=削除前の部門名、[1]=削除後の部門IDのみ送信
                 ' [0]登録 or [1]変更させる為、[0]に入れる
                 If isGoodKey(_userInfo.AuthUserSetting.TrackName) Then

@@ -727,8 +727,9 @@ Partial Public Class CSdkSequence
                 Array.Clear(opData_Out.BulletinBoardBoxParaInf.BulletinBoardBoxInf, 0, opData_Out.BulletinBoardBoxParaInf.BulletinBoardBoxInf.Length)
                 If opData_Out.BulletinBoardBoxList.BulletinBoardBoxInf.Length < MaxProcessNumber Then Exit For
             Else
-                ' An SDK error ends paging. The IDs gathered before it are returned, and
-                ' LastSdkError is not set here.
+                ' An SDK error ends paging. The IDs gathered before it are returned.
+                LastSdkError = sdkError
+                FunctionResult = False
                 Exit For
             End If
         Next
@@ -737,7 +738,7 @@ Partial Public Class CSdkSequence
         opData_Out = New Struct.cGetBulletinBoardBoxListOPData
 
         If FunctionResult = False Then
-            log("GetUserBoxList", True)
+            log("GetUserBoxList", False)
         Else
             log("GetUserBoxList", True)
         End If

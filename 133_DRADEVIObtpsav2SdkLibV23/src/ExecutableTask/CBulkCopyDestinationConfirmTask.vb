@@ -124,8 +124,8 @@ Public Class CBulkCopyDestinationConfirmTask
       '接続
       If Me.Connect(m_DeviceManagementInfo) = False Then
         GetLastOpenApiError()
-        ' Only a password mismatch opens the dialog. On any other connect failure, execution
-        ' continues to Login, which then sets the error.
+        ' Only a password mismatch opens the dialog. Any other connect failure ends with
+        ' CONNECT.
         If Me.LastOapError_ErrorDetails.Equals(COapError.PasswordMismatch) Then
           ' パスワード不一致だった場合は入力させる
           Dim objFrom As New FCommunicationSetting
@@ -147,6 +147,9 @@ Public Class CBulkCopyDestinationConfirmTask
             Me.LastError = ESDKLIBERROR.CONNECT
             Return False
           End If
+        Else
+          Me.LastError = ESDKLIBERROR.CONNECT
+          Return False
         End If
       End If
 

@@ -140,7 +140,7 @@ Namespace ExecutableTask
                 If Not Connect(m_DeviceManagementInfo) Then
                     GetLastOpenApiError()   'Error詳細を取得
                     ' Only PasswordMismatch leads to the settings dialog and a single retry; other
-                    ' connect errors do not return here and the steps below still run.
+                    ' connect errors end the load with CONNECT.
                     If LastOapError_ErrorDetails.Equals(SdkLibV23.ComSequence.COapError.PasswordMismatch) Then
                         Dim cs As New SdkLibV23.Gui.FCommunicationSetting()
                         cs.DeviceManagementInfoData = m_DeviceManagementInfo
@@ -160,6 +160,9 @@ Namespace ExecutableTask
                             LastError = SdkLibV23.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
                         End If
+                    Else
+                        LastError = SdkLibV23.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
+                        Return False
                     End If
                 End If
 

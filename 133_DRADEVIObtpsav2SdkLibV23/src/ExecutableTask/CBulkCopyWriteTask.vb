@@ -275,8 +275,8 @@ Namespace ExecutableTask
                     '-------------------------------------------------------------------
                     DisConnect()
 
-                    ' The footer depends on LastError, not on m_ExecuteResult.
-                    If Me.LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR Then
+                    ' The footer also reports an error when m_ExecuteResult is False.
+                    If Me.LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR AndAlso m_ExecuteResult Then
                         myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Success"))
                     Else
                         myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))

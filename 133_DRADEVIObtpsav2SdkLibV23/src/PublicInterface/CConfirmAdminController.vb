@@ -40,6 +40,7 @@ Namespace PublicInterface
             Application.DoEvents()
             ' Shown without an owner, unlike the controllers that take a parent form.
             fp.ShowDialog()
+            fp.Dispose()
         End Sub
 
         'DOM TYPE.

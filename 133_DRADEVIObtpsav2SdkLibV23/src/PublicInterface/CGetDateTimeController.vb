@@ -47,6 +47,7 @@ Namespace PublicInterface
             Application.DoEvents()
             ' Returns when the dialog closes. LoadResult and LastError then hold the outcome.
             fp.ShowDialog(m_ParentForm)
+            fp.Dispose()
         End Sub
 
         'DOM TYPE.

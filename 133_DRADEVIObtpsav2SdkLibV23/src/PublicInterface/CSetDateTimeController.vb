@@ -49,6 +49,7 @@ Namespace PublicInterface
             fp.ComExecutable = m_ComExecutable
             Application.DoEvents()
             fp.ShowDialog(m_ParentForm)
+            fp.Dispose()
         End Sub
 
         'DOM TYPE.
