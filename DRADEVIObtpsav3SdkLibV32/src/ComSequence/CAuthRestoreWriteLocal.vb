@@ -90,6 +90,8 @@ Namespace ComSequence
             If Me.m_targetDevice Is Nothing Then
                 'コンストラクタで設定されなければならない
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             'デバイス情報設定
             Me.m_ResultDevice = Me.m_targetDevice.Copy()
