@@ -167,6 +167,8 @@ Namespace ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             Dim authData As CAuthentication

@@ -122,6 +122,9 @@ Namespace ComSequence
             ' ログイン
             If Not Me.Login(m_DeviceManagementInfo) Then
                 Me.LastError = ESDKLIBERROR.LOGIN
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             ' AFTER_LOGIN_WAIT acts both as the condition and as the Sleep length in milliseconds.
@@ -133,12 +136,16 @@ Namespace ComSequence
             ' サポート機能の取得
             If Not Me.GetSupportFunction() Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                DisConnect()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
 
             ' Only returns from inside this Try reach the unlock, logout and disconnect in the
-            ' Finally block. The connect, login and support checks above return without them.
+            ' Finally block. The login and support checks above close the session themselves.
             Try
                 ' デバイスロックをかける
                 If Not Me.EnterDeviceLock Then
