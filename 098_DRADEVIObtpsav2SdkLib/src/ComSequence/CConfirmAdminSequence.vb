@@ -63,7 +63,7 @@ Namespace ComSequence
           '--- 2.4 エラー処理 ------------------------------------------------------------
           GetLastOpenApiError()
           ' Only a password mismatch gets the settings dialog and a second connect. Other connect
-          ' failures do not return here.
+          ' failures end the check with CONNECT.
           If COapError.PasswordMismatch.Equals(Me.LastOapError_ErrorDetails) Then
             'パスワードミスマッチの場合
             'GUIから通信先機器設定を呼び出し
@@ -89,6 +89,9 @@ Namespace ComSequence
               Return False
             End If
 
+          Else
+            Me.LastError = ESDKLIBERROR.CONNECT
+            Return False
           End If
         End If
 

@@ -15,7 +15,7 @@ Namespace ComSequence
                                                                                            As Backup.MfpData.DeviceManagement.CBackupDeviceManagementInfo
       Dim result As New Backup.MfpData.DeviceManagement.CBackupDeviceManagementInfo
       result.AccessLimitOn = source.AccessLimitOn
-      result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+      If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
       result.AdminInfo.Password = source.AdminInfo.Password
       result.FWVersion = source.FWVersion
       result.GroupName = source.GroupName

@@ -39,8 +39,8 @@ Namespace ComSequence
 
     ''' <summary>
     ''' _Device must not be Nothing, because both snapshots are taken from it before any
-    ''' communication. Only returns from inside the later Try run the logout and disconnect
-    ''' teardown. Earlier returns leave the session as it is.
+    ''' communication. Every return after the connect runs the logout and disconnect teardown
+    ''' in Finally.
     ''' </summary>
     Public Function GetDeviceDateTimeInfo(ByVal _Device As DataObject.CDevice, ByVal _DeviceManagementInfo As Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As Boolean
       Me.m_targetDevice = _Device
@@ -82,9 +82,13 @@ Namespace ComSequence
             Return False
           End If
 
+        Else
+          Me.LastError = ESDKLIBERROR.CONNECT
+          Return False
         End If
       End If
 
+      Try
       ' Without a saved password, the user is asked before the first login. Together with the
       ' retry loop, the user may be prompted twice.
       If Not Me.m_DeviceManagementInfo.AdminInfo.SavePassword Then
@@ -139,7 +143,6 @@ Namespace ComSequence
         Return False
       End If
 
-      Try
 
 
         'Connect完了
@@ -153,6 +156,7 @@ Namespace ComSequence
         End If
 
       Catch ex As Exception
+        Me.LastError = ESDKLIBERROR.GET_DATETIME
       Finally
         Try
           ' The error detail is fetched before logout and disconnect run.

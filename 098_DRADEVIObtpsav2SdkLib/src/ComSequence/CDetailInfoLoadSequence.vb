@@ -55,9 +55,8 @@ Public Class CDetailInfoLoadSequence
     End Property
     Public Property Parent() As Form Implements IComExecutable.Parent
         Get
-            ' The getter returns whatever form is active, not the stored value; dialogs use the
-            ' form given to the setter.
-            Return Form.ActiveForm
+            ' The getter returns the stored parent, the form the dialogs use.
+            Return m_ParentForm
         End Get
         Set(ByVal value As Form)
             m_ParentForm = value

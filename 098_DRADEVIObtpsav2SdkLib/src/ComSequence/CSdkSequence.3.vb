@@ -172,9 +172,9 @@ Namespace ComSequence
 			Dim counterNumResult As Integer
 			Dim getUserCounterNum As New Struct.cGetUserCounterIPData()
 			Dim MaxCall As Integer = 100
-			' Counters are requested for the PUBLIC user type and are then merged into the same
-			' UserCollection that GetUserAuthSetting fills.
-			getUserCounterNum.UserType = Struct.eCounterUserType.PUBLIC
+			' Counters are requested for all users, as GetUserAuthSetting reads them, and are then
+			' merged into the same UserCollection.
+			getUserCounterNum.UserType = Struct.eCounterUserType.COUNTER_USER_ALL
 			getUserCounterNum.ObtainCondition.Type = Struct.eComObtainType.OFFSET
 			Dim blResult As Boolean = True
 			Dim getCounterList As ArrayList = New ArrayList
@@ -521,6 +521,8 @@ Namespace ComSequence
 				Else
 					' A failed reply ends paging, and the IDs gathered from earlier pages are
 					' still returned.
+					LastSdkError = counterNumResult
+					blResult = False
 					Exit While
 				End If
 
@@ -533,7 +535,7 @@ Namespace ComSequence
 			'get setting from Account
 			getBulletinBoardBoxListOP = New Struct.cGetBulletinBoardBoxListOPData()
 			If blResult = False Then
-				log("GetUserBoxList", True)
+				log("GetUserBoxList", False)
 			Else
 				log("GetUserBoxList", True)
 

@@ -204,7 +204,7 @@ Namespace ExecutableTask
                     End If
                     DisConnect()
 
-                    If LastError = ESDKLIBERROR.NO_ERROR Then
+                    If LastError = ESDKLIBERROR.NO_ERROR AndAlso m_ExecuteResult Then
                         myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Success"))
                     Else
                         myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
