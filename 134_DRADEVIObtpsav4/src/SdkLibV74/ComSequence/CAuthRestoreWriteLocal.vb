@@ -96,6 +96,8 @@ Public Class CAuthRestoreWriteLocal
         ' 未設定であれば、処理を終了する。
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Exit Sub
         End If
 
         m_ResultDevice = m_targetDevice.Copy()
