@@ -112,7 +112,8 @@ Namespace SdkLibV41.ComSequence
             ' Error check
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
-
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
 
