@@ -91,6 +91,8 @@ Namespace SdkLibV62.ComSequence
             '初期化失敗
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' The result device is copied from the target before WriteDeviceInfo changes the
