@@ -82,6 +82,8 @@ Namespace SdkLibV67.ComSequence
             RaiseEvent NextProgress(10)
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             ' The assignments below go to the properties of this copy, not to those of
             ' m_targetDevice.
