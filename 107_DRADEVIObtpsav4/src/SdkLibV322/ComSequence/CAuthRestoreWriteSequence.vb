@@ -121,6 +121,8 @@ Namespace SdkLibV322.ComSequence
             ' デバイス設定がない場合は処理結果を失敗とする
             If (m_targetDevice Is Nothing) Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             '各種データのリセット(STEP1〜2でのリセット処理対応)
@@ -329,7 +331,8 @@ Namespace SdkLibV322.ComSequence
                 ' 失敗した場合の処理（メッセージ出力）
                 LastError = ESDKLIBERROR.CONNECT
                 ' This returns before the Try below, so the Finally cleanup (unlock, logout, log
-                ' footer and Close) does not run for connect or login failures.
+                ' footer and Close) does not run for connect or login failures. A failed login
+                ' closes the log itself.
                 Return False
             End If
 
@@ -340,6 +343,7 @@ Namespace SdkLibV322.ComSequence
             If Not Login() Then
                 ' 失敗した場合の処理（メッセージ出力）
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.Close()
                 Return False
             End If
 
@@ -566,8 +570,8 @@ Namespace SdkLibV322.ComSequence
                     'リストア時のデバイスログイン認証が設定されていない場合は、バックアップ内容に関わらずプリンタジョブ蓄積権限は無効とする。
                     If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") And _
                         Not m_targetDevice.DeviceData.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication() AndAlso _
-                        (Not m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") And _
-                        m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsPrinterJobStoreMode)) = True Then
+                        (Not Me.m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("None") And _
+                        Me.m_BeforeDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsPrinterJobStoreMode)) = True Then
                         m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.IsPrinterJobStoreMode = False
                     End If
 
