@@ -34,6 +34,7 @@ Namespace SdkLibV322.ComSequence
         Private m_CryptoKey As String 'バックアップ暗号キー
         Private m_ExecuteResult As Boolean
         Private m_Parent As System.Windows.Forms.Form
+        Private m_TrackIDLink As Hashtable
 
         ''' <summary>
         ''' コンストラクタ
@@ -121,7 +122,7 @@ Namespace SdkLibV322.ComSequence
         ''' <remarks>
         ''' </remarks>
         Public Function WriteDeviceInfo() As Boolean
-            ' An empty name means the backup step was never reached. The Finally block relies on
+            ' An empty name means no backup file exists. The Finally block relies on
             ' this to decide on super restore.
             Dim _BackupFileName As String = ""               'バックアップファイル名
             Dim auditlogStatus As EAuditLogStatus
@@ -245,6 +246,7 @@ Namespace SdkLibV322.ComSequence
                 If Not result Then
                     ' バックアップに失敗している場合、不測の事態に備え、その段階で処理を停止し、エラーを返す
                     Me.LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+                    _BackupFileName = ""
                     Return False
                 End If
 
@@ -302,6 +304,7 @@ Namespace SdkLibV322.ComSequence
                 ' trackIDLink records old ID to new ID. Example: tracks "5", "9", "12" become "1",
                 ' "2", "3", with the table {"5"->"1", "9"->"2", "12"->"3"}.
                 Me.renumberTrackID(m_targetDevice.DeviceData.Authentication.TrackCollection, trackIDLink)
+                Me.m_TrackIDLink = trackIDLink
                 '[SessionPool][SaaS] サーバ通信のためSession有り
                 result = Me.RegistTrackSetting(m_targetDevice.DeviceData.Authentication.TrackCollection)
                 If Not result Then
@@ -388,6 +391,7 @@ Namespace SdkLibV322.ComSequence
                 RaiseEvent NextProgress(100)
                 'エラーでない場合、バックアップファイルを削除
                 System.IO.File.Delete(_BackupFileName)
+                _BackupFileName = ""
 
                 ' The data is reloaded after the write, so the result device gets the
                 ' Authentication the device now reports.
@@ -546,7 +550,7 @@ Namespace SdkLibV322.ComSequence
                         sREQ = String.Format(sREQ, _
                                              Me.m_AuthKey, _
                                              Me.m_LockKey, _
-                                             oBoxInfo.CreateInf.UserName, _
+                                             System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                              oBoxInfo.BoxID)
 
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", sREQ)
@@ -649,7 +653,7 @@ Namespace SdkLibV322.ComSequence
                             sREQ = String.Format(sREQ, _
                                                  Me.m_AuthKey, _
                                                  Me.m_LockKey, _
-                                                 oBoxInfo.CreateInf.UserName, iServerIndex.ToString, _
+                                                 System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), iServerIndex.ToString, _
                                                  oBoxInfo.BoxID)
 
                             myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_Server_In", sREQ)
@@ -723,13 +727,17 @@ Namespace SdkLibV322.ComSequence
                             "</BoxInfo>" & _
                         "</AppReqChangeUserBoxOwner>"
 
-                        ' The box's TrackID fills both UserName and TrackID, with owner type
-                        ' Track.
+                        ' The box's TrackID, mapped to its renumbered value, fills both UserName
+                        ' and TrackID, with owner type Track.
+                        Dim sTrackID As String = oBoxInfo.TrackID
+                        If Me.m_TrackIDLink IsNot Nothing AndAlso sTrackID IsNot Nothing AndAlso Me.m_TrackIDLink.ContainsKey(sTrackID) Then
+                            sTrackID = Convert.ToString(Me.m_TrackIDLink.Item(sTrackID))
+                        End If
                         sREQ = String.Format(sREQ, _
                                              Me.m_AuthKey, _
                                              Me.m_LockKey, _
-                                             oBoxInfo.TrackID, _
-                                             oBoxInfo.TrackID, _
+                                             sTrackID, _
+                                             sTrackID, _
                                              oBoxInfo.BoxID)
 
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToGroup_In", sREQ)
