@@ -132,6 +132,8 @@ Namespace SdkLibV322.ExecutableTask
 
                 Return
             Catch ex As Exception
+                m_ExecuteResult = False
+                m_ErrorCode = IExecutableTask.EErrorCode.ExecutionError
                 Return
             Finally
                 ' TaskEnd is raised on every path, including after an exception, so listeners
@@ -169,6 +171,7 @@ Namespace SdkLibV322.ExecutableTask
                         Call progressSuspend()
                         If dPass.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
                             Call progressResume()
+                            dPass.Dispose()
                             LastError = ESDKLIBERROR.USER_CANCEL
                             Exit Function
                         Else
@@ -176,6 +179,7 @@ Namespace SdkLibV322.ExecutableTask
                             ' The edited management info replaces the current one. Later steps and
                             ' the DeviceManagementInfo property use the new values.
                             m_DeviceManagementInfo = dPass.DeviceManagementInfoData
+                            dPass.Dispose()
                             If Not Connect(m_DeviceManagementInfo) Then
                                 LastError = ESDKLIBERROR.CONNECT
                                 Exit Function
@@ -204,6 +208,7 @@ Namespace SdkLibV322.ExecutableTask
                         m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
                         '処理中断
+                        slw.Dispose()
                         Call progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Exit Function
@@ -221,10 +226,12 @@ Namespace SdkLibV322.ExecutableTask
                     sln.ModelName = m_DeviceManagementInfo.ModelName
                     If Not sln.ShowDialog(m_Parent) = Windows.Forms.DialogResult.OK Then
                         '処理中断
+                        sln.Dispose()
                         Call progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Exit Function
                     End If
+                    sln.Dispose()
                     Call progressResume()
                 End If
 
@@ -245,11 +252,13 @@ Namespace SdkLibV322.ExecutableTask
                     _fsInput.DeviceManagementInfo = m_DeviceManagementInfo
                     Call progressSuspend()
                     If _fsInput.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
+                        _fsInput.Dispose()
                         Call progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Exit Function
                     End If
                     m_DeviceManagementInfo = _fsInput.DeviceManagementInfo
+                    _fsInput.Dispose()
                     Call progressResume()
                     loginCount = loginCount + 1
                 Loop While loginCount <= 1
@@ -316,6 +325,7 @@ Namespace SdkLibV322.ExecutableTask
                 Return True
 
             Catch ex As Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.ExecutionError
             Finally
                 ' Logout and the logger close run on every path, even when login never succeeded.
                 ' Inner failures are swallowed so that the Finally block itself cannot throw.
@@ -569,8 +579,11 @@ Namespace SdkLibV322.ExecutableTask
         ''' <param name="key">キー（version)</param>
         Public Function GetDevice(key As String) As v2.DataObject.IDevice Implements IExecutableTask.GetDevice
             ' Reads m_DeviceDataList directly, so entries are found only after DeviceDataList has
-            ' been read or set. The key match is exact, and Nothing is returned when no key
-            ' matches.
+            ' been read or set; before that Nothing is returned. The key match is exact, and
+            ' Nothing is returned when no key matches.
+            If m_DeviceDataList Is Nothing Then
+                Return Nothing
+            End If
             For Each item In m_DeviceDataList
                 If item.Key.Equals(key) Then
                     Return item
