@@ -496,9 +496,8 @@ Namespace Utility
             'OverTime
             sb.Append("<OverTime>")
             sb.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower))
-            ' The password is written as plain element text without escaping, so it must not
-            ' contain markup characters.
-            sb.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+            ' The password is escaped with ToSafeHtml before it is written as element text.
+            sb.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(If(WeeklyTimer.OverTime.Password, ""))))
             sb.Append("</OverTime>")
 
             'XML終了タグ
