@@ -64,8 +64,8 @@ Public Class CAbbr
 
                 If (i > 0) Then
                     ' Qualifying sources are paired with the collected records by order alone: the
-                    ' nth one writes into record editIndex(n). There must be no more qualifying
-                    ' sources than collected records, or editIndex(returnCount) is out of range.
+                    ' nth one writes into record editIndex(n). Qualifying sources beyond the
+                    ' collected records are not moved.
                     For Each source As v2.DataObjectV23.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
                             ' Delete-flagged entries are included, and their flag is carried over
@@ -75,6 +75,7 @@ Public Class CAbbr
                                 v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 If (IsEnableSendMode(source)) Then
+                                    If (returnCount >= i) Then Exit For
                                     ' 編集データが存在する場合レコードを更新する
                                     ConvertItem(source, .Item(editIndex(returnCount)))
                                     returnCount = returnCount + 1

@@ -67,11 +67,11 @@ Namespace V23toV30.UserAuth
                             ' DELETE is accepted here as well, so a deleted source entry also uses
                             ' up a slot. The n-th flagged source entry overwrites the n-th slot:
                             ' with slots at indices 3 and 7, the first flagged source entry goes
-                            ' to 3 and the second to 7. The source must not hold more flagged
-                            ' entries than there are slots, or the lookup reads past the collected
-                            ' indices.
+                            ' to 3 and the second to 7. Flagged entries beyond the slots are not
+                            ' moved.
                             Select Case track.EditFlag
                                 Case v2Common.CEnumDefine.EEditFlag.Appended, v2Common.CEnumDefine.EEditFlag.Modified, v2Common.CEnumDefine.EEditFlag.Deleted
+                                    If intListIndex >= intEdditFlaggedSettingIndex Then Exit For
                                     ConvertItem(track, .Item(intEditFlaggedSettingIndicies(intListIndex)))
                                     intListIndex += 1
                             End Select

@@ -68,10 +68,10 @@ Namespace V23toV30.UserAuth
                         For Each user As v2UserAuth.CUserInfo In sourceList
                             Select Case user.EditFlag
                                 ' A DELETE entry also takes a slot. The n-th flagged source user
-                                ' overwrites the n-th slot, so the source must not hold more
-                                ' flagged users than there are slots, or the index lookup runs
-                                ' past the collected array.
+                                ' overwrites the n-th slot, and flagged users beyond the slots
+                                ' are not moved.
                                 Case v2Common.CEnumDefine.EEditFlag.Appended, v2Common.CEnumDefine.EEditFlag.Modified, v2Common.CEnumDefine.EEditFlag.Deleted
+                                    If intListIndex >= intEdditFlaggedSettingIndex Then Exit For
                                     ConvertItem(user, .Item(intEditFlaggedSettingIndicies(intListIndex)))
                                     intListIndex += 1
                             End Select

@@ -49,10 +49,10 @@ Namespace V30toV23.UserAuth
 
             'Range=0 の場合、DBに存在する配置情報が１件しかない場合
             With destList
-                ' Nothing is copied and 0 is returned unless at least two entries lie from
-                ' intStartIndex to the end. With Count = 5, a start of 3 scans indexes 3 and 4,
-                ' while a start of 4 scans none.
-                If intStartIndex < destList.Count - 1 Then
+                ' Nothing is copied and 0 is returned unless at least one entry lies from
+                ' intStartIndex to the end. With Count = 5, a start of 4 scans index 4, while a
+                ' start of 5 scans none.
+                If intStartIndex <= destList.Count - 1 Then
                     For intIndex = intStartIndex To destList.Count - 1
                         ' Only entries already flagged Edit or ClearCounter become write slots;
                         ' all other entries are skipped and left untouched.

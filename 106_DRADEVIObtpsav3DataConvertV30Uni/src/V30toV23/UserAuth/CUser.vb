@@ -50,10 +50,10 @@ Namespace V30toV23.UserAuth
 
             'Range=0 の場合、DBに存在する配置情報が１件しかない場合
             With destList
-                ' Nothing is copied and 0 is returned unless at least two entries lie from
-                ' intStartIndex to the end. With Count = 4, a start of 2 scans indexes 2 and 3,
-                ' while a start of 3 scans none.
-                If intStartIndex < destList.Count - 1 Then
+                ' Nothing is copied and 0 is returned unless at least one entry lies from
+                ' intStartIndex to the end. With Count = 4, a start of 3 scans index 3, while a
+                ' start of 4 scans none.
+                If intStartIndex <= destList.Count - 1 Then
                     For intIndex = intStartIndex To destList.Count - 1
                         ' Only entries already flagged Edit or ClearCounter become write slots;
                         ' every other entry is skipped and left as it is.
