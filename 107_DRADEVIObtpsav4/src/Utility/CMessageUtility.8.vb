@@ -363,7 +363,7 @@ Namespace Utility
                              ByRef fileName As String, _
                              ByVal prg As CProgramKey) As Integer
             ' Same steps as the CAbbr overload, applied to the program key's address info. At most
-            ' 8192 bytes of the file are used, and the result is always 0.
+            ' 8192 bytes of the file are used, the result is 0, and a failure throws.
             Dim fsb As System.IO.FileStream = Nothing
             Dim lenToRead As Integer = 8192
             Dim xmlDoc As New XmlDocument
@@ -389,6 +389,7 @@ Namespace Utility
                 prg.SendConfiguration.AddressInfo.SmimeSetting.AddressNo = xmlDoc.SelectSingleNode("//AddressNo/text()").Value
                 prg.SendConfiguration.AddressInfo.SmimeSetting.AddressKind = xmlDoc.SelectSingleNode("//AddressKind/text()").Value
             Catch exp As Exception
+                Throw
             Finally
                 If Not fsb Is Nothing Then
                     Try
@@ -426,8 +427,8 @@ Namespace Utility
                              ByVal abbr As CAbbr) As Integer
 
             Dim fsb As System.IO.FileStream = Nothing
-            ' Only the first 8192 bytes of the file are used as photo data. The function always
-            ' returns 0.
+            ' Only the first 8192 bytes of the file are used as photo data. The function returns
+            ' 0, and a failure throws.
             Dim lenToRead As Integer = 8192
             Dim xmlDoc As New XmlDocument
             xmlDoc.LoadXml(xmlMessage)
@@ -450,6 +451,7 @@ Namespace Utility
                 ' Set last, so a failed open or read leaves the flag unchanged.
                 abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Appended
             Catch exp As Exception
+                Throw
             Finally
                 If Not fsb Is Nothing Then
                     Try
@@ -488,7 +490,7 @@ Namespace Utility
                              ByVal programKey As CProgramKey) As Integer
 
             ' Same steps as SetAbbrSmime. Up to 8192 bytes are used, address fields are read after
-            ' the certificate is stored, and the result is always 0.
+            ' the certificate is stored, the result is 0, and a failure throws.
             Dim fsb As System.IO.FileStream = Nothing
             Dim lenToRead As Integer = 8192
             Dim xmlDoc As New XmlDocument
@@ -515,6 +517,7 @@ Namespace Utility
                 programKey.SendConfiguration.AddressInfo.SmimeSetting.AddressNo = xmlDoc.SelectSingleNode("//AddressNo/text()").Value
                 programKey.SendConfiguration.AddressInfo.SmimeSetting.AddressKind = xmlDoc.SelectSingleNode("//AddressKind/text()").Value
             Catch exp As Exception
+                Throw
             Finally
                 If Not fsb Is Nothing Then
                     Try

@@ -201,8 +201,9 @@ Public Class CChangeAuthModeWriteSequence
                 ' A full audit log ends the sequence before the backup is saved or any setting is
                 ' written.
                 Dim myMsgBox As CMessageBox = New CMessageBox
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                progressResume()
 
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
