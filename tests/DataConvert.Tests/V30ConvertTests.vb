@@ -64,4 +64,19 @@ Public Class V30ConvertTests
         Assert.Equal("OFFICE", back.AuthMode.ServerSetting.NtlmDomain)
     End Sub
 
+    <Fact>
+    Public Sub UsersMovedEitherWayFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' Two users to move, one free slot, the start on it: the first user fills it.
+        Dim v30Users As New V30.UserAuth.CUserInfoCollection
+        v30Users.Add(New V30.UserAuth.CUserInfo With {.EditFlag = V30.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V23toV30.UserAuth.CUser.MoveCollection(NewV23Data().Authentication.UserCollection, v30Users, 0))
+        Assert.Equal("alice", v30Users(0).AuthUserSetting.UserName)
+
+        Dim v23Users As New V23.UserAuth.CUserInfoCollection
+        v23Users.Add(New V23.UserAuth.CUserInfo With {.EditFlag = V23.Common.CEnumDefine.EEditFlag.Modified})
+        Dim v30Data As V30.CDeviceData = V23toV30.CConvertDevice.DataDataToV30(NewV23Data())
+        Assert.Equal(1, V30toV23.UserAuth.CUser.MoveCollection(v30Data.Authentication.UserCollection, v23Users, 0))
+        Assert.Equal("alice", v23Users(0).AuthUserSetting.UserName)
+    End Sub
+
 End Class
