@@ -100,4 +100,20 @@ Public Class SdkLibV322Tests
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
     End Sub
 
+    <Fact>
+    Public Sub ChangedUserListLeavesTheLoadedUsersCardDataAlone()
+        Dim device As New DRADEVIO.bt.psa.v4.DataObjectV322.CDevice
+        For Each data As DRADEVIO.bt.psa.v4.DataObjectV322.Device.CDeviceData In {device.DeviceData, device.DeviceDataB02}
+            Dim user As New CUserInfo
+            user.AuthUserSetting.AuthNo = "1"
+            user.AuthUserSetting.CardAuthData = "Exist"
+            data.Authentication.UserCollection.Add(user)
+        Next
+        device.DeviceData.Authentication.UserCollection(0).EditFlag = CEnumDefine.EEditFlag.Modified
+
+        DRADEVIO.bt.psa.v4.SdkLibV322.Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(device)
+
+        Assert.Equal("Exist", device.DeviceDataB02.Authentication.UserCollection(0).AuthUserSetting.CardAuthData)
+    End Sub
+
 End Class
