@@ -6,8 +6,9 @@ Namespace Utility
     Public Class CXmlSerializeUtility
 
         ''' <summary>
-        ''' Serializes to UTF-8 and drops the first line. Every other line is trimmed and the lines
-        ''' are joined without line breaks. Returns an empty string on any failure.
+        ''' Serializes to UTF-8 without indentation or XML declaration and returns the text as
+        ''' written, so values keep their spaces and line breaks. Returns an empty string on any
+        ''' failure.
         ''' </summary>
         Public Shared Function GetSerializedXml(ByVal targetObject As Object, ByVal targetType As Type, ByVal MessageNamespace As String) As String
             Dim xs As XmlSerializer = Nothing
@@ -26,18 +27,17 @@ Namespace Utility
                 ms = New MemoryStream
                 sw = New StreamWriter(ms, System.Text.Encoding.UTF8)
                 xs = New XmlSerializer(targetType)
-                xs.Serialize(sw, targetObject, ns)
+                Dim settings As New System.Xml.XmlWriterSettings()
+                settings.Indent = False
+                settings.OmitXmlDeclaration = True
+                Dim xw As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(sw, settings)
+                xs.Serialize(xw, targetObject, ns)
+                xw.Flush()
                 sw.Flush()
                 ms.Position = 0
                 strBuf = New StringBuilder
                 sr = New StreamReader(ms)
-                ' The first line is the XML declaration written by the serializer.
-                sr.ReadLine()
-                While (sr.Peek() >= 0)
-                    ' Trimming removes the indentation, and also leading or trailing spaces of
-                    ' text values that span lines.
-                    strBuf.Append(sr.ReadLine.Trim)
-                End While
+                strBuf.Append(sr.ReadToEnd())
 
                 'SharedHelperで下記を実施
                 strBuf.Replace(">False<", ">false<")
