@@ -70,15 +70,15 @@ Namespace V30toV74.UserAuth
 
                     If intListCount > 0 Then
                         ' Source items flagged INSERT, UPDATE or NONE each take the next free slot
-                        ' in order; items with other flags use no slot. There must be at least as
-                        ' many free slots as such items, or indexing intIndexList throws
-                        ' IndexOutOfRangeException.
+                        ' in order; items with other flags use no slot. Qualifying items beyond
+                        ' the last slot are not converted.
                         For Each wk As DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                             Select Case wk.EditFlag
                                 Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '--- コピー先リストの登録Indexを取得
+                                    If intSearchIndex >= intListCount Then Exit For
                                     ConvertItem(wk, destList.Item(intIndexList(intSearchIndex)))
                                     '--- コピー元Indexを更新
                                     intSearchIndex += 1

@@ -46,9 +46,8 @@ Namespace V30toV74.UserAuth
             Dim intCnt As Integer = 0
             Dim intUseCnt As Integer = 0
 
-            ' Only rows from intStartIndex onward are candidates. Because of the strict less-than,
-            ' nothing is moved when intStartIndex is the last index or beyond it.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     ' This collects, in order, the indices of destination rows flagged Add or
                     ' Change. These are the slots that receive source data.
@@ -74,10 +73,9 @@ Namespace V30toV74.UserAuth
                         ' second slot, and the function returns 2.
                         Select Case sourceUser.EditFlag
                             Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified 'None, Add, Change
-                                ' There must be no more qualifying source rows than collected
-                                ' slots, or intIndex is read past its end and throws
-                                ' IndexOutOfRangeException. The existing destination object is
-                                ' filled in place.
+                                ' The existing destination object is filled in place.
+                                ' Qualifying items beyond the last slot are not converted.
+                                If intUseCnt >= intCnt Then Exit For
                                 ConvertItem(sourceUser, destList(intIndex(intUseCnt)), oAppOption)
                                 intUseCnt = intUseCnt + 1
                         End Select

@@ -65,10 +65,9 @@ Namespace V31toV74.Address
                             Case V31.Device.Common.CEnumDefine.EEditFlag.Registered, V31.Device.Common.CEnumDefine.EEditFlag.Modified, V31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '送信モードがドライバ・ドライバ指定、サーバー指定の場合のデータは本処理で作成対象外
                                 If IsEnableSendMode(tmpAbbr) = False Then Continue For
-                                ' There must be no more qualifying source entries than collected
-                                ' slots. One more indexes past the end of idxList and throws
-                                ' IndexOutOfRangeException. The slot's EditFlag is replaced by the
-                                ' source's translated flag.
+                                ' The slot's EditFlag is replaced by the source's translated flag.
+                                ' Qualifying items beyond the last slot are not converted.
+                                If intCnt >= idxListCnt Then Exit For
                                 ConvertItem(tmpAbbr, destList(idxList(intCnt)))
                                 intCnt += 1
                         End Select

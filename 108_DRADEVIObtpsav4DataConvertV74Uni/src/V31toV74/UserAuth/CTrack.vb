@@ -72,9 +72,10 @@ Namespace V31toV74.UserAuth
                                 Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Qualifying source entries fill the recorded slots in order,
                                     ' so the third one overwrites the entry at changeIndex(2).
-                                    ' There must be at least as many slots as qualifying source
-                                    ' entries. Source entries with any other EditFlag are skipped
-                                    ' and take no slot.
+                                    ' Source entries with any other EditFlag are skipped and take
+                                    ' no slot. Qualifying items beyond the last slot are not
+                                    ' converted.
+                                    If intMoveEditFlag >= wkIndex Then Exit For
                                     ConvertItem(value, .Item(changeIndex(intMoveEditFlag)))
                                     intMoveEditFlag += 1
                             End Select

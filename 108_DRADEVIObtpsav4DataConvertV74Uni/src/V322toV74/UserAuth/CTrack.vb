@@ -58,15 +58,15 @@ Namespace V322toV74.UserAuth
 
                 If nSourceCount > 0 Then
                     ' Source entries with NoChange_, Change_ or Delete_ fill those slots one by
-                    ' one in source order, and other edit flags are skipped. If there are more
-                    ' such entries than slots, i(nDestCount) goes past the end of the array and
-                    ' throws.
+                    ' one in source order, and other edit flags are skipped. Qualifying items
+                    ' beyond the last slot are not converted.
                     For Each srcSub As CTrackInfo In sourceList
                         Select Case srcSub.EditFlag
                             Case V322.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  V322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  V322.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                                If nDestCount >= nSourceCount Then Exit For
                                 ConvertItem(srcSub, d.Item(i(nDestCount)), IsMonochrome)
 
                                 nDestCount = nDestCount + 1

@@ -33,9 +33,8 @@ Public Class CUser
         Dim index As Integer = 0
         Dim arrChangeIndex As Integer = 0
         With destList
-            ' Nothing is scanned when intStartIndex is at or past the last index, so a start at
-            ' Count - 1 returns 0 even if that item is a changed entry.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 ' Records the positions of destination entries flagged Change or ChangeAuto, in
                 ' ascending order; these are the only slots that get overwritten.
                 For index = intStartIndex To .Count - 1
@@ -59,6 +58,7 @@ Public Class CUser
 
                                 ' The destination entry is converted in place, so its own edit
                                 ' flag is replaced by the one mapped from the source.
+                                If arrChangeIndex >= numOfChange Then Exit For
                                 ConvertItem(sourceItem, .Item(arrChange(arrChangeIndex)), oAppOption)
                                 arrChangeIndex += 1
                         End Select

@@ -48,10 +48,10 @@ Public Class CTrack
                         Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The k-th source entry flagged Add, Update or OnlyCondition is
                             ' written into the k-th destination entry flagged Add or Update, so
-                            ' both lists must list their edited entries in the same order. There
-                            ' must be no more such source entries than collected indexes. The
+                            ' both lists must list their edited entries in the same order. The
                             ' existing object is updated in place, so the return value is not
-                            ' needed.
+                            ' needed. Qualifying items beyond the last slot are not converted.
+                            If sourceIndex >= count Then Exit For
                             ConvertItem(source, destList(indexList(sourceIndex)))
                             sourceIndex += 1
                     End Select

@@ -25,9 +25,8 @@ Namespace V32toV74.UserAuth
             Dim i As Integer = 0
             Dim j As Integer = 0
             With destList
-                ' Needs at least two entries from intStartIndex onward. With Count 5, a start of 3
-                ' scans entries 3 and 4, but a start of 4 changes nothing and returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex <= .Count - 1) Then
                     '空室の設定を転記
                     For intItem As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intItem).EditFlag

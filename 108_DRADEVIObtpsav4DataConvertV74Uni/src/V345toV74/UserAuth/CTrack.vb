@@ -62,12 +62,12 @@ Public Class CTrack
             With destList
                 For Each item In sourceList
                     Select Case item.EditFlag
-                        ' Source items with any other flag are skipped and use no slot. The
-                        ' matching items must not outnumber the collected slots, or junIndex is
-                        ' indexed past its end.
+                        ' Source items with any other flag are skipped and use no slot.
+                        ' Qualifying items beyond the last slot are not converted.
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The return value is ignored because the existing destination object
                             ' is filled in place.
+                            If intItemCount >= intIndexCount Then Exit For
                             ConvertItem(item, .Item(junIndex(intItemCount)), IsMonochrome)
                             intItemCount += 1
                         Case Else

@@ -93,12 +93,13 @@ Namespace V345toV74.UserAuth
               Select Case _source.EditFlag
 
                 ' Source items flagged Add, UnChange or Update fill the collected slots in source
-                ' order. Other flags use no slot. The number of such items must not exceed
-                ' intItemCount, or aryIndex is indexed past its end.
+                ' order. Other flags use no slot. Qualifying items beyond the last slot are not
+                ' converted.
                 Case V345.Device.Common.CEnumDefine.EEditFlag.Appended,
                     V345.Device.Common.CEnumDefine.EEditFlag.Registered,
                     V345.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                  If intArraySize >= intItemCount Then Exit For
                   ConvertItem(_source, .Item(aryIndex(intArraySize)), oAppOption)
                   intArraySize += 1
 

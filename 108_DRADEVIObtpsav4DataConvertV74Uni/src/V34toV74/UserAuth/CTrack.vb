@@ -64,10 +64,11 @@ Public Class CTrack
                         Case kmEditFlag.Registered, kmEditFlag.Appended, kmEditFlag.Deleted
                             ' Source items flagged Dirty, New or Delete are written in order into
                             ' the collected slots, and the existing destination objects are filled
-                            ' in place. If there are more such source items than slots, arr(idx)
-                            ' throws IndexOutOfRangeException. For example, with start 2 and dest
-                            ' flags Dirty, Unchanged, New at 2 to 4, arr is {2, 4} and two marked
-                            ' source items go to destList(2) and destList(4).
+                            ' in place. For example, with start 2 and dest flags Dirty, Unchanged,
+                            ' New at 2 to 4, arr is {2, 4} and two marked source items go to
+                            ' destList(2) and destList(4). Qualifying items beyond the last slot
+                            ' are not converted.
+                            If idx >= idxArr Then Exit For
                             ConvertItem(sourceData, destList(arr(idx)))
                             idx += 1
                     End Select

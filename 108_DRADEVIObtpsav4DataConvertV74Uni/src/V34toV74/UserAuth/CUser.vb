@@ -79,9 +79,10 @@ Public Class CUser
                                 DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' Each source item flagged Edit, Add or Delete takes the next
-                                ' collected slot in order, so the number of such items must not
-                                ' exceed intListCount. Source items with any other flag consume no
-                                ' slot.
+                                ' collected slot in order. Source items with any other flag
+                                ' consume no slot. Qualifying items beyond the last slot are
+                                ' not converted.
+                                If intAddCount >= intListCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intIndexList(intAddCount)), oAppOption)
                                 intAddCount += 1
                         End Select

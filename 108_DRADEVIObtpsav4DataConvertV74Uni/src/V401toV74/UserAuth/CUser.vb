@@ -46,9 +46,8 @@ Public Class CUser
         Dim intLoop As Integer
 
         With destList
-            ' When intStartIndex is at or past the last index, nothing is touched and 0 is
-            ' returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For intLoop = intStartIndex To .Count - 1
                     Select Case .Item(intLoop).EditFlag
                         Case 2, 4

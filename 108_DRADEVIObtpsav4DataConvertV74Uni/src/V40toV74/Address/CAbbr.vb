@@ -86,6 +86,7 @@ Public Class CAbbr
                             ' skipped there are skipped here as well.
                             If IsEnableSendMode(oAbbr) Then
                                 '// 更新するアイテムを見つけたとき
+                                If iEditedListCounter >= iEditedCount Then Exit For
                                 ConvertItem(oAbbr, destList(iEdited(iEditedListCounter)))
                                 ' Advance only after a write, so the counter always points at the
                                 ' next unused recorded index.

@@ -28,9 +28,8 @@ Public Class CTrack
         Dim intMCount As Integer = 0
         Dim int As Integer = 0
         With destList
-            ' Nothing happens unless intStartIndex is below the last index, so a start at the last
-            ' entry or beyond converts nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
 
                 ' Only destination entries marked Changed or Deleted become targets, kept in list
                 ' order.
@@ -48,8 +47,8 @@ Public Class CTrack
 
                 If intMCount > 0 Then
                     ' Qualifying source items are paired with targets by position: the first such
-                    ' item goes into the first target, and so on. There must be no more of them
-                    ' than targets, or arrayIndex(int) is read past its end.
+                    ' item goes into the first target, and so on. Qualifying items beyond the
+                    ' last slot are not converted.
                     For Each item As V40.Device.UserAuth.CTrackInfo In sourceList
 
                         Dim editFlag As V40.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
@@ -58,6 +57,7 @@ Public Class CTrack
                            editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Modified OrElse
                            editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
+                            If int >= intMCount Then Exit For
                             ConvertItem(item, .Item(arrayIndex(int)))
                             int += 1
 

@@ -38,10 +38,8 @@ Namespace V40toV74.UserAuth
             Dim index As Integer
 
             With destList
-                ' Nothing is merged unless the start index is below Count - 1. For example, with
-                ' Count 5 and a start index of 4, the method returns 0 and leaves destList
-                ' untouched.
-                If (intStartIndex < ((.Count) - 1)) Then
+                ' Nothing is merged and 0 is returned when the start index is past the last index.
+                If (intStartIndex <= ((.Count) - 1)) Then
                     For index = intStartIndex To ((.Count) - 1)
                         Select Case (.Item(index).EditFlag)
                             Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -57,6 +55,7 @@ Namespace V40toV74.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The destination item is updated in place, so the return
                                     ' value is not needed here.
+                                    If isConverted >= flagIndex Then Exit For
                                     ConvertItem(currentItem, .Item(flagArray(isConverted)), oAppOption)
                                     isConverted = isConverted + 1
                             End Select

@@ -73,14 +73,14 @@ Public Class CTrack
 		'Copy data from V41 objects into V74 objects
 		Dim index As Integer = 0
 		' The k-th source item flagged added, modified or deleted is written into the k-th
-		' collected slot, so both collections must list those items in the same order. More
-		' flagged source items than collected slots makes indexList(index) throw
-		' IndexOutOfRangeException.
+		' collected slot, so both collections must list those items in the same order.
+		' Qualifying items beyond the last slot are not converted.
 		For Each item As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
 			Select Case item.EditFlag
 				Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
 					DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
 					DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+					If index >= newItemCount Then Exit For
 					ConvertItem(item, destList.Item(indexList(index)))
 					index += 1
 			End Select

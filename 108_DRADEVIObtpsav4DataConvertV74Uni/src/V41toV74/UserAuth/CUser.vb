@@ -53,9 +53,8 @@ Public Class CUser
 
         With destList
 
-            ' Merging runs only when intStartIndex is below the last index of destList. Otherwise
-            ' nothing is written and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (.Count - 1) Then
 
                 ' Records, in ascending order, the indices from intStartIndex on whose slot is
                 ' flagged Add or Update_Add. For example, with Count 5, start 1 and Add at indices

@@ -48,11 +48,11 @@ Namespace V421toV74.UserAuth
                     If idxCount > 0 Then
                         ' Qualifying source items fill the collected slots in order: the first
                         ' such source item goes to idxList(0), the next to idxList(1), and so on.
-                        ' There must not be more qualifying source items than idxCount, or
-                        ' idxList(idxFlag) throws.
+                        ' Qualifying items beyond the last slot are not converted.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If idxFlag >= idxCount Then Exit For
                                     ConvertItem(sourceItem, .Item(idxList(idxFlag)), IsMonochrome)
                                     idxFlag += 1
                             End Select

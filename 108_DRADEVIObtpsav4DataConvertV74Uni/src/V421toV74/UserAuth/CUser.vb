@@ -66,7 +66,8 @@ Public Class CUser
                                 ' Each non-Delete source fills the next recorded slot in order.
                                 ' For example, sources [Non, Delete, Edit] with slots [3, 7] write
                                 ' source 0 into entry 3 and source 2 into entry 7. More non-Delete
-                                ' sources than slots would index past updateFlagIndex and throw.
+                                ' sources than slots are not moved.
+                                If actionCount >= updateFlagCount Then Exit For
                                 ConvertItem(_source,
                                     DirectCast(destList(updateFlagIndex(actionCount)), DataObjectV74.Device.UserAuth.CUserInfo), oAppOption)
                                 actionCount += 1

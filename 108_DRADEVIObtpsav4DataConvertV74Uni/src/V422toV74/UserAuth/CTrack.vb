@@ -51,13 +51,13 @@ Public Class CTrack
 
         If destCount > 0 Then
             ' Default, Changed and Added source entries are paired in order with the collected
-            ' targets. The source must not have more such entries than there are targets, or the
-            ' IntDestIndex lookup runs past the array.
+            ' targets. Qualifying items beyond the last slot are not converted.
             For Each source As SrcAuth.CTrackInfo In sourceList
                 Select Case source.EditFlag
                     Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Appended
                         ' The target entry is edited in place, so the returned reference is not
                         ' needed.
+                        If sourceCount >= destCount Then Exit For
                         ConvertItem(source, destList(IntDestIndex(sourceCount)), IsMonochrome)
                         sourceCount += 1
                 End Select

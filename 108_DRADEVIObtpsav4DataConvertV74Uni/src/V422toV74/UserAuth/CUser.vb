@@ -62,9 +62,8 @@ Namespace V422toV74.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Only rows after intStartIndex are searched, and only when intStartIndex is below
-                ' Count - 1; otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' Records the positions of destination rows flagged U or A, in list order. For
                     ' example, flags U, R, A at positions 5, 6, 7 give the slots 5 and 7.
                     For intCount = intStartIndex To .Count - 1

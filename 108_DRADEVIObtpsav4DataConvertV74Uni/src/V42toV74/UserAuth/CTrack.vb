@@ -61,6 +61,7 @@ Namespace V42toV74.UserAuth
                             Case Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The destination object is updated in place, so destList itself
                                 ' is not reassigned.
+                                If intArrIndex >= intCnt Then Exit For
                                 ConvertItem(item, listItem(arrIndex(intArrIndex)), IsMonochrome)
                                 intArrIndex += 1
                             Case Else

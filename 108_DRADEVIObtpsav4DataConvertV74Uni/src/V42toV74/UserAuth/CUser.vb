@@ -21,9 +21,8 @@ Public Class CUser
         Dim listCounter As Integer = 0
         Dim myCount As Integer = 0
         Dim destIndex As Integer
-        ' Nothing is scanned unless intStartIndex is below the last index; with Count 5 and start
-        ' 4, no item is written and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
             ' Collects, in list order, the positions of Add or Update items from intStartIndex
             ' onward.
             For destIndex = intStartIndex To destList.Count - 1
@@ -37,9 +36,9 @@ Public Class CUser
 
             If listCounter > 0 Then
                 ' Source items flagged View, Add or Update pair in order with the collected
-                ' positions, so the first such item goes to the first Add or Update item. Their
-                ' number must not exceed listCounter, or sourceEditFlagList is read past its end.
-                ' Other flags are skipped and use no position.
+                ' positions, so the first such item goes to the first Add or Update item. Other
+                ' flags are skipped and use no position. Qualifying items beyond the last slot
+                ' are not converted.
                 For Each oSource As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                     Select Case oSource.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -48,6 +47,7 @@ Public Class CUser
 
                             ' The return value is not needed because a non-Nothing dest is filled
                             ' in place.
+                            If myCount >= listCounter Then Exit For
                             ConvertItem(oSource, destList(sourceEditFlagList(myCount)), oAppOption)
                             myCount += 1
                     End Select

@@ -77,8 +77,8 @@ Namespace V50toV74.UserAuth
                     ' Add Item (if updated item exists)
                     If intUpdatedCount > 0 Then
                         ' The nth source item flagged Unknown, Added or Updated overwrites
-                        ' destList at updatedIndex(n). The number of such source items must not
-                        ' exceed intUpdatedCount.
+                        ' destList at updatedIndex(n). Qualifying items beyond the last slot
+                        ' are not converted.
                         For Each sourceItem As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -88,6 +88,7 @@ Namespace V50toV74.UserAuth
                                     ' returned reference is not needed. Its TrackSetting is
                                     ' replaced with a new object, while its TrackCounter is
                                     ' replaced only when the source has one.
+                                    If destListCount >= intUpdatedCount Then Exit For
                                     Call ConvertItem(sourceItem, .Item(updatedIndex(destListCount)), IsMonochrome)
                                     destListCount += 1
                             End Select

@@ -77,9 +77,9 @@ Namespace V50toV74.UserAuth
                 If intEdittedCount > 0 Then
 
                     ' The n-th source entry flagged Lock, Refer or Modify overwrites the n-th
-                    ' collected slot, so the order of both lists decides the pairing. Each such
-                    ' entry takes the next slot, so their number must not exceed intEdittedCount.
-                    ' Source entries with any other flag are skipped and take no slot.
+                    ' collected slot, so the order of both lists decides the pairing. Source
+                    ' entries with any other flag are skipped and take no slot. Qualifying items
+                    ' beyond the last slot are not converted.
                     For Each _source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                         Dim result As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag = _source.EditFlag
 
@@ -90,6 +90,7 @@ Namespace V50toV74.UserAuth
                                , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
                                , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '上書き
+                                If intProcessCount >= intEdittedCount Then Exit For
                                 ConvertItem(_source, .Item(intEdittedIndex(intProcessCount)), oAppOption, IsMonochrome)
                                 intProcessCount += 1
                             Case Else

@@ -26,7 +26,7 @@ Public Class CTrack
 
 		'未更新インデックスの確定
 		Dim dest As CTrackInfoCollection = destList
-		If intStartIndex < dest.Count - 1 Then
+		If intStartIndex <= dest.Count - 1 Then
 			Dim i As Integer
 			Dim editFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 			For i = intStartIndex To dest.Count - 1
@@ -46,6 +46,7 @@ Public Class CTrack
 						' Source items with any other flag are skipped and use up no destination
 						' slot.
 						Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+							If index >= count Then Exit For
 							ConvertItem(item, dest(inds(index)), IsMonochrome)
 							index += 1
 					End Select

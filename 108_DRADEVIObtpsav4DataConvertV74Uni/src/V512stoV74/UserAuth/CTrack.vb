@@ -20,8 +20,8 @@ Public Class CTrack
     ''' <summary>
     ''' Refills existing Add or Modify entries of destList, from intStartIndex on, with converted
     ''' source items. The n-th source item whose flag is NoEdit, Delete or Modify goes into the n-th
-    ''' such slot. Source items flagged Add are skipped. The matching source items must not
-    ''' outnumber the slots, or the index lookup fails. Returns how many entries were refilled.
+    ''' such slot. Source items flagged Add are skipped. Returns how many entries were refilled.
+    ''' Qualifying items beyond the last slot are not converted.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DataObjectV512s.Device.UserAuth.CTrackInfoCollection, _
                                           ByRef destList As DataObjectV74.Device.UserAuth.CTrackInfoCollection, _
@@ -33,9 +33,8 @@ Public Class CTrack
         Dim i As Integer
 
         With destList
-            ' Nothing runs unless the start index lies before the last item. A start index at the
-            ' last item refills nothing and returns 0.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
                         Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -51,6 +50,7 @@ Public Class CTrack
                     For Each source As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If sourceCount >= editfNum Then Exit For
                                 ConvertItem(source, .Item(editIndexList(sourceCount)), IsMonochrome)
                                 sourceCount += 1
                         End Select

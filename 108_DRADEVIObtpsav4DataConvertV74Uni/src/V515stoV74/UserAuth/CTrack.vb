@@ -44,9 +44,8 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is scanned unless intStartIndex is below .Count - 1. Otherwise no entry
-            ' changes and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 ' Records, in list order, the indices of destination entries flagged Add or
                 ' Update. For example, flags at 2, 5 and 6 give EditIdxList = {2, 5, 6}.
                 For i As Integer = intStartIndex To .Count - 1
@@ -68,6 +67,7 @@ Public Class CTrack
                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                                If jj >= ii Then Exit For
                                 ConvertItem(sourceItem, .Item(EditIdxList(jj)), IsMonochrome)
                                 jj += 1
                         End Select

@@ -31,9 +31,8 @@ Namespace V51toV74.UserAuth
             Dim intUpdateIndex() As Integer = Nothing
             Dim intUpdateIndexCount As Integer = 0
             Dim intUpdateCount As Integer = 0
-            ' Nothing is converted unless intStartIndex is at most destList.Count - 2, and the
-            ' result is then 0. Entries before intStartIndex are never touched.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     'UPDATEか新規のUPDATE対象のみ取り出す
                     Select Case destList(i).EditFlag
@@ -52,8 +51,9 @@ Namespace V51toV74.UserAuth
                                 ' Source entries flagged Create, Update or NoChange are paired in
                                 ' order with the collected destination slots: the nth such source
                                 ' overwrites the nth Update or UpdNew entry. Other source entries
-                                ' use up no slot. If more source entries qualify than slots were
-                                ' found, indexing past the array throws.
+                                ' use up no slot. Qualifying items beyond the last slot are not
+                                ' converted.
+                                If intUpdateCount >= intUpdateIndexCount Then Exit For
                                 ConvertItem(s, destList(intUpdateIndex(intUpdateCount)), IsMonochrome)
                                 intUpdateCount += 1
                         End Select

@@ -41,9 +41,8 @@ Namespace V51toV74.UserAuth
 
             Dim workDestList As V74Auth.CUserInfoCollection = destList
 
-            ' Slots are only reused when at least two lie at or after intStartIndex. For example,
-            ' with Count 5, start index 4 returns 0 without scanning.
-            If intStartIndex < workDestList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= workDestList.Count - 1 Then
                 For i = intStartIndex To workDestList.Count - 1
                     Select Case workDestList(i).EditFlag
                         Case V74Common.CEnumDefine.EEditFlag.Deleted, V74Common.CEnumDefine.EEditFlag.Registered
@@ -57,13 +56,14 @@ Namespace V51toV74.UserAuth
 
                 If flagDeletedCount > 0 Then
                     ' Source items flagged NoEdit, Edit or Converted fill the recorded slots in
-                    ' turn. There must be at least as many recorded slots as such items. Other
-                    ' source flags are skipped and use no slot.
+                    ' turn. Other source flags are skipped and use no slot. Qualifying items
+                    ' beyond the last slot are not converted.
                     For Each sourceElement In sourceList
                         Select Case sourceElement.EditFlag
                             Case V51Common.CEnumDefine.EEditFlag.Registered, V51Common.CEnumDefine.EEditFlag.Modified, V51Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing slot object is updated in place, so references held
                                 ' elsewhere see the new data.
+                                If hitCount >= flagDeletedCount Then Exit For
                                 ConvertItem(sourceElement, workDestList(array(hitCount)), oAppOption, IsMonochrome)
                                 hitCount += 1
 

@@ -41,10 +41,8 @@ Namespace V521toV74.Address
             Dim currentAddIndex As Integer = 0
 
             With destList
-                ' Slots are searched only from intStartIndex onward. This block runs only while
-                ' intStartIndex is below the last index of destList; otherwise nothing is written
-                ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Every slot flagged add or overwrite is recorded in list order. These are
                         ' the only places where converted entries can land.
@@ -67,11 +65,8 @@ Namespace V521toV74.Address
                                     ' Entries whose send mode is rejected are skipped without
                                     ' using up a slot.
                                     If IsEnableSendMode(source) Then
-                                        ' There must not be more qualifying source entries than
-                                        ' recorded slots. One more would index past the end of
-                                        ' addArray and throw IndexOutOfRangeException. For
-                                        ' example, with slots 3 and 7 recorded and three
-                                        ' qualifying entries, the third entry fails.
+                                        ' Qualifying items beyond the last slot are not converted.
+                                        If currentAddIndex >= addCount Then Exit For
                                         ConvertItem(source, .Item(addArray(currentAddIndex)))
                                         currentAddIndex = currentAddIndex + 1
                                     End If

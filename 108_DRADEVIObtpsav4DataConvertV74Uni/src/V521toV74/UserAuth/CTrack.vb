@@ -50,7 +50,7 @@ Namespace V521toV74.UserAuth
 
             With destList
                 'List changed
-                If intStartIndex >= .Count - 1 Then GoTo EXIT_FUNCTION
+                If intStartIndex > .Count - 1 Then GoTo EXIT_FUNCTION
 
                 'Get list changed
                 For i As Integer = intStartIndex To .Count - 1
@@ -74,6 +74,7 @@ Namespace V521toV74.UserAuth
                         Case V521.Device.Common.CEnumDefine.EEditFlag.Registered, V521.Device.Common.CEnumDefine.EEditFlag.Appended, V521.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The return value is ignored because the existing destination entry
                             ' is filled in place.
+                            If k >= editedIndex Then Exit For
                             ConvertItem(sourceItem, .Item(editedFlag(k)), IsMonochrome)
                             k += 1
                     End Select

@@ -50,10 +50,8 @@ Namespace V521toV74.UserAuth
             ' 編集する箇所を探す
             Dim ii As Integer
             With destList
-                ' Nothing is scanned unless intStartIndex is before the last index, so an empty
-                ' target list, or a start at or after the last entry, fills no entries and returns
-                ' 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For ii = intStartIndex To .Count - 1
                         ' 値の比較
                         Select Case .Item(ii).EditFlag
@@ -78,6 +76,7 @@ Namespace V521toV74.UserAuth
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' 使用される箇所の変換
+                                    If intCalcIndex >= intCalcMax Then Exit For
                                     ConvertItem(sourceInfo, .Item(intCalcList(intCalcIndex)), oAppOption, IsMonochrome)
 
                                     ' カウンタ追加

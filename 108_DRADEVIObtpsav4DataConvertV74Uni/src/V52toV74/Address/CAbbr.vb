@@ -36,9 +36,8 @@ Namespace V52toV74.Address
 
             '2.1.0．コンバート先に存在する1つの数を数える
             With destList
-                ' Nothing is reused unless intStartIndex is below Count - 1. A start on the last
-                ' item, or an empty list (Count - 1 = -1), returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case EEditFlag.Modified, EEditFlag.Deleted
@@ -65,6 +64,7 @@ Namespace V52toV74.Address
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) Then
                                         '2.1.5．取得した1つをコンバート先の編集フラグが削除(2)または修正(4)の1つ目にコンバートする
+                                        If intIndex >= intCountTarget Then Exit For
                                         ConvertItem(source, .Item(intCountCopyTarget(intIndex)))
 
                                         intIndex = intIndex + 1

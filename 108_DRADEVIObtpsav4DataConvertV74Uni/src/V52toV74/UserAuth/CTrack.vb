@@ -40,9 +40,8 @@ Namespace V52toV74.UserAuth
 			Dim hashCnt As Integer = 0  'ハッシュ作成済カウンタ
 			Dim listCnt As Integer = 0  'コレクション書き込みカウンタ
 
-			' When intStartIndex is at or past the last element of destList, no slot is collected
-			' and 0 is returned without touching the source.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= destList.Count - 1 Then
 				'カスタマイズ情報を検索
 				For i As Integer = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
@@ -68,6 +67,7 @@ Namespace V52toV74.UserAuth
 								' The slot's existing object is filled in place and the return
 								' value is not needed. If the source has no TrackCounter, the slot
 								' keeps its current counters.
+								If listCnt >= hashCnt Then Exit For
 								ConvertItem(objSourceItem, destList.Item(indexHash(listCnt)), IsMonochrome)
 								listCnt += 1
 						End Select

@@ -58,13 +58,14 @@ Namespace V52toV74.UserAuth
 
                 If editRows > 0 Then
                     ' The n-th source item flagged NotEdited, Edited or Delete goes into the n-th
-                    ' collected slot, and other flags are skipped. There must be at least as many
-                    ' slots as such source items.
+                    ' collected slot, and other flags are skipped. Qualifying items beyond the
+                    ' last slot are not converted.
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If moveRows >= editRows Then Exit For
                                 ConvertItem(source, destList(editIndexes(moveRows)), oAppOption, IsMonochrome)
                                 moveRows += 1
                         End Select

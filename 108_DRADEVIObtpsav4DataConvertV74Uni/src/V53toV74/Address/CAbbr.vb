@@ -31,7 +31,7 @@ Public Class CAbbr
     ''' <summary>
     ''' Writes qualifying source entries into existing dest entries from intStartIndex on. It only
     ''' uses dest entries flagged ADD or EDIT_COMMENT, filling them in ascending order, and returns
-    ''' how many were written. The qualifying source entries must not outnumber those slots.
+    ''' how many were written. Qualifying items beyond the last slot are not converted.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As V53.Device.Address.CAbbrCollection, _
                                             ByRef destList As V74.Device.Address.CAbbrCollection, _
@@ -44,9 +44,8 @@ Public Class CAbbr
         Dim intConvertCount As Integer = 0
         Dim abbr As V53.Device.Address.CAbbr
         With destList
-            ' If intStartIndex is the last index or beyond, nothing is done and 0 is returned.
-            ' Example: Count 5, start 4 gives 4 < 4, which is False.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case CType(.Item(i), V74.Device.Address.CAbbr).EditFlag
                         Case V74.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -70,6 +69,7 @@ Public Class CAbbr
                                 ' filter before it takes a slot. The Nth qualifying entry goes
                                 ' into the Nth slot.
                                 If IsEnableSendMode(abbr) Then
+                                    If intConvertCount >= intIndex Then Exit For
                                     cabbr = (CType(destList, V74.Device.Address.CAbbrCollection))(intAbbrIndex(intConvertCount))
                                     ' The existing dest object is filled in place. Properties that
                                     ' ConvertItem does not assign keep their earlier values.

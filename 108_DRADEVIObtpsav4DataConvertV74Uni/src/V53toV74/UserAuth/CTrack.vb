@@ -34,7 +34,7 @@ Public Class CTrack
 
         With destList
             'destListに設定すべきオブジェクトの配列の作成
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' Collects, in order, the destList positions that hold New_ or Update entries;
                 ' these are the slots that will be overwritten.
                 For intLoop = intStartIndex To .Count - 1
@@ -47,12 +47,13 @@ Public Class CTrack
                     End Select
                 Next
                 ' Pairing is positional: the nth source item whose flag is Undefined, New_ or
-                ' Update is written into the nth collected slot. The count of such source items
-                ' must not exceed the collected slots, or CreateIndexList(i) throws.
+                ' Update is written into the nth collected slot. Qualifying items beyond the
+                ' last slot are not converted.
                 If CreateIndex > 0 Then
                     For Each item In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If i >= CreateIndex Then Exit For
                                 ConvertItem(item, .Item(CreateIndexList(i)), IsMonochrome)
                                 i += 1
                             Case Else

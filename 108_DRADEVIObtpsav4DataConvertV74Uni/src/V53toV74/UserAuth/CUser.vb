@@ -35,7 +35,7 @@ Public Class CUser
         Dim resultIndex As Integer = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Only items flagged edit or create are collected as slots, keeping their order in
                 ' destList.
                 For i As Integer = intStartIndex To .Count - 1
@@ -55,8 +55,9 @@ Public Class CUser
                         Select Case objSource.EditFlag
                             Case SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended
                                 ' Each matching source item takes the next collected slot in
-                                ' order, so there must be at least as many slots as matching
-                                ' source items.
+                                ' order. Qualifying items beyond the last slot are not
+                                ' converted.
+                                If createIndex >= count Then Exit For
                                 ConvertItem(objSource, .Item(arrCreateItems(createIndex)), oAppOption, IsMonochrome)
                                 createIndex = createIndex + 1
                             Case Else

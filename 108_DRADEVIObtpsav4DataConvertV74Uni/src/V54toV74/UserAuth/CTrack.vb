@@ -26,9 +26,8 @@ Public Class CTrack
         Dim intListIndex As Integer() = Nothing
         Dim sourceCount As Integer = 0
         Dim destCount As Integer = 0
-        ' Unless intStartIndex lies before the last destination index, nothing is converted and 0
-        ' is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
 
             ' Collect, in order, the destination positions flagged Add or Edit from intStartIndex
             ' onward. For example, flags None, Add, Edit at indexes 2, 3, 4 with intStartIndex 2
@@ -45,12 +44,13 @@ Public Class CTrack
             If sourceCount > 0 Then
 
                 ' The nth source item flagged None, Add or Edit is written onto the nth collected
-                ' position. The number of such source items must not exceed sourceCount.
+                ' position. Qualifying items beyond the last slot are not converted.
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered,
                              DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended,
                              DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If destCount >= sourceCount Then Exit For
                             ConvertItem(sourceItem, destList(intListIndex(destCount)), IsMonochrome)
                             destCount = destCount + 1
                     End Select

@@ -39,9 +39,8 @@ Namespace V54toV74.UserAuth
             Dim intDestIndex As Integer = 0
 
             With destList
-                ' Nothing is done and 0 is returned unless at least two entries lie from
-                ' intStartIndex to the end, so a start at the last index is skipped too.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case EEditFlag.Changed, EEditFlag.OnErrorDuplicate
@@ -61,6 +60,7 @@ Namespace V54toV74.UserAuth
                                         DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Inside ConvertItem the slot's own edit flag is replaced by
                                     ' the one mapped from the source entry.
+                                    If intDestIndex >= j Then Exit For
                                     ConvertItem(sourceItem, .Item(intIndex(intDestIndex)), oAppOption, IsMonochrome)
                                     intDestIndex += 1
                             End Select

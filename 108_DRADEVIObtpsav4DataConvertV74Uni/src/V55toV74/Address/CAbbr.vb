@@ -68,9 +68,8 @@ Namespace V55toV74.Address
             Dim cntAdd As Integer = 0
             Dim j As Integer = 0
             With destList
-                ' Nothing is touched unless intStartIndex is below Count - 1, so a start on the
-                ' last entry or beyond it returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -90,13 +89,13 @@ Namespace V55toV74.Address
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The same send mode filter as CreateCollection applies, so
-                                    ' rejected entries use no slot either. The qualifying source
-                                    ' entries must not outnumber the collected slots, or
-                                    ' idxList(j) is indexed past its end.
+                                    ' rejected entries use no slot either. Qualifying items
+                                    ' beyond the last slot are not converted.
                                     If IsEnableSendMode(sourceItem) = True Then
                                         ' The destination item is an existing entry here, so
                                         ' ConvertItem fills that entry instead of creating a new
                                         ' one.
+                                        If j >= cntAdd Then Exit For
                                         ConvertItem(sourceItem, .Item(idxList(j)))
                                         j += 1
                                     End If

@@ -24,7 +24,7 @@ Public Class CTrack
         Dim intEditCount As Integer = 0
         Dim intCount As Integer = 0
         With destList
-            If (intStartIndex >= .Count - 1) Then
+            If (intStartIndex > .Count - 1) Then
                 Return intCount
             End If
 
@@ -45,12 +45,13 @@ Public Class CTrack
                 Return intCount
             End If
 
-            ' Source items whose flag is NONE, UPDATE or ADD each use one edit slot. If there are
-            ' more of them than collected slots, intEditIndex(intCount) throws
-            ' IndexOutOfRangeException. Any other source flag is skipped without using a slot.
+            ' Source items whose flag is NONE, UPDATE or ADD each use one edit slot. Any other
+            ' source flag is skipped without using a slot. Qualifying items beyond the last slot
+            ' are not converted.
             For Each source As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                 Select Case source.EditFlag
                     Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                        If intCount >= intEditCount Then Exit For
                         ConvertItem(source, .Item(intEditIndex(intCount)), IsMonochrome)
                         intCount += 1
                 End Select

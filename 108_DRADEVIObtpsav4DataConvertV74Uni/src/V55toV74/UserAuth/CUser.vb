@@ -42,9 +42,8 @@ Namespace V55toV74.UserAuth
             Dim intDataCount As Integer = 0
             '変換先で編集可能なインデックス一覧を作成する
             With destList
-                ' When the start index is not below Count - 1, nothing is converted and 0 is
-                ' returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For intIndex = intStartIndex To .Count - 1
                         'With条件内と同一でIfを外す(都度、判定しない)
                         Select Case .Item(intIndex).EditFlag
@@ -69,6 +68,7 @@ Namespace V55toV74.UserAuth
                                     ' [Update, None, Add] and sources [None, Delete, Add], the
                                     ' slots are {start, start+2}, the first source goes to start,
                                     ' the third to start+2, and 2 is returned.
+                                    If intDataCount >= intSetCount Then Exit For
                                     ConvertItem(source, .Item(intArray(intDataCount)), oAppOption, IsMonochrome)
                                     intDataCount += 1
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted

@@ -40,9 +40,8 @@ Namespace V611toV74.Address
             Dim intTable As Integer()
             intTable = Nothing
             Dim intCount As Integer = 0
-            ' Scanning needs at least two entries from intStartIndex on. With Count 10, a start of
-            ' 8 scans indexes 8 and 9, while a start of 9 returns 0.
-            If (intStartIndex < destList.Count - 1) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If (intStartIndex <= destList.Count - 1) Then
                 '直近にDBサーバから読み込んだ最新のデータ数だけ検索する
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -75,10 +74,9 @@ Namespace V611toV74.Address
                                 '4.削除(未送信) d
                                 If IsEnableSendMode(sourceItem) Then
                                     ' The slot's existing object is passed, so ConvertItem fills
-                                    ' it in place instead of creating a new one. Eligible source
-                                    ' entries must not outnumber the free slots, or
-                                    ' intTable(intCount) runs past the end of the array and throws
-                                    ' IndexOutOfRangeException.
+                                    ' it in place instead of creating a new one. Qualifying items
+                                    ' beyond the last slot are not converted.
+                                    If intCount >= intNo Then Exit For
                                     ConvertItem(sourceItem, destList(intTable(intCount)))
                                     intCount += 1
                                 End If

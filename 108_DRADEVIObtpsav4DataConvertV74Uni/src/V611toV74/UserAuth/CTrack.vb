@@ -47,9 +47,8 @@ Namespace V611toV74.UserAuth
 			Dim cnt As Integer = 0
 			Dim ccnt As Integer = 0
 
-			' Runs only when intStartIndex is below the last index of destList. With 5 entries, a
-			' start of 3 proceeds, but a start of 4 returns 0 without touching anything.
-			If (intStartIndex < destList.Count - 1) Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If (intStartIndex <= destList.Count - 1) Then
 				' Collects, in ascending order, the indexes of target entries flagged Add or
 				' Modified. Only these entries may be overwritten.
 				For i As Integer = intStartIndex To destList.Count - 1
@@ -68,10 +67,10 @@ Namespace V611toV74.UserAuth
 						Select Case sourceItem.EditFlag
 							Case EEditFlagV611.Appended, EEditFlagV611.Registered, EEditFlagV611.Modified
 								' Each qualifying source entry fills the next collected slot in
-								' ascending index order. The number of such source entries must
-								' not exceed cnt, or arr(ccnt) goes out of range. The return value
-								' is ignored because ConvertItem writes into the existing target
-								' object.
+								' ascending index order. The return value is ignored because
+								' ConvertItem writes into the existing target object. Qualifying
+								' items beyond the last slot are not converted.
+								If ccnt >= cnt Then Exit For
 								ConvertItem(sourceItem, destList.Item(arr(ccnt)), IsMonochrome)
 								ccnt = ccnt + 1
 							Case Else

@@ -54,7 +54,7 @@ Namespace V611toV74.UserAuth
             Dim counter As Integer = 0
 
             With destList
-                If (intStartIndex >= .Count - 1) Then
+                If (intStartIndex > .Count - 1) Then
                     Return counter
                 End If
                 ' Only entries flagged Modified or Deleted are recorded as targets; None and Added
@@ -81,6 +81,7 @@ Namespace V611toV74.UserAuth
                                         DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is updated in place, so destList
                                 ' keeps its order and length.
+                                If counter >= countChangeIndex Then Exit For
                                 ConvertItem(sourceCollIte, .Item(arrChangeIndex(counter)), oAppOption, IsMonochrome)
                                 counter = counter + 1
                         End Select

@@ -34,9 +34,8 @@ Namespace V612toV74.UserAuth
             Dim arySoureIndex() As Integer = Nothing
             Dim saIdx As Integer = 0
             Dim snIdx As Integer = 0
-            ' Returns 0 without writing anything when intStartIndex is not before the last index
-            ' of destList, so a start at the final slot also writes nothing.
-            If intStartIndex >= destList.Count - 1 Then Return 0
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex > destList.Count - 1 Then Return 0
             ' Collects the indices of target entries flagged Changed or Unchanged from
             ' intStartIndex on; target entries with any other flag are never written.
             For lp As Integer = intStartIndex To (destList.Count - 1)
@@ -55,9 +54,10 @@ Namespace V612toV74.UserAuth
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Changed, _
                              DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
-                            ' Each qualifying source item overwrites the next collected target
-                            ' slot in order, so there must be no more such source items than
-                            ' collected slots.
+                            ' Each qualifying source item overwrites the next collected
+                            ' target slot in order. Qualifying items beyond the last
+                            ' slot are not converted.
+                            If snIdx >= saIdx Then Exit For
                             ConvertItem(item, destList(arySoureIndex(snIdx)), IsMonochrome)
                             snIdx += 1
                     End Select 'EditFlag

@@ -26,9 +26,8 @@ Namespace V612toV74.UserAuth
             Dim intEditIndexCnt As Integer = 0
             Dim intSourceCnt As Integer = 0
 
-            ' Nothing is done unless intStartIndex is below the last index. Then the result is 0
-            ' and destList is left as it was.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only destination entries flagged Add or Update, from intStartIndex onward, can
                 ' receive converted data. They are collected in ascending index order.
                 For i As Integer = intStartIndex To destList.Count - 1
@@ -47,8 +46,8 @@ Namespace V612toV74.UserAuth
                                 ' Source items and edited destination slots are paired by
                                 ' position: the n-th source item flagged Delete, Normal or Update
                                 ' fills the n-th collected slot. Source items flagged Add take no
-                                ' slot. There must be at least as many collected slots as such
-                                ' source items, because editIndexes is read at intSourceCnt.
+                                ' slot. Qualifying items beyond the last slot are not converted.
+                                If intSourceCnt >= intEditIndexCnt Then Exit For
                                 ConvertItem(item, destList(editIndexes(intSourceCnt)), oAppOption, IsMonochrome)
                                 intSourceCnt = intSourceCnt + 1
                         End Select

@@ -30,9 +30,8 @@ Namespace V613toV74.UserAuth
 			Dim arrCount As Integer = 0
 			Dim intCount As Integer = 0
 			With destList
-				' When intStartIndex is at or past the last index, nothing is collected and 0 is
-				' returned.
-				If intStartIndex < ((.Count) - 1) Then
+				' Nothing is written and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex <= ((.Count) - 1) Then
 					For i As Integer = intStartIndex To ((.Count) - 1)
 						Select Case .Item(i).EditFlag
 							Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
@@ -41,14 +40,16 @@ Namespace V613toV74.UserAuth
 								arrCount += 1
 						End Select
 					Next
-					' Each qualifying source item takes the next collected slot in order, so there
-					' must be no more of them than collected slots.
+					' Each qualifying source item takes the next collected slot
+					' in order. Qualifying items beyond the last slot are not
+					' converted.
 					If arrCount > 0 Then
 						For Each source As DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo In sourceList
 							Select Case source.EditFlag
 								Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered
 									' The slot object is filled in place, so the returned
 									' reference is not needed here.
+									If intCount >= arrCount Then Exit For
 									ConvertItem(source, .Item(arrDestIndex(intCount)), IsMonochrome)
 									intCount += 1
 							End Select

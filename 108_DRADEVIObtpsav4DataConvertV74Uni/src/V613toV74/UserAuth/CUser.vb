@@ -49,9 +49,8 @@ Namespace V613toV74.UserAuth
             Dim i As Integer
 
             With destList
-                ' The scan runs only when intStartIndex is below the last index of destList.
-                ' Otherwise nothing is converted and zero is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -70,14 +69,15 @@ Namespace V613toV74.UserAuth
                     If intCount > 0 Then
                         ' Sources and destinations are paired by position. The n-th source flagged
                         ' none, delete or add is converted into the n-th edited or re-got entry
-                        ' collected above. There must be no more such sources than collected
-                        ' indices, or intIndex(intResultCount) reads past the array and throws.
+                        ' collected above. Qualifying items beyond the last slot are not
+                        ' converted.
                         For Each oSource As CUserInfo In sourceList
                             Select Case oSource.EditFlag
                                 Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                      DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                                     '編集／再取得のフラグが立っている項目について処理を行う
+                                    If intResultCount >= intCount Then Exit For
                                     ConvertItem(oSource, .Item(intIndex(intResultCount)), oAppOption, IsMonochrome)
                                     ' This counts converted pairs only, so it is both the return
                                     ' value and the next unused slot in intIndex.

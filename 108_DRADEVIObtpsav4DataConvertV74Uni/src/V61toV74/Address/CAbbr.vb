@@ -44,10 +44,8 @@ Namespace V61toV74.Address
             Dim IndexAddOrUpdate() As Integer = Nothing
             Dim c As Integer = 0
             Dim j As Integer = 0
-            ' The scan runs only while intStartIndex is less than destList.Count - 1, otherwise
-            ' nothing changes and 0 is returned. With Count 5, start 3 scans entries 3 and 4, and
-            ' start 4 does nothing.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     ' Only NotEdit and UpdateEdit entries are collected as slots. Entries with
                     ' other flags are left untouched and keep their place, and slot indexes are
@@ -76,11 +74,11 @@ Namespace V61toV74.Address
                                 If enableSendMode Then
                                     ' Each qualifying source entry overwrites the next collected
                                     ' slot in order. With slots {2, 4, 5}, the first fills entry 2
-                                    ' and the second fills entry 4. There must be no more
-                                    ' qualifying source entries than slots, or IndexAddOrUpdate(j)
-                                    ' runs past the end. The slot entry is not Nothing because its
-                                    ' EditFlag was read, so ConvertItem writes into it instead of
-                                    ' creating a new one.
+                                    ' and the second fills entry 4. The slot entry is not Nothing
+                                    ' because its EditFlag was read, so ConvertItem writes into it
+                                    ' instead of creating a new one. Qualifying items beyond the
+                                    ' last slot are not converted.
+                                    If j >= c Then Exit For
                                     ConvertItem(source, destList(IndexAddOrUpdate(j)))
                                     j = j + 1
                                 End If

@@ -17,9 +17,8 @@ Public Class CTrack
         Dim intDstIndexesCount As Integer = 0
         Dim intSrcIndex As Integer = 0
         With destList
-            ' Slots are scanned only when intStartIndex is below Count - 1; otherwise nothing is
-            ' written and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (.Count - 1) Then
                 For index As Integer = intStartIndex To (.Count - 1)
                     ' Entries flagged Add or Delete count as free slots and are collected in
                     ' ascending index order.
@@ -40,8 +39,8 @@ Public Class CTrack
                             ' and the result is 2.
                             Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Registered
                                 ' intSrcIndex counts both the sources written and the slot to use.
-                                ' More qualifying sources than free slots raises
-                                ' IndexOutOfRangeException, so callers must supply enough slots.
+                                ' Qualifying items beyond the last slot are not converted.
+                                If intSrcIndex >= intDstIndexesCount Then Exit For
                                 ConvertItem(src, .Item(intDstIndexes(intSrcIndex)), IsMonochrome)
                                 intSrcIndex = intSrcIndex + 1
                         End Select

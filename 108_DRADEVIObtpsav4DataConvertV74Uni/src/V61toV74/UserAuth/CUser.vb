@@ -89,6 +89,7 @@ Public Class CUser
 							, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								'同じ位置にある項目のパラメータを地変更する
+								If intSecondCnt >= intFirstCnt Then Exit For
 								ConvertItem(source, .Item(editIndex(intSecondCnt)), oAppOption, IsMonochrome)
 								intSecondCnt = intSecondCnt + 1
 

@@ -63,11 +63,11 @@ Public Class CAbbr
         Dim sourceItem As DataConvertV62.Device.Address.CAbbr
         With destList
 
-            ' The scan runs only when intStartIndex is below Count - 1; otherwise nothing is moved
+            ' The scan runs only when intStartIndex is at most Count - 1; otherwise nothing is moved
             ' and 0 is returned. Slots from intStartIndex onward whose EditFlag is ERED or EDEL
             ' count as free and are collected in aryIndex. Example: Count 10, start 4, ERED at 5
             ' and EDEL at 8 gives aryIndex = {5, 8}, j = 2.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
 
                     Select Case .Item(i).EditFlag
@@ -85,9 +85,8 @@ Public Class CAbbr
                 Next
 
                 If j > 0 Then
-                    ' Each qualifying source item takes the next free slot in order. There must be
-                    ' no more source items with EADD, ENON or EFIL and an allowed send mode than
-                    ' there are free slots, because aryIndex has only j entries.
+                    ' Each qualifying source item takes the next free slot in order. Qualifying
+                    ' items beyond the last slot are not converted.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataConvertV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -100,6 +99,7 @@ Public Class CAbbr
                                     ' dest is not Nothing here, so the existing slot is
                                     ' overwritten in place. Its EditFlag is replaced by
                                     ' GetEditFlag's mapping of the source flag.
+                                    If k >= j Then Exit For
                                     ConvertItem(sourceItem, _
                                                 .Item(aryIndex(k)))
                                     k = k + 1

@@ -37,9 +37,8 @@ Public Class CTrack
 		Dim intCounter As Integer = 0
 		Dim intIndex As Integer
 		With destList
-			' Slots are looked for only from intStartIndex onward. When this test fails, nothing
-			' is written and 0 is returned.
-			If intStartIndex < .Count - 1 Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= .Count - 1 Then
 				' Collects, in ascending order, the indexes of destination entries flagged Append
 				' or Edit. These are the slots that source items are written into.
 				For intIndex = intStartIndex To .Count - 1
@@ -62,6 +61,7 @@ Public Class CTrack
 							' other flag are skipped and use up no slot.
 							Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
 								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+								If intCounter >= intAddrCounter Then Exit For
 								ConvertItem(item, .Item(intAddr(intCounter)), IsMonochrome)
 								intCounter += 1
 						End Select

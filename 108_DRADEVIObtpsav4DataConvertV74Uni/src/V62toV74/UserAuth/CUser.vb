@@ -36,9 +36,8 @@ Namespace V62toV74.UserAuth
 			Dim i As Integer
 
 			With destList
-				' Nothing is converted and 0 is returned unless intStartIndex is below the last
-				' index of destList.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is written and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex <= .Count - 1 Then
 					'既存分のコンバート
 					For i = intStartIndex To .Count - 1
 						' new item
@@ -63,6 +62,7 @@ Namespace V62toV74.UserAuth
 								Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
 									 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+									If intResultCount >= intListCount Then Exit For
 									ConvertItem(itemV62, _
 												.Item(intList(intResultCount)), _
 												oAppOption, _

@@ -61,12 +61,12 @@ Namespace V63toV74.Address
             Dim sourceItem As DataObjectV63.Device.Address.CAbbr
 
 
-            ' The scan runs only when intStartIndex < Count - 1. With Count 5 and start 3, indices
-            ' 3 and 4 are scanned. With start 4, nothing is scanned and 0 is returned.
+            ' The scan runs only when intStartIndex <= Count - 1. With Count 5 and start 3, indices
+            ' 3 and 4 are scanned. With start 4, index 4 is scanned.
             With destList
 
                 '変換の必要があるアイテムを探す
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     '操作リストのうち、操作前からあったアイテムで、かつ変更が入ったデータを操作配列に蓄積
                     For intIndex = intStartIndex To .Count - 1
@@ -106,6 +106,7 @@ Namespace V63toV74.Address
                                     ' either.
                                     If IsEnableSendMode(sourceItem) Then
                                         'i番目の元のデータを移し変える
+                                        If i >= intTargetCount Then Exit For
                                         ConvertItem(sourceItem, .Item(aryConvertTargetIndex(i)))
 
                                         ' i is both the next slot position and the count returned

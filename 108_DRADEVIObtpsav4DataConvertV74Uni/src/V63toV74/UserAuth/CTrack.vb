@@ -36,9 +36,8 @@ Public Class CTrack
 
         Dim itemCount As Integer = 0
         With destList
-            ' Scanning only happens when intStartIndex is before the last index. Otherwise nothing
-            ' is moved and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For loop1 As Integer = intStartIndex To .Count - 1
                     Select Case .Item(loop1).EditFlag
                         ' Destination entries flagged Delete or Verify count as free slots that
@@ -65,6 +64,7 @@ Public Class CTrack
                             ' example, with free slots at 3 and 7 and source items Add, Delete,
                             ' None, the Add item goes to 3, the Delete item is skipped, the None
                             ' item goes to 7, and 2 is returned.
+                            If itemCount >= deleteItemCount Then Exit For
                             ConvertItem(item, .Item(deleteIndexList(itemCount)), IsMonochrome)
                             itemCount = itemCount + 1
                         End If

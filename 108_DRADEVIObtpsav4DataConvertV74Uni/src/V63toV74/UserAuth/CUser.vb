@@ -35,9 +35,8 @@ Namespace V63toV74.UserAuth
             Dim j As Integer = 0
             Dim intCount As Integer = 0
 
-            ' Runs only when at least two entries exist from intStartIndex onward; otherwise
-            ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
 
                 ' Collects, in order, the destination indexes flagged Update or Add; these are the
                 ' only slots that get overwritten.
@@ -61,6 +60,7 @@ Namespace V63toV74.UserAuth
                             Case CommonV63.CEnumDefine.EEditFlag.Modified, _
                                 CommonV63.CEnumDefine.EEditFlag.Appended, _
                                     CommonV63.CEnumDefine.EEditFlag.Deleted
+                                If intCount >= j Then Exit For
                                 ConvertItem(item, destList(intappendIndex(intCount)), oAppOption, IsMonochrome)
                                 intCount += 1
                         End Select

@@ -50,7 +50,7 @@ Namespace V64toV74.Address
             ' destListのEditFlag判定
             '   Add, Updateの場合は退避して処理を行わない
             '   上記以外は処理を行う
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects the indexes of V74 entries from intStartIndex onward that are flagged
                 ' Add or Update. These are the slots that get overwritten.
                 For i = intStartIndex To destList.Count - 1
@@ -81,6 +81,7 @@ Namespace V64toV74.Address
                                     ' The entry is changed in place. A Delete flag is carried over
                                     ' through EditFlag and does not remove the entry from
                                     ' destList.
+                                    If k >= j Then Exit For
                                     CAbbr.ConvertItem(source, destList.Item(intList(k)))
                                     k += 1
                                 End If

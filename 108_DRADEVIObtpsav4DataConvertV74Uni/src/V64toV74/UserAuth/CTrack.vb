@@ -23,9 +23,8 @@ Namespace V64toV74.UserAuth
             Dim i As Integer = 0
             Dim j As Integer
             Dim destListTemp As DstUserAuth.CTrackInfoCollection = destList
-            ' This only runs when intStartIndex is below the last index of destList. Otherwise
-            ' nothing is converted and 0 is returned.
-            If intStartIndex < destListTemp.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destListTemp.Count - 1 Then
                 For j = intStartIndex To destListTemp.Count - 1
                     ' Collects, in list order, the indices of destination entries from
                     ' intStartIndex on that are marked ADD or UPDATE. For example, flags NORMAL,
@@ -43,9 +42,9 @@ Namespace V64toV74.UserAuth
                             Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ' Source entries with NORMAL, ADD or UPDATE are paired in order
                                 ' with the collected destination entries, so the first such source
-                                ' entry fills the first ADD or UPDATE destination entry. There
-                                ' must not be more such source entries than collected indices, or
-                                ' arrInt(i) is out of range.
+                                ' entry fills the first ADD or UPDATE destination entry.
+                                ' Qualifying items beyond the last slot are not converted.
+                                If i >= count Then Exit For
                                 ConvertItem(help, destListTemp.Item(arrInt(i)), IsMonochrome)
                                 i += 1
                         End Select

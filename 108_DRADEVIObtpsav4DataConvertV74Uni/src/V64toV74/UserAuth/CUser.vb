@@ -52,7 +52,7 @@ Public Class CUser
         Dim intCounter As Integer = 0
         Dim objUserInfo As V64UserAuth.CUserInfo
         'MFP登録済ユーザー数が0人の時、実施しない
-        If intStartIndex < (destList.Count - 1) Then
+        If intStartIndex <= (destList.Count - 1) Then
             For iCnt = intStartIndex To destList.Count - 1
                 Select Case destList(iCnt).EditFlag
                     Case V74Common.CEnumDefine.EEditFlag.Appended, V74Common.CEnumDefine.EEditFlag.Modified
@@ -71,10 +71,11 @@ Public Class CUser
                         ' skipped and uses up no target slot, unlike CreateCollection, which
                         ' converts every source user.
                         Case V64Common.CEnumDefine.EEditFlag.Appended, V64Common.CEnumDefine.EEditFlag.Modified, V64Common.CEnumDefine.EEditFlag.Registered
-                            ' Sources and targets are paired by order: the nth qualifying source
-                            ' user is written into the nth Add/Edit entry of destList.
-                            ' arrTargetIdx holds only as many slots as targets were found, so the
-                            ' qualifying source users must not outnumber them.
+                            ' Sources and targets are paired by order: the nth
+                            ' qualifying source user is written into the nth Add/Edit
+                            ' entry of destList. Qualifying items beyond the last slot
+                            ' are not converted.
+                            If intCounter >= arrIdx Then Exit For
                             ConvertItem(objUserInfo, destList(arrTargetIdx(intCounter)), oAppOption, IsMonochrome)
                             intCounter += 1
                     End Select

@@ -37,9 +37,8 @@ Public Class CAbbr
         Dim j As Integer = 0
 
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is collected and 0 is returned.
-            ' For example, Count 5 with start 4 writes nothing.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
                     ' Only not-edited or hidden entries count as free slots. Entries in any other
                     ' edit state are never overwritten.
@@ -63,6 +62,7 @@ Public Class CAbbr
                                     ' The j-th qualifying source goes into the j-th collected
                                     ' slot. For example, with free slots at 2, 5 and 7, the first
                                     ' qualifying source lands in item 2 and the second in item 5.
+                                    If j >= intDataArrayCount Then Exit For
                                     CAbbr.ConvertItem(source, .Item(intDataArray(j)))
                                     j += 1
                                 End If

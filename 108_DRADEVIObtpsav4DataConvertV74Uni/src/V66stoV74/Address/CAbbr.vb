@@ -49,7 +49,7 @@ Namespace V66stoV74.Address
 
 			With destList
 				'前段で変換された数を確認
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For intIndex = intStartIndex To .Count - 1
 						'addition and delete
 						Select Case .Item(intIndex).EditFlag
@@ -72,6 +72,7 @@ Namespace V66stoV74.Address
 									If IsEnableSendMode(givObj) = True Then
 										' An existing item is passed, so ConvertItem fills it in
 										' place and does not create a new one.
+										If intCount >= intChangedCount Then Exit For
 										ConvertItem(givObj, .Item(intChangedIndex(intCount)))
 										intCount += 1
 									End If

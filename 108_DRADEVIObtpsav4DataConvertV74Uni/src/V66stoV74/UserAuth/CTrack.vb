@@ -44,9 +44,8 @@ Namespace V66stoV74.UserAuth
 
             With destList
 
-                ' When intStartIndex is the last index or beyond, nothing is written and 0 is
-                ' returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -76,8 +75,9 @@ Namespace V66stoV74.UserAuth
                                 ' other source flag is skipped and takes no slot.
                                 Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    ' The n-th copied source entry fills the n-th usable slot, so
-                                    ' qualifying source entries must not outnumber usable slots.
+                                    ' The n-th copied source entry fills the n-th usable slot.
+                                    ' Qualifying items beyond the last slot are not converted.
+                                    If movedcount >= j Then Exit For
                                     ConvertItem(sourceItem, .Item(fromIndex(movedcount)), IsMonochrome)
                                     movedcount += 1
                             End Select

@@ -41,9 +41,8 @@ Namespace V66stoV74.UserAuth
             intCount = 0
             intSource = 0
 
-            ' When fewer than two destination items lie at or after intStartIndex, nothing is
-            ' written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case 2, 4
@@ -56,8 +55,8 @@ Namespace V66stoV74.UserAuth
                     For Each source In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' There must be no more qualifying source items than collected
-                                ' slots. One more would index past the end of intEdit and throw.
+                                ' Qualifying items beyond the last slot are not converted.
+                                If intSource >= intCount Then Exit For
                                 ConvertItem(source, destList(intEdit(intSource)), oAppOption, IsMonochrome)
                                 intSource += 1
                         End Select

@@ -60,9 +60,8 @@ Public Class CAbbr
 
     With destList
 
-      ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing is
-      ' overwritten and 0 is returned.
-      If intStartIndex < .Count - 1 Then
+      ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+      If intStartIndex <= .Count - 1 Then
 
         ' Collects, in ascending order, the positions at or after intStartIndex whose flag is
         ' Modified or Added. Only these slots get overwritten. Example: start 2 with flags Added,
@@ -80,9 +79,8 @@ Public Class CAbbr
 
         If intCount > 0 Then
 
-          ' Each eligible source item takes the next collected slot, strictly by position. There
-          ' must be no more eligible source items than slots, or reading intDestIndex past its end
-          ' throws.
+          ' Each eligible source item takes the next collected slot, strictly by position.
+          ' Qualifying items beyond the last slot are not converted.
           For Each SourceItem As KON_V66.Device.Address.CAbbr In sourceList
 
             Select Case SourceItem.EditFlag
@@ -96,6 +94,7 @@ Public Class CAbbr
                 If IsEnableSendMode(SourceItem) Then
                   ' The slot's existing object is overwritten in place, including its EditFlag,
                   ' which ends up mapped from the source flag.
+                  If intToIndex >= intCount Then Exit For
                   ConvertItem(SourceItem, .Item(intDestIndex(intToIndex)))
                   intToIndex += 1
                 End If

@@ -22,9 +22,8 @@ Namespace V66toV74.UserAuth
             Dim intNewCount As Integer = 0
             Dim intCount As Integer = 0
             With destList
-                ' Nothing is overwritten unless intStartIndex is below the last index of destList.
-                ' A start at the last index or beyond returns 0 and leaves destList unchanged.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     ' This collects, in ascending order, the positions of entries flagged Add or
                     ' Edit, from intStartIndex onward. These are the only slots that may be
                     ' overwritten.
@@ -42,14 +41,14 @@ Namespace V66toV74.UserAuth
                                 Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
                                      DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended,
                                      DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' Each source item flagged None, Add or Delete takes the next
-                                    ' collected slot in order, and Edit-flagged source items are
-                                    ' skipped. aryNewIndex has exactly intNewCount slots, so more
-                                    ' matching source items than that throws
-                                    ' IndexOutOfRangeException. Example: destination flags [None,
-                                    ' Add, Edit, None, Add] with start 1 give slots 1, 2 and 4.
-                                    ' Source flags [None, Edit, Add] then overwrite slots 1 and 2
-                                    ' and return 2.
+                                    ' Each source item flagged None, Add or Delete takes the
+                                    ' next collected slot in order, and Edit-flagged source
+                                    ' items are skipped. Qualifying items beyond the last slot
+                                    ' are not converted. Example: destination flags [None, Add,
+                                    ' Edit, None, Add] with start 1 give slots 1, 2 and 4.
+                                    ' Source flags [None, Edit, Add] then overwrite slots 1 and
+                                    ' 2 and return 2.
+                                    If intCount >= intNewCount Then Exit For
                                     ConvertItem(item, .Item(aryNewIndex(intCount)), IsMonochrome)
                                     intCount += 1
                             End Select

@@ -56,7 +56,7 @@ Namespace V66toV74.UserAuth
 			Dim flag As DestCommon.CEnumDefine.EEditFlag
 
 			'追加先リストの終了行が開始行より下にある場合
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 
 				'追加対象リストの選択行をかき集める
 				For idx = intStartIndex To destList.Count - 1
@@ -82,6 +82,7 @@ Namespace V66toV74.UserAuth
 							' Qualifying sources fill the collected rows in order: the first
 							' qualifying source goes into the first edited or added row, and so
 							' on. Rows are overwritten in place and destList never grows.
+							If intSelectCount >= intAddCollectionCount Then Exit For
 							CUser.ConvertItem(source, destList(arySelectedIndex(intSelectCount)), oAppOption, IsMonochrome)
 							intSelectCount += 1
 						End If

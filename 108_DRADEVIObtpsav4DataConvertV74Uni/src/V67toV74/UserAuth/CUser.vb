@@ -45,9 +45,8 @@ Public Class CUser
         Dim iFlagState As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 
         With destList
-            ' Nothing is scanned or written unless intStartIndex is below Count - 1. Otherwise the
-            ' function returns 0.
-            If (intStartIndex < (.Count - 1)) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If (intStartIndex <= (.Count - 1)) Then
                 For i = intStartIndex To .Count - 1
                     iFlagState = .Item(i).EditFlag
                     ' Only slots flagged Add or Modify may be overwritten. Their indexes are
@@ -64,12 +63,13 @@ Public Class CUser
 
                 If icount > 0 Then
                     ' Qualifying source items are paired with the recorded slots strictly in
-                    ' order. They must not outnumber the recorded slots.
+                    ' order. Qualifying items beyond the last slot are not converted.
                     For Each item In sourceList
                         Dim sourceFlag As DataObjectV67.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
                         ' Items flagged None are moved too, not just Add and Modify. Any other
                         ' flag is skipped and uses up no slot.
                         If sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered OrElse sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended OrElse sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                            If j >= icount Then Exit For
                             ConvertItem(item, .Item(intNewItem(j)), oAppOption, IsMonochrome)
 
                             j += 1

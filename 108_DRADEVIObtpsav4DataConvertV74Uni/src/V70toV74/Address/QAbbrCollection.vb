@@ -49,9 +49,8 @@ Namespace V70toV74.Address
             Dim intUnityIndex As Integer = 0
 
             With destList
-                ' Nothing is done, and 0 is returned, unless intStartIndex is below Count - 1.
-                ' With Count 5 the start must be 3 or less.
-                If Not intStartIndex >= .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If Not intStartIndex > .Count - 1 Then
 
                     For ii As Integer = intStartIndex To .Count - 1
                         Select Case .Item(ii).EditFlag
@@ -78,11 +77,10 @@ Namespace V70toV74.Address
                                     '対応出来ない宛先については保持しない
                                     If IsEnableSendMode(source) Then
 
-                                        ' index holds only intCnt entries, so a source past the
-                                        ' last slot raises IndexOutOfRangeException; the caller
-                                        ' must leave enough free slots. The slot item is not
-                                        ' Nothing, so ConvertItem writes into that existing object
-                                        ' and its return value is not needed.
+                                        ' The slot item is not Nothing, so ConvertItem writes into
+                                        ' that existing object and its return value is not needed.
+                                        ' Qualifying items beyond the last slot are not converted.
+                                        If intUnityIndex >= intCnt Then Exit For
                                         ConvertItem(source, .Item(index(intUnityIndex)))
                                         intUnityIndex = intUnityIndex + 1
 

@@ -51,7 +51,7 @@ Namespace V70toV74.UserAuth
 
             With destList
                 '押し出されるレコードがある場合
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '押し出された数を求める
                     For i = intStartIndex To .Count - 1
                         ' Only target records flagged Add or Copy from intStartIndex onward are
@@ -82,9 +82,9 @@ Namespace V70toV74.UserAuth
                                      DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Slots are filled in ascending index order, one per
-                                    ' qualifying source record. There must be no more qualifying
-                                    ' records than Add/Copy slots collected, or the index runs
-                                    ' past the end of arrAddIndex.
+                                    ' qualifying source record. Qualifying items beyond the last
+                                    ' slot are not converted.
+                                    If intSourceIndex >= intAddIndex Then Exit For
                                     ConvertItem(value, .Item(arrAddIndex(intSourceIndex)), IsMonochrome)
                                     '追加インデックスアップ
                                     intSourceIndex = intSourceIndex + 1

@@ -40,10 +40,8 @@ Namespace V70toV74.UserAuth
 
             With destList
 
-                ' Nothing is paired when intStartIndex is the last index or past it, so the
-                ' function then returns 0. For example, with 5 destination items, a start of 4
-                ' does nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
 
                     Dim intDestLoop As Integer
                     For intDestLoop = intStartIndex To .Count - 1
@@ -79,6 +77,7 @@ Namespace V70toV74.UserAuth
 
                                     ' The destination item is changed in place, so its existing
                                     ' fields not touched by ConvertItem survive.
+                                    If intSourceCount >= intDestCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intDestIndex(intSourceCount)), oAppOption, IsMonochrome)
 
                                     intSourceCount = intSourceCount + 1

@@ -66,10 +66,8 @@ Namespace V71toV74.Address
             'get changed data index of destList
             With destList
                 'return count
-                If intStartIndex >= (.Count - 1) Then
-                    ' Taken when intStartIndex is at or past the last index, so a start on the
-                    ' final entry also returns 0 without checking it. For example, with 5 entries
-                    ' a start index of 4 returns 0.
+                If intStartIndex > (.Count - 1) Then
+                    ' Nothing is written and 0 is returned when intStartIndex is past the last index.
                     Return 0
                 End If
                 ' Collects the indices of entries flagged Add or Edit in ascending order. The
@@ -97,11 +95,11 @@ Namespace V71toV74.Address
                         If Not IsEnableSendMode(sourceItem) Then
                             Continue For
                         End If
-                        ' Each qualifying source entry takes the next changed slot. If there are
-                        ' more qualifying entries than slots, indexing past
-                        ' intChangedDataIndexList throws IndexOutOfRangeException. The slot object
-                        ' is overwritten in place, including its EditFlag, which becomes the
-                        ' mapped source flag.
+                        ' Each qualifying source entry takes the next changed slot. The slot
+                        ' object is overwritten in place, including its EditFlag, which becomes
+                        ' the mapped source flag. Qualifying items beyond the last slot are not
+                        ' converted.
+                        If intPosCount >= intPickCount Then Exit For
                         ConvertItem(sourceItem, destList.Item(intChangedDataIndexList(intPosCount)))
                         intPosCount = intPosCount + 1
                 End Select

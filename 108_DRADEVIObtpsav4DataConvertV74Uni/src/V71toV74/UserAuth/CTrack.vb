@@ -49,9 +49,8 @@ Namespace V71toV74.UserAuth
 
       'V71→V74では、方向と開始位置は同じ
       With destList
-        ' Runs only when intStartIndex is at least two below the end. With Count 5, start 3 scans
-        ' indices 3 and 4, but start 4 or more skips everything and returns 0.
-        If (intStartIndex < CInt(.Count - 1)) Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If (intStartIndex <= CInt(.Count - 1)) Then
           'コマンドバッファのカウンタの初期化で必要
           For i As Integer = intStartIndex To .Count - 1
             ' Collects, in ascending order, the positions of destination items flagged Update or
@@ -81,6 +80,7 @@ Namespace V71toV74.UserAuth
                     , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended _
                     , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                   'カウンタ情報_コレクションからv74トラック情報_コレクションへ変換
+                  If sIndex >= loopCount Then Exit For
                   ConvertItem(item, .Item(inte(sIndex)), IsMonochrome)
                   sIndex += 1
                 Case Else

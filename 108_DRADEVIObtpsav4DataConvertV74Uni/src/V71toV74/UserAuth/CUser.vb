@@ -57,9 +57,8 @@ Namespace V71toV74.UserAuth
             Dim keyCount As Integer = 0
             Dim moveCount As Integer = 0
 
-            ' The mapping runs only when intStartIndex is before the last destination index. For
-            ' example, with 5 entries and intStartIndex = 4 nothing is moved and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 'フラグ:keyのソース指定(フラグ=keyのカウント)
                 For i As Integer = intStartIndex To destList.Count - 1
                     ' Only destination slots flagged edit or delete from intStartIndex onward can
@@ -83,9 +82,9 @@ Namespace V71toV74.UserAuth
                                 ' Each source flagged none, add or all overwrites the next
                                 ' collected slot in order. Example: slots 2 and 4 are flagged
                                 ' edit/delete and two sources are flagged add, so the sources go
-                                ' into destList(2) and destList(4) and 2 is returned. If more
-                                ' sources qualify than there are slots, keys(moveCount) throws
-                                ' IndexOutOfRangeException.
+                                ' into destList(2) and destList(4) and 2 is returned. Qualifying
+                                ' items beyond the last slot are not converted.
+                                If moveCount >= keyCount Then Exit For
                                 ConvertItem(source, destList(keys(moveCount)), oAppOption, IsMonochrome)
                                 moveCount += 1
                         End Select

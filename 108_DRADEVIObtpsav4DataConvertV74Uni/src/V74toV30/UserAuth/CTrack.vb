@@ -23,9 +23,8 @@ Namespace V74toV30.UserAuth
 			Dim intChangeMap As Integer() = Nothing
 			Dim intChangeCount As Integer = 0
 			Dim intSourceIndex As Integer = 0
-			' Nothing is written unless intStartIndex is before the last destination index. For a
-			' 5-item list, only start indexes 0 to 3 go on.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= destList.Count - 1 Then
 				Dim intDestIndex As Integer
 				For intDestIndex = intStartIndex To destList.Count - 1
 					Select Case destList(intDestIndex).EditFlag
@@ -45,9 +44,9 @@ Namespace V74toV30.UserAuth
 							Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
 								DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
-								' The map must have at least as many entries as there are
-								' qualifying source records, or indexing past its end throws. The
-								' returned object is not stored back into destList.
+								' The returned object is not stored back into destList.
+								' Qualifying items beyond the last slot are not converted.
+								If intSourceIndex >= intChangeCount Then Exit For
 								CTrack.ConvertItem(item, destList(intChangeMap(intSourceIndex)))
 								intSourceIndex += 1
 						End Select

@@ -50,9 +50,8 @@ Namespace V74toV31.UserAuth
 
             ' Find update track.
             With destList
-                ' Nothing is scanned when intStartIndex is at or beyond the last index (e.g. Count
-                ' 5, start 4), and the function then returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
                             Case V31Common.CEnumDefine.EEditFlag.Modified, V31Common.CEnumDefine.EEditFlag.Appended
@@ -72,9 +71,9 @@ Namespace V74toV31.UserAuth
                                 Case V74Common.CEnumDefine.EEditFlag.Registered, V74Common.CEnumDefine.EEditFlag.Modified, V74Common.CEnumDefine.EEditFlag.Appended
                                     ' The nth source entry flagged NoChange, Change or Add is
                                     ' written into the nth destination entry flagged Change or
-                                    ' Add, matched by position and not by TrackID. intCount
-                                    ' indexes intArrDestUpdateUser, so the number of such source
-                                    ' entries must not exceed intDestUpdateCount.
+                                    ' Add, matched by position and not by TrackID. Qualifying
+                                    ' items beyond the last slot are not converted.
+                                    If intCount >= intDestUpdateCount Then Exit For
                                     ConvertItem(src, .Item(intArrDestUpdateUser(intCount)))
                                     intCount += 1
                             End Select

@@ -54,11 +54,11 @@ Namespace V74toV31.UserAuth
             Dim intCrCount As Integer = 0
             Dim intCount As Integer = 0
 
-            ' Nothing is written unless intStartIndex is below the last index of destList;
+            ' Nothing is written unless intStartIndex is at most the last index of destList;
             ' otherwise the method returns 0 and destList is untouched.
             With destList
                 '開始Indexの次から最終行まで末尾へ移動する
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     Dim i As Integer = intStartIndex
                     While i <= .Count - 1
                         '編集不可以外の場合
@@ -89,6 +89,7 @@ Namespace V74toV31.UserAuth
                                 Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing entry is updated in place, so fields that
                                     ' ConvertItem does not set keep their previous values.
+                                    If intCount >= intCrCount Then Exit For
                                     ConvertItem(source, .Item(IndexList(intCount)), oAppOption)
 
                                     intCount += 1

@@ -52,9 +52,8 @@ Namespace V74toV32.Address
             ' UPDATE at positions 5 to 7 give slots 5 and 7, so the first two usable source
             ' entries land there and 2 is returned.
             With destList
-                ' When intStartIndex is at or beyond Count - 1, nothing is scanned and 0 is
-                ' returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     '変更を取得
                     For Count = intStartIndex To .Count - 1
                         Select Case .Item(Count).EditFlag
@@ -71,15 +70,16 @@ Namespace V74toV32.Address
 
                     If intIndex > 0 Then       '削除以外に変更（追加or更新）があった場合
                         Dim SourceItem As v4.DataObjectV74.Device.Address.CAbbr
-                        ' The number of source entries that pass both the flag check and the
-                        ' send-mode check must not exceed the number of slots found, or
-                        ' intDel(intResult) is out of range.
+                        ' Only source entries that pass both the flag check and the
+                        ' send-mode check take a slot. Qualifying items beyond the
+                        ' last slot are not converted.
                         For Each SourceItem In sourceList
                             Select Case SourceItem.EditFlag
                                 ' Entries with any other flag neither take a slot nor advance
                                 ' intResult.
                                 Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If (IsEnableSendMode(SourceItem)) Then
+                                        If intResult >= intIndex Then Exit For
                                         CAbbr.ConvertItem(SourceItem, destList(intDel(intResult)))
                                         intResult += 1
                                     End If

@@ -28,9 +28,8 @@ Public Class CTrack
 		Dim intIndex As Integer
 
 		With destList
-			' When the start index is at or past the last element, nothing is written and 0 is
-			' returned.
-			If intStartIndex < .Count - 1 Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= .Count - 1 Then
 				For intIndex = intStartIndex To .Count - 1
 					Select Case .Item(intIndex).EditFlag
 						Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -45,12 +44,12 @@ Public Class CTrack
 
 					' The nth source item with Delete, Modify or NoChange overwrites the nth
 					' Modify/Delete slot found in destList. Other source flags are skipped without
-					' using a slot. More matching sources than slots raises
-					' IndexOutOfRangeException.
+					' using a slot. Qualifying items beyond the last slot are not converted.
 					For Each source In sourceList
 						Select Case source.EditFlag
 							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+								If intEditCount >= intEditFoundCount Then Exit For
 								ConvertItem(source, .Item(arrEditFoundIndex(intEditCount)))
 								intEditCount += 1
 						End Select

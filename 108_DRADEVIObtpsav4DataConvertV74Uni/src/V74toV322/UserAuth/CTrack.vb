@@ -28,9 +28,8 @@ Public Class CTrack
         Dim intSourceIndex As Integer = CType(0, Integer)
 
         With destList
-            ' When intStartIndex is at or past the last index, nothing is filled and 0 is
-            ' returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For intLoopCount As Integer = intStartIndex To .Count - 1
                     ' Slots are the target items flagged addedit or delete, gathered in index
                     ' order from intStartIndex. For example, flags none, addedit, delete, none
@@ -46,10 +45,11 @@ Public Class CTrack
                 If intAddCount > 0 Then
                     For Each sourceItem In sourceList
                         ' Source items flagged none, edit or addedit fill slots in order, and any
-                        ' other flag is skipped. If more source items qualify than there are
-                        ' slots, intAddList is indexed past its end and throws.
+                        ' other flag is skipped. Qualifying items beyond the last slot are not
+                        ' converted.
                         Select Case sourceItem.EditFlag
                             Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intSourceIndex >= intAddCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intAddList(intSourceIndex)))
                                 intSourceIndex += 1
                             Case Else

@@ -28,7 +28,7 @@ Namespace V74toV34.UserAuth
             Dim setIndex() As Integer = Nothing
             Dim count As Integer = 0
             Dim sum As Integer = 0
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' TrackCounterについて、変更、削除のもの数を調べる。
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -51,6 +51,7 @@ Namespace V74toV34.UserAuth
                                  DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing slot object is overwritten in place, so destList
                                 ' keeps its object references.
+                                If sum >= count Then Exit For
                                 ConvertItem(trackInfo, destList(setIndex(sum)))
                                 sum += 1
                         End Select

@@ -50,7 +50,7 @@ Namespace V74toV34.UserAuth
 			Dim intSetSourceItem As Integer = 0
 
 			'新規・変更項目を取得する
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				Dim i As Integer
 				With destList
 					For i = intStartIndex To .Count - 1
@@ -76,6 +76,7 @@ Namespace V74toV34.UserAuth
 									DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 									' Pairs items by order: the n-th source item flagged Changed,
 									' Unchange or NewData overwrites the n-th collected position.
+									If intSetSourceItem >= intNewAuthNoCounter Then Exit For
 									ConvertItem(sourceItem, destList.Item(intNewAuthNo(intSetSourceItem)), oAppOption)
 									intSetSourceItem += 1
 								Case Else

@@ -50,7 +50,7 @@ Namespace V74toV345.UserAuth
             With destList
 
                 ' 変更、削除扱いになっているデータのインデックスを取得
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intEditFlagIndex = intStartIndex To .Count - 1
                         Select Case .Item(intEditFlagIndex).EditFlag
                             Case OBJ_V345COMMON.CEnumDefine.EEditFlag.Modified, OBJ_V345COMMON.CEnumDefine.EEditFlag.Deleted
@@ -71,6 +71,7 @@ Namespace V74toV345.UserAuth
                             Case OBJ_V74COMMON.CEnumDefine.EEditFlag.Modified, OBJ_V74COMMON.CEnumDefine.EEditFlag.Deleted, OBJ_V74COMMON.CEnumDefine.EEditFlag.Registered
                                 ' Passing the existing item makes ConvertItem fill it in place
                                 ' instead of creating a new entry.
+                                If intNo >= intFindIndex Then Exit For
                                 ConvertItem(oSource, .Item(aryIndex(intNo)))
                                 intNo += 1
                         End Select

@@ -43,9 +43,8 @@ Namespace V74toV345.UserAuth
             Dim j As Integer = 0
             Dim intConvertedItemCount As Integer = 0
             With destList
-                ' Only entries from intStartIndex up to the end of destList are candidates. When
-                ' intStartIndex is not below Count - 1, nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -72,9 +71,9 @@ Namespace V74toV345.UserAuth
 
                                     ' Eligible source items are written onto the collected target
                                     ' entries strictly in order, so the Nth non-added source item
-                                    ' updates the Nth UPDATED or ADD_UPDATED entry. The number of
-                                    ' eligible source items must not exceed the number of
-                                    ' collected indexes, or the arrIndexes lookup fails.
+                                    ' updates the Nth UPDATED or ADD_UPDATED entry. Qualifying
+                                    ' items beyond the last slot are not converted.
+                                    If intConvertedItemCount >= j Then Exit For
                                     ConvertItem(sourceItem, .Item(arrIndexes(intConvertedItemCount)), oAppOption)
                                     intConvertedItemCount += 1
 

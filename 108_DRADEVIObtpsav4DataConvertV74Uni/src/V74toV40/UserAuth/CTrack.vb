@@ -26,9 +26,8 @@ Public Class CTrack
         Dim index As Integer = 0
         Dim cc As Integer = 0
 
-        ' Nothing is copied and 0 is returned unless intStartIndex is before the last destination
-        ' entry. With 5 entries, a start of 3 proceeds but a start of 4 does not.
-        If intStartIndex < (destList.Count - 1) Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= (destList.Count - 1) Then
             Dim dest As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfoCollection = destList
             With dest
                 ' Record, in order, the indexes of destination entries flagged DELETE or UPDATE.
@@ -43,11 +42,12 @@ Public Class CTrack
                 Next
                 If index > 0 Then
                     ' Source items flagged INVALID, ADD or REFERENCE fill the recorded slots one
-                    ' by one, in source order. There must be no more such items than recorded
-                    ' slots, or idx(cc) throws.
+                    ' by one, in source order. Qualifying items beyond the last slot are not
+                    ' converted.
                     For Each item As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If cc >= index Then Exit For
                                 ConvertItem(item, .Item(idx(cc)))
                                 cc = cc + 1
                         End Select

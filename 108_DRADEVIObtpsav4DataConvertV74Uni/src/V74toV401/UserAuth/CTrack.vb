@@ -20,7 +20,7 @@ Public Class CTrack
 		Dim editIndex As Integer = 0
 		With destList
 			' Scanning starts at intStartIndex, so entries before it are never overwritten.
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				'編集数カウント
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
@@ -41,6 +41,7 @@ Public Class CTrack
 							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+								If editIndex >= editCount Then Exit For
 								ConvertItem(source, .Item(indexMap(editIndex)))
 								editIndex += 1
 						End Select

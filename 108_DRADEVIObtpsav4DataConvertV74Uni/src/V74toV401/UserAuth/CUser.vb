@@ -64,7 +64,7 @@ Namespace V74toV401.UserAuth
             Dim intGetCount As Integer = 0
 
             '変換先データのインデックスをチェック
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex <= destList.Count - 1) Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case V401.Common.CEnumDefine.EEditFlag.Appended, V401.Common.CEnumDefine.EEditFlag.Registered
@@ -87,6 +87,7 @@ Namespace V74toV401.UserAuth
                                 ' Each converted source takes the next free slot in ascending
                                 ' index order, so intGetCount is both the slot cursor and the
                                 ' count returned to the caller.
+                                If intGetCount >= intEnableIndexCount Then Exit For
                                 ConvertItem(oSource, destList.Item(intEnableIndex(intGetCount)), oAppOption)
                                 intGetCount = intGetCount + 1
                             Case Else

@@ -40,7 +40,7 @@ Namespace V74toV41.UserAuth
             Dim intTargetCount As Integer = 0
             Dim intCurrent As Integer = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
                             Case DataObjV4441Common.CEnumDefine.EEditFlag.Appended, DataObjV4441Common.CEnumDefine.EEditFlag.Appended
@@ -54,6 +54,7 @@ Namespace V74toV41.UserAuth
                         For Each srcItem As DataObjV7441.Device.UserAuth.CTrackInfo In sourceList
                             Select Case srcItem.EditFlag
                                 Case DataObjV7441Common.CEnumDefine.EEditFlag.Appended, DataObjV7441Common.CEnumDefine.EEditFlag.Registered, DataObjV7441Common.CEnumDefine.EEditFlag.Modified
+                                    If intCurrent >= intTargetCount Then Exit For
                                     ConvertItem(srcItem, .Item(intWorkTargetIndex(intCurrent)))
                                     intCurrent += 1
                             End Select

@@ -36,7 +36,7 @@ Namespace V74toV41.UserAuth
             Dim jmax As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -58,6 +58,7 @@ Namespace V74toV41.UserAuth
 
                                     ' Source entries with any other flag are skipped and do not
                                     ' use up a slot.
+                                    If jmax >= imax Then Exit For
                                     ConvertItem(oSource, .Item(intIndexCol(jmax)), oAppOption)
                                     jmax += 1
                             End Select

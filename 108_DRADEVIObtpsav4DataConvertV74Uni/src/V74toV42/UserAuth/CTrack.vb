@@ -43,8 +43,8 @@ Public Class CTrack
         Dim intSameArrCount As Integer = 0
         Dim intCount As Integer = 0
 
-        ' Nothing is moved and 0 is returned unless intStartIndex is below destList.Count - 1.
-        If (intStartIndex < destList.Count - 1) Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If (intStartIndex <= destList.Count - 1) Then
 
             ' Collects, in order, the positions of CHANGED or DELETED items from intStartIndex to
             ' the end. Only these slots are overwritten.
@@ -69,6 +69,7 @@ Public Class CTrack
                             ' Each NEW1, CHANGED or DELETED source item overwrites the next
                             ' collected slot, in order. Source items with other flags are skipped
                             ' and use no slot.
+                            If intCount >= intSameArrCount Then Exit For
                             ConvertItem(item, destList.Item(arrIndex(intCount)))
                             intCount += 1
                     End Select

@@ -70,7 +70,7 @@ Namespace V74toV421.UserAuth
             ' 1 item
             With destList
                 ' Check if have updating items.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Get updating indexes.
                     For intListIndex = intStartIndex To .Count - 1
                         ' Only entries at or after intStartIndex are looked at, so entries before
@@ -100,15 +100,14 @@ Namespace V74toV421.UserAuth
                                 Case V74.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      V74.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' The number of qualifying source items must not be more than
-                                    ' intUpdateCount. One extra item indexes past arrUpdateIndexes
-                                    ' and raises IndexOutOfRangeException.
+                                    ' Qualifying items beyond the last slot are not converted.
+                                    If intIndex >= intUpdateCount Then Exit For
                                     ConvertItem(sourceItem, .Item(arrUpdateIndexes(intIndex)))
                                     intIndex += 1 ' Count up
                             End Select
                         Next
                     End If ' If intUpdateCount > 0 
-                End If ' If intStartIndex < .Count - 1 
+                End If ' If intStartIndex <= .Count - 1 
             End With ' destList
 
             ' Return updating count.

@@ -46,8 +46,8 @@ Public Class CUser
         Dim i As Integer = 0
         Dim j As Integer = 0
         Dim oSourceItem As DataObjectV74.Device.UserAuth.CUserInfo
-        ' When this check fails, nothing is scanned or written and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                     Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -67,9 +67,9 @@ Public Class CUser
                         Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' There must be at least as many free entries as qualifying source
-                            ' items, or oExtractList(j) throws IndexOutOfRangeException. The entry
-                            ' is filled in place, so the returned object is not needed.
+                            ' The entry is filled in place, so the returned object is not needed.
+                            ' Qualifying items beyond the last slot are not converted.
+                            If j >= isINdex Then Exit For
                             ConvertItem(oSourceItem, destList.Item(oExtractList(j)), oAppOption)
                             j += 1
                     End Select

@@ -58,9 +58,8 @@ Public Class CTrack
         ' 書込み可能項目数を取得 -- 追加用 ---
         With destList
 
-            ' Nothing is written and 0 is returned when intStartIndex is at or past the last
-            ' index. For example, with Count = 5, a start of 4 writes nothing.
-            If intStartIndex < .Count - 1 _
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 _
                Then
                 ' Record the positions of destination slots marked Create or Write. Other slots
                 ' stay untouched, and source items fill these recorded positions in list order.
@@ -81,13 +80,13 @@ Public Class CTrack
 
                     For Each itemIn As SrcAuth.CTrackInfo In sourceList
 
-                        ' Only Create, Write and Update source items are copied. Each one takes
-                        ' the next recorded slot in order, so the source must not hold more of
-                        ' them than intCreateCnt, or intIndex(intWriteCnt) throws
-                        ' IndexOutOfRangeException.
+                        ' Only Create, Write and Update source items are copied. Each one
+                        ' takes the next recorded slot in order. Qualifying items beyond
+                        ' the last slot are not converted.
                         Select Case itemIn.EditFlag
                             ' 追加モードの場合処理
                             Case SrcDefine.EEditFlag.Appended, SrcDefine.EEditFlag.Registered, SrcDefine.EEditFlag.Modified
+                                If intWriteCnt >= intCreateCnt Then Exit For
                                 ConvertItem(itemIn, .Item(intIndex(intWriteCnt)))
                                 ' 追加した数を更新
                                 intWriteCnt += 1

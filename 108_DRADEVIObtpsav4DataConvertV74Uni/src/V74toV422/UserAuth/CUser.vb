@@ -46,10 +46,10 @@ Namespace V74toV422.UserAuth
 			Dim intSetCount As Integer = 0
 
 			With destList
-				' Only runs when the start index is before the last item; otherwise nothing is
+				' Only runs when the start index is at most the last item; otherwise nothing is
 				' written and 0 is returned. Items flagged UPDATE or DELETE from the start index
 				' onward are collected, in list order, as slots to overwrite.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For intcounter As Integer = intStartIndex To .Count - 1
 						Select Case .Item(intcounter).EditFlag
 							Case DstCommonDefine.CEnumDefine.EEditFlag.Modified, DstCommonDefine.CEnumDefine.EEditFlag.Deleted
@@ -69,6 +69,7 @@ Namespace V74toV422.UserAuth
 									' Example: destination flags NONE, UPDATE, ADD, DELETE with
 									' start 0 give slots 1 and 3, so two matching sources fill
 									' items 1 and 3 and 2 is returned.
+									If intSetCount >= intEditDestIndexCounter Then Exit For
 									ConvertItem(source, .Item(intEditDestIndex(intSetCount)), oAppOption)
 									intSetCount += 1
 							End Select

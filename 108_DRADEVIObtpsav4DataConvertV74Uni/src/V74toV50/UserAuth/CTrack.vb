@@ -46,7 +46,7 @@ Namespace V74toV50.UserAuth
 			With destList
 				' Slots are searched only from intStartIndex onward, so entries before it are
 				' never overwritten.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						' Only entries flagged New or add are collected as merge slots, in list
 						' order.
@@ -67,6 +67,7 @@ Namespace V74toV50.UserAuth
 								Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' ConvertItem writes into the existing destination item, so
 									' destList keeps its size and item references.
+									If mergeCount >= add Then Exit For
 									ConvertItem(sourceItem, .Item(MarginIndexArray(mergeCount)), oAppOption, IsMonochrome)
 									mergeCount += 1
 							End Select

@@ -40,10 +40,8 @@ Namespace V74toV50.UserAuth
             Dim intMoveDestListCount As Integer = 0
             Dim i As Integer
             With destList
-                ' Scanning runs only when intStartIndex is below the last index. With 5 entries, a
-                ' start of 3 scans indexes 3 and 4, while a start of 4 scans nothing and returns
-                ' 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -59,10 +57,10 @@ Namespace V74toV50.UserAuth
                                 Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' The qualifying source entries must not outnumber the
-                                    ' collected slots, or intMoveList is indexed past its end and
-                                    ' throws. ConvertItem fills the existing dest item itself, so
-                                    ' its return value is not needed here.
+                                    ' ConvertItem fills the existing dest item itself, so its
+                                    ' return value is not needed here. Qualifying items beyond
+                                    ' the last slot are not converted.
+                                    If intMoveDestListCount >= intMoveCount Then Exit For
                                     ConvertItem(oUserInfo, .Item(intMoveList(intMoveDestListCount)), oAppOption)
                                     intMoveDestListCount = intMoveDestListCount + 1
                             End Select

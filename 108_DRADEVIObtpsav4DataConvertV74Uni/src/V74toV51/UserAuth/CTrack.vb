@@ -59,7 +59,7 @@ Namespace V74toV51.UserAuth
             Dim arrDestModifyIndex() As Integer = Nothing
             Dim intDestModifyCount As Integer = 0
             Dim intDestIndex As Integer = 0
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     For Index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(Index).EditFlag()
@@ -84,6 +84,7 @@ Namespace V74toV51.UserAuth
                                         V74.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The return value is ignored because the existing destination
                                     ' object is filled in place.
+                                    If intDestIndex >= intDestModifyCount Then Exit For
                                     CTrack.ConvertItem(infItem, destList.Item(arrDestModifyIndex(intDestIndex)), oAppOption, IsMonochrome)
                                     intDestIndex += 1
                                 Case Else

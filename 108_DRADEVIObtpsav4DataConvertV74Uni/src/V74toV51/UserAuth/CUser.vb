@@ -56,7 +56,7 @@ Namespace V74toV51.UserAuth
 			' {2, 5}, so the first two qualifying source items go to items 2 and 5.
 			With destList
 				'Get index of destination to be changed.
-				If (intStartIndex < .Count - 1) Then
+				If (intStartIndex <= .Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case device_v51.Common.CEnumDefine.EEditFlag.Modified, _
@@ -75,6 +75,7 @@ Namespace V74toV51.UserAuth
 								Case device_v74.Common.CEnumDefine.EEditFlag.Modified, _
 									 device_v74.Common.CEnumDefine.EEditFlag.Modified, _
 									 device_v74.Common.CEnumDefine.EEditFlag.Modified
+									If j >= indexIndex Then Exit For
 									ConvertItem(userV74, .Item(index(j)), oAppOption)
 									j += 1
 							End Select

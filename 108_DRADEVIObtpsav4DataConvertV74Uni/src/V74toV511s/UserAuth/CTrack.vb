@@ -25,7 +25,7 @@ Public Class CTrack
         Dim intResultCount As Integer = 0               ' 放り込んだ数
 
         ' 対象がない場合は終了
-        If intStartIndex >= destList.Count - 1 Then
+        If intStartIndex > destList.Count - 1 Then
             Return intResultCount
         End If
 
@@ -52,6 +52,7 @@ Public Class CTrack
                      v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended,
                      v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                    If intResultCount >= intEditTargetCount Then Exit For
                     ConvertItem(source, destList.Item(arrEditTarget(intResultCount)))
                     intResultCount += 1
             End Select

@@ -54,9 +54,8 @@ Namespace V74toV512s.UserAuth
 
             Dim dest As V512s.Device.UserAuth.CTrackInfoCollection
             dest = destList
-            ' Destination slots are only searched when intStartIndex is below the last index.
-            ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < dest.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= dest.Count - 1 Then
                 For i As Integer = intStartIndex To dest.Count - 1
                     ' Only destination items flagged Add or Change take converted data. Their
                     ' indices are kept in ascending order. Example: from intStartIndex 3, flags
@@ -79,6 +78,7 @@ Namespace V74toV512s.UserAuth
                                 '---------------------------
                                 'New out Set
                                 '----------------------------
+                                If cnt >= ni Then Exit For
                                 ConvertItem(src, dest(arrDestIndex(cnt)))
                                 cnt += 1
                         End Select

@@ -60,10 +60,8 @@ Namespace V74toV512s.UserAuth
             Dim intCounter As Integer
 
             With destList
-                ' Nothing happens unless at least two items lie at or after intStartIndex. With
-                ' Count 5, a start of 3 scans items 3 and 4, while a start of 4 skips the whole
-                ' merge and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For intCounter = intStartIndex To .Count - 1
                         ' Only destination items flagged Edit or Delete are collected as slots to
                         ' overwrite, in list order. Items with any other flag keep their current
@@ -79,13 +77,13 @@ Namespace V74toV512s.UserAuth
                     If intDestCount > 0 Then
 
                         ' Each source item flagged Normal, Add or Modify takes the next collected
-                        ' slot in order. The number of such items must not exceed intDestCount,
-                        ' since each one reads arrDest at the running counter.
+                        ' slot in order. Qualifying items beyond the last slot are not converted.
                         For Each objInfo In sourceList
                             Select Case objInfo.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The result is discarded because ConvertItem writes into the
                                     ' existing destination object passed in.
+                                    If intSourceCounter >= intDestCount Then Exit For
                                     ConvertItem(objInfo, .Item(arrDest(intSourceCounter)), oAppOption)
                                     intSourceCounter += 1
                             End Select

@@ -47,10 +47,8 @@ Namespace V74toV515s.UserAuth
 			Dim i As Integer
 
 			With destList
-				' This block only runs when intStartIndex is at most Count - 2, so at least two
-				' entries lie from intStartIndex onward. Otherwise nothing is changed and 0 is
-				' returned.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is written and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case EEditFlag.Modified, EEditFlag.Modified
@@ -71,6 +69,7 @@ Namespace V74toV515s.UserAuth
 								Case EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Modified
 									' ConvertItem fills the existing destination object in place,
 									' so destList sees the change without a reassignment.
+									If intDestMemberCounter >= intEditTargetCounter Then Exit For
 									ConvertItem(destMember, .Item(intEditTargetIndexArray(intDestMemberCounter)))
 									intDestMemberCounter += 1
 							End Select

@@ -47,9 +47,8 @@ Namespace V74toV515s.UserAuth
             Dim dat515List As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfoCollection
 
             dat515List = destList
-            ' Nothing is done unless at least two entries exist from intStartIndex onward. In that
-            ' case the method returns 0.
-            If intStartIndex < (dat515List.Count - 1) Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (dat515List.Count - 1) Then
                 ' Records the indices of destination entries marked Update or NoChange, in
                 ' ascending order. Only these slots may receive converted data. For example, if
                 ' entries 3 and 5 qualify, arrEditFlag becomes {3, 5} and j becomes 2.
@@ -72,6 +71,7 @@ Namespace V74toV515s.UserAuth
                             Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If idxInDestList >= j Then Exit For
                                 ConvertItem(dat74, dat515List(arrEditFlag(idxInDestList)), oAppOption)
                                 idxInDestList = idxInDestList + 1
                         End Select

@@ -27,9 +27,8 @@ Namespace V74toV52.UserAuth
 			Dim index As Integer = 0
 			Dim moveCounter As Integer = 0
 			Dim i As Integer
-			' Nothing is written unless intStartIndex lies before the last index of destList. In
-			' that case the result is 0.
-			If intStartIndex < (destList.Count - 1) Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= (destList.Count - 1) Then
 				' Slots flagged Delete or Add count as free. Their indexes are collected in
 				' ascending order, so they are filled front to back.
 				For i = intStartIndex To destList.Count - 1
@@ -48,6 +47,7 @@ Namespace V74toV52.UserAuth
 							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 								' The returned object is ignored because ConvertItem fills the
 								' given slot object itself.
+								If moveCounter >= index Then Exit For
 								ConvertItem(item, destList(aryDeleteIndex(moveCounter)), oAppOption, IsMonochrome)
 								moveCounter = moveCounter + 1
 						End Select

@@ -29,9 +29,8 @@ Namespace V74toV52.UserAuth
             Dim i As Integer = 0
             Dim j As Integer = 0
             With destList
-                ' Runs only when intStartIndex is before the last index. Otherwise nothing is
-                ' written and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For iPos As Integer = intStartIndex To .Count - 1
                         ' Only edNew or edRefrence entries count as free. Their positions are kept
                         ' in ascending order so the sources fill them front to back.
@@ -48,13 +47,13 @@ Namespace V74toV52.UserAuth
                         For Each oSrc As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo In sourceList
                             Select Case oSrc.EditFlag
                                 ' Only new, modified or referenced sources use up a slot. Other
-                                ' flags are skipped and do not advance j. There must be at least
-                                ' as many free slots as qualifying sources, or iIndex(j) throws
-                                ' IndexOutOfRangeException.
+                                ' flags are skipped and do not advance j. Qualifying items
+                                ' beyond the last slot are not converted.
                                 Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The slot object is filled in place, so the return value is
                                     ' not needed. Its AuthUserSetting is still replaced by a new
                                     ' object.
+                                    If j >= i Then Exit For
                                     ConvertItem(oSrc, .Item(iIndex(j)), oAppOption)
                                     j = j + 1
                             End Select

@@ -33,7 +33,7 @@ Public Class CTrack
         Dim Cell As Integer = 0
         '
         ' インデックス作成
-        If (intStartIndex < destList.Count - 1) Then
+        If (intStartIndex <= destList.Count - 1) Then
             Dim i As Integer
             ' Records which target positions may be reused. Only entries flagged None or Updated
             ' qualify. Example: with five entries and a start of 1, if entries 1, 3 and 4 are None
@@ -59,6 +59,7 @@ Public Class CTrack
                                     SrcCommon.CEnumDefine.EEditFlag.Registered
                             ' The converted data goes straight into the existing target object
                             ' through its properties, so the return value is not needed here.
+                            If Cell >= Counter Then Exit For
                             CTrack.ConvertItem(source:=source, dest:=destList(IndexTable(Cell)), oAppOption:=oAppOption, IsMonochrome:=IsMonochrome)
                             Cell += 1
                     End Select

@@ -39,8 +39,8 @@ Namespace V74toV521.UserAuth
 			Dim i As Integer = 0
 			Dim intUpdatedCount As Integer = 0
 			With destList
-				' Returns 0 with no changes when intStartIndex is the last index or beyond it.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is written and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex <= .Count - 1 Then
 					' Collects, in order, the positions of entries at or after intStartIndex that
 					' are flagged Add or Update. Only those positions receive converted data.
 					For i = intStartIndex To .Count - 1
@@ -61,6 +61,7 @@ Namespace V74toV521.UserAuth
 								' destination side. The nth qualifying source item overwrites the
 								' entry at the nth collected position.
 								Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+									If intUpdatedCount >= aNewIndex.Length Then Exit For
 									ConvertItem(item, destList(aNewIndex(intUpdatedCount)), oAppOption)
 									intUpdatedCount += 1
 							End Select

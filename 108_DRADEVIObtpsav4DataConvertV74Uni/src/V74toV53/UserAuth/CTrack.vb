@@ -16,9 +16,8 @@ Namespace V74toV53.UserAuth
             Dim arrSrc(), cnt, n As Integer : arrSrc = Nothing : cnt = 0 : n = 0
 
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below the last
-                ' index, so a start at the last item or beyond leaves destList untouched.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or ChangeSendParam can receive
                         ' data. Their indexes are kept in list order so they can be paired with
@@ -41,8 +40,9 @@ Namespace V74toV53.UserAuth
                                     V74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The nth qualifying source entry overwrites the nth collected
                                     ' destination slot in place, and the return value is not
-                                    ' needed. There must be no more qualifying source entries than
-                                    ' collected slots, or arrSrc(n) is out of range.
+                                    ' needed. Qualifying items beyond the last slot are not
+                                    ' converted.
+                                    If n >= cnt Then Exit For
                                     Call ConvertItem(element, .Item(arrSrc(n)), _
                                     oAppOption, IsMonochrome)
                                     n += 1

@@ -62,9 +62,8 @@ Namespace V74toV53.UserAuth
             Dim j As Integer = 0
             Dim k As Integer = 0
             With destList
-                ' Nothing is scanned when intStartIndex is the last index or beyond it, and the
-                ' function then returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex <= .Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case Global.DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, EEditFlag.Deleted
@@ -85,6 +84,7 @@ Namespace V74toV53.UserAuth
                                     ' slot in order. For example, with intStartIndex 3 and flags
                                     ' Edit, NoEdit, Delete, Edit at indices 3 to 6, arrayCheck is
                                     ' {3, 5, 6}. Two qualifying sources then fill indices 3 and 5.
+                                    If k >= j Then Exit For
                                     CUser.ConvertItem(source, .Item(arrayCheck(k)), oAppOption)
                                     k = k + 1
                             End Select

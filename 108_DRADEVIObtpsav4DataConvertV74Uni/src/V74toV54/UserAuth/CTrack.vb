@@ -56,7 +56,7 @@ Public Class CTrack
 
         With destList
             ' 移動先インデックスの作成
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For i As Integer = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
                         Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -82,6 +82,7 @@ Public Class CTrack
                                  DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is not used, because ConvertItem overwrites the
                                 ' existing destination object in place.
+                                If IntCount >= AddTrackCount Then Exit For
                                 ConvertItem(Item, _
                                             .Item(arrTrackIndex(IntCount)), _
                                             oAppOption, _

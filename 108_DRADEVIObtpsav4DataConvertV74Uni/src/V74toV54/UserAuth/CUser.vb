@@ -59,6 +59,7 @@ Namespace V74toV54.UserAuth
                                      DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is filled in place, so the
                                     ' collection keeps its own instance.
+                                    If intSrcIdx >= intMoveCnt Then Exit For
                                     ConvertItem(sSource, .Item(arrIdx(intSrcIdx)), oAppOption)
                                     intSrcIdx = intSrcIdx + 1
                             End Select

@@ -47,9 +47,8 @@ Namespace V74toV55.UserAuth
             Dim intMovedCounter As Integer = 0
 
             With destList
-                ' Collection runs only when intStartIndex is below the last index. For example,
-                ' with Count 5, intStartIndex must be 3 or less, and otherwise 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' 削除・更新の競合がある場合に更新の直前に移し替えるためのIndex配列作成
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
@@ -72,10 +71,10 @@ Namespace V74toV55.UserAuth
                                      DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Pairing is by position, not by TrackID. The n-th source item
                                     ' flagged Same, Modify or DbNull overwrites the n-th collected
-                                    ' slot. Such source items must not outnumber the collected
-                                    ' slots, because arrIndex is read with intMovedCounter. The
-                                    ' returned object is not used because the list item itself is
-                                    ' filled in.
+                                    ' slot. The returned object is not used because the list item
+                                    ' itself is filled in. Qualifying items beyond the last slot
+                                    ' are not converted.
+                                    If intMovedCounter >= intIndexCounter Then Exit For
                                     ConvertItem(item, destList(arrIndex(intMovedCounter)), oAppOption, IsMonochrome)
                                     intMovedCounter = intMovedCounter + 1
                             End Select

@@ -30,9 +30,8 @@ Namespace V74toV55.UserAuth
 			Dim intCntSrc As Integer = 0
 			Dim intDestIndex As Integer
 			Dim destinationList As DataObjectV55.Device.UserAuth.CUserInfoCollection = destList
-			' Nothing is converted unless intStartIndex is below the last destination index. In
-			' that case 0 is returned.
-			If intStartIndex < destinationList.Count - 1 Then
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= destinationList.Count - 1 Then
 				' 処理単位の開始位置から要素数分のループ
 				For intDestIndex = intStartIndex To destinationList.Count - 1
 					Select Case destinationList.Item(intDestIndex).EditFlag
@@ -55,6 +54,7 @@ Namespace V74toV55.UserAuth
 						Select Case sourceItem.EditFlag
 							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+								If intCntSrc >= intCntConvert Then Exit For
 								ConvertItem(sourceItem, destinationList.Item(arrIntIndex(intCntSrc)), oAppOption)
 								intCntSrc += 1
 							Case Else

@@ -56,9 +56,8 @@ Public Class CTrack
 
         With destList
 
-            ' The scan runs only when intStartIndex is below the last index of destList. Otherwise
-            ' nothing is touched and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
 
                 '■コピーすべきデータがあるかどうか、ソースコレクションをスキャン
                 For i = intStartIndex To .Count - 1
@@ -88,6 +87,7 @@ Public Class CTrack
                                 ' destList item is changed in place and the return value is not
                                 ' needed. The nth source with a matching flag fills the nth
                                 ' collected slot.
+                                If arrCopyFlagCount >= intCopyCounter Then Exit For
                                 Call ConvertItem(source, .Item(arrCopyFlag(arrCopyFlagCount)), oAppOption, IsMonochrome)
                                 arrCopyFlagCount += 1
                         End Select

@@ -51,9 +51,8 @@ Namespace V74toV60.UserAuth
             Dim intTempCtr As Integer = 0
             Dim intDestCount As Integer = 0
 
-            ' Nothing is collected unless intStartIndex is below the last index. A start at the
-            ' last entry or beyond, or an empty destList, returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For intDestCount = intStartIndex To destList.Count - 1
                     Dim EditFlag As DataObjectV60.Device.Common.CEnumDefine.EEditFlag = destList(intDestCount).EditFlag
                     If EditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -76,12 +75,12 @@ Namespace V74toV60.UserAuth
                       OrElse EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered _
                       OrElse EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             ' Pairing is by position: the nth source item flagged Original, Queued
-                            ' or dDelete overwrites the nth recorded destination entry. The number
-                            ' of such source items must not exceed the recorded positions, or
-                            ' intChangedItemNo is indexed past its end. Example: with a destList
-                            ' of 5, intStartIndex 1, and entries 2 and 4 flagged UpDate, the
-                            ' positions are {2, 4}. The first two qualifying source items go to
-                            ' destList(2) and destList(4), and 2 is returned.
+                            ' or dDelete overwrites the nth recorded destination entry. Example:
+                            ' with a destList of 5, intStartIndex 1, and entries 2 and 4 flagged
+                            ' UpDate, the positions are {2, 4}. The first two qualifying source
+                            ' items go to destList(2) and destList(4), and 2 is returned.
+                            ' Qualifying items beyond the last slot are not converted.
+                            If intTempCtr >= intChangedItemCount Then Exit For
                             CUser.ConvertItem(oinfo, destList(intChangedItemNo(intTempCtr)), oAppOption)
                             intTempCtr = intTempCtr + 1
                         End If

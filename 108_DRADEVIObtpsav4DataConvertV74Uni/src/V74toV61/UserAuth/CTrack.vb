@@ -36,9 +36,8 @@ Namespace V74toV61.UserAuth
 			Dim intLoopCount1 As Integer = 0
 			Dim intLoopCount2 As Integer = 0
 
-			' For example, with 5 destination items a start index of 4 also returns 0, so only
-			' start indices up to Count - 2 lead to any scan.
-			If intStartIndex >= destList.Count - 1 Then      ' 前頭カーソルが、件数を超えていたら、処理不要
+			' Nothing is written and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex > destList.Count - 1 Then      ' 前頭カーソルが、件数を超えていたら、処理不要
 				Return intLoopCount2
 			End If
 
@@ -63,6 +62,7 @@ Namespace V74toV61.UserAuth
 							Case C74_Common.CEnumDefine.EEditFlag.Deleted, C74_Common.CEnumDefine.EEditFlag.Registered, C74_Common.CEnumDefine.EEditFlag.Modified
 								' The existing destination object is overwritten in place, so the
 								' collection keeps the same item references.
+								If intLoopCount2 >= intLoopCount1 Then Exit For
 								ConvertItem(item, .Item(intIndex1(intLoopCount2)), oAppOption, IsMonochrome)
 								intLoopCount2 += 1
 						End Select

@@ -41,7 +41,7 @@ Public Class CUser
 
         With destList
             '編集開始位置が最後の項目でない場合
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 '空きのインデックスを抽出
                 For i As Integer = intStartIndex To .Count - 1
                     '空きの項目か判断
@@ -75,9 +75,9 @@ Public Class CUser
                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Free slots are filled in ascending index order, one per
-                                ' qualifying source item. intIndex is not checked against
-                                ' intEmptyIndexCount, so more qualifying items than free slots
-                                ' raises IndexOutOfRangeException.
+                                ' qualifying source item. Qualifying items beyond the last
+                                ' slot are not converted.
+                                If intIndex >= intEmptyIndexCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intEmptyIndex(intIndex)), oAppOption)
                                 intIndex += 1
 
@@ -88,7 +88,7 @@ Public Class CUser
         End With
 
         ' This is the number of items written, not a position in destList. It is 0 when
-        ' intStartIndex is at or past the last item, or when no slot is flagged Add or Delete.
+        ' intStartIndex is past the last item, or when no slot is flagged Add or Delete.
         Return intIndex
     End Function
     Public Shared Function ConvertItem( _

@@ -49,9 +49,8 @@ Namespace V74toV611.UserAuth
 
             With destList
 
-                ' Nothing is moved unless intStartIndex lies before the last index of destList.
-                ' When it does not, the return value is 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex <= .Count - 1) Then
 
                     For index As Integer = intStartIndex To .Count - 1
 
@@ -83,6 +82,7 @@ Namespace V74toV611.UserAuth
                                     ' The n-th accepted source item overwrites the n-th collected
                                     ' slot. The slot already exists, so ConvertItem fills it in
                                     ' place and its return value is not needed.
+                                    If count >= targetCount Then Exit For
                                     ConvertItem(item, .Item(targetIndex(count)) _
                                                         , oAppOption, IsMonochrome)
                                     count += 1

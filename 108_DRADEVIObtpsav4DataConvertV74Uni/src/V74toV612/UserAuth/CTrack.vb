@@ -43,9 +43,8 @@ Public Class CTrack
         Dim nextIndex As Integer = 0
         Dim intIndex As Integer
         With destList
-            ' Nothing is moved unless intStartIndex is below the last index of destList. In that
-            ' case the function returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 ' get enum flag
                 For intIndex = intStartIndex To .Count - 1
                     ' Only slots flagged Delete or Empty are reused. Live entries in destList are
@@ -65,9 +64,9 @@ Public Class CTrack
                         Select Case item.EditFlag
                             ' Only items flagged None, Modify or Reference are written, each into
                             ' the next free slot. Items with other flags are skipped and use no
-                            ' slot. There must be at least as many free slots as such items, or
-                            ' arrItemIndex is read past its end.
+                            ' slot. Qualifying items beyond the last slot are not converted.
                             Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If nextIndex >= intItemCount Then Exit For
                                 ConvertItem(item, .Item(arrItemIndex(nextIndex)), oAppOption, IsMonochrome)
 
                                 nextIndex = nextIndex + 1

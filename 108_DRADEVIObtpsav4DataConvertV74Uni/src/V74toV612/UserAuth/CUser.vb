@@ -42,8 +42,8 @@ Namespace V74toV612.UserAuth
 
       With destList
 
-        ' When intStartIndex is at or past the last index, nothing is changed and 0 is returned.
-        If intStartIndex < .Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= .Count - 1 Then
           ''更新もしくは追加のインデックスリストを作る
           For intDestIndex As Integer = intStartIndex To .Count - 1
             Select Case .Item(intDestIndex).EditFlag
@@ -59,6 +59,7 @@ Namespace V74toV612.UserAuth
                 ' Only source users flagged None, Add or Update take a slot. Others are skipped
                 ' without using up a target.
                 Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                  If intSourceIndex >= intEditCount Then Exit For
                   ConvertItem(source, .Item(arrEditIndex(intSourceIndex)), oAppOption)
                   intSourceIndex += 1
               End Select

@@ -46,9 +46,8 @@ Public Class CTrack
         Dim intMoveCount As Integer = 0
 
         With destList
-            ' With intStartIndex at or beyond the last index, nothing is scanned and 0 is
-            ' returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 'EditFlagがUpdate or Insertの移動先インデックスを求める
                 For lngCounter As Integer = intStartIndex To .Count - 1
                     Select Case .Item(lngCounter).EditFlag
@@ -71,11 +70,11 @@ Public Class CTrack
                                , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended _
                                , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Each source item flagged None, Insert or Delete fills the next
-                                ' collected slot, in source order. There must be no more such
-                                ' items than collected slots, or arrDestIndex(intMoveCount) throws
-                                ' IndexOutOfRangeException. Example: Count 5, start 1, flags at
-                                ' 1..4 Update, None, Insert, Update gives slots {1, 3, 4}; three
-                                ' qualifying items go to 1, 3 and 4, and 3 is returned.
+                                ' collected slot, in source order. Example: Count 5, start 1,
+                                ' flags at 1..4 Update, None, Insert, Update gives slots {1, 3,
+                                ' 4}; three qualifying items go to 1, 3 and 4, and 3 is returned.
+                                ' Qualifying items beyond the last slot are not converted.
+                                If intMoveCount >= intCheckIndex Then Exit For
                                 ConvertItem(srcItem, .Item(arrDestIndex(intMoveCount)), oAppOption, IsMonochrome)
                                 intMoveCount += 1
 

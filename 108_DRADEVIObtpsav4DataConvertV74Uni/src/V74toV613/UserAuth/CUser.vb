@@ -38,9 +38,8 @@ Namespace V74toV613.UserAuth
             Dim intSourceIndex As Integer = 0
 
             With destList
-                ' Nothing is overwritten and 0 is returned unless intStartIndex is at least two
-                ' below Count, so a start at the last index leaves the list unchanged.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in list order, the indexes from intStartIndex on whose flag is Add
                     ' or Edited; only these slots can receive converted values. For example, flags
                     ' Add, None, Edited, Add at 2 to 5 give slots 2, 4 and 5.
@@ -63,6 +62,7 @@ Namespace V74toV613.UserAuth
                                     ' Pairing is by position: the n-th source item flagged None,
                                     ' Add or Edited is written into the n-th collected slot, and
                                     ' other source items are skipped without using a slot.
+                                    If intSourceIndex >= cntSourceAdd Then Exit For
                                     ConvertItem(source, .Item(arryDestList(intSourceIndex)), oAppOption)
                                     intSourceIndex += 1
                             End Select

@@ -37,9 +37,8 @@ Public Class CTrack
         Dim intMoveCounter As Integer = 0
         Dim destList2 As V62.Device.UserAuth.CTrackInfoCollection = destList
 
-        ' Nothing is written unless intStartIndex is below Count - 1. For example, with 5
-        ' destination entries a start of 4 returns 0.
-        If intStartIndex < destList2.Count - 1 Then     '移動先は1件以上である
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList2.Count - 1 Then     '移動先は1件以上である
             For i As Integer = intStartIndex To destList2.Count - 1
                 ' Only destination entries flagged Add or Modify count as slots. Their positions
                 ' are recorded in ascending order from intStartIndex.
@@ -58,9 +57,9 @@ Public Class CTrack
                              V74.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Each Add, Modify or Delete source takes the next collected slot, in
-                            ' order. Reference items use no slot. The caller must supply at least
-                            ' as many slots as non-Reference sources, or intIndexList is indexed
-                            ' past its end.
+                            ' order. Reference items use no slot. Qualifying items beyond the
+                            ' last slot are not converted.
+                            If intIndex >= intCounter Then Exit For
                             ConvertItem(oSource, destList2.Item(intIndexList(intIndex)), oAppOption, IsMonochrome)
                             intIndex = intIndex + 1
                         Case V74.Device.Common.CEnumDefine.EEditFlag.Registered

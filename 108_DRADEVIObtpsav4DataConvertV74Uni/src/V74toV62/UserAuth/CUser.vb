@@ -50,9 +50,8 @@ Namespace V74toV62.UserAuth
             Dim intEditCount As Integer = 0
             Dim intItemCount As Integer = 0
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1, so a start at the last
-                ' index or beyond returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in ascending order, the indexes of destination items flagged
                     ' Modify or Delete; these are the only slots that get overwritten.
                     For i As Integer = intStartIndex To .Count - 1
@@ -73,6 +72,7 @@ Namespace V74toV62.UserAuth
                                 Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      V74.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      V74.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intItemCount >= intEditCount Then Exit For
                                     ConvertItem(item, .Item(intEditItems(intItemCount)), oAppOption)
                                     intItemCount += 1
                             End Select

@@ -64,6 +64,7 @@ Namespace V74toV63.Address
                                         If IsEnableSendMode(sourceListItem) = True _
                                         Then
                                             ' 指定された位置にデータを入れていく
+                                            If intAbbrCount >= intTotalAbbrCount Then Exit For
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
                                             intAbbrCount += 1
                                         End If

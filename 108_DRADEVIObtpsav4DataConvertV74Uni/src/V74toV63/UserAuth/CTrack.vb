@@ -45,9 +45,8 @@ Namespace V74toV63.UserAuth
             Dim count As Integer = 0
             Dim intDestIndex As Integer() = Nothing
 
-            ' Nothing is converted, and 0 is returned, unless intStartIndex is below the last
-            ' index of destList, so the range scanned below always has at least two items.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 ' This collects, in order, the positions of destination items flagged Update or
                 ' Add. For example, flags None, Add, Update and Add from index 0 give positions 1,
                 ' 2 and 3.
@@ -63,12 +62,12 @@ Namespace V74toV63.UserAuth
                 If count > 0 Then
                     ' Source items flagged None, Update or Add are matched one-to-one, in order,
                     ' to the collected positions, and each overwrites its destination item in
-                    ' place. Source items with any other flag are skipped and use no position. The
-                    ' number of matching source items must not exceed count, or
-                    ' intDestIndex(intIndex) is out of range.
+                    ' place. Source items with any other flag are skipped and use no position.
+                    ' Qualifying items beyond the last slot are not converted.
                     For Each objTrackInfo In sourceList
                         Select Case objTrackInfo.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intIndex >= count Then Exit For
                                 ConvertItem(objTrackInfo, destList(intDestIndex(intIndex)), oAppOption, IsMonochrome)
                                 intIndex = intIndex + 1
                         End Select

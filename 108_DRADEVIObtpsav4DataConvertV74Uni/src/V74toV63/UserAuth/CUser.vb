@@ -53,7 +53,7 @@ Namespace V74toV63.UserAuth
             Dim lngMoveCount As Integer = 0
 
             ' 未設定の領域があるかチェック
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
 
                 ' 未設定領域インデックス検証
                 Dim lngDestTempIndex As Integer
@@ -77,7 +77,7 @@ Namespace V74toV63.UserAuth
                 If lngIndexCount > 0 Then
 
                     ' Each record flagged None, Update or Delete takes the next collected slot in
-                    ' order. The number of such records must not exceed lngIndexCount.
+                    ' order. Qualifying items beyond the last slot are not converted.
                     For Each oSourceUserInfo As SrcUserAuth.CUserInfo In sourceList
 
                         Select Case oSourceUserInfo.EditFlag
@@ -86,6 +86,7 @@ Namespace V74toV63.UserAuth
                                  SrcCommon.CEnumDefine.EEditFlag.Deleted
 
                                 ' 未設定領域にデータ移送
+                                If lngMoveCount >= lngIndexCount Then Exit For
                                 ConvertItem(oSourceUserInfo,
                                                  destList.Item(aryIndex(lngMoveCount)),
                                                  oAppOption)

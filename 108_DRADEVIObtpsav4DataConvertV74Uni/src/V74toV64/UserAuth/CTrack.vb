@@ -76,6 +76,7 @@ Namespace V74toV64.UserAuth
                          V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified,
                          V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' 有効な設定（ユーザーカウンター）なら・・・
+                        If intSourceCounter >= intUpdateCounter Then Exit For
                         ConvertItem(tmp, destList.Item(intUpdateArr(intSourceCounter)), oAppOption, IsMonochrome)
                         intSourceCounter += 1
                 End Select

@@ -38,8 +38,8 @@ Namespace V74toV64.UserAuth
             Dim intResultCount As Integer = 0
 
             With destList
-                ' Nothing is written when intStartIndex is at or past the last index of destList.
-                If intStartIndex >= .Count - 1 Then Return 0
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex > .Count - 1 Then Return 0
 
                 For intIndex As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
@@ -65,6 +65,7 @@ Namespace V74toV64.UserAuth
                             ' The existing object is filled in place, so the return value is not
                             ' needed. Its AuthUserSetting and, when the source has one, its
                             ' AuthCounter are replaced by new objects rather than merged.
+                            If intResultCount >= intEditFlagCount Then Exit For
                             ConvertItem(obj, .Item(arrEditFlag(intResultCount)), oAppOption)
                             intResultCount += 1
                         Case SrcCommon.CEnumDefine.EEditFlag.Deleted

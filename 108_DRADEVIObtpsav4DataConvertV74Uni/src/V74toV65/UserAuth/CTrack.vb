@@ -34,9 +34,8 @@ Public Class CTrack
         Dim idsCount As Integer = 0
         Dim copyCount As Integer = 0
 
-        ' When intStartIndex is the last index of destList or beyond it, nothing is collected and
-        ' 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
             For index As Integer = intStartIndex To destList.Count - 1 Step 1
                 Select Case destList.Item(index).EditFlag
                     Case EEditFlag.Registered, EEditFlag.Deleted
@@ -51,14 +50,15 @@ Public Class CTrack
             If idsCount > 0 Then
                 ' 標準構成の内容をリストへコピーする
                 For Each sourceItem In sourceList
-                    ' Each qualifying source item takes the next collected slot, so the slots must
-                    ' be at least as many as those items. For example, three slots and two NONE,
-                    ' NEW or UPDATE items fill ids(0) and ids(1) and return 2.
+                    ' Each qualifying source item takes the next collected slot. For example,
+                    ' three slots and two NONE, NEW or UPDATE items fill ids(0) and ids(1) and
+                    ' return 2. Qualifying items beyond the last slot are not converted.
                     Select Case sourceItem.EditFlag
                         Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered,
                              DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended,
                              DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' データ追加
+                            If copyCount >= idsCount Then Exit For
                             ConvertItem(sourceItem, destList.Item(ids(copyCount)), oAppOption, IsMonochrome)
                             copyCount += 1
                     End Select

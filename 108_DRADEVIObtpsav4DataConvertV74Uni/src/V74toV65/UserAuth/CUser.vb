@@ -21,9 +21,8 @@ Public Class CUser
         Dim cntUserInfo As Integer = 0
 
         With destList
-            ' Scanning only runs when intStartIndex is below the last index. Otherwise nothing is
-            ' converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 Dim i As Integer
                 ' intStartIndex以降で追加されたアイテムのインデックスを取得
                 For i = intStartIndex To .Count - 1
@@ -45,9 +44,10 @@ Public Class CUser
                             Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by position. The nth source user flagged Unknown,
                                 ' NoChange or Update overwrites the nth destination entry recorded
-                                ' above. If more source users qualify than entries were recorded,
-                                ' intAddIndex is read past its end and throws. Source users with
-                                ' any other flag are skipped and use up no index.
+                                ' above. Source users with any other flag are skipped and use up
+                                ' no index. Qualifying items beyond the last slot are not
+                                ' converted.
+                                If cntUserInfo >= cnt_AddIndex Then Exit For
                                 ConvertItem(userInfo, .Item(intAddIndex(cntUserInfo)), oAppOption)
                                 cntUserInfo += 1
                         End Select

@@ -38,9 +38,8 @@ Public Class CTrack
         Dim intDestLength As Integer = 0
         Dim intDestIndex As Integer = 0
         With destList
-            ' When intStartIndex is Count - 1 or more, no slot is collected and the function
-            ' returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
                         Case V66.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -57,6 +56,7 @@ Public Class CTrack
                             Case V74.Device.Common.CEnumDefine.EEditFlag.Deleted _
                                 , V74.Device.Common.CEnumDefine.EEditFlag.Registered _
                                 , V74.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intDestIndex >= intDestLength Then Exit For
                                 ConvertItem(oItem, .Item(arryDestIndex(intDestIndex)), oAppOption, IsMonochrome)
                                 intDestIndex += 1
                         End Select

@@ -48,9 +48,8 @@ Namespace V74toV66.UserAuth
             Dim intEdidIndexCount As Integer = 0
             '変換元処理件数
             Dim iCnt As Integer = 0
-            ' When intStartIndex is the last index of destList or beyond it, nothing is scanned or
-            ' moved and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For iIndex As Integer = intStartIndex To destList.Count - 1
                     'ターゲットの場合
                     Select Case destList.Item(iIndex).EditFlag
@@ -66,13 +65,13 @@ Namespace V74toV66.UserAuth
                 If intEdidIndexCount > 0 Then
                     ' Matching source items fill the collected slots in order, so the n-th item
                     ' with None, New_ or Detail goes into the n-th InsertDiff/RemoveDiff slot.
-                    ' There must be no more matching source items than collected slots, or
-                    ' iEditIndex(iCnt) goes out of range.
+                    ' Qualifying items beyond the last slot are not converted.
                     For Each sourceItem As DataObjectV74.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
                             ' Source items with any other edit flag are skipped and not counted.
                             Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Registered
                                 '確定更新/新規ログイン情報/詳細ログイン情報
+                                If iCnt >= intEdidIndexCount Then Exit For
                                 ConvertItem(sourceItem, destList.Item(iEditIndex(iCnt)), oAppOption)
                                 '移動件数加算
                                 iCnt = iCnt + 1

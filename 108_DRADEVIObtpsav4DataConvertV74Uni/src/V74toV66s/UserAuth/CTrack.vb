@@ -33,9 +33,8 @@ Namespace V74toV66s.UserAuth
             Dim intSearchIndexCnt As Integer = 0
             Dim oData As DataObjectV74Device.UserAuth.CTrackInfo
 
-            ' Runs only when intStartIndex lies before the last destination index, so a start on
-            ' the last index, or past it, returns 0 and changes nothing.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 ' for search target's index
                 For intDestIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intDestIndex).EditFlag
@@ -61,6 +60,7 @@ Namespace V74toV66s.UserAuth
                                 ' destination indexes. The first matching source item overwrites
                                 ' the first Modify or Copy slot, and so on. Other source flags are
                                 ' skipped and use no slot.
+                                If i >= intSearchIndexCnt Then Exit For
                                 ConvertItem(oData, destList(aintSearchIndex(i)), oAppOption, IsMonochrome)
                                 i += 1
                         End Select

@@ -62,10 +62,8 @@ Namespace V74toV66s.UserAuth
 
             With destList
 
-                ' Scanning happens only when intStartIndex is below the last index. With Count 5
-                ' and intStartIndex 3, indices 3 and 4 are scanned; with intStartIndex 4, nothing
-                ' is scanned and 0 is returned.
-                If intStartIndex < (CType(destList, System.Collections.ICollection).Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (CType(destList, System.Collections.ICollection).Count - 1) Then
                     For i = intStartIndex To CType(destList, System.Collections.ICollection).Count - 1
                         Select Case destList(i).EditFlag
                             Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -89,6 +87,7 @@ Namespace V74toV66s.UserAuth
                                      DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is converted in place, so no
                                     ' entry is added to or removed from destList.
+                                    If ii >= MDPNum Then Exit For
                                     ConvertItem(sourceItem, .Item(ModifyDeletePosition(ii)), oAppOption)
                                     ii += 1
                                 Case Else

@@ -41,9 +41,8 @@ Namespace V74toV67.UserAuth
             Dim intIndex As Integer = 0
             Dim intCounter As Integer = 0
             With destList
-                ' If intStartIndex is at or past the last destination index, nothing is converted
-                ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' Record the indexes of destination items marked Edited or Added. These
                         ' are the only slots that source items may overwrite.
@@ -65,6 +64,7 @@ Namespace V74toV67.UserAuth
                                     ' intStartIndex. Items with other flags are skipped and use no
                                     ' slot. For example, source flags [None, Deleted, Added] fill
                                     ' the first two slots.
+                                    If intCounter >= intIndex Then Exit For
                                     ConvertItem(itm, .Item(iCurrent(intCounter)), oAppOption, IsMonochrome)
                                     intCounter += 1
                                     Exit Select

@@ -38,9 +38,8 @@ Public Class CUser
         Dim intIndex As Integer = 0
         Dim intMoveIndex As Integer = 0
         With destList
-            ' If intStartIndex is the last index or beyond it, nothing is scanned or converted and
-            ' 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case V67.Device.Common.CEnumDefine.EEditFlag.Appended, V67.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -59,6 +58,7 @@ Public Class CUser
                             ' Only unchanged, deleted or option-mismatched sources are moved. Each
                             ' one consumes the next slot in ascending index order.
                             Case V74.Device.Common.CEnumDefine.EEditFlag.Registered, V74.Device.Common.CEnumDefine.EEditFlag.Deleted, V74.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intMoveIndex >= intIndex Then Exit For
                                 CUser.ConvertItem(oSource, .Item(intIndexList(intMoveIndex)), oAppOption)
                                 intMoveIndex += 1
                         End Select

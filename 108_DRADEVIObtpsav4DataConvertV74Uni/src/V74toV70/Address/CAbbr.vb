@@ -32,8 +32,8 @@ Namespace V74toV70.Address
             Dim intReturn As Integer = 0
             Dim intTargetIndex() As Integer = Nothing
             With destList
-                ' Returns 0 when the start index is at or beyond the last destination index.
-                If intStartIndex >= .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex > .Count - 1 Then
                     Return intReturn
                 End If
                 For intIndex As Integer = intStartIndex To .Count - 1
@@ -59,6 +59,7 @@ Namespace V74toV70.Address
                             If IsEnableSendMode(source) Then
                                 ' Each eligible source takes the next collected index in turn, so
                                 ' sources and flagged items are paired strictly by order.
+                                If intReturn >= intCount Then Exit For
                                 ConvertItem(source, .Item(intTargetIndex(intReturn)))
                                 intReturn += 1
                             End If

@@ -61,9 +61,8 @@ Namespace V74toV70.UserAuth
             '円滑にコーディングする為のダミー
             With destList
 
-                ' Nothing is converted and 0 is returned when intStartIndex is at or past the last
-                ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     'EditFlag = AddもしくはUpdateのTrackIDを探す
                     For i = intStartIndex To .Count - 1
                         'EditFlagの分岐
@@ -99,6 +98,7 @@ Namespace V74toV70.UserAuth
                                         , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     '一個変換
+                                    If sourceCount >= targetCount Then Exit For
                                     ConvertItem(source, .Item(targetIndex(sourceCount)), oAppOption, IsMonochrome)
 
                                     sourceCount += 1

@@ -45,7 +45,7 @@ Public Class CUser
 
         '更新データのIndex取得処理
         'コピー先UserAuthInfoCollectionオブジェクトの追加／編集データのIndexを格納
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             ' Collects the positions of Added or Modified entries from intStartIndex on. Example:
             ' start 2, flags at 2..5 of None, Added, Modified, None give destIndex {3, 4}.
             For intLoop As Integer = intStartIndex To destList.Count - 1
@@ -68,7 +68,7 @@ Public Class CUser
             If destindexCount > 0 Then
                 ' Source entries flagged None, Added or Modified are written in order onto the
                 ' collected positions. Entries with any other flag are skipped and use no slot.
-                ' Their number must not exceed destindexCount.
+                ' Qualifying items beyond the last slot are not converted.
                 For Each source As cDO.Device.UserAuth.CUserInfo In sourceList
 
                     Select Case source.EditFlag
@@ -76,6 +76,7 @@ Public Class CUser
 
                             ' The existing destination object is overwritten in place, so the
                             ' caller's collection sees the change.
+                            If sourceIndexCount >= destindexCount Then Exit For
                             ConvertItem(source, destList(destIndex(sourceIndexCount)), oAppOption)
                             sourceIndexCount += 1
 

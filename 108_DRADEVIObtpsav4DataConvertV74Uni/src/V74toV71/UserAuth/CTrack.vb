@@ -46,10 +46,8 @@ Namespace V74toV71.UserAuth
             Dim i As Integer
             With destList
                 Dim destParams As v71.Device.UserAuth.CTrackInfo
-                ' Nothing is moved and 0 is returned unless intStartIndex is before the last
-                ' index. For example, with 5 slots, a start of 4 or more leaves destList
-                ' untouched.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         destParams = .Item(i)
 
@@ -73,6 +71,7 @@ Namespace V74toV71.UserAuth
                                     ' The slot object is filled in place, so the return value is
                                     ' not needed. ConvertItem replaces the slot's SET/DEL flag
                                     ' with the converted source flag.
+                                    If editListMaxCount >= editListCountIndex Then Exit For
                                     ConvertItem(sourceParams, .Item(indexList(editListMaxCount)), oAppOption, IsMonochrome)
                                     editListMaxCount += 1
                             End Select

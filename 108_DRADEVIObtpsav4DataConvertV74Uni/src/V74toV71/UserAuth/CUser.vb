@@ -62,10 +62,8 @@ Public Class CUser
 
         Dim intDestCount As Integer
         With destList
-            ' Runs only when the start index is below the last index. With five entries, a start
-            ' of 3 scans indexes 3 and 4, while a start of 4 or more changes nothing and the
-            ' method returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For intDestCount = intStartIndex To .Count - 1
                     ' Only entries flagged Add or Update are collected as targets, in index order.
                     ' Same and Delete entries keep their contents.
@@ -93,6 +91,7 @@ Public Class CUser
                         ' flag are skipped and take no target.
                         Select Case objTempData.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intSearchIndex >= intLoop Then Exit For
                                 ConvertItem(objTempData, .Item(intChangedArray(intSearchIndex)), oAppOption)
 
                                 intSearchIndex += 1
