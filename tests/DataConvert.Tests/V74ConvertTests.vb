@@ -36,4 +36,27 @@ Public Class V74ConvertTests
         Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub TracksAndUsersMovedUpToV74FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' The V7.4 list's last entry is its only free slot: the first of two qualifying V2.0
+        ' entries fills it, and the second finds no slot left.
+        Dim tracks As V20.UserAuth.CTrackInfoCollection = V23ConvertTests.NewV20Data().Authentication.TrackCollection
+        tracks.Add(tracks(0))
+        Dim destTracks As V74.UserAuth.CTrackInfoCollection = V20toV74.UserAuth.CTrack.CreateCollection(tracks)
+        destTracks(0).EditFlag = V74.Common.CEnumDefine.EEditFlag.Deleted
+        destTracks(1).EditFlag = V74.Common.CEnumDefine.EEditFlag.Modified
+        destTracks(1).TrackSetting.TrackName = "free"
+        Assert.Equal(1, V20toV74.UserAuth.CTrack.MoveCollection(tracks, destTracks, 1))
+        Assert.Equal("Accounting", destTracks(1).TrackSetting.TrackName)
+
+        Dim opt As New CAppOption
+        Dim users As V20.UserAuth.CUserInfoCollection = V23ConvertTests.NewV20Data().Authentication.UserCollection
+        Dim destUsers As V74.UserAuth.CUserInfoCollection = V20toV74.UserAuth.CUser.CreateCollection(users, opt)
+        destUsers(0).EditFlag = V74.Common.CEnumDefine.EEditFlag.Deleted
+        destUsers(1).EditFlag = V74.Common.CEnumDefine.EEditFlag.Appended
+        destUsers(1).AuthUserSetting.UserName = "free"
+        Assert.Equal(1, V20toV74.UserAuth.CUser.MoveCollection(users, destUsers, 1, opt))
+        Assert.Equal("alice", destUsers(1).AuthUserSetting.UserName)
+    End Sub
+
 End Class
