@@ -74,6 +74,8 @@ Namespace SdkLibV611.ComSequence
             RaiseEvent NextProgress(10)
             If m_targetDevice Is Nothing = True Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             m_ResultDevice = m_targetDevice.Copy()
 
