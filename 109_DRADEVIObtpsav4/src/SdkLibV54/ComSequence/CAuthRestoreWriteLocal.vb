@@ -156,6 +156,8 @@ Namespace SdkLibV54.ComSequence
 
             If Me.m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             Me.m_ResultDevice = Me.m_targetDevice.Copy
 
