@@ -64,6 +64,8 @@ Namespace SdkLibV71.ComSequence
             RaiseEvent NextProgress(10)
             If (Me.m_targetDevice Is Nothing) Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' The result starts as a copy of the target. The target's DeviceData blocks are then
