@@ -79,9 +79,10 @@ Namespace SdkLibV53.ComSequence
             Application.DoEvents()
             RaiseEvent NextProgress(10)
 
-            ' With no target device the result stays False and TakEnd is not raised.
+            ' With no target device the result stays False and the sequence ends.
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
                 Exit Sub
             End If
 
