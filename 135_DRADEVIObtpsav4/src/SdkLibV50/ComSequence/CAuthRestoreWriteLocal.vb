@@ -65,9 +65,10 @@ Namespace SdkLibV50.ComSequence
             Application.DoEvents()
             RaiseEvent NextProgress(10)
 
-            ' With no target device, ExecuteResult stays False and TakEnd is not raised.
+            ' With no target device, ExecuteResult stays False and the sequence ends.
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
                 Exit Sub
             End If
             m_ResultDevice = m_targetDevice.Copy
