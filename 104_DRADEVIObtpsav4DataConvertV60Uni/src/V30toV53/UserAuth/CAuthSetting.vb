@@ -372,9 +372,9 @@ Namespace V30toV53.UserAuth
 
             With objRet
                 .Index = source.Index
-                ' Entry goes through CBool directly, not through ChengeBoolean, so empty text is
-                ' not turned into False here.
-                .IsEntryInfo = CBool(source.Entry)
+                ' Entry goes through ChengeBoolean, like the other text flags, so empty text is
+                ' turned into False here.
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
