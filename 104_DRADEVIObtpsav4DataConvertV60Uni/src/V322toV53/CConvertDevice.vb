@@ -496,14 +496,14 @@ Namespace V322toV53.UserAuth
         End Function
 
         ''' <summary>
-        ''' Turns one Active Directory domain entry into a server entry. Entry is converted with
-        ''' CBool directly rather than through ChengeBoolean.
+        ''' Turns one Active Directory domain entry into a server entry. Entry is converted
+        ''' through ChengeBoolean, so empty text reads as unregistered.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim objCAuthenticationServerInfoList As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objCAuthenticationServerInfoList
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DataConvertV60.UnityToUnity.V322toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 ' 2012/02/04 ADD

@@ -416,9 +416,7 @@ Public Class CAuthSetting
         Dim dest As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            ' This uses CType instead of CCommon.ChengeBoolean, so Entry is converted by the
-            ' language rules. A value that cannot convert to Boolean throws here.
-            .IsEntryInfo = CType(source.Entry, Boolean)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

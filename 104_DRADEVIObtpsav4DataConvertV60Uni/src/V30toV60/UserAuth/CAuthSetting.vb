@@ -329,7 +329,7 @@ Public Class CAuthSetting
         Dim objServerInfo As New DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objServerInfo
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

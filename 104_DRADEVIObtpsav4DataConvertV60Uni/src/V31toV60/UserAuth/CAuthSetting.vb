@@ -345,7 +345,7 @@ Namespace V31toV60.UserAuth
             Dim dest As New v4.DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = v4.DataConvertV60.UnityToUnity.V31toV60.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

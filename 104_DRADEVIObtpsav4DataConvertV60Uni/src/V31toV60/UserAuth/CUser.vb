@@ -59,7 +59,7 @@ Public Class CUser
         Dim indexListCount As Integer = 0
         Dim movedCnt As Integer = 0
 
-        If intStartIndex >= destList.Count - 1 Then
+        If intStartIndex > destList.Count - 1 Then
             Return movedCnt
         End If
 
@@ -98,6 +98,7 @@ Public Class CUser
                    , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted _
                    , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                     '̊֌WvfϊړJEg^
+                    If movedCnt >= indexListCount Then Exit For
                     ConvertItem(oSource, destList(indexArray(movedCnt)), oAppOption)
 
                     ' The nth changed source entry overwrites the nth collected destination

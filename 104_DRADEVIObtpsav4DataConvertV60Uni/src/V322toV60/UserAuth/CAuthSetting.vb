@@ -390,7 +390,7 @@ Namespace V322toV60.UserAuth
             Dim dest As New DataObjectV60.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DataConvertV60.UnityToUnity.V322toV60.Common.CCommon.ChengeBoolean(source.Entry)
                 '-----------------------------------------------------------------------------------
                 .ServerType = "ActiveDirectory"
 

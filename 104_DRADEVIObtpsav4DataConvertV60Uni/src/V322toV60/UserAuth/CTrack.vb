@@ -63,8 +63,7 @@ Namespace V322toV60.UserAuth
 					If changeCount > 0 Then
 						' Changed source items (Add, Modify, Delete) are paired with flagged
 						' destination slots by order: the nth changed source fills the nth flagged
-						' slot. There must be no more changed sources than flagged slots, or
-						' index(convCount) goes out of range.
+						' slot. Changed sources left over once the slots run out are not moved.
 						For Each source_item As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
 							Select Case source_item.EditFlag
 								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -72,6 +71,7 @@ Namespace V322toV60.UserAuth
 								, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 									'***** コピー先へとコピー  *****
+									If convCount >= changeCount Then Exit For
 									ConvertItem(source_item, .Item(index(convCount)), IsMonochrome)
 									convCount += 1
 

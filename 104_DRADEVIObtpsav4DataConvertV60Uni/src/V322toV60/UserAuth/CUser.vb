@@ -87,6 +87,7 @@ Namespace V322toV60.UserAuth
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '復元処理
+                                    If intMoveCnt >= intModifyCnt Then Exit For
                                     ConvertItem(sourceItem, .Item(intModifyItems(intMoveCnt)), oAppOption)
 
                                     '処理済みを一つ加算

@@ -448,7 +448,7 @@ Namespace V32toV53.UserAuth
             With oData
 
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = v4_DataConvertV60.UnityToUnity.V32toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -341,9 +341,7 @@ Namespace V32toV60.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Unlike ChengeBoolean, there is no guard for an empty value before this
-                ' conversion.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -85,10 +85,10 @@ Namespace V345toV60.UserAuth
                                 DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                 DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                                ' The number of flagged source items must not exceed the recorded
-                                ' indices, or EdtFlgArray(cnt) goes past the end of the array. The
-                                ' destination entry is passed in, so ConvertItem overwrites it
-                                ' instead of creating a new one.
+                                ' Flagged source items left over once the recorded indices are
+                                ' used are not moved. The destination entry is passed in, so
+                                ' ConvertItem overwrites it instead of creating a new one.
+                                If cnt >= EditArrayIndex Then Exit For
                                 ConvertItem(trackItem, trackCollection(EdtFlgArray(cnt)), IsMonochrome)
                                 cnt += 1
                         End Select

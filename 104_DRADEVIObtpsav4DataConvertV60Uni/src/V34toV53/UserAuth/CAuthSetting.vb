@@ -348,7 +348,7 @@ Public Class CAuthSetting
 
         With dest
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = V34toV53.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -381,8 +381,7 @@ Namespace V34toV60.UserAuth
             With objAuth
                 ' Index keeps the domain's own stored Index, not its position in the new list.
                 .Index = source.Index
-                ' CBool is used directly here, without ChengeBoolean's empty-text fallback.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 

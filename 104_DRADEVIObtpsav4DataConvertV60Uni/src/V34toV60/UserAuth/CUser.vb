@@ -46,7 +46,7 @@ Namespace V34toV60.UserAuth
             With destList
                 '-------------------------------------------------------------------
                 ' 存在チェック (レコードINDEXチェック)
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '-------------------------------------------------------------------
                     '変換対象レコードのリストを作成
                     For i = intStartIndex To .Count - 1
@@ -68,15 +68,15 @@ Namespace V34toV60.UserAuth
                     ' 更新処理
                     If intCount > 0 Then
                         ' Each source item with flag Detail, Invalid or Normal overwrites the next
-                        ' collected slot, in source order. There must be no more such items than
-                        ' collected slots, or arrIndex(intMoveCount) is indexed past its end and
-                        ' throws.
+                        ' collected slot, in source order. Items left over once the slots run out are
+                        ' not moved.
                         For Each oItem As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                             Select Case oItem.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError, _
                                      DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' 変換
+                                    If intMoveCount >= intCount Then Exit For
                                     ConvertItem(oItem, .Item(arrIndex(intMoveCount)), oAppOption)
                                     intMoveCount = intMoveCount + 1
                             End Select

@@ -82,13 +82,13 @@ Public Class CTrack
                                  DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Each qualifying source item overwrites the next collected slot
-                                ' in order. The count of source items flagged eNone, eNew or
-                                ' eUpdate must not exceed the number of collected slots, or
-                                ' intAddIndex(intCnt) is out of range and throws. Source items
+                                ' in order. Items flagged eNone, eNew or eUpdate left over once
+                                ' the collected slots run out are not moved. Source items
                                 ' with any other flag are skipped and use no slot. Example: slots
                                 ' at 3 and 5 with sources flagged eNew, eDelete, eNone fill index
                                 ' 3 from the first and index 5 from the third, and the function
                                 ' returns 2.
+                                If intCnt >= intArraySize Then Exit For
                                 ConvertItem(item, .Item(intAddIndex(intCnt)))
                                 intCnt = intCnt + 1
                         End Select

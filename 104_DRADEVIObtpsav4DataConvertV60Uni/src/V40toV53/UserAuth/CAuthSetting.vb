@@ -350,7 +350,7 @@ Namespace V40toV53.UserAuth
             Dim authenticationServerInfo As New V53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With authenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -390,8 +390,7 @@ Namespace V40toV60.UserAuth
             With ConvertList
                 ' Index is taken from the source domain entry, not from the caller's counter.
                 .Index = source.Index
-                ' CType throws InvalidCastException when Entry cannot convert to Boolean.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -81,8 +81,8 @@ Namespace V40toV60.UserAuth
                 'update
                 If intDestCount > 0 Then
                     ' Sources are paired with slots by position: the n-th source flagged Exsting,
-                    ' DataViewExsting or DataViewInput overwrites dest(arrIndex(n)). More matching
-                    ' sources than matching slots indexes past arrIndex and throws.
+                    ' DataViewExsting or DataViewInput overwrites dest(arrIndex(n)). Matching sources
+                    ' left over once the slots run out are not moved.
                     For Each source In sourceList
                         Select Case source.EditFlag
                             'Existing, Dataview existing update, Dataview input update
@@ -90,6 +90,7 @@ Namespace V40toV60.UserAuth
                                  DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                                If intSourceCount >= intDestCount Then Exit For
                                 ConvertItem(source, dest(arrIndex(intSourceCount)))
                                 intSourceCount = intSourceCount + 1
                         End Select

@@ -28,10 +28,11 @@ Namespace V41toV60.UserAuth
                             Select Case item.EditFlag
                                 Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Source entries flagged Add, Modify or Delete are paired by
-                                    ' order with the collected destination slots, so there must be
-                                    ' no more of them than intDestIDCount. The existing
-                                    ' destination object is filled in place, so the return value
-                                    ' is not needed.
+                                    ' order with the collected destination slots; those left over
+                                    ' once the intDestIDCount slots are used are not moved. The
+                                    ' existing destination object is filled in place, so the
+                                    ' return value is not needed.
+                                    If intSuccessCount >= intDestIDCount Then Exit For
                                     ConvertItem(item, .Item(arrDestIDList(intSuccessCount)))
                                     intSuccessCount += 1
                             End Select

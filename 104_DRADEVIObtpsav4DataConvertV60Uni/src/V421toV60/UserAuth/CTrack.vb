@@ -67,6 +67,7 @@ Namespace V421toV60.UserAuth
                                 ' n-th recorded position. Source and destination must list the
                                 ' matching entries in the same order.
                                 Case CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Registered), CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Appended), CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Modified)
+                                    If intJ >= intCount Then Exit For
                                     ConvertItem(oSourceData, .Item(intPos(intJ)), IsMonochrome)
                                     intJ += 1
                             End Select

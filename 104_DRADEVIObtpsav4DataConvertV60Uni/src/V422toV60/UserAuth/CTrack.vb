@@ -59,9 +59,10 @@ Namespace V422toV60.UserAuth
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' Each source entry flagged Add, Edit or None is written into the
-                                ' next collected slot in order, so such entries must not outnumber
-                                ' c. ConvertItem fills the existing object in place, which is why
-                                ' its return value is not kept.
+                                ' next collected slot in order; those left over once the slots run out
+                                ' are not moved. ConvertItem fills the existing object in place, which
+                                ' is why its return value is not kept.
+                                If counter >= c Then Exit For
                                 ConvertItem(item, .Item(work(counter)), IsMonochrome)
                                 counter += 1
                         End Select

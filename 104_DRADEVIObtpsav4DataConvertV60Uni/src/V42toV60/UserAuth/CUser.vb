@@ -54,10 +54,10 @@ Namespace V42toV60.UserAuth
             '戻り値(追加された数)
             Dim intAddRet As Integer = 0
 
-            ' Rows are reused only while intStartIndex lies below the last index, that is, with at
-            ' least two rows from intStartIndex on. Otherwise nothing is touched and 0 is
+            ' Rows are reused unless intStartIndex lies past the last index, that is, with at
+            ' least one row from intStartIndex on. Otherwise nothing is touched and 0 is
             ' returned.
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex <= destList.Count - 1) Then
 
                 '追加フラグの行データを検索
                 '新たにデータの追加が可能か調べる

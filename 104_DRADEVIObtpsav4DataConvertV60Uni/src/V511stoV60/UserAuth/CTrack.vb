@@ -52,7 +52,7 @@ Public Class CTrack
 
         With destList
 
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex <= .Count - 1) Then
 
                 ' 変更分のIndexを取得する
                 For i = intStartIndex To .Count - 1
@@ -80,6 +80,7 @@ Public Class CTrack
                                 ' Pairing is by position. The nth source item with flag SAME, NEW
                                 ' or MODIFY is written into the nth destination slot collected
                                 ' above, so both lists must be in the same order.
+                                If convertCounter >= convertCount Then Exit For
                                 index = convertIndex(convertCounter)
                                 ConvertItem(srcItem, .Item(index), IsMonochrome)
                                 convertCounter += 1

@@ -64,9 +64,8 @@ Public Class CTrack
                 For Each objSource As V512s.Device.UserAuth.CTrackInfo In sourceList
                     ' Pairing is by position: the nth flagged source entry overwrites the nth
                     ' flagged destination index. For example, with destination flags at 3 and 5
-                    ' and two flagged source entries, they go to 3 and 5 and 2 is returned. The
-                    ' number of flagged source entries must not exceed intj, or intdiff(index) is
-                    ' out of range.
+                    ' and two flagged source entries, they go to 3 and 5 and 2 is returned. Flagged
+                    ' source entries left over once the intj slots are used are not moved.
                     Select Case objSource.EditFlag
                         Case V512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              V512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -74,6 +73,7 @@ Public Class CTrack
 
                             ' The existing destination object is updated, so references to it held
                             ' elsewhere see the new values.
+                            If index >= intj Then Exit For
                             Call ConvertItem(objSource, destList(intdiff(index)), IsMonochrome)
                             index += 1
 

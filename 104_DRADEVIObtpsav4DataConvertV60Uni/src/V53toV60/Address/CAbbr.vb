@@ -61,7 +61,7 @@ Namespace V53toV60.Address
             Dim objSorceStruct As DataObjectV53.Device.Address.CAbbr
 
             With destList
-                If intStartIndex >= (.Count - 1) Then
+                If intStartIndex > (.Count - 1) Then
                 Else
                     ' Only entries from intStartIndex on are considered. Only entries flagged
                     ' Added or Member become writable slots, and any other flag leaves the entry
@@ -89,9 +89,8 @@ Namespace V53toV60.Address
                         For Each objSorceStruct In sourceList
                             ' Source entries flagged Non_Edit, Add or Update that have a sendable
                             ' mode fill the slots in order. For example, slots at 5 and 8 with
-                            ' eligible entries A then B put A into 5 and B into 8. There must be
-                            ' at least as many slots as eligible source entries, or
-                            ' intDestIndexs(intPtr) goes out of range.
+                            ' eligible entries A then B put A into 5 and B into 8. Eligible
+                            ' entries left over once the slots run out are not moved.
                             Select Case objSorceStruct.EditFlag
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -101,6 +100,7 @@ Namespace V53toV60.Address
                                     Dim bRet As Boolean = IsEnableSendMode(objSorceStruct)
                                     If bRet Then
                                         'ここで変換実施・FormatVariant対応
+                                        If intPtr >= intCount Then Exit For
                                         ConvertItem(objSorceStruct, .Item(intDestIndexs(intPtr)))
                                         ' Advanced only after a write, so a source entry that is
                                         ' skipped does not use up a slot.

@@ -55,11 +55,12 @@ Namespace V55toV60.UserAuth
                     If intIndex > 0 Then
                         ' Each source entry flagged All, Modified or Delete fills the next
                         ' collected slot. For example, slots 3 and 7 with two qualifying sources
-                        ' put the first into entry 3 and the second into entry 7. There must be no
-                        ' more qualifying sources than slots, or arrIndex goes out of range.
+                        ' put the first into entry 3 and the second into entry 7. Qualifying
+                        ' sources left over once the slots run out are not moved.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intRemoveCount >= intIndex Then Exit For
                                     ConvertItem(sourceItem, .Item(arrIndex(intRemoveCount)), oAppOption, IsMonochrome)
                                     intRemoveCount += 1
                             End Select

@@ -50,11 +50,11 @@ Public Class CTrack
 		Dim intSourceCnt As Integer = 0
 		intCount = 0
 
-		' Nothing is converted unless intStartIndex is below the last index. For example, with 5
-		' destination items, a start of 4 or more returns 0.
+		' Nothing is converted when intStartIndex is past the last index. For example, with 5
+		' destination items, a start of 5 or more returns 0.
 		With destList
 			' コレクションの最大値と最小値のチェック
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				' 更新対象数を一旦設定(最大数)
 				For intDestCount As Integer = intStartIndex To .Count - 1
 					' Records, in ascending order, the indexes of destination items flagged Update
@@ -81,6 +81,7 @@ Public Class CTrack
 								DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' 編集フラグが新規作成、更新、削除のものだけコンバート
+								If intSourceCnt >= intCount Then Exit For
 								CTrack.ConvertItem(info60, .Item(intDestIndex(intSourceCnt)))
 								' The return value is the number of source items written into the
 								' destination, not the number of flagged slots.

@@ -65,13 +65,14 @@ Namespace V60toV421.UserAuth
 
                     If intChangeCount > 0 Then
                         ' Each source item flagged N_NoChange, A_C or C_Change takes the next slot
-                        ' in order. There must be no more of them than slots collected.
+                        ' in order; those left over once the collected slots are used are not moved.
                         For Each sItem In sourceList
                             Select Case sItem.EditFlag
                                 Case V60Common.CEnumDefine.EEditFlag.Registered, _
                                     V60Common.CEnumDefine.EEditFlag.Registered, V60Common.CEnumDefine.EEditFlag.Registered
                                     ' Overwrites the existing dest entry in place; the entry's own
                                     ' flag is replaced by the converted source flag.
+                                    If intCountForObject >= intChangeCount Then Exit For
                                     ConvertItem(sItem, .Item(intChangeIndexArray(intCountForObject)))
                                     intCountForObject += 1
                                 Case Else
