@@ -48,4 +48,40 @@ Public Class V60ConvertTests
         Assert.False(security.Equals(edited))
     End Sub
 
+    <Fact>
+    Public Sub TracksAndUsersMovedToV60FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first qualifying source entry fills it, the others are left.
+        Dim v30Data As V30.CDeviceData = V31ConvertTests.NewV30Data()
+        v30Data.Authentication.TrackCollection(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Registered
+        For Each user As V30.UserAuth.CUserInfo In v30Data.Authentication.UserCollection
+            user.EditFlag = V30.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim second As New V30.UserAuth.CTrackInfo
+        second.TrackSetting.TrackName = "Sales"
+        second.EditFlag = V30.Common.CEnumDefine.EEditFlag.Registered
+        v30Data.Authentication.TrackCollection.Add(second)
+        Dim tracks As New V60.UserAuth.CTrackInfoCollection
+        tracks.Add(New V60.UserAuth.CTrackInfo With {.EditFlag = V60.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V30toV60.UserAuth.CTrack.MoveCollection(v30Data.Authentication.TrackCollection, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim users As New V60.UserAuth.CUserInfoCollection
+        users.Add(New V60.UserAuth.CUserInfo With {.EditFlag = V60.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V30toV60.UserAuth.CUser.MoveCollection(v30Data.Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub ActiveDirectoryDomainWithEmptyEntryConvertsUnregisteredToV60()
+        Dim v30Data As V30.CDeviceData = V31ConvertTests.NewV30Data()
+        v30Data.Authentication.AuthSetting.AuthMode.AuthType = "Server"
+        Dim server = v30Data.Authentication.AuthSetting.AuthMode.ServerSetting
+        server.ServerType = "ActiveDirectory"
+        server.ActiveDirectoryDomainInfoList.Add(New V30.UserAuth.Parameter.CActiveDirectoryDomainInfo With {.Index = "2", .Entry = "", .ActiveDirectoryDomain = "branch.example"})
+
+        Dim servers = V30toV60.CConvertDevice.DataDatatoV60(v30Data, New CAppOption, False).Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList
+        Assert.Equal("branch.example", servers(1).ServerName)
+        Assert.False(servers(1).IsEntryInfo)
+    End Sub
+
 End Class
