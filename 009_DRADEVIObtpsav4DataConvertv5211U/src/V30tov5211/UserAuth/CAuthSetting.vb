@@ -287,7 +287,7 @@ Namespace V30tov5211.UserAuth
             'AD(NterA)情報設定連動設定
             With dest
                 .Index = source.Index                                 'インデックス
-                .IsEntryInfo = CBool(source.Entry)                    'エントリフラグ
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)                    'エントリフラグ
                 .ServerType = "ActiveDirectory"                       'サーバー種別
                 .ServerName = source.ActiveDirectoryDomain            'サーバー名
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain   'ドメイン名

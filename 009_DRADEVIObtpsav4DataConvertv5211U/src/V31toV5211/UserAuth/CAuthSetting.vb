@@ -188,7 +188,7 @@ Namespace V31tov5211.UserAuth
 			Dim work As New DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.Parameter.CAuthenticationServerInfo
 			With work
 				.Index = source.Index
-				.IsEntryInfo = CType(source.Entry, Boolean)
+				.IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertv5211.UnityToUnity.V31tov5211.Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -222,7 +222,7 @@ Public Class CAuthSetting
             .Index = source.Index
             ' Converted with CType rather than ChengeBoolean, so there is no empty-value default
             ' here.
-            .IsEntryInfo = CType(source.Entry, Boolean)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -235,7 +235,7 @@ Namespace V32tov5211.UserAuth
                 ' Index and entry state come from the old domain record. The server-setting
                 ' overload instead always uses "1" and True.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

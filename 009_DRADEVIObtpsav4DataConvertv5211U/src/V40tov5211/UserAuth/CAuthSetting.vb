@@ -207,9 +207,7 @@ Namespace V40tov5211.UserAuth
                 ' Unlike the CServerSetting overload, Index and entry state come from the source
                 ' row.
                 .Index = source.Index
-                ' If Entry is text, CType applies VB conversion rules, so anything other than a
-                ' boolean word or a number throws InvalidCastException.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
