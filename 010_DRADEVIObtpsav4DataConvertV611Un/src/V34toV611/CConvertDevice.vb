@@ -422,7 +422,7 @@ Namespace V34toV611
 				Dim authentication As New I61.UserAuth.Parameter.CAuthenticationServerInfo
 				With authentication
 					.Index = source.Index
-					.IsEntryInfo = source.Entry
+					.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 					.ServerType = "ActiveDirectory"
 					.ServerName = source.ActiveDirectoryDomain
 					.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -328,7 +328,7 @@ Public Class CAuthSetting
 
         With dest
             ' Entry is copied as it stands; the overload that builds server entries turns it into
-            ' IsEntryInfo with CBool.
+            ' IsEntryInfo with ChengeBoolean.
             .Index = source.Index
             .Entry = source.Entry
             .ActiveDirectoryDomain = source.ActiveDirectoryDomain
@@ -395,7 +395,7 @@ Public Class CAuthSetting
             ' The Index comes from the source domain, not from its position in the list, so it is
             ' kept apart from the Index numbers the padding assigns.
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

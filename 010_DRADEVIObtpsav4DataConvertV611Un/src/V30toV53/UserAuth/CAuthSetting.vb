@@ -332,15 +332,15 @@ Namespace V30toV53.UserAuth
         End Function
 
         ''' <summary>
-        ''' Turns one AD domain-list entry into a server record that keeps the source Index. Unlike
-        ''' ChengeBoolean, CBool here throws on empty Entry text.
+        ''' Turns one AD domain-list entry into a server record that keeps the source Index. As
+        ''' with ChengeBoolean elsewhere, empty Entry text reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim iAuthenticationServerInfo As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             With iAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = v4.DataConvertV611.UnityToUnity.V30toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

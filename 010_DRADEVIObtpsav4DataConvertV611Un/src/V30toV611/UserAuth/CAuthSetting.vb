@@ -350,9 +350,7 @@ Namespace V30toV611.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Entry goes to CBool directly rather than through ChengeBoolean, so there is no
-                ' empty-value fallback.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = v4.DataConvertV611.UnityToUnity.V30toV611.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -330,8 +330,7 @@ Namespace V31toV53.UserAuth
             Dim obj As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With obj
                 .Index = source.Index
-                ' CBool throws InvalidCastException if Entry cannot be converted to a Boolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -334,9 +334,7 @@ Public Class CAuthSetting
 
         With dest
             .Index = source.Index
-            ' IsEntryInfo comes from CBool on Entry, so Entry must be convertible to Boolean or
-            ' the call throws.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -369,8 +369,7 @@ Namespace V322toV53.UserAuth
 
             With objDestItem
                 .Index = source.Index
-                ' Entry is converted with CBool directly, so it must hold a value CBool accepts.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

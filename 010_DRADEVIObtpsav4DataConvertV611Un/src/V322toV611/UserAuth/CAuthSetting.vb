@@ -355,7 +355,7 @@ Namespace V322toV611.UserAuth
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -348,9 +348,8 @@ Public Class CAuthSetting
 
         With outServerInfo
             .Index = source.Index
-            ' Entry goes straight to CBool, without the empty-string handling that ChengeBoolean
-            ' has.
-            .IsEntryInfo = CBool(source.Entry)
+            ' Entry goes through ChengeBoolean, so empty text reads as False.
+            .IsEntryInfo = v4.DataConvertV611.UnityToUnity.V32toV53.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

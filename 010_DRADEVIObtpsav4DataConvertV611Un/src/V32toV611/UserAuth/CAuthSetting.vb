@@ -360,7 +360,7 @@ Public Class CAuthSetting
         With dest
             ' Index comes from the source domain entry, not from the slot counter in ConvertItem.
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -326,7 +326,7 @@ Namespace V34toV53.UserAuth
             Dim dest As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -343,8 +343,7 @@ Namespace V40toV53.UserAuth
 
             With dest
                 .Index = source.Index
-                ' The entry flag is converted with CBool here rather than CCommon.ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -423,7 +423,7 @@ Public Class CAuthSetting
         With dest
 
             .Index = source.Index
-            .IsEntryInfo = CType(source.Entry, Boolean)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
