@@ -634,9 +634,7 @@ Namespace V34toV612.UserAuth
                 ' Index comes from the 3.4 entry, not from its position in the list, so it relies
                 ' on the source numbering.
                 .Index = source.Index
-                ' Converted with CBool directly, without the empty-string handling of
-                ' ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DataConvertV612.UnityToUnity.V34toV612.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

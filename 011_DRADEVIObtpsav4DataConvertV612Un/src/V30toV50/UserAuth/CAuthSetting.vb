@@ -384,7 +384,7 @@ Namespace V30toV50.UserAuth
             Dim objAuthenticationServerInfo As New CAuthenticationServerInfo
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
 
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain

@@ -371,9 +371,8 @@ Namespace V30toV53.UserAuth
             Dim dest As New psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                ' Entry goes through CBool directly, not ChengeBoolean, so the rule that empty
-                ' text becomes False does not apply.
-                .IsEntryInfo = CBool(source.Entry)
+                ' Entry goes through ChengeBoolean, so empty text becomes False.
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 

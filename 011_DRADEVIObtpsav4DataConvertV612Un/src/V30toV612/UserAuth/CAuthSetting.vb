@@ -399,7 +399,7 @@ Public Class CAuthSetting
         Dim ret As New v4.DataObjectV612.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With ret
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
 

@@ -314,7 +314,7 @@ Namespace V31toV53.UserAuth
         End Function
         ''' <summary>
         ''' Converts one extra Active Directory domain into a server slot. Index is kept from the
-        ''' source. Entry is coerced with CBool here, whereas the domain-list copy keeps it
+        ''' source. Entry is read with ChengeBoolean here, whereas the domain-list copy keeps it
         ''' unchanged.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As CAuthenticationServerInfo
@@ -323,7 +323,7 @@ Namespace V31toV53.UserAuth
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -358,9 +358,8 @@ Public Class CAuthSetting
 
         With retValue
             .Index = source.Index
-            ' CBool is used directly, so Entry must hold Boolean or numeric text; empty text
-            ' throws InvalidCastException here, where ChengeBoolean would give False.
-            .IsEntryInfo = CBool(source.Entry) '---Active‚Í”ñÇ—“o˜^‚Ì‚(×Ú°ÏÀ{î×°{ÃŞ×²İˆÅ–¾ÀİÄ)‚Í“o˜^‚³‚ê‚Ä‚¢‚é‚Å
+            ' Entry goes through ChengeBoolean, so empty text gives False.
+            .IsEntryInfo = ChengeBoolean(source.Entry) '---Active‚Í”ñÇ—“o˜^‚Ì‚(×Ú°ÏÀ{î×°{ÃŞ×²İˆÅ–¾ÀİÄ)‚Í“o˜^‚³‚ê‚Ä‚¢‚é‚Å
             .ServerType = "ActiveDirectory" '---Active‚Í”ñÇ—“o˜^‚Ì‚Ìí—Þ‚Í'Active'ÀİÄ
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -355,7 +355,7 @@ Namespace V322toV53.UserAuth
             Dim AuthInfo As New DeviceV53.UserAuth.Parameter.CAuthenticationServerInfo
             With AuthInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = DataConvertV612.UnityToUnity.V322toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 

@@ -347,7 +347,7 @@ Namespace V322toV612.UserAuth
             Dim car As New DataObjectV612.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With car
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

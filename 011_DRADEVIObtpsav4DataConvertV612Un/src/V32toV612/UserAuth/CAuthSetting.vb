@@ -397,7 +397,7 @@ Namespace V32toV612.UserAuth
 
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = DataConvertV612.UnityToUnity.V32toV612.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -332,7 +332,7 @@ Namespace V34toV53.UserAuth
                 ' Index and Entry come from the source domain, so these entries keep their V34
                 ' numbering.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -372,8 +372,7 @@ Namespace V40toV53.UserAuth
 			With retAuthentication
 
 				.Index = source.Index
-				' If Entry cannot convert to Boolean, this line throws.
-				.IsEntryInfo = CType(source.Entry, Boolean)
+				.IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -477,7 +477,7 @@ Public Class CAuthSetting
             ' The Index comes straight from the domain item and is not renumbered; ServerType is
             ' always "ActiveDirectory" here.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = V40toV612.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
