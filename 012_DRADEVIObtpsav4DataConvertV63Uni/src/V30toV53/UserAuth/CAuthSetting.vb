@@ -370,7 +370,7 @@ Namespace V30toV53.UserAuth
             With AuthenticationServerInfo
                 ' The slot number is the source's Index, not the position in the list being built.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -403,7 +403,7 @@ Namespace V30toV63.UserAuth
                 'DB‚̕ `‚Ć‚ĚķI‚Be6.3‚Ĺ“Á‚É•ĎŠ·ƒƒWƒbƒN‚Í‘źŽĎ—íB(‚ť‚Ě‚ ‚Ć‚ŰInSteriA0̏‰Šú’l)
                 '@@ˆÚs
                 'f[^‚ĚŒşI‚Á‚ÄÉ‚‚­‚Ť‚ŕ‚ŞŠÜ‚Ü‚Ę‚Č‚˘“T•Ą—ď‚Ě’l‚Í‘S•”Foff‚ÉĚ›‚ř‚şD
-                .IsEntryInfo = CBool(source.Entry) '”Fؤÿ ˆŁVˆ—
+                .IsEntryInfo = DataConvertV63.UnityToUnity.V30toV63.Common.CCommon.ChengeBoolean(source.Entry) '”Fؤÿ ˆŁVˆ—
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -379,7 +379,7 @@ Namespace V31toV63.UserAuth
 
 			With dest
 				.Index = source.Index
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = V31toV63.Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -375,9 +375,8 @@ Public Class CAuthSetting
         Dim dest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            ' Unlike ChengeBoolean, CBool throws on empty text, so Entry must hold "True", "False"
-            ' or a number.
-            .IsEntryInfo = CBool(source.Entry)
+            ' Entry goes through ChengeBoolean, so empty text reads as False.
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -351,7 +351,7 @@ Public Class CAuthSetting
 
         With objAuthenticationServerInfo
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
 

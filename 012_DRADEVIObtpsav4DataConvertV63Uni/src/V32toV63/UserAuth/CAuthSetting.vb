@@ -430,7 +430,7 @@ Namespace V32toV63.UserAuth
                 ' ¡Ù ÀÍ¸üÙÉ Index  åœÎ¾å¡æÒäò þåû¡æÒäò
                 .Index = source.Index
                 ' ¡Ù Setting  Entry Äöãè¡æ¯æ¤¸ÛÉ0ÄüÓ"1"¡æR𡯓è¤§ÛÉ ¤ÆæÒäò
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 ' ¡Ù Setting Server Type ÜþÍãÛ½AD û¡åûû
                 .ServerType = "ActiveDirectory"
                 ' ¡Ù Setting  û¡åûû Ädirectory

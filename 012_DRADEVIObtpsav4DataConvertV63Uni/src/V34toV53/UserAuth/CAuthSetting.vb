@@ -337,8 +337,7 @@ Namespace V34toV53.UserAuth
 		End Function
 
 		''' <summary>
-		''' CBool throws on empty or non-boolean Entry text, unlike ChengeBoolean, which treats
-		''' empty as False.
+		''' Entry goes through ChengeBoolean, which treats empty text as False.
 		''' </summary>
 		Public Shared Function ConvertList(source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 			Dim objAuthenticationServerInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
@@ -346,7 +345,7 @@ Namespace V34toV53.UserAuth
 			With objAuthenticationServerInfo
 
 				.Index = source.Index
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

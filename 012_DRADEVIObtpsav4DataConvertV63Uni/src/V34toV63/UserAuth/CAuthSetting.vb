@@ -272,7 +272,7 @@ Namespace V34toV63.UserAuth
         Public Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, ByRef dest As DataObjectV63.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV63.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
             ' This follows the same ByRef pattern as ConvertItem: a Nothing dest is created here
             ' and returned. Entry is copied unchanged, whereas the server info overload converts
-            ' it with CBool.
+            ' it with ChengeBoolean.
             If dest Is Nothing Then dest = New DataObjectV63.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
             ' Index
             With dest
@@ -335,9 +335,9 @@ Namespace V34toV63.UserAuth
             Dim aResult As New DataObjectV63.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With aResult
                 .Index = source.Index
-                ' Entry goes through CBool, so it must hold a value CBool accepts. Index is copied
+                ' Entry goes through ChengeBoolean, so empty text reads as False. Index is copied
                 ' from the source, not taken from the entry's position in the list.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

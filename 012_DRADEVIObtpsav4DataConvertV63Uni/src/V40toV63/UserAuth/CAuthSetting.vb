@@ -395,7 +395,7 @@ Namespace V40toV63.UserAuth
             Dim dest As New DataObjectV63.Device.UserAuth.Parameter.CAuthenticationServerInfo 'Add 2006.07.10
             With dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
