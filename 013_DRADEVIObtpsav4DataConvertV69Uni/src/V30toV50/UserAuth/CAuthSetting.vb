@@ -378,8 +378,7 @@ Public Class CAuthSetting
 
         With authinfo
             .Index = source.Index
-            ' CBool throws InvalidCastException for an Entry value it cannot convert.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -386,10 +386,9 @@ Namespace V30toV69.UserAuth
             Dim objAuthenticationServerInfo As New DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objAuthenticationServerInfo
                 ' Index comes from the source, not from the entry's position in the server list.
-                ' CBool is applied directly, so unlike ChengeBoolean, an Entry value it cannot
-                ' convert throws instead of giving False.
+                ' Entry goes through ChengeBoolean, so empty text gives False.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -367,7 +367,7 @@ Public Class CAuthSetting
         Dim dest As New DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo()
         With dest
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = DataConvertV69.UnityToUnity.V31toV69.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

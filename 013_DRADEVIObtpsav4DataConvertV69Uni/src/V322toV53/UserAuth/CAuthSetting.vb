@@ -391,9 +391,7 @@ Namespace V322toV53.UserAuth
 
             With ret
                 .Index = source.Index
-                ' Entry goes through CBool directly, so unlike ChengeBoolean an empty Entry throws
-                ' InvalidCastException.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

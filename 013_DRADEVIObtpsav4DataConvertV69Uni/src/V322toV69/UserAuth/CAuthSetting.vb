@@ -426,9 +426,8 @@ Namespace V322toV69.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Entry is converted with CBool, not ChengeBoolean, so empty or non-boolean text
-                ' is not mapped to False.
-                .IsEntryInfo = CBool(source.Entry)
+                ' Entry is converted with ChengeBoolean, so empty text is mapped to False.
+                .IsEntryInfo = DataConvertV69.UnityToUnity.V322toV69.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -340,9 +340,7 @@ Namespace V32toV53.UserAuth
             Dim dest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With dest
                 .Index = source.Index
-                ' Entry goes through CBool directly, so empty or non-Boolean text raises
-                ' InvalidCastException here, unlike the ChengeBoolean calls.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

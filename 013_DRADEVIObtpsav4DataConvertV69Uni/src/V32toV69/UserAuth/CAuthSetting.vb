@@ -330,7 +330,7 @@ Namespace V32toV69.UserAuth
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

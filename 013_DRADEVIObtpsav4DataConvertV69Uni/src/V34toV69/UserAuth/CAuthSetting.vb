@@ -308,7 +308,7 @@ Namespace V34toV69.UserAuth
             Dim dest As New DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

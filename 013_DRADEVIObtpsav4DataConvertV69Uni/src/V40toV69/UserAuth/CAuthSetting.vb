@@ -359,9 +359,8 @@ Namespace V40toV69.UserAuth
             Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With dest
                 .Index = source.Index
-                ' CBool is used directly rather than ChengeBoolean, so an empty Entry gets no
-                ' special case here.
-                .IsEntryInfo = CBool(source.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
