@@ -329,7 +329,7 @@ Public Class CAuthSetting
         With dest
             .Index = source.Index
             ' Entry is copied as-is here, unlike the server-entry overload, which converts it with
-            ' CBool.
+            ' ChengeBoolean.
             .Entry = source.Entry
             .ActiveDirectoryDomain = source.ActiveDirectoryDomain
 
@@ -402,11 +402,11 @@ Public Class CAuthSetting
     Public Shared Shadows Function ConvertList(source As CActiveDirectoryDomainInfo) As DestDevParm.CAuthenticationServerInfo
 
         ' Index and the domain name are taken from the source entry rather than numbered by
-        ' position. CBool raises InvalidCastException for an Entry value it cannot convert.
+        ' position. ChengeBoolean reads an empty Entry as False.
         Dim item As New DestDevParm.CAuthenticationServerInfo With
             {
                 .Index = source.Index,
-                .IsEntryInfo = CBool(source.Entry),
+                .IsEntryInfo = V30toV50Common.CCommon.ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
             }

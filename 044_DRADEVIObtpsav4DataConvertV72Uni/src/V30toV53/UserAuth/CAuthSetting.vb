@@ -374,12 +374,11 @@ Namespace V30toV53.UserAuth
         ''' <param name="source">CAuthenticationServerInfoListの変換元データオブジェクト(CActiveDirectoryDomainInfo)</param>
         ''' <returns>CAuthenticationServerInfoListの変換先データオブジェクト</returns>
         Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
-            ' Index is taken from the source item as it is. Entry goes through CType directly
-            ' rather than ChengeBoolean, so an empty string is not read as False, and text that is
-            ' neither Boolean nor numeric throws InvalidCastException.
+            ' Index is taken from the source item as it is. Entry goes through ChengeBoolean, so
+            ' an empty string is read as False.
             Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() _
             With {.Index = source.Index, _
-                  .IsEntryInfo = CType(source.Entry, Boolean), _
+                  .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry), _
                   .ServerType = "ActiveDirectory", _
                   .ServerName = source.ActiveDirectoryDomain}
             dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

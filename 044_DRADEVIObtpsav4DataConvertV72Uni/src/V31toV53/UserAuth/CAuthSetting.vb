@@ -362,7 +362,7 @@ Namespace V31toV53.UserAuth
             Dim dest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -422,7 +422,7 @@ Namespace V31toV72.UserAuth
             Dim objServerInfo As CAuthenticationServerInfo_V72 = New CAuthenticationServerInfo_V72
             With objServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = UnityToUnity.V31toV72.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -358,7 +358,7 @@ Namespace V322toV53.UserAuth
             obj.Index = source.Index
             ' Converted with CType directly rather than ChengeBoolean, so the empty-value default
             ' of False does not apply here.
-            obj.IsEntryInfo = CType(source.Entry, Boolean)
+            obj.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             obj.ServerType = "ActiveDirectory"
             obj.ServerName = source.ActiveDirectoryDomain
             obj.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

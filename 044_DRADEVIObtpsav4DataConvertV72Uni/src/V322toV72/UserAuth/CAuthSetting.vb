@@ -313,10 +313,9 @@ Namespace V322toV72.UserAuth
 		End Function
 
 		Public Overloads Shared Function ConvertList(ByVal source As V322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As V72.Device.UserAuth.Parameter.CAuthenticationServerInfo
-			' Entry goes straight through CBool, so it must convert to Boolean, with no
-			' empty-value fallback as in ChengeBoolean. Index comes from the source, not from the
-			' slot position.
-			Dim dest As New V72.Device.UserAuth.Parameter.CAuthenticationServerInfo With {.Index = source.Index, .IsEntryInfo = CBool(source.Entry), .ServerType = "ActiveDirectory", .ServerName = source.ActiveDirectoryDomain}
+			' Entry goes through ChengeBoolean, so empty text gives False. Index comes from the
+			' source, not from the slot position.
+			Dim dest As New V72.Device.UserAuth.Parameter.CAuthenticationServerInfo With {.Index = source.Index, .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry), .ServerType = "ActiveDirectory", .ServerName = source.ActiveDirectoryDomain}
 			dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
 			SetEditFlag(dest.EditFlag)
 			Return dest

@@ -346,12 +346,12 @@ Namespace V32toV53.UserAuth
                                            As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
 
-            ' Turns one V32 domain into a server-list entry. It keeps the source Index and applies
-            ' CBool directly to Entry instead of using ChengeBoolean.
+            ' Turns one V32 domain into a server-list entry. It keeps the source Index and reads
+            ' Entry with ChengeBoolean.
             Dim cls As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With cls
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -339,15 +339,15 @@ Namespace V32toV72.UserAuth
             Return dest
         End Function
         ''' <summary>
-        ''' Builds a server entry from one listed domain. Entry goes through CType rather than
-        ''' ChengeBoolean, so ChengeBoolean's rule of empty text giving False does not apply here.
+        ''' Builds a server entry from one listed domain. Entry goes through ChengeBoolean, so
+        ''' empty text gives False.
         ''' </summary>
         Public Shared Function ConvertList( _
           ByVal source As DSV32.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
          As DSV72.UserAuth.Parameter.CAuthenticationServerInfo
             Dim dest As New DSV72.UserAuth.Parameter.CAuthenticationServerInfo With {
                 .Index = source.Index,
-                .IsEntryInfo = CType(source.Entry, Boolean),
+                .IsEntryInfo = ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
             }

@@ -397,11 +397,10 @@ Public Class CAuthSetting
     ''' <remarks></remarks>
     Public Shared Function ConvertList(ByVal source As dataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
                                        As dataObjectV72.Device.UserAuth.Parameter.CAuthenticationServerInfo
-        ' Entry goes through CBool rather than ChengeBoolean, so the empty-text-to-False rule does
-        ' not apply here.
+        ' Entry goes through ChengeBoolean, so the empty-text-to-False rule applies here.
         Dim objDest = New dataObjectV72.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
             .Index = source.Index,
-            .IsEntryInfo = CBool(source.Entry),
+            .IsEntryInfo = ChengeBoolean(source.Entry),
             .ServerType = "ActiveDirectory",
             .ServerName = source.ActiveDirectoryDomain
         }

@@ -317,10 +317,9 @@ Public Class CAuthSetting
     Public Overloads Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
         Dim dest As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
-        ' Entry goes through CBool, so a value it cannot convert raises an exception that stops
-        ' the whole conversion.
+        ' Entry goes through ChengeBoolean, so an empty value reads as False.
         dest = New psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo With {.Index = source.Index,
-                                                                                                 .IsEntryInfo = CBool(source.Entry),
+                                                                                                 .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
                                                                                                  .ServerType = "ActiveDirectory",
                                                                                                  .ServerName = source.ActiveDirectoryDomain}
         dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

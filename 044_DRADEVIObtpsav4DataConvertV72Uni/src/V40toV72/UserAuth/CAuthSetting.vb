@@ -349,9 +349,7 @@ Namespace V40toV72.UserAuth
             ' Index is taken from source unchanged, so it is whatever the V40 data holds rather
             ' than a running count.
             .Index = source.Index
-            ' CBool is applied directly, so an empty or non-Boolean Entry throws
-            ' InvalidCastException instead of becoming False as ChengeBoolean would.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
