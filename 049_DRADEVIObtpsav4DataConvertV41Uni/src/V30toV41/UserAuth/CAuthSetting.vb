@@ -285,9 +285,7 @@ Namespace V30toV41.UserAuth
 
             With ServerInfo
                 .Index = source.Index
-                ' Entry goes through CBool directly, so it must hold text CBool accepts. An empty
-                ' value is not mapped to False here the way ChengeBoolean maps it.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -292,7 +292,7 @@ Namespace V322toV41.UserAuth
             Dim destAuthenticationServerInfo As New DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With destAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

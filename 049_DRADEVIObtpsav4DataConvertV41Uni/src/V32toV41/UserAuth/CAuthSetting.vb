@@ -243,8 +243,8 @@ Namespace V32toV41.UserAuth
       With objAuthSv
         ' The index comes from the source domain and is not renumbered here.
         .Index = objV30ActiveDirectoryDomainInfo.Index
-        ' The Entry value is converted with CBool, so it must hold a value CBool accepts.
-        .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+        ' The Entry value is converted with ChengeBoolean, so empty text gives False.
+        .IsEntryInfo = Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
         .ServerType = "ActiveDirectory"
         .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
         .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

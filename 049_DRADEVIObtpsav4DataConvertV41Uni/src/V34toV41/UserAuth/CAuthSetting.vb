@@ -280,9 +280,7 @@ Namespace V34toV41.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Unlike ChengeBoolean, CBool throws InvalidCastException on an empty Entry. Entry
-                ' must therefore hold a convertible value such as "True" or "1".
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -265,8 +265,8 @@ Namespace V40toV41.UserAuth
         End Function
 
         ''' <summary>
-        ''' Turns one V40 domain record into a V41 server entry. Unlike ChengeBoolean, CBool here
-        ''' throws on an empty or non-Boolean Entry.
+        ''' Turns one V40 domain record into a V41 server entry. Entry goes through ChengeBoolean,
+        ''' so an empty Entry reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
                                                 As DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter.CAuthenticationServerInfo
@@ -275,7 +275,7 @@ Namespace V40toV41.UserAuth
 
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V40toV41.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
