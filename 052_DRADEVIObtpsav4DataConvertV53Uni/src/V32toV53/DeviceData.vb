@@ -571,7 +571,7 @@ Namespace V32toV53.UserAuth
 
             With _objCAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Cv32.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 

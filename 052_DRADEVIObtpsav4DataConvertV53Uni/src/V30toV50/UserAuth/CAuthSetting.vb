@@ -365,7 +365,7 @@ Namespace V30toV50.UserAuth
                 ' Unlike the single-server overload, Index and the entry flag come from the source
                 ' domain entry. ServerType is always "ActiveDirectory".
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

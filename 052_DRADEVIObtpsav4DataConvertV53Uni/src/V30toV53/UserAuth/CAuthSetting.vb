@@ -340,13 +340,12 @@ Namespace V30toV53.UserAuth
         Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             ' Turns one V30 domain entry into a server entry that keeps the domain's own Index.
-            ' Entry goes through CBool directly, so an empty string raises InvalidCastException
-            ' instead of giving False as ChengeBoolean would.
+            ' Entry goes through ChengeBoolean, so an empty string gives False.
             Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV53.UnityToUnity.V30toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -340,7 +340,7 @@ Namespace V31toV53.UserAuth
 
             With destItem
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = V31toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -376,7 +376,7 @@ Namespace V322toV53.UserAuth
             Dim newValue As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With newValue
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain ' v3.2.2でのサーバ名はドメイン名
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -340,7 +340,7 @@ Namespace V40toV53.UserAuth
                 ' A domain entry keeps its V4.0 Index and Entry, so its slot number does not come
                 ' from its position in the list.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
