@@ -337,7 +337,7 @@ Namespace V30toV50.UserAuth
 
             With obj
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

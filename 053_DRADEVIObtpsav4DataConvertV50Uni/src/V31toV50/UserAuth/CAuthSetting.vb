@@ -362,9 +362,8 @@ Namespace V31toV50.UserAuth
 
             With ConvertList
                 .Index = source.Index
-                ' CBool throws InvalidCastException if Entry holds a value it cannot read as a
-                ' Boolean.
-                .IsEntryInfo = CBool(source.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

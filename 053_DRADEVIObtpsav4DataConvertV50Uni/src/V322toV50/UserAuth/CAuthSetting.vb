@@ -363,7 +363,7 @@ Namespace V322toV50.UserAuth
 
                 .Index = source.Index
                 ' Entry carries the domain's registration state over as IsEntryInfo.
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -294,7 +294,7 @@ Namespace V32toV50.UserAuth
             Dim oServerInfo As New v4V50.Parameter.CAuthenticationServerInfo
             With oServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -335,7 +335,7 @@ Namespace V34toV50.UserAuth
    With authenticationServerInfo
     ' The index comes from the source entry, not from its position in the converted list.
     .Index = source.Index
-    .IsEntryInfo = CBool(source.Entry)
+    .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
     .ServerType = "ActiveDirectory"
     .ServerName = source.ActiveDirectoryDomain
     .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -353,9 +353,9 @@ Namespace V40toV50.UserAuth
             Dim busServerItem As New DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With busServerItem
                 ' Keeps the source Index rather than the caller's running index_i. Entry becomes
-                ' IsEntryInfo through CBool.
+                ' IsEntryInfo through ChengeBoolean.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
