@@ -369,8 +369,8 @@ Namespace V30toV50.UserAuth
                 ' The source Index is kept as it is, so domain entries are not renumbered to
                 ' follow the server entry in slot 1.
                 .Index = source.Index                             '設定順
-                ' CBool throws InvalidCastException if Entry does not convert to a Boolean.
-                .IsEntryInfo = CBool(source.Entry)                             'ドメイン設定
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)                             'ドメイン設定
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain             'ドメイン名
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain             'ドメイン名

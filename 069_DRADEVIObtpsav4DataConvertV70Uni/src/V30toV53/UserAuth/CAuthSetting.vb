@@ -331,7 +331,7 @@ Namespace V30toV53.UserAuth
         Public Shared Function ConvertList(ByVal source As v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim objAuthenticationServerInfo As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
                 .Index = source.Index,
-                .IsEntryInfo = CBool(source.Entry),
+                .IsEntryInfo = DataConvertV70.UnityToUnity.V30toV53.Common.CCommon.ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
             }

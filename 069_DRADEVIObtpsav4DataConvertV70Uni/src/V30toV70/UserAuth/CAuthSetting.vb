@@ -406,7 +406,7 @@ Namespace V30toV70.UserAuth
             ' numbering. Nothing ties it to the iServerLoop count in ConvertItem.
             Dim objAuthenticationServerInfo As New CAuthenticationServerInfo With { _
                 .Index = source.Index, _
-                .IsEntryInfo = source.Entry, _
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                 .ServerType = "ActiveDirectory", _
                 .ServerName = source.ActiveDirectoryDomain _
             }

@@ -292,7 +292,7 @@ Public Class CAuthSetting
         Dim reVal As New bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() With _
             {
                 .Index = source.Index, _
-                .IsEntryInfo = source.Entry, _
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry), _
                 .ServerType = "ActiveDirectory", _
                 .ServerName = source.ActiveDirectoryDomain}
         reVal.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -387,7 +387,7 @@ Namespace V322toV53.UserAuth
       Dim dest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo With _
       {
         .Index = source.Index, _
-        .IsEntryInfo = CBool(source.Entry), _
+        .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry), _
         .ServerType = "ActiveDirectory", _
         .ServerName = source.ActiveDirectoryDomain _
       }

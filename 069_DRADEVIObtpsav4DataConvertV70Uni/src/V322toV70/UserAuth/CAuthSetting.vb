@@ -336,7 +336,7 @@ Namespace V322toV70.UserAuth
                 ' The source Index is kept as is, so numbering follows the stored domain list, not
                 ' the position in the server list.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

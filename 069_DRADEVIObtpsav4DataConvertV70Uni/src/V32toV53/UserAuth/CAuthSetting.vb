@@ -397,7 +397,7 @@ Namespace V32toV53.UserAuth
 				' The index comes from the domain entry itself, not from EntryCount in
 				' ConvertItem.
 				.Index = source.Index
-				.IsEntryInfo = source.Entry
+				.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

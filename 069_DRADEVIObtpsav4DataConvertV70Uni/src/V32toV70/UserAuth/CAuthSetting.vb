@@ -377,7 +377,7 @@ Namespace V32toV70.UserAuth
         Public Shared Function ConvertList(source As SourceV32.Parameter.CActiveDirectoryDomainInfo) As SourceV70.Parameter.CAuthenticationServerInfo
             Dim obDest As New SourceV70.Parameter.CAuthenticationServerInfo() With {
                     .Index = source.Index,
-                    .IsEntryInfo = CBool(source.Entry),
+                    .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
                    .ServerType = "ActiveDirectory",
                    .ServerName = source.ActiveDirectoryDomain
                     }

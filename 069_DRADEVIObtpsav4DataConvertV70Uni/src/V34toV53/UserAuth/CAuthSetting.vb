@@ -338,7 +338,7 @@ Namespace V34toV53.UserAuth
                 .Index = source.Index
                 ' Index and entry state come from the source domain, not from the slot position,
                 ' so these slots keep the numbering the source list gave them.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -331,10 +331,10 @@ Namespace V34toV70.UserAuth
         End Function
 
         Public Shared Function ConvertList(source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV70.Device.UserAuth.Parameter.CAuthenticationServerInfo
-            ' Entry goes through CBool directly, not ChengeBoolean, so the empty-to-False rule
-            ' does not apply here. Index comes from the source entry, not from the slot counter.
+            ' Entry goes through ChengeBoolean, so the empty-to-False rule applies here. Index
+            ' comes from the source entry, not from the slot counter.
             Dim objInfo As New DataObjectV70.Device.UserAuth.Parameter.CAuthenticationServerInfo() _
-                                      With {.Index = source.Index, .IsEntryInfo = CBool(source.Entry), _
+                                      With {.Index = source.Index, .IsEntryInfo = ChengeBoolean(source.Entry), _
                                             .ServerType = "ActiveDirectory", _
                                             .ServerName = source.ActiveDirectoryDomain _
                                            }

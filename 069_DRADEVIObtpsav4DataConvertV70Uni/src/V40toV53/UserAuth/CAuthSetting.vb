@@ -369,13 +369,13 @@ Public Class CAuthSetting
     End Function
 
     ''' <summary>
-    ''' Entry goes through CBool, so a value it cannot convert raises InvalidCastException.
+    ''' Entry goes through ChengeBoolean, so an empty value reads as False.
     ''' </summary>
     Public Shared Function ConvertList(ByVal source As DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
         Dim aserver = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
             .Index = source.Index,
-            .IsEntryInfo = CBool(source.Entry),
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
             .ServerType = "ActiveDirectory",
             .ServerName = source.ActiveDirectoryDomain
         }

@@ -319,7 +319,7 @@ Public Class CAuthSetting
         ByVal source As ED40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As ED70.Device.UserAuth.Parameter.CAuthenticationServerInfo
         Dim dest As New ED70.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
         .Index = source.Index,
-        .IsEntryInfo = CBool(source.Entry),
+        .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
         .ServerType = "ActiveDirectory",
         .ServerName = source.ActiveDirectoryDomain
         }
