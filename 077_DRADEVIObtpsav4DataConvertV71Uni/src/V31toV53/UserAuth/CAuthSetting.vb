@@ -325,7 +325,7 @@ Public Class CAuthSetting
         Dim dest As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

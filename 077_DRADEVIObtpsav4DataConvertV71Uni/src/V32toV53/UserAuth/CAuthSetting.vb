@@ -302,7 +302,7 @@ Namespace V32toV53.UserAuth
             Dim objAuthenticationServerInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

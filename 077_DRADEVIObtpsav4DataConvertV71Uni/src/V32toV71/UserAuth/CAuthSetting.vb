@@ -383,7 +383,7 @@ Namespace V32toV71.UserAuth
                 ' Index and entry state come from the domain record, so these entries keep the
                 ' source numbering rather than following intNext.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = COMMON.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

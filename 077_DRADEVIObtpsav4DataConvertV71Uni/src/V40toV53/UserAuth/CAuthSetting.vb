@@ -330,7 +330,7 @@ Public Class CAuthSetting
     Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
         Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo With {
             .Index = source.Index,
-            .IsEntryInfo = CType(source.Entry, Boolean),
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry),
             .ServerType = "ActiveDirectory",
             .ServerName = source.ActiveDirectoryDomain
         }

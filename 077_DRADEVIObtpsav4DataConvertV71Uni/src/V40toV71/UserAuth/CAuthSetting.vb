@@ -393,7 +393,7 @@ Namespace V40toV71.UserAuth
             Dim authserverInfo As New DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With authserverInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
