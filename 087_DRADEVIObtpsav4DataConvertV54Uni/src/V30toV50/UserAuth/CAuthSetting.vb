@@ -335,9 +335,7 @@ Public Class CAuthSetting
         dest = New v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            ' CBool throws when Entry cannot be converted to Boolean, which aborts the whole
-            ' conversion.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

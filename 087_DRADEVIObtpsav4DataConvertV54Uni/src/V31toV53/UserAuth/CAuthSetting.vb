@@ -396,7 +396,7 @@ Namespace V31toV53.UserAuth
 
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV54.UnityToUnity.V31toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

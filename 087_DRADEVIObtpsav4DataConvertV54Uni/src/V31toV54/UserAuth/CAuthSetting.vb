@@ -325,9 +325,7 @@ Namespace V31toV54.UserAuth
             With destinationInfo
 
                 .Index = source.Index
-                ' Entry is converted with CType directly, not ChengeBoolean, so the
-                ' empty-text-to-False rule does not apply here.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

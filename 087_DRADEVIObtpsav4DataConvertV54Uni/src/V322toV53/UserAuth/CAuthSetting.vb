@@ -327,7 +327,7 @@ Namespace V322toV53.UserAuth
             Dim objNew As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objNew
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

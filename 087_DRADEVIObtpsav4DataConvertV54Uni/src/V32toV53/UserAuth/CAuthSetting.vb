@@ -366,7 +366,7 @@ Namespace V32toV53.UserAuth
                 ' Index is kept from the source rather than renumbered, so domain entries keep
                 ' their V32 numbering.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

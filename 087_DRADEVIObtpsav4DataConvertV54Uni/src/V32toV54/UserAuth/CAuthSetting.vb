@@ -334,9 +334,7 @@ Namespace V32toV54.UserAuth
                 ' Index comes from the source entry, not from the slot position the entry is added
                 ' at.
                 .Index = source.Index
-                ' Unlike ChengeBoolean, CBool throws on empty or non-boolean text, so every domain
-                ' that reaches this point needs a readable Entry value.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -397,15 +397,14 @@ Namespace V34toV53.UserAuth
 
         ''' <summary>
         ''' Turns one domain entry into an Active Directory server entry that keeps its own Index.
-        ''' CBool throws on empty, non-Boolean or non-numeric Entry text, where ChengeBoolean would
-        ''' give False for empty text.
+        ''' Entry goes through ChengeBoolean, which gives False for empty text.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             objAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With objAuthenticationServerInfo
                 .Index = (source.Index)
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 ' Window認証
                 .ServerType = ("ActiveDirectory")
                 .ServerName = (source.ActiveDirectoryDomain)

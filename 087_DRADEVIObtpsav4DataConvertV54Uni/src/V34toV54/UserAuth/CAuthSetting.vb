@@ -397,8 +397,7 @@ Namespace V34toV54.UserAuth
       With Result
 
         .Index = source.Index
-        ' Uses CBool, not ChengeBoolean, so empty text is not treated as False here.
-        .IsEntryInfo = CBool(source.Entry)
+        .IsEntryInfo = V34toV54.Common.CCommon.ChengeBoolean(source.Entry)
         .ServerType = "ActiveDirectory"
         .ServerName = source.ActiveDirectoryDomain
         .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -423,7 +423,7 @@ Public Class CAuthSetting
             ' Keeps the Index from the source domain entry rather than the running iIndex count in
             ' ConvertItem.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -453,7 +453,7 @@ Public Class CAuthSetting
 
         With authSubSvrInfo
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = V40toV54.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
