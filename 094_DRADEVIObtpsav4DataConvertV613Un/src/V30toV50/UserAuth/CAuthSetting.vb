@@ -488,7 +488,7 @@ Namespace V30toV50.UserAuth
             Instance = New _V50Parameter.CAuthenticationServerInfo
             With Instance
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 
                 .ServerType = "ActiveDirectory"
 

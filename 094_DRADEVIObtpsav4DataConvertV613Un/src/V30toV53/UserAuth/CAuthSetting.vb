@@ -400,7 +400,7 @@ Namespace V30toV53.UserAuth
             Dim obj As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With obj
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = DataConvertV613.UnityToUnity.V30toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory" 'EServerSettingÇÕPrimaryServerÇÃÇ›Ç»ÇÃÇ≈ëSï˚Ç≈Ç√ÇÈ
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

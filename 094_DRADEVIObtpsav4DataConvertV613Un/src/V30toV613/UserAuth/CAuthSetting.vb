@@ -370,11 +370,10 @@ Public Class CAuthSetting
 
     Public Overloads Shared Function ConvertList(ByVal source As bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
-        ' Unlike ChengeBoolean, CBool throws InvalidCastException when Entry is empty or is not
-        ' boolean text, so each domain must carry a valid Entry.
+        ' Entry goes through ChengeBoolean, so an empty Entry reads as False.
         Dim objTmp = New bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo With {
             .Index = source.Index,
-            .IsEntryInfo = CBool(source.Entry),
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
             .ServerType = "ActiveDirectory",
             .ServerName = source.ActiveDirectoryDomain
             }

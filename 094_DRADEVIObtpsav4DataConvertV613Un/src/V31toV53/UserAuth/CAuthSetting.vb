@@ -364,7 +364,7 @@ Namespace V31toV53.UserAuth
         Public Shared Function ConvertList(ByVal source As DataObject31.Parameter.CActiveDirectoryDomainInfo) As DataObject.Parameter.CAuthenticationServerInfo
             Dim dest As New DataObject.Parameter.CAuthenticationServerInfo With {
                     .Index = source.Index,
-                    .IsEntryInfo = CBool(source.Entry),
+                    .IsEntryInfo = GCom.CCommon.ChengeBoolean(source.Entry),
                     .ServerType = "ActiveDirectory",
                     .ServerName = source.ActiveDirectoryDomain
             }

@@ -353,7 +353,7 @@ Namespace V31toV613.UserAuth
             '-------------------------------------
             Dim wDest As New DataObj.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
                 .Index = source.Index,
-                .IsEntryInfo = CBool(source.Entry),
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
             }

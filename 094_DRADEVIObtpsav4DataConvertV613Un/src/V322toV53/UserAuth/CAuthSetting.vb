@@ -478,8 +478,8 @@ Namespace V322toV53.UserAuth
         End Function
 
         ''' <summary>
-        ''' Builds an extra Active Directory entry. Entry goes through CBool directly rather than
-        ''' ChengeBoolean, so an empty or non-Boolean string throws InvalidCastException here.
+        ''' Builds an extra Active Directory entry. Entry goes through ChengeBoolean, so an empty
+        ''' string reads as False.
         ''' </summary>
         Public Shared Function ConvertList( _
                                 ByVal source As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo _
@@ -488,7 +488,7 @@ Namespace V322toV53.UserAuth
             Dim objAuthenticationServerInfo As CAuthenticationServerInfo
 
             objAuthenticationServerInfo = New CAuthenticationServerInfo With {.Index = source.Index, _
-                                                                              .IsEntryInfo = CBool(source.Entry), _
+                                                                              .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                                                                               .ServerType = "ActiveDirectory", _
                                                                               .ServerName = source.ActiveDirectoryDomain}
             objAuthenticationServerInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

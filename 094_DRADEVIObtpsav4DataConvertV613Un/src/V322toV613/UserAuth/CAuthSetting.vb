@@ -400,11 +400,11 @@ Namespace V322toV613.UserAuth
         ''' <param name="source">DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo</param>
         ''' <returns>DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo</returns>
         Public Shared Function ConvertList(ByVal source As DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo
-            ' Entry goes through CBool rather than ChengeBoolean, so there is no empty-text
-            ' fallback here. Index is kept from the source, not renumbered.
+            ' Entry goes through ChengeBoolean, so empty text gives False. Index is kept from the
+            ' source, not renumbered.
             Dim objAuthenticationServerInfo As New DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo With {
                 .Index = source.Index,
-                .IsEntryInfo = CBool(source.Entry),
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
                 }

@@ -366,11 +366,10 @@ Namespace V32toV53.UserAuth
         ''' </summary>
         Shared Function ConvertList(ByVal source As v3.DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
-            ' Entry goes through CBool and not ChengeBoolean, so the rule that empty means False
-            ' does not apply here.
+            ' Entry goes through ChengeBoolean, so the rule that empty means False applies here.
             Dim objAuthenticationServerInfo As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo =
                 New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo With {.Index = source.Index,
-                                                                                               .IsEntryInfo = CBool(source.Entry),
+                                                                                               .IsEntryInfo = CCommon.ChengeBoolean(source.Entry),
                                                                                                .ServerType = "ActiveDirectory",
                                                                                                .ServerName = source.ActiveDirectoryDomain}
             objAuthenticationServerInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -355,7 +355,7 @@ Namespace V32toV613.UserAuth
             ' Index comes from the source domain, not from the entry's position in the list.
             Dim dest As New DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo() With { _
                 .Index = source.Index, _
-                .IsEntryInfo = CType(source.Entry, Boolean), _
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                 .ServerType = "ActiveDirectory", _
                 .ServerName = source.ActiveDirectoryDomain}
             dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -387,7 +387,7 @@ Public Class CAuthSetting
         Dim objDest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objDest
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

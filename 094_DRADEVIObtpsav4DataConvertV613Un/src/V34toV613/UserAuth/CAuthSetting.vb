@@ -380,7 +380,7 @@ Namespace V34toV613.UserAuth
             Dim dstSrvInfo As New DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dstSrvInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -318,7 +318,7 @@ Namespace V40toV53.UserAuth
             Dim objInfo As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() With _
             {
             .Index = source.Index, _
-            .IsEntryInfo = CBool(source.Entry), _
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                 .ServerType = "ActiveDirectory", _
                 .ServerName = source.ActiveDirectoryDomain _
             }

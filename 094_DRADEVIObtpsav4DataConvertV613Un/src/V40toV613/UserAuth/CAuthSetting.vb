@@ -368,7 +368,7 @@ Public Class CAuthSetting
             ' Index and entry flag come from the domain record, not from the list position. These
             ' entries therefore keep their source numbering.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
