@@ -425,7 +425,7 @@ Namespace V30toV53.UserAuth
                 ' Index comes from the source domain entry, so the numbering in the server list
                 ' follows the source data.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
 
                 '下位項目
                 .ServerType = "ActiveDirectory"

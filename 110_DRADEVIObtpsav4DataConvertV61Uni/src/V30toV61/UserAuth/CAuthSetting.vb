@@ -435,9 +435,7 @@ Namespace V30toV61.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Entry is converted with CBool directly, so it must hold a Boolean or numeric
-                ' string. Unlike ChengeBoolean, an empty value raises InvalidCastException here.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -355,8 +355,8 @@ Namespace V31toV53.UserAuth
         End Function
 
         ''' <summary>
-        ''' Builds a server entry from one domain. CBool throws InvalidCastException if Entry cannot
-        ''' be converted to Boolean.
+        ''' Builds a server entry from one domain. Entry goes through ChengeBoolean, so empty
+        ''' text reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV31.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
@@ -365,7 +365,7 @@ Namespace V31toV53.UserAuth
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -300,7 +300,7 @@ Namespace V31toV61.UserAuth
             Dim authserInfo As New v4.DataObjectV61.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With authserInfo
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = V31toV61.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

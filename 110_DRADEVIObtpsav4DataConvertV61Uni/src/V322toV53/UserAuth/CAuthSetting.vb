@@ -356,7 +356,7 @@ Namespace V322toV53.UserAuth
                 ' Index comes from the source, so it need not match the entry's position in the
                 ' list.
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

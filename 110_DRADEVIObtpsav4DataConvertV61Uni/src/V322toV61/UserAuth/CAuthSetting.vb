@@ -437,7 +437,7 @@ Public Class CAuthSetting
 
         With cnv
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -366,7 +366,7 @@ Namespace V32toV53.UserAuth
                 ' The V32 index is kept, so an entry's Index comes from the source rather than
                 ' from its position in the list.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CConvert.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

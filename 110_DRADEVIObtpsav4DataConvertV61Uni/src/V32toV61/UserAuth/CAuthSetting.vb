@@ -330,7 +330,7 @@ Namespace V32toV61.UserAuth
             Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = v4.DataConvertV61.UnityToUnity.V32toV61.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

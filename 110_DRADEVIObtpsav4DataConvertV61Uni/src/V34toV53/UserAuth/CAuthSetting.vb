@@ -313,7 +313,7 @@ Namespace V34toV53.UserAuth
             ' オブジェクト生成
             With dest
                 ' Entry keeps its source form here, while the server-list conversion runs it
-                ' through CBool.
+                ' through ChengeBoolean.
                 .Index = source.Index                                 ' 外部認証設定番号
                 .Entry = source.Entry                                 ' ドメイン登録状態
                 .ActiveDirectoryDomain = source.ActiveDirectoryDomain          ' ADドメイン
@@ -385,7 +385,7 @@ Namespace V34toV53.UserAuth
                 ' Index comes from the source domain entry, not from the slot counter used for
                 ' padding.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

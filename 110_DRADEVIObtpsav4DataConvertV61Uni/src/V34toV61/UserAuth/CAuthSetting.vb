@@ -373,9 +373,7 @@ Namespace V34toV61.UserAuth
             With dest
 
                 .Index = source.Index
-                ' Entry goes through CBool directly rather than ChengeBoolean, so the
-                ' empty-to-False rule does not apply here.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

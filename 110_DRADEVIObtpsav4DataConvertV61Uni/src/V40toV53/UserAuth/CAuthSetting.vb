@@ -325,7 +325,7 @@ Public Class CAuthSetting
 
         With dest
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

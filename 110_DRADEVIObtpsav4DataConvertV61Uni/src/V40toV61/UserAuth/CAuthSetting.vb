@@ -330,9 +330,8 @@ Namespace V40toV61.UserAuth
             With dest
                 ' The old entry's own Index is kept, not the position the caller adds it at.
                 .Index = source.Index
-                ' Unlike ChengeBoolean, CBool throws InvalidCastException on an empty Entry, as it
-                ' does on any text it cannot parse.
-                .IsEntryInfo = CBool(source.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
