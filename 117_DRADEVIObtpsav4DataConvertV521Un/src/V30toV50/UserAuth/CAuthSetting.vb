@@ -382,7 +382,7 @@ Namespace V30toV50.UserAuth
             Dim objAuthServer As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objAuthServer
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -438,10 +438,10 @@ Namespace V30toV521.UserAuth
 
             With objAuthenticationServerInfo
                 ' Index comes from the source entry, so AD server entries keep the source
-                ' numbering rather than their position in the list. IsEntryInfo needs Entry to
-                ' convert with CBool, which throws InvalidCastException on text it cannot read.
+                ' numbering rather than their position in the list. IsEntryInfo comes from Entry
+                ' through ChengeBoolean, so empty text reads as False.
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

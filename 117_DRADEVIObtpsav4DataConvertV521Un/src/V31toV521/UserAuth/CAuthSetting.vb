@@ -441,9 +441,8 @@ Namespace V31toV521.UserAuth
                 ' intAuthenticationServerInfoListIndex. The counter only decides where dummy
                 ' numbering begins.
                 .Index = source.Index
-                ' CBool raises InvalidCastException if Entry holds a value it cannot read as
-                ' Boolean, which aborts the whole ConvertItem call.
-                .IsEntryInfo = CBool(source.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

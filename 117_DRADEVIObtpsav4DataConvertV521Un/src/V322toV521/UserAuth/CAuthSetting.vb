@@ -352,8 +352,7 @@ Namespace V322toV521.UserAuth
                 ' The source Index is kept, so the entries after Index "1" carry the numbering
                 ' stored in the older data.
                 .Index = source.Index
-                ' CBool has no empty-text fallback here, unlike ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -331,14 +331,14 @@ Public Class CAuthSetting
     End Function
 
     ''' <summary>
-    ''' Builds one extra ActiveDirectory slot. Entry goes through CBool rather than ChengeBoolean,
-    ''' so an empty or non-boolean string throws instead of becoming False.
+    ''' Builds one extra ActiveDirectory slot. Entry goes through ChengeBoolean, so an empty
+    ''' string becomes False.
     ''' </summary>
     Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CAuthenticationServerInfo
         Dim objDest As New DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objDest
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = UnityToUnity.V32toV521.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

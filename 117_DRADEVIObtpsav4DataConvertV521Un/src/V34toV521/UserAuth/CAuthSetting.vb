@@ -352,7 +352,7 @@ Namespace V34toV521.UserAuth
 
             With dest
                 .Index = source.Index                           'インデックス
-                .IsEntryInfo = source.Entry                     'true:有効、false:無効
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)                     'true:有効、false:無効
                 .ServerType = "ActiveDirectory"                 'サーバー種類
                 .ServerName = source.ActiveDirectoryDomain      '認証サーバー名称
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -370,7 +370,7 @@ Public Class CAuthSetting
 
         With dest
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
