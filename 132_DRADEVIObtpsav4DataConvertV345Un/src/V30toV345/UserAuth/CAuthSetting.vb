@@ -267,7 +267,7 @@ Namespace V30toV345.UserAuth
             End If
 
             ' Copies Index and Entry into the V345 domain list as they are, unlike the server
-            ' entries built from the domain list, which convert Entry with CBool.
+            ' entries built from the domain list, which convert Entry with ChengeBoolean.
             With objV34ActiveDirectoryDomainInfo
 
                 '2.ActiveDirectoryDomainInfo（ドメイン一覧）リスト―情報設定
@@ -355,9 +355,8 @@ Namespace V30toV345.UserAuth
 
                 '2.AuthenticationServerInfo（認証サーバー一覧）リスト―情報設定
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' CBool is applied directly, so an Entry value that cannot convert throws instead
-                ' of yielding False as ChengeBoolean does for empty text.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = DataConvertV345.UnityToUnity.V30toV345.Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
 
                 ' Every entry built from the domain list is typed ActiveDirectory, and its server
                 ' name is the domain.

@@ -207,7 +207,7 @@ Namespace V31toV345.UserAuth
         ''' </summary>
         Public Shared Function ConvertList(objV31ActiveDirectoryDomainInfo As v3.DataObjectV31.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, ByRef objV34ActiveDirectoryDomainInfo As DataObjectV345.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV345.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
             ' Values are copied unchanged. Entry keeps its source form here, whereas the
-            ' server-list overload passes it through CBool.
+            ' server-list overload passes it through ChengeBoolean.
             If objV34ActiveDirectoryDomainInfo Is Nothing Then objV34ActiveDirectoryDomainInfo = New DataObjectV345.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
 
             With objV34ActiveDirectoryDomainInfo
@@ -288,9 +288,8 @@ Namespace V31toV345.UserAuth
             With V40AuthenticationServerInfo
 
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' Entry must be text that CBool accepts. An empty string raises
-                ' InvalidCastException here, where ChengeBoolean would return False.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
 
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

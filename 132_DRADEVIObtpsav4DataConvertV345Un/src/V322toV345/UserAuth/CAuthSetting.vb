@@ -236,7 +236,7 @@ Public Class CAuthSetting
     End Function
     ''' <summary>
     ''' Turns an extra Active Directory domain into a server entry that keeps the source's own
-    ''' Index. Unlike ChengeBoolean, CBool here throws on an empty or non-Boolean Entry.
+    ''' Index. Entry goes through ChengeBoolean, so an empty Entry reads as False.
     ''' </summary>
     Public Shared Function ConvertList(ByVal source As DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
                                  As DataObjectV345.Device.UserAuth.Parameter.CAuthenticationServerInfo
@@ -245,7 +245,7 @@ Public Class CAuthSetting
 
         With retServerInfo
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

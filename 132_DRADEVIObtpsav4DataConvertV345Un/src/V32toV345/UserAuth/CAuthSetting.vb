@@ -243,7 +243,7 @@ Public Class CAuthSetting
         Dim objAuthenticationServerInfo As New V4.DataObjectV345.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objAuthenticationServerInfo
             .Index = objV30ActiveDirectoryDomainInfo.Index
-            .IsEntryInfo = CType(objV30ActiveDirectoryDomainInfo.Entry, Boolean)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

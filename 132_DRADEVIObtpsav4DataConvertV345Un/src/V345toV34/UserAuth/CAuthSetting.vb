@@ -275,9 +275,7 @@ Namespace V345toV34.UserAuth
 
 			With dest
 				.Index = source.Index
-				' Entry must be text that CBool accepts. Unlike in ChengeBoolean, empty text is
-				' not turned into False here but throws.
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = DataConvertV345.UnityToUnity.V345toV34.Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

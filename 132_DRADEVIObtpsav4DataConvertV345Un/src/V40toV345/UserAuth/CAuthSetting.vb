@@ -270,7 +270,7 @@ Public Class CAuthSetting
 
         With objTmp
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = V40toV345.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
