@@ -336,9 +336,7 @@ Namespace V30toV50.UserAuth
 
             With obj
                 .Index = source.Index
-                ' Entry goes straight through CBool, so unlike ChengeBoolean an empty value is not
-                ' read as False; it throws InvalidCastException.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

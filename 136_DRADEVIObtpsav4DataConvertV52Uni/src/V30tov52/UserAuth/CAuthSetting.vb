@@ -364,7 +364,7 @@ Namespace V30tov52.UserAuth
                 ' Index and the entry flag come from the old list item, so extra domains keep
                 ' their old numbering.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

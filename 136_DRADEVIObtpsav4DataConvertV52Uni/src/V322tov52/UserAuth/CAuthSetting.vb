@@ -381,7 +381,7 @@ Public Class CAuthSetting
             ' Index and Entry come straight from the source domain, so slot numbers depend on the
             ' source data.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -336,7 +336,7 @@ Namespace V32tov52.UserAuth
                 ' Unlike the primary entry, the index comes from the source domain record and is
                 ' not renumbered to match its position in the list.
                 .Index = source.Index '詳細設定を行っているインデックス(1固定)
-                .IsEntryInfo = source.Entry ' かならずｔｒｕｅ ' 登録の有無
+                .IsEntryInfo = DataConvertV52.UnityToUnity.V32tov52.Common.CCommon.ChengeBoolean(source.Entry) ' かならずｔｒｕｅ ' 登録の有無
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -395,9 +395,7 @@ Namespace V40tov52.UserAuth
             With objDest
                 .Index = source.Index
 
-                ' Entry goes through CBool directly, without the empty-value fallback of
-                ' ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DataConvertV52.UnityToUnity.V40tov52.Common.CCommon.ChengeBoolean(source.Entry)
 
                 '"None", "ActiveDirectory", "Nds", "Ntlm"
                 .ServerType = "ActiveDirectory"
