@@ -328,13 +328,12 @@ Namespace V30toV511s.UserAuth
             Dim dest As New V511s.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 
             ' Index is copied from the domain record rather than renumbered, so it does not follow
-            ' the listtables count. CBool raises InvalidCastException if Entry holds a value with
-            ' no Boolean conversion.
+            ' the listtables count. Entry goes through ChengeBoolean, so empty text reads as False.
             With dest
                 'Index
                 .Index = source.Index
                 'IsEntryInfo
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 'ServerType
                 .ServerType = "ActiveDirectory"
                 'ServerName

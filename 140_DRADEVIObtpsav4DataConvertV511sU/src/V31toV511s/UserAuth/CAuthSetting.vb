@@ -373,7 +373,7 @@ Public Class CAuthSetting
             ''ADの場合は登録されているインデックスでIndexを設定
             .Index = source.Index
             ''登録内容を登録
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             ''サーバータイプをActiveDirectoryで登録
             .ServerType = "ActiveDirectory"
             ' The domain name doubles as the server name, which matches the first Active Directory

@@ -245,9 +245,7 @@ Public Class CAuthSetting
         With dest
             ' Index comes from the source entry, not from its position in the list.
             .Index = source.Index
-            ' If Entry is a string, CBool accepts "True", "False" or a numeric string and throws
-            ' InvalidCastException for anything else.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -293,9 +293,7 @@ Namespace V34toV511s.UserAuth
 
             With iinfo
                 .Index = source.Index
-                ' If Entry holds text, CBool must be able to convert it, for example "True",
-                ' "False" or a number. Otherwise the conversion throws.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 ' Redmine #16089 対応
                 ' 日付 2014/10/06
