@@ -371,9 +371,8 @@ Namespace V30toV34.UserAuth
 
             With objNewAuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' Entry goes through CBool rather than ChengeBoolean, so the plain VB conversion
-                ' rules apply to it.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                ' Entry goes through ChengeBoolean, so empty text reads as False.
+                .IsEntryInfo = CConvertCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

@@ -251,7 +251,7 @@ Namespace V30toV40.UserAuth
             'プロパティのコピー
             With objV40ActiveDirectoryDomainInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = objV30ActiveDirectoryDomainInfo.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

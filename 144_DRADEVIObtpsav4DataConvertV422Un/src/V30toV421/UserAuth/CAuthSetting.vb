@@ -313,9 +313,7 @@ Namespace V30toV421.UserAuth
             Dim ret As New DataObjectV421.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With ret
                 .Index = source.Index
-                ' Entry goes through a VB type conversion, which throws if the value cannot be
-                ' converted to Boolean.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

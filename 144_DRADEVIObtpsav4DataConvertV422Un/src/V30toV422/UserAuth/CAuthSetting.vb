@@ -260,7 +260,7 @@ Namespace V30toV422.UserAuth
 				.Index = source.Index
 				' Converted directly rather than through ChengeBoolean, so the empty-text-to-False
 				' rule does not apply here.
-				.IsEntryInfo = CType(source.Entry, Boolean)
+				.IsEntryInfo = DataConvertV422.UnityToUnity.V30toV422.Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -300,7 +300,7 @@ Namespace V31toV34.UserAuth
 
             With retval
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = objV30ActiveDirectoryDomainInfo.Entry
+                .IsEntryInfo = v41_CCOMMON.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

@@ -258,9 +258,8 @@ Namespace V31toV40.UserAuth
 
             With objAuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' This uses CBool where the rest of the file uses ChengeBoolean, so an Entry value
-                ' CBool cannot convert raises an exception here.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                ' Entry goes through ChengeBoolean, as the rest of the file's flags do.
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

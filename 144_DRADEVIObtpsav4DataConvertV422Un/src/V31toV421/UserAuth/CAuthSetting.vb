@@ -296,7 +296,7 @@ Public Class CAuthSetting
             ' The index is taken from the source domain entry, not from its position in the new
             ' list or from iServerInfoIndex.
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

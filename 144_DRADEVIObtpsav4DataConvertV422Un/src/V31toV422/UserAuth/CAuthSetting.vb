@@ -317,9 +317,8 @@ Namespace V31toV422.UserAuth
             With returnValue
 
                 .Index = source.Index
-                ' Entry goes through CBool rather than ChengeBoolean, so the empty-to-False rule
-                ' does not apply here.
-                .IsEntryInfo = CBool(source.Entry)
+                ' Entry goes through ChengeBoolean, so the empty-to-False rule applies here.
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 

@@ -274,7 +274,7 @@ Namespace V322toV421.UserAuth
                 ' Index and entry state come from the source domain entry, so their numbering can
                 ' differ from the list position.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

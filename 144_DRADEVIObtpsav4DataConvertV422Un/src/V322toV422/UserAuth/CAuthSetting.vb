@@ -269,9 +269,9 @@ Namespace V322toV422.UserAuth
 
             With oDest
                 .Index = oSource.Index
-                ' Converted with CBool directly, without the empty-value fallback of
-                ' ChengeBoolean; the domain-to-domain overload copies Entry as it is.
-                .IsEntryInfo = CBool(oSource.Entry)
+                ' Converted with ChengeBoolean, so empty text gives False; the domain-to-domain
+                ' overload copies Entry as it is.
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(oSource.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = oSource.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = oSource.ActiveDirectoryDomain

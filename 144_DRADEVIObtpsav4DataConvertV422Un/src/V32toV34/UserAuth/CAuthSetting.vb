@@ -343,7 +343,7 @@ Namespace V32toV34.UserAuth
 
             With objV34ActiveDirectoryDomainInfo
                 ' Index and Entry are copied unchanged here; the authentication-server overload
-                ' below converts Entry with CBool instead.
+                ' below converts Entry with ChengeBoolean instead.
                 .Index = objV32ActiveDirectoryDomainInfo.Index
                 .Entry = objV32ActiveDirectoryDomainInfo.Entry
 
@@ -419,9 +419,8 @@ Namespace V32toV34.UserAuth
             Dim objV34AuthenticationServerInfo As New V34.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With objV34AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' CBool is applied directly, without ChengeBoolean's empty-value guard, so Entry
-                ' must hold a value CBool accepts or the conversion throws.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                ' ChengeBoolean reads an empty Entry as False.
+                .IsEntryInfo = CUtility.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
 

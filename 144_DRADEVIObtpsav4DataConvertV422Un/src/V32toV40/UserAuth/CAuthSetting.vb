@@ -246,8 +246,8 @@ Namespace V32toV40.UserAuth
             Dim objAuthenticationServerInfo As New v4.DataObjectV40.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With objAuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                ' Entry goes through CBool here, not ChengeBoolean as the other flags do.
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                ' Entry goes through ChengeBoolean, as the other flags do.
+                .IsEntryInfo = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

@@ -259,7 +259,7 @@ Public Class CAuthSetting
             ' Keeps the domain's own Index and entry state, while the server type is always Active
             ' Directory.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -248,7 +248,7 @@ Public Class CAuthSetting
             ' Unlike the primary entry, IsEntryInfo follows the source Entry value rather than
             ' always being True.
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = V4.DataConvertV422.UnityToUnity.V32toV422.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -219,7 +219,7 @@ Public Class CAuthSetting
 		Dim AuthenticationServer As New DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
 		With AuthenticationServer
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)            'ServerNameまたは1項目でも情報があればTrue
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)            'ServerNameまたは1項目でも情報があればTrue
             .ServerType = "ActiveDirectory"             '暫定移行１項目名称変更に伴う変更②
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -244,7 +244,7 @@ Namespace V40toV421.UserAuth
             Dim returnItem As New V421.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With returnItem
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -290,8 +290,8 @@ Namespace V40toV422.UserAuth
                 Dim copySource As New v4.DataObjectV422.Device.UserAuth.Parameter.CAuthenticationServerInfo
                 With copySource
                     .Index = source.Index
-                    ' CBool is applied directly, so Entry must hold a value that CBool accepts.
-                    .IsEntryInfo = CBool( source.Entry )
+                    ' ChengeBoolean reads an empty Entry as False.
+                    .IsEntryInfo = v4.DataConvertV422.UnityToUnity.V40toV422.Common.CCommon.ChengeBoolean(source.Entry)
                     .ServerType = "ActiveDirectory"
                     .ServerName = source.ActiveDirectoryDomain
                     .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
