@@ -394,16 +394,14 @@ Namespace V30toV50.UserAuth
         ' Authenticationリストに設定するActiveDirectoryDomainを変換
         ' ActiveDirectoryMode選択時のコピー元 AuthMode/ServerSetting/ActiveDirectoryDomainInfoList/ xN
         Public Shared Function ConvertList(ByVal source As v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
-            ' Entry goes through CBool directly, so unlike ChengeBoolean an empty Entry throws
-            ' InvalidCastException instead of reading as False.
+            ' Entry goes through ChengeBoolean, so an empty Entry reads as False.
             Dim AuthenticationServerInfo As New v4.DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With AuthenticationServerInfo
                 ' ※括弧内は「AuthenticationServerInfoMode_UI_010s.doc」内のAuthentication設定＜一覧ボタン押下時参照XML変換マッピング定義＞対応コメント
                 ' 上記ファイルは改ページごとにシート化されています
                 ' 「Index」                  :        \:[AuthMode/ServerSetting/ActiveDirectoryDomainInfoList/ActiveDirectoryDomainInfo/Index]
                 .Index = source.Index
-                ' 「Entry」                  :        \:[AuthMode/ServerSetting/ActiveDirectoryDomainInfoList/ActiveDirectoryDomainInfo/Entry]
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 ' 「ServerType」              :        \:ActiveDirectory
                 .ServerType = "ActiveDirectory"
                 ' 「ServerName」             :        \:[AuthMode/ServerSetting/ActiveDirectoryDomainInfoList/ActiveDirectoryDomainInfo/ActiveDirectoryDomain]

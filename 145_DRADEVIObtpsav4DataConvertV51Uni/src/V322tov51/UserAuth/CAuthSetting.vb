@@ -429,7 +429,7 @@ Namespace V322tov51.UserAuth
             With dest
 
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -384,7 +384,7 @@ Namespace V32tov51.UserAuth
                 ' Index and entry state come from the source domain, so these entries are numbered
                 ' by the V32 data rather than by their position in the list.
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -323,14 +323,14 @@ Public Class CAuthSetting
 
     ''' <summary>
     ''' Turns one old domain entry into a server entry and keeps its own Index. Entry is converted
-    ''' with CType, not ChengeBoolean.
+    ''' with ChengeBoolean.
     ''' </summary>
     Public Overloads Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
                                                     As DataObjectV51.Device.UserAuth.Parameter.CAuthenticationServerInfo
         Dim dest As New DataObjectV51.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            .IsEntryInfo = CType(source.Entry, Boolean)
+            .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

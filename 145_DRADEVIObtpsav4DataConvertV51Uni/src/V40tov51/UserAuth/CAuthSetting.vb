@@ -404,7 +404,7 @@ Namespace V40tov51.UserAuth
         ''' <summary>
         ''' Converts one extra Active Directory domain into a server entry. Index and domain name
         ''' are copied from the source, so the entry keeps its 4.0 numbering. Entry goes through
-        ''' CType directly, not ChengeBoolean.
+        ''' ChengeBoolean.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV51.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
@@ -413,7 +413,7 @@ Namespace V40tov51.UserAuth
             With objAuthenticationServerInfo
 
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
 
                 .ServerName = source.ActiveDirectoryDomain
