@@ -364,8 +364,7 @@ Public Class CAuthSetting
 
         With ret
             .Index = source.Index
-            ' CBool throws InvalidCastException if Entry cannot be converted to a Boolean.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = V30toV50.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -331,15 +331,14 @@ Namespace V30toV53.UserAuth
         End Function
 
         ''' <summary>
-        ''' Entry goes through CBool, not ChengeBoolean, so an empty or non-Boolean Entry throws
-        ''' InvalidCastException.
+        ''' Entry goes through ChengeBoolean, so an empty Entry reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim oAdInfo As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             With oAdInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DataConvertV67.UnityToUnity.V30toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

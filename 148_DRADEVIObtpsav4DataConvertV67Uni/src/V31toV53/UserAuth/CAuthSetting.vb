@@ -357,8 +357,8 @@ Public Class CAuthSetting
     End Function
 
     ''' <summary>
-    ''' Turns a domain entry into an ActiveDirectory server entry. CStr and CBool convert Index and
-    ''' Entry; CBool throws InvalidCastException for a value it cannot read as a boolean.
+    ''' Turns a domain entry into an ActiveDirectory server entry. CStr converts Index and
+    ''' ChengeBoolean reads Entry, giving False for empty text.
     ''' </summary>
     Public Shared Overloads Function ConvertList(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
@@ -366,7 +366,7 @@ Public Class CAuthSetting
 
         With objAuth
             .Index = CStr(source.Index)
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain

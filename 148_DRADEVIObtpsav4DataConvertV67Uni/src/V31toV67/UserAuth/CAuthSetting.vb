@@ -450,9 +450,8 @@ Namespace V31toV67.UserAuth
             Dim retVal As New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With retVal
                 .Index = source.Index
-                ' Entry goes through CBool, not ChengeBoolean, so the empty-string-to-False rule
-                ' does not apply here.
-                .IsEntryInfo = CBool(source.Entry)
+                ' Entry goes through ChengeBoolean, so the empty-string-to-False rule applies here.
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

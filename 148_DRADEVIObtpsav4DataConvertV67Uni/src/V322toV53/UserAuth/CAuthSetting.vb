@@ -329,7 +329,7 @@ Namespace V322toV53.UserAuth
 
 
             ' Reuses dest when one is given. Entry is copied as text here, while the one-argument
-            ' overload converts it with CBool.
+            ' overload converts it with ChengeBoolean.
             If dest Is Nothing Then dest = New DataObjectV53.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
             With dest
 
@@ -407,9 +407,7 @@ Namespace V322toV53.UserAuth
             Dim dest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                ' Entry must be "True", "False" or numeric text. CBool throws InvalidCastException
-                ' on anything else, including empty text.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

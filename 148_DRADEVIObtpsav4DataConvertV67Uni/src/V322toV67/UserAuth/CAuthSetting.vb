@@ -350,7 +350,7 @@ Public Class CAuthSetting
         If dest Is Nothing Then dest = New DataObjectV67.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
 
         ' Copies fields one to one. Entry stays a string here, unlike the overload that converts
-        ' it with CBool.
+        ' it with ChengeBoolean.
         With dest
             .Index = source.Index
             .Entry = source.Entry
@@ -436,9 +436,7 @@ Public Class CAuthSetting
         With dest
             ' The source Index is kept, so list positions and Index values need not match.
             .Index = source.Index
-            ' CBool throws InvalidCastException on empty or non-boolean text, whereas
-            ' ChengeBoolean returns False for empty input. Entry must hold a convertible value.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

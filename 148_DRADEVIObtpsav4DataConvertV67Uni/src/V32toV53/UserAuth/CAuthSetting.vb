@@ -436,7 +436,7 @@ Namespace V32toV53.UserAuth
                 ' Index is taken from the source entry, not from its position in the list, so row
                 ' numbers follow the source values.
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = v4.DataConvertV67.UnityToUnity.V32toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -320,7 +320,7 @@ Public Class CAuthSetting
         Dim objAuthServerInfo As New DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objAuthServerInfo
             .Index = source.Index
-            .IsEntryInfo = source.Entry '#632
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry) '#632
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -320,13 +320,13 @@ Namespace V34toV53.UserAuth
 
         ''' <summary>
         ''' Turns one extra domain into a server-table entry that keeps the source Index. Entry goes
-        ''' through CBool directly, without ChengeBoolean's empty-string handling.
+        ''' through ChengeBoolean, so empty text reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = DataConvertV67.UnityToUnity.V34toV53.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

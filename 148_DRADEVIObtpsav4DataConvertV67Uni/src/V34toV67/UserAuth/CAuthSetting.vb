@@ -326,7 +326,7 @@ Public Class CAuthSetting
 
         With objAuthenticationServerInfo
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -333,9 +333,7 @@ Namespace V40toV67.UserAuth
 			Dim auth As v4.DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo = New v4.DataObjectV67.Device.UserAuth.Parameter.CAuthenticationServerInfo
 			With auth
 				.Index = source.Index
-				' The Index comes from the source and is not renumbered against iCnt. Entry goes
-				' through CBool, so ChengeBoolean's empty-to-False rule does not apply here.
-				.IsEntryInfo = CBool(source.Entry)
+				.IsEntryInfo = ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
