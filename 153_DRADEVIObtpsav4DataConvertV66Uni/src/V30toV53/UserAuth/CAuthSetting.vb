@@ -397,7 +397,7 @@ Namespace V30toV53.UserAuth
 
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain

@@ -340,7 +340,7 @@ Namespace V30toV66.UserAuth
             Dim objAuthenticationServerInfo As New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objAuthenticationServerInfo
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

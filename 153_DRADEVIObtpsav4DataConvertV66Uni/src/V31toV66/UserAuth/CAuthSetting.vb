@@ -315,9 +315,7 @@ Namespace V31toV66.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Entry must hold Boolean text. It goes straight to CBool, not ChengeBoolean, so
-                ' an empty value raises InvalidCastException.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
 

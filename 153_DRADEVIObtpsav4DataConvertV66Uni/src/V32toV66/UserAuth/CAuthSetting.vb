@@ -300,14 +300,14 @@ Namespace V32toV66.UserAuth
         End Function
         ''' <summary>
         ''' Builds one ActiveDirectory slot from a domain entry and keeps the entry's own Index.
-        ''' Entry goes straight through CBool, so empty text throws here, unlike ChengeBoolean.
+        ''' Entry goes through ChengeBoolean, so empty text reads as False.
         ''' </summary>
         Public Overloads Shared Function ConvertList(ByVal source As v32Data.Parameter.CActiveDirectoryDomainInfo) _
                                                  As v66Data.Parameter.CAuthenticationServerInfo
             Dim objTmp As New v66Data.Parameter.CAuthenticationServerInfo
             With objTmp
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = V32toV66.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

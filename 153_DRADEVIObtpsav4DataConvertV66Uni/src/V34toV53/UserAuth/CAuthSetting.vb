@@ -332,14 +332,14 @@ Namespace V34toV53.UserAuth
 
         ''' <summary>
         ''' Builds an extra Active Directory server entry from one domain entry. Entry goes through
-        ''' CBool directly, so an empty or non-boolean string raises InvalidCastException here.
+        ''' ChengeBoolean, so an empty string reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As V34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As V53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             Dim destResult As New V53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 
             With destResult
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

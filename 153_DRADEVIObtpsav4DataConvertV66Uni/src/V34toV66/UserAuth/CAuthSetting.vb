@@ -312,9 +312,7 @@ Namespace V34toV66.UserAuth
             Dim objItem As New DataObjectV66.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objItem
                 .Index = source.Index
-                ' Entry is converted with CBool directly, so it must hold convertible text. An
-                ' empty value raises InvalidCastException.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -337,8 +337,7 @@ Public Class CAuthSetting
 
         With dest
             .Index = source.Index
-            ' CBool raises an exception if Entry holds a value it cannot convert.
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -350,9 +350,7 @@ Namespace V40toV66.UserAuth
             With dest
 
                 .Index = source.Index
-                ' CBool is used directly, so Entry must hold "True", "False" or a number; an empty
-                ' value throws instead of becoming False as it would through ChengeBoolean.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
