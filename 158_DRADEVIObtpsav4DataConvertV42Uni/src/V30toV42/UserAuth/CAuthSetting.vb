@@ -282,9 +282,7 @@ Namespace V30toV42.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Converted with CType here, not ChengeBoolean as elsewhere, so the result follows
-                ' the VB conversion rules for the type of Entry.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -227,7 +227,7 @@ Namespace V31toV42.UserAuth
 				' Keeps the domain's own index rather than numbering it by its position in the
 				' server list.
 				.Index = source.Index
-				.IsEntryInfo = CType(source.Entry, Boolean)
+				.IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -289,9 +289,7 @@ Namespace V322toV42.UserAuth
             Dim cAuthServerInfo As New DataObjectV42.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With cAuthServerInfo
                 .Index = source.Index
-                ' Entry goes through CBool directly rather than ChengeBoolean, so an empty text
-                ' value throws here instead of becoming False.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -259,9 +259,8 @@ Namespace V32toV42.UserAuth
 
             With dest
                 .Index = source.Index
-                ' Entry is converted with CType rather than ChengeBoolean, unlike the other flags
-                ' in this class.
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                ' Entry is converted with ChengeBoolean, like the other flags in this class.
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -231,9 +231,7 @@ Namespace V34toV42.UserAuth
                 ' The slot number comes from the source entry, not from its position in the list.
                 ' Padding slots are numbered by count, so the two can differ.
                 .Index = source.Index
-                ' A value that CBool cannot convert raises an exception and stops the whole
-                ' conversion.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -295,7 +295,7 @@ Namespace V40toV42.UserAuth
                 .Index = source.Index ' インデックス
                 ' Unlike the single server entry, the entry state comes from the source instead of
                 ' being forced to True.
-                .IsEntryInfo = source.Entry ' エントリー可否
+                .IsEntryInfo = ChengeBoolean(source.Entry) ' エントリー可否
                 .ServerType = "ActiveDirectory" ' 認証サーバー
                 .ServerName = source.ActiveDirectoryDomain
                 ' ----------
