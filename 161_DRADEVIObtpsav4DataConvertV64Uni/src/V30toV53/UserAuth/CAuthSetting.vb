@@ -406,11 +406,11 @@ Namespace V30toV53.UserAuth
         Public Shared Function ConvertList(ByVal source As V30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As V53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             ' Turns one domain of the domain list into an ActiveDirectory server entry. It keeps
             ' the source's Index rather than its position in the list, and Entry goes through
-            ' CBool directly, not ChengeBoolean.
+            ' ChengeBoolean.
             Dim ret As New V53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With ret
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -398,7 +398,7 @@ Namespace V30toV64.UserAuth
             Dim objRet As New V4DataObject.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With objRet
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

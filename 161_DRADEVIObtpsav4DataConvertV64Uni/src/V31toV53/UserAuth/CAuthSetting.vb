@@ -408,7 +408,7 @@ Namespace V31toV53.UserAuth
 
       With dest
         .Index = source.Index
-        .IsEntryInfo = source.Entry
+        .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
         .ServerType = "ActiveDirectory"
         .ServerName = source.ActiveDirectoryDomain
         .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -356,14 +356,14 @@ Public Class CAuthSetting
     ''' <remarks></remarks>
     Public Shared Function ConvertList(ByVal source As V31.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As V64.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
-        ' Builds a server entry from one AD domain and keeps the source Index. CBool throws on
-        ' empty or non-Boolean Entry text, unlike ChengeBoolean, which maps empty text to False.
+        ' Builds a server entry from one AD domain and keeps the source Index. Entry goes
+        ' through ChengeBoolean, which maps empty text to False.
         Dim objTmp As New V64.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
         With objTmp
             'アクティブディレクトリ
             .Index = source.Index
-            .IsEntryInfo = CBool(source.Entry)
+            .IsEntryInfo = V31toV64.Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

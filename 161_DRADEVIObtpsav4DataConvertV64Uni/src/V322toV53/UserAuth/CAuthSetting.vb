@@ -338,7 +338,7 @@ Namespace V322toV53.UserAuth
             With dest
 
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
 
                 .ServerName = source.ActiveDirectoryDomain

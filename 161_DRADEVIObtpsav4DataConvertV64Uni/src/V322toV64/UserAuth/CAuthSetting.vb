@@ -342,15 +342,15 @@ Namespace V322toV64.UserAuth
         End Function
 
         ''' <summary>
-        ''' Builds the entry for one extra domain and keeps the source's Index. Entry must be
-        ''' convertible by CBool.
+        ''' Builds the entry for one extra domain and keeps the source's Index. Entry is read
+        ''' with ChengeBoolean.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV64.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             Dim dest As New DataObjectV64.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With dest
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = V322toV64.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -372,15 +372,14 @@ Namespace V32toV53.UserAuth
 
         ''' <summary>
         ''' Turns one domain entry into a server entry and keeps its Index. Entry goes through
-        ''' CBool, not ChengeBoolean, so an empty Entry throws InvalidCastException instead of
-        ''' giving False.
+        ''' ChengeBoolean, so an empty Entry gives False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As v3.DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
             Dim result As New v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With result
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain                                                           'ActiveDirectoryドメイン

@@ -347,9 +347,7 @@ Namespace V32toV64.UserAuth
 
             With dest
                 .Index = source.Index
-                ' If Entry holds a string, an empty value is not mapped to False as ChengeBoolean
-                ' does. CBool throws InvalidCastException on it.
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

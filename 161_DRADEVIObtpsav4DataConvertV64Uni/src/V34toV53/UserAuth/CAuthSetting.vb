@@ -396,9 +396,8 @@ Namespace V34toV53.UserAuth
 		End Function
 
 		''' <summary>
-		''' Turns one V34 domain into a server-list entry. Entry goes through CBool directly, so an
-		''' empty or non-boolean string throws InvalidCastException. It does not give False as
-		''' ChengeBoolean would.
+		''' Turns one V34 domain into a server-list entry. Entry goes through ChengeBoolean, so an
+		''' empty string gives False.
 		''' </summary>
 		Public Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
 		As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
@@ -408,7 +407,7 @@ Namespace V34toV53.UserAuth
 			With cActiveDirectoryDomainInfo
 
         .Index = source.Index
-        .IsEntryInfo = CBool(source.Entry)
+        .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
         .ServerType = "ActiveDirectory"
         .ServerName = source.ActiveDirectoryDomain
         .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

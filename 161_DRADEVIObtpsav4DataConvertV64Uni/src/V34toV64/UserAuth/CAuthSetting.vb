@@ -343,7 +343,7 @@ Namespace V34toV64.UserAuth
             ConvertList = New DataObjectV64.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With ConvertList
                 .Index = source.Index
-                .IsEntryInfo = CBool(source.Entry)
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

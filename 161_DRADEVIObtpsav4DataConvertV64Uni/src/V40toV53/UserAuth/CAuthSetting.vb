@@ -335,7 +335,7 @@ Namespace V40toV53.UserAuth
 
 			With dest
 				.Index = source.Index
-				.IsEntryInfo = source.Entry
+				.IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
 				.ServerType = "ActiveDirectory"
 				.ServerName = source.ActiveDirectoryDomain
 				.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

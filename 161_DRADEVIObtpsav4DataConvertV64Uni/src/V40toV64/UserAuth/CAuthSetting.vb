@@ -384,7 +384,7 @@ Namespace V40toV64.UserAuth
 
             With dest
                 .Index = source.Index
-                .IsEntryInfo = source.Entry
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry)
                 '64bit側固定ラベルサーバー側はエントリーのみ
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
