@@ -261,7 +261,7 @@ Namespace V40toV322.UserAuth
 
         ''' <summary>
         ''' Turns one V40 Active Directory domain into a V322 server entry that keeps its V40 index.
-        ''' Entry goes through CBool, so it must be convertible to Boolean.
+        ''' Entry goes through ChengeBoolean, so empty text reads as False.
         ''' </summary>
         Public Shared Function ConvertList(ByVal objV30ActiveDirectoryDomainInfo As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
@@ -269,7 +269,7 @@ Namespace V40toV322.UserAuth
 
             With objV322AuthenticationServerInfo
                 .Index = objV30ActiveDirectoryDomainInfo.Index
-                .IsEntryInfo = CBool(objV30ActiveDirectoryDomainInfo.Entry)
+                .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.Common.CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
 
                 .ServerType = "ActiveDirectory"   '新しいディレクトリ登録種類を発生する.
                 .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain '旧のディレクトリ登録種類を換える新の属性値を発生する.
