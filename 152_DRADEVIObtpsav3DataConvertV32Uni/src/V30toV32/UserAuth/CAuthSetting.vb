@@ -236,7 +236,7 @@ Public Class CAuthSetting
         Dim objV32AuthenticationServerInfo As New DataObjectV32.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objV32AuthenticationServerInfo
             .Index = objV30ActiveDirectoryDomainInfo.Index
-            .IsEntryInfo = objV30ActiveDirectoryDomainInfo.Entry
+            .IsEntryInfo = CCommon.ChengeBoolean(objV30ActiveDirectoryDomainInfo.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = objV30ActiveDirectoryDomainInfo.ActiveDirectoryDomain

@@ -236,7 +236,7 @@ Public Class CAuthSetting
         Dim objV32AuthenticationServerInfo As New DataObjectV32.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With objV32AuthenticationServerInfo
             .Index = objV31ActiveDirectoryDomainInfo.Index
-            .IsEntryInfo = objV31ActiveDirectoryDomainInfo.Entry
+            .IsEntryInfo = CCommon.ChengeBoolean(objV31ActiveDirectoryDomainInfo.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = objV31ActiveDirectoryDomainInfo.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = objV31ActiveDirectoryDomainInfo.ActiveDirectoryDomain
