@@ -236,6 +236,8 @@ Namespace V30toV74.UserAuth
                                     .EnablePrint2 = "All"
                                 ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                     .EnablePrint2 = "BlackOnly"
+                                Else
+                                    .EnablePrint2 = "Off"
                                 End If
                             Else
                                 .EnablePrint2 = "Off"
@@ -247,6 +249,8 @@ Namespace V30toV74.UserAuth
                                     .EnablePrintSend2 = "All"
                                 ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                     .EnablePrintSend2 = "BlackOnly"
+                                Else
+                                    .EnablePrintSend2 = "Off"
                                 End If
                             Else
                                 .EnablePrintSend2 = "Off"
@@ -258,6 +262,8 @@ Namespace V30toV74.UserAuth
                                     .EnableCopy2 = "All"
                                 ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                     .EnableCopy2 = "BlackOnly"
+                                Else
+                                    .EnableCopy2 = "Off"
                                 End If
                             Else
                                 .EnableCopy2 = "Off"
