@@ -373,7 +373,7 @@ Public Class CAuthSetting
         Dim dest As New DataObjectV50.Device.UserAuth.Parameter.CAuthenticationServerInfo() With _
             {
                 .Index = source.Index, _
-                 .IsEntryInfo = source.Entry, _
+                 .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                  .ServerType = "ActiveDirectory",
                  .ServerName = source.ActiveDirectoryDomain
             }

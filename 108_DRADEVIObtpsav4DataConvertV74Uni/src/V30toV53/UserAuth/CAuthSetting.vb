@@ -337,7 +337,7 @@ Namespace V30toV53.UserAuth
 		''' </summary>
 		Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 			Dim serverinfo As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() With
-				{.Index = source.Index, .IsEntryInfo = CBool(source.Entry), .ServerType = "ActiveDirectory", .ServerName = source.ActiveDirectoryDomain}
+				{.Index = source.Index, .IsEntryInfo = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V30toV53.Common.CCommon.ChengeBoolean(source.Entry), .ServerType = "ActiveDirectory", .ServerName = source.ActiveDirectoryDomain}
 			serverinfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
 			SetEditFlag(serverinfo.EditFlag)
 			Return serverinfo

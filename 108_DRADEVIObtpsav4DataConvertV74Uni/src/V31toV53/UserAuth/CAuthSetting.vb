@@ -374,9 +374,9 @@ Namespace V31toV53.UserAuth
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As weltarel3.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As weltarel4.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
-            ' Entry is converted with CBool, so it must be a value that CBool accepts. Otherwise
-            ' an InvalidCastException is thrown.
-            Dim dest As New weltarel4.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {.Index = source.Index, .IsEntryInfo = CBool(source.Entry), .ServerType = "ActiveDirectory", .ServerName = source.ActiveDirectoryDomain}
+            ' Entry goes through ChengeBoolean, like the other text flags, so empty text reads as
+            ' False.
+            Dim dest As New weltarel4.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {.Index = source.Index, .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry), .ServerType = "ActiveDirectory", .ServerName = source.ActiveDirectoryDomain}
             dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
             SetEditFlag(dest.EditFlag)
             Return dest

@@ -319,7 +319,7 @@ Namespace V31toV74.UserAuth
             Dim objCAuthenticationServerInfo As New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo() With _
                 { _
                     .Index = source.Index, _
-                    .IsEntryInfo = CType(source.Entry, Boolean), _
+                    .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                     .ServerType = "ActiveDirectory", _
                     .ServerName = source.ActiveDirectoryDomain _
                 }

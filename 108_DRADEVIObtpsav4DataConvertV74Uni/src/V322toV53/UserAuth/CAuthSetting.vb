@@ -375,11 +375,10 @@ Public Class CAuthSetting
     ''' <remarks>コピー元からデータを変換し，コピー先を返す</remarks>
     Public Shared Function ConvertList(ByVal source As DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
-        ' Entry goes through CBool rather than ChengeBoolean, so no empty value is mapped to False
-        ' here.
+        ' Entry goes through ChengeBoolean, so an empty value is mapped to False here.
         Dim objDest As New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo With {
             .Index = source.Index,
-            .IsEntryInfo = CBool(source.Entry),
+            .IsEntryInfo = ChengeBoolean(source.Entry),
             .ServerType = "ActiveDirectory",
             .ServerName = source.ActiveDirectoryDomain
         }

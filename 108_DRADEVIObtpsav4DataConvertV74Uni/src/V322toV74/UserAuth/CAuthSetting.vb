@@ -317,7 +317,7 @@ Namespace V322toV74.UserAuth
             Dim conDest As New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo
             With conDest
                 .Index = source.Index
-                .IsEntryInfo = CType(source.Entry, Boolean)
+                .IsEntryInfo = DataConvertV74.UnityToUnity.V322toV74.Common.CCommon.ChengeBoolean(source.Entry)
                 .ServerType = "ActiveDirectory"
                 .ServerName = source.ActiveDirectoryDomain
                 .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

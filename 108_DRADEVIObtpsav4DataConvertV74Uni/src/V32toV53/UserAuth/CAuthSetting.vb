@@ -355,7 +355,7 @@ Namespace V32toV53.UserAuth
            As CAuthenticationServerInfo
             Dim dest As New CAuthenticationServerInfo With { _
                 .Index = source.Index, _
-                .IsEntryInfo = CBool(source.Entry), _
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry), _
                 .ServerType = "ActiveDirectory", _
                 .ServerName = source.ActiveDirectoryDomain _
             }

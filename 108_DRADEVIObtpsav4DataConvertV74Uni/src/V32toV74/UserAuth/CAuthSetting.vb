@@ -341,7 +341,7 @@ Public Class CAuthSetting
             ' Index and entry state come from the source domain item, unlike the main server
             ' entry, whose Index is fixed at "1".
             .Index = source.Index
-            .IsEntryInfo = source.Entry
+            .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain

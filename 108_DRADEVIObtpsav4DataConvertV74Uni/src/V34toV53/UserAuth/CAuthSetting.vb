@@ -329,7 +329,7 @@ Namespace V34toV53.UserAuth
             ' numbering rather than their position in the list.
             Dim objDestination As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
                 .Index = source.Index,
-                .IsEntryInfo = CBool(source.Entry),
+                .IsEntryInfo = CCommon.ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
             }

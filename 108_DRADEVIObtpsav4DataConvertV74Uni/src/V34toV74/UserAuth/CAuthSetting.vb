@@ -334,7 +334,7 @@ Namespace V34toV74.UserAuth
             ' number does not follow intIndex.
             Dim dest As New DataObjectV74.Device.UserAuth.Parameter.CAuthenticationServerInfo() With {
                 .Index = source.Index,
-                .IsEntryInfo = CBool(source.Entry),
+                .IsEntryInfo = Common.CCommon.ChengeBoolean(source.Entry),
                 .ServerType = "ActiveDirectory",
                 .ServerName = source.ActiveDirectoryDomain
             }

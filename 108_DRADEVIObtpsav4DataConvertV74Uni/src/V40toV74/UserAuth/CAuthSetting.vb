@@ -335,9 +335,8 @@ Public Class CAuthSetting
         Dim dest As New v74.Device.UserAuth.Parameter.CAuthenticationServerInfo
         With dest
             .Index = source.Index
-            ' CBool is used directly, so ChengeBoolean's empty-to-False rule does not apply to
-            ' Entry.
-            .IsEntryInfo = CBool(source.Entry)
+            ' Entry goes through ChengeBoolean, so an empty value reads as False.
+            .IsEntryInfo = ChengeBoolean(source.Entry)
             .ServerType = "ActiveDirectory"
             .ServerName = source.ActiveDirectoryDomain
             .ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain
