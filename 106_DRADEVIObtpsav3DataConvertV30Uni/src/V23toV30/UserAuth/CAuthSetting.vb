@@ -297,9 +297,9 @@ Public Class CAuthSetting
 
         With objV30AuthenticationServerInfo
             .Index = objV23ActiveDirectoryDomainInfo.Index
-            ' CBool on a string accepts "True"/"False" or a numeric string. Other text throws
-            ' InvalidCastException and stops the whole conversion.
-            .IsEntryInfo = CBool(objV23ActiveDirectoryDomainInfo.Entry)
+            ' Entry goes through ChengeBoolean, like the other text flags, so empty text reads as
+            ' False.
+            .IsEntryInfo = CCommon.ChengeBoolean(objV23ActiveDirectoryDomainInfo.Entry)
             .ServerType = "ActiveDirectory"
             ' The domain name is used both as the slot's server name and as its ActiveDirectory
             ' domain.
