@@ -34,7 +34,6 @@ Namespace SdkLibV322.ComSequence
         Private m_CryptoKey As String 'バックアップ暗号キー
         Private m_ExecuteResult As Boolean
         Private m_Parent As System.Windows.Forms.Form
-        Private m_TrackIDLink As Hashtable
 
         ''' <summary>
         ''' コンストラクタ
@@ -304,7 +303,6 @@ Namespace SdkLibV322.ComSequence
                 ' trackIDLink records old ID to new ID. Example: tracks "5", "9", "12" become "1",
                 ' "2", "3", with the table {"5"->"1", "9"->"2", "12"->"3"}.
                 Me.renumberTrackID(m_targetDevice.DeviceData.Authentication.TrackCollection, trackIDLink)
-                Me.m_TrackIDLink = trackIDLink
                 '[SessionPool][SaaS] サーバ通信のためSession有り
                 result = Me.RegistTrackSetting(m_targetDevice.DeviceData.Authentication.TrackCollection)
                 If Not result Then
@@ -375,7 +373,7 @@ Namespace SdkLibV322.ComSequence
                 'XH57-000,XH57-407 両対応
                 'バックアップデータに対してトラック統合モードの場合Groupボックスへ変更
                 If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
-                    result = Me.ChangeBoxTypeToGroup(Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
+                    result = Me.ChangeBoxTypeToGroup(Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList, trackIDLink)
                     If Not result Then
                         Me.LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
                         Return False
@@ -690,9 +688,10 @@ Namespace SdkLibV322.ComSequence
         ''' BoxOwner情報が変更対象の所持するGrouボックスを検索し変更対象をTrackID指定で所持しているという情報に書き換える
         ''' </summary>
         ''' <param name="oUserBoxList"></param>
+        ''' <param name="oLinkHash">トラックID連番化対応Table（旧ID→新ID）</param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Protected Function ChangeBoxTypeToGroup(ByVal oUserBoxList As CUserBoxList) As Boolean
+        Protected Function ChangeBoxTypeToGroup(ByVal oUserBoxList As CUserBoxList, ByVal oLinkHash As Hashtable) As Boolean
 
             Dim iMonitorID As Integer = 0
             Dim iTimeOut As Integer = 1000
@@ -730,8 +729,8 @@ Namespace SdkLibV322.ComSequence
                         ' The box's TrackID, mapped to its renumbered value, fills both UserName
                         ' and TrackID, with owner type Track.
                         Dim sTrackID As String = oBoxInfo.TrackID
-                        If Me.m_TrackIDLink IsNot Nothing AndAlso sTrackID IsNot Nothing AndAlso Me.m_TrackIDLink.ContainsKey(sTrackID) Then
-                            sTrackID = Convert.ToString(Me.m_TrackIDLink.Item(sTrackID))
+                        If sTrackID IsNot Nothing AndAlso oLinkHash.ContainsKey(sTrackID) Then
+                            sTrackID = Convert.ToString(oLinkHash.Item(sTrackID))
                         End If
                         sREQ = String.Format(sREQ, _
                                              Me.m_AuthKey, _
