@@ -49,7 +49,7 @@ Namespace V53toV30
                 If Not _DeviceData.Authentication Is Nothing Then
                     oDeviceData.Authentication = New v3.DataObjectV30.Device.CAuthentication
                     ' _AppOption is read only when authentication data exists. If it is Nothing
-                    ' here, the exception falls into the Catch below.
+                    ' here, the exception is passed on to the caller.
                     Dim bUserSelect As Boolean = _AppOption.BulkFunctionConvertUserSelect
                     oDeviceData.Authentication.AuthSetting = UserAuth.CAuthSetting.ConvertItem(_DeviceData.Authentication.AuthSetting, Nothing, bUserSelect)
 
@@ -59,7 +59,7 @@ Namespace V53toV30
 
                 oRet = oDeviceData
             Catch ex As System.Exception
-                oRet = oDeviceData
+                Throw
             End Try
             Return oRet
         End Function
