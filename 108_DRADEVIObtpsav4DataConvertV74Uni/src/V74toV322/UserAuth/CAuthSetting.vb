@@ -241,18 +241,19 @@ Namespace V74toV322.UserAuth
                             (.EnablePrintSend2 = "All") OrElse _
                             (.EnableCopy2 = "All") Then
                             ' This overrides the IsPrint values copied above. ColorPrint.IsPrint
-                            ' ends up True in every branch. BwPrint.IsPrint is False only when
-                            ' none of print, print-send and copy is "All" or "BlackOnly". For
-                            ' example, all three "Off" gives BwPrint.IsPrint = False.
+                            ' is True only when one of print, print-send and copy is "All".
+                            ' BwPrint.IsPrint is False only when none of print, print-send and
+                            ' copy is "All" or "BlackOnly". For example, all three "Off" gives
+                            ' BwPrint.IsPrint = False.
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         ElseIf (.EnablePrint2 = "BlackOnly") OrElse _
                             (.EnablePrintSend2 = "BlackOnly") OrElse _
                             (.EnableCopy2 = "BlackOnly") Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
                         If (.EnableScan2 = "Off") AndAlso (.EnableFaxSend2 = "Off") Then
