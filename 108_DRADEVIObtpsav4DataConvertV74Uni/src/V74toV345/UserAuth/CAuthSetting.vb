@@ -243,10 +243,10 @@ Namespace V74toV345.UserAuth
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse _
                                    .EnablePrintSend2 = "BlackOnly" OrElse _
                                     .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
