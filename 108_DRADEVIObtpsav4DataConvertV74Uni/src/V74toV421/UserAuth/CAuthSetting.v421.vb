@@ -214,12 +214,12 @@ ByVal IsNeedTrack As Boolean) As DataObjectV421.Device.UserAuth.CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = True
 
                         ' "All" and "BlackOnly" are checked across print, scan-to-save and copy
-                        ' together; either value in any one of them turns on both color and
-                        ' black-and-white.
+                        ' together; "All" in any one of them turns on both color and
+                        ' black-and-white, otherwise "BlackOnly" in any one turns on black-and-white only.
                         ElseIf .EnablePrint2 = "BlackOnly" _
                         OrElse .EnablePrintSend2 = "BlackOnly" _
                         OrElse .EnableCopy2 = "BlackOnly" Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
 
                         Else
