@@ -157,13 +157,12 @@ Namespace V74toV62.UserAuth
 					.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
 
 					With .FunctionLimit
-						' These five Enable values come from the server setting's function limit.
-						' The flags after them come from the public user's own function limit.
-						.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-						.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-						.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-						.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-						.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+						' All values come from the public user's own function limit.
+						.EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+						.EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+						.EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+						.EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+						.EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 						.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
 
 						.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
