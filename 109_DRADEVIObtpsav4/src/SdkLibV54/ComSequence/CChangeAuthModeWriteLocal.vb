@@ -52,6 +52,8 @@ Public Class CChangeAuthModeWriteLocal
 
 		If Me.m_targetDevice Is Nothing Then
 			Me.m_ExecuteResult = False
+			RaiseEvent TakEnd()
+			Exit Sub
 		End If
 		' Snapshot B02 before WriteDeviceInfo rewrites its authentication and boxes. The result
 		' device is rebuilt from this pre-write copy.
