@@ -145,6 +145,8 @@ Namespace SdkLibV54.ComSequence
             'Login
             If Login() = False Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
@@ -157,12 +159,16 @@ Namespace SdkLibV54.ComSequence
             'Get SupportFunction
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
 
             ' Failures in Connect, Login or GetDeviceInfo_SupportFunction return before this Try,
-            ' so unlock, logout, the log footer and closing the logger are skipped for them. From
-            ' here on, the Finally runs on every Return, including the successful one.
+            ' so unlock is skipped for them, and a Connect failure also skips the log footer and
+            ' closing the logger. From here on, the Finally runs on every Return, including the
+            ' successful one.
             Try
                 'Start DevLock
                 If EnterDeviceLock() = False Then
@@ -178,8 +184,10 @@ Namespace SdkLibV54.ComSequence
 
                 If (iResultGetAuditLogStatus = CSdkSequence.EAuditLogStatus.Full) Then
                     Dim messagebox As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 
@@ -757,8 +765,8 @@ Namespace SdkLibV54.ComSequence
         End Sub
 
         ''' <summary>
-        ''' Each user processed gets AuthNo equal to its index plus one and is marked for
-        ''' registration. With the start index of 0, users at positions 0, 1, 2 get "1", "2", "3".
+        ''' Each user gets AuthNo equal to the start number plus its index plus one and is marked
+        ''' for registration. With the start number of 0, users at positions 0, 1, 2 get "1", "2", "3".
         ''' </summary>
         Private Sub renumberAuthNo(ByVal oUserInfoCollection As CUserInfoCollection, ByVal sAuthType As String)
             Dim startAuthNo As Integer = 0
@@ -767,8 +775,8 @@ Namespace SdkLibV54.ComSequence
                 startAuthNo = 30000
             End If
             'renumber user account
-            For idx As Integer = startAuthNo To oUserInfoCollection.Count - 1
-                Dim newAuthNo As String = (idx + 1).ToString()
+            For idx As Integer = 0 To oUserInfoCollection.Count - 1
+                Dim newAuthNo As String = (startAuthNo + idx + 1).ToString()
                 oUserInfoCollection(idx).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection(idx).AuthCounter.AuthNo = newAuthNo
                 oUserInfoCollection(idx).EditFlag = EEditFlag.Modified
