@@ -53,6 +53,8 @@ Namespace SdkLibV54.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
             ' The result device is copied before any write, so after a failure Device still
             ' returns an unchanged copy of the input.
@@ -130,6 +132,9 @@ Namespace SdkLibV54.ComSequence
             '-----------------------------------------------
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Exit Function
             End If
 
@@ -153,8 +158,10 @@ Namespace SdkLibV54.ComSequence
                 End If
                 If auditLogStatus = EAuditLogStatus.Full Then
                     Dim Msg As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
                 ' For NearFull, progress is paused and the parent form disabled while the user
@@ -399,7 +406,7 @@ Namespace SdkLibV54.ComSequence
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
                     ' Group ownership is restored only when a simple track mode is active. With
                     ' SimpleTrackMode None, Group boxes stay Public.
-                    _Result = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
+                    _Result = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList, oTrackIDLinkTable)
                     If Not _Result Then
                         LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
                         Return False
@@ -627,8 +634,9 @@ Namespace SdkLibV54.ComSequence
         ''' 与えられたボックス情報コレクションから対象となるボックスの属性をGroupに変更する
         ''' </summary>
         ''' <param name="oUserBoxList">オーナーを変更するボックス情報コレクション</param>
+        ''' <param name="oLinkHash">トラックID連番化対応Table（旧ID→新ID）</param>
         ''' <returns>変更結果</returns>
-        Protected Function ChangeBoxTypeToGroup(ByVal oUserBoxList As CUserBoxList) As Boolean
+        Protected Function ChangeBoxTypeToGroup(ByVal oUserBoxList As CUserBoxList, ByVal oLinkHash As Hashtable) As Boolean
             Dim RequestTimeout As Integer = 0
             Dim ConnectionTimeout As Integer = 1000 '1000秒
             Dim Result As Boolean = True
@@ -639,7 +647,11 @@ Namespace SdkLibV54.ComSequence
                     If oUserBoxInfo.ComInf.BoxAttribute.Attribute = "Group" Then
 
                         ' For Group boxes, both UserName and TrackID are filled from the box's
-                        ' TrackID, and ServerIndex is fixed at 1.
+                        ' TrackID, mapped to its renumbered value, and ServerIndex is fixed at 1.
+                        Dim sTrackID As String = oUserBoxInfo.TrackID
+                        If sTrackID IsNot Nothing AndAlso oLinkHash.ContainsKey(sTrackID) Then
+                            sTrackID = Convert.ToString(oLinkHash.Item(sTrackID))
+                        End If
                         Dim strRequestXml As String = String.Format("" & _
                          "<AppReqChangeUserBoxOwner>" & _
                          "<OperatorInfo>" & _
@@ -655,7 +667,7 @@ Namespace SdkLibV54.ComSequence
                          "<BoxInfo>" & _
                          "<BoxID>{4}</BoxID>" & _
                          "</BoxInfo>" & _
-                         "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxInfo.TrackID, oUserBoxInfo.TrackID, oUserBoxInfo.BoxID)
+                         "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, sTrackID, sTrackID, oUserBoxInfo.BoxID)
 
 
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToGroup_In", strRequestXml)
