@@ -256,8 +256,9 @@ Namespace SdkLibV54.ComSequence
                         ' so cleanup skips GetLastOpenApiError.
                         Case EAuditLogStatus.Full
                             Dim dialog As CMessageBox = New CMessageBox
-                            progressResume()
+                            progressSuspend()
                             dialog.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                            progressResume()
 
                             m_IsSuccessed = False : GoTo CATCH_TO_FINALLY
                         Case EAuditLogStatus.NearFull
