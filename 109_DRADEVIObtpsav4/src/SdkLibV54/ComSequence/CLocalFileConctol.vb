@@ -481,6 +481,10 @@ Namespace SdkLibV54.ComSequence
 
             _Container = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
 
+            If _Container Is Nothing Then
+                Return Nothing
+            End If
+
             ' Only the first MfpDataList entry is read.
             Return _Container.MfpDataList(0).IntegratedMfpData.Device
 
