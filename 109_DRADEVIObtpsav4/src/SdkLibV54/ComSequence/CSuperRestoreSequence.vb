@@ -441,7 +441,7 @@ Public Class CSuperRestoreSequence
                 If (myDialogResult = DialogResult.Cancel) Then
                     progressResume()
                     LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TakEnd()
+                    Exit Sub
                 Else
                     'パスワード入力後ボタンがOKの場合',機器データからID,パスワードを取得する。
                     m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -513,7 +513,7 @@ Public Class CSuperRestoreSequence
                 If (myDialogResult = DialogResult.Cancel) Then
                     progressResume()
                     LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TakEnd()
+                    Exit Sub
                 Else
                     'パスワード入力後ボタンがOKの場合
                     m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -523,7 +523,7 @@ Public Class CSuperRestoreSequence
                 If Not Login() Then
                     LastError = ESDKLIBERROR.LOGIN
                     m_result = False
-                    RaiseEvent TakEnd()
+                    Exit Sub
                 End If
             End If
 
@@ -538,7 +538,7 @@ Public Class CSuperRestoreSequence
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
-                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' Everything after this point runs under the device lock, which Finally releases.
@@ -563,9 +563,11 @@ Public Class CSuperRestoreSequence
             ' nearly full one asks the user first, and No cancels.
             If AuditLogStatus = EAuditLogStatus.Full Then
                 Dim msgBox As New CMessageBox
-                progressResume()
+                progressSuspend()
                 'ログがやっぱり溢れている
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
                 Exit Sub
             ElseIf AuditLogStatus = EAuditLogStatus.NearFull Then
