@@ -54,11 +54,12 @@ Namespace SdkLibV54.PublicInterface
         Public Sub Execute()
             ' Runs the admin check inside a modal progress dialog and returns only when the dialog
             ' closes. The results are read afterwards through LoadResult and LastError.
-            Dim form As New DRADEVIO.bt.psa.v4.SdkLibV54.Gui.FCommonProgress
-            form.ComExecutable = m_ComExecutable
-            ' Lets pending window messages be processed before the modal loop starts.
-            Application.DoEvents()
-            form.ShowDialog()
+            Using form As New DRADEVIO.bt.psa.v4.SdkLibV54.Gui.FCommonProgress
+                form.ComExecutable = m_ComExecutable
+                ' Lets pending window messages be processed before the modal loop starts.
+                Application.DoEvents()
+                form.ShowDialog()
+            End Using
         End Sub
         ''' <summary>
         ''' 機器情報制御クラスを取得します。
