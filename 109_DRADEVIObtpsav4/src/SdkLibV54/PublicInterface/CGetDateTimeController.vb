@@ -42,12 +42,13 @@ Namespace SdkLibV54.PublicInterface
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub Execute()
-            Dim form As New DRADEVIO.bt.psa.v4.SdkLibV54.Gui.FCommonProgress
-            form.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            ' Blocks until the dialog closes, so the properties below give this run's results only
-            ' after this returns.
-            form.ShowDialog(Me.m_ParentForm)
+            Using form As New DRADEVIO.bt.psa.v4.SdkLibV54.Gui.FCommonProgress
+                form.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                ' Blocks until the dialog closes, so the properties below give this run's results only
+                ' after this returns.
+                form.ShowDialog(Me.m_ParentForm)
+            End Using
         End Sub
 
         ''' <summary>
