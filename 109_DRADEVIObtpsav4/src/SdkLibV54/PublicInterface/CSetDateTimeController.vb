@@ -44,12 +44,13 @@ Namespace SdkLibV54.PublicInterface
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub Execute()
-            Dim form As New DRADEVIO.bt.psa.v4.SdkLibV54.Gui.FCommonProgress
-            form.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            ' Blocks until the dialog closes. The results are read afterwards through LoadResult
-            ' and LastError.
-            form.ShowDialog(m_ParentForm)
+            Using form As New DRADEVIO.bt.psa.v4.SdkLibV54.Gui.FCommonProgress
+                form.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                ' Blocks until the dialog closes. The results are read afterwards through LoadResult
+                ' and LastError.
+                form.ShowDialog(m_ParentForm)
+            End Using
         End Sub
         ''' <summary>
         ''' 機器情報制御クラスを取得します。
