@@ -261,8 +261,7 @@ Namespace Utility
                 With serverSetting.FunctionLimit
                     .EnableCopy = Nothing
                     ' Values other than "All" or "Off" are left unchanged. A Nothing value throws
-                    ' here, and because the Catch swallows it, the remaining fields keep their old
-                    ' values and Enable* contents.
+                    ' here, and the Catch passes it on to the caller.
                     If .EnableCopy2.Equals("All") Then
                         .EnableCopy2 = "true"
                     ElseIf .EnableCopy2.Equals("Off") Then
@@ -299,7 +298,7 @@ Namespace Utility
                 End With
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         End Sub
