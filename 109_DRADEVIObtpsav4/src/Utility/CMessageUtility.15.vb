@@ -111,9 +111,8 @@ Namespace Utility
             xmlNamespace = New XmlNamespaceManager(xmlDoc.NameTable)
             xmlNamespace.AddNamespace("m", MessageNamespace)
 
-            ' Errors inside this block are caught and not rethrown. returnMessage then keeps the
-            ' full serialized XML assigned above rather than an empty string. A failure in LoadXml
-            ' happens before the block and does propagate.
+            ' Errors inside this block are rethrown after the cleanup in Finally. A failure in
+            ' LoadXml happens before the block and also propagates.
             Try
                 '配列要素（別名）にArraySizeタグ挿入
                 nodeList = xmlDoc.SelectNodes("//ContentInfo")
@@ -263,7 +262,7 @@ Namespace Utility
             msgWeeklyTimer.Append(String.Format("<Enable>{0}</Enable>", _
             WeeklyTimer.OverTime.Enable.ToLower()))
             msgWeeklyTimer.Append(String.Format("<Password>{0}</Password>", _
-            WeeklyTimer.OverTime.Password))
+            ToSafeHtml(WeeklyTimer.OverTime.Password)))
             msgWeeklyTimer.Append("</OverTime>")
             msgWeeklyTimer.Append("<LearningSetting>")
             msgWeeklyTimer.Append(String.Format("<Enable>{0}</Enable>", _
