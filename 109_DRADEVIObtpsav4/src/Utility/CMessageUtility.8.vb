@@ -165,7 +165,7 @@ Partial Public Class CMessageUtility
                 box.ComInf.BoxName = xmlDocument.SelectSingleNode("//BoxInfo/Name/text()").Value                          'BOX名称
                 box.SearchKey = xmlDocument.SelectSingleNode("//BoxInfo/SearchKey/text()").Value                      '検索キー
                 xmlNode = xmlDocument.SelectSingleNode("//BoxInfo/UserName")
-                If Not xmlNode Is Nothing Then
+                If Not xmlNode Is Nothing AndAlso Not xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()") Is Nothing Then
                     box.CreateInf.UserName = xmlDocument.SelectSingleNode("//BoxInfo/UserName/text()").Value                  '指定ユーザー名
                 End If
                 xmlNode = xmlDocument.SelectSingleNode("//BoxInfo/ServerName")
@@ -175,7 +175,7 @@ Partial Public Class CMessageUtility
                     box.ServerName = xmlDocument.SelectSingleNode("//BoxInfo/ServerName/text()").Value   'ホスト名
                 End If
                 xmlNode = xmlDocument.SelectSingleNode("//BoxInfo/TrackID")
-                If Not xmlNode Is Nothing Then
+                If Not xmlNode Is Nothing AndAlso Not xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()") Is Nothing Then
                     box.TrackID = xmlDocument.SelectSingleNode("//BoxInfo/TrackID/text()").Value        'TrackID
                 End If
                 ' These are optional, and box keeps its previous values when they are absent.
