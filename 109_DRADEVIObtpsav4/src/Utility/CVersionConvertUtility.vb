@@ -377,8 +377,8 @@ Public Class CVersionConvertUtility
 
                     target.ScanConfiguration.OriginalSize = source.ScanConfiguration.OriginalSize.Copy
                     ' With automatic size the explicit size fields are removed. A Nothing AutoInfo
-                    ' throws here, and the Catch ends the method before SendGroup is set.
-                    If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                    ' counts as not automatic.
+                    If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                         target.ScanConfiguration.OriginalSize.Dimension = Nothing
                         target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                         target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -395,8 +395,8 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalErase = source.ScanConfiguration.OriginalErase.Copy
                     target.ScanConfiguration.Bind = source.ScanConfiguration.Bind.Copy
                     ' With automatic binding, direction, enable and value are removed. A Nothing
-                    ' AutoInfo throws here, like OriginalSize above.
-                    If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                    ' AutoInfo counts as not automatic, like OriginalSize above.
+                    If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                         target.ScanConfiguration.Bind.Direction = Nothing
                         target.ScanConfiguration.Bind.Enable = Nothing
                         target.ScanConfiguration.Bind.Value = Nothing
@@ -416,26 +416,25 @@ Public Class CVersionConvertUtility
                 target.PrintConfiguration.TextPrintInfo.PageStamp = source.PrintConfiguration.TextPrintInfo.PageStamp.Copy
                 target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = source.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
 
-                ' An empty or "false" Enable clears the whole stamp and leaves only Enable =
-                ' "false". The test is case-sensitive, and an Enable of Nothing throws, ending the
-                ' method through the Catch.
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                ' An empty, missing or "false" Enable clears the whole stamp and leaves only
+                ' Enable = "false". The test is case-sensitive.
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                 End If
 
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                     target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                 End If
 
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                     target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                 End If
 
                 ' HeaderFooterStamp uses "Off" rather than "false" as its disabled value.
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                 End If
@@ -634,11 +633,12 @@ Public Class CVersionConvertUtility
                                               ByVal targetAuth As DataObjectV54.Device.AdminSetting.Permanent.CAuthDeviceSetting,
                                               ByVal sourceAuth As DataObjectV54.Device.AdminSetting.Permanent.CAuthDeviceSetting,
                                               ByVal oapVersion As ExVersion)
-        ' A target without device authentication clears both settings but leaves
-        ' sourceAuth.DeviceAuthMethod as it is.
+        ' A target without device authentication clears both settings and sets
+        ' sourceAuth.DeviceAuthMethod to "None".
         If targetAuth.DeviceAuthMethod.Equals("None") Then
             sourceAuth.CardAuthSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
             sourceAuth.BiometricAuthSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CBiometricAuthSetting
+            sourceAuth.DeviceAuthMethod = "None"
             Return
         ElseIf Not targetAuth.DeviceAuthMethod.Equals(sourceAuth.DeviceAuthMethod) Then
             sourceAuth.CardAuthSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
