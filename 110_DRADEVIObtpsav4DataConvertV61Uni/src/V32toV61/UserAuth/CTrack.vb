@@ -35,9 +35,8 @@ Namespace V32toV61.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Returns 0 and leaves destList untouched when intStartIndex is not below Count -
-                ' 1.
-                If intStartIndex >= .Count - 1 Then
+                ' Returns 0 and leaves destList untouched when intStartIndex is not below Count.
+                If intStartIndex >= .Count Then
                     Return intCount
                 End If
 
