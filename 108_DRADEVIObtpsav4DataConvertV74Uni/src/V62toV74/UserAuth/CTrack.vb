@@ -190,7 +190,7 @@ Public Class CTrack
                 .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                 .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                 .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                 ' On a monochrome device, "BlackOnly" is stored as "All". Any other value,
                 ' including "All", is copied unchanged. Only an exact "BlackOnly" string is
                 ' converted.
