@@ -95,7 +95,7 @@ Namespace V70toV74.UserAuth
             End With
 
             ' This is the number of source records written into target slots. It is 0 when no
-            ' Add/Copy slot was found or intStartIndex is not below Count - 1.
+            ' Add/Copy slot was found or intStartIndex is not below Count.
             Return intSourceIndex
         End Function
 
