@@ -16,8 +16,8 @@ Public Class CTrack
 	''' <summary>
 	''' Overwrites, in order, the destination items from intStartIndex on whose flag is Add or
 	''' Update with converted source items whose flag is Nothing, Add or Update. Returns how many
-	''' were overwritten, and 0 when intStartIndex is at or after the last destination index, e.g.
-	''' start 4 with 5 items.
+	''' were overwritten, and 0 when intStartIndex is past the last destination index, e.g.
+	''' start 5 with 5 items.
 	''' </summary>
 	Public Shared Function MoveCollection(ByVal sourceList As DataObjectV511s.Device.UserAuth.CTrackInfoCollection, ByRef destList As CTrackInfoCollection, ByVal intStartIndex As Integer, ByVal IsMonochrome As Boolean) As Integer
         Dim inds() As Integer = Nothing
