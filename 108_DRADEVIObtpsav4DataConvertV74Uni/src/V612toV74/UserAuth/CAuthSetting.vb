@@ -165,11 +165,11 @@ Namespace V612toV74.UserAuth
                     .ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
 
                     With .FunctionLimit
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                            .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                            .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                            .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                            .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         ' The remaining public-user function limits come from the source's
                         ' PublicUserSetting.FunctionLimit.
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
