@@ -59,4 +59,41 @@ Public Class V74ConvertTests
         Assert.Equal("alice", destUsers(1).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub ThePublicUserKeepsItsOwnLimitsUpToV74()
+        Dim opt As New CAppOption
+        Dim v613Data = DRADEVIO.bt.psa.v4.DataConvertV613.UnityToUnity.V20toV613.CConvertDevice.DataDatatoV613(V23ConvertTests.NewV20Data(), opt, False)
+        v613Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
+        v613Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan = "False"
+        Dim v71Data = DRADEVIO.bt.psa.v4.DataConvertV71.UnityToUnity.V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), opt, False)
+        v71Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
+        v71Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan = "False"
+
+        Assert.Equal("False", V613toV74.CConvertDevice.DataDatatoV74(v613Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V71toV74.CConvertDevice.DataDatatoV74(v71Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+    End Sub
+
+    <Fact>
+    Public Sub TracksKeepTheirOwnFileUploadAndDownloadRightsUpToV74()
+        ' Upload off and download on: each right lands on its own V7.4 flag.
+        Dim opt As New CAppOption
+        Dim v60Data = DRADEVIO.bt.psa.v4.DataConvertV60.UnityToUnity.V20toV60.CConvertDevice.DataDatatoV60(V23ConvertTests.NewV20Data(), opt, False)
+        v60Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileUpload = False
+        v60Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileDownload = True
+        Dim v62Data = DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V20toV62.CConvertDevice.DataDatatoV62(V23ConvertTests.NewV20Data(), opt, False)
+        v62Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileUpload = False
+        v62Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileDownload = True
+        Dim v65Data = DRADEVIO.bt.psa.v4.DataConvertV65.UnityToUnity.V20toV65.CConvertDevice.DataDatatoV65(V23ConvertTests.NewV20Data(), opt, False)
+        v65Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileUpload = False
+        v65Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileDownload = True
+
+        For Each limit As V74.UserAuth.Parameter.CFunctionLimit In {
+                V60toV74.CConvertDevice.DataDatatoV74(v60Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                V62toV74.CConvertDevice.DataDatatoV74(v62Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                V65toV74.CConvertDevice.DataDatatoV74(v65Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit}
+            Assert.False(limit.IsEnableFileUpload)
+            Assert.True(limit.IsEnableFileDownload)
+        Next
+    End Sub
+
 End Class
