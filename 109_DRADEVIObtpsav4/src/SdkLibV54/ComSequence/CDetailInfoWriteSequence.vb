@@ -220,8 +220,9 @@ Namespace SdkLibV54.ComSequence
                 ' A full audit log stops the run before anything is changed on the device.
                 If (auditLogStatus = EAuditLogStatus.Full) Then
                     Dim myMessageBox As CMessageBox = New CMessageBox
-                    Me.progressResume()
+                    Me.progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
                     Return False
                 End If
 
@@ -1711,9 +1712,8 @@ Namespace SdkLibV54.ComSequence
                     Else
                         ' call back counter
                         RaiseProgressEvent(Me.m_ProgressValue)
-                        ' When the countdown reaches zero the loop simply ends and
-                        ' m_PackageWriteResult is left unchanged, so the return value is whatever
-                        ' the callbacks have left in it.
+                        ' When the countdown reaches zero the package write did not finish, so
+                        ' the method returns False.
                         Me.m_CountDownValue = Me.m_CountDownValue - 1
                         If Me.m_CountDownValue <= 0 Then
                             Me.m_PackageWriteResult = False
