@@ -63,6 +63,11 @@ Namespace SdkLibV54.Converter
                     Else
                         Dim registData As CUserInfo = registUserInfo.Copy
                         Dim deviceBaseData As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(registUserInfo.AuthUserSetting.AuthNo)
+                        If deviceBaseData Is Nothing Then
+                            CreateRegistUserListOmitIcCard.Add(registUserInfo.Copy)
+                            Continue For
+                        End If
+                        deviceBaseData = deviceBaseData.Copy
                         ' **** NFCカード情報は、削除対象外とする　****
                         registData.AuthUserSetting.CardAuthData = String.Empty
                         deviceBaseData.AuthUserSetting.CardAuthData = String.Empty
@@ -113,7 +118,7 @@ Namespace SdkLibV54.Converter
                         ' into 0.
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
 
-                        If Not userInfo.UserAuthData.AuthData.Equals(sourceUserInfo.UserAuthData.AuthData) Then
+                        If sourceUserInfo Is Nothing OrElse Not userInfo.UserAuthData.AuthData.Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             CreateIcCardRegiserUserList.Add(userInfo.Copy)
                         End If
                     End If
@@ -136,7 +141,7 @@ Namespace SdkLibV54.Converter
                     ' 0.
                     sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     ' Removal is requested only when the source entry still holds card data.
-                    If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not "".Equals(sourceUserInfo.UserAuthData.AuthData)) Then
+                    If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not String.IsNullOrEmpty(sourceUserInfo.UserAuthData.AuthData)) Then
                         ' Adds the item itself rather than a copy, so the result shares objects
                         ' with userList.
                         CreateIcCardDeleteUserList.Add(userInfo)
@@ -167,7 +172,7 @@ Namespace SdkLibV54.Converter
                         ' An edited user is added for an area only when that area's data differs
                         ' from the source entry with the same number.
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
-                        If Not userInfo.UserAuthData.AuthData.Equals(sourceUserInfo.UserAuthData.AuthData) Then
+                        If sourceUserInfo Is Nothing OrElse Not userInfo.UserAuthData.AuthData.Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             userInfo.UserAuthData.AuthDataArea = "FirstArea"
                             CreateBiometricRegiserUserList_Au102.Add(userInfo.Copy)
                         End If
@@ -182,7 +187,7 @@ Namespace SdkLibV54.Converter
 
                     ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
-                        If Not userInfo.UserAuthData.AuthData2.Equals(sourceUserInfo.UserAuthData.AuthData2) Then
+                        If sourceUserInfo Is Nothing OrElse Not userInfo.UserAuthData.AuthData2.Equals(sourceUserInfo.UserAuthData.AuthData2) Then
                             userInfo.UserAuthData.AuthDataArea = "SecondArea"
                             CreateBiometricRegiserUserList_Au102.Add(userInfo.Copy)
                         End If
@@ -205,7 +210,7 @@ Namespace SdkLibV54.Converter
                 If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted) AndAlso _
                   (userInfo.UserAuthData.AuthData Is Nothing OrElse userInfo.UserAuthData.AuthData.Equals(String.Empty)) Then
                     sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
-                    If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not "".Equals(sourceUserInfo.UserAuthData.AuthData)) Then
+                    If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not String.IsNullOrEmpty(sourceUserInfo.UserAuthData.AuthData)) Then
                         userInfo.UserAuthData.AuthDataArea = "FirstArea"
                         CreateBiometricDeleteUserList_Au102.Add(userInfo.Copy)
                     End If
@@ -735,6 +740,11 @@ Namespace SdkLibV54.Converter
                         ' permission data, is left out.
                         Dim registData As CUserInfo = registUserInfo.Copy
                         Dim deviceBaseData As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(registUserInfo.AuthUserSetting.AuthNo)
+                        If deviceBaseData Is Nothing Then
+                            CreateRegistUserListOmitIcCardForPackage.Add(registUserInfo.Copy())
+                            Continue For
+                        End If
+                        deviceBaseData = deviceBaseData.Copy
 
                         ' **** ユーザーの仕向地データは、すでに設定済みのデータを消してはいけない ****
                         ' **** NFCカード情報は、削除対象外とする　****
