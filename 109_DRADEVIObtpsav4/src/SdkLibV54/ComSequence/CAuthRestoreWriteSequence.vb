@@ -255,6 +255,7 @@ Namespace SdkLibV54.ComSequence
 					RaiseEvent PauseProgress(True)
 					CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
 					RaiseEvent PauseProgress(False)
+					Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 					Return False
 				Else
 					' A nearly full log lets the user choose; No ends with USER_CANCEL.

@@ -223,6 +223,7 @@ Namespace SdkLibV54.ComSequence
                     Me.progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     Me.progressResume()
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 

@@ -252,13 +252,13 @@ Namespace SdkLibV54.ComSequence
                     m_IsSuccessed = False : GoTo CATCH_TO_FINALLY
                 Else
                     Select Case m_GetAuditLogStatus
-                        ' When the log is full the restart is refused. LastError stays NO_ERROR,
-                        ' so cleanup skips GetLastOpenApiError.
+                        ' When the log is full the restart is refused with GET_SUPPORTFUNCTION.
                         Case EAuditLogStatus.Full
                             Dim dialog As CMessageBox = New CMessageBox
                             progressSuspend()
                             dialog.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                             progressResume()
+                            LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
 
                             m_IsSuccessed = False : GoTo CATCH_TO_FINALLY
                         Case EAuditLogStatus.NearFull
