@@ -73,6 +73,8 @@ Namespace SdkLibV54.ComSequence
 			RaiseEvent NextProgress(10)
 			If m_targetDevice Is Nothing Then
 				m_ExecuteResult = False
+				RaiseEvent TakEnd()
+				Exit Sub
 			End If
 
 			' When counters are not restored, each user and track counter is reset to its

@@ -76,10 +76,11 @@ Namespace SdkLibV54.ComSequence
             System.Windows.Forms.Application.DoEvents()
             RaiseEvent NextProgress(10)
 
-            ' With no target device the method returns without raising NextProgress(100) or
-            ' TakEnd, so the caller only sees ExecuteResult = False.
+            ' With no target device the method raises TakEnd and returns with ExecuteResult =
+            ' False.
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
                 Return
             End If
 
