@@ -235,11 +235,15 @@ Namespace SdkLibV54.ComSequence
             If Me.AFTER_LOGIN_WAIT <> 0 Then System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
             If Not Me.GetDeviceInfo_SupportFunction() Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Me.Logout()
+                Me.myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                Me.myLogger.Close()
                 Return False
             End If
 
 			' Connect, login and support-function failures above return before this Try, so the
-			' unlock, logout and log footer in Finally run only from the lock onward.
+			' unlock, logout and log footer in Finally run only from the lock onward. A failed
+			' support-function query logs out and closes the log itself.
 			Try
 				If Not Me.EnterDeviceLock() Then
 					Me.LastError = ESDKLIBERROR.DEVICE_LOCK
