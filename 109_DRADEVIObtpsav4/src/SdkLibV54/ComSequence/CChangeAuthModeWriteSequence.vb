@@ -411,7 +411,7 @@ Namespace SdkLibV54.ComSequence
 
                 'change User Box of Device to Group Mode
                 If (m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.NONE) Then
-                    resu = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
+                    resu = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList, oTrackNumberHash)
                     If (Not resu) Then
                         LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
                         Return False
@@ -630,11 +630,12 @@ Namespace SdkLibV54.ComSequence
         ''' <summary>
         ''' Change BoxType to Group
         ''' </summary>
+        ''' <param name="oLinkHash">old TrackID to renumbered TrackID</param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Protected Function ChangeBoxTypeToGroup(ByVal oUserBoxList As CUserBoxList) As Boolean
-            ' Only Group boxes are sent. The box's TrackID is used both as UserName and as
-            ' TrackID, with ServerIndex fixed at 1.
+        Protected Function ChangeBoxTypeToGroup(ByVal oUserBoxList As CUserBoxList, ByVal oLinkHash As Hashtable) As Boolean
+            ' Only Group boxes are sent. The box's TrackID, mapped to its renumbered value, is
+            ' used both as UserName and as TrackID, with ServerIndex fixed at 1.
             Dim ConnectionID As Integer = 0
             Dim Timeout As Integer = 1000
             Dim Ret As Boolean = True
@@ -650,7 +651,11 @@ Namespace SdkLibV54.ComSequence
                                                 "<NewOwnerInfo><UserType>Track</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>{3}</TrackID></NewOwnerInfo>" + _
                                                 "<BoxInfo><BoxID>{4}</BoxID></BoxInfo>" + _
                                                 "</AppReqChangeUserBoxOwner>"
-                        requestMessage = String.Format(request, m_AuthKey, m_LockKey, oBoxInfo.TrackID, oBoxInfo.TrackID, oBoxInfo.BoxID)
+                        Dim sTrackID As String = oBoxInfo.TrackID
+                        If sTrackID IsNot Nothing AndAlso oLinkHash.ContainsKey(sTrackID) Then
+                            sTrackID = Convert.ToString(oLinkHash.Item(sTrackID))
+                        End If
+                        requestMessage = String.Format(request, m_AuthKey, m_LockKey, sTrackID, sTrackID, oBoxInfo.BoxID)
                         'Request
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToGroup_In", requestMessage)
                         Dim response As String = m_Req.Request("AppReqChangeUserBoxOwner", ConnectionID, Timeout, requestMessage)
