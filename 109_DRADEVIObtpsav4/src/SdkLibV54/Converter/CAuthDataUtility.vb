@@ -220,7 +220,7 @@ Namespace SdkLibV54.Converter
                 If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted) AndAlso _
                   (userInfo.UserAuthData.AuthData2 Is Nothing OrElse userInfo.UserAuthData.AuthData2.Equals(String.Empty)) Then
                     sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
-                    If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not "".Equals(sourceUserInfo.UserAuthData.AuthData2)) Then
+                    If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not String.IsNullOrEmpty(sourceUserInfo.UserAuthData.AuthData2)) Then
                         userInfo.UserAuthData.AuthDataArea = "SecondArea"
                         CreateBiometricDeleteUserList_Au102.Add(userInfo.Copy)
                     End If
