@@ -588,8 +588,9 @@ Namespace Utility
 
             Try
                 '20130425 OFFは送らないため
-                target.WebService.WebService.VerificationStrength.CN = Nothing
-                serializedXml = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
+                Dim webServiceTarget As CDeviceNetworkSetting = target.Copy
+                webServiceTarget.WebService.WebService.VerificationStrength.CN = Nothing
+                serializedXml = CXmlSerializeUtility.GetSerializedXml(webServiceTarget.WebService, GetType(CWebServiceSetting), MessageNamespace)
                 doc.LoadXml(serializedXml)
 
                 TargetNodes = doc.SelectNodes("//ProxySettingList/ProxySetting")
