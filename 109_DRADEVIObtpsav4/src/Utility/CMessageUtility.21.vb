@@ -229,6 +229,7 @@ Namespace Utility
                     End If
                 End If
 
+                Return True
             Catch ex As Exception
 
             End Try
@@ -283,22 +284,26 @@ Namespace Utility
 
                     'Get the Current GMT offset minute
                     newGmtMinute = DateTimeSetting.ComDateTime.TimeZone2.Minute
-                    ' Only a device minute of "30" is rewritten here, so that 9:30 becomes "9.5".
-                    ' Other minute values are joined after the dot as they are.
+                    ' Device minutes of "30", "45" and "15" are rewritten as fractions of an hour,
+                    ' so that 9:30 becomes "9.5". Other minute values are joined after the dot as they are.
                     If newGmtMinute = "30" Then
                         newGmtMinute = "5"
+                    ElseIf newGmtMinute = "45" Then
+                        newGmtMinute = "75"
+                    ElseIf newGmtMinute = "15" Then
+                        newGmtMinute = "25"
                     End If
 
 
                     'Perform datetime calculation to add the hours/minutes
                     If DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper() = "EAST" Then
                         GmtOffsetDiff = String.Format("-{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, newGmtMinute)
-                        dateToConvert = dateToConvert.AddHours(GmtOffsetDiff)
-                        dateToConvert = dateToConvert.AddHours(gmtOffset.Replace(":", "."))
+                        dateToConvert = dateToConvert.AddHours(Double.Parse(GmtOffsetDiff, System.Globalization.CultureInfo.InvariantCulture))
+                        dateToConvert = dateToConvert.AddHours(Double.Parse(gmtOffset.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     ElseIf DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper() = "WEST" Then
                         GmtOffsetDiff = String.Format("{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, newGmtMinute)
-                        dateToConvert = dateToConvert.AddHours(GmtOffsetDiff)
-                        dateToConvert = dateToConvert.AddHours(gmtOffset.Replace(":", "."))
+                        dateToConvert = dateToConvert.AddHours(Double.Parse(GmtOffsetDiff, System.Globalization.CultureInfo.InvariantCulture))
+                        dateToConvert = dateToConvert.AddHours(Double.Parse(gmtOffset.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     Else
                         'Do nothing
                         Return True
