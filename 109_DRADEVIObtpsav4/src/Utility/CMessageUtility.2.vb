@@ -85,8 +85,8 @@ Namespace Utility
                         xmlListTmp = xmlTrack.SelectSingleNode("TotalCounterList")
                         If (xmlListTmp IsNot Nothing) Then
                             ' Replacing the collection drops every counter from earlier reads.
-                            ' When no track in the reply carries this list, the existing list
-                            ' stays as it was.
+                            ' When this track carries no such list, the existing list stays as
+                            ' it was.
                             trackCounter.TotalCounterList = Nothing
                             trackCounter.TotalCounterList = New DataObjectV54.Device.UserAuth.Parameter.CTypeCounterCollection
 
