@@ -450,9 +450,9 @@ Namespace Utility
                             MachineSetting.Index = node.Value
                         End If
 
-                        ' "//Address" under Machine reaches Address at any depth, so a nested
-                        ' Address would also be counted.
-                        node = machineNode.SelectNodes("//Machine//Address/text()", namespaceManager).Item(i)
+                        ' ".//Address" reaches Address at any depth under this machine, so a
+                        ' nested Address would also be matched.
+                        node = machineNode.SelectSingleNode(".//Address/text()", namespaceManager)
                         If Not node Is Nothing Then
                             MachineSetting.Address = node.Value
                         End If
