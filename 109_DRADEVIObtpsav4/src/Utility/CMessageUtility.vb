@@ -559,7 +559,7 @@ Namespace Utility
                 Else
                     Cnt = 0
                     resultvalue = doc.SelectNodes("//AuthCounterList/AuthCounter")
-                    ' Cnt is the position of the current AuthCounter. Every per-user lookup below
+                    ' Cnt is the position of the current AuthCounter. The AuthNo lookup below
                     ' is taken by that same position from a search over the whole document.
                     For Each node As XmlNode In resultvalue
 
