@@ -55,13 +55,14 @@ Namespace V32toV61.UserAuth
 
                 If intNewItem > 0 Then
                     ' Source items flagged None, Add or Update fill the marked slots in order, and
-                    ' any other flag is skipped. There must be at least as many marked slots as
-                    ' such items, or reading intList past its end throws.
+                    ' any other flag is skipped. Once the marked slots run out, the remaining items
+                    ' are left out.
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intCount >= intNewItem Then Exit For
                                 ConvertItem(item, .Item(intList(intCount)))
                                 intCount += 1
                         End Select

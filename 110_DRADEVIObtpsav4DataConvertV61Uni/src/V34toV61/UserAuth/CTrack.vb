@@ -52,9 +52,8 @@ ByVal intStartIndex As Integer) As Integer
         objDest = CType(destList, v4.DataObjectV61.Device.UserAuth.CTrackInfoCollection)
 
         i = intStartIndex
-        ' When the start index is at or past the last element, no slot is collected and 0 is
-        ' returned.
-        If (i >= objDest.Count - 1) Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If (i > objDest.Count - 1) Then
             ' Nothing
         Else
             ' Only entries flagged UPDATE or DELETE, from the start index on, are collected as
@@ -80,6 +79,7 @@ ByVal intStartIndex As Integer) As Integer
                             ' no slot. For example, dest flags [NON, UPDATE, DELETE] from the
                             ' start index give two slots; sources [ADD, DELETE, UPDATE] fill them
                             ' with the first and third entries, and 2 is returned.
+                            If k >= j Then Exit For
                             ConvertItem(objSource, objDest.Item(ia_SourceIndexList(k)))
                             k += 1
                         Case Else

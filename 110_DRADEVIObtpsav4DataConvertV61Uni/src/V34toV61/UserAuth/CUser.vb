@@ -37,9 +37,9 @@ Namespace V34toV61.UserAuth
             Dim intIndex As Integer
             Dim intCount As Integer = 0
 
-            ' Nothing is done unless intStartIndex is below destList.Count - 1. For example, Count
-            ' 5 and start 2 scan slots 2 to 4.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done when intStartIndex is past the last index. For example, Count 5
+            ' and start 2 scan slots 2 to 4.
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
@@ -64,6 +64,7 @@ Namespace V34toV61.UserAuth
                             Case SrcCommon.CEnumDefine.EEditFlag.Appended, _
                                 SrcCommon.CEnumDefine.EEditFlag.Modified, _
                                 SrcCommon.CEnumDefine.EEditFlag.Registered
+                                If intIndex >= intCount Then Exit For
                                 ConvertItem(objDevice, destList(intListIndex(intIndex)), oAppOption)
                                 intIndex += 1
                         End Select

@@ -49,7 +49,7 @@ Public Class CTrack
 		Dim counter As Integer = 0
 
 		With destList
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				' Look for items which have EditFlag = Add/Updated
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
@@ -73,6 +73,7 @@ Public Class CTrack
 							' EditFlag = Nothing, Add, Updated
 							Case V401Common.CEnumDefine.EEditFlag.Registered, V401Common.CEnumDefine.EEditFlag.Appended, V401Common.CEnumDefine.EEditFlag.Modified
 								' Update data
+								If counter >= intResult Then Exit For
 								ConvertItem(item, .Item(indexes(counter)))
 								counter += 1
 						End Select

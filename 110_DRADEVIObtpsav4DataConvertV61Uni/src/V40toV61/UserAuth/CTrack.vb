@@ -43,8 +43,8 @@ Namespace V40toV61.UserAuth
 
             With destList
                 ' Only entries from intStartIndex onward are considered, and only when
-                ' intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' intStartIndex is at most Count - 1.
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         ' Collects the positions of entries flagged Add or Update. The empty Add
                         ' and Update arms fall through to be recorded, while every other flag
@@ -72,6 +72,7 @@ Namespace V40toV61.UserAuth
                                 Case V40Common.CEnumDefine.EEditFlag.Registered, V40Common.CEnumDefine.EEditFlag.Appended, V40Common.CEnumDefine.EEditFlag.Modified
                                     ' The entry is converted in place. Because destList is ByRef,
                                     ' the caller's collection sees the change.
+                                    If intSourceIndex >= intArrayCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intIndexArray(intSourceIndex)))
                                     intSourceIndex = intSourceIndex + 1
                                 Case Else

@@ -46,7 +46,7 @@ Public Class CUser
 
         With destList
             '開始位置の次データからループ
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Only entries flagged Add or Delete from the start index onward become reusable
                 ' slots, and their indices are kept in ascending order.
                 For intCnt = intStartIndex To .Count - 1
@@ -66,8 +66,7 @@ Public Class CUser
                 ' Source entries flagged None, Add or Update fill the slots in order, while Delete
                 ' entries are skipped and take no slot. Example: slots at 3 and 5 and sources Add,
                 ' Delete, Update put source 0 into index 3 and source 2 into index 5, and 2 is
-                ' returned. The number of non-deleted source entries must not exceed the slot
-                ' count.
+                ' returned. Once the slots run out, the remaining entries are left out.
                 If intDestCnt > 0 Then
                     '上書きデータが存在する場合、コピー
                     For Each oData As V40Device.UserAuth.CUserInfo In sourceList
@@ -78,6 +77,7 @@ Public Class CUser
                                  V40Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing entry is passed as dest, so it is changed in place
                                 ' and keeps its position in the list.
+                                If sourceCnt >= intDestCnt Then Exit For
                                 ConvertItem(oData, .Item(ArrageIndex(sourceCnt)), oAppOption)
                                 sourceCnt = sourceCnt + 1
                             Case V40Device.Common.CEnumDefine.EEditFlag.Deleted

@@ -34,10 +34,8 @@ Namespace V41toV61.UserAuth
             Dim ret As Integer = 0
             Dim info As DataObjectV41.Device.UserAuth.CTrackInfo
             With destList
-                ' Rows from intStartIndex to the end must number at least two, or nothing is
-                ' copied. Example: with Count = 5, a start of 3 proceeds but a start of 4 returns
-                ' 0.
-                If intStartIndex >= (.Count - 1) Then Return ret  ' 転送しないか、転送する行が存在しない場合
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex > (.Count - 1) Then Return ret  ' 転送しないか、転送する行が存在しない場合
 
                 ' 新規データが1件も追加されなかった場合は行追加不可と判断する
                 For i = intStartIndex To .Count - 1
@@ -56,6 +54,7 @@ Namespace V41toV61.UserAuth
                         Select Case info.EditFlag
                             Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 追加, 更新, 削除の場合はコピー
+                                If ret >= num Then Exit For
                                 ConvertItem(info, .Item(intSame(ret)))
                                 ret = ret + 1
 

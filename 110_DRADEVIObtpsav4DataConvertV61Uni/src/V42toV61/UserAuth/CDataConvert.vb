@@ -40,9 +40,8 @@ Namespace V42toV61.UserAuth
             Dim sourceWork As DataObjectV42.Device.UserAuth.CUserInfo
             With destList
 
-                ' Nothing is moved unless intStartIndex is below Count - 1, and then the method
-                ' returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     ' Records, in order, the positions from intStartIndex onward whose destination
                     ' item is flagged _Add or _Update.
                     For intIndex = intStartIndex To .Count - 1
@@ -73,6 +72,7 @@ Namespace V42toV61.UserAuth
                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified,
                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'エラーインデックス指定の場合のみ変換実行
+                                    If intParseIndex >= iErrCount Then Exit For
                                     ConvertItem(sourceWork, .Item(intIndexList(intParseIndex)), oAppOption)
                                     ' intParseIndex counts the conversions done and is the value
                                     ' returned.

@@ -47,9 +47,8 @@ Public Class CAbbr
         Dim key() As Integer = Nothing
         Dim j As Integer = 0
         Dim idx As Integer = 0
-        ' Nothing is moved unless at least two slots lie from intStartIndex to the end of
-        ' destList. Otherwise the function returns 0 and destList is left unchanged.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 ' Target slots whose flag is DEL or NEW are treated as free and may be
                 ' overwritten. Slots with any other flag are never touched.
@@ -76,10 +75,10 @@ Public Class CAbbr
                             DataObj54.Common.CEnumDefine.EEditFlag.Registered, _
                             DataObj54.Common.CEnumDefine.EEditFlag.Appended
                             If IsEnableSendMode(oldData) Then
-                                ' Qualifying source entries fill the free slots in order. If there
-                                ' are more of them than free slots, key(idx) throws
-                                ' IndexOutOfRangeException. Example: free slots {2, 4} and three
-                                ' qualifying entries fail on the third.
+                                ' Qualifying source entries fill the free slots in order. Once the
+                                ' free slots run out, the remaining entries are left out. Example:
+                                ' free slots {2, 4} and three qualifying entries write the first two.
+                                If idx >= j Then Exit For
                                 ConvertItem(oldData, destList.Item(key(idx)))
                                 idx += 1
                             End If

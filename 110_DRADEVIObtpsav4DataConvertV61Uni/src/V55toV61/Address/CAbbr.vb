@@ -48,9 +48,8 @@ Namespace V55toV61.Address
             ' データ詰め整理フラグイニシャライズ
             intIndexArray = 0
 
-            ' Nothing is written, and 0 is returned, unless intStartIndex is below the last index
-            ' of destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For Cursor = intStartIndex To destList.Count - 1
                     Select Case destList(Cursor).EditFlag
                         Case V61.Device.Common.CEnumDefine.EEditFlag.Registered, V61.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -70,10 +69,10 @@ Namespace V55toV61.Address
                             Case EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Deleted
                                 ' macで来たものがNoSetでなければ詰める
                                 If IsEnableSendMode(src) = True Then
-                                    ' Qualifying sources must not outnumber the free slots, since
-                                    ' one more indexes past intArrayTarget and throws. The slot's
-                                    ' existing object is filled in place, so fields ConvertItem
-                                    ' does not set keep their old values.
+                                    ' Once the free slots run out, the remaining qualifying sources
+                                    ' are left out. The slot's existing object is filled in place,
+                                    ' so fields ConvertItem does not set keep their old values.
+                                    If intCountMove >= intIndexArray Then Exit For
                                     ConvertItem(src, destList(intArrayTarget(intCountMove)))
                                     intCountMove = intCountMove + 1
                                 End If

@@ -30,9 +30,8 @@ Public Class CTrack
         Dim i As Integer, intCount As Integer = 0
         Dim indexList() As Integer = Nothing
         Dim intTargetCount As Integer = 0
-        ' Nothing is scanned or copied unless intStartIndex is below destList.Count - 1. For
-        ' example, with a Count of 5, a start of 4 or more returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
 
             ' Collects the indexes of dest items flagged MoveToAdd or MoveToEnd, in ascending
             ' order from intStartIndex. indexList grows by one entry for each match.
@@ -56,6 +55,7 @@ Public Class CTrack
                         Case V55.Common.CEnumDefine.EEditFlag.Appended, V55.Common.CEnumDefine.EEditFlag.Modified, V55.Common.CEnumDefine.EEditFlag.Registered
                             ' ConvertItem writes into the existing dest object, so its return
                             ' value is not needed here.
+                            If intCount >= intTargetCount Then Exit For
                             ConvertItem(item, destList.Item(indexList(intCount)), IsMonochrome)
                             intCount += 1
                     End Select

@@ -55,7 +55,7 @@ Namespace V60toV61.UserAuth
                 '''''''''''''Get target for update here '''''''''''''''
                 '#3321 Remove EEditFlag.Delete condition
                 '#29970 Add EEditFlag.Replace condition
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects the indexes of destination entries flagged Update or Replace. Any
                     ' other flag leaves that entry untouched.
                     For i = intStartIndex To .Count - 1
@@ -86,6 +86,7 @@ Namespace V60toV61.UserAuth
                                 Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                                     ' The return value is ignored because the destination entry is
                                     ' filled in place.
+                                    If intCount1 >= intCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intIndex(intCount1)), oAppOption, IsMonochrome)
                                     intCount1 = intCount1 + 1
                             End Select

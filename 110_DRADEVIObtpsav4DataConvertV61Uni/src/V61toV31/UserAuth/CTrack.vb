@@ -32,10 +32,8 @@ Namespace V61toV31.UserAuth
 
             With DirectCast(destList, Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfoCollection)
 
-                ' Nothing is moved and 0 is returned unless at least two entries lie from
-                ' intStartIndex onward. For example, with Count = 5 and intStartIndex = 4 the
-                ' block is skipped.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For intWorkCounter = intStartIndex To .Count - 1
 
                         ' Entries flagged insert or original from intStartIndex onward are
@@ -57,12 +55,12 @@ Namespace V61toV31.UserAuth
                     If intSurplusCounter > 0 Then
 
                         ' Each source entry flagged original, update or delete overwrites the next
-                        ' collected slot in order. Insert-flagged source entries are skipped, so
-                        ' the number of matching source entries must stay within
-                        ' intSurplusCounter.
+                        ' collected slot in order. Insert-flagged source entries are skipped. Once
+                        ' the intSurplusCounter slots run out, the remaining entries are left out.
                         For Each trackInfo As Global.DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.CTrackInfo In sourceList
                             Select Case trackInfo.EditFlag()
                                 Case Global.DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, Global.DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, Global.DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intMoveCounter >= intSurplusCounter Then Exit For
                                     ConvertItem(trackInfo, .Item(arrIndex(intMoveCounter)))
                                     intMoveCounter += 1
                                 Case Else

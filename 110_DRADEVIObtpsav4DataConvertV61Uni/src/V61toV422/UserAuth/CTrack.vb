@@ -27,9 +27,8 @@ Namespace V61toV422.UserAuth
             Dim intNewItemIndex As Integer = 0
 
             With destList
-                ' Nothing is written unless intStartIndex is below the last index of destList.
-                ' With 5 entries, a start of 4 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1 Step 1
                         ' Add and Update have empty bodies and fall through to record the index.
                         ' Every other flag is skipped.
@@ -49,13 +48,13 @@ Namespace V61toV422.UserAuth
 
                         ' Source entries flagged Origin, Add or Update are paired by position with
                         ' the collected slots. The first such entry goes to the first slot, and so
-                        ' on. If there are more such entries than slots, aryNewItemIndex is
-                        ' indexed past its end and throws.
+                        ' on. Once the slots run out, the remaining entries are left out.
                         For Each item In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intNewItemIndex >= intNewItemCount Then Exit For
                                     ConvertItem(item, .Item(aryNewItemIndex(intNewItemIndex)))
                                     intNewItemIndex += 1
                             End Select
