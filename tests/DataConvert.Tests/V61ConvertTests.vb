@@ -51,4 +51,31 @@ Public Class V61ConvertTests
         Assert.True(trackLimit.IsEnableFileDownload)
     End Sub
 
+    <Fact>
+    Public Sub TracksAndUsersMovedFromV32ToV61FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' The V6.1 list's last entry is its only free slot: the first of two qualifying V3.2
+        ' entries fills it, and the second finds no slot left.
+        Dim opt As New CAppOption
+        Dim v32Data As DRADEVIO.bt.psa.v3.DataObjectV32.Device.CDeviceData = DRADEVIO.bt.psa.v3.DataConvertV32.UnityToUnity.V30toV32.CConvertDevice.DataDataToV32(V31ConvertTests.NewV30Data())
+        Dim tracks As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfoCollection = v32Data.Authentication.TrackCollection
+        tracks(0).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+        tracks.Add(tracks(0))
+        Dim destTracks As V61.UserAuth.CTrackInfoCollection = V32toV61.UserAuth.CTrack.CreateCollection(tracks)
+        destTracks(0).EditFlag = V61.Common.CEnumDefine.EEditFlag.Deleted
+        destTracks(1).EditFlag = V61.Common.CEnumDefine.EEditFlag.Modified
+        destTracks(1).TrackSetting.TrackName = "free"
+        Assert.Equal(1, V32toV61.UserAuth.CTrack.MoveCollection(tracks, destTracks, 1))
+        Assert.Equal("Accounting", destTracks(1).TrackSetting.TrackName)
+
+        Dim users As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfoCollection = v32Data.Authentication.UserCollection
+        users(0).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+        users(1).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+        Dim destUsers As V61.UserAuth.CUserInfoCollection = V32toV61.UserAuth.CUser.CreateCollection(users, opt)
+        destUsers(0).EditFlag = V61.Common.CEnumDefine.EEditFlag.Deleted
+        destUsers(1).EditFlag = V61.Common.CEnumDefine.EEditFlag.Appended
+        destUsers(1).AuthUserSetting.UserName = "free"
+        Assert.Equal(1, V32toV61.UserAuth.CUser.MoveCollection(users, destUsers, 1, opt))
+        Assert.Equal("alice", destUsers(1).AuthUserSetting.UserName)
+    End Sub
+
 End Class
