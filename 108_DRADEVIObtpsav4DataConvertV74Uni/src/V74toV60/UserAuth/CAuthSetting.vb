@@ -155,15 +155,12 @@ Namespace V74toV60.UserAuth
 
                     .ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
 
-					' These five Enable values come from the server setting's function limits, not
-					' from the public user's own; the remaining flags below come from the public
-					' user.
 					With .FunctionLimit
-						.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-						.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-						.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-						.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-						.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+						.EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+						.EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+						.EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+						.EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+						.EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 						.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
 						.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
