@@ -102,7 +102,7 @@ Namespace V74toV63.UserAuth
 
             End If
 
-            ' This is the number of slots filled. It is 0 when intStartIndex is at or past the
+            ' This is the number of slots filled. It is 0 when intStartIndex is past the
             ' last index of destList, or when no free slot is found.
             Return lngMoveCount
 
