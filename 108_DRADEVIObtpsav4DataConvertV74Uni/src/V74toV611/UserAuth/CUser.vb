@@ -51,7 +51,7 @@ Public Class CUser
         With destList
 
             '2) インデックス指定のコピー先の位置から、EditFlagが”編集なし”以外のアイテムに、配列に各アイテムのインデックスを格納する
-            '　　指定されたインデックスが最大の場合は、加工対象となる情報がないため、処理終了
+            '　　指定されたインデックスが最大を超える場合は、加工対象となる情報がないため、処理終了
             If intStartIndex > .Count - 1 Then GoTo END_PROC
 
             ' Collects, in ascending order, the indexes of items flagged eDelete or eEdit; every
