@@ -40,7 +40,7 @@ Public Class CUser
         Dim intIndex As Integer = 0
 
         With destList
-            '編集開始位置が最後の項目でない場合
+            '編集開始位置が最後の項目を超えていない場合
             If intStartIndex <= .Count - 1 Then
                 '空きのインデックスを抽出
                 For i As Integer = intStartIndex To .Count - 1
