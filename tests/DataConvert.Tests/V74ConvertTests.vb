@@ -37,6 +37,28 @@ Public Class V74ConvertTests
     End Sub
 
     <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsDownToV6xAndV7x()
+        Dim opt As New CAppOption
+        Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
+        v74Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
+        v74Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan = "False"
+
+        Assert.Equal("False", V74toV60.CConvertDevice.DataDataToV60(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV61.CConvertDevice.DataDataToV61(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV612.CConvertDevice.DataDatatoV612(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV613.CConvertDevice.DataDatatoV613(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV62.CConvertDevice.DataDatatoV62(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV63.CConvertDevice.DataDatatoV63(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV64.CConvertDevice.DataDatatoV64(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV65.CConvertDevice.DataDatatoV65(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV66.CConvertDevice.DataDatatoV66(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV66s.CConvertDevice.DataDatatoV66s(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV67.CConvertDevice.DataDatatoV67(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV70.CConvertDevice.DataDatatoV70(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+        Assert.Equal("False", V74toV71.CConvertDevice.DataDatatoV71(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
+    End Sub
+
+    <Fact>
     Public Sub TracksAndUsersMovedUpToV74FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
         ' The V7.4 list's last entry is its only free slot: the first of two qualifying V2.0
         ' entries fills it, and the second finds no slot left.
