@@ -66,7 +66,7 @@ Namespace V74toV41.UserAuth
                     End If
                 End If
             End With
-            ' Number of slots filled. It is zero when the start index is not below Count - 1 or
+            ' Number of slots filled. It is zero when the start index is past the last index or
             ' when no destination entry has a matching flag.
             Return jmax
 
