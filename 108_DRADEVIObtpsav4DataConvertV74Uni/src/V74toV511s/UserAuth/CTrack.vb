@@ -58,8 +58,8 @@ Public Class CTrack
             End Select
         Next
 
-        ' This is the number of slots written, which equals the number of qualifying source
-        ' entries.
+        ' This is the number of slots written, which is the number of qualifying source
+        ' entries, capped at the number of edit or delete slots.
         Return intResultCount
     End Function
 
