@@ -92,7 +92,7 @@ Namespace V74toV53.UserAuth
                     End If
                 End If
             End With
-            ' k is the number of destination slots that were filled, which is also the number of
+            ' k is the number of destination slots that were filled, which is at most the number of
             ' qualifying source items.
             Return k
         End Function
