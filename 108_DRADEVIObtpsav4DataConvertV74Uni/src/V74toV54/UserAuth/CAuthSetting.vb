@@ -236,14 +236,11 @@ Namespace V74toV54.UserAuth
                     End With
 
                     With .FunctionLimit
-                        ' These five strings come from AuthMode.ServerSetting.FunctionLimit, not
-                        ' from PublicUserSetting.FunctionLimit. The public user therefore gets the
-                        ' server-side limit values.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
                         ' The remaining flags come from the public user's own function limits.
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
