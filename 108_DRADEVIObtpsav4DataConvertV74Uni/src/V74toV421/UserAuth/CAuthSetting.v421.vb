@@ -225,7 +225,7 @@ ByVal IsNeedTrack As Boolean) As DataObjectV421.Device.UserAuth.CAuthSetting
                         Else
                             ' Reached when none of the three is "All" or "BlackOnly", for example
                             ' when all are "Off".
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
