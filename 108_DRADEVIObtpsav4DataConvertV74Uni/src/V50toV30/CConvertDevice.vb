@@ -19,8 +19,7 @@ Namespace V50toV30
         End Function
 
         ''' <summary>
-        ''' Any exception is caught, and the partly filled DeviceData is returned instead of the
-        ''' exception propagating.
+        ''' Any exception is passed on to the caller, so no partly filled DeviceData is returned.
         ''' </summary>
         Public Shared Function DataDataToV30(ByVal _DeviceData As v4.DataObjectV50.Device.CDeviceData, ByVal _AppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As v3.DataObjectV30.Device.CDeviceData
             Dim DeviceData As New v3.DataObjectV30.Device.CDeviceData
@@ -51,7 +50,7 @@ Namespace V50toV30
                 Return DeviceData
 
             Catch ex As Exception
-
+                Throw
             End Try
 
             Return DeviceData

@@ -52,10 +52,9 @@ Namespace V74toV30
                 End If
                 Return DevDataV30
             Catch ex As Exception
-                ' Any failure, including a Nothing _AppOption, returns the partly converted
-                ' object. Sections finished before the error are kept and later ones stay as
-                ' created.
-                Return DevDataV30
+                ' Any failure, including a Nothing _AppOption, is passed on to the caller, so no
+                ' partly converted object is returned.
+                Throw
             End Try
         End Function
 
