@@ -118,4 +118,56 @@ Public Class V74ConvertTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsGoingDownToV5x()
+        ' The public user is a user of its own on the device: the server setting's limits are not its own.
+        Dim opt As New CAppOption
+        Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
+        v74Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "All"
+        v74Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+
+        Assert.Equal("Off", V74toV50.CConvertDevice.DataDataToV50(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV52.CConvertDevice.DataDataToV52(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV521.CConvertDevice.DataDataToV521(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV53.CConvertDevice.DataDataToV53(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV54.CConvertDevice.DataDataToV54(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV55.CConvertDevice.DataDataToV55(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+    End Sub
+
+    <Fact>
+    Public Sub PublicUserWithoutColourLimitsGetsNoColourPrintOnV322V345AndV421()
+        Dim opt As New CAppOption
+        Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
+        Dim limit = v74Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+        limit.EnablePrint2 = "BlackOnly"
+        limit.EnablePrintSend2 = "Off"
+        limit.EnableCopy2 = "Off"
+
+        ' Black only: black-and-white printing, no colour.
+        Dim v322 = V74toV322.CConvertDevice.DataDataToV322(v74Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v322.ColorPrint.IsPrint)
+        Assert.True(v322.BwPrint.IsPrint)
+        Dim v345 = V74toV345.CConvertDevice.DataDataToV345(v74Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v345.ColorPrint.IsPrint)
+        Assert.True(v345.BwPrint.IsPrint)
+        Dim v421 = V74toV421.CConvertDevice.DataDataToV421(v74Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v421.ColorPrint.IsPrint)
+        Assert.True(v421.BwPrint.IsPrint)
+
+        ' Print, print-send and copy all off: no printing at all.
+        limit.EnablePrint2 = "Off"
+        Assert.False(V74toV322.CConvertDevice.DataDataToV322(v74Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+        Assert.False(V74toV345.CConvertDevice.DataDataToV345(v74Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+        Assert.False(V74toV421.CConvertDevice.DataDataToV421(v74Data, opt).Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub ConversionToV30WithoutAnAppOptionFailsInsteadOfDroppingTheUsers()
+        ' Authentication data needs the app option: the V3.0 data is not returned as if converted.
+        Dim v53Data = DRADEVIO.bt.psa.v4.DataConvertV53.UnityToUnity.V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        Assert.ThrowsAny(Of Exception)(Function() V53toV30.CConvertDevice.DataDataToV30(v53Data, Nothing))
+        Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        Assert.ThrowsAny(Of Exception)(Function() V74toV30.CConvertDevice.DataDataToV30(v74Data, Nothing))
+    End Sub
+
 End Class
