@@ -37,11 +37,21 @@ Public Class V74ConvertTests
     End Sub
 
     <Fact>
-    Public Sub PublicUserKeepsItsOwnFunctionLimitsDownToV6xAndV7x()
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsGoingDownFromV74()
+        ' The public user is a user of its own on the device: the server setting's limits are not its own.
         Dim opt As New CAppOption
         Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
         v74Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
         v74Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan = "False"
+        v74Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "All"
+        v74Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+
+        Assert.Equal("Off", V74toV50.CConvertDevice.DataDataToV50(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV52.CConvertDevice.DataDataToV52(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV521.CConvertDevice.DataDataToV521(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV53.CConvertDevice.DataDataToV53(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV54.CConvertDevice.DataDataToV54(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V74toV55.CConvertDevice.DataDataToV55(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
 
         Assert.Equal("False", V74toV60.CConvertDevice.DataDataToV60(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
         Assert.Equal("False", V74toV61.CConvertDevice.DataDataToV61(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
@@ -116,22 +126,6 @@ Public Class V74ConvertTests
             Assert.False(limit.IsEnableFileUpload)
             Assert.True(limit.IsEnableFileDownload)
         Next
-    End Sub
-
-    <Fact>
-    Public Sub PublicUserKeepsItsOwnFunctionLimitsGoingDownToV5x()
-        ' The public user is a user of its own on the device: the server setting's limits are not its own.
-        Dim opt As New CAppOption
-        Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
-        v74Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "All"
-        v74Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
-
-        Assert.Equal("Off", V74toV50.CConvertDevice.DataDataToV50(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
-        Assert.Equal("Off", V74toV52.CConvertDevice.DataDataToV52(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
-        Assert.Equal("Off", V74toV521.CConvertDevice.DataDataToV521(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
-        Assert.Equal("Off", V74toV53.CConvertDevice.DataDataToV53(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
-        Assert.Equal("Off", V74toV54.CConvertDevice.DataDataToV54(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
-        Assert.Equal("Off", V74toV55.CConvertDevice.DataDataToV55(v74Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
     End Sub
 
     <Fact>
