@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
 
             CUserInfoCollection data = destList;
             //Indexが認識変更以外の要素のIndexリストを作成               
-            if (intStartIndex < data.Count - 1)
+            if (intStartIndex <= data.Count - 1)
             {
                 for (int i = intStartIndex; i <= data.Count - 1; i++)
                 {
