@@ -40,8 +40,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
 
             {
                 var withBlock = destList;
-                // インデックスの開始がコレクションの最大でなければ
-                if (intStartIndex < withBlock.Count - 1)
+                // インデックスの開始がコレクションの最大を超えなければ
+                if (intStartIndex <= withBlock.Count - 1)
                 {
                     {
                         var withBlock1 = withBlock.Count - 1;
@@ -82,9 +82,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                                 case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // 追加しながら修正
                                     // Matching source tracks are written in their own order into
-                                    // the recorded slots. If there are more matching source tracks
-                                    // than slots, intEditIndex[k] goes past the end of the array
-                                    // and throws.
+                                    // the recorded slots. Matching source tracks beyond the number
+                                    // of slots are skipped.
+                                    if (k >= intEditIndex.Length)
+                                    {
+                                        break;
+                                    }
                                     ConvertItem(elements, withBlock[intEditIndex[k]]);
 
                                     k += 1;
