@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.Address
 
             // 適用開始位置(intStartIndex)以降に変更されたインデックスを取得する
             CAbbrCollection _oDestList_Rev = _oDestList;
-            // Returns 0 when the start index is at or past the last slot. With 5 slots and a start
-            // of 4, the single remaining slot is also skipped.
-            if (intStartIndex >= _oDestList.Count - 1)
+            // Returns 0 when the start index is past the last slot. With 5 slots and a start
+            // of 4, the single remaining slot is still checked.
+            if (intStartIndex > _oDestList.Count - 1)
             {
                 return intMoveCount;
             }
