@@ -45,9 +45,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
             int moveCount = 0;
             int i;
 
-            // A start index equal to the last position is excluded, so nothing moves when only one
-            // slot or fewer remains.
-            if (intStartIndex < destList.Count - 1)
+            // A start index past the last position leaves nothing to move.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -73,10 +72,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
                     CEnumDefine.EEditFlag enEditFlag;
                     foreach (DataObjectV401.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (moveCount >= indexAryCount)
+                        {
+                            break;
+                        }
                         enEditFlag = item.EditFlag;
                         // Only NONE, ADD and TRANSFER items are moved, and each one takes the next
                         // collected slot. Example: slots {3,5} and three eligible items mean the
-                        // third item would read past the array.
+                        // third item is not moved.
                         if (enEditFlag == CEnumDefine.EEditFlag.Registered
                             || enEditFlag == CEnumDefine.EEditFlag.Appended
                             || enEditFlag == CEnumDefine.EEditFlag.Registered)
