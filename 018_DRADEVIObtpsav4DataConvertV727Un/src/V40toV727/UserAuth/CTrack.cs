@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
             DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.CTrackInfoCollection destListTemp = destList;
 
             //更新対象への編集中データの相対位置リストを作成
-            if (intStartIndex < destListTemp.Count - 1)
+            if (intStartIndex <= destListTemp.Count - 1)
             {
                 for (i = intStartIndex; i <= destListTemp.Count - 1; i++)
                 {
