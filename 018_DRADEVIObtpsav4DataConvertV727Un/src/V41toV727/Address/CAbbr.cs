@@ -57,11 +57,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V41toV727.Address
 			CAbbrCollection tmpDestAbbrCollection = destList;
 
 			// プログラムキーアドレス記録数が周辺変数を上回ったら処理を行わない
-            if (intStartIndex < tmpDestAbbrCollection.Count - 1)
+            if (intStartIndex < tmpDestAbbrCollection.Count)
             {
 
-                // The guard above requires intStartIndex to be at most Count - 2; with Count 5 and
-                // start 4 nothing runs and 0 is returned.
+                // The guard above requires intStartIndex to be at most Count - 1; with Count 5 and
+                // start 5 nothing runs and 0 is returned.
                 for (int i = intStartIndex; i <= tmpDestAbbrCollection.Count - 1; i++)
 				{
 					switch (tmpDestAbbrCollection[i].EditFlag)
@@ -96,7 +96,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V41toV727.Address
 							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified:		//変更
 							case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted:		//削除
 								// 送信用のデータではない場合は、処理を行わない
-								if (IsEnableSendMode(dataItem))
+								if (intCnt < intDestCount && IsEnableSendMode(dataItem))
 								{
 									// プログラムキーアドレス変換＆設定
 									destData.CAbbr destItem = tmpDestAbbrCollection[arrayDestIndex[intCnt]];
