@@ -57,9 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.Address
             int[] NotChangeIndex = null;
             int NotChangeCount = 0;
             int UpdateCount = 0;
-            // With intStartIndex at Count - 1 or beyond, nothing is scanned or written and 0 is
-            // returned, so a single entry sitting exactly at the start index is never refreshed.
-            if (intStartIndex < destList.Count - 1)
+            // With intStartIndex at Count or beyond, nothing is scanned or written and 0 is
+            // returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 先頭のBlankを除いて、NotChangeのデータ数をカウントし、indexを保存する
                 for (var i = intStartIndex; i <= destList.Count - 1; i++) {
@@ -98,8 +98,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.Address
                             if (IsEnableSendMode(source))
                             {
                                 // UpdateCount counts the slots already written, so each qualifying
-                                // source takes the next saved index. If more sources qualify than
-                                // slots were saved, the array index runs past the end and throws.
+                                // source takes the next saved index. Once every saved slot has
+                                // been written, the remaining sources are not carried over.
+                                if (UpdateCount >= NotChangeCount)
+                                {
+                                    break;
+                                }
                                 DestAddress.CAbbr dest = destList[NotChangeIndex[UpdateCount]];
                                 // ConvertItem is given the existing object by reference, so the
                                 // entry is changed in place and destList keeps the same instance.
