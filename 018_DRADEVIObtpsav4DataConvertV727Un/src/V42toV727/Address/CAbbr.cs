@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V42toV727.Address
                 int intCheckCount = 0;
 
                 DataObjectV727.Device.Address.CAbbrCollection destAbbr = destList;
-                // Only entries from intStartIndex to the end are scanned. Because the test is
-                // strict, a start index on the last entry or beyond does nothing and returns 0.
-                if (intStartIndex < destAbbr.Count - 1)
+                // Only entries from intStartIndex to the end are scanned. A start index beyond
+                // the last entry does nothing and returns 0.
+                if (intStartIndex <= destAbbr.Count - 1)
                 {
                     //転送元の存在チェック
                     for (int intCnt = intStartIndex; intCnt <= destAbbr.Count - 1; intCnt++)
