@@ -54,10 +54,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.Address
             int ConvertCount = 0;
 
             DataObjectV727.Device.Address.CAbbrCollection dest = destList;
-            // The scan runs only when intStartIndex is below the last index. For example, with 10
-            // destination entries, a start of 8 scans indexes 8 and 9, but a start of 9 returns 0
-            // without scanning.
-            if (intStartIndex < dest.Count - 1)
+            // The scan runs only when intStartIndex is not beyond the last index. For example, with 10
+            // destination entries, a start of 8 scans indexes 8 and 9, and a start of 9 scans index 9
+            // only.
+            if (intStartIndex <= dest.Count - 1)
             {
                 // 出力先で編集が必要なインデックスを取得する
                 for (int i = intStartIndex; i <= dest.Count - 1; i++)
@@ -87,9 +87,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.Address
                         {
                             if (IsEnableSendMode(source))
                             {
-                                // No check is made against DestCount. The number of usable source
-                                // entries must not exceed the number of flagged slots, or
-                                // intDestIndex is indexed past its end.
+                                // Once every flagged slot is filled, the remaining usable source
+                                // entries are not converted.
+                                if (ConvertCount >= DestCount)
+                                {
+                                    break;
+                                }
                                 DataObjectV727.Device.Address.CAbbr destWork = dest[intDestIndex[ConvertCount]];
                                 // destWork is not null, so ConvertItem overwrites the existing
                                 // destination object in place and the collection entry is updated
