@@ -47,9 +47,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V511stoV727.Address
             int iDirtyMax = 0;
             int iRet = 0;
 
-            // Nothing is done unless intStartIndex is at least two below Count, so a start at the
-            // last element also returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is done unless intStartIndex is below Count; a start at the last element
+            // still checks that element.
+            if (intStartIndex < destList.Count)
             {
                 #region Dity入っている場合は配列にしておく
                 // Collects the positions of update/delete entries in ascending order; e.g. flags
@@ -85,12 +85,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V511stoV727.Address
                             case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered:
-                                if (IsEnableSendMode(item))
+                                if (IsEnableSendMode(item) && iRet < iDirtyMax)
                                 {
                                     // The n-th convertible source entry goes to the n-th dirty
-                                    // slot, so the order of both lists decides the pairing; there
-                                    // must be no more such source entries than dirty slots or
-                                    // intDirtyIndex is indexed past its end.
+                                    // slot, so the order of both lists decides the pairing; once
+                                    // every dirty slot is used, further source entries are passed
+                                    // over.
                                     DataObjectV72.Device.Address.CAbbr tItem = (DataObjectV72.Device.Address.CAbbr)destList[intDirtyIndex[iRet]];
 
                                     // Passing the existing object means ConvertItem fills it
