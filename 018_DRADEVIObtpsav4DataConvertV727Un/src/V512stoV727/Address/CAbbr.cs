@@ -71,7 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V512stoV727.Address
                         if (sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                             || sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
                             || sourceFlag == DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified) {
-                            if (IsEnableSendMode(source)) {
+                            if (moveCount < freeCount && IsEnableSendMode(source)) {
                                 // Free slots are filled in ascending index order, one per accepted
                                 // source, and the existing destination object is overwritten in
                                 // place rather than replaced.
