@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 			DataObjectV727.Device.Address.CAbbrCollection compDeviceDataList = destList;
 
 
-			// Nothing is moved when the start index is at or past the last position; with three
-			// entries and start index 2 the method returns 0 at once.
-			if (intStartIndex < compDeviceDataList.Count - 1)
+			// Nothing is moved when the start index is past the last position; with three
+			// entries and start index 3 the method returns 0 at once.
+			if (intStartIndex <= compDeviceDataList.Count - 1)
 			{
 
 				for (int nowIndex = intStartIndex; nowIndex <= compDeviceDataList.Count - 1; nowIndex++)
@@ -111,9 +111,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V515stoV727.Address
 								continue;
 							}
 
-							// There must be at least as many collected slots as qualifying source
-							// entries; one more qualifying source entry than slots makes this
-							// index run past the array and throw.
+							// Once every collected slot has been filled, the remaining qualifying
+							// source entries are not moved.
+							if (moveCount >= nowIndexArray.Length)
+							{
+								break;
+							}
 							DataObjectV727.Device.Address.CAbbr dest = compDeviceDataList[nowIndexArray[moveCount]];
 							CAbbr.ConvertItem(sourceItem, ref dest);
 							moveCount++;
