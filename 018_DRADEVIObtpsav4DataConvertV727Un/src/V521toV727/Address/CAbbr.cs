@@ -53,10 +53,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V521toV727.Address
             int listEditFlagChangedCount = 0;
             int convertCount = 0;
 
-            // Nothing is written and 0 is returned unless intStartIndex is at least two below
-            // destList.Count. For example, with Count 5 a start of 3 proceeds and a start of 4
-            // does not. An empty or one-item destination always returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is written and 0 is returned unless intStartIndex is below
+            // destList.Count. For example, with Count 5 a start of 4 proceeds and a start of 5
+            // does not. An empty destination always returns 0.
+            if (intStartIndex < destList.Count)
             {
                 for (int index = intStartIndex; index < destList.Count; index++)
                 {
@@ -79,6 +79,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V521toV727.Address
                 {
                     foreach (V521.Address.CAbbr V521_CAbbr in sourceList)
                     {
+                        if (convertCount >= listEditFlagChangedCount) break;
                         // Only sources flagged None, Reset or Delete are written. Other sources
                         // are skipped without using up a slot.
                         if (V521_CAbbr.EditFlag == V521.Common.CEnumDefine.EEditFlag.Registered
