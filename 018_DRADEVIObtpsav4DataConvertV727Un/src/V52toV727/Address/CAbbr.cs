@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.Address
             int intSetCount = 0;
 
             //現在の最大値以降の編集Index取得
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex < destList.Count)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
