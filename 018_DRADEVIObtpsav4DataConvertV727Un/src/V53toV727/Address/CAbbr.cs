@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V53toV727.Address
             int intNumberTransfer = 0;
 
             #region Get modify/delete index int Collection
-            // Strict less-than against Count - 1 means a start index on the last element does
-            // nothing. For example, with Count 5 a start of 4 returns 0 even if slot 4 is flagged.
-            if (intStartIndex < destList.Count - 1)
+            // Less-than-or-equal against Count - 1 means a start index on the last element is
+            // still scanned. For example, with Count 5 a start of 4 checks slot 4.
+            if (intStartIndex <= destList.Count - 1)
             {
                 #region TempList
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -83,10 +83,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V53toV727.Address
                             (eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended) | 
                             eEditFlag == DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
-                            // Every qualifying source entry consumes the next flagged slot. There
-                            // is no check against intNumberOfModifyIndex, so more qualifying
-                            // sources than flagged slots runs past the end of arrModifyIndex.
-                            if (IsEnableSendMode(source))
+                            // Every qualifying source entry consumes the next flagged slot. Once
+                            // intNumberOfModifyIndex slots are filled, further qualifying sources
+                            // are not moved.
+                            if (IsEnableSendMode(source) && intNumberTransfer < intNumberOfModifyIndex)
                             {
                                 // The existing destination object is passed by ref, so ConvertItem
                                 // overwrites its fields in place and no new entry is added to
