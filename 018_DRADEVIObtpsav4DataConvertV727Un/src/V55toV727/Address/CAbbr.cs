@@ -74,9 +74,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Address
             // Counts source items written back, and is the next slot of intWkLength to use.
             int intDO = 0;              // 作業用処理回数(カウンタ)
 
-            // With a start index at or past the last destination index nothing is scanned and 0 is
-            // returned; a single trailing entry is never picked up.
-            if (intStartIndex < destList.Count - 1)
+            // With a start index past the last destination index nothing is scanned and 0 is
+            // returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // ●a. 始点～最大インデックスまでの更新対象を配列に格納
                 for (int n = intStartIndex; n <= destList.Count - 1; n++)
