@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
             int iS = 0;
             int iC = 0;
             DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address.CAbbrCollection destItems = destList;
-            // When intStartIndex is the last index or beyond it, nothing is scanned and the method
-            // returns 0. For example, with Count 5 and a start of 4, no slot is scanned.
-            if (intStartIndex < destItems.Count - 1)
+            // When intStartIndex is beyond the last index, nothing is scanned and the method
+            // returns 0. For example, with Count 5 and a start of 5, no slot is scanned.
+            if (intStartIndex <= destItems.Count - 1)
             {
                 for (int i = intStartIndex; i <= destItems.Count - 1; i++)
                 {
