@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66stoV727.Address
             DataObjectV727.Device.Address.CAbbrCollection _list = destList;
 
             // 空きエリアを検索
-            if ( intStartIndex < _list.Count-1)
+            if ( intStartIndex <= _list.Count-1)
             {
                 // Scans from intStartIndex up to and including the last element. A slot is free
                 // when its EditFlag is DELETE or ADDDEL.
@@ -91,10 +91,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66stoV727.Address
                          _eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended )
                     { 
 
-                        if ( IsEnableSendMode(item) )
+                        if ( IsEnableSendMode(item) && count2 < count1 )
                         {
-                            // No check compares count2 with count1. More qualifying source entries
-                            // than free slots would index past the end of the array.
+                            // Entries beyond the number of free slots are skipped, so count2 stays
+                            // within the array.
                             DataObjectV727.Device.Address.CAbbr _convItem = _list[index[count2]];
                             // dest is not null here, so ConvertItem overwrites the existing slot
                             // object instead of creating a new one.
