@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V67toV727.Address
 
             CollectionV727.CAbbrCollection _DestinationListV727 = destList;
 
-            // Runs only when intStartIndex is at least two rows before the end; with a start on
-            // the last row or past it, nothing is written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Runs only when intStartIndex is on a row of the list; with a start past the last
+            // row, nothing is written and 0 is returned.
+            if (intStartIndex < destList.Count)
             {
                 // 編集対象を一意に絞る
                 for (int index = intStartIndex; index <= destList.Count - 1; index++)
@@ -116,9 +116,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V67toV727.Address
                                     continue;
                                 }
 
-                                // There is no check against intEditCount here; when more
-                                // convertible sources than edit rows arrive, indexing
-                                // arrEditTarget past its end throws IndexOutOfRangeException.
+                                // Once every edit row has been filled, the remaining
+                                // convertible sources are not written.
+                                if (intLoopCount >= intEditCount)
+                                {
+                                    continue;
+                                }
+
                                 CollectionV727.CAbbr _Destination = _DestinationListV727[arrEditTarget[intLoopCount]];
                                 ConvertItem(_Source, ref _Destination);
                                 intLoopCount++;
