@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31.Address
             /// target data search
             v3.DataObjectV31.Device.Address.CAbbrCollection colDestList = destList;
 
-            // Runs only when at least two slots lie after the start index; for example, with 5
-            // slots a start index of 4 returns 0 without scanning.
-            if (intStartIndex < colDestList.Count - 1)
+            // Runs only when at least one slot lies at or after the start index; for example, with
+            // 5 slots a start index of 5 returns 0 without scanning.
+            if (intStartIndex < colDestList.Count)
             {
                 for (int intLoopCnt = intStartIndex; intLoopCnt < colDestList.Count; intLoopCnt++)
                 {
@@ -98,11 +98,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31.Address
                             || (editFlag == CEnumDefine.EEditFlag.Modified)
                             || (editFlag == CEnumDefine.EEditFlag.Appended))
                         {
-                            if (IsEnableSendMode(source) == true)
+                            if ((IsEnableSendMode(source) == true) && (intResult < intIgnoreCnt))
                             {
-                                // The number of qualifying source entries must not be larger than
-                                // the number of removed slots, or the index goes past the end of
-                                // arrIgnoreNum and throws.
+                                // Qualifying source entries beyond the number of removed slots
+                                // are not written.
                                 v3.DataObjectV31.Device.Address.CAbbr dest = colDestList[arrIgnoreNum[intResult]];
                                 // The existing slot object is filled in place, so changes show up
                                 // directly in destList.
