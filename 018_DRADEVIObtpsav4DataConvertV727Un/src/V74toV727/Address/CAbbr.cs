@@ -55,10 +55,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V74toV727.Address
             // 汚れている要素のインデックスを調べる
             ValueV727.CAbbrCollection baseV727 = destList;
 
-            // The scan only runs when the start index is below the last index, so a start at the
-            // last element or beyond returns 0 without touching anything. For example, with 5
-            // records and a start index of 4, nothing is scanned.
-            if (intStartIndex < baseV727.Count - 1)
+            // The scan only runs when the start index is within the collection, so a start beyond
+            // the last element returns 0 without touching anything. For example, with 5
+            // records and a start index of 4, only the last record is scanned.
+            if (intStartIndex < baseV727.Count)
             {
                 for (int index = intStartIndex; index <= baseV727.Count - 1; index++)
                 {
