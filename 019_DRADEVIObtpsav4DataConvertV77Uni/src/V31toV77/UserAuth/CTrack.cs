@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
             NEWDATA.CTrackInfo destItem;
 
             // 同期変換対象抽出。
-            if (intStartIndex < destCollection.Count - 1)
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 for (intDestCount = intStartIndex; intDestCount <= (destCollection.Count - 1); intDestCount++)
                 {
@@ -85,7 +85,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
                             case OLDCOMMON.CEnumDefine.EEditFlag.Registered:
                             case OLDCOMMON.CEnumDefine.EEditFlag.Appended:
                                 // If there are more matching source items than recorded dest
-                                // positions, aryConvertIndex[j] goes past the array and throws.
+                                // positions, the extra source items are not written here.
+                                if (j >= i)
+                                {
+                                    break;
+                                }
                                 ConvertItem(objItem, destCollection[aryConvertIndex[j]]);
                                 j++;
                                 break;
