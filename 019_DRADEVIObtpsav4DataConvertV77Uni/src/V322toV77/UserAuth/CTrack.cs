@@ -96,6 +96,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                             flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended ||
                             flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
+                            if (seq >= moreNum)
+                            {
+                                break;
+                            }
+
                             // The return value is not needed here because ConvertItem writes into
                             // the existing destination item in place.
                             ConvertItem(item, convertedList[moveTargetIndexList[seq]], IsMonochrome);
