@@ -54,8 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                 }
 
                 // Each source item flagged NoChange, Add or Update takes the next recorded slot.
-                // If the source holds more such items than intUpdCnt, updList[intMoveCnt] goes
-                // past the end of the array.
+                // Once all intUpdCnt slots are taken, further source items are not moved.
                 if (intUpdCnt > 0)
                 {
                     foreach (DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo srcItem in sourceList)
@@ -67,6 +66,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
+                                    if (intMoveCnt >= intUpdCnt)
+                                    {
+                                        break;
+                                    }
                                     // The return value is ignored because the existing destination
                                     // object is filled in place.
                                     ConvertItem(srcItem, destList[updList[intMoveCnt]]); // 前回(引数で)エラーだったもの、今回当該メソッドでエラーになったものを上書き
