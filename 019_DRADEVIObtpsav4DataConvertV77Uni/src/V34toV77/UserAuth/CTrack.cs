@@ -45,9 +45,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             int count = 0;
             int copyCount = 0;
 
-            // The scan runs only when intStartIndex is below the last index. Starting exactly at
-            // the last entry, or with one entry and index 0, converts nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs only when intStartIndex is at or below the last index. Starting past
+            // the last entry converts nothing and returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
