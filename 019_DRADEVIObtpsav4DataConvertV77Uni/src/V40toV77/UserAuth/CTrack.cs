@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
             int NeedMoveCount = 0;
             int moveCount = 0;
 
-            // Nothing is scanned or overwritten unless intStartIndex is at least two below Count.
-            // For example, with Count 5, start index 3 proceeds but start index 4 returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is scanned or overwritten unless intStartIndex is below Count.
+            // For example, with Count 5, start index 4 proceeds but start index 5 returns 0.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // Step1.1: とにかく移送が必要なアイテムがあるかどうかチェックして 確認します。
                 for (int intLoop = intStartIndex; intLoop <= (destList.Count - 1); intLoop++)
