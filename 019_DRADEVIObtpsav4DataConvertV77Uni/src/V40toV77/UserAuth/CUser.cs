@@ -76,13 +76,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                     foreach (V40UserAuth.CUserInfo data in sourceList)
                     {
                         V40Common.CEnumDefine.EEditFlag src = data.EditFlag;
-                        // Each qualifying source user consumes the next flagged slot. More
-                        // qualifying users than flagged slots would index past the end of
-                        // NeedMoveFlags.
+                        // Each qualifying source user consumes the next flagged slot. Qualifying
+                        // users beyond the number of flagged slots are not moved.
                         if ((src == V40Common.CEnumDefine.EEditFlag.Registered)
                             || (src == V40Common.CEnumDefine.EEditFlag.Deleted)
                             || (src == V40Common.CEnumDefine.EEditFlag.Appended))
                         {
+                            if (moveCount >= NeedMoveCount)
+                                break;
                             ConvertItem(data, destList[NeedMoveFlags[moveCount]], oAppOption);
                             // Returned so the caller can check the processed count for overflow.
                             moveCount++;
