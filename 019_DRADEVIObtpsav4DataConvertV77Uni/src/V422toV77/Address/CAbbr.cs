@@ -58,9 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V422toV77.Address
 
             V77.Device.Address.CAbbrCollection tmpDestList = (V77.Device.Address.CAbbrCollection)destList;
 
-            // With intStartIndex at Count - 1 or beyond, the scan is skipped and 0 is returned, so
-            // the last slot alone is never considered for reuse.
-            if (intStartIndex < tmpDestList.Count - 1)
+            // With intStartIndex at Count or beyond, the scan is skipped and 0 is returned.
+            if (intStartIndex < tmpDestList.Count)
             {
                 // 編集データ洗い出し
                 for (int i = intStartIndex; i <= tmpDestList.Count - 1; i++)
@@ -97,11 +96,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V422toV77.Address
                             || eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // 送信可能な宛先であるかどうかを判断する
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && nConvertCounter < intAbbrNoEditCounter)
                             {
                                 // The nth convertible source entry overwrites the nth edited slot.
-                                // If more source entries qualify than slots were found, this index
-                                // runs past the array and throws IndexOutOfRangeException.
+                                // Source entries beyond the number of slots found are not converted.
                                 V77.Device.Address.CAbbr destItem = tmpDestList[intAbbrNoEditList[nConvertCounter]];
                                 ConvertItem(source, ref destItem);
                                 nConvertCounter++;
