@@ -58,9 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
 
 			V77.Device.Address.CAbbrCollection newList = destList;
 
-			// Nothing happens when intStartIndex is at or past the last index, so a start on the
-			// final entry alone is never scanned and 0 is returned.
-			if (intStartIndex < newList.Count - 1)
+			// Nothing happens when intStartIndex is past the last index, and 0 is returned.
+			if (intStartIndex <= newList.Count - 1)
 			{
 				for (int i = intStartIndex; i <= newList.Count - 1; i++)
 				{
