@@ -39,9 +39,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
             int[] array_editcode_index = null;
             int idx_array_editcode = 0;
             int count = 0;
-            // Nothing is written unless at least two entries lie at or after intStartIndex. For
-            // example, with Count 5 the start index must be at most 3.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written unless at least one entry lies at or after intStartIndex. For
+            // example, with Count 5 the start index must be at most 4.
+            if (intStartIndex < destList.Count)
             {
                 for (int index_destList = intStartIndex; index_destList <= destList.Count - 1; index_destList++)
                 {
@@ -72,9 +72,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
                         {
                             if (IsEnableSendMode(source))
                             {
-                                // count is not checked against the number of slots, so more
-                                // matching source entries than slots would index past the end of
-                                // array_editcode_index.
+                                // Stops once every slot in array_editcode_index has been filled.
+                                if (count >= idx_array_editcode)
+                                {
+                                    break;
+                                }
                                 DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.CAbbr destCAbbr = destList[array_editcode_index[count]];
                                 // The entry is filled in place through ref. The return value is
                                 // ignored because it is the same object.
