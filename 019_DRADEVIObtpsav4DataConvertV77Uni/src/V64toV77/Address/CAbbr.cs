@@ -60,9 +60,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.Address
             DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.CAbbrCollection destCollection
                 = destList as DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.CAbbrCollection;
 
-            // Nothing is refilled unless the start index comes before the last destination slot. A
-            // start index equal to Count - 1 returns 0 and leaves that final slot alone.
-            if (intStartIndex < destCollection.Count - 1)
+            // Nothing is refilled unless the start index falls within the destination slots. A
+            // start index equal to Count - 1 still checks that final slot.
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 // MIPS対応毎 [Edit(3)]と[Delete(2)]を消去しリストを作り直すので、該当以外のインデックス取得
                 for (int i = intStartIndex; i <= destCollection.Count - 1; i++)
