@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V65toV77.Address
             int[] iarrEditIndex = null;
             int iarrCnt = 0;
             int retMoveCnt = 0;
-            // Requires at least two slots from the start index onward; with Count 5 and a start
-            // index of 4 nothing is moved and 0 is returned, even though index 4 exists.
-            if (intStartIndex < destList.Count - 1)
+            // Requires at least one slot from the start index onward; with Count 5 and a start
+            // index of 4 only index 4 is considered.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Make Address Edit List
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -86,11 +86,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V65toV77.Address
                             case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(sourceItem))
+                                if (IsEnableSendMode(sourceItem) && retMoveCnt < iarrCnt)
                                 {
                                     // retMoveCnt both counts the moves and picks the next writable
-                                    // slot; if more source entries qualify than there are writable
-                                    // slots, this index runs past the end of iarrEditIndex.
+                                    // slot; qualifying source entries beyond the number of writable
+                                    // slots are not moved.
                                     DataObjectV77.Device.Address.CAbbr destItem = destList[iarrEditIndex[retMoveCnt]];
                                     // The existing destination object is updated in place, so the
                                     // list entry itself changes and nothing is added to destList.
