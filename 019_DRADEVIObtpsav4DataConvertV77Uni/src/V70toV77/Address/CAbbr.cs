@@ -51,9 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V70toV77.Address
             int[] intDestIndex = null;
             int intIndex = 0;
             int intConvert = 0;
-            // Nothing is done unless at least two entries sit from intStartIndex on, so a start at
-            // the last index also returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done unless at least one entry sits from intStartIndex on.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -87,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V70toV77.Address
                             case SourceCommon.CEnumDefine.EEditFlag.Modified:
                                 // Rejected send modes consume no slot, matching how
                                 // CreateCollection skips them.
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intConvert < intIndex)
                                 {
                                     //転送処理
                                     DestAddress.CAbbr dest = destList[intDestIndex[intConvert]];
