@@ -54,9 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Address
 			int i = 0;
 			int j = 0;
 			DataObjectV67_Device.Address.CAbbrCollection Alreadys = destList;
-			// The strict "Count - 1" test skips the scan when only one entry lies at or after
-			// intStartIndex, e.g. Count 5 and start 4 returns 0.
-			if (intStartIndex < Alreadys.Count - 1)
+			// The scan runs whenever intStartIndex lies within the list, including when only one
+			// entry lies at or after it.
+			if (intStartIndex <= Alreadys.Count - 1)
 			{
 				// Records, in order, every destination at or after intStartIndex whose EditFlag is
 				// New or Add, growing the array by one each time.
