@@ -167,11 +167,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity
                                 Object _pTargetVal;
                                 _pSourceVal = _sourceProp.GetValue(inSource);
                                 _pTargetVal = outTarget.GetType().GetField(_field.Name).GetValue(outTarget);
-                                // Unlike the property-to-property path, there is no null check
-                                // before recursing. A null source or target value throws inside
-                                // the recursive call before its try, and that exception lands in
-                                // this level's catch, stopping the rest of the loop.
-                                Transfer(_pSourceVal, ref _pTargetVal, ObjCopyMethod);
+                                // As in the property-to-property path, the recursion runs only
+                                // when both the source and target values are non-null.
+                                if (_pSourceVal != null && _pTargetVal != null)
+                                {
+                                    Transfer(_pSourceVal, ref _pTargetVal, ObjCopyMethod);
+                                }
                             }
                         }
                     }
@@ -220,9 +221,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity
                                     _pSourceVal = _sourceFld.GetValue(inSource);
                                     // The target property is looked up by the source field's name,
                                     // which equals the target property's name, then recursed into
-                                    // without a null check, just like the field paths.
+                                    // only when both values are non-null.
                                     _pTargetVal = outTarget.GetType().GetProperty(_sourceFld.Name).GetValue(outTarget);
-                                    Transfer(_pSourceVal, ref _pTargetVal, ObjCopyMethod);
+                                    if (_pSourceVal != null && _pTargetVal != null)
+                                    {
+                                        Transfer(_pSourceVal, ref _pTargetVal, ObjCopyMethod);
+                                    }
                                 }
                             }
                         }
@@ -247,7 +251,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity
                             if (_field.FieldType.Name.Equals("String"))
                             {
                                 //コンポーネントにストリングを設定可能だと、nullを返して上書きされることがある
-                                Object _strValue = _field.GetValue(inSource);
+                                Object _strValue = _sourceFld.GetValue(inSource);
                                 FieldInfo _pTargetField = outTarget.GetType().GetField(_field.Name);
                                 if (_pTargetField != null)
                                 {
@@ -273,11 +277,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity
                             {
                                 Object _pSourceVal;
                                 Object _pTargetVal;
-                                // This is the same rule as the string branch: the target's
-                                // FieldInfo is used to read the source object.
-                                _pSourceVal = _field.GetValue(inSource);
+                                // This is the same rule as the string branch: the source's
+                                // own FieldInfo is used to read the source object.
+                                _pSourceVal = _sourceFld.GetValue(inSource);
                                 _pTargetVal = outTarget.GetType().GetField(_field.Name).GetValue(outTarget);
-                                Transfer(_pSourceVal, ref _pTargetVal, ObjCopyMethod);
+                                if (_pSourceVal != null && _pTargetVal != null)
+                                {
+                                    Transfer(_pSourceVal, ref _pTargetVal, ObjCopyMethod);
+                                }
                             }
                         }
                     }
