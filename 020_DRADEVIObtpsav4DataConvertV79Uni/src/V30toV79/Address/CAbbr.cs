@@ -75,9 +75,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Address
             int intEditFlagCount = 0;
             int intDestIndex = 0;
 
-            // The comparison uses Count - 1, so a start index equal to the last index also skips
-            // all work. For example, with Count 5 only intStartIndex 0 to 3 are processed.
-            if (intStartIndex < destList.Count - 1)
+            // The comparison uses Count, so a start index up to the last index is processed.
+            // For example, with Count 5 intStartIndex 0 to 4 are processed.
+            if (intStartIndex < destList.Count)
             {
                 for (int iDest = intStartIndex; iDest <= destList.Count - 1; iDest++)
                 {
@@ -104,12 +104,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Address
                             (result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended) ||
                             (result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
-                            if(IsEnableSendMode(item))
+                            if(IsEnableSendMode(item) && intDestIndex < intEditFlagCount)
                             {
                                 // Source entries are matched to flagged dest slots one for one. If
                                 // more source entries qualify than there are flagged slots,
-                                // intDestIndex runs past the array and IndexOutOfRangeException is
-                                // thrown.
+                                // the extra source entries are not converted.
                                 CAbbrV79 tmpDest = destList[arrEditFlagIndex[intDestIndex]];
                                 // ConvertItem overwrites the existing dest object in place,
                                 // including its EditFlag, which is taken from the source entry.
