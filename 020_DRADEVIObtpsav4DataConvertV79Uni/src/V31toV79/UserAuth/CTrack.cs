@@ -35,9 +35,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
             int[] sourceDataIndex = null;
             int cnt = 0;
             int j = 0;
-            // The strict "<" means nothing is done when intStartIndex is the last index or beyond,
-            // and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done when intStartIndex is beyond the last index, and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
