@@ -92,12 +92,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                     // written; other flags are skipped and consume no slot.
                     foreach (v3.DataObjectV31.Device.UserAuth.CUserInfo source in sourceList)
                     {
+                        if (intConvertCount >= intEditCnt)
+                        {
+                            break;
+                        }
                         switch (source.EditFlag)
                         {
                             case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // Free slots are filled in order, so the third qualifying source
-                                // user lands in the third collected slot; more qualifying users
-                                // than free slots runs past the end of intEditIndex.
+                                // user lands in the third collected slot; qualifying users beyond
+                                // the free slots are not written.
                                 ConvertItem(source, destList[intEditIndex[intConvertCount]], oAppOption);
                                 intConvertCount++;
                                 break;
