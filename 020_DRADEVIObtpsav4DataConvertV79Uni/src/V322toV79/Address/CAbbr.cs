@@ -109,9 +109,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Address
             int addCount = 0;
             int moveCount = 0;
             DevCAbbrCollect79 input = destList;
-            // Nothing is moved, and 0 is returned, when the start index is the last position or
-            // later, or when dest has fewer than two entries.
-            if (intStartIndex < (input.Count - 1))
+            // Nothing is moved, and 0 is returned, when the start index is past the last position,
+            // or when dest is empty.
+            if (intStartIndex <= (input.Count - 1))
             {
                 int lastIndex = input.Count - 1;
                 for (int i = intStartIndex; i <= lastIndex; i++)
