@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
                         case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            if (intSourceCount >= intTargetIndexCount) return intSourceCount;
                             ConvertItem(objItem, destList[intTargetIndexList[intSourceCount]], oAppOption);
                             intSourceCount++;
                             break;
