@@ -49,9 +49,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
             //更新または削除対象の項目を確認
             int intCount;
             CTrackInfoCollection objList = destList;
-            // The check is strict, so a start index pointing at the last element, or past the end,
-            // skips all remapping and returns 0.
-            if (intStartIndex < objList.Count - 1)
+            // A start index past the end skips all remapping and returns 0.
+            if (intStartIndex <= objList.Count - 1)
             {
                 for (intCount = intStartIndex; intCount <= objList.Count - 1; intCount++)
                 {
