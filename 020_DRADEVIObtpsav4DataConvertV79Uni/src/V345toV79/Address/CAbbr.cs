@@ -61,9 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.Address
             // 変換したアイテムの件数
             int intDestItemCount = 0;
             int intListCount = destList.Count;
-            // The scan runs only when the start index is below the last index. A start on the last
-            // item, or a list of zero or one item with start 0, skips the scan and returns 0.
-            if (intStartIndex < (intListCount - 1))
+            // The scan runs only when the start index is within the list. A start past the last
+            // item, or an empty list, skips the scan and returns 0.
+            if (intStartIndex <= (intListCount - 1))
             {
                 // Destリストに、編集対象アイテム(Add, Update)のみ保持したインデックステーブルを作成
                 for (int intAppendIndex = intStartIndex; intAppendIndex <= (intListCount - 1); intAppendIndex++)
@@ -110,7 +110,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.Address
                             case V345.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // This uses the same send-mode filter as CreateCollection, so the
                                 // n-th accepted source item fills the n-th edited dest slot.
-                                if (IsEnableSendMode(sourceItem))
+                                if (IsEnableSendMode(sourceItem) && intDestItemCount < intEditItemCount)
                                 {
                                     // Destの次の編集対象アイテムに対し、変換する
                                     V79.Device.Address.CAbbr destAbbr = destList[intNewItemTable[intDestItemCount]];
