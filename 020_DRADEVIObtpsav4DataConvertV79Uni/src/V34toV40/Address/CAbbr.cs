@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
             int i = 0;//Number of additions、And how many cases have changed
             int j = 0;
             
-            // The scan only runs when at least two destination items lie at or after
-            // intStartIndex; with one or none, nothing is changed and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // The scan only runs when at least one destination item lies at or after
+            // intStartIndex; with none, nothing is changed and 0 is returned.
+            if (intStartIndex < destList.Count)
             {
 
                 #region "make indexes for moving destination Add/Del/Change"
