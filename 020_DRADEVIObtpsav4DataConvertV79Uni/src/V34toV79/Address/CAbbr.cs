@@ -71,9 +71,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Address
 
             CAbbrCollection dest = destList;
 
-            // Nothing is moved unless intStartIndex is below the last index, so a start at the
-            // last entry, or beyond it, returns 0.
-            if (intStartIndex < dest.Count - 1)
+            // Nothing is moved unless intStartIndex is within the list, so a start beyond the
+            // last entry returns 0.
+            if (intStartIndex < dest.Count)
             {
                 // creates the index
                 int intArrayCount = dest.Count - 1;
@@ -109,11 +109,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Address
                             isEnableSendMode = IsEnableSendMode(src);
 
                             // machine based process newly created
-                            if (isEnableSendMode)
+                            if (isEnableSendMode && intMoveCount < intReplaceCount)
                             {
-                                // The free slots are used in ascending order; once more sources
-                                // qualify than slots were found, this index goes past the array
-                                // and throws.
+                                // The free slots are used in ascending order; once every slot
+                                // found has been used, further sources are not moved.
                                 DataObjectV79.Device.Address.CAbbr destAbbr = dest[intReplaceIndex[intMoveCount]];
                                 // ConvertItem overwrites the existing entry in place, which also
                                 // replaces its edit flag with the source flag.
