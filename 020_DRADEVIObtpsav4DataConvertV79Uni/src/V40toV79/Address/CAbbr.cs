@@ -53,10 +53,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Address
             int convertCnt = 0;
 
             DataObjectV79Device.Address.CAbbrCollection destCollection = destList;
-            // The strict comparison means work is done only when at least two entries lie from the
-            // start index onward. With start 3 and 5 entries, 3 < 4 runs; with start 4 and 5
-            // entries, 4 < 4 skips and 0 is returned.
-            if (intStartIndex < destCollection.Count - 1)
+            // Work is done when at least one entry lies from the start index onward. With start 4
+            // and 5 entries, 4 <= 4 runs; with start 5 and 5 entries, 5 <= 4 skips and 0 is
+            // returned.
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 //move間で追加されたオブジェクトのindex格納
                 for (int i = intStartIndex; i <= destCollection.Count - 1; i++)
@@ -95,10 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Address
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                // The number of matching source entries must not exceed the number
-                                // of targets, or targetIndex[convertCnt] is out of range and
-                                // throws IndexOutOfRangeException.
-                                if (IsEnableSendMode(abbrItem))
+                                // Matching source entries beyond the number of targets are not
+                                // converted once every target has been filled.
+                                if (convertCnt < moveAddCnt && IsEnableSendMode(abbrItem))
                                 {
                                     var destItem = destCollection[targetIndex[convertCnt]];
                                     // Overwrites the existing destination entry in place,
