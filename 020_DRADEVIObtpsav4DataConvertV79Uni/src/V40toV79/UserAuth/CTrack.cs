@@ -51,11 +51,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
 
             // 検索開始位置以前にある要素すべてが編集状態が変更なしと　検索開始位置以降で編集状態が変更無し削除、新規以外の要素で
             // 更新を行いません。
-            if(intStartIndex < destList.Count - 1)
+            if(intStartIndex <= destList.Count - 1)
             {
                 // Scanning starts at intStartIndex, so slots before it are never overwritten. The
-                // outer test skips everything unless at least two slots remain, for example Count
-                // 5 needs intStartIndex 3 or less.
+                // outer test skips everything unless at least one slot remains, for example Count
+                // 5 needs intStartIndex 4 or less.
                 for(int i = intStartIndex;i <= destList.Count - 1;i++)
                 {
                     // 編集状態
@@ -86,6 +86,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                     // コレクションの中身を順次繰り返し
                     foreach(DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo source in sourceList)
                     {
+                        if(intTargetSoursIndexLength >= intTargetIndexLength)
+                        {
+                            break;
+                        }
+
                         // 編集状態で処理を分岐
                         switch(source.EditFlag)
                         {
