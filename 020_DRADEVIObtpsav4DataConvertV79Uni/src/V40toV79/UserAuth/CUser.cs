@@ -51,10 +51,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
 
             // 検索開始位置以前にある要素すべてが編集状態が変更なしと　検索開始位置以降で編集状態が変更無し削除、新規以外の要素で
             // 更新を行いません。
-            if(intStartIndex < destList.Count - 1)
+            if(intStartIndex < destList.Count)
             {
-                // Slots before intStartIndex are never touched. The outer test needs at least two
-                // slots from the start index onward.
+                // Slots before intStartIndex are never touched. The outer test needs at least one
+                // slot from the start index onward.
                 for(int i = intStartIndex;i <= destList.Count - 1;i++)
                 {
                     // 編集状態
@@ -84,12 +84,17 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                     // コレクションの中身を順次繰り返し
                     foreach(DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfo source in sourceList)
                     {
+                        if(intTargetSoursIndexLength >= intTargetIndexLength)
+                        {
+                            break;
+                        }
+
                         // 編集状態で処理を分岐
                         switch(source.EditFlag)
                         {
                             // Source elements marked Regist, Modify or Delete go in order into
-                            // successive collected slots. There must not be more of them than
-                            // there are slots, or the index runs past intTargetIndex.
+                            // successive collected slots. Once every slot is filled, the
+                            // remaining ones are not moved.
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
