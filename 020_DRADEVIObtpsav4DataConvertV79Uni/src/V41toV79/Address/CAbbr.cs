@@ -122,15 +122,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V41toV79.Address
                             continue;
                         }
 
+                        if (_intSourceCount >= _intDestIndexCount)
+                        {
+                            break;
+                        }
                         //移動先のオブジェクトをdestListから取得
                         V4.DataObjectV79.Device.Address.CAbbr _SetCAbbr =
                                                 destList[_DestIndexArray[_intSourceCount]];
                         //コンバート
                         ConvertItem(t, ref _SetCAbbr);
                         // This counter indexes _DestIndexArray, and it is also the returned count
-                        // of converted entries. It has no upper bound against _intDestIndexCount,
-                        // so it needs at least as many editable slots as qualifying source
-                        // entries.
+                        // of converted entries. Moving stops once it reaches _intDestIndexCount,
+                        // so qualifying source entries beyond the editable slots are not moved.
                         _intSourceCount++;
                     }
                 }
