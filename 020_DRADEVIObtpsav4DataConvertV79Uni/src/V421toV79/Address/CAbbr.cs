@@ -47,9 +47,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.Address
             int intIndex3 = 0;
 
             int i = intStartIndex;
-            // Strict less-than, so the scan only runs when at least two entries lie from
-            // intStartIndex to the end. A start at the last index returns 0 without touching it.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs when at least one entry lies from intStartIndex to the end, so a
+            // start at the last index still checks that entry.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
