@@ -47,10 +47,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.Address
             int movedCount = 0;
 
             DataObjectV79.Device.Address.CAbbrCollection oDestList = destList;
-            // The strict less-than means nothing is moved when intStartIndex is the last index or
-            // beyond. For example, with 5 entries, a start of 4 or more returns 0 even if entry 4
-            // is flagged Update.
-            if (intStartIndex < (oDestList.Count - 1))
+            // Nothing is moved when intStartIndex is beyond the last index. For example, with 5
+            // entries, a start of 5 or more returns 0, while a start of 4 still reuses entry 4 if
+            // it is flagged Update.
+            if (intStartIndex <= (oDestList.Count - 1))
             {
                 for (int k = intStartIndex; k <= (oDestList.Count - 1); k++)
                 {
@@ -79,9 +79,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.Address
                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag srcEditFlag = oSrc.EditFlag;
                         if ((((srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered) || (srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended)) || (srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted)) && IsEnableSendMode(oSrc))
                         {
-                            // No check compares movedCount with targetCount. If more source
-                            // entries pass than slots were found, indexing targetIndexes throws
-                            // IndexOutOfRangeException.
+                            // Once every slot found has been used, the remaining source entries
+                            // are not moved.
+                            if (movedCount >= targetCount)
+                            {
+                                break;
+                            }
                             DataObjectV79.Device.Address.CAbbr oDestItem = oDestList[targetIndexes[movedCount]];
                             ConvertItem(oSrc, ref oDestItem);
                             movedCount++;
