@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
             int intNo = 0;
 
             // 入力された開始インデックスが有効な場合のみ処理する
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // 更新(登録)対象インデックス切り出し
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -84,7 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
                 if (realentry > 0)
                 {
                     // Source entries are consumed in list order. If more accepted sources exist
-                    // than cached slots, indexlist[intNo] runs past the end of the array.
+                    // than cached slots, the surplus sources are not moved.
                     foreach (DataObjectV42.Device.Address.CAbbr sourceItem in sourceList)
                     {
                         // 編集フラグ
@@ -97,7 +97,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
                             case CEnumDefine.EEditFlag.Appended:
                             case CEnumDefine.EEditFlag.Modified:
                                 // アドレス帳の送信方法により登録を判別
-                                if (IsEnableSendMode(sourceItem))
+                                if (IsEnableSendMode(sourceItem) && intNo < realentry)
                                 {
                                     // The existing destination object is updated in place through
                                     // the ref parameter, so destList keeps the same instances and
@@ -114,7 +114,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
                 }
             }
             // Returns how many destination slots were filled. This is 0 when the start index is
-            // not below Count - 1 or when no slot is flagged Add or Update.
+            // not below Count or when no slot is flagged Add or Update.
             return intNo;
         }
 
