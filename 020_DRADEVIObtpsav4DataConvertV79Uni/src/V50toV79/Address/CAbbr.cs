@@ -57,9 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.Address
             int indexCount = 0;
             int destCount = 0;
 
-            // Nothing is updated unless the start index leaves at least two destination items; a
-            // start at the last item returns zero.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is updated unless the start index points at a destination item; a start
+            // past the last item returns zero.
+            if (intStartIndex < destList.Count)
             {
                 // 変換先のItemが更新対象なので、更新対象となるIndexを取得
                 for (int i = intStartIndex; i < destList.Count; i++)
