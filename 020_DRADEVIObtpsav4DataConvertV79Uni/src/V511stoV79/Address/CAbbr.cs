@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
 			int intResultCount = 0;
 
             //インデックスの開始位置が、一覧の最後以降は何もしない
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				//引数の開始位置からループする
 				for (int intCounter = intStartIndex; intCounter <= (destList.Count - 1); intCounter++)
@@ -90,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
 							{
                                 // Confidential-site entries are skipped without using up a target
                                 // row, so the next qualifying item takes that row instead.
-                                if (IsEnableSendMode(item))
+                                if (IsEnableSendMode(item) && intResultCount < intListPos)
                                 {
                                     //取得した位置データと対象となる更新行を特定
                                     DstClass.CAbbr updateRow = destList[intArrayPos[intResultCount]];
@@ -120,8 +120,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
 					}
 				}
 			}
-			// If intStartIndex is not below destList.Count - 1, this returns 0. For example, with
-			// Count 5 and a start of 4, the last row is never examined.
+			// If intStartIndex is above destList.Count - 1, this returns 0. For example, with
+			// Count 5 and a start of 5, no row is examined.
 			return intResultCount;
         }
 
