@@ -70,7 +70,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.Address
 						{
 							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified:
-								if (IsEnableSendMode(source))
+								if (IsEnableSendMode(source) && intCopyCount < intArrayCount)
 								{
 									// Slots are filled in the order collected, one per copied
 									// source entry, so targetArray[intCopyCount] must exist for
