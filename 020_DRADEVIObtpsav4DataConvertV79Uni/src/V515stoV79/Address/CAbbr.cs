@@ -47,10 +47,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.Address {
             int listCount = 0;
             int listIndex = 0;
             do {
-                // With fewer than two items at or after intStartIndex the method copies nothing
-                // and returns 0; for example, with Count 5 an intStartIndex of 4 or more stops
+                // With no items at or after intStartIndex the method copies nothing
+                // and returns 0; for example, with Count 5 an intStartIndex of 5 or more stops
                 // here.
-                if (intStartIndex >= destList.Count - 1) {
+                if (intStartIndex > destList.Count - 1) {
                     break;
                 }
                 // 同じ件数が有るためIndex保存
