@@ -52,10 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.Address
             // DELETE; these are the only slots that source entries get written into.
             int[] aryIndex = null;
             int intCount = 0;
-            // The strict comparison means nothing is moved when intStartIndex is the last index or
-            // beyond, and then 0 is returned. With 5 entries, start 3 scans indices 3 and 4, but
-            // start 4 scans none.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved when intStartIndex is beyond the last index, and then 0 is
+            // returned. With 5 entries, start 3 scans indices 3 and 4, and start 4 scans index 4.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int intCh = 0;
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -93,11 +92,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.Address
                             // DELETE entries in the source are ignored here.
                             case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intCount < intCh)
                                 {
                                     // aryIndex has only intCh entries. If more source entries
-                                    // qualify than there are collected slots, this index runs past
-                                    // the end and throws IndexOutOfRangeException.
+                                    // qualify than there are collected slots, the extra ones are
+                                    // not moved.
                                     DataObjectV79.Device.Address.CAbbr dest =
                                         destList[aryIndex[intCount]];
                                     // Overwrites the existing destination object in place,
