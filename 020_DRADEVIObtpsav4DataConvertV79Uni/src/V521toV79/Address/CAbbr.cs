@@ -61,9 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
             int indexPos = 0;
             int indexCount = 0;
 
-            // Scanning is only done when the start position lies before the last element; the
-            // return value is then 0 and destList is left untouched.
-            if (intStartIndex < destList.Count - 1)
+            // Scanning is only done when the start position lies within the list; otherwise the
+            // return value is 0 and destList is left untouched.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // FromV50.Destinationの格納位置を取得
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -97,6 +97,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
                                 // Skipped entries do not advance indexCount, so the next accepted
                                 // source entry still goes into the next free target slot.
                                 if (IsEnableSendMode(item) == false)
+                                {
+                                    continue;
+                                }
+
+                                if (indexCount >= indexPos)
                                 {
                                     continue;
                                 }
