@@ -58,9 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.Address
             int intMoveCount = 0;
 
             CAbbrCollection list = destList;
-            // Slot collection only runs when the start index is below the last index, so a start
-            // index equal to the last index leaves that final slot unused and returns zero.
-            if (intStartIndex < list.Count - 1)
+            // Slot collection only runs when the start index is at or below the last index.
+            if (intStartIndex <= list.Count - 1)
             {
                 // Collects the indexes of destination slots whose edit flag is N_A or None, in
                 // ascending order; those are the only slots that get overwritten.
@@ -96,11 +95,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.Address
                         if (sourceFlag == V52CEnumDefine.EEditFlag.Registered || sourceFlag == V52CEnumDefine.EEditFlag.Modified ||
                             sourceFlag == V52CEnumDefine.EEditFlag.Registered)
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && intMoveCount < intAllocCount)
                             {
                                 // Each moved entry takes the next free slot in order. If more
-                                // source entries qualify than slots were found, indexing past the
-                                // end of aDestIndex throws IndexOutOfRangeException.
+                                // source entries qualify than slots were found, the extra entries
+                                // are not moved.
                                 V79Abbr dest = list[aDestIndex[intMoveCount]];
                                 // Passing an existing slot makes ConvertItem overwrite that object
                                 // in place, so the caller's collection is updated without a
