@@ -58,9 +58,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79.Address
             int intAddCount = 0;
             int intMoveCount = 0;
 
-            // The slot scan runs only when intStartIndex is below the last index, so a start index
-            // equal to the last index moves nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // The slot scan runs only when intStartIndex is at or below the last index, so a start
+            // index past the last index moves nothing and returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects the positions of destination entries marked New or Modify, from
                 // intStartIndex on; these are the only slots that source entries may overwrite.
@@ -93,11 +93,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79.Address
                             // entries with any other edit flag are skipped and use no slot.
                             case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified:
 
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intMoveCount < intAddCount)
                                 {
-                                    // intMoveCount is never compared with intAddCount, so more
-                                    // eligible source entries than collected slots would index
-                                    // past the end of arrAddIndex.
+                                    // Eligible source entries beyond the collected slots are
+                                    // skipped, so the index stays within arrAddIndex.
                                     V79.Address.CAbbr dest = destList[arrAddIndex[intMoveCount]];
                                     ConvertItem(source, ref dest);
                                     intMoveCount++;
