@@ -60,10 +60,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V54toV79.Address
             int countNew = 0;
             int countCommon = 0;
 
-            // The scan only runs when at least two destination entries exist from intStartIndex
-            // onward; a start index at or past the last element returns 0 without touching
+            // The scan only runs when at least one destination entry exists from intStartIndex
+            // onward; a start index past the last element returns 0 without touching
             // destList.
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // 開始位置から末尾まで見て、編集フラグが new か modify のところを列挙
                 for (int i = intStartIndex; i <= (destList.Count - 1); i++)
