@@ -45,9 +45,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.Address
 			int intCopyCount = 0;
 
 			DataObjectV79.Device.Address.CAbbrCollection _Dest = destList;
-			// Nothing is moved unless intStartIndex is below the last index. With 5 items, start
-			// index 4 returns 0 even if item 4 is edited, and so does an empty list.
-			if( intStartIndex < _Dest.Count-1 )
+			// Nothing is moved unless intStartIndex is within the list. An empty list returns 0.
+			if( intStartIndex < _Dest.Count )
 			{
 				// Records, in order, the destination positions from intStartIndex onward whose
 				// flag is Edited or Added. These are the slots the changed source entries are
