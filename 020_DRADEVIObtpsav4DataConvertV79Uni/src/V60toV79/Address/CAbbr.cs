@@ -53,10 +53,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.Address
             int start = -1;
             int end = -1;
 
-            // The comparison is against Count - 1, so a start index equal to the last slot also
-            // skips the scan and returns 0. For example, with 10 slots, a start of 9 moves
-            // nothing, while a start of 8 scans slots 8 and 9.
-            if (intStartIndex < destList.Count - 1)
+            // The comparison is against Count - 1 inclusive, so a start index equal to the last
+            // slot still scans that slot. For example, with 10 slots, a start of 9 scans slot 9,
+            // while a start of 8 scans slots 8 and 9.
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 start = intStartIndex;
