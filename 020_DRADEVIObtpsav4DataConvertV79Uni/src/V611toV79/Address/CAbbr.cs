@@ -62,9 +62,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.Address
             int _MoveCnt = 0;
 
             // 移動開始位置確認
-            if (intStartIndex >= destList.Count - 1)
+            if (intStartIndex > destList.Count - 1)
             {
-                // When the start index is at or past the second-to-last destination slot, nothing
+                // When the start index is past the last destination slot, nothing
                 // is moved and zero is returned.
                 return _MoveCnt;
             }
@@ -101,6 +101,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.Address
             {
                 foreach (V611.Device.Address.CAbbr _Abbr in sourceList)
                 {
+                    if (_MoveCnt >= _FlagsCnt)
+                    {
+                        break;
+                    }
                     // Source entries whose edit flag is anything other than None, New or Modified
                     // are passed over and use up no destination slot.
                     switch (_Abbr.EditFlag)
