@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
 
             DataObjectV79.Device.Address.CAbbrCollection tmpDestList = destList;
 
-            // Nothing is converted unless at least two entries remain from the start index onward.
-            // With a count of 5, start index 3 passes but start index 4 returns 0 at once.
-            if (intStartIndex < (tmpDestList.Count - 1))
+            // Nothing is converted unless at least one entry remains from the start index onward.
+            // With a count of 5, start index 4 passes but start index 5 returns 0 at once.
+            if (intStartIndex <= (tmpDestList.Count - 1))
             {
                 // 追加または変更された要素を検索
                 for (int i = intStartIndex; i <= (tmpDestList.Count - 1); i++)
