@@ -44,10 +44,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
             int intCopyCount = 0;
 
             V79.Device.Address.CAbbrCollection destListTemp = destList;
-            // With the strict "<", the loop is skipped when intStartIndex is the last index or
-            // past the end. For example, with Count 5, a start index of 4 converts nothing and
-            // returns 0.
-            if (intStartIndex < destListTemp.Count - 1)
+            // The loop is skipped when intStartIndex is past the end. For example, with Count 5,
+            // a start index of 5 converts nothing and returns 0.
+            if (intStartIndex <= destListTemp.Count - 1)
             {
                 // 情報の更新操作以外は行わない
                 for (int i = intStartIndex; i <= destListTemp.Count - 1; i++)
