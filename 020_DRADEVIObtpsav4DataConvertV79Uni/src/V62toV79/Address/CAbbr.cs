@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Address
             Int32 intSize = 0;
             Int32 intIndex = 0;
 
-            // Returns 0 without writing anything when the start index is at or past the last
-            // destination position, so a start on the final slot also converts nothing.
-            if (intStartIndex >= destList.Count - 1)
+            // Returns 0 without writing anything when the start index is past the last
+            // destination position.
+            if (intStartIndex > destList.Count - 1)
             {
                 return intIndex;
             }
@@ -101,15 +101,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Address
                         case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                             // 送信方式が「」適格なのみコンバート
-                            if (IsEnableSendMode(item))
+                            if (IsEnableSendMode(item) && intIndex < intSize)
                             {
                                 // 変換先リストのアイテムからコンバート
                                 DataObjectV79.Device.Address.CAbbr destItem = destList[saryIndexSrc[intIndex]];
                                 // Overwrites the existing destination item in place, so its other
                                 // settings stay where ConvertItem does not assign them. Slots are
-                                // filled in order, one per accepted source entry; if more source
-                                // entries qualify than slots were collected, the index runs past
-                                // the end of saryIndexSrc.
+                                // filled in order, one per accepted source entry; once every
+                                // collected slot is used, further source entries are not written.
                                 ConvertItem(item, ref destItem);
                                 intIndex++;
                             }
