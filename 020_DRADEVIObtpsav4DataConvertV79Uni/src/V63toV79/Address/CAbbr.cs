@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
             // place.
             DataObjectV79.Device.Address.CAbbrCollection Abbr = destList;
 
-            if (intStartIndex < Abbr.Count - 1)
+            if (intStartIndex < Abbr.Count)
             {
                 //開始位置から最後まで、追加、変更されたデータの位置を格納する
                 for (int i = intStartIndex; i <= (Abbr.Count - 1); i++)
@@ -94,6 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
                         {
                             // 送信モードが無効な場合はスキップする
                             if (false == IsEnableSendMode(item)) { continue; }
+                            if (iCount >= iCountRecord) { break; }
                             // This is the same object held by destList, so ConvertItem overwrites
                             // it in place.
                             DataObjectV79.Device.Address.CAbbr dest = Abbr[iaFaxRecord[iCount]];
