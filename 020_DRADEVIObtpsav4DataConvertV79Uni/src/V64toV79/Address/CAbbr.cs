@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.Address
             int[] arrTargetIndexes = null;
             int intEditIndex = 0;
             int intIndex = 0;
-            // Nothing is written when intStartIndex is at or past the last row, so a start on the
-            // last row itself also returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written when intStartIndex is past the last row, so such a start
+            // returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int intRowCount = intStartIndex; intRowCount <= destList.Count - 1; intRowCount++)
                 {
@@ -78,11 +78,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.Address
                             case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The same filter as CreateCollection applies here, so only
                                 // sendable destinations use up target rows.
-                                if (CAbbr.IsEnableSendMode(source) == true)
+                                if (CAbbr.IsEnableSendMode(source) == true && intIndex < intEditIndex)
                                 {
-                                    // Every qualifying source row takes the next collected index,
-                                    // so the number of qualifying source rows must not exceed
-                                    // intEditIndex or the array index goes out of range.
+                                    // Every qualifying source row takes the next collected index;
+                                    // once all intEditIndex target rows are used, the remaining
+                                    // source rows are dropped.
                                     DataObjectV79.Device.Address.CAbbr dest = destList[arrTargetIndexes[intIndex]];
                                     // dest is already set, so ConvertItem overwrites that existing
                                     // row in place and does not add a new one.
