@@ -58,9 +58,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
             int intSourceIndexLen = 0;
             int intDestIndex = 0;
 
-            // Nothing is done unless intStartIndex is at least two below the end. With 5 entries,
-            // a start of 3 is processed but a start of 4 returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is done unless intStartIndex is within destList. With 5 entries,
+            // a start of 4 is processed but a start of 5 returns 0.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // destListにある対象EditFlagのインデックス取得
                 for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
                 // sourceListにあるデータ変換
                 if (intSourceIndexLen > 0)
                 {
-                    // Each qualifying source entry takes the next collected slot in order. The
-                    // code does not check intDestIndex against intSourceIndexLen, so it needs at
-                    // least as many Delete or Modify slots as there are qualifying source entries.
+                    // Each qualifying source entry takes the next collected slot in order. Once
+                    // every Delete or Modify slot is used, remaining qualifying source entries
+                    // are skipped.
                     foreach (V65Address.CAbbr source in sourceList)
                     {
                         V65Common.CEnumDefine.EEditFlag eEditFlag = V65Common.CEnumDefine.EEditFlag.Appended;
@@ -102,7 +102,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
                         // or Undefined, are skipped and use no slot.
                         if (eEditFlag == V65Common.CEnumDefine.EEditFlag.Appended || eEditFlag == V65Common.CEnumDefine.EEditFlag.Modified || eEditFlag == V65Common.CEnumDefine.EEditFlag.Registered)
                         {
-                            if (IsEnableSendMode(source))
+                            if (intDestIndex < intSourceIndexLen && IsEnableSendMode(source))
                             {
                                 // The existing V79 object is overwritten in place. Its EditFlag is
                                 // then replaced with one mapped from the source flag.
