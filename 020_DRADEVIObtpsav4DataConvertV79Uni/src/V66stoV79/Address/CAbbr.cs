@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.Address
             CAbbrCollection moveDestCollection = destList;
             int intListCount = 0;
             //移動開始インデックスが移動先リストの終端の次以外なら処理実施
-            if (intStartIndex < (moveDestCollection.Count - 1))
+            if (intStartIndex < moveDestCollection.Count)
             {
                 //移動元リストと同じインデックスを利用
                 for (int syncDestIndex = intStartIndex; syncDestIndex <= (moveDestCollection.Count - 1); syncDestIndex++)
@@ -98,11 +98,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.Address
                         {
                             //V66のSendModeがForwatd,Transfer,Free Senddirections
                             //ケアセンター管理対象外のため、変換しない
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && (intWriteDestIndex < intListCount))
                             {
-                                // Nothing stops intWriteDestIndex from passing the number of
-                                // collected slots. If more eligible source entries exist than
-                                // Add/Del slots, this indexing throws IndexOutOfRangeException.
+                                // intWriteDestIndex never passes the number of collected slots;
+                                // eligible source entries beyond the Add/Del slots are not moved.
                                 DataObjectV79.Device.Address.CAbbr dest = moveDestCollection[arrMoveDestItemIndexList[intWriteDestIndex]];
                                 // dest already refers to an existing entry, so ConvertItem updates
                                 // it in place and its return value is not needed.
