@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Address
             int intCounter = 0;
             int intDestIndex = 0;
             DataObject.Device.Address.CAbbrCollection A_destList = destList;
-            // The range check is strict against Count - 1, so when intStartIndex is the last index
-            // or beyond it, nothing is replaced and 0 is returned.
-            if (intStartIndex < A_destList.Count - 1)
+            // The range check is inclusive of Count - 1, so when intStartIndex is beyond the last
+            // index, nothing is replaced and 0 is returned.
+            if (intStartIndex <= A_destList.Count - 1)
             {
                 for (int intDestPtr = intStartIndex; intDestPtr <= A_destList.Count - 1; intDestPtr++)
                 {
@@ -91,9 +91,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Address
                             if (CAbbr.IsEnableSendMode(A_source))
                             {
                                 // Slots are filled in order of discovery. If more entries qualify
-                                // than there are deleted slots, aryDestIndex[intDestIndex] runs
-                                // past the end of the array and an IndexOutOfRangeException is
-                                // thrown.
+                                // than there are deleted slots, the remaining entries are not
+                                // written.
+                                if (intDestIndex >= intCounter)
+                                {
+                                    break;
+                                }
                                 DataObject.Device.Address.CAbbr A_dest = A_destList[aryDestIndex[intDestIndex]];
                                 CAbbr.ConvertItem(A_source, ref A_dest);
                                 // The count of slots written is what the method returns, so the
