@@ -103,6 +103,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.Address
                         {
                             // The slot object already in destList is passed by ref, so ConvertItem
                             // overwrites its fields in place and does not allocate a new object.
+                            if (intSetDestIndex >= intIndexModify)
+                            {
+                                break;
+                            }
                             DataObjectV79.Device.Address.CAbbr dest = destList[indexArr[intSetDestIndex]];
                             ConvertItem(source, ref dest);
                             // Advances only when an entry is actually written, so free slots are
