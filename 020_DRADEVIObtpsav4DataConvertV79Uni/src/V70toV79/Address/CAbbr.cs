@@ -48,10 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.Address
 			int _Num = 0;
 			int returnNum = 0;
 
-			// The strict comparison against Count - 1 means nothing is done when the start index
-			// is the last element. For example, with Count 5 and a start index of 4 the method
-			// returns 0.
-			if (intStartIndex < destList.Count - 1)
+			// Nothing is done when the start index lies past the last element. For example, with
+			// Count 5 and a start index of 5 the method returns 0.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				//更新対象のデバイス情報の数
 				for (int _Index = intStartIndex; _Index <= destList.Count - 1; _Index++)
