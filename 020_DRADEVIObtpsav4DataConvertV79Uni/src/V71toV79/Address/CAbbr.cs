@@ -48,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
             
         
             //XetzIC_XesÈºÈçÎ¤·
-            if(intStartIndex < (destList.Count - 1))
+            if(intStartIndex <= (destList.Count - 1))
             {
                 //±±ç§±±ÜÅEæ(Ý)ÉÁü
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -105,7 +105,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
                 }
             }
             // Returns the number of source entries written into slots. It is 0 when intStartIndex
-            // is not below destList.Count - 1 or when no slot is flagged Add or Overwrite.
+            // is above destList.Count - 1 or when no slot is flagged Add or Overwrite.
             return intIndex;
         }
 
