@@ -51,10 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.Address
             int[] arrModifyIndex = null;
             int intModifyIndexLastIndex = 0;
             int intCount = 0;
-            // The strict comparison means nothing is written when intStartIndex points at the last
-            // entry or beyond; for example, with 5 entries only start indexes 0 to 3 are
-            // processed, and 0 is returned otherwise.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written when intStartIndex points beyond the last entry; for example,
+            // with 5 entries only start indexes 0 to 4 are processed, and 0 is returned otherwise.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // SendModeがNoSendModeの場合保存しない
                 // 変更された箇所のみ保存対象とする為のインデックス配列を取得する
