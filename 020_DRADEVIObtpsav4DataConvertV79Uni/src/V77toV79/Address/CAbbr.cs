@@ -54,9 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.Address
 
 			CAbbrCollection _DestList = destList;
 
-			// Returns 0 when the start index is at or past the last target index, so a start on
-			// the final element copies nothing. With Count 5, a start of 4 stops here.
-			if (intStartIndex >= _DestList.Count - 1)
+			// Returns 0 when the start index is past the last target index, so nothing is
+			// copied. With Count 5, a start of 5 stops here.
+			if (intStartIndex > _DestList.Count - 1)
 			{
 				return count;
 			}
@@ -88,10 +88,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.Address
 						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
 						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Deleted))
 					{
-						if (IsEnableSendMode(_Abbr) == true)
+						if ((IsEnableSendMode(_Abbr) == true) && (intDestIndex < intEditExistCount))
 						{
-							// If more source entries qualify than there are edited target slots,
-							// this index runs past the end of intEditIndex and throws.
+							// Once every edited target slot is filled, further source entries
+							// are skipped.
 							DataObjectV79.Device.Address.CAbbr _DestItem = _DestList[intEditIndex[intDestIndex]];
 							// The existing target object is filled in place, so its reference in
 							// destList does not change.
