@@ -88,6 +88,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30
       catch (Exception)
       {
         //例外処理
+        throw;
       }
       return _DataDataConv;
 
