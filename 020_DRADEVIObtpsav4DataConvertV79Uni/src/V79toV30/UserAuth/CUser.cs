@@ -93,6 +93,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30.UserAuth
                     // n-th marked slot. Source items with any other flag consume no slot.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (_NumOfMoveOperation >= _NumOfExceptOperation)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case  DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
