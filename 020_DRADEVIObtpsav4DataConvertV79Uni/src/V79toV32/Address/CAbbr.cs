@@ -51,10 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV32.Address
             // intStartIndex onward.
             int intCount = 0;
             int intEditIndexCount = 0; // 有効な変更対象アドレス帳の数
-            // The strict "<" means no scan happens when intStartIndex is the last index. With 5
-            // entries and a start of 4, the last entry is never considered and the method returns
-            // 0.
-            if (intStartIndex < (destList.Count - 1))
+            // The scan runs whenever intStartIndex is a valid index. With 5 entries and a start
+            // of 4, the last entry is still considered.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int intEAbbr = intStartIndex; intEAbbr <= destList.Count - 1; intEAbbr++)
                 {
@@ -88,11 +87,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV32.Address
                         eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified ||
                         eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
-                        if (IsEnableSendMode(EAbbr))
+                        if (IsEnableSendMode(EAbbr) && intEditIndexCount < intCount)
                         {
-                            // intEditIndexCount is not checked against intCount, so the pairing
-                            // depends on there being at least as many edit slots as matching
-                            // source entries.
+                            // intEditIndexCount is checked against intCount, so matching source
+                            // entries beyond the available edit slots are skipped.
                             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr dest = destList[intEditIndex[intEditIndexCount]];
 
                             // 変更対象を変更する
