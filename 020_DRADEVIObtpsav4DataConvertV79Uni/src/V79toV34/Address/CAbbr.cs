@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.Address
 			// 変更対象アイテムを検索
 			// 移動先の変更対象アイテムを抽出
 			DataObjectV34Address.CAbbrCollection yps_destList = destList;
-			// Runs only when at least two positions remain from intStartIndex; when intStartIndex
-			// is the last index or beyond, nothing is scanned and 0 is returned.
-			if ( intStartIndex < (yps_destList.Count - 1) )
+			// Runs only when at least one position remains from intStartIndex; when intStartIndex
+			// is beyond the last index, nothing is scanned and 0 is returned.
+			if ( intStartIndex <= (yps_destList.Count - 1) )
 			{
 				//  変換先リストを検索
 				for ( int yen_intIndex = intStartIndex; yen_intIndex <= (yps_destList.Count - 1); yen_intIndex++ )
@@ -103,7 +103,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.Address
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// Entries with a send mode V34 cannot handle use no slot, so later
 								// entries move up into the next free slot.
-								if (IsEnableSendMode(source))
+								if (IsEnableSendMode(source) && yen_intModifyResultCount < yen_intModifyItemCount)
 								{
 									// Slots are filled in order: the n-th accepted source entry
 									// overwrites the entry at the n-th recorded index.
