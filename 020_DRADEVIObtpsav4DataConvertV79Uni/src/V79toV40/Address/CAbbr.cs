@@ -101,11 +101,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV40.Address
 							// ・送信先情報で使用できない送信モード
 							//   - リモートスキャン
 							//   - プリンタドライバ
-							if (CAbbr.IsEnableSendMode(source))
+							if (CAbbr.IsEnableSendMode(source) && intRetCount < intModifyIndex)
 							{
-								// This assumes the accepted source items do not outnumber the
-								// collected Add or Update slots, because intRetCount indexes
-								// lstModifyIndex directly.
+								// Accepted source items beyond the collected Add or Update slots
+								// are skipped, because intRetCount indexes lstModifyIndex
+								// directly.
 								DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr destItem = destBuff[lstModifyIndex[intRetCount]];
 
 								// ConvertItem overwrites the existing V40 item in place; destItem
