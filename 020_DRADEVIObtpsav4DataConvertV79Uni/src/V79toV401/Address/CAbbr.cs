@@ -60,9 +60,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV401.Address
             int indexCount = 0;
             int count = 0;
 
-            // Nothing is written unless the start index is below the last index; a start equal to
-            // Count - 1, or a destination with one entry or none, returns zero.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written unless the start index is at or below the last index; an empty
+            // destination returns zero.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
