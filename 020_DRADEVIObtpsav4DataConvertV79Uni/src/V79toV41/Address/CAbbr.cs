@@ -54,9 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.Address
             int intReplaceIndexLen = 0;
             int intConvertItemCount = 0;
 
-            // Runs only when the start index is before the last element; with a start index equal
-            // to the last index, or an empty list, nothing is converted and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            // Runs only when the start index is within the list; with a start index past the last
+            // index, or an empty list, nothing is converted and 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 //置換位置抽出
                 for (int intLoop1 = intStartIndex; intLoop1 <= (destList.Count - 1); intLoop1++)
@@ -101,7 +101,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.Address
                         }
                     }   //foreach (var objSource in sourceList)
                 }   //if (intReplaceIndexLen > 0)
-            }   //if (intStartIndex < (destList.Count - 1)) 
+            }   //if (intStartIndex <= (destList.Count - 1)) 
 
             // Counts items converted, which also equals the number of slots used from
             // intReplaceIndex.
