@@ -101,12 +101,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.Address
                              eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended ||
                              eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
-                            if (IsEnableSendMode(cSource))
+                            if (IsEnableSendMode(cSource) && intAddIndex < intMaxIndex)
                             {
-                                // The slot is overwritten in place through ConvertItem; the count
-                                // of eligible source entries must not exceed intMaxIndex, because
-                                // intIndex[intAddIndex] has no bounds check here and would throw
-                                // IndexOutOfRangeException.
+                                // The slot is overwritten in place through ConvertItem; eligible
+                                // source entries beyond intMaxIndex are not moved, as no collected
+                                // slot is left for them.
                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CAbbr cDest = destList[intIndex[intAddIndex]];
                                 ConvertItem(cSource, ref cDest);
                                 intAddIndex++;
