@@ -54,10 +54,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.Address
 
             // 変換先リストの移動先の場所から、編集対象のフラグの情報を取得
             V511s.CAbbrCollection TempDestList = destList;
-            // The destination is scanned only when the start index is below the last index. A
-            // start equal to the last index, or an empty list, skips the scan and nothing is
+            // The destination is scanned only when the start index is within the list. A start
+            // past the last index, or an empty list, skips the scan and nothing is
             // copied.
-            if (intStartIndex < TempDestList.Count - 1)
+            if (intStartIndex <= TempDestList.Count - 1)
             {
                 // This collects, in list order, the destination positions flagged Edited or New.
                 // They are the only slots that source data may overwrite.
@@ -86,8 +86,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.Address
                 {
 
                     // The Nth qualifying source item is written into the Nth collected destination
-                    // slot. If more sources qualify than slots were collected, the index runs past
-                    // the end of the array.
+                    // slot. If more sources qualify than slots were collected, the extra sources
+                    // are not copied.
                     foreach (V79.CAbbr source in sourceList)
                     {
                         // 編集ステータスの判定
@@ -100,7 +100,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.Address
                         {
                             // The same send mode filter as CreateCollection is applied, so the two
                             // methods agree on which entries count.
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && intSourceOutIndex < intDestEditCorrespondCount)
                             {
                                 // 変換先リストのアイテム
                                 V511s.CAbbr dest = TempDestList[intDestEditCorrespond[intSourceOutIndex]];
