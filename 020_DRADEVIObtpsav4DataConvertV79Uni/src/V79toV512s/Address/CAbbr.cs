@@ -102,7 +102,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.Address
                                     // intExecCount moves on only when a source is actually
                                     // converted, so skipped destinations leave no gap in the free
                                     // slot order.
-                                    if (IsEnableSendMode(source))
+                                    if (intExecCount < intIndexList.Length && IsEnableSendMode(source))
                                     {
                                         //変換先変更
                                         var Address = currentList[intIndexList[intExecCount]];
