@@ -39,10 +39,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV515s.Address
             int iLoop;
 
             DataObjectV515s.Device.Address.CAbbrCollection destListGap = destList;
-            // When intStartIndex is the last index or beyond, nothing is collected and 0 is
-            // returned. For example, with Count 5 and intStartIndex 4 the test 4 < 4 fails, so the
-            // last slot is never reused.
-            if (intStartIndex < (destListGap.Count - 1))
+            // When intStartIndex is beyond the last index, nothing is collected and 0 is
+            // returned. For example, with Count 5 and intStartIndex 4 the test 4 <= 4 passes, so the
+            // last slot can be reused.
+            if (intStartIndex <= (destListGap.Count - 1))
             {
                 for (iLoop = intStartIndex; iLoop <= (destListGap.Count - 1); iLoop++)
                 {
