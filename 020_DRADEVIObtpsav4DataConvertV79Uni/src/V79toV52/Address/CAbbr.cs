@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.Address
             int intImploeCount = 0;  // 接続装置用短縮先情報 実装数
 
             // 未登録エリアが無い場合は処理終了（「短縮値IDでの物理データ数+1」）
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 実装対象リスト作成：未実装、更新の件数確保
                 for (int intCount = intStartIndex; intCount <= destList.Count - 1; intCount++)
@@ -95,11 +95,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.Address
                             _flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // [SendModeType=4(ApplicationSetting)] or [SendModeType=11-12(BinaryFax)]の場合は、スキップする。
-                            if (IsEnableSendMode(item))
+                            if (IsEnableSendMode(item) && intImploeCount < intCheckCount)
                             {
-                                // There is no check against intCheckCount. When more source
-                                // entries qualify than there are slots, this indexing throws
-                                // IndexOutOfRangeException.
+                                // Once every slot has been used, the remaining qualifying source
+                                // entries are not written.
                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Address.CAbbr _destItem = destList[intArray[intImploeCount]];
                                 // The existing destination object is updated in place; the list
                                 // keeps the same reference, so nothing needs to be reassigned.
