@@ -64,9 +64,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.Address
             int ind = 0;
             int indResult = 0;
 
-            // Nothing is written when the start index is at or past the last destination slot; for
-            // a list of 5 entries, a start index of 4 or more returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written when the start index is past the last destination slot; for
+            // a list of 5 entries, a start index of 5 or more returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int nIndex = intStartIndex; nIndex <= destList.Count - 1; nIndex++)
                 {
@@ -102,11 +102,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.Address
                         // moved; entries with other edit flags are skipped.
                         if(flag == kind.EEditFlag.Registered || (flag == kind.EEditFlag.Appended) || (flag == kind.EEditFlag.Registered))
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && indResult < ind)
                             {
-                                // There is no bound check against ind, so this needs no more
-                                // qualifying sources than reusable slots or targetList indexing
-                                // throws.
+                                // Qualifying sources beyond the number of reusable slots are
+                                // not written.
                                 v52_types.CAbbr dest = destList[targetList[indResult]];
                                 ConvertItem(source, ref dest);
                                 indResult++;
