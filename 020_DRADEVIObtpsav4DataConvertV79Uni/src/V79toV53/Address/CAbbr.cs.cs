@@ -63,10 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.Address
 
             V53Address.CAbbrCollection refDest = destList;
 
-            // The scan runs only when the start lies before the last element. With Count 5 and
-            // start 4, nothing is scanned and 0 is returned, so the last slot alone is never
-            // refilled.
-            if (intStartIndex < refDest.Count - 1)
+            // The scan runs only when the start lies within the list. With Count 5 and
+            // start 4, only the last slot is scanned.
+            if (intStartIndex < refDest.Count)
             {
                 // 対応可能インデックスの確認
                 for (int intIndexDest = intStartIndex; intIndexDest <= refDest.Count - 1; intIndexDest++)
@@ -100,11 +99,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.Address
                             case V79Common.CEnumDefine.EEditFlag.Appended:
                             case V79Common.CEnumDefine.EEditFlag.Modified:
                             case V79Common.CEnumDefine.EEditFlag.Registered:
-                                if (IsEnableSendMode(obj))
+                                if (intCurrentIndex < intMaxIndex && IsEnableSendMode(obj))
                                 {
                                     // Free slots are taken in scan order. If more source entries
-                                    // qualify than slots were found, intIndex runs out and the
-                                    // indexing throws; nothing here caps the count.
+                                    // qualify than slots were found, the entries beyond the last
+                                    // slot are not placed.
                                     dest = refDest[intIndex[intCurrentIndex]];
                                     // 置き換え変換を行う
                                     ConvertItem(obj, ref dest);
@@ -117,7 +116,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.Address
             }
 
             // Number of slots actually filled, not the number of source entries. With free slots
-            // at 2 and 5 and three qualifying entries, the third entry fails on the missing slot.
+            // at 2 and 5 and three qualifying entries, the third entry is not placed.
             return intCurrentIndex;
         }
 
