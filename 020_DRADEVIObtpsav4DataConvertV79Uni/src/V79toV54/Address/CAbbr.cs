@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV54.Address
             int     intTmp      = 0;
             int     intSendMode = 0;
 
-            // Nothing is moved unless intStartIndex lies before the last element, so a start at
-            // the last slot or beyond returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved unless intStartIndex lies within the list, so a start beyond
+            // the last slot returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int intLoop;
                 for (intLoop = intStartIndex; intLoop <= (destList.Count - 1); intLoop++)
