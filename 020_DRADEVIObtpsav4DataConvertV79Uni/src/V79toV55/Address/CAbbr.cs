@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.Address
             Int32 intCount = 0;
 
             DataObjectV55.Device.Address.CAbbrCollection DestList = destList;
-            // The check uses Count - 1, so nothing is moved when the start index is the last slot
-            // or beyond. Example: with 10 slots, start 9 returns 0 even if slot 9 is editable.
-            if (intStartIndex < DestList.Count - 1)
+            // Nothing is moved when the start index is beyond the last slot.
+            // Example: with 10 slots, start 10 returns 0.
+            if (intStartIndex < DestList.Count)
             {
                 for (int idx = intStartIndex; idx <= DestList.Count - 1; idx++)
                 {
@@ -80,12 +80,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.Address
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // オリジナルサイズの送先タイプ以外を取込
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && intCount < intDestIndexCount)
                                 {
-                                    // Nothing caps intCount at intDestIndexCount. If more sources
-                                    // qualify than there are editable slots, this indexing runs
-                                    // past the end of intDestIndex and throws
-                                    // IndexOutOfRangeException.
+                                    // intCount is capped at intDestIndexCount, so sources beyond
+                                    // the number of editable slots are not copied.
                                     DataObjectV55.Device.Address.CAbbr _dest = DestList[intDestIndex[intCount]];
                                     // _dest is not null here, so ConvertItem overwrites the
                                     // existing slot object in place instead of creating a new one.
