@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.Address
             DataObjectV60.Device.Address.CAbbrCollection CopyListDest = destList;
 
             // 更新先配列の位置を取得
-            if (intStartIndex < CopyListDest.Count - 1)
+            if (intStartIndex <= CopyListDest.Count - 1)
             {
                 // Candidate slots run from intStartIndex to the end of destList, so a start index
                 // past the end leaves the list untouched and returns 0.
@@ -89,13 +89,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.Address
                             (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified) ||
                             (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended))
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && (intAbbrListCount < intArrayIndexCount))
                             {
                                 // Each accepted source takes the next free slot in order, so if
-                                // more sources qualify than there are reusable slots, ArrayIndex
-                                // runs out and indexing throws. For example, with 2 Edit/Delete
-                                // slots and 3 qualifying sources, the third access reads
-                                // ArrayIndex[2] and fails.
+                                // more sources qualify than there are reusable slots, the sources
+                                // left over once the slots are used up are not copied.
                                 DataObjectV60.Device.Address.CAbbr tempDest = CopyListDest[ArrayIndex[intAbbrListCount]];
                                 // tempDest is not null here, so ConvertItem overwrites the
                                 // existing destination object in place rather than allocating a
