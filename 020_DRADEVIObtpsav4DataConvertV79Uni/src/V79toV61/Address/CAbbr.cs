@@ -55,9 +55,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
             int i;
             DataObjectV61.Device.Address.CAbbrCollection dest = destList;
 
-            // Nothing is moved unless at least two slots remain from intStartIndex; with a start
-            // index equal to the last position the method returns 0.
-            if (intStartIndex < (dest.Count - 1))
+            // Nothing is moved unless at least one slot remains from intStartIndex; a start index
+            // equal to the last position still checks that last slot.
+            if (intStartIndex <= (dest.Count - 1))
             {
                 // First pass records the indexes of reusable slots in order; for example, EDIT at
                 // 3 and DELETE at 5 give [3, 5].
@@ -105,7 +105,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
                                 {
                                     // Only entries the older format can hold use up a slot;
                                     // skipped entries leave the counter unchanged.
-                                    if (IsEnableSendMode(source))
+                                    if (IsEnableSendMode(source) && intoffsetIndex < intOffsetIndexCount)
                                     {
                                         // The slot object is updated in place through ConvertItem,
                                         // so the collection keeps the same instance.
