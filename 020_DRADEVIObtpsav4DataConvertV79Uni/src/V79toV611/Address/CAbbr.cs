@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.Address
 			int intResult = 0;
 
 			New611.Address.CAbbrCollection objtempList = destList;
-			// The start index must be below Count - 1, so a start on the last element or past it
+			// The start index must be at most Count - 1, so a start past the last element
 			// gathers no slots and the method returns 0.
-			if (intStartIndex < objtempList.Count - 1)
+			if (intStartIndex <= objtempList.Count - 1)
 			{
 				for (int i = intStartIndex; i <= objtempList.Count - 1; i++)
 				{
@@ -94,8 +94,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.Address
 					}
 					if (IsEnableSendMode(Source))
 					{
-						// If there are more eligible source entries than collected slots, this
-						// indexing runs past the end of intDestIndex.
+						// If there are more eligible source entries than collected slots, the
+						// loop stops once every slot has been used.
+						if (intResult >= intDestIndexCount)
+						{
+							break;
+						}
 						New611.Address.CAbbr Dest = objtempList[intDestIndex[intResult]];
 						// Overwrites the existing destination object in place, so the collection
 						// keeps its position and instance.
