@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.Address
             DataObjectV612.Device.Address.CAbbrCollection destListTemp = destList;
 
             // 1 . 更新箇所を判断する （変換後リスト）
-            if (intStartIndex < destListTemp.Count - 1)
+            if (intStartIndex < destListTemp.Count)
             {
                 // 更新する場所を配列で記しておく。
                 for (int index = intStartIndex; index <= (destListTemp.Count - 1); index++)
@@ -97,9 +97,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.Address
                             // 新配備PlugIn以上でサポートしないSendModeは除外するよう変更
                             if (IsEnableSendMode(sourceData))
                             {
-                                // Kept source entries fill the recorded slots in order. This
-                                // assumes there are no more kept entries than recorded slots,
-                                // otherwise updateCount is indexed past its end.
+                                // Kept source entries fill the recorded slots in order. Once
+                                // every recorded slot is used, the remaining entries are not
+                                // written in place.
+                                if (convertedDataCount >= updatecount) break;
                                 DataObjectV612.Device.Address.CAbbr destData = destList[updateCount[convertedDataCount]];
 
                                 // 更新する。
