@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV613.Address
             NewObject.CAbbrCollection objDestList = destList;
 
             // 編集側のアイテム数が実機側を下回っていれば
-            if (intStartIndex < objDestList.Count - 1)
+            if (intStartIndex <= objDestList.Count - 1)
             {
                 // 宛先区分ごとにグルーピングされていること
                 {
@@ -98,11 +98,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV613.Address
                             case ParaType.EEditFlag.Appended:
                             case ParaType.EEditFlag.Modified:
                                 //宛先情報をコピーする
-                                if (IsEnableSendMode(source))
+                                if (IsEnableSendMode(source) && addItemNum < arrayItemNum)
                                 {
-                                    // There is no check that addItemNum stays below arrayItemNum,
-                                    // so more eligible source entries than Add or Edit slots make
-                                    // this index run past the array.
+                                    // Once every recorded Add or Edit slot is filled, further
+                                    // eligible source entries are not copied.
                                     NewObject.CAbbr dest = objDestList[arrayListIndex[addItemNum]];
                                     ConvertItem(source, ref dest);
                                     addItemNum++;
