@@ -75,10 +75,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 			// in the caller's list.
 			CAbbrCollection AcddrList = destList;
 
-			// When intStartIndex is at or past the last index, nothing is moved and 0 is returned.
-			// For example, with 5 entries and a start of 4 the body is skipped, so the final entry
-			// is never considered.
-			if (intStartIndex < (AcddrList.Count - 1))
+			// When intStartIndex is past the last index, nothing is moved and 0 is returned.
+			// For example, with 5 entries and a start of 5 the body is skipped, while a start of 4
+			// still considers the final entry.
+			if (intStartIndex <= (AcddrList.Count - 1))
 			{
 				//対象リストのEditFlag==＝AddedもしくはModifyのindexを取得
 				//取得できた配列の長さが移送対象件数(destList = 利用登録サーバ数から+1しています)
