@@ -74,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.Address
 
 
             // 移動先コレクション中の送信要求箇所探索
-            if (intStartIndex < dest.Count - 1)
+            if (intStartIndex <= dest.Count - 1)
             {
                 for (int i = intStartIndex; i <= dest.Count - 1; i++)
                 {
