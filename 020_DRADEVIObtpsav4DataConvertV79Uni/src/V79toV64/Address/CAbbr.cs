@@ -48,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.Address
             int n = 0; 
 
             // 変換先から、未処理の差分があるアイテムを抜き出す
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in order, the destination positions from intStartIndex onward whose
                 // EditFlag is ADD or UPDATE; source entries are later matched to these positions
