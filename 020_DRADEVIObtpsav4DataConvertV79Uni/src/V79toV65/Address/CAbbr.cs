@@ -62,9 +62,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV65.Address
 			int intCurrentNo = 0;
 
 			DestAbbrCollection dstList = destList;
-			// Writing happens only when intStartIndex is below the last index. With intStartIndex
-			// equal to Count - 1, or an empty list, nothing is written and 0 is returned.
-			if (intStartIndex < dstList.Count - 1)
+			// Writing happens only when intStartIndex is at or below the last index. With an
+			// empty list, nothing is written and 0 is returned.
+			if (intStartIndex <= dstList.Count - 1)
 			{
 				//移行先DataのEditFlag判定 -> 編集不可Indexを取得
 				for (int intDstloop = intStartIndex; intDstloop <= dstList.Count - 1; intDstloop++)
