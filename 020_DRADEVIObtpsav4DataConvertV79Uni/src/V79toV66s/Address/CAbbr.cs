@@ -54,9 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.Address
             // This is the same collection object as destList, so entries converted below are
             // updated in place in the caller's list.
             DataObjectV66s.Device.Address.CAbbrCollection temporaryList = destList;
-            // The check is strict, so a start index pointing at the last element, or past it,
-            // skips all work and returns 0.
-            if (intStartIndex < temporaryList.Count - 1)
+            // A start index past the last element skips all work and returns 0.
+            if (intStartIndex <= temporaryList.Count - 1)
             {
                 // Records, in list order, the positions from intStartIndex onward whose flag is
                 // ADD or AUTOADD; these are the only slots that source entries are written into.
@@ -87,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.Address
                             (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered) ||
                             (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
-                            if (IsEnableSendMode(source))
+                            if (IsEnableSendMode(source) && futureIndex < blankIndex)
                             {
                                 // Slots are filled in order; the nth qualifying source entry goes
                                 // to the nth ADD/AUTOADD slot. Example: slots at 5 and 7, and
