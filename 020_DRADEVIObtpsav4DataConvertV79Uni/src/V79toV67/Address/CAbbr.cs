@@ -52,10 +52,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.Address {
 
             V67.Device.Address.CAbbrCollection col = destList;
 
-            // Nothing is moved and 0 is returned unless the start index is below the last
+            // Nothing is moved and 0 is returned unless the start index is at or below the last
             // position. With 5 entries, a start of 3 scans positions 3 and 4, while a start of 4
-            // scans nothing.
-            if( intStartIndex < (col.Count - 1) ) {
+            // scans position 4 only.
+            if( intStartIndex <= (col.Count - 1) ) {
                 for ( int i = intStartIndex; i <= (col.Count - 1); i++ ) {
                     switch ( col[i].EditFlag ) {
                         case V67.Device.Common.CEnumDefine.EEditFlag.Appended:
@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.Address {
                             case V79.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case V79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case V79.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                if( IsEnableSendMode( source ) ) {
+                                if( IsEnableSendMode( source ) && intEditSetCount < arr.Length ) {
                                     // This converts into the object already held in the
                                     // collection, so its reference stays the same for any other
                                     // holder of destList.
