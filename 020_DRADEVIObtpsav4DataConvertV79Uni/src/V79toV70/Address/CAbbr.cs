@@ -73,7 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV70.Address
             int IntConvCounter = 0;
 
             //　①最初編集フラグのみを Index を算出する
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -112,9 +112,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV70.Address
                             // with CreateCollection's filtering.
                             if (IsEnableSendMode(source))
                             {
-                                // There is no bound check against IntEditArray.Length; more
-                                // qualifying source items than edited slots throws
-                                // IndexOutOfRangeException.
+                                // Once every edited slot has been filled, the remaining
+                                // qualifying source items are not converted.
+                                if (IntConvCounter >= IntEditArray.Length)
+                                {
+                                    break;
+                                }
                                 VOBA.CAbbr dest = destList[IntEditArray[IntConvCounter]];
                                 ConvertItem(source, ref dest);
                                 IntConvCounter += 1;
