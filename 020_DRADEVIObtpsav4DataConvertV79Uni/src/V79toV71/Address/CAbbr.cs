@@ -53,10 +53,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.Address
 				 * destlist からUpdateの場合や削除の対象を探す
 				 * 
 				 * ***************************************/
-				if(intStartIndex < tmpColl.Count - 1)
+				if(intStartIndex <= tmpColl.Count - 1)
 				{
 					// The scan runs from intStartIndex to the last entry inclusive, but only when
-					// intStartIndex is below Count - 1; with a start on the last entry or beyond,
+					// intStartIndex is at most Count - 1; with a start beyond the last entry,
 					// nothing is scanned and 0 is returned.
 					for(int i = intStartIndex; i <= tmpColl.Count - 1; i++)
 					{
@@ -92,12 +92,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.Address
 								|| (sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered)
 								|| (sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Changed))
 							{
-								if (IsEnableSendMode(abbr))
+								if (IsEnableSendMode(abbr) && intCompCount < intUpdateCount)
 								{
 									// Each qualifying source entry takes the next free slot in
-									// order. Nothing here stops intCompCount from reaching
-									// intUpdateCount, so more qualifying sources than free slots
-									// runs past the end of intUpdateIndex.
+									// order. Once every free slot is taken, the remaining
+									// qualifying sources are not written.
 									DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr tmpAbbr = tmpColl[intUpdateIndex[intCompCount]];
 									// ConvertItem writes into the existing entry referenced from
 									// tmpColl, which is the same collection object as destList, so
