@@ -142,6 +142,8 @@ namespace DRADEVIO.bt.psa.v4.DataObjectV734.Device.UserAuth
             objAuthSettingClone.AuthDataSearch = AuthDataSearch.Copy();
             objAuthSettingClone.StrengthenAuthSetting = StrengthenAuthSetting.Copy();
             objAuthSettingClone.ServerEditFlag = ServerEditFlag;
+            objAuthSettingClone.ServerDetailEditFlag = ServerDetailEditFlag;
+            objAuthSettingClone.ServerDownEditFlag = ServerDownEditFlag;
             objAuthSettingClone.ExtensionServerEditFlag = ExtensionServerEditFlag;
             objAuthSettingClone.JobExecutionEditFlag = JobExecutionEditFlag;
             objAuthSettingClone.ServerGroupSetting = ServerGroupSetting.Copy();
