@@ -211,9 +211,10 @@ namespace DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin
             {
                 if (objLoadConfig.LoadOption == CEnumDefine.ELoadOption.COMMON || objDeviceManagementInfo.IsLocalFileManagement)
                 {
-                    // The box timestamp does not set changed, so when it is the only update no
-                    // notification goes out.
+                    // The box timestamp sets changed, so a notification goes out even when it is
+                    // the only update.
                     objDeviceManagementInfo.LoadConfigList.get_ItemByFunction(CEnumDefine.EFunction.EBox).LastAccessDate = now;
+                    changed = true;
                 }
             }
 
