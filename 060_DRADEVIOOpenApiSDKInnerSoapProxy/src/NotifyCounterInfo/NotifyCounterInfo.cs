@@ -53,13 +53,13 @@ namespace DRADEVIO.OpenApiSDK.Inner.Soap.Proxy.NotifyCounterInfo {
         [System.Web.Services.Protocols.SoapHeaderAttribute("DevRptHeader2", Direction=System.Web.Services.Protocols.SoapHeaderDirection.Out)]
         [System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.dradevio.com/service/OpenAPI-3-2#AppReqNotifyCounterInfo", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Bare)]
         [return: System.Xml.Serialization.XmlElementAttribute("DevRptNotifyCounterInfo2", Namespace="http://www.dradevio.com/service/OpenAPI-3-2")]
-        public TypeDevRptNotifyCounterInfo DevRptNotifyCounterInfo([System.Xml.Serialization.XmlElementAttribute("DevRptNotifyCounterInfo", Namespace="http://www.dradevio.com/service/OpenAPI-3-2")] TypeDevRptNotifyCounterInfo DevRptNotifyCounterInfo1) {
+        public TypeDevRptNotifyCounterInfo2 DevRptNotifyCounterInfo([System.Xml.Serialization.XmlElementAttribute("DevRptNotifyCounterInfo", Namespace="http://www.dradevio.com/service/OpenAPI-3-2")] TypeDevRptNotifyCounterInfo DevRptNotifyCounterInfo1) {
             // With the Bare style, the parameter is written directly as the body element
             // DevRptNotifyCounterInfo, and the reply is read as DevRptNotifyCounterInfo2.
             // results[0] is that single deserialized body element.
             object[] results = this.Invoke("DevRptNotifyCounterInfo", new object[] {
                         DevRptNotifyCounterInfo1});
-            return ((TypeDevRptNotifyCounterInfo)(results[0]));
+            return ((TypeDevRptNotifyCounterInfo2)(results[0]));
         }
         
         /// <summary>
