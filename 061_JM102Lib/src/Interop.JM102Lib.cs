@@ -54,7 +54,7 @@ namespace JM102Lib
 				System.Threading.Monitor.Enter(this);
 				try
 				{
-					int count = m_aEventSinkHelpers.Count;
+					int count = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
 					for (int index = 0; index < count; index++)
 					{
 						_IJoumonControlEvents_SinkHelper sinkHelper = (_IJoumonControlEvents_SinkHelper)m_aEventSinkHelpers[index];
