@@ -238,13 +238,13 @@ namespace DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin
 
             var loadConfigItemAuth = objDeviceManagementInfo.LoadConfigList.ItemByFunction(
                 InterfaceDefine.CEnumDefine.EFunction.Auth);
-            // Auth follows the same rule, but it does not set isChanged, so an Auth-only update is
-            // never reported on its own.
+            // Auth follows the same rule.
             if (loadConfigItemAuth.DoLoad && (loadConfigItemAuth.LoadOption == InterfaceDefine.CEnumDefine.ELoadOption.AllRead || objDeviceManagementInfo.IsLocalFileManagement))
             {
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(
                     InterfaceDefine.CEnumDefine.EFunction.Auth
                 ).LastAccessDate = dt;
+                isChanged = true;
             }
 
             // Listeners are notified only if something was stamped, and they receive a copy rather
