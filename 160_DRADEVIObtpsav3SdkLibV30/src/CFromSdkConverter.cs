@@ -70,6 +70,11 @@ namespace DRADEVIO.bt.psa.v3.SdkLibV30
 			if (dest == null)
 			{
 				System.Console.WriteLine("1");
+				if (m_premitiveTypeList.Contains(source.GetType().Name) || source.GetType().IsEnum)
+				{
+					return Convert.ToString(source);
+				}
+				return dest;
 			}
 
 			sourceType = source.GetType();
@@ -210,6 +215,14 @@ namespace DRADEVIO.bt.psa.v3.SdkLibV30
 
 						// psdl値の取得
 						destObject = destInfo.GetValue(dest, null);
+						if (destObject == null && sourceObject != null && !destInfo.PropertyType.FullName.Equals("System.String"))
+						{
+							ConstructorInfo destCtor = destInfo.PropertyType.GetConstructor(new Type[0]);
+							if (destCtor != null)
+							{
+								destObject = destCtor.Invoke(null);
+							}
+						}
 
 						// 項目値の設定
 						destObject = CopyToDataObject(sourceObject, ref destObject);
