@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v3.SdkLibV30
 				// No field is reassigned here. Only arrays reached through fields are cleared in
 				// place, and this also reaches arrays inside boxed struct copies, because the
 				// array object is shared.
-				FieldInfo[] fieldInfos = sourceType.GetFields();
+				FieldInfo[] fieldInfos = sourceType.GetFields(BindingFlags.Public | BindingFlags.Instance);
 				FieldInfo fieldInfo = null;
 				object sourceObject = null;
 
