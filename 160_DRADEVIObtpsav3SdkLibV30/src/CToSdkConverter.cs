@@ -58,8 +58,8 @@ namespace DRADEVIO.bt.psa.v3.SdkLibV30
 					///////////////////////////////////
 					FieldInfo sizeDest = destType.GetField("ArraySize");
 					// ArraySize is stored as Int16, so more than 32767 elements makes
-					// Convert.ToInt16 throw OverflowException. The catch below handles it and
-					// returns dest partly filled.
+					// Convert.ToInt16 throw OverflowException. The catch below logs it and
+					// passes it on to the caller.
 					PropertyInfo sizeSource = sourceType.GetProperty("Count");
 					int eleCount = 0;
 					eleCount = Convert.ToInt32(sizeSource.GetValue(source, null));
@@ -168,7 +168,7 @@ namespace DRADEVIO.bt.psa.v3.SdkLibV30
 						{
 							// Null or an empty string gives 0, and any other text must parse: "12"
 							// gives 12, while "abc" throws FormatException. The catch below then
-							// stops the remaining fields of this object, but the caller continues.
+							// logs it and passes it on to the caller.
 							if (temp != null && !temp.Equals(""))
 								destInfo.SetValue(dest, Convert.ToInt16(temp));
 							else
@@ -272,9 +272,9 @@ namespace DRADEVIO.bt.psa.v3.SdkLibV30
 			}
 			catch (Exception e)
 			{
-				// Any exception ends the conversion of this object only; fields already set keep
-				// their values and dest is still returned.
+				// Any exception ends the conversion; it is logged and passed on to the caller.
 				System.Console.WriteLine(e);
+				throw;
 			}
 
 			return dest;
