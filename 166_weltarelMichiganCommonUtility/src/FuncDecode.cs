@@ -113,7 +113,7 @@ namespace weltarel.Michigan.Common.Utility
 
 
             byte[] data = Decrypt(byteEnc, key);
-            if (data.Length == 1 && data[0] == '0')
+            if (data == null)
             {
                 return (null);
             }
@@ -269,7 +269,7 @@ namespace weltarel.Michigan.Common.Utility
             MemoryStream ms = new MemoryStream();
             ms.Write(cksData, 0, cksData.Length);
             ms.Write(bytesIn, 0, bytesIn.Length);
-            byte[] bytesCont = ms.GetBuffer();
+            byte[] bytesCont = ms.ToArray();
 
 
             MemoryStream cipherStream = new MemoryStream();
@@ -312,6 +312,7 @@ namespace weltarel.Michigan.Common.Utility
 
 
                 List<byte> lb = new List<byte>();
+                List<byte> lbSum = new List<byte>();
                 int nCount = 0;
                 byte[] btCount = new byte[1];
 
@@ -329,17 +330,21 @@ namespace weltarel.Michigan.Common.Utility
                         break;
                     if (nCount >= 4)
                         lb.Add(btCount[0]);
+                    else
+                        lbSum.Add(btCount[0]);
 
 
                     nCount++;
                 }
 
 
+                if (Encoding.ASCII.GetString(lbSum.ToArray()) != MakeCheckSum(lb.ToArray()))
+                    return null;
                 return (lb.ToArray());
             }
             catch (Exception)
             {
-                return (new byte[] { (byte)'0' });
+                return null;
             }
         }
 

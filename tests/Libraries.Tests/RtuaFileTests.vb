@@ -37,7 +37,7 @@ Public Class RtuaFileTests
         Using driver As New DialogDriver(file, "wrong-key")
             refused.Execute()
             Assert.DoesNotContain("FWizardMain", driver.Dialogs)
-            Assert.Equal(ResourceUtility.GetResourceMessage("Message.NoExistData"), driver.Messages.Single())
+            Assert.Equal(ResourceUtility.GetResourceMessage("Message.PasswordError"), driver.Messages.Single())
         End Using
         Assert.Null(refused.GetResultArray)
     End Sub
