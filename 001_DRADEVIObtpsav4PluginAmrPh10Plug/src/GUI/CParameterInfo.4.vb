@@ -886,15 +886,17 @@ Namespace GUI
         Private Function GetColumn(ByVal iPos As Integer, ByVal objListColumnCollection As CListColumnCollection) As Integer
             Dim intNo As Integer = -1
             Dim I As Integer
-            ' Returns I, the index in the whole collection with hidden entries counted. It returns
+            Dim intVisibleNo As Integer = 0
+            ' Returns the position among visible entries only, with hidden entries not counted. It returns
             ' -1 when no visible entry has ItemNo equal to iPos. A hidden entry with a matching
             ' ItemNo is skipped.
             For I = 0 To objListColumnCollection.Count - 1
                 If objListColumnCollection(I).ColumnVisible Then
                     If objListColumnCollection.Item(I).ItemNo = iPos Then
-                        intNo = I
+                        intNo = intVisibleNo
                         Exit For
                     End If
+                    intVisibleNo += 1
                 End If
             Next
             Return intNo
