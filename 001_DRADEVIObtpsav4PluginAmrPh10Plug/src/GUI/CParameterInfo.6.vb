@@ -124,21 +124,23 @@ Namespace GUI
                             enmEditFlag(i) = (CType(myAbstractMfpView(i), MfpBoxSetting)).ReviewSubItem()
                         Else
                             enmEditFlag(i) = myAdminErrorList.GetEditFlag(FunctionType)
-                            Dim Cusblist As CUsbList = objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
-                            'scan to usb
-                            If Cusblist.ScanToUsb.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.ScanToUsb) = False Then
-                                enmEditFlag(i) = EEditFlag.NEED_CHANGE
+                            If enmEditFlag(i) = EEditFlag.NO_MODIFY Then
+                                Dim Cusblist As CUsbList = objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
+                                'scan to usb
+                                If Cusblist.ScanToUsb.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.ScanToUsb) = False Then
+                                    enmEditFlag(i) = EEditFlag.NEED_CHANGE
 
-                            End If
-                            'Mobile Print
-                            If Cusblist.UsbPrint.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbPrint) = False Then
-                                enmEditFlag(i) = EEditFlag.NEED_CHANGE
+                                End If
+                                'Mobile Print
+                                If Cusblist.UsbPrint.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbPrint) = False Then
+                                    enmEditFlag(i) = EEditFlag.NEED_CHANGE
 
-                            End If
-                            'USB to BOX
-                            If Cusblist.UsbToBox.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbToBox) = False Then
-                                enmEditFlag(i) = EEditFlag.NEED_CHANGE
+                                End If
+                                'USB to BOX
+                                If Cusblist.UsbToBox.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbToBox) = False Then
+                                    enmEditFlag(i) = EEditFlag.NEED_CHANGE
 
+                                End If
                             End If
 
                         End If
