@@ -548,15 +548,15 @@ Partial Public Class CParameterInfo
             SetNodeText(NodeType.OnError, intFunctionItem)
             myIsErrorNode(intFunctionItem) = True
         Else
-            ' This order sets the precedence: prefix error, then prefix edited, then suffix error,
-            ' then suffix edited. One node and one pair of flags stand for both lists, so a suffix
-            ' error shows only when the prefix is neither in error nor edited.
-            If CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) Then
-                SetNodeText(NodeType.Edited, intFunctionItem)
-                myIsEditedNode(intFunctionItem) = True
-            ElseIf CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
+            ' This order sets the precedence: prefix error, then suffix error, then prefix edited,
+            ' then suffix edited. One node and one pair of flags stand for both lists, so an error
+            ' in either list outranks an edit in either list.
+            If CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 SetNodeText(NodeType.OnError, intFunctionItem)
                 myIsErrorNode(intFunctionItem) = True
+            ElseIf CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) Then
+                SetNodeText(NodeType.Edited, intFunctionItem)
+                myIsEditedNode(intFunctionItem) = True
             ElseIf CPrefixSuffix.IsSuffixEdited(objSuffixSettingCollection) Then
                 SetNodeText(NodeType.Edited, intFunctionItem)
                 myIsEditedNode(intFunctionItem) = True
