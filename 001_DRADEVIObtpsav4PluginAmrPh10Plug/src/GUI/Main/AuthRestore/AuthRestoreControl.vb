@@ -53,13 +53,14 @@ Namespace GUI.Main.AuthRestore
         '備考：なし
         '----------------------------------------------------------------------
         Public Function Execute() As Boolean
-            Dim op As AuthRestoreWizard = New AuthRestoreWizard(m_HelpFolderPath)
-            op.AuthRestoreSetting = Me.m_AuthRestoreSetting
-            op.StartPosition = FormStartPosition.CenterParent
-            ' Only Cancel counts as failure. Any other dialog result returns True.
-            If op.ShowDialog(Form.ActiveForm) = DialogResult.Cancel Then
-                Return False
-            End If
+            Using op As AuthRestoreWizard = New AuthRestoreWizard(m_HelpFolderPath)
+                op.AuthRestoreSetting = Me.m_AuthRestoreSetting
+                op.StartPosition = FormStartPosition.CenterParent
+                ' Only Cancel counts as failure. Any other dialog result returns True.
+                If op.ShowDialog(Me.m_ParentForm) = DialogResult.Cancel Then
+                    Return False
+                End If
+            End Using
             Return True
         End Function
 
