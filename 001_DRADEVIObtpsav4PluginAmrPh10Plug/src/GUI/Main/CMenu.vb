@@ -422,9 +422,10 @@ Namespace GUI.Main
                 blnImportEnabled = .mnuFileImportFromFile.Enabled Or .mnuFileImportFromLDAP.Enabled Or .mnuFileImportFromDevice.Enabled Or .mnuFileImportFromICCardFile.Enabled OrElse .mnuFileImportFromICCardFileSerial.Enabled _
                                     OrElse .mnuFileImportFromHidICCardFile.Enabled _
                                     OrElse .mnuFileImportFromOldDeviceFile.Enabled _
-                                    OrElse .mnuFileImportRtua.Enabled
+                                    OrElse .mnuFileImportRtua.Enabled _
+                                    OrElse .mnuFileImportFromFileAll.Enabled
                 'エクスポート有効フラグの設定
-                blnExportEnabled = .mnuFileExportTrack.Enabled Or .mnuFileExportUser.Enabled Or .mnuFileExportAddress.Enabled Or .mnuFileExportRtua.Enabled
+                blnExportEnabled = .mnuFileExportTrack.Enabled Or .mnuFileExportUser.Enabled Or .mnuFileExportAddress.Enabled Or .mnuFileExportRtua.Enabled Or .mnuFileExportAll.Enabled
 
 
             End With
