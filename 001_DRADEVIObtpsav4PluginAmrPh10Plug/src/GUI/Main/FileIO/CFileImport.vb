@@ -33,7 +33,7 @@ Public Class CFileImport
     Public bDeviceConflict As Boolean = False
     Public bOptionConflict As Boolean = False 'GB355 Add
     ''' <summary>
-    ''' Starts True and is only ever set to False, inside ExecuteImportAuthSetting.
+    ''' Reset to True at the start of ExecuteImportAuthSetting and set to False there when either device has no auth device.
     ''' </summary>
     Public CanUseAuthDevice As Boolean = True
 
@@ -79,11 +79,13 @@ Public Class CFileImport
         frm.EnableConfirm = False
         ' Any result other than OK from the key dialog counts as a cancel, not as a failed import.
         If frm.ShowDialog(m_ParentForm) <> System.Windows.Forms.DialogResult.OK Then
+            frm.Dispose()
             UserCancel = True
             Return False
 
         End If
         Dim strKey As String = frm.Key
+        frm.Dispose()
 
         '' Analyze the file 
         Dim _ImportDevice As DataObjectV41.CDevice = CLocalFileConctol.ImportLocalFile(fileName, strKey)
@@ -163,11 +165,12 @@ Public Class CFileImport
                                              ByVal _HelpFolderPath As String) As Boolean
         Dim bCheck As Boolean
         ' The result flags are cleared at the start of each call, so they describe only this
-        ' attempt. CanUseAuthDevice is not among them.
+        ' attempt. CanUseAuthDevice is among them.
         UserCancel = False
         OnSecurity = False
         bDeviceConflict = False 'GB355 Add
         bOptionConflict = False
+        CanUseAuthDevice = True
 
         Dim fileOpenDlg As New OpenFileDialog
         fileOpenDlg.DefaultExt = CConst.MFP_FILE_EXT
