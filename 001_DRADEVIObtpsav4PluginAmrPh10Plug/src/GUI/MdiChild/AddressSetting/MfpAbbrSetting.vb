@@ -929,7 +929,7 @@ Public Class MfpAbbrSetting
                     If bolForwardingResult = True Then
                         ' Forwarding is reset only for the entry whose number equals TargetNo. Its
                         ' condition becomes "None" so it no longer points at a cleared slot.
-                        If .AbbrNo = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo Then
+                        If IsNumeric(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) AndAlso Convert.ToInt32(.AbbrNo) = Convert.ToInt32(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) Then
                             m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo = ""
                             m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.Condition = "None"
                         End If
@@ -1333,7 +1333,9 @@ Public Class MfpAbbrSetting
                 m_ParameterInfo.UpdateListViewByDeleteSpeedDial()
                 GetDataCount()
                 DispListViewItem(lstDial.SelectedItems(0))
-                DispListViewItem(lstDial.Items(CInt(abb_no_cng) - 1))
+                For Each objItem As ListViewItem In lstDial.Items
+                    If GetObjectIndex(objItem) = CInt(abb_no_cng) - 1 Then DispListViewItem(objItem)
+                Next
                 SetButtonsEnabled()
                 lstDial.Focus()
                 Call Me.m_ParameterInfo.UpdateTree(Me.m_DeviceInfo, False, False)
