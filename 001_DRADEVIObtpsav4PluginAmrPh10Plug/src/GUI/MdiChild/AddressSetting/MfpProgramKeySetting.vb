@@ -909,7 +909,7 @@ Namespace GUI.MdiChild.AddressSetting
 
                 '複写は、宛先が登録されているデータのみ行う
                 If (objProgramKey.IsEntry) Then
-                    myProgramKeyCopyCollection.Add(Me.SelectedObject(intSelectRows).Copy())
+                    myProgramKeyCopyCollection.Add(objProgramKey)
                 End If
             Next intSelectRows
 
