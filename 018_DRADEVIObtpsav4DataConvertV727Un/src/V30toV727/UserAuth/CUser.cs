@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
             int intTargetCount = 0;
             int intCount = 0;
 
-            // As with departments, at least two destination slots must remain past the start
-            // index, or nothing is moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved and 0 is returned when intStartIndex is past the last index; a start
+            // on the last index still checks that slot.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only destination slots flagged Edited or Added are eligible for overwriting, and
                 // they are collected in ascending order.
@@ -77,10 +77,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V30toV727.UserAuth
                 if (intTargetCount > 0)
                 {
                     // The n-th source entry flagged Edited, Added or Created overwrites the n-th
-                    // collected slot; more qualifying sources than slots would index past the
-                    // array.
+                    // collected slot; once every collected slot is filled, further qualifying
+                    // sources are not moved.
                     foreach (v3.DataObjectV30.Device.UserAuth.CUserInfo sourceData in sourceList)
                     {
+                        if (intCount >= intTargetCount) break;
                         switch (sourceData.EditFlag)
                         {
                             case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:

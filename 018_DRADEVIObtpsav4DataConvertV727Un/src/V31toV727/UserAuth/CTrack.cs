@@ -45,9 +45,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
             int n = 0;
             int intReadIndex = 0;
             int i;
-            // The scan runs only when intStartIndex is below the last index; otherwise nothing is
-            // moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs only when intStartIndex is not past the last index; otherwise nothing
+            // is moved and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {

@@ -36,9 +36,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
             int intCheckCounter = 0;        //EditFlag(IsChange…)
             int intDataCounter = 0;         //Convert
 
-            // The scan runs only when intStartIndex is below the last index, so a start at the
-            // last item or beyond returns 0 and writes nothing.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs only when intStartIndex is not past the last index, so a start beyond
+            // the last item returns 0 and writes nothing.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -56,11 +56,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V31toV727.UserAuth
                 }
                 if (intCheckCounter > 0)
                 {
-                    // Source items are paired with matching destination slots in order; the count
-                    // of qualifying source items must not exceed intCheckCounter, or sIndex is
-                    // indexed past its end.
+                    // Source items are paired with matching destination slots in order; once
+                    // intCheckCounter slots are filled, further qualifying source items are not
+                    // moved.
                     foreach (DataObjectV3_V31.Device.UserAuth.CUserInfo sourceItem in sourceList)
                     {
+                        if (intDataCounter >= intCheckCounter) break;
                         switch (sourceItem.EditFlag)
                         {
                             case DataObjectV3_V31.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -57,9 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
             int intEditDataCount = 0;
             int intChangeCount = 0;
 
-            // Indexes are compared against Count - 1. With a Count of 3, a start index of 2 or
-            // more converts nothing, and the method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Indexes are compared against Count - 1. With a Count of 3, a start index of 3 or more
+            // converts nothing, and the method returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //==================================================
                 //  ①編集状態が'追加'及び'変更'の対象データ件数分を取得
@@ -92,6 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V322toV727.UserAuth
                     // accepted source user overwrites the n-th collected slot.
                     foreach (V322.Device.UserAuth.CUserInfo oSource in sourceList)
                     {
+                        if (intChangeCount >= intEditDataCount) break;
                         switch (oSource.EditFlag)
                         {
                             // None counts as accepted, like Add and Change, so unedited source

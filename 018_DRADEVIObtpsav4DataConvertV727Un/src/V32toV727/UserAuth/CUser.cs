@@ -70,10 +70,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V32toV727.UserAuth
             if (intIndex > 0)
             {
                 // Source items flagged Unchanged, New or Refer are written over the collected
-                // destination items one by one, in order. More such source items than collected
-                // positions would index past the array.
+                // destination items one by one, in order, until the collected positions run out.
                 foreach (SrcUserAuth.CUserInfo UIItem in sourceList)
                 {
+                    if (intImageListIndex >= intIndex) break;
                     SrcCommon.CEnumDefine.EEditFlag objEditFlag = UIItem.EditFlag;
                     if (objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Registered || objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Appended || objEditFlag == SrcCommon.CEnumDefine.EEditFlag.Registered)
                     {

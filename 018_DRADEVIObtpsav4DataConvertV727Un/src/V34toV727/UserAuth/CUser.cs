@@ -54,10 +54,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
             // tArray refers to the same collection as destList, so the conversions below change
             // the caller's entries in place.
             DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.CUserInfoCollection tArray = destList;
-            // Nothing is done unless there are at least two entries from intStartIndex onward.
-            // With Count 5, a start of 3 scans entries 3 and 4, while a start of 4 returns 0 and
-            // touches nothing.
-            if (intStartIndex < tArray.Count - 1)
+            // Nothing is done unless there is at least one entry from intStartIndex onward. With
+            // Count 5, a start of 4 scans entry 4, while a start of 5 returns 0 and touches
+            // nothing.
+            if (intStartIndex <= tArray.Count - 1)
             {
                 for (int i = intStartIndex; i <= tArray.Count - 1; i++)
                 {
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (tIndex >= intIndex) break;
                         DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag c_EEditFlag = item.EditFlag;
                         // Source items flagged NONE, ADD or DELETE_FLAG are paired, in order, with
                         // the collected destination slots. The first such item fills the first
@@ -90,9 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.UserAuth
                         c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended ||
                         c_EEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
-                            // tIndex is never compared with the number of collected slots. If
-                            // there are more matching source items than slots,
-                            // PartitionIndex[tIndex] throws IndexOutOfRangeException.
+                            // Source items beyond the number of collected slots are not moved; the
+                            // loop stops when the slots run out.
                             ConvertItem(item, tArray[PartitionIndex[tIndex]], oAppOption);
                             tIndex = tIndex + 1;
                         }

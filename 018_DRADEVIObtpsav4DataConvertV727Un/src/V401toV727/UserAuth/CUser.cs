@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
 			int iLength = 0;
 			int i = 0;
 			// EditFlag = Add or Delete
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int iLoop = intStartIndex; iLoop <= (destList.Count - 1); iLoop++)
 				{
@@ -69,6 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
 					// Modify, Delete, None give 2→Modify, 4→None and a return of 2.
 					foreach (V401.Device.UserAuth.CUserInfo objSource in sourceList)
 					{
+						if (i >= iLength) break;
 						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// The slot is overwritten in place, including its EditFlag, using the
@@ -79,8 +80,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V401toV727.UserAuth
 					}
 				}
 			}
-			// The number of slots overwritten. It is 0 when intStartIndex is not below Count - 1
-			// or when no Add/Delete slot exists.
+			// The number of slots overwritten. It is 0 when intStartIndex is past Count - 1 or when
+			// no Add/Delete slot exists.
 			return i;
 		}
 

@@ -71,6 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (intSourceIndex >= intMatchCount) break;
                         // Source items flagged EDIT_DELETE, EDIT_NONE or EDIT_NEW each take the
                         // next matched slot. Items with any other flag are skipped and do not use
                         // a slot.

@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
 			CUserInfoCollection uiDestList = destList;
 
 			// 入替開始位置が入替対象データより内側にあるかチェック。
-			if (intStartIndex < uiDestList.Count - 1)
+			if (intStartIndex <= uiDestList.Count - 1)
 			{
 				// 入替対象位置を取得する
 				for (i = intStartIndex; i <= uiDestList.Count - 1; i++)
@@ -89,6 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V40toV727.UserAuth
 					// 入替対象件数分ループ
 					foreach (DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfo item in sourceList)
 					{
+						if (intLoopCount >= intCount) break;
 						// Source items flagged None, Initialize or Delete fill the collected slots
 						// in turn. With slots [2, 5] and source flags [None, Add, Delete], item 0
 						// goes into dest[2] and item 2 into dest[5].

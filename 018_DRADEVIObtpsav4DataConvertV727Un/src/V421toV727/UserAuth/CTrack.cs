@@ -39,9 +39,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.UserAuth
             int[] idxList = null;
             int idxCount = 0;
             int idxFlag = 0;
-                // Nothing is mapped and 0 is returned unless at least two items exist from
+                // Nothing is mapped and 0 is returned unless at least one item exists from
                 // intStartIndex to the end of destList.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int index = intStartIndex; index <= destList.Count - 1; index++)
                     {
@@ -57,12 +57,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V421toV727.UserAuth
                     }
                     if (idxCount > 0)
                     {
-                        // Qualifying source items fill the collected slots in order: the first
-                        // such source item goes to idxList(0), the next to idxList(1), and so on.
-                        // There must not be more qualifying source items than idxCount, or
-                        // idxList(idxFlag) throws.
+                        // Qualifying source items fill the collected slots in order: the first such
+                        // source item goes to idxList(0), the next to idxList(1), and so on, until
+                        // idxCount slots are filled.
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                         {
+                            if (idxFlag >= idxCount) break;
                             switch (sourceItem.EditFlag)
                             {
                                 case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:

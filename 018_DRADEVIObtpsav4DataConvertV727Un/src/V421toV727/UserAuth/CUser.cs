@@ -49,7 +49,7 @@ public class CUser
 
             // The loop variable runs from intStartIndex to the last index, so this call only sees
             // destination entries from intStartIndex onward.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (ie = intStartIndex; ie <= destList.Count - 1; ie++)
                 {
@@ -71,15 +71,16 @@ public class CUser
                 {
                     foreach (DataObjectV421.Device.UserAuth.CUserInfo _source in sourceList)
                     {
+                        if (actionCount >= updateFlagCount) break;
                         switch (_source.EditFlag)
                         {
                             case EEditFlag.Registered:
                             case EEditFlag.Appended:
                             case EEditFlag.Modified:
-                                // Each non-Delete source fills the next recorded slot in order.
-                                // For example, sources [Non, Delete, Edit] with slots [3, 7] write
-                                // source 0 into entry 3 and source 2 into entry 7. More non-Delete
-                                // sources than slots would index past updateFlagIndex and throw.
+                                // Each non-Delete source fills the next recorded slot in order. For
+                                // example, sources [Non, Delete, Edit] with slots [3, 7] write
+                                // source 0 into entry 3 and source 2 into entry 7. Non-Delete
+                                // sources beyond the slots are not written.
                                 ConvertItem(_source, ((DataObjectV727.Device.UserAuth.CUserInfo)(destList[updateFlagIndex[actionCount]])), oAppOption);
                                 actionCount += 1;
                                 break;

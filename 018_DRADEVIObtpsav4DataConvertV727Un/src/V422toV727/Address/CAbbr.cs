@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address
 
             DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address.CAbbrCollection TargetCollection = destList;
 
-            // The scan runs only when the start index is below the last index. For example, with
-            // Count 5, a start of 3 is scanned and a start of 4 returns 0.
-            if (intStartIndex < TargetCollection.Count - 1)
+            // The scan runs only when the start index is not past the last index. For example, with
+            // Count 5, a start of 4 is scanned and a start of 5 returns 0.
+            if (intStartIndex <= TargetCollection.Count - 1)
             {
                 // The first pass collects, in ascending order, the destination indexes whose
                 // EditFlag is New_Record_Edit_Add or Record_Edit_Replace. Only these slots are
@@ -102,6 +102,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V422toV727.Address
                     // to the nth slot.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intStoreCounter >= arrIndexList.Length) break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified:

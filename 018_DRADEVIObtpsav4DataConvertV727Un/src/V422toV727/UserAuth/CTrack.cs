@@ -36,9 +36,9 @@ public class CTrack
         int destCount = 0;
         int sourceCount = 0;
 
-            // Destinations are collected only when intStartIndex is below Count - 1; otherwise
+            // Destinations are collected only when intStartIndex is at most Count - 1; otherwise
             // nothing is collected, no source entry is converted and the function returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 int i = default(int);
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -61,10 +61,10 @@ public class CTrack
         if (destCount > 0)
         {
             // Default, Changed and Added source entries are paired in order with the collected
-            // targets. The source must not have more such entries than there are targets, or the
-            // IntDestIndex lookup runs past the array.
+            // targets. Such entries beyond the number of targets are not converted.
             foreach (SrcAuth.CTrackInfo source in sourceList)
             {
+                if (sourceCount >= destCount) break;
                 switch (source.EditFlag)
                 {
                     case SrcCommon.CEnumDefine.EEditFlag.Registered:

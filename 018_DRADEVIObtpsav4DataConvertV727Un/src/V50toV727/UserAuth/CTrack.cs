@@ -56,10 +56,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.UserAuth
             int destListCount = 0;
 
             // Check Dest Start Index
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
-                // Work is done only when intStartIndex is below destList.Count - 1. With 5 items,
-                // start index 3 scans items 3 and 4, but start index 4 returns 0 without scanning.
+                // Work is done only when intStartIndex is at most destList.Count - 1. With 5 items,
+                // start index 3 scans items 3 and 4, and start index 4 scans item 4.
                     // Get updated Item index
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -81,11 +81,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V50toV727.UserAuth
                     // Add Item (if updated item exists)
                     if (intUpdatedCount > 0)
                     {
-                        // The nth source item flagged Unknown, Added or Updated overwrites
-                        // destList at updatedIndex(n). The number of such source items must not
-                        // exceed intUpdatedCount.
+                        // The nth source item flagged Unknown, Added or Updated overwrites destList
+                        // at updatedIndex(n), until intUpdatedCount items are written.
                         foreach (DataObjectV50.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                         {
+                            if (destListCount >= intUpdatedCount) break;
                             switch (sourceItem.EditFlag)
                             {
                                 case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -33,7 +33,7 @@ public class CTrack
 
 		//未更新インデックスの確定
 		CTrackInfoCollection dest = destList;
-		if (intStartIndex < dest.Count - 1)
+		if (intStartIndex <= dest.Count - 1)
 		{
 			int i = default(int);
 			DataObjectV727.Device.Common.CEnumDefine.EEditFlag editFlag = default(DataObjectV727.Device.Common.CEnumDefine.EEditFlag);
@@ -54,6 +54,7 @@ public class CTrack
 			{
 				foreach (DataObjectV511s.Device.UserAuth.CTrackInfo item in sourceList)
 				{
+					if (index >= count) break;
 					switch (item.EditFlag)
 					{
 						// Source items with any other flag are skipped and use up no destination

@@ -44,9 +44,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V512stoV727.Address
             int moveCount = 0;
             CAbbrCollection destCollection = destList;
 
-            // Nothing is moved when the start index is at or past the last slot; a start equal to
-            // Count - 1 is also skipped, so the final slot alone is never reused.
-            if (intStartIndex < destCollection.Count - 1) {
+            // Nothing is moved when the start index is past the last slot; a start equal to Count -
+            // 1 still reuses the final slot.
+            if (intStartIndex <= destCollection.Count - 1) {
                 //再利用できる位置を集める
                 int lastIndex = destCollection.Count - 1;
                 // Only slots marked Delete or Empty count as free; occupied slots from the start

@@ -36,9 +36,9 @@ public class CTrack
         int sourceCount = 0;
         int i = default(int);
 
-            // Nothing runs unless the start index lies before the last item. A start index at the
-            // last item refills nothing and returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing runs when the start index lies past the last item. A start index at the last
+            // item still refills that item.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -59,6 +59,7 @@ public class CTrack
                 {
                     foreach (DataObjectV512s.Device.UserAuth.CTrackInfo source in sourceList)
                     {
+                        if (sourceCount >= editfNum) break;
                         switch (source.EditFlag)
                         {
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered:

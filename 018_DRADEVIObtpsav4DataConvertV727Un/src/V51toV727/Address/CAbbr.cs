@@ -53,10 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.Address
             // DELETE; these are the only slots that source entries get written into.
             int[] aryIndex = null;
             int intCount = 0;
-            // The strict comparison means nothing is moved when intStartIndex is the last index or
-            // beyond, and then 0 is returned. With 5 entries, start 3 scans indices 3 and 4, but
-            // start 4 scans none.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved when intStartIndex is past the last index, and then 0 is returned.
+            // With 5 entries, start 3 scans indices 3 and 4, and start 4 scans index 4.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int intCh = 0;
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -88,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.Address
                 {
                     foreach (DataObjectV51.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intCount >= intCh) break;
                         switch (source.EditFlag)
                         {
                             // Only source entries flagged NULL, NONE or UPDATE are moved; ADD and
@@ -96,9 +96,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.Address
                             case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
-                                    // aryIndex has only intCh entries. If more source entries
-                                    // qualify than there are collected slots, this index runs past
-                                    // the end and throws IndexOutOfRangeException.
+                                    // aryIndex has only intCh entries; qualifying source entries
+                                    // beyond them are not moved.
                                     DataObjectV727.Device.Address.CAbbr dest =
                                         destList[aryIndex[intCount]];
                                     // Overwrites the existing destination object in place,

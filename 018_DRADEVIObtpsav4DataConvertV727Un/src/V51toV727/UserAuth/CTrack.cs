@@ -37,9 +37,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.UserAuth
             int[] intUpdateIndex = null;
             int intUpdateIndexCount = 0;
             int intUpdateCount = 0;
-            // Nothing is converted unless intStartIndex is at most destList.Count - 2, and the
-            // result is then 0. Entries before intStartIndex are never touched.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is converted when intStartIndex is past destList.Count - 1, and the result is
+            // then 0. Entries before intStartIndex are never touched.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -59,6 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.UserAuth
                 {
                     foreach (DataObjectV51.Device.UserAuth.CTrackInfo s in sourceList)
                     {
+                        if (intUpdateCount >= intUpdateIndexCount) break;
                         switch (s.EditFlag)
                         {
                             case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended:
@@ -67,8 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.UserAuth
                                 // Source entries flagged Create, Update or NoChange are paired in
                                 // order with the collected destination slots: the nth such source
                                 // overwrites the nth Update or UpdNew entry. Other source entries
-                                // use up no slot. If more source entries qualify than slots were
-                                // found, indexing past the array throws.
+                                // use up no slot, and qualifying entries beyond the slots are not
+                                // converted.
                                 ConvertItem(s, destList[intUpdateIndex[intUpdateCount]], IsMonochrome);
                                 intUpdateCount += 1;
                             break;

@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.UserAuth
 
             V727Auth.CUserInfoCollection workDestList = destList;
 
-            // Slots are only reused when at least two lie at or after intStartIndex. For example,
-            // with Count 5, start index 4 returns 0 without scanning.
-            if (intStartIndex < workDestList.Count - 1)
+            // Slots are only reused when at least one lies at or after intStartIndex. For example,
+            // with Count 5, start index 5 returns 0 without scanning.
+            if (intStartIndex <= workDestList.Count - 1)
             {
                 for (i = intStartIndex; i <= workDestList.Count - 1; i++)
                 {
@@ -72,6 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V51toV727.UserAuth
                     // source flags are skipped and use no slot.
                     foreach (V51Auth.CUserInfo sourceElement in sourceList)
                     {
+                        if (hitCount >= flagDeletedCount) break;
                         switch (sourceElement.EditFlag)
                         {
                             case V51Common.CEnumDefine.EEditFlag.Registered:

@@ -90,6 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.Address
                     // source fills the k-th edit slot. Entries with other flags are ignored.
                     foreach (KMV52.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intSetCount >= intDestEditIndexCount) break;
                         switch (source.EditFlag)
                         {
                             case KMV52.Device.Common.CEnumDefine.EEditFlag.Modified:
@@ -101,8 +102,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.Address
                                     continue;
                                 }
 
-                                // If more source entries match than slots were collected, this
-                                // index goes past the end of the array and throws.
                                 KM.Device.Address.CAbbr dest = destList[(intDestEditIndexList[intSetCount])];
                                 ConvertItem(source, ref dest);
                                 intSetCount = intSetCount + 1;

@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.UserAuth
 			int hashCnt = 0; //ハッシュ作成済カウンタ
 			int listCnt = 0; //コレクション書き込みカウンタ
 
-			// When intStartIndex is at or past the last element of destList, no slot is collected
-			// and 0 is returned without touching the source.
-			if (intStartIndex < destList.Count - 1)
+			// When intStartIndex is past the last element of destList, no slot is collected and 0
+			// is returned without touching the source.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				//カスタマイズ情報を検索
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -75,6 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.UserAuth
 					// such items.
 					foreach (DataObjectV52.Device.UserAuth.CTrackInfo objSourceItem in sourceList)
 					{
+						if (listCnt >= hashCnt) break;
 						switch (objSourceItem.EditFlag)
 						{
 							case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered:

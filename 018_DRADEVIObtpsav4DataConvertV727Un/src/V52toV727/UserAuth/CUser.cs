@@ -64,6 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V52toV727.UserAuth
                     // slots as such source items.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo source in sourceList)
                     {
+                        if (moveRows >= editRows) break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered:

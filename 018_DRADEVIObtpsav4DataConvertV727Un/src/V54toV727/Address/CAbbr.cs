@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V54toV727.Address
 			int intCopyCount = 0;
 
 			DataObjectV727.Device.Address.CAbbrCollection _Dest = destList;
-			// Nothing is moved unless intStartIndex is below the last index. With 5 items, start
-			// index 4 returns 0 even if item 4 is edited, and so does an empty list.
-			if( intStartIndex < _Dest.Count-1 )
+			// Nothing is moved when intStartIndex is past the last index. With 5 items, start index
+			// 5 returns 0, and so does an empty list.
+			if( intStartIndex <= _Dest.Count-1 )
 			{
 				// Records, in order, the destination positions from intStartIndex onward whose
 				// flag is Edited or Added. These are the slots the changed source entries are
@@ -83,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V54toV727.Address
 					//Search for items whose destination is changed (editing, new, and delete)
 					foreach (DataObjectV54.Device.Address.CAbbr _source in sourceList) //!! Compare with source (current device)
 					{
+						if (intCopyCount >= intCount) break;
 						// Source entries are paired with the recorded slots purely by order. The
 						// k-th changed, sendable source item overwrites slot intDestIndexArray[k],
 						// so both lists must list changes in the same order.
@@ -91,9 +92,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V54toV727.Address
 							//	Edit, new or delete
 							case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended:
 							case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified:
-							// Deleted source items use up a destination slot as well. There must
-							// be at least as many recorded slots as changed, sendable source
-							// items, or the index read below throws IndexOutOfRangeException.
+							// Deleted source items use up a destination slot as well. Changed,
+							// sendable source items beyond the recorded slots are not moved.
 							case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// Entries that cannot be sent take no slot here, matching how
 								// CreateCollection leaves them out.

@@ -107,6 +107,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Address
 
                     foreach (V55.Device.Address.CAbbr sourceItem in sourceList)
                     {
+                        if (intDO >= intWkctr) break;
                         // Source entries flagged Normal, New or Delete are taken in list order and
                         // paired one-to-one with the recorded slots.
                         V55.Device.Common.CEnumDefine.EEditFlag flg = sourceItem.EditFlag;
@@ -122,8 +123,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V55toV727.Address
                                 continue;
                             }
 
-                            // Assumes the qualifying source entries are no more than the recorded
-                            // slots; one extra makes the index run past intWkLength and throw.
+                            // The loop above stops once every recorded slot is filled, so intDO
+                            // stays within intWkLength.
                             V727.Device.Address.CAbbr destWorkItem = destList[intWkLength[intDO]];
                             // The existing destination object is overwritten in place, so the
                             // reference held by destList stays the same.

@@ -38,9 +38,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V612toV727.UserAuth
             int[] arySoureIndex = null;
             int saIdx = 0;
             int snIdx = 0;
-            // Returns 0 without writing anything when intStartIndex is not before the last index
-            // of destList, so a start at the final slot also writes nothing.
-            if (intStartIndex >= destList.Count - 1) { return 0; }
+            // Returns 0 without writing anything when intStartIndex is past the last index of
+            // destList; a start at the final slot still writes into it.
+            if (intStartIndex > destList.Count - 1) { return 0; }
             // Collects the indices of target entries flagged Changed or Unchanged from
             // intStartIndex on; target entries with any other flag are never written.
             for (int lp = intStartIndex; lp <= (destList.Count - 1); lp++)
@@ -59,15 +59,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V612toV727.UserAuth
             {
                 foreach (DataObjectV612.Device.UserAuth.CTrackInfo item in sourceList)
                 {
+                    if (snIdx >= saIdx) break;
                     switch (item.EditFlag)
                     {
                         // Source items with any other flag are skipped and take no target slot.
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Changed:
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended:
-                            // Each qualifying source item overwrites the next collected target
-                            // slot in order, so there must be no more such source items than
-                            // collected slots.
+                            // Each qualifying source item overwrites the next collected target slot
+                            // in order, until the collected slots run out.
                             ConvertItem(item, destList[arySoureIndex[snIdx]], IsMonochrome);
                             snIdx += 1;
                         break;

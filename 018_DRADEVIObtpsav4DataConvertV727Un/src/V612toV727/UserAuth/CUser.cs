@@ -25,9 +25,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V612toV727.UserAuth
             int intEditIndexCnt = 0;
             int intSourceCnt = 0;
 
-            // Nothing is done unless intStartIndex is below the last index. Then the result is 0
-            // and destList is left as it was.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done when intStartIndex is past the last index. Then the result is 0 and
+            // destList is left as it was.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only destination entries flagged Add or Update, from intStartIndex onward, can
                 // receive converted data. They are collected in ascending index order.
@@ -48,6 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V612toV727.UserAuth
                 {
                     foreach (DataObjectV612.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (intSourceCnt >= intEditIndexCnt) break;
                         switch (item.EditFlag)
                         {
                             case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted:

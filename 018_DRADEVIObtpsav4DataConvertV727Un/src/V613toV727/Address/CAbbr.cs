@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.Address
             int intDestCount = 0;
             CAbbrCollection dataCollection = destList;
 
-            // This needs at least two items after intStartIndex. When intStartIndex is Count - 1
-            // or more, nothing is moved and 0 is returned.
-            if (intStartIndex < (dataCollection.Count - 1))
+            // This needs at least one item from intStartIndex on. When intStartIndex is Count or
+            // more, nothing is moved and 0 is returned.
+            if (intStartIndex <= (dataCollection.Count - 1))
             {
                 for (int i = intStartIndex; i <= dataCollection.Count - 1; i++)
                 {
@@ -80,11 +80,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.Address
                 if (intEditListCnt > 0)
                 {
                     // Source records are matched to edit slots in order: the first New/Edit/Delete
-                    // record with a usable send mode goes to the first slot, and so on. The number
-                    // of such source records must not exceed intEditListCnt, or
-                    // editList[intDestCount] goes past the end of the array.
+                    // record with a usable send mode goes to the first slot, and so on, until
+                    // intEditListCnt slots are filled.
                     foreach (V613.Address.CAbbr newDataSource in sourceList)
                     {
+                        if (intDestCount >= intEditListCnt) break;
                         V613.Common.CEnumDefine.EEditFlag newFlag = newDataSource.EditFlag;
                         if (newFlag == V613.Common.CEnumDefine.EEditFlag.Appended || newFlag == V613.Common.CEnumDefine.EEditFlag.Edit || newFlag == V613.Common.CEnumDefine.EEditFlag.Delete)
                         {

@@ -36,9 +36,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.UserAuth
 			int[] arrDestIndex = null;
 			int arrCount = 0;
 			int intCount = 0;
-				// When intStartIndex is at or past the last index, nothing is collected and 0 is
+				// When intStartIndex is past the last index, nothing is collected and 0 is
 				// returned.
-				if (intStartIndex < ((destList.Count) - 1))
+				if (intStartIndex <= ((destList.Count) - 1))
 				{
 					for (int i = intStartIndex; i <= ((destList.Count) - 1); i++)
 					{
@@ -52,12 +52,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.UserAuth
 						    break;
 						}
 					}
-					// Each qualifying source item takes the next collected slot in order, so there
-					// must be no more of them than collected slots.
+					// Each qualifying source item takes the next collected slot in order, until the
+					// collected slots run out.
 					if (arrCount > 0)
 					{
 						foreach (DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo source in sourceList)
 						{
+							if (intCount >= arrCount) break;
 							switch (source.EditFlag)
 							{
 								case (DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag)CEnumDefine.EEditFlag.NotRegistered:

@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.UserAuth
             int intResultCount = 0;
             int i = default(int);
 
-                // The scan runs only when intStartIndex is below the last index of destList.
+                // The scan runs only when intStartIndex is not past the last index of destList.
                 // Otherwise nothing is converted and zero is returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -78,10 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V613toV727.UserAuth
                     {
                         // Sources and destinations are paired by position. The n-th source flagged
                         // none, delete or add is converted into the n-th edited or re-got entry
-                        // collected above. There must be no more such sources than collected
-                        // indices, or intIndex(intResultCount) reads past the array and throws.
+                        // collected above, until the collected indices run out.
                         foreach (CUserInfo oSource in sourceList)
                         {
+                            if (intResultCount >= intCount) break;
                             switch (oSource.EditFlag)
                             {
                                 case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered:

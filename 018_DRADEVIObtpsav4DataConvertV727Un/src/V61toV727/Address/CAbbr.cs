@@ -84,6 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
                     // sendable source entry overwrites slot iSorData[n].
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV61.Device.Address.CAbbr item in sourceList)
                     {
+                        if (iC >= iS) break;
                         // Entries with any other flag are skipped and do not use up a slot.
                         switch (item.EditFlag)
                         {
@@ -92,9 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V61toV727.Address
                             case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(item))
                                 {
-                                    // When sendable source entries outnumber the collected slots,
-                                    // this index runs past the end of iSorData and throws
-                                    // IndexOutOfRangeException.
+                                    // The loop stops once every collected slot is filled, so iC
+                                    // stays within iSorData.
                                     DRADEVIO.bt.psa.v4.DataObjectV727.Device.Address.CAbbr destItem = destList[iSorData[iC]];
                                     // The slot's existing object is filled in place through ref,
                                     // so destList itself is not reassigned.

@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.Address
             int intSourceIndexLen = 0;
             int intDestIndex = 0;
 
-            // Nothing is done unless intStartIndex is at least two below the end. With 5 entries,
-            // a start of 3 is processed but a start of 4 returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is done when intStartIndex is past the last index. With 5 entries, a start of
+            // 4 is processed but a start of 5 returns 0.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // destListにある対象EditFlagのインデックス取得
                 for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
@@ -95,6 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.Address
                     // least as many Delete or Modify slots as there are qualifying source entries.
                     foreach (V65Address.CAbbr source in sourceList)
                     {
+                        if (intDestIndex >= intSourceIndexLen) break;
                         V65Common.CEnumDefine.EEditFlag eEditFlag = V65Common.CEnumDefine.EEditFlag.Appended;
 
                         eEditFlag = source.EditFlag;

@@ -43,9 +43,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.UserAuth
             int intArrayCounter = 0;
             int intAddCounter = 0;
 
-                // When intStartIndex is at or past the last index, nothing is updated and 0 is
-                // returned.
-                if (intStartIndex < destList.Count - 1)
+                // When intStartIndex is past the last index, nothing is updated and 0 is returned.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= (destList.Count - 1); i++)
                     {
@@ -66,6 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.UserAuth
                     {
                         foreach (DataObjectV65.Device.UserAuth.CTrackInfo obj2 in sourceList)
                         {
+                            if (intAddCounter >= intArrayCounter) break;
                             switch (obj2.EditFlag)
                             {
                                 // Edit entries in the source are also written, so one source edit

@@ -38,9 +38,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.UserAuth
             int len = 0;
             int jj = 0;
                 //ソース情報によって更新が必要なリストを検索
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
-                    // Scanning happens only when intStartIndex is below the last index of
+                    // Scanning happens only when intStartIndex is not past the last index of
                     // destList. All slot indices are gathered before any conversion, so the
                     // EditFlag that ConvertItem rewrites cannot change which slots are chosen.
                     for (int ii = intStartIndex; ii <= destList.Count - 1; ii++)
@@ -64,17 +64,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.UserAuth
                     {
                         foreach (v65.Device.UserAuth.CUserInfo source in sourceList)
                         {
+                            if (jj >= len) break;
                             switch (source.EditFlag)
                             {
                                 case v65.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case v65.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case v65.Device.Common.CEnumDefine.EEditFlag.Registered:
 
-                                    // Pairing is by order, not by key: the nth source entry
-                                    // flagged Add, Update or Both overwrites the nth destination
-                                    // entry found above. If more source entries qualify than slots
-                                    // were found, index(jj) throws IndexOutOfRangeException. Slots
-                                    // beyond the qualifying source entries are left unchanged.
+                                    // Pairing is by order, not by key: the nth source entry flagged
+                                    // Add, Update or Both overwrites the nth destination entry
+                                    // found above. Qualifying source entries beyond the slots are
+                                    // not converted. Slots beyond the qualifying source entries are
+                                    // left unchanged.
                                     ConvertItem(source, destList[index[jj]], oAppOption, IsMonochrome);
                                     jj += 1;
                                 break;

@@ -53,9 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66toV727.Address
             int intCounter = 0;
             int intDestIndex = 0;
             DataObject.Device.Address.CAbbrCollection A_destList = destList;
-            // The range check is strict against Count - 1, so when intStartIndex is the last index
-            // or beyond it, nothing is replaced and 0 is returned.
-            if (intStartIndex < A_destList.Count - 1)
+            // When intStartIndex is past the last index, nothing is replaced and 0 is returned.
+            if (intStartIndex <= A_destList.Count - 1)
             {
                 for (int intDestPtr = intStartIndex; intDestPtr <= A_destList.Count - 1; intDestPtr++)
                 {
@@ -82,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66toV727.Address
                 {
                     foreach (DataObject66.Device.Address.CAbbr A_source in sourceList)
                     {
+                        if (intDestIndex >= intCounter) break;
                         var flag = A_source.EditFlag;
                         // Only source entries flagged None, Added or Modified are written. Entries
                         // that are deleted on the source side take no slot.
@@ -91,10 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V66toV727.Address
                         {
                             if (CAbbr.IsEnableSendMode(A_source))
                             {
-                                // Slots are filled in order of discovery. If more entries qualify
-                                // than there are deleted slots, aryDestIndex[intDestIndex] runs
-                                // past the end of the array and an IndexOutOfRangeException is
-                                // thrown.
+                                // Slots are filled in order of discovery. Qualifying entries beyond
+                                // the deleted slots are not written.
                                 DataObject.Device.Address.CAbbr A_dest = A_destList[aryDestIndex[intDestIndex]];
                                 CAbbr.ConvertItem(A_source, ref A_dest);
                                 // The count of slots written is what the method returns, so the

@@ -70,9 +70,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V716toV727.Address
 			// カウンター
 			int typeDestEdit = 0;
 
-			// A start index at or beyond the last position does nothing and returns 0. For
-			// example, with 5 items a start of 4 is skipped, even though index 4 could be scanned.
-			if (intStartIndex < destList.Count - 1)
+			// A start index past the last position does nothing and returns 0. For example, with 5
+			// items a start of 4 scans index 4 and a start of 5 is skipped.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				// 終了条件
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)

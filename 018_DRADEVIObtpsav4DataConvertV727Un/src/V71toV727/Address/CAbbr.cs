@@ -49,7 +49,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V71toV727.Address
             
         
             //XetzIC_XesÈºÈçÎ¤·
-            if(intStartIndex < (destList.Count - 1))
+            if(intStartIndex <= (destList.Count - 1))
             {
                 //±±ç§±±ÜÅEæ(Ý)ÉÁü
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -80,6 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V71toV727.Address
                     // so on.
                     foreach(DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr src in sourceList)
                     {
+                        if (intIndex >= intDataEditFlagCount) break;
                         // Source entries whose EditFlag is not NoEdit, Edit or Delete are never
                         // placed in a slot and do not advance intIndex.
                         switch(src.EditFlag)
@@ -106,7 +107,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V71toV727.Address
                 }
             }
             // Returns the number of source entries written into slots. It is 0 when intStartIndex
-            // is not below destList.Count - 1 or when no slot is flagged Add or Overwrite.
+            // is past destList.Count - 1 or when no slot is flagged Add or Overwrite.
             return intIndex;
         }
 

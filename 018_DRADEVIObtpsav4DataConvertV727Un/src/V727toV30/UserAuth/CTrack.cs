@@ -29,9 +29,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV30.UserAuth
             int[] intChangeMap = null;
             int intChangeCount = 0;
             int intSourceIndex = 0;
-            // Nothing is written unless intStartIndex is before the last destination index. For a
-            // 5-item list, only start indexes 0 to 3 go on.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written when intStartIndex is past the last destination index. For a
+            // 5-item list, start indexes 0 to 4 go on.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int intDestIndex = intStartIndex; intDestIndex <= destList.Count - 1; intDestIndex++)
                 {
@@ -51,6 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV30.UserAuth
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (intSourceIndex >= intChangeCount) break;
                         // Only New_Add, Update and Not_Change records take a slot. Other source
                         // records are skipped and leave the slot for the next one.
                         switch (item.EditFlag)
@@ -58,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV30.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered:
-                                // The map must have at least as many entries as there are
-                                // qualifying source records, or indexing past its end throws. The
-                                // returned object is not stored back into destList.
+                                // The map has one entry per collected slot, and the loop stops when
+                                // they run out. The returned object is not stored back into
+                                // destList.
                                 CTrack.ConvertItem(item, destList[intChangeMap[intSourceIndex]]);
                                 intSourceIndex += 1;
                                 break;

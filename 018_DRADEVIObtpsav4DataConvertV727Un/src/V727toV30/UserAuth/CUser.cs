@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV30.UserAuth
             //中途から始めたいときに変換元リストと変換先リストのカウンタが異なっていると不具合になるため
             
             ////■元データの実処理指定があるインデックスを指定しておく
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //1.対象件数分ループ
                 for (int j = intStartIndex; j <=destList.Count-1; j++)
@@ -79,11 +79,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV30.UserAuth
                 //変換データが0でなければリストの値を変換処理に入る
                 if (iCount > 0)
                 {
-                    // Only source entries flagged Nothing, Original or Change are consumed. If
-                    // there are more of them than New/Delete slots collected above,
-                    // iIndex[sourceListIndex] runs out of range and throws.
+                    // Only source entries flagged Nothing, Original or Change are consumed, until
+                    // the New/Delete slots collected above run out.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV727.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (sourceListIndex >= iCount) break;
                         switch (item.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.Registered:

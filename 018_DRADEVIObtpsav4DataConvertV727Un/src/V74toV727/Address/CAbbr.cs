@@ -84,10 +84,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V74toV727.Address
                 {
                     // Source entries are paired with dirty destination records purely by position.
                     // The n-th source entry that passes both filters overwrites the record at
-                    // changedList[n]. The two lists have to line up in count and order, because a
-                    // source entry beyond changedDataCnt would index past the end of changedList.
+                    // changedList[n]. Source entries beyond changedDataCnt are not written.
                     foreach (Value74.CAbbr info in sourceList)
                     {
+                        if (intMoveCount >= changedDataCnt) break;
                         CEnumDefine.EEditFlag flag = info.EditFlag;
                         // Entries flagged NONE are written as well as ADD and CHANGE, so they
                         // still use up a dirty slot. Any other flag is skipped and does not move
