@@ -4,6 +4,8 @@ using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
 using V727 = DRADEVIO.bt.psa.v4.DataObjectV727.Device;
 using V20toV727 = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V20toV727;
 using V727toV20 = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV20;
+using V727toV31 = DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V727toV31;
+using V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device;
 
 namespace DataConvertCs.Tests
 {
@@ -41,6 +43,23 @@ namespace DataConvertCs.Tests
 
             Assert.Equal("domain1", v727.ActiveDirectoryDomainInfoList[0].ActiveDirectoryDomain);
             Assert.Equal(20, v727.AuthenticationServerInfoList.Count);
+        }
+
+        [Fact]
+        public void SpeedDialsMovedDownToV31FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        {
+            // The V3.1 list's last entry is its only free slot: the first of two qualifying V7.27
+            // entries fills it, and the second finds no slot left.
+            var abbrs = V20toV727.CConvertDevice.DataDatatoV727(V20Sample.NewData(fax: true), new CAppOption(), false).Address.AbbrCollection;
+            abbrs[0].EditFlag = V727.Common.CEnumDefine.EEditFlag.Modified;
+            abbrs.Add(abbrs[0]);
+            V31.Address.CAbbrCollection dest = V727toV31.Address.CAbbr.CreateCollection(abbrs);
+            dest[0].EditFlag = V31.Common.CEnumDefine.EEditFlag.Registered;
+            dest[1].EditFlag = V31.Common.CEnumDefine.EEditFlag.Deleted;
+            dest[1].Name = "free";
+
+            Assert.Equal(1, V727toV31.Address.CAbbr.MoveCollection(abbrs, ref dest, 1));
+            Assert.Equal("Sales", dest[1].Name);
         }
     }
 }
