@@ -44,7 +44,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
 			int destCount = 0;  // Abbr Check
 
 			//変更のあったインデックスを先に全部集める----------
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
 				{
