@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.Address
 
             var tmpDestList = destList;
             // 移動先のカウントが、ゼロ以上の場合
-            if (intStartIndex < tmpDestList.Count - 1)
+            if (intStartIndex <= tmpDestList.Count - 1)
             {
                 // ソースの件数分ループ
                 for (int i = intStartIndex; i <= tmpDestList.Count - 1; i++)

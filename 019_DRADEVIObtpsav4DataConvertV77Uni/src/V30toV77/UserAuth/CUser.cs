@@ -43,8 +43,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
             int[] idx = null;
             int loop = 0;
             int numConv = 0;
-            // A start index at the last entry, or a single-entry list, converts nothing.
-            if (intStartIndex < destList.Count - 1)
+            // A start index past the last entry converts nothing.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {

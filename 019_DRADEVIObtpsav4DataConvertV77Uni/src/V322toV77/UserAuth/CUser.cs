@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
 
             DataDefineV77.Device.UserAuth.CUserInfoCollection convertedList = destList;
 
-            // The scan runs only when at least two items lie at or after intStartIndex. For
-            // example, with Count 5, start 4 returns 0 without scanning.
-            if (intStartIndex < convertedList.Count - 1)
+            // The scan runs only when at least one item lies at or after intStartIndex. For
+            // example, with Count 5, start 5 returns 0 without scanning.
+            if (intStartIndex <= convertedList.Count - 1)
             {
                 // 移動元と移動先とを比較し、変更(Edit)、変更→削除(EditDelete)のインデックスを取得する
                 for (int i = intStartIndex; i <= convertedList.Count - 1; i++)

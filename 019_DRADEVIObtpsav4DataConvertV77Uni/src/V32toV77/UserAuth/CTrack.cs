@@ -23,7 +23,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
         /// <summary>
         /// Overwrites the destination items that are flagged Update or ADTemp, starting at
         /// intStartIndex, with source items in order, and returns how many were overwritten.
-        /// Nothing moves unless intStartIndex is below the last index.
+        /// Nothing moves when intStartIndex is past the last index.
         /// </summary>
         public static int MoveCollection(DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfoCollection sourceList, ref DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.CTrackInfoCollection destList, int intStartIndex)
         {
@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
             int intUpdCnt = 0;
             int intMoveCnt = 0;
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intLoopIndex = intStartIndex; intLoopIndex <= destList.Count - 1; intLoopIndex++)
                 {

@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
             intUpdateCount = 0;
             intDataCount = 0;
             convertedDestList = destList;
-            // Nothing is converted unless the start index lies before the last destination row; a
-            // start index equal to the last row, or an empty list, returns 0.
-            if (intStartIndex < (convertedDestList.Count - 1)) {
+            // Nothing is converted unless the start index lies within the destination rows; a
+            // start index past the last row, or an empty list, returns 0.
+            if (intStartIndex <= (convertedDestList.Count - 1)) {
                 int limit = convertedDestList.Count - 1;
                 // The scan includes the last row, so rows from the start index through Count - 1
                 // are checked.

@@ -63,9 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.Address
 			int[] intList = null;
 			int intIndexList = 0;
 			int intUpdateTargetNoCounter = 0;
-			// This is a strict test against Count - 1, so when intStartIndex is the last index
-			// nothing is scanned and the result is 0.
-			if (intStartIndex < destList.Count - 1)
+			// When intStartIndex is past the last index nothing is scanned and the result is 0.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int x = intStartIndex; x <= destList.Count - 1; x++)
 				{

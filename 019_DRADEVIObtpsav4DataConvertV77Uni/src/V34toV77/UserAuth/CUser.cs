@@ -45,8 +45,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             int count = 0;
             int copyCount = 0;
             
-            // Nothing is converted when intStartIndex is the last index or beyond.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is converted when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {

@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
             int NeedMoveCount = 0;
             int moveCount = 0;
             // Uses the same overwrite rule as the track list. Only slots at or after intStartIndex
-            // flagged Modify or Delete are overwritten, and only when intStartIndex is less than
+            // flagged Modify or Delete are overwritten, and only when intStartIndex is at most
             // Count - 1.
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int intLoop = intStartIndex; intLoop <= (destList.Count - 1); intLoop++)
                 {

@@ -51,9 +51,9 @@ public class CAbbr
         j = 0;
         int intDestIndex = 0;
 
-            // Nothing is changed, and 0 is returned, unless intStartIndex is below Count - 1. With
-            // Count 6 and intStartIndex 5, no slot is searched.
-            if ((intStartIndex < destList.Count - 1))
+            // Nothing is changed, and 0 is returned, unless intStartIndex is at most Count - 1. With
+            // Count 6 and intStartIndex 6, no slot is searched.
+            if ((intStartIndex <= destList.Count - 1))
             {
                 // Collects, in order, the positions at or after intStartIndex whose flag is Modify
                 // or Delete. For example, start 2 with flags Modify, Add, Delete, Modify at 2 to 5

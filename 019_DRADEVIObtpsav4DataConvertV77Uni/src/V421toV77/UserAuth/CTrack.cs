@@ -36,9 +36,9 @@ public class CTrack
         int intSearch = 0;
         int intMove = 0;
 
-            // Nothing is searched or written unless intStartIndex is below the last index of
+            // Nothing is searched or written unless intStartIndex is at most the last index of
             // destList.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {

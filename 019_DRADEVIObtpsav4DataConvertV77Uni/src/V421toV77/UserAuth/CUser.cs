@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V421toV77.UserAuth
             int intWorkIndex = 0;
             //1. Get index array
             int[] aryProcessIndex = null;
-                // Rows are picked only when intStartIndex is below Count - 1. A start on the last
-                // row, or past it, converts nothing and returns 0.
-                if (intStartIndex < destList.Count - 1)
+                // Rows are picked only when intStartIndex is at most Count - 1. A start past the last
+                // row converts nothing and returns 0.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (intProcessIndex = intStartIndex; intProcessIndex <= destList.Count - 1; intProcessIndex++)
                     {

@@ -49,10 +49,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V613toV77.Address
 
 
 
-                // Returns 0 and leaves destList untouched unless at least two entries lie between
-                // intStartIndex and the end. For example, with 5 entries intStartIndex must be 3
+                // Returns 0 and leaves destList untouched unless at least one entry lies between
+                // intStartIndex and the end. For example, with 5 entries intStartIndex must be 4
                 // or less.
-                if (intStartIndex >= destList.Count - 1) { return retCnt; }
+                if (intStartIndex > destList.Count - 1) { return retCnt; }
 
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {

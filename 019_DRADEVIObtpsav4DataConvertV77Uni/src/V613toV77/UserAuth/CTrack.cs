@@ -41,9 +41,9 @@ public class CTrack
         int intIndex = 0;
         int intMoveCount = 0;
         int i = default(int);
-            // When intStartIndex is at or past the last index, nothing is written and 0 is
+            // When intStartIndex is past the last index, nothing is written and 0 is
             // returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // check index whose editflag is add(2) or update(4)
                 i = intStartIndex;

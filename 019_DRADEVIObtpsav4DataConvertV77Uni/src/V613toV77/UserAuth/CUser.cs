@@ -58,10 +58,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V613toV77.UserAuth
             int targetCount = 0;
 
 
-                // Nothing is scanned or copied unless at least two destination entries lie at or
-                // after intStartIndex. In that case the result is 0 and destList is left
+                // Nothing is scanned or copied unless at least one destination entry lies at or
+                // after intStartIndex. Otherwise the result is 0 and destList is left
                 // untouched.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //適用範囲内に変更データが存在するか
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)

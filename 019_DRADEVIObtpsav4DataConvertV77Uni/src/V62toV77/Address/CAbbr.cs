@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V62toV77.Address
             Int32 intSize = 0;
             Int32 intIndex = 0;
 
-            // Returns 0 without writing anything when the start index is at or past the last
-            // destination position, so a start on the final slot also converts nothing.
-            if (intStartIndex >= destList.Count - 1)
+            // Returns 0 without writing anything when the start index is past the last
+            // destination position; a start on the final slot still converts it.
+            if (intStartIndex > destList.Count - 1)
             {
                 return intIndex;
             }

@@ -31,9 +31,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V62toV77.UserAuth
 			int intResultCount = 0;
 			int i = default(int);
 
-				// Nothing is converted and 0 is returned unless intStartIndex is below the last
+				// Nothing is converted and 0 is returned unless intStartIndex is at most the last
 				// index of destList.
-				if (intStartIndex < destList.Count - 1)
+				if (intStartIndex <= destList.Count - 1)
 				{
 					//既存分のコンバート
 					for (i = intStartIndex; i <= destList.Count - 1; i++)

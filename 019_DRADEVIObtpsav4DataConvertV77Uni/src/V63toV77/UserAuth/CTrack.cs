@@ -42,9 +42,9 @@ public class CTrack
         int deleteItemCount = 0;
 
         int itemCount = 0;
-            // Scanning only happens when intStartIndex is before the last index. Otherwise nothing
+            // Scanning only happens when intStartIndex is at most the last index. Otherwise nothing
             // is moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int loop1 = intStartIndex; loop1 <= destList.Count - 1; loop1++)
                 {

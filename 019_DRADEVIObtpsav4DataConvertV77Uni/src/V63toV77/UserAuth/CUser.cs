@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.UserAuth
             int j = 0;
             int intCount = 0;
 
-            // Runs only when at least two entries exist from intStartIndex onward; otherwise
+            // Runs only when at least one entry exists from intStartIndex onward; otherwise
             // nothing is written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 // Collects, in order, the destination indexes flagged Update or Add; these are the

@@ -30,9 +30,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.UserAuth
             int i = 0;
             int j = default(int);
             DstUserAuth.CTrackInfoCollection destListTemp = destList;
-            // This only runs when intStartIndex is below the last index of destList. Otherwise
+            // This only runs when intStartIndex is at most the last index of destList. Otherwise
             // nothing is converted and 0 is returned.
-            if (intStartIndex < destListTemp.Count - 1)
+            if (intStartIndex <= destListTemp.Count - 1)
             {
                 for (j = intStartIndex; j <= destListTemp.Count - 1; j++)
                 {

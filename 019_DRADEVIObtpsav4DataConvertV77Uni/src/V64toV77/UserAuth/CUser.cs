@@ -58,7 +58,7 @@ public class CUser
         int arrIdx = 0;
         int intCounter = 0;
         //MFP登録済ユーザー数が0人の時、実施しない
-        if (intStartIndex < (destList.Count - 1))
+        if (intStartIndex <= (destList.Count - 1))
         {
             for (iCnt = intStartIndex; iCnt <= destList.Count - 1; iCnt++)
             {

@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.UserAuth
             DataObjectV77.Device.UserAuth.CTrackInfoCollection wkDL = destList;
 
             //移動可能なdestListのIndexをaryDestIndexに格納する
-            if (intStartIndex < wkDL.Count - 1)
+            if (intStartIndex <= wkDL.Count - 1)
             {
                 for (int intCnt = intStartIndex; intCnt <= wkDL.Count - 1; intCnt++)
                 {

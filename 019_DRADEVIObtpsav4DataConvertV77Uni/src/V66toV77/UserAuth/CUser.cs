@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.UserAuth
             int NoChangeListCount = 0;
             int FixedItemIndex = 0;
             int j = default(int);
-                // Nothing is converted, and 0 is returned, unless at least one item lies after
-                // intStartIndex; an index on or past the last item skips all work.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is converted, and 0 is returned, unless at least one item lies at or after
+                // intStartIndex; an index past the last item skips all work.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     //Startindexより後ろの位置で変換を行わないIndex番号を取得する。
                     for (j = intStartIndex; j <= destList.Count - 1; j++)

@@ -43,10 +43,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.Address
             int[] arr = null;
             int TargetCount = 0;
             int ConvertCount = 0;
-                // Runs only when at least two entries exist from intStartIndex onward; otherwise
-                // nothing is written and 0 is returned. Example: with 5 entries, start index 3 is
-                // processed but start index 4 is not.
-                if ((intStartIndex < destList.Count - 1))
+                // Runs only when at least one entry exists from intStartIndex onward; otherwise
+                // nothing is written and 0 is returned. Example: with 5 entries, start index 4 is
+                // processed but start index 5 is not.
+                if ((intStartIndex <= destList.Count - 1))
                 {
                     // ConvertListから開始インデックスまで
                     // メインデータが追加の場合カウントアップ

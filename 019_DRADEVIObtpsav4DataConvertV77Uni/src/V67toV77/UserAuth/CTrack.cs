@@ -43,9 +43,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.UserAuth
             int intSourceCount = 0;
 
             //操作詳細を取得
-                // When intStartIndex is not below Count - 1, nothing is moved and 0 is returned.
-                // For example, with Count 5 and start 4 no entry is touched.
-                if (intStartIndex < destList.Count - 1)
+                // When intStartIndex is past Count - 1, nothing is moved and 0 is returned.
+                // For example, with Count 5 and start 5 no entry is touched.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int intCount = intStartIndex; intCount <= destList.Count - 1; intCount++)
                     {

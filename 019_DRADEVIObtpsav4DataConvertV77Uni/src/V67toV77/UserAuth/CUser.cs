@@ -31,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.UserAuth
 
 		/// <summary>
 		/// Overwrites existing destination entries instead of adding new ones, and returns how many
-		/// were written. The result is 0 when intStartIndex is not below destList.Count - 1 or when
+		/// were written. The result is 0 when intStartIndex is past destList.Count - 1 or when
 		/// no slot qualifies.
 		/// </summary>
 		public static int MoveCollection(V67Auth.CUserInfoCollection sourceList, ref V71Auth.CUserInfoCollection destList, int intStartIndex, CAppOption oAppOption, bool IsMonochrome)
@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.UserAuth
 			int[] editIndexes = null;
 			int itemCount = 0;
 			int index = 0;
-			if ((intStartIndex < (destList.Count - 1)))
+			if ((intStartIndex <= (destList.Count - 1)))
 			{
 				// First pass: from intStartIndex on, record the positions of destination entries
 				// whose edit flag is 2 or 4. These are the slots that may be reused.

@@ -29,9 +29,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV30.UserAuth
             int[] intChangeMap = null;
             int intChangeCount = 0;
             int intSourceIndex = 0;
-            // Nothing is written unless intStartIndex is before the last destination index. For a
-            // 5-item list, only start indexes 0 to 3 go on.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written unless intStartIndex is at most the last destination index. For a
+            // 5-item list, start indexes 0 to 4 go on.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int intDestIndex = intStartIndex; intDestIndex <= destList.Count - 1; intDestIndex++)
                 {

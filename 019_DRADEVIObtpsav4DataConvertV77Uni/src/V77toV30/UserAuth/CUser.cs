@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV30.UserAuth
             //中途から始めたいときに変換元リストと変換先リストのカウンタが異なっていると不具合になるため
             
             ////■元データの実処理指定があるインデックスを指定しておく
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //1.対象件数分ループ
                 for (int j = intStartIndex; j <=destList.Count-1; j++)

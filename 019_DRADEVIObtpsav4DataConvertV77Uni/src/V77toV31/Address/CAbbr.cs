@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV31.Address {
 			int intReturnValue = 0;
 				
 			V3Device.Address.CAbbrCollection CollectionTmp = destList;
-			// With intStartIndex at or past the last index the method returns 0 and leaves
-			// destList untouched, so a one-element list is never written.
-			if (intStartIndex < CollectionTmp.Count - 1) {
+			// With intStartIndex past the last index the method returns 0 and leaves
+			// destList untouched.
+			if (intStartIndex <= CollectionTmp.Count - 1) {
 				// まず、コピー先の編集フラグ変更可能項目を調べ、
 				// arryDestIndexListに、このIndexを列挙する。
 				for(int intIndex = intStartIndex; intIndex <= CollectionTmp.Count - 1; intIndex++) {

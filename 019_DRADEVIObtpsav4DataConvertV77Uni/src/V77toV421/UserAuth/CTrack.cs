@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV421.UserAuth
             int k = 0;
 
                 //後方から削除と追加を同時に行っているかチェックしてインデックスを保持
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {

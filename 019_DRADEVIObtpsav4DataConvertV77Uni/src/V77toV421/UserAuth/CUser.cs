@@ -54,10 +54,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV421.UserAuth
 
             // destは基本的に編集済みであるため、間引かれた状態なので
             // 更新先インデックスを作成しておく。
-                // Runs only when intStartIndex is below Count - 1. For example, with Count 5, a
-                // start of 0 to 3 is processed, while a start of 4 or more returns 0 without
+                // Runs only when intStartIndex is at most Count - 1. For example, with Count 5, a
+                // start of 0 to 4 is processed, while a start of 5 or more returns 0 without
                 // converting anything.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {

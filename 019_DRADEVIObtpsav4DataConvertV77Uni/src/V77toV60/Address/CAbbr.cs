@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV60.Address
             int intDiffNum = 0;
             int intAddIndex = 0;
 
-            // Nothing is applied when the start index is at or past the last row; a start index
-            // equal to Count - 1 also skips the single remaining row.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is applied when the start index is past the last row; a start index
+            // equal to Count - 1 still checks the single remaining row.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collect, in order, the positions of rows flagged ADD or UPDATE from the start
                 // index on. These are the slots the changed source rows are written into.

@@ -59,9 +59,9 @@ public class CTrack
         int i = default(int);
 
 
-            // The scan runs only when intStartIndex is below the last index of destList. Otherwise
+            // The scan runs only when intStartIndex is at most the last index of destList. Otherwise
             // nothing is touched and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 //■コピーすべきデータがあるかどうか、ソースコレクションをスキャン

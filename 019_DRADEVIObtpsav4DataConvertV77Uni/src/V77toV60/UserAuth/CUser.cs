@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV60.UserAuth
             int intTempCtr = 0;
             int intDestCount = 0;
 
-            // Nothing is collected unless intStartIndex is below the last index. A start at the
-            // last entry or beyond, or an empty destList, returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is collected unless intStartIndex is at most the last index. A start past the
+            // last entry, or an empty destList, returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intDestCount = intStartIndex; intDestCount <= destList.Count - 1; intDestCount++)
                 {
