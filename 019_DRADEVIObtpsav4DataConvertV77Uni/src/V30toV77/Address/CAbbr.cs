@@ -87,6 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.Address
                     // ソースの件数分ループ
                     foreach (DataObjectV30.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intCount >= intSize)
+                            break;
                         // ソースの編集フラグ
                         DataObjectV30.Device.Common.CEnumDefine.EEditFlag enumEdit = source.EditFlag;
 

@@ -67,12 +67,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
                 {
                     foreach (SourceType source in sourceList)
                     {
+                        if (numConv >= loop)
+                            break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                // No bound check against loop: more qualifying source items than
-                                // collected slots throws IndexOutOfRangeException.
+                                // The move stops once every collected slot is filled.
                                 ConvertItem(source, destList[idx[numConv]]);
                                 numConv++;
                                 break;

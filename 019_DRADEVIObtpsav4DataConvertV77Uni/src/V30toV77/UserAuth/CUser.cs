@@ -63,12 +63,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
                 {
                     foreach (SourceType source in sourceList)
                     {
+                        if (numConv >= loop)
+                            break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                // Throws IndexOutOfRangeException if more source items qualify
-                                // than slots were collected.
+                                // The move stops once every collected slot is filled.
                                 ConvertItem(source, destList[idx[numConv]], oAppOption);
                                 numConv++;
                                 break;

@@ -87,6 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                     // Users with any other flag use up no index.
                     foreach (DataDefineV322.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (seq >= moreNum)
+                            break;
                         var flag = item.EditFlag;
                         if (flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered ||
                             flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended ||

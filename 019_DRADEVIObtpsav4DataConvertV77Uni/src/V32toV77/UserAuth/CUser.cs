@@ -99,13 +99,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                     // collected destination rows in order, the first such source row going to the
                     // first collected index.
                     foreach (CUserInfo item in sourceList) {
+                        if (intDataCount >= intUpdateCount)
+                            break;
                         switch (item.EditFlag) {
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
-                                // This assumes there are at least as many writable destination
-                                // rows as matching source rows; if there are more matching source
-                                // rows, the index into the array runs past its end.
+                                // The move stops once every writable destination row is filled.
                                 ConvertItem(item, convertedDestList[arrConvertTarget[intDataCount]], oAppOption);
                                 intDataCount++;
                                 break;

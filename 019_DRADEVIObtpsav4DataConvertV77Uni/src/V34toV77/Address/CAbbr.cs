@@ -87,6 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.Address
 				{
 					foreach (V34CAbbr abbr in sourceList)
 					{
+						if (intUpdateTargetNoCounter >= intIndexList)
+							break;
 						// Only Mod, NEW and Non source entries are moved; deleted and initialising
 						// entries are skipped.
 						if (abbr.EditFlag == DataObjectV34CEnumDefine.Modified || abbr.EditFlag == DataObjectV34CEnumDefine.Appended || abbr.EditFlag == DataObjectV34CEnumDefine.Registered)

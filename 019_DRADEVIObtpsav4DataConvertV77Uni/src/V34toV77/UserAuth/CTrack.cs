@@ -70,10 +70,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 if (count > 0)
                 {
                     // Source entries pair with pending destination slots by position. The Nth
-                    // non-deleted source entry fills the Nth Add/Edit slot, so more non-deleted
-                    // sources than slots overruns indexes.
+                    // non-deleted source entry fills the Nth Add/Edit slot, and the move stops
+                    // once every slot is filled.
                     foreach (DataObjectV34.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (copyCount >= count)
+                            break;
                         switch (item.EditFlag)
                         {
                             // Entries marked for deletion are skipped and use up no destination

@@ -67,10 +67,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 // 編集した設定値が反映されているデータの件数分ループ
                 if (count > 0)
                 {
-                    // The Nth non-deleted source maps to the Nth pending slot. Having more sources
-                    // than slots overruns indexes.
+                    // The Nth non-deleted source maps to the Nth pending slot. The move stops
+                    // once every slot is filled.
                     foreach (DataObjectV34.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (copyCount >= count)
+                            break;
                         switch (item.EditFlag)
                         {
                             case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:

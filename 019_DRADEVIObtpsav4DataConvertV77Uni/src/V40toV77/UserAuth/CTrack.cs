@@ -82,6 +82,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                     // Step2: 移送が必要なアイテムがあるので移送を継続します。
                     foreach (V40UserAuth.CTrackInfo data in sourceList)
                     {
+                        if (moveCount >= NeedMoveCount)
+                            break;
                         // Source entries with any other edit flag are skipped and use up no slot.
                         V40Common.CEnumDefine.EEditFlag src = data.EditFlag;
                         if ((src == V40Common.CEnumDefine.EEditFlag.Registered)
@@ -89,8 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                             || (src == V40Common.CEnumDefine.EEditFlag.Appended))
                         {
                             // The n-th qualifying source entry overwrites the n-th flagged slot in
-                            // place. There must be no more qualifying source entries than flagged
-                            // slots, or NeedMoveFlags is indexed past its end.
+                            // place. The move stops once every flagged slot is filled.
                             ConvertItem(data, destList[NeedMoveFlags[moveCount]]);
                             // The count returned is the number of slots overwritten. It lets the
                             // caller check it against its limit.

@@ -72,13 +72,14 @@ public class CAbbr
                 }
 
                 // Qualifying source entries fill the collected positions in order. In the example,
-                // two qualifying entries overwrite positions 2 and 4, and 2 is returned. More
-                // qualifying entries than positions make indexs(intDestIndex) throw
-                // IndexOutOfRangeException, so the counts must match.
+                // two qualifying entries overwrite positions 2 and 4, and 2 is returned. The move
+                // stops once every position is filled.
                 if ((j > 0))
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intDestIndex >= j)
+                            break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:

@@ -61,6 +61,8 @@ public class CTrack
                 {
                     foreach (DataObjectV421.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (intMove >= intSearch)
+                            break;
                         switch ((item.EditFlag))
                         {
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:

@@ -78,10 +78,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V421toV77.UserAuth
                     {
                         // Matching is by position, not by key. The nth source item flagged NONE,
                         // EDIT or DELETE is written into the nth picked destination row. The
-                        // source must not hold more such items than there are picked rows, or the
-                        // array lookup runs past its end.
+                        // move stops once every picked row is filled.
                         foreach (SrcUserAuth.CUserInfo item in sourceList)
                         {
+                            if (intWorkIndex >= intRowCount)
+                                break;
                             switch (item.EditFlag)
                             {
                                 case SrcCommon.CEnumDefine.EEditFlag.Registered:

@@ -73,11 +73,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V613toV77.Address
                 {
                     foreach (DataObjectV613.Device.Address.CAbbr item in sourceList)
                     {
+                        if (retCnt >= j)
+                            break;
 
                         // Source entries marked DEL_, or carrying any flag not listed, take no
-                        // slot. Qualifying entries fill the recorded slots in source order, so the
-                        // caller must not supply more qualifying entries than there are slots. One
-                        // extra entry would index past the end of intIndexes and throw.
+                        // slot. Qualifying entries fill the recorded slots in source order, and
+                        // the move stops once every slot is filled.
                         switch (item.EditFlag)
                         {
                             case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered:

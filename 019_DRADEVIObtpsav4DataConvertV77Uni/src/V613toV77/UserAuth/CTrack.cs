@@ -68,6 +68,8 @@ public class CTrack
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo source in sourceList)
                     {
+                        if (intMoveCount >= intIndex)
+                            break;
                         // Only source entries flagged Add, Update or Delete take a slot, and
                         // Delete entries count too. Entries with other flags are skipped and do
                         // not use up a slot. The nth qualifying entry goes to the nth collected

@@ -86,6 +86,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V613toV77.UserAuth
                         //変更レコードあり
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CUserInfo item in sourceList)
                         {
+                            if (retVal >= targetCount)
+                                break;
                             switch (item.EditFlag)
                             {
                                 // Unchanged source records are skipped and do not use up a
@@ -96,8 +98,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V613toV77.UserAuth
 
                                     // The n-th changed, added or deleted source record is
                                     // converted in place into the n-th collected destination slot.
-                                    // The source must not hold more such records than there are
-                                    // slots, or TargetIndex(retVal) throws.
                                     ConvertItem(item, destList[TargetIndex[retVal]], oAppOption, IsMonochrome);
                                     retVal += 1;
 

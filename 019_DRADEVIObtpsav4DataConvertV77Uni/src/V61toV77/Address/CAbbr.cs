@@ -82,6 +82,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
 					// qualifying source entry overwrites the n-th New or Edit slot.
 					foreach (V61.Device.Address.CAbbr source in sourceList)
 					{
+						if (len >= intIndex)
+							break;
 						//編集状態が都合いい奴だけ処理
 						switch (source.EditFlag)
 						{
@@ -93,9 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
 								
 								if (IsEnableSendMode(source))
 								{
-									// Indexing assumes there are no more qualifying source entries
-									// than collected slots; one more would run past the end of
-									// a_tmpArray.
+									// The move stops once every collected slot is filled.
 									V77.Device.Address.CAbbr dest = newList[a_tmpArray[len]];
 									ConvertItem(source, ref dest);
 

@@ -91,6 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V62toV77.Address
                 // 変換元データを回し、変換先へ格納
                 foreach (DataObjectV62.Device.Address.CAbbr item in sourceList)
                 {
+                    if (intIndex >= intSize)
+                        break;
                     // 行先：「」「新規追加」のみフィルタ
                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag eEditFlag = item.EditFlag;
                     // Second pass: only NonUse, New and Modified source entries are written; other
@@ -108,9 +110,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V62toV77.Address
                                 DataObjectV77.Device.Address.CAbbr destItem = destList[saryIndexSrc[intIndex]];
                                 // Overwrites the existing destination item in place, so its other
                                 // settings stay where ConvertItem does not assign them. Slots are
-                                // filled in order, one per accepted source entry; if more source
-                                // entries qualify than slots were collected, the index runs past
-                                // the end of saryIndexSrc.
+                                // filled in order, one per accepted source entry.
                                 ConvertItem(item, ref destItem);
                                 intIndex++;
                             }

@@ -66,6 +66,8 @@ public class CTrack
 					// first and second qualifying items.
 					foreach (DataObjectV62.Device.UserAuth.CTrackInfo item in sourceList)
 					{
+						if (intCounter >= intAddrCounter)
+							break;
 						switch (item.EditFlag)
 						{
 							// Only None, Append and Edit items are transferred. Items with any

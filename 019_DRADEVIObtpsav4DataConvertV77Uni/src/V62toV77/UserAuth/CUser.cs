@@ -60,6 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V62toV77.UserAuth
 						// (Delete) and C (Add), A goes into item 3 and C into item 5.
 						foreach (DataObjectV62.Device.UserAuth.CUserInfo itemV62 in sourceList)
 						{
+							if (intResultCount >= intListCount)
+								break;
 							switch (itemV62.EditFlag)
 							{
 								case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered:

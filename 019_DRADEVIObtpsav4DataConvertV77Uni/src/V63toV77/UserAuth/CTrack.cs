@@ -67,6 +67,8 @@ public class CTrack
                 {
                     foreach (DataObjectV63.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (itemCount >= deleteItemCount)
+                            break;
 
                         // Delete source which is editflag delete is not target (only add, no edit are targets)
                         // Hence, We need another count instead where deleteItemCount / intStartIndex

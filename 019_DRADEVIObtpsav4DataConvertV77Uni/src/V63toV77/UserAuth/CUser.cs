@@ -68,6 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.UserAuth
                     // slots at indexes 3 and 5 receive the first and second flagged users.
                     foreach (CUserInfoV63.CUserInfo item in sourceList)
                     {
+                        if (intCount >= j)
+                            break;
                         switch (item.EditFlag)
                         {
                             // Delete-flagged source users also use up a slot, so the destination

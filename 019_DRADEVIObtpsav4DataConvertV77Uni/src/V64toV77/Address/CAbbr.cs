@@ -101,6 +101,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.Address
                     // sourceList.EditFlag == [New(1)]と[None(0)]申請書の変更分を取得
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV64.Device.Address.CAbbr item in sourceList)
                     {
+                        if (dest_counter >= counter)
+                            break;
 
                         DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag sourceEditFlag = item.EditFlag;
                         if (sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -113,9 +115,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.Address
                             if (IsEnableSendMode(item))
                             {
                                 // The nth accepted source entry overwrites the nth recorded slot.
-                                // If more entries are accepted than slots were recorded, the array
-                                // index goes out of range. Callers must deal with the capacity
-                                // overrun, as the header says.
                                 DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.CAbbr dest = destList[arrWork[dest_counter]];
                                 // Because dest is not null, ConvertItem fills the existing V77
                                 // object in place. The collection keeps the same reference at that

@@ -53,6 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.UserAuth
                 {
                     foreach (SrcUserAuth.CTrackInfo help in sourceList)
                     {
+                        if (i >= count)
+                            break;
                         switch (help.EditFlag)
                         {
                             case SrcCommon.CEnumDefine.EEditFlag.Registered:
@@ -60,9 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.UserAuth
                             case SrcCommon.CEnumDefine.EEditFlag.Modified:
                                 // Source entries with NORMAL, ADD or UPDATE are paired in order
                                 // with the collected destination entries, so the first such source
-                                // entry fills the first ADD or UPDATE destination entry. There
-                                // must not be more such source entries than collected indices, or
-                                // arrInt(i) is out of range.
+                                // entry fills the first ADD or UPDATE destination entry.
                                 ConvertItem(help, destListTemp[arrInt[i]], IsMonochrome);
                                 i += 1;
                             break;

@@ -79,6 +79,8 @@ public class CUser
             {
                 foreach (V64UserAuth.CUserInfo objUserInfo in sourceList)
                 {
+                    if (intCounter >= arrIdx)
+                        break;
                     switch (objUserInfo.EditFlag)
                     {
                         // Source users flagged Add, Edit or None are converted. Any other flag is
@@ -89,8 +91,6 @@ public class CUser
                         case V64Common.CEnumDefine.EEditFlag.Registered:
                             // Sources and targets are paired by order: the nth qualifying source
                             // user is written into the nth Add/Edit entry of destList.
-                            // arrTargetIdx holds only as many slots as targets were found, so the
-                            // qualifying source users must not outnumber them.
                             ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.CUserInfo)objUserInfo, destList[arrTargetIdx[intCounter]], oAppOption, IsMonochrome);
                             intCounter += 1;
                         break;

@@ -86,6 +86,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.UserAuth
                 {
                     foreach (CTrackInfo newA in sourceList)
                     {
+                        if (intRetCount >= intCount)
+                            break;
                         // Source items with any other flag are skipped and use up no slot.
                         switch (newA.EditFlag)
                         {
@@ -93,8 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.UserAuth
                             case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // Each Add, Update or Readonly source item fills the next reusable
-                                // slot in order, so sourceList must not hold more of these than
-                                // there are reusable slots. The slot's existing object is filled
+                                // slot in order. The slot's existing object is filled
                                 // in place, so the return value is not needed.
                                 ConvertItem(newA, wkDL[aryDestIndex[intRetCount]], IsMonochrome);
                                 intRetCount += 1;

@@ -74,6 +74,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.UserAuth
                         //Startindexより後ろの位置で変換を行わないIndex番号が１件以上存在する場合
                         foreach (bt.psa.v4.DataObjectV66.Device.UserAuth.CUserInfo source in sourceList)
                         {
+                            if (FixedItemIndex >= NoChangeListCount)
+                                break;
                             // Source items flagged None, Add or Update fill the collected slots in
                             // order; other source items are skipped and use no slot. The return
                             // value is the number of slots overwritten, 2 in the example above.

@@ -74,6 +74,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.Address
                     {
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CAbbr source in sourceList)
                         {
+                            if (ConvertCount >= TargetCount)
+                                break;
                             switch (source.EditFlag)
                             {
                                 // Source entries with any other edit flag are skipped and use no
@@ -84,10 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.Address
                                     if ((IsEnableSendMode(source) == true))
                                     {
                                         // Overwrites the existing dest entry in place rather than
-                                        // adding one. There must be at least as many slots as
-                                        // qualifying source entries; one more source entry makes
-                                        // arr(ConvertCount) read past the end and throws
-                                        // IndexOutOfRangeException.
+                                        // adding one.
                                         { var refDest = destList[arr[ConvertCount]]; ConvertItem(source, ref refDest); }
                                         ConvertCount = ConvertCount + 1;
                                     }

@@ -70,6 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.UserAuth
                     {
                         foreach (DataObjectV67.Device.UserAuth.CTrackInfo data in sourceList)
                         {
+                            if (intSourceCount >= intAllArrayCount)
+                                break;
                             switch (data.EditFlag)
                             {
                                 // Source items with any other edit flag are skipped and use up no

@@ -66,6 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V67toV77.UserAuth
 					// Other source entries are skipped and use no slot.
 					foreach (V67Auth.CUserInfo item in sourceList)
 					{
+						if (index >= itemCount)
+							break;
 						switch (item.EditFlag)
 						{
 							case ((V67Common.CEnumDefine.EEditFlag)(0)):

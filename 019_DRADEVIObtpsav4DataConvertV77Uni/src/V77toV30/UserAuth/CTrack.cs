@@ -51,6 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV30.UserAuth
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (intSourceIndex >= intChangeCount)
+                            break;
                         // Only New_Add, Update and Not_Change records take a slot. Other source
                         // records are skipped and leave the slot for the next one.
                         switch (item.EditFlag)
@@ -58,9 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV30.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered:
-                                // The map must have at least as many entries as there are
-                                // qualifying source records, or indexing past its end throws. The
-                                // returned object is not stored back into destList.
+                                // The returned object is not stored back into destList.
                                 CTrack.ConvertItem(item, destList[intChangeMap[intSourceIndex]]);
                                 intSourceIndex += 1;
                                 break;

@@ -79,11 +79,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV30.UserAuth
                 //変換データが0でなければリストの値を変換処理に入る
                 if (iCount > 0)
                 {
-                    // Only source entries flagged Nothing, Original or Change are consumed. If
-                    // there are more of them than New/Delete slots collected above,
-                    // iIndex[sourceListIndex] runs out of range and throws.
+                    // Only source entries flagged Nothing, Original or Change are consumed.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (sourceListIndex >= iCount)
+                            break;
                         switch (item.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered:

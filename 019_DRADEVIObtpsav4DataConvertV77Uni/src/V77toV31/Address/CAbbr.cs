@@ -72,6 +72,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV31.Address {
 					// item that is Edit, Add or Delete and has a usable send mode goes into the
 					// k-th collected slot.
 					foreach (V4Device.Address.CAbbr sourceItem in sourceList) {
+						if (intCnt >= intDestCnt)
+							break;
 						V4Device.Common.CEnumDefine.EEditFlag flag = sourceItem.EditFlag;
 						if (flag == V4Device.Common.CEnumDefine.EEditFlag.Modified || flag == V4Device.Common.CEnumDefine.EEditFlag.Appended || flag == V4Device.Common.CEnumDefine.EEditFlag.Deleted) {
 							// Only items that pass here consume a destination slot, so filtered

@@ -75,6 +75,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV421.Address
 				{
 					foreach (DataObjectV77.Device.Address.CAbbr i in sourceList)
 					{
+						if (targetIndex >= addedIndex)
+							break;
 						// Source items with other edit flags are skipped and use no slot.
 						switch (i.EditFlag)
 						{

@@ -71,6 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV421.UserAuth
                         //削除位置に追加処理
                         foreach (DataObjectV77.Device.UserAuth.CTrackInfo entry in sourceList)
                         {
+                            if (k >= j)
+                                break;
                             switch (entry.EditFlag)
                             {
                                 case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended:

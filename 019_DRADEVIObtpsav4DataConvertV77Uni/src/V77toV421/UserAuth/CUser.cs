@@ -83,10 +83,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV421.UserAuth
                     if (intDestCount > 0)
                     {
                         // Source and dest are paired purely by position among non-deleted entries.
-                        // The source must not hold more non-deleted entries than intDestIndex, or
-                        // the array lookup throws.
                         foreach (DataObjectV77.Device.UserAuth.CUserInfo oUserInfo in sourceList)
                         {
+                            if (intConvertedCount >= intDestCount)
+                                break;
                             switch (oUserInfo.EditFlag)
                             {
                                 case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended:

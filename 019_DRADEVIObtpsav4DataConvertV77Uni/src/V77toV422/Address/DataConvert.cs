@@ -32,9 +32,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
 
 		/// <summary>
 		/// Overwrites, in source order, the destination entries marked Update or Insert at or after
-		/// intStartIndex, and returns how many were overwritten. The count of such destination
-		/// entries must be at least the number of matching source entries, or
-		/// changeIndex[destCount] runs past its end.
+		/// intStartIndex, and returns how many were overwritten. The move stops once every such
+		/// destination entry is filled.
 		/// </summary>
 		public static int MoveCollection(DataObjectV77.Device.Address.CAbbrCollection sourceList, 
 										    ref DataObjectV422.Device.Address.CAbbrCollection destList, int intStartIndex)
@@ -64,6 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
 				{
 					foreach (DataObjectV77.Device.Address.CAbbr sourceItr in sourceList)
 					{
+                        if (destCount >= changeNum)
+                            break;
                         // Entries with any other edit flag are skipped and use up no slot in
                         // changeIndex.
                         switch (sourceItr.EditFlag)

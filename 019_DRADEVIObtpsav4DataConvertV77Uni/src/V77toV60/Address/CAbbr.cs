@@ -78,13 +78,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV60.Address
                     // must have their changed rows in the same order.
                     foreach (DataObjectV77Address.CAbbr source in sourceList)
                     {
+                        if (intAddIndex >= intDiffNum)
+                            break;
                         switch (source.EditFlag)
                         {
                             case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // DELETE rows also consume a slot, so a deleted source entry still
-                            // needs an ADD or UPDATE slot in the destination. If accepted source
-                            // rows outnumber the slots, indexing the position array throws.
+                            // needs an ADD or UPDATE slot in the destination.
                             case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                                 // The same send-mode filter as CreateCollection applies here, so

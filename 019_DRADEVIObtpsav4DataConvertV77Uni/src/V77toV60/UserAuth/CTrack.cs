@@ -88,6 +88,8 @@ public class CTrack
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.CTrackInfo source in sourceList)
                     {
+                        if (arrCopyFlagCount >= intCopyCounter)
+                            break;
 
                         // Only sources flagged NO_EDIT, UPDATE or ADD use up a slot. Sources with
                         // any other flag are skipped and do not advance arrCopyFlagCount.

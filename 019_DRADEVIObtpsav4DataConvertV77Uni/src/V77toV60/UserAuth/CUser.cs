@@ -76,14 +76,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV60.UserAuth
                 {
                     foreach (DataObjectV77.Device.UserAuth.CUserInfo oinfo in sourceList)
                     {
+                        if (intTempCtr >= intChangedItemCount)
+                            break;
                         DataObjectV77.Device.Common.CEnumDefine.EEditFlag EditFlag = oinfo.EditFlag;
 
                         if (EditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered  || EditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered  || EditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Pairing is by position: the nth source item flagged Original, Queued
-                            // or dDelete overwrites the nth recorded destination entry. The number
-                            // of such source items must not exceed the recorded positions, or
-                            // intChangedItemNo is indexed past its end. Example: with a destList
+                            // or dDelete overwrites the nth recorded destination entry, until every
+                            // recorded position is filled. Example: with a destList
                             // of 5, intStartIndex 1, and entries 2 and 4 flagged UpDate, the
                             // positions are {2, 4}. The first two qualifying source items go to
                             // destList(2) and destList(4), and 2 is returned.

@@ -80,6 +80,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Address
 					// nth such source entry updates the nth recorded slot.
 					foreach (DataObjectV77_Device.Address.CAbbr item in sourceList)
 					{
+						if (j >= i)
+							break;
 						switch (item.EditFlag)
 						{
 							case DataObjectV77_Device.Common.CEnumDefine.EEditFlag.Appended:
@@ -87,8 +89,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Address
 							default:
 								if (IsEnableSendMode(item))
 								{
-									// If more source entries qualify than slots were recorded,
-									// intAddIndex[j] throws IndexOutOfRangeException.
 									DataObjectV67_Device.Address.CAbbr work = Alreadys[intAddIndex[j]];
 									ConvertItem(item, ref work);
 									j++;
