@@ -361,6 +361,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV50.UserAuth
 					//ver3.0項目
 					V50Common.CEnumDefine.EEditFlag ADEditFlag = dist.EditFlag;
 					SetEditFlag(ref ADEditFlag);
+					dist.EditFlag = ADEditFlag;
 					break;
 				case "Nds":
 					dist.Index = "1";
@@ -373,6 +374,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV50.UserAuth
 					//ver3.0項目
 					V50Common.CEnumDefine.EEditFlag NDSEditFlag = dist.EditFlag;
 					SetEditFlag(ref NDSEditFlag);
+					dist.EditFlag = NDSEditFlag;
 					break;
 				case "Ntlm":
 					dist.Index = "1";
@@ -383,6 +385,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV50.UserAuth
 					//ver3.0項目
 					V50Common.CEnumDefine.EEditFlag NTMLEditFlag = dist.EditFlag;
 					SetEditFlag(ref NTMLEditFlag);
+					dist.EditFlag = NTMLEditFlag;
 					break;
 			}
 
@@ -410,6 +413,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV50.UserAuth
 
 			V50Common.CEnumDefine.EEditFlag ADEditFlag = dist.EditFlag;
 			SetEditFlag(ref ADEditFlag);
+			dist.EditFlag = ADEditFlag;
 
             return dist;
 		}
