@@ -65,8 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 
             int intCntMove = 0;
 
-            // A start index at or past the last entry of destList moves nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // This pass lists the positions in destList that can take data: only Add or Update
                 // entries at or after the start index.
@@ -96,6 +95,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
                     // order.
                     foreach (v3UserAuth.CUserInfo userInfo in sourceList)
                     {
+                        if (intCntMove >= intCntIndex)
+                        {
+                            break;
+                        }
                         v3Enum.EEditFlag eFlag = userInfo.EditFlag;
                         if (eFlag == v3Enum.EEditFlag.Registered ||
                             eFlag == v3Enum.EEditFlag.Appended ||

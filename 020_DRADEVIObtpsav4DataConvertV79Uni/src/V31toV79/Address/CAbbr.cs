@@ -43,9 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.Address
             int[] idxList = null;
             int idxListCnt = 0;
             int intCnt = 0;
-            // Runs only when intStartIndex is below the last index of destList. Otherwise nothing
-            // is written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in ascending order, the indices of destination slots flagged UPDATE or
                 // DELETE. Slots with other flags are left untouched. Example: intStartIndex 2,
@@ -72,6 +70,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.Address
                     // 2 is returned.
                     foreach (V31.Device.Address.CAbbr tmpAbbr in sourceList)
                     {
+                        if (intCnt >= idxListCnt)
+                        {
+                            break;
+                        }
                         switch (tmpAbbr.EditFlag)
                         {
                             case V31.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -79,10 +81,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.Address
                             case V31.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 //送信モードがドライバ・ドライバ指定、サーバー指定の場合のデータは本処理で作成対象外
                                 if (IsEnableSendMode(tmpAbbr) == false) { continue; }
-                                // There must be no more qualifying source entries than collected
-                                // slots. One more indexes past the end of idxList and throws
-                                // IndexOutOfRangeException. The slot's EditFlag is replaced by the
-                                // source's translated flag.
                                 { var refDest = destList[idxList[intCnt]]; ConvertItem(tmpAbbr, ref refDest); destList[idxList[intCnt]] = refDest; }
                                 intCnt += 1;
                             break;

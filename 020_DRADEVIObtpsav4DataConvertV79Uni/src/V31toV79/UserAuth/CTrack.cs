@@ -59,10 +59,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                 {
                     foreach (objOld.CTrackInfo item in sourceList)
                     {
+                        if (j >= cnt)
+                        {
+                            break;
+                        }
                         CObjEnumDefine.EEditFlag enumEditFlag = item.EditFlag;
-                        // Only None, Entry and CounterClear items are moved. If more such items
-                        // exist than there are free slots, sourceDataIndex[j] goes out of range
-                        // and throws.
                         if (enumEditFlag == CObjEnumDefine.EEditFlag.Registered ||
                             enumEditFlag == CObjEnumDefine.EEditFlag.Registered ||
                             enumEditFlag == CObjEnumDefine.EEditFlag.Deleted)

@@ -60,9 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
             int intEditCnt = 0;
             int intConvertCount = 0;
 
-            // Merge only runs when the start index is below the last destination index, so a start
-            // equal to the last index converts nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collect every destination slot at or after the start index whose flag is
                 // MODEL_GET or NONE; these are the free slots that converted users may overwrite.

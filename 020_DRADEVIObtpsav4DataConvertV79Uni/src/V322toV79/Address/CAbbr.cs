@@ -133,11 +133,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Address
                 }
                 if (addCount > 0)
                 {
-                    // Only source entries flagged None, Update or Check that also pass the
-                    // send-mode filter take a slot. The number of such entries must not exceed
-                    // addCount, or addIndexes[moveCount] goes out of range.
                     foreach (DevCAbbr322 objAbbr in sourceList)
                     {
+                        if (moveCount >= addCount)
+                        {
+                            break;
+                        }
                         V322Comomon.EEditFlag editflag2 = objAbbr.EditFlag;
                         if (((editflag2 == V322Comomon.EEditFlag.Registered) || (editflag2 == V322Comomon.EEditFlag.Modified)) || (editflag2 == V322Comomon.EEditFlag.Registered))
                         {

@@ -48,9 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
             int intTargetIndexCount = 0;
             int intSourceCount = 0;
 
-            // Slots are gathered only when the start index lies below the last index, so a start
-            // at or past the last entry collects nothing and no entry is overwritten.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only entries flagged UPDATE or FORCE_UO from the start index onward become
                 // targets, kept in ascending index order; entries with other flags are left
@@ -80,6 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
                 // in source order, one slot each; entries with any other flag consume no slot.
                 foreach (DataObjectV322.Device.UserAuth.CTrackInfo objItem in sourceList)
                 {
+                    if (intSourceCount >= intTargetIndexCount)
+                    {
+                        break;
+                    }
                     switch (objItem.EditFlag)
                     {
                         case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:

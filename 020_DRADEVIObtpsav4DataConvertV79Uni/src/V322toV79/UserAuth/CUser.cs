@@ -48,9 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
             int intTargetIndexCount = 0;
             int intSourceCount = 0;
 
-            // Slots are collected only when the start index lies below the last index; otherwise
-            // nothing is overwritten and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {

@@ -49,7 +49,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
             //更新または削除対象の項目を確認
             int intCount;
             CTrackInfoCollection objList = destList;
-            // A start index past the end skips all remapping and returns 0.
             if (intStartIndex <= objList.Count - 1)
             {
                 for (intCount = intStartIndex; intCount <= objList.Count - 1; intCount++)
@@ -77,12 +76,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
                 //更新または削除対象の項目が存在するか？
                 if (intChangeCount > 0)
                 {
-                    // Source items flagged NewAddition, Normal or Update are written over the
-                    // collected destination slots in order. Each one uses the next slot, so the
-                    // number of such items must not exceed intChangeCount, or petTmp is indexed
-                    // past its end.
                     foreach (SourceUserAuth.CTrackInfo objInfo in sourceList)
                     {
+                        if (intTmpCount >= intChangeCount)
+                        {
+                            break;
+                        }
                         switch (objInfo.EditFlag)
                         {
                             //新規追加、更新一覧

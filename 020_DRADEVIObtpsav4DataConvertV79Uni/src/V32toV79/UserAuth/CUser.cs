@@ -58,9 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
             int intEditCount = 0;
             int ii = 0;
 
-            // The scan only runs when intStartIndex is below the last index. When it equals Count
-            // - 1, even that last entry is not considered and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //編集対象の抽出
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -90,6 +88,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
                     // items than matched slots.
                     foreach (CUserInfo item in sourceList)
                     {
+                        if (ii >= intEditCount)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:

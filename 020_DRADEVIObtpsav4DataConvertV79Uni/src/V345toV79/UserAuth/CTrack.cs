@@ -36,9 +36,7 @@ public class CTrack
         int intItemCount = 0;
 
         int intIndex = default(int);
-            // When intStartIndex is not below the last index, no slots are collected and the
-            // function returns 0.
-            if ((intStartIndex < destList.Count - 1))
+            if ((intStartIndex <= destList.Count - 1))
             {
                 for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
@@ -62,6 +60,10 @@ public class CTrack
         {
                 foreach (DataObjectV345.Device.UserAuth.CTrackInfo item in sourceList)
                 {
+                    if (intItemCount >= intIndexCount)
+                    {
+                        break;
+                    }
                     switch (item.EditFlag)
                     {
                         // Source items with any other flag are skipped and use no slot. The

@@ -65,9 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.UserAuth
 
       //開始の index はデバイス情報取り込みされた件数以降。
 
-        // Runs only when intStartIndex is below the last index of destList. Otherwise nothing is
-        // written and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
 
           //Indexの位置と数量を確定。Integer()のサイズ確定
@@ -101,13 +99,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.UserAuth
             //更新
             foreach (V345.Device.UserAuth.CUserInfo _source in sourceList)
             {
+              if (intArraySize >= intItemCount)
+              {
+                break;
+              }
 
               switch (_source.EditFlag)
               {
 
-                // Source items flagged Add, UnChange or Update fill the collected slots in source
-                // order. Other flags use no slot. The number of such items must not exceed
-                // intItemCount, or aryIndex is indexed past its end.
                 case V345.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case V345.Device.Common.CEnumDefine.EEditFlag.Registered:
                 case V345.Device.Common.CEnumDefine.EEditFlag.Modified:

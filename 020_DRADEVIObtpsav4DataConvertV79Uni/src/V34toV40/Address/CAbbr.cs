@@ -100,11 +100,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
                 {
                     foreach (V34Address.CAbbr source in sourceList)
                     {
+                        if (j >= i)
+                        {
+                            break;
+                        }
                         switch (source.EditFlag)
                         {
-                            // Add, Change and Delete source items all take a slot, so the count of
-                            // such items with an allowed send mode must not exceed i or
-                            // AbbrNoArray[j] runs past its end.
                             case V34Common.CEnumDefine.EEditFlag.Appended:
                             case V34Common.CEnumDefine.EEditFlag.Modified:
                             case V34Common.CEnumDefine.EEditFlag.Deleted:

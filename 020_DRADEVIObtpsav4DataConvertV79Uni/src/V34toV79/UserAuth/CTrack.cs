@@ -52,10 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
             int intRemoveCount = 0;
             //-- Actual deleted and edited quantity
             int intMoveCount = 0;
-            // This only runs when intStartIndex is below the last index of destList. Otherwise
-            // nothing is written and 0 is returned. Example: with 5 entries, a start of 3 scans
-            // slots 3 and 4, but a start of 4 does nothing.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //-- Extract edited and deleted Index
                 var defTo = destList.Count - 1;
@@ -79,6 +76,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                     // the first edited or deleted slot, and so on.
                     foreach (DataObjectV34.Device.UserAuth.CTrackInfo oSource in sourceList)
                     {
+                        if (intMoveCount >= intRemoveCount)
+                        {
+                            break;
+                        }
                         DataObjectV34.Device.Common.CEnumDefine.EEditFlag editFlag2 = oSource.EditFlag;
                         if (editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {

@@ -54,9 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
             int intRemoveCount = 0;
             //-- Actual deleted and edited quantity
             int intMoveCount = 0;
-            // Nothing is moved unless intStartIndex is below the last index of destList, and the
-            // result is then 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //-- Extract edited and deleted Index
                 var defTo = destList.Count - 1;
@@ -80,6 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                     // recorded slots one by one, in source order.
                     foreach (DataObjectV34.Device.UserAuth.CUserInfo oSource in sourceList)
                     {
+                        if (intMoveCount >= intRemoveCount)
+                        {
+                            break;
+                        }
                         DataObjectV34.Device.Common.CEnumDefine.EEditFlag editFlag2 = oSource.EditFlag;
                         if (editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {

@@ -54,9 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.Address
             int i = default(int);
             int moveCount = 0;
 
-                // Nothing is moved unless intStartIndex is below the last index. For example, with
-                // Count 5 the start index must be 3 or less, otherwise 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -78,6 +76,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.Address
                     {
                         foreach (DataObjectV401.Device.Address.CAbbr sourceSubItem in sourceList)
                         {
+                            if (moveCount >= listIndex)
+                            {
+                                break;
+                            }
 
                             // Source entries are chosen by AddFlag, UpdateFlag or RemoveFlag,
                             // while slots were chosen only by AddFlag or RemoveFlag.

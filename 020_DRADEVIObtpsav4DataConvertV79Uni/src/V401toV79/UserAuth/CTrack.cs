@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 			int iLength = 0;
 			int i = 0;
 			// EditFlag = Add or Delete
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				// Scans from intStartIndex to the last element. Entries before intStartIndex are
 				// never chosen as targets.
@@ -70,6 +70,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 					// method returns 2.
 					foreach (V401.Device.UserAuth.CTrackInfo objSource in sourceList)
 					{
+						if (i >= iLength)
+						{
+							break;
+						}
 						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// The slot is overwritten in place. Its Add/Delete flag is replaced by

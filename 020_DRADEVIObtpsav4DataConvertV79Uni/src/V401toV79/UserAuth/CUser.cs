@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 			int iLength = 0;
 			int i = 0;
 			// EditFlag = Add or Delete
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int iLoop = intStartIndex; iLoop <= (destList.Count - 1); iLoop++)
 				{
@@ -68,6 +68,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 					// Modify, Delete, None give 2→Modify, 4→None and a return of 2.
 					foreach (V401.Device.UserAuth.CUserInfo objSource in sourceList)
 					{
+						if (i >= iLength)
+						{
+							break;
+						}
 						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// The slot is overwritten in place, including its EditFlag, using the

@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V41toV79.Address
             int _intDestIndexCount = 0;
             int _intSourceCount = 0;
             //開始位置が最終要素より前でない場合は何もしない
-            if (intStartIndex >= destList.Count - 1)
+            if (intStartIndex > destList.Count - 1)
             {
                 // With intStartIndex at or past the last index, nothing is moved and 0 is
                 // returned; for example, with Count 5, a start of 4 already returns 0, so the last

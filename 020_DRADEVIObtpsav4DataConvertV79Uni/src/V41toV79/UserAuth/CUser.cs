@@ -52,9 +52,7 @@ public class CUser
         V79.CUserInfo oDestItem = default(V79.CUserInfo);
 
 
-            // Merging runs only when intStartIndex is below the last index of destList. Otherwise
-            // nothing is written and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
 
                 // Records, in ascending order, the indices from intStartIndex on whose slot is
@@ -83,6 +81,10 @@ public class CUser
                     //ユーザ情報の項目を更新する
                     foreach (CUserInfo oSourceUnitUserInfo in sourceList)
                     {
+                        if (intBuffCount >= intEtcIndexCount)
+                        {
+                            break;
+                        }
 
                         // Only source items flagged None, Delete or Update are merged. The n-th
                         // such item is converted into the slot at the n-th recorded index, so

@@ -76,6 +76,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.Address
                     // its end.
                     foreach (DataObjectV421.Device.Address.CAbbr EachAbbr in sourceList)
                     {
+                        if (intIndex3 >= intCount)
+                        {
+                            break;
+                        }
                         switch (EachAbbr.EditFlag)
                         {
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:

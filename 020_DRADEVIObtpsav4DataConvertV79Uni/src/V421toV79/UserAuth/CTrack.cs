@@ -38,9 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.UserAuth
             int[] idxList = null;
             int idxCount = 0;
             int idxFlag = 0;
-                // Nothing is mapped and 0 is returned unless at least two items exist from
-                // intStartIndex to the end of destList.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int index = intStartIndex; index <= destList.Count - 1; index++)
                     {
@@ -62,6 +60,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.UserAuth
                         // idxList(idxFlag) throws.
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                         {
+                            if (idxFlag >= idxCount)
+                            {
+                                break;
+                            }
                             switch (sourceItem.EditFlag)
                             {
                                 case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -46,9 +46,7 @@ public class CUser
         int actionCount = 0;
 
 
-            // The loop variable runs from intStartIndex to the last index, so this call only sees
-            // destination entries from intStartIndex onward.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (ie = intStartIndex; ie <= destList.Count - 1; ie++)
                 {
@@ -70,6 +68,10 @@ public class CUser
                 {
                     foreach (DataObjectV421.Device.UserAuth.CUserInfo _source in sourceList)
                     {
+                        if (actionCount >= updateFlagCount)
+                        {
+                            break;
+                        }
                         switch (_source.EditFlag)
                         {
                             case EEditFlag.Registered:

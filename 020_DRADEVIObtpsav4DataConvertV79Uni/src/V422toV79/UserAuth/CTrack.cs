@@ -35,9 +35,7 @@ public class CTrack
         int destCount = 0;
         int sourceCount = 0;
 
-            // Destinations are collected only when intStartIndex is below Count - 1; otherwise
-            // nothing is collected, no source entry is converted and the function returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 int i = default(int);
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -59,11 +57,12 @@ public class CTrack
 
         if (destCount > 0)
         {
-            // Default, Changed and Added source entries are paired in order with the collected
-            // targets. The source must not have more such entries than there are targets, or the
-            // IntDestIndex lookup runs past the array.
             foreach (SrcAuth.CTrackInfo source in sourceList)
             {
+                if (sourceCount >= destCount)
+                {
+                    break;
+                }
                 switch (source.EditFlag)
                 {
                     case SrcCommon.CEnumDefine.EEditFlag.Registered:

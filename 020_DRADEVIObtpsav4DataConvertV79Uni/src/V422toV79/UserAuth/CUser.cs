@@ -62,9 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.UserAuth
             int intArrIndex = 0;
             int intCount = 0;
 
-                // Only rows after intStartIndex are searched, and only when intStartIndex is below
-                // Count - 1; otherwise nothing is written and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Records the positions of destination rows flagged U or A, in list order. For
                     // example, flags U, R, A at positions 5, 6, 7 give the slots 5 and 7.
@@ -87,6 +85,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.UserAuth
                         // 「変換元」のEditFlagが"追加(A)","変更(U)","更新(R)","参照(D)"の場合
                         foreach (SrcUserAuth.CUserInfo tempUserInfo in sourceList)
                         {
+                            if (intCount >= intArrIndex)
+                            {
+                                break;
+                            }
                             switch (tempUserInfo.EditFlag)
                             {
                                 // Only source rows flagged A, U, R or D are converted, and each

@@ -44,7 +44,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.UserAuth
             int i = default(int);
             global::DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfoCollection listItem = destList;
             //保存されているリストの件数を取得する
-            if (intStartIndex < listItem.Count - 1)
+            if (intStartIndex <= listItem.Count - 1)
             {
                 // Collects, in order, the indexes of destination entries flagged as inserted or
                 // added. These are the slots the source entries are written into.
@@ -66,6 +66,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.UserAuth
                     // same order.
                     foreach (global::DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (intArrIndex >= intCnt)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case global::DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended:

@@ -82,6 +82,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.Address
                     // Abbr毎まわす
                     foreach (V50.Device.Address.CAbbr item in sourceList)
                     {
+                        if (destCount >= indexCount)
+                        {
+                            break;
+                        }
                         // Source items are paired with the collected destination slots purely by
                         // order, counting only unedited, added or changed entries that also pass
                         // the send-mode filter.

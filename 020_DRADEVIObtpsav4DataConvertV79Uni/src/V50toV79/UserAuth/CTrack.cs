@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.UserAuth
             int destListCount = 0;
 
             // Check Dest Start Index
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Work is done only when intStartIndex is below destList.Count - 1. With 5 items,
                 // start index 3 scans items 3 and 4, but start index 4 returns 0 without scanning.
@@ -85,6 +85,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.UserAuth
                         // exceed intUpdatedCount.
                         foreach (DataObjectV50.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                         {
+                            if (destListCount >= intUpdatedCount)
+                            {
+                                break;
+                            }
                             switch (sourceItem.EditFlag)
                             {
                                 case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -38,9 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.UserAuth
 
             // 既存データEditFlag更新
 
-                // When intStartIndex is the last index or beyond, no slot is collected,
-                // intEdittedCount stays 0, and the call returns 0 without changing destList.
-                if (intStartIndex >= (destList.Count - 1))
+                if (intStartIndex > (destList.Count - 1))
                 {
 
                 }
@@ -80,12 +78,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.UserAuth
                 if (intEdittedCount > 0)
                 {
 
-                    // The n-th source entry flagged Lock, Refer or Modify overwrites the n-th
-                    // collected slot, so the order of both lists decides the pairing. Each such
-                    // entry takes the next slot, so their number must not exceed intEdittedCount.
-                    // Source entries with any other flag are skipped and take no slot.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo _source in sourceList)
                     {
+                        if (intProcessCount >= intEdittedCount)
+                        {
+                            break;
+                        }
                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag result = _source.EditFlag;
 
                         // ConvertItem's return value is ignored here because a non-Nothing dest is

@@ -32,7 +32,7 @@ public class CTrack
 
 		//未更新インデックスの確定
 		CTrackInfoCollection dest = destList;
-		if (intStartIndex < dest.Count - 1)
+		if (intStartIndex <= dest.Count - 1)
 		{
 			int i = default(int);
 			DataObjectV79.Device.Common.CEnumDefine.EEditFlag editFlag = default(DataObjectV79.Device.Common.CEnumDefine.EEditFlag);
@@ -53,6 +53,10 @@ public class CTrack
 			{
 				foreach (DataObjectV511s.Device.UserAuth.CTrackInfo item in sourceList)
 				{
+					if (index >= count)
+					{
+						break;
+					}
 					switch (item.EditFlag)
 					{
 						// Source items with any other flag are skipped and use up no destination

@@ -46,9 +46,7 @@ public class CUser
         int cnt = 0;
         int j = 0;
 
-            // Only runs when the start index is before the last item, so a start at the last item
-            // or beyond converts nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -70,6 +68,10 @@ public class CUser
                     //destListへの変換
                     foreach (DataObjectV511s.Device.UserAuth.CUserInfo objSource in sourceList)
                     {
+                        if (j >= cnt)
+                        {
+                            break;
+                        }
                         // Source items flagged Add are skipped; Edit, Original and Delete items
                         // are written, in order, into the collected Edit/Add slots of destList.
                         switch (objSource.EditFlag)

@@ -41,9 +41,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.Address
 			int[] targetArray = null;
 			int intArrayCount = 0;
 			int intCopyCount = 0;
-			// Nothing is moved and 0 is returned unless intStartIndex is below the last index;
-			// with 5 slots, a start of 3 is accepted and a start of 4 is not.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				// Collects the indexes of the flagged slots in order; with slots 2 and 4 flagged,
 				// targetArray becomes {2, 4}.

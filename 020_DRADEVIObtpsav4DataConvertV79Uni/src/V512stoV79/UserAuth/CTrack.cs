@@ -35,9 +35,7 @@ public class CTrack
         int sourceCount = 0;
         int i = default(int);
 
-            // Nothing runs unless the start index lies before the last item. A start index at the
-            // last item refills nothing and returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -58,6 +56,10 @@ public class CTrack
                 {
                     foreach (DataObjectV512s.Device.UserAuth.CTrackInfo source in sourceList)
                     {
+                        if (sourceCount >= editfNum)
+                        {
+                            break;
+                        }
                         switch (source.EditFlag)
                         {
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered:

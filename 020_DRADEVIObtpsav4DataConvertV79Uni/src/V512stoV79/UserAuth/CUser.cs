@@ -34,7 +34,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.UserAuth
       int counter2 = 0;
 
         //'編集対象を抽出
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
           for (int i = intStartIndex; i <= destList.Count - 1; i++)
           {
@@ -56,13 +56,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.UserAuth
           {
             foreach (V512s.CUserInfo source in sourceList)
             {
+              if (counter2 >= counter1)
+              {
+                break;
+              }
               switch (source.EditFlag)
               {
                 case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                 case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified:
-                  // The n-th matching source entry is written into the n-th flagged destination
-                  // entry. Pairing is by position only, so the number of matching source entries
-                  // must not exceed counter1.
                   ConvertItem(source, destList[arrayEditIndex[counter2]], oAppOption);
                   counter2 += 1;
                   break;

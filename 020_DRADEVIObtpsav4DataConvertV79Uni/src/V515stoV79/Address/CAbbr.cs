@@ -83,6 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.Address {
                 // 件数のコピー
                 foreach (DataObjectV515s.Device.Address.CAbbr sourceAbbr in
                      sourceList) {
+                    if (listIndex >= listCount) {
+                        break;
+                    }
                     // Second pass: each source item flagged none, delete or kind that has a usable
                     // send mode is written, in order, into the next collected target index.
                     switch (sourceAbbr.EditFlag) {
@@ -92,9 +95,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.Address {
                             // falls through
                             // 更新対象
                             if (IsEnableSendMode(sourceAbbr)) {
-                                // listIndex advances once per copied item, so the number of such
-                                // source items must not exceed listCount, or indexList[listIndex]
-                                // throws IndexOutOfRangeException.
                                 DataObjectV79.Device.Address.CAbbr destAbbr =
                                     destList[indexList[listIndex]];
                                 // ConvertItem writes into the existing destination object and also

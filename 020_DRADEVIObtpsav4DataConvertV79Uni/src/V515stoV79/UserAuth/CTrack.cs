@@ -40,9 +40,7 @@ public class CTrack
         int jj = 0;
 
 
-            // Nothing is scanned unless intStartIndex is below .Count - 1. Otherwise no entry
-            // changes and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Records, in list order, the indices of destination entries flagged Add or
                 // Update. For example, flags at 2, 5 and 6 give EditIdxList = {2, 5, 6}.
@@ -66,6 +64,10 @@ public class CTrack
                     // other flag are skipped and do not advance jj.
                     foreach (DataObjectV515s.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                     {
+                        if (jj >= ii)
+                        {
+                            break;
+                        }
                         switch (sourceItem.EditFlag)
                         {
                             case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended:

@@ -38,9 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.UserAuth
             intDestCount = 0;
 
             int intConvertCount = 0;
-                // Nothing is converted when intStartIndex is at or past the last destination
-                // index, and the function then returns 0.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (index = intStartIndex; index <= destList.Count - 1; index++)
                     {
@@ -67,6 +65,10 @@ SKIPNODE:;
                     {
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfo sItem in sourceList)
                         {
+                            if (intConvertCount >= intDestCount)
+                            {
+                                break;
+                            }
                             switch (sItem.EditFlag)
                             {
                                 case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended:

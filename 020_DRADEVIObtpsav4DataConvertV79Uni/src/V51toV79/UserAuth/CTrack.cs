@@ -38,7 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.UserAuth
             int intUpdateCount = 0;
             // Nothing is converted unless intStartIndex is at most destList.Count - 2, and the
             // result is then 0. Entries before intStartIndex are never touched.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -58,6 +58,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.UserAuth
                 {
                     foreach (DataObjectV51.Device.UserAuth.CTrackInfo s in sourceList)
                     {
+                        if (intUpdateCount >= intUpdateIndexCount)
+                        {
+                            break;
+                        }
                         switch (s.EditFlag)
                         {
                             case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended:

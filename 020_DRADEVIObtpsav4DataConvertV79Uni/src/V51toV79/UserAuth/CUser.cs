@@ -45,9 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.UserAuth
 
             V79Auth.CUserInfoCollection workDestList = destList;
 
-            // Slots are only reused when at least two lie at or after intStartIndex. For example,
-            // with Count 5, start index 4 returns 0 without scanning.
-            if (intStartIndex < workDestList.Count - 1)
+            if (intStartIndex <= workDestList.Count - 1)
             {
                 for (i = intStartIndex; i <= workDestList.Count - 1; i++)
                 {
@@ -66,11 +64,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.UserAuth
 
                 if (flagDeletedCount > 0)
                 {
-                    // Source items flagged NoEdit, Edit or Converted fill the recorded slots in
-                    // turn. There must be at least as many recorded slots as such items. Other
-                    // source flags are skipped and use no slot.
                     foreach (V51Auth.CUserInfo sourceElement in sourceList)
                     {
+                        if (hitCount >= flagDeletedCount)
+                        {
+                            break;
+                        }
                         switch (sourceElement.EditFlag)
                         {
                             case V51Common.CEnumDefine.EEditFlag.Registered:

@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.UserAuth
             int k = 0;
 
                 //List changed
-                if (intStartIndex >= destList.Count - 1) { goto EXIT_FUNCTION; }
+                if (intStartIndex > destList.Count - 1) { goto EXIT_FUNCTION; }
 
                 //Get list changed
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -80,6 +80,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.UserAuth
                 // function returns 2.
                 foreach (V521.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                 {
+                    if (k >= editedIndex)
+                    {
+                        break;
+                    }
                     switch (sourceItem.EditFlag)
                     {
                         case V521.Device.Common.CEnumDefine.EEditFlag.Registered:

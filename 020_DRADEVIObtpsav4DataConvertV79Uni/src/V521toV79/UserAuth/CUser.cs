@@ -52,10 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.UserAuth
 
             // 編集する箇所を探す
             int ii = default(int);
-                // Nothing is scanned unless intStartIndex is before the last index, so an empty
-                // target list, or a start at or after the last entry, fills no entries and returns
-                // 0.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (ii = intStartIndex; ii <= destList.Count - 1; ii++)
                     {
@@ -78,6 +75,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.UserAuth
                     {
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CUserInfo sourceInfo in sourceList)
                         {
+                            if (intCalcIndex >= intCalcMax)
+                            {
+                                break;
+                            }
                             // 編集フラグの退避
                             switch (sourceInfo.EditFlag)
                             {

@@ -45,9 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.UserAuth
 			int hashCnt = 0; //ハッシュ作成済カウンタ
 			int listCnt = 0; //コレクション書き込みカウンタ
 
-			// When intStartIndex is at or past the last element of destList, no slot is collected
-			// and 0 is returned without touching the source.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				//カスタマイズ情報を検索
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -74,6 +72,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.UserAuth
 					// such items.
 					foreach (DataObjectV52.Device.UserAuth.CTrackInfo objSourceItem in sourceList)
 					{
+						if (listCnt >= hashCnt)
+						{
+							break;
+						}
 						switch (objSourceItem.EditFlag)
 						{
 							case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered:

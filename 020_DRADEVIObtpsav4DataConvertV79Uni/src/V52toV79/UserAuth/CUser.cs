@@ -37,8 +37,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.UserAuth
             int editRows = 0;
             int moveRows = 0;
 
-            // If intStartIndex is past the end, or no row is Added or Delete, nothing is written
-            // and 0 is returned.
             if (intStartIndex <= destList.Count - 1)
             {
                 for (int index = intStartIndex; index <= destList.Count - 1; index++)
@@ -58,11 +56,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.UserAuth
 
                 if (editRows > 0)
                 {
-                    // The n-th source item flagged NotEdited, Edited or Delete goes into the n-th
-                    // collected slot, and other flags are skipped. There must be at least as many
-                    // slots as such source items.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo source in sourceList)
                     {
+                        if (moveRows >= editRows)
+                        {
+                            break;
+                        }
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -37,7 +37,7 @@ public class CTrack
         int intLoop = default(int);
 
             //destListに設定すべきオブジェクトの配列の作成
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // Collects, in order, the destList positions that hold New_ or Update entries;
                 // these are the slots that will be overwritten.
@@ -55,13 +55,14 @@ public class CTrack
                         break;
                     }
                 }
-                // Pairing is positional: the nth source item whose flag is Undefined, New_ or
-                // Update is written into the nth collected slot. The count of such source items
-                // must not exceed the collected slots, or CreateIndexList(i) throws.
                 if (CreateIndex > 0)
                 {
                     foreach (DataObjectV53.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (i >= CreateIndex)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -40,7 +40,7 @@ public class CUser
         int createIndex = 0;
         int resultIndex = 0;
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only items flagged edit or create are collected as slots, keeping their order in
                 // destList.
@@ -64,14 +64,15 @@ public class CUser
                 {
                     foreach (SrcUserAuth.CUserInfo objSource in sourceList)
                     {
+                        if (createIndex >= count)
+                        {
+                            break;
+                        }
                         switch (objSource.EditFlag)
                         {
                             case SrcCommon.CEnumDefine.EEditFlag.Modified:
                             case SrcCommon.CEnumDefine.EEditFlag.Registered:
                             case SrcCommon.CEnumDefine.EEditFlag.Appended:
-                                // Each matching source item takes the next collected slot in
-                                // order, so there must be at least as many slots as matching
-                                // source items.
                                 ConvertItem(objSource, destList[arrCreateItems[createIndex]], oAppOption, IsMonochrome);
                                 createIndex = createIndex + 1;
                                 break;

@@ -32,9 +32,7 @@ public class CTrack
         int[] intListIndex = null;
         int sourceCount = 0;
         int destCount = 0;
-        // Unless intStartIndex lies before the last destination index, nothing is converted and 0
-        // is returned.
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
 
             // Collect, in order, the destination positions flagged Add or Edit from intStartIndex
@@ -55,10 +53,12 @@ public class CTrack
             if (sourceCount > 0)
             {
 
-                // The nth source item flagged None, Add or Edit is written onto the nth collected
-                // position. The number of such source items must not exceed sourceCount.
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                 {
+                    if (destCount >= sourceCount)
+                    {
+                        break;
+                    }
                     switch (sourceItem.EditFlag)
                     {
                         case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered:

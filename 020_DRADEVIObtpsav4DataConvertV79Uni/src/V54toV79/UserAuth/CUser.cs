@@ -39,9 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V54toV79.UserAuth
             int j = 0;
             int intDestIndex = 0;
 
-                // Nothing is done and 0 is returned unless at least two entries lie from
-                // intStartIndex to the end, so a start at the last index is skipped too.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -62,6 +60,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V54toV79.UserAuth
                     {
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CUserInfo sourceItem in sourceList)
                         {
+                            if (intDestIndex >= j)
+                            {
+                                break;
+                            }
                             switch (sourceItem.EditFlag)
                             {
                                 case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended:

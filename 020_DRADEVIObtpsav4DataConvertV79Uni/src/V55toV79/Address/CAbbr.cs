@@ -81,6 +81,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.Address
 					//Search for items whose destination is changed (editing, new, and delete)
 					foreach (DataObjectV55.Device.Address.CAbbr _source in sourceList) //!! Compare with source (current device)
 					{
+						if (intCopyCount >= intCount)
+						{
+							break;
+						}
 						// Source entries are paired with the recorded slots purely by order. The
 						// k-th changed, sendable source item overwrites slot intDestIndexArray[k],
 						// so both lists must list changes in the same order.
@@ -89,9 +93,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.Address
 							//	Edit, new or delete
 							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended:
 							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified:
-							// Deleted source items use up a destination slot as well. There must
-							// be at least as many recorded slots as changed, sendable source
-							// items, or the index read below throws IndexOutOfRangeException.
 							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// Entries that cannot be sent take no slot here, matching how
 								// CreateCollection leaves them out.

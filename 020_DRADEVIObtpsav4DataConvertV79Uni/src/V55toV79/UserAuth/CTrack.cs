@@ -28,7 +28,7 @@ public class CTrack
         int[] intEditIndex = null;
         int intEditCount = 0;
         int intCount = 0;
-            if ((intStartIndex >= destList.Count - 1))
+            if ((intStartIndex > destList.Count - 1))
             {
                 return intCount;
             }
@@ -55,11 +55,12 @@ public class CTrack
                 return intCount;
             }
 
-            // Source items whose flag is NONE, UPDATE or ADD each use one edit slot. If there are
-            // more of them than collected slots, intEditIndex(intCount) throws
-            // IndexOutOfRangeException. Any other source flag is skipped without using a slot.
             foreach (DataObjectV55.Device.UserAuth.CTrackInfo source in sourceList)
             {
+                if (intCount >= intEditCount)
+                {
+                    break;
+                }
                 switch (source.EditFlag)
                 {
                     case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -44,9 +44,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.UserAuth
             int intSetCount = 0;
             int intDataCount = 0;
             //変換先で編集可能なインデックス一覧を作成する
-                // When the start index is not below Count - 1, nothing is converted and 0 is
-                // returned.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                     {
@@ -71,6 +69,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.UserAuth
                         //変換元のデータの中から変換可能なものに対して処理を行う
                         foreach (DataObjectV55.Device.UserAuth.CUserInfo source in sourceList)
                         {
+                            if (intDataCount >= intSetCount)
+                            {
+                                break;
+                            }
                             switch (source.EditFlag)
                             {
                                 case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -81,6 +81,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.Address
                 {
                     foreach (DataObjectV60.Device.Address.CAbbr item in sourceList)
                     {
+                        if (intMoveCount >= intDestModifyCount)
+                        {
+                            break;
+                        }
                         CEnumDefine.EEditFlag flagEditFlag = item.EditFlag;
                         // Only entries flagged Nothing, Add or Modify are moved, so source entries
                         // with any other flag are not carried into the destination.
@@ -90,10 +94,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.Address
                         {
                             if (IsEnableSendMode(item))
                             {
-                                // Each moved entry takes the next collected slot index. This
-                                // assumes there are at least as many qualifying source entries'
-                                // slots as entries; once intMoveCount reaches intDestModifyCount
-                                // the array index goes out of range and throws.
                                 DataObjectV79.Device.Address.CAbbr destItem =
                                     destList[ArrayDestModifyIndexList[intMoveCount]];
                                 // destItem is non-null here, so ConvertItem overwrites the

@@ -52,9 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.UserAuth
 
             int j = 0;
 
-                // Nothing is converted and 0 is returned unless intStartIndex is below the last
-                // index, so a start at the last slot or beyond leaves destList untouched.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -80,13 +78,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.UserAuth
                         // idx(1), and so on.
                         foreach (DataObjectV60.Device.UserAuth.CTrackInfo item in sourceList)
                         {
+                            if (j >= cnt)
+                            {
+                                break;
+                            }
                             DataObjectV60.Device.Common.CEnumDefine.EEditFlag editFlag = item.EditFlag;
                             switch (((DataObjectV60.Device.Common.CEnumDefine.EEditFlag)(editFlag)))
                             {
                                 case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                    // The number of such source items must not exceed cnt,
-                                    // otherwise idx(j) raises IndexOutOfRangeException.
                                     ConvertItem(item, destList[idx[j]], IsMonochrome);
                                     j += 1;
                                 break;

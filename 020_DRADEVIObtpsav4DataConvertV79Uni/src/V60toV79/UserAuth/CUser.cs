@@ -56,9 +56,7 @@ public class CUser
         int intHistoryCount = 0;
         //移行済み用ループカウンター
         int intNo = 0;
-            // Migration runs only when destList has at least two entries from intStartIndex
-            // onward. Otherwise nothing is changed and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //移行済みリスト作成
                 for (int intLoop = intStartIndex; intLoop <= destList.Count - 1; intLoop++)
@@ -81,6 +79,10 @@ public class CUser
                     //介在者を一旦作成
                     foreach (DataObjectV60.Device.UserAuth.CUserInfo OldItem in sourceList)
                     {
+                        if (intNo >= intHistoryCount)
+                        {
+                            break;
+                        }
 
                         // Items with any other flag are skipped and do not use up a destination
                         // index.

@@ -51,9 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.UserAuth
 			int cnt = 0;
 			int ccnt = 0;
 
-			// Runs only when intStartIndex is below the last index of destList. With 5 entries, a
-			// start of 3 proceeds, but a start of 4 returns 0 without touching anything.
-			if ((intStartIndex < destList.Count - 1))
+			if ((intStartIndex <= destList.Count - 1))
 			{
 				// Collects, in ascending order, the indexes of target entries flagged Add or
 				// Modified. Only these entries may be overwritten.
@@ -75,6 +73,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.UserAuth
 				{
 					foreach (CTrackInfoV611 sourceItem in sourceList)
 					{
+						if (ccnt >= cnt)
+						{
+							break;
+						}
 						// Only Add, NoEdit and Modified entries are moved. Entries with other
 						// flags are skipped and take no target slot.
 						switch (sourceItem.EditFlag)
@@ -82,11 +84,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.UserAuth
 							case EEditFlagV611.Appended:
 							case EEditFlagV611.Registered:
 							case EEditFlagV611.Modified:
-								// Each qualifying source entry fills the next collected slot in
-								// ascending index order. The number of such source entries must
-								// not exceed cnt, or arr(ccnt) goes out of range. The return value
-								// is ignored because ConvertItem writes into the existing target
-								// object.
 								ConvertItem(sourceItem, destList[arr[ccnt]], IsMonochrome);
 								ccnt = ccnt + 1;
 							    break;

@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.UserAuth
             int countChangeIndex = 0;
             int counter = 0;
 
-                if ((intStartIndex >= destList.Count - 1))
+                if ((intStartIndex > destList.Count - 1))
                 {
                     return counter;
                 }
@@ -78,6 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.UserAuth
                     // with any other flag take no target and do not advance counter.
                     foreach (DataObjectV611.Device.UserAuth.CUserInfo sourceCollIte in sourceList)
                     {
+                        if (counter >= countChangeIndex)
+                        {
+                            break;
+                        }
                         switch (sourceCollIte.EditFlag)
                         {
                             case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered:

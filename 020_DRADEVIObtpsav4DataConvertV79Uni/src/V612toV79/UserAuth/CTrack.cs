@@ -37,9 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.UserAuth
             int[] arySoureIndex = null;
             int saIdx = 0;
             int snIdx = 0;
-            // Returns 0 without writing anything when intStartIndex is not before the last index
-            // of destList, so a start at the final slot also writes nothing.
-            if (intStartIndex >= destList.Count - 1) { return 0; }
+            if (intStartIndex > destList.Count - 1) { return 0; }
             // Collects the indices of target entries flagged Changed or Unchanged from
             // intStartIndex on; target entries with any other flag are never written.
             for (int lp = intStartIndex; lp <= (destList.Count - 1); lp++)
@@ -58,6 +56,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.UserAuth
             {
                 foreach (DataObjectV612.Device.UserAuth.CTrackInfo item in sourceList)
                 {
+                    if (snIdx >= saIdx)
+                    {
+                        break;
+                    }
                     switch (item.EditFlag)
                     {
                         // Source items with any other flag are skipped and take no target slot.

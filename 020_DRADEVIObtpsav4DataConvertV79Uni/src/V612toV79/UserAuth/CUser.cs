@@ -24,9 +24,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.UserAuth
             int intEditIndexCnt = 0;
             int intSourceCnt = 0;
 
-            // Nothing is done unless intStartIndex is below the last index. Then the result is 0
-            // and destList is left as it was.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only destination entries flagged Add or Update, from intStartIndex onward, can
                 // receive converted data. They are collected in ascending index order.
@@ -47,16 +45,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.UserAuth
                 {
                     foreach (DataObjectV612.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (intSourceCnt >= intEditIndexCnt)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                // Source items and edited destination slots are paired by
-                                // position: the n-th source item flagged Delete, Normal or Update
-                                // fills the n-th collected slot. Source items flagged Add take no
-                                // slot. There must be at least as many collected slots as such
-                                // source items, because editIndexes is read at intSourceCnt.
                                 ConvertItem(item, destList[editIndexes[intSourceCnt]], oAppOption, IsMonochrome);
                                 intSourceCnt = intSourceCnt + 1;
                             break;

@@ -81,6 +81,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
                     // accepted source entry is written into the n-th collected slot.
                     foreach (DataObjectV613.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intIndex >= intEditdIndex)
+                        {
+                            break;
+                        }
                         // Only source entries flagged None, Add or Update take a slot. Entries
                         // with any other flag are skipped and do not advance the slot counter.
                         switch (source.EditFlag)

@@ -35,9 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.UserAuth
 			int[] arrDestIndex = null;
 			int arrCount = 0;
 			int intCount = 0;
-				// When intStartIndex is at or past the last index, nothing is collected and 0 is
-				// returned.
-				if (intStartIndex < ((destList.Count) - 1))
+				if (intStartIndex <= ((destList.Count) - 1))
 				{
 					for (int i = intStartIndex; i <= ((destList.Count) - 1); i++)
 					{
@@ -57,6 +55,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.UserAuth
 					{
 						foreach (DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo source in sourceList)
 						{
+							if (intCount >= arrCount)
+							{
+								break;
+							}
 							switch (source.EditFlag)
 							{
 								case (DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag)CEnumDefine.EEditFlag.NotRegistered:

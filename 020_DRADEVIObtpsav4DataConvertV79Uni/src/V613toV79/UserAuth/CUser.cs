@@ -50,9 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.UserAuth
             int intResultCount = 0;
             int i = default(int);
 
-                // The scan runs only when intStartIndex is below the last index of destList.
-                // Otherwise nothing is converted and zero is returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -81,6 +79,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.UserAuth
                         // indices, or intIndex(intResultCount) reads past the array and throws.
                         foreach (CUserInfo oSource in sourceList)
                         {
+                            if (intResultCount >= intCount)
+                            {
+                                break;
+                            }
                             switch (oSource.EditFlag)
                             {
                                 case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered:

@@ -44,8 +44,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
             int intCopyCount = 0;
 
             V79.Device.Address.CAbbrCollection destListTemp = destList;
-            // The loop is skipped when intStartIndex is past the end. For example, with Count 5,
-            // a start index of 5 converts nothing and returns 0.
             if (intStartIndex <= destListTemp.Count - 1)
             {
                 // 情報の更新操作以外は行わない
@@ -69,6 +67,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
                 {
                     foreach (V61.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intCopyCount >= intIndex)
+                        {
+                            break;
+                        }
                         // Deleted source entries are skipped, so they use up no target slot.
                         // Entries without a recognised flag are skipped the same way.
                         switch (source.EditFlag)
@@ -78,9 +80,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
                             case V61.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 if (IsEnableSendMode(source))
                                 {
-                                    // Pairs the n-th kept source entry with the n-th edited target
-                                    // slot. If more source entries pass than idx holds, indexing
-                                    // beyond idx throws IndexOutOfRangeException.
                                     V79.Device.Address.CAbbr destTemp = destListTemp[idx[intCopyCount]];
                                     ConvertItem(source, ref destTemp);
                                     intCopyCount++;

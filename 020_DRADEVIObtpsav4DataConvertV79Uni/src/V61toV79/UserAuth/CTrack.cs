@@ -21,9 +21,7 @@ public class CTrack
         int[] intDstIndexes = null;
         int intDstIndexesCount = 0;
         int intSrcIndex = 0;
-            // Slots are scanned only when intStartIndex is below Count - 1; otherwise nothing is
-            // written and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int index = intStartIndex; index <= (destList.Count - 1); index++)
                 {
@@ -43,6 +41,10 @@ public class CTrack
                 {
                     foreach (DataObjectV61.Device.UserAuth.CTrackInfo src in sourceList)
                     {
+                        if (intSrcIndex >= intDstIndexesCount)
+                        {
+                            break;
+                        }
                         switch (src.EditFlag)
                         {
                             // Only sources flagged NON, Update or Move are written, each into the
@@ -51,9 +53,6 @@ public class CTrack
                             // and the result is 2.
                             case EEditFlag.Registered:
                             case EEditFlag.Modified:
-                                // intSrcIndex counts both the sources written and the slot to use.
-                                // More qualifying sources than free slots raises
-                                // IndexOutOfRangeException, so callers must supply enough slots.
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.CTrackInfo)src, destList[intDstIndexes[intSrcIndex]], IsMonochrome);
                                 intSrcIndex = intSrcIndex + 1;
                             break;

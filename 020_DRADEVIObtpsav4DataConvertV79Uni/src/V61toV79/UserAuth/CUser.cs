@@ -85,6 +85,10 @@ public class CUser
 					//-----------------------
 					foreach (CUserInfo source in sourceList)
 					{
+						if (intSecondCnt >= intFirstCnt)
+						{
+							break;
+						}
 						// Sources are paired with edited items by order, not by key. The first
 						// source flagged Add, Delete or Normal overwrites the first Modify/Delete
 						// item from the start index, the second overwrites the second, and so on.

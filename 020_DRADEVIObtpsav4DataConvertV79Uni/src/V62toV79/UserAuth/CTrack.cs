@@ -40,7 +40,7 @@ public class CTrack
 		int intIndex = default(int);
 			// Slots are looked for only from intStartIndex onward. When this test fails, nothing
 			// is written and 0 is returned.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				// Collects, in ascending order, the indexes of destination entries flagged Append
 				// or Edit. These are the slots that source items are written into.
@@ -65,6 +65,10 @@ public class CTrack
 					// first and second qualifying items.
 					foreach (DataObjectV62.Device.UserAuth.CTrackInfo item in sourceList)
 					{
+						if (intCounter >= intAddrCounter)
+						{
+							break;
+						}
 						switch (item.EditFlag)
 						{
 							// Only None, Append and Edit items are transferred. Items with any

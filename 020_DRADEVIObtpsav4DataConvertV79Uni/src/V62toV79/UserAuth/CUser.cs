@@ -30,9 +30,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.UserAuth
 			int intResultCount = 0;
 			int i = default(int);
 
-				// Nothing is converted and 0 is returned unless intStartIndex is below the last
-				// index of destList.
-				if (intStartIndex < destList.Count - 1)
+				if (intStartIndex <= destList.Count - 1)
 				{
 					//既存分のコンバート
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -59,6 +57,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.UserAuth
 						// (Delete) and C (Add), A goes into item 3 and C into item 5.
 						foreach (DataObjectV62.Device.UserAuth.CUserInfo itemV62 in sourceList)
 						{
+							if (intResultCount >= intListCount)
+							{
+								break;
+							}
 							switch (itemV62.EditFlag)
 							{
 								case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered:

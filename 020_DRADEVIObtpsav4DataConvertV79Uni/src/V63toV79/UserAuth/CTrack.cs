@@ -41,9 +41,7 @@ public class CTrack
         int deleteItemCount = 0;
 
         int itemCount = 0;
-            // Scanning only happens when intStartIndex is before the last index. Otherwise nothing
-            // is moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int loop1 = intStartIndex; loop1 <= destList.Count - 1; loop1++)
                 {
@@ -66,6 +64,10 @@ public class CTrack
                 {
                     foreach (DataObjectV63.Device.UserAuth.CTrackInfo item in sourceList)
                     {
+                        if (itemCount >= deleteItemCount)
+                        {
+                            break;
+                        }
 
                         // Delete source which is editflag delete is not target (only add, no edit are targets)
                         // Hence, We need another count instead where deleteItemCount / intStartIndex

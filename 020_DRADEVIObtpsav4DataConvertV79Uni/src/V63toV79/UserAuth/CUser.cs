@@ -40,9 +40,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.UserAuth
             int j = 0;
             int intCount = 0;
 
-            // Runs only when at least two entries exist from intStartIndex onward; otherwise
-            // nothing is written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 // Collects, in order, the destination indexes flagged Update or Add; these are the
@@ -67,6 +65,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.UserAuth
                     // slots at indexes 3 and 5 receive the first and second flagged users.
                     foreach (CUserInfoV63.CUserInfo item in sourceList)
                     {
+                        if (intCount >= j)
+                        {
+                            break;
+                        }
                         switch (item.EditFlag)
                         {
                             // Delete-flagged source users also use up a slot, so the destination

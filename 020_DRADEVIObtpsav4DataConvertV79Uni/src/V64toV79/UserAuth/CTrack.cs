@@ -29,9 +29,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.UserAuth
             int i = 0;
             int j = default(int);
             DstUserAuth.CTrackInfoCollection destListTemp = destList;
-            // This only runs when intStartIndex is below the last index of destList. Otherwise
-            // nothing is converted and 0 is returned.
-            if (intStartIndex < destListTemp.Count - 1)
+            if (intStartIndex <= destListTemp.Count - 1)
             {
                 for (j = intStartIndex; j <= destListTemp.Count - 1; j++)
                 {
@@ -52,16 +50,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.UserAuth
                 {
                     foreach (SrcUserAuth.CTrackInfo help in sourceList)
                     {
+                        if (i >= count)
+                        {
+                            break;
+                        }
                         switch (help.EditFlag)
                         {
                             case SrcCommon.CEnumDefine.EEditFlag.Registered:
                             case SrcCommon.CEnumDefine.EEditFlag.Appended:
                             case SrcCommon.CEnumDefine.EEditFlag.Modified:
-                                // Source entries with NORMAL, ADD or UPDATE are paired in order
-                                // with the collected destination entries, so the first such source
-                                // entry fills the first ADD or UPDATE destination entry. There
-                                // must not be more such source entries than collected indices, or
-                                // arrInt(i) is out of range.
                                 ConvertItem(help, destListTemp[arrInt[i]], IsMonochrome);
                                 i += 1;
                             break;

@@ -57,7 +57,7 @@ public class CUser
         int arrIdx = 0;
         int intCounter = 0;
         //MFP登録済ユーザー数が0人の時、実施しない
-        if (intStartIndex < (destList.Count - 1))
+        if (intStartIndex <= (destList.Count - 1))
         {
             for (iCnt = intStartIndex; iCnt <= destList.Count - 1; iCnt++)
             {
@@ -78,6 +78,10 @@ public class CUser
             {
                 foreach (V64UserAuth.CUserInfo objUserInfo in sourceList)
                 {
+                    if (intCounter >= arrIdx)
+                    {
+                        break;
+                    }
                     switch (objUserInfo.EditFlag)
                     {
                         // Source users flagged Add, Edit or None are converted. Any other flag is

@@ -42,9 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.UserAuth
             int intArrayCounter = 0;
             int intAddCounter = 0;
 
-                // When intStartIndex is at or past the last index, nothing is updated and 0 is
-                // returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= (destList.Count - 1); i++)
                     {
@@ -65,6 +63,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.UserAuth
                     {
                         foreach (DataObjectV65.Device.UserAuth.CTrackInfo obj2 in sourceList)
                         {
+                            if (intAddCounter >= intArrayCounter)
+                            {
+                                break;
+                            }
                             switch (obj2.EditFlag)
                             {
                                 // Edit entries in the source are also written, so one source edit

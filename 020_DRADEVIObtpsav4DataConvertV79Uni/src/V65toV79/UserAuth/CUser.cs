@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.UserAuth
             int len = 0;
             int jj = 0;
                 //ソース情報によって更新が必要なリストを検索
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Scanning happens only when intStartIndex is below the last index of
                     // destList. All slot indices are gathered before any conversion, so the
@@ -63,17 +63,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.UserAuth
                     {
                         foreach (v65.Device.UserAuth.CUserInfo source in sourceList)
                         {
+                            if (jj >= len)
+                            {
+                                break;
+                            }
                             switch (source.EditFlag)
                             {
                                 case v65.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case v65.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case v65.Device.Common.CEnumDefine.EEditFlag.Registered:
 
-                                    // Pairing is by order, not by key: the nth source entry
-                                    // flagged Add, Update or Both overwrites the nth destination
-                                    // entry found above. If more source entries qualify than slots
-                                    // were found, index(jj) throws IndexOutOfRangeException. Slots
-                                    // beyond the qualifying source entries are left unchanged.
                                     ConvertItem(source, destList[index[jj]], oAppOption, IsMonochrome);
                                     jj += 1;
                                 break;

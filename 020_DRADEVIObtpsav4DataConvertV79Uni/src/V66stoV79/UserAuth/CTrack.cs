@@ -50,9 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.UserAuth
             int j = 0;
 
 
-                // When intStartIndex is the last index or beyond, nothing is written and 0 is
-                // returned.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
 
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -83,6 +81,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.UserAuth
 
                         foreach (DataObjectV66s.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                         {
+                            if (movedcount >= j)
+                            {
+                                break;
+                            }
 
                             switch (sourceItem.EditFlag)
                             {

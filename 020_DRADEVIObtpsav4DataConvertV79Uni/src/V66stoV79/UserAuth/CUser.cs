@@ -46,9 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.UserAuth
             intCount = 0;
             intSource = 0;
 
-            // When fewer than two destination items lie at or after intStartIndex, nothing is
-            // written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -66,12 +64,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.UserAuth
                 {
                     foreach (DataObjectV66s.Device.UserAuth.CUserInfo source in sourceList)
                     {
+                        if (intSource >= intCount)
+                        {
+                            break;
+                        }
                         switch (source.EditFlag)
                         {
                             case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                // There must be no more qualifying source items than collected
-                                // slots. One more would index past the end of intEdit and throw.
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV66s.Device.UserAuth.CUserInfo)source, destList[intEdit[intSource]], oAppOption, IsMonochrome);
                                 intSource += 1;
                             break;

@@ -20,9 +20,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.UserAuth
             int[] aryNewIndex = null;
             int intNewCount = 0;
             int intCount = 0;
-                // Nothing is overwritten unless intStartIndex is below the last index of destList.
-                // A start at the last index or beyond returns 0 and leaves destList unchanged.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     // This collects, in ascending order, the positions of entries flagged Add or
                     // Edit, from intStartIndex onward. These are the only slots that may be
@@ -43,19 +41,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.UserAuth
                     {
                         foreach (DataObjectV66.Device.UserAuth.CTrackInfo item in sourceList)
                         {
+                            if (intCount >= intNewCount)
+                            {
+                                break;
+                            }
                             switch (item.EditFlag)
                             {
                                 case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                    // Each source item flagged None, Add or Delete takes the next
-                                    // collected slot in order, and Edit-flagged source items are
-                                    // skipped. aryNewIndex has exactly intNewCount slots, so more
-                                    // matching source items than that throws
-                                    // IndexOutOfRangeException. Example: destination flags [None,
-                                    // Add, Edit, None, Add] with start 1 give slots 1, 2 and 4.
-                                    // Source flags [None, Edit, Add] then overwrite slots 1 and 2
-                                    // and return 2.
                                     ConvertItem(item, destList[aryNewIndex[intCount]], IsMonochrome);
                                     intCount += 1;
                                 break;

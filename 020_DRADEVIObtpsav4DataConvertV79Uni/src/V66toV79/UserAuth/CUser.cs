@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.UserAuth
 			DestCommon.CEnumDefine.EEditFlag flag = default(DestCommon.CEnumDefine.EEditFlag);
 
 			//追加先リストの終了行が開始行より下にある場合
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 
 				//追加対象リストの選択行をかき集める
@@ -81,6 +81,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.UserAuth
 				{
 					foreach (SourceUserAuth.CUserInfo source in sourceList)
 					{
+						if (intSelectCount >= intAddCollectionCount)
+						{
+							break;
+						}
 						SourceCommon.CEnumDefine.EEditFlag sourceFlag = source.EditFlag;
 						// Deleted source items and items with any other flag are skipped and do
 						// not use up a target row.

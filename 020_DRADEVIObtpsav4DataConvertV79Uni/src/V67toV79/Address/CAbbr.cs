@@ -55,9 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.Address
             int[] indexArr = null;
             int intIndexModify = 0;
             int intSetDestIndex = 0;
-            // When intStartIndex is at or past the last index of destList, nothing is scanned or
-            // written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)//アドレス帳登録数上限未満です
+            if (intStartIndex <= destList.Count - 1)//アドレス帳登録数上限未満です
             {
                 //
                 //転送先の登録位置をリストアップ

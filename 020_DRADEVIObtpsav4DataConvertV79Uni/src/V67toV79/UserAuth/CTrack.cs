@@ -34,9 +34,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.UserAuth
             int[] intIndexes = null;
             int intIndexSize = 0;
             int intCount = 0;
-                // Filling runs only when the start index is below the last index. For a list of 5
-                // items, start indexes 0 to 3 qualify, while 4 or more return 0.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Collects, in ascending order, the destination indexes flagged add or
                     // mod_add. For flags add, none, mod_add at indexes 2, 3, 4, this gives {2, 4}.
@@ -61,6 +59,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.UserAuth
                         // order. Source items with any other flag are skipped and use up no slot.
                         foreach (SrcAuth.CTrackInfo source in sourceList)
                         {
+                            if (intCount >= intIndexSize)
+                            {
+                                break;
+                            }
                             switch (source.EditFlag)
                             {
                                 case SrcCommon.CEnumDefine.EEditFlag.Registered:

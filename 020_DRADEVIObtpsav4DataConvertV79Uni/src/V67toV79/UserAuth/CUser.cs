@@ -48,9 +48,7 @@ public class CUser
 
         DataObjectV79.Device.Common.CEnumDefine.EEditFlag iFlagState = default(DataObjectV79.Device.Common.CEnumDefine.EEditFlag);
 
-            // Nothing is scanned or written unless intStartIndex is below Count - 1. Otherwise the
-            // function returns 0.
-            if ((intStartIndex < (destList.Count - 1)))
+            if ((intStartIndex <= (destList.Count - 1)))
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -74,6 +72,10 @@ public class CUser
                     // order. They must not outnumber the recorded slots.
                     foreach (DataObjectV67.Device.UserAuth.CUserInfo item in sourceList)
                     {
+                        if (j >= icount)
+                        {
+                            break;
+                        }
                         DataObjectV67.Device.Common.CEnumDefine.EEditFlag sourceFlag = item.EditFlag;
                         // Items flagged None are moved too, not just Add and Modify. Any other
                         // flag is skipped and uses up no slot.

@@ -73,14 +73,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.Address
 					// destination entries.
 					foreach (DRADEVIO.bt.psa.v4.DataObjectV70.Device.Address.CAbbr Item in sourceList)
 					{
+						if (returnNum >= _Num)
+						{
+							break;
+						}
 						if (Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
 							|| Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
 							|| Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended)
 						{
 							if (IsEnableSendMode(Item))
 							{
-								// If more source items qualify than there are collected slots,
-								// this indexing goes past the end of addIndexArr and throws.
 								DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbr Target = destList[addIndexArr[returnNum]];
 								ConvertItem(Item, ref Target);
 								returnNum = returnNum + 1;

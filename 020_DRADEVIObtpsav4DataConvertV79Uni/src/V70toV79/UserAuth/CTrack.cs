@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.UserAuth
             int i = default(int);
 
                 //押し出されるレコードがある場合
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //押し出された数を求める
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -79,6 +79,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.UserAuth
                     {
                         foreach (DataObjectV70.Device.UserAuth.CTrackInfo value in sourceList)
                         {
+                            if (intSourceIndex >= intAddIndex)
+                            {
+                                break;
+                            }
                             // Only NoEdit, Dirty and Delete records are carried over, Delete
                             // included, so its flag reaches the target. Records with any other
                             // flag are skipped and use no slot.
@@ -86,10 +90,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.UserAuth
                             {
                                 case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                    // Slots are filled in ascending index order, one per
-                                    // qualifying source record. There must be no more qualifying
-                                    // records than Add/Copy slots collected, or the index runs
-                                    // past the end of arrAddIndex.
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.CTrackInfo)value, destList[arrAddIndex[intSourceIndex]], IsMonochrome);
                                     //追加インデックスアップ
                                     intSourceIndex = intSourceIndex + 1;

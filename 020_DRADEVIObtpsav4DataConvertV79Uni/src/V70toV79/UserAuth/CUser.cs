@@ -39,10 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.UserAuth
             int intSourceCount = 0;
 
 
-                // Nothing is paired when intStartIndex is the last index or past it, so the
-                // function then returns 0. For example, with 5 destination items, a start of 4
-                // does nothing.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
 
                     int intDestLoop = default(int);
@@ -78,6 +75,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.UserAuth
                         // skipped and use no slot.
                         foreach (DataObjectV70.Device.UserAuth.CUserInfo sourceItem in sourceList)
                         {
+                            if (intSourceCount >= intDestCount)
+                            {
+                                break;
+                            }
 
                             switch (sourceItem.EditFlag)
                             {

@@ -79,6 +79,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
                     // so on.
                     foreach(DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr src in sourceList)
                     {
+                        if (intIndex >= intDataEditFlagCount)
+                        {
+                            break;
+                        }
                         // Source entries whose EditFlag is not NoEdit, Edit or Delete are never
                         // placed in a slot and do not advance intIndex.
                         switch(src.EditFlag)
@@ -89,9 +93,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
                                 //M[h¿²¯C_ÅÈ¯êÎÇÁ·é
                                 if (IsEnableSendMode(src) == true) 
                                 { 
-                                    // intIndex is not checked against intDataEditFlagCount, so
-                                    // this line needs at least as many candidate slots as there
-                                    // are kept source entries.
                                     DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbr dest = destList[intDataEditFlagIndex[intIndex]];
                                     // The existing destination object is overwritten in place
                                     // through ref, so the slot keeps its identity and only its

@@ -54,9 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.UserAuth
             int keyCount = 0;
             int moveCount = 0;
 
-            // The mapping runs only when intStartIndex is before the last destination index. For
-            // example, with 5 entries and intStartIndex = 4 nothing is moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //フラグ:keyのソース指定(フラグ=keyのカウント)
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -80,16 +78,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.UserAuth
                     //編集対象のユーザグループを移送
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfo source in sourceList)
                     {
+                        if (moveCount >= keyCount)
+                        {
+                            break;
+                        }
                         switch (source.EditFlag)
                         {
                             case CEnumDefineV71.EEditFlag.Registered:
                             case CEnumDefineV71.EEditFlag.Appended:
-                                // Each source flagged none, add or all overwrites the next
-                                // collected slot in order. Example: slots 2 and 4 are flagged
-                                // edit/delete and two sources are flagged add, so the sources go
-                                // into destList(2) and destList(4) and 2 is returned. If more
-                                // sources qualify than there are slots, keys(moveCount) throws
-                                // IndexOutOfRangeException.
                                 ConvertItem(source, destList[keys[moveCount]], oAppOption, IsMonochrome);
                                 moveCount += 1;
                             break;

@@ -83,6 +83,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.Address
                     // destList[arrModifyIndex[k]].
                     foreach (DataObjectV74.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intCount >= intModifyIndexLastIndex)
+                        {
+                            break;
+                        }
                         // Only the Edit, Non and Add flags are converted; a source entry with any
                         // other flag does not use up a destination slot.
                         switch (source.EditFlag)
@@ -94,9 +98,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.Address
                                 // SendModeがNoSendModeの場合保存しない
                                 if (IsEnableSendMode(source))
                                 {
-                                    // arrModifyIndex[intCount] goes past the end when more source
-                                    // entries pass the filter than there are changed destination
-                                    // entries.
                                     DataObjectV79.Device.Address.CAbbr destAbbrItem = destList[arrModifyIndex[intCount]];
                                     // The existing destination object is updated in place, so its
                                     // identity and position in destList stay the same.

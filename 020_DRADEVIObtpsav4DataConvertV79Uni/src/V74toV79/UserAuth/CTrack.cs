@@ -46,9 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.UserAuth
       int sIndex = 0;
 
       //V74→V79では、方向と開始位置は同じ
-        // Runs only when intStartIndex is at least two below the end. With Count 5, start 3 scans
-        // indices 3 and 4, but start 4 or more skips everything and returns 0.
-        if ((intStartIndex < System.Convert.ToInt32(destList.Count - 1)))
+        if ((intStartIndex <= System.Convert.ToInt32(destList.Count - 1)))
         {
           //コマンドバッファのカウンタの初期化で必要
           for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -77,6 +75,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.UserAuth
             // flag use up no slot.
             foreach (DataObjectV74.Device.UserAuth.CTrackInfo item in sourceList)
             {
+              if (sIndex >= loopCount)
+              {
+                break;
+              }
               // The chosen destination item is changed in place, so the returned reference is not
               // needed.
               switch (item.EditFlag)
