@@ -76,5 +76,43 @@ namespace DataConvertCs.Tests
             Assert.Equal("bob", v79Data.Authentication.UserCollection[0].AuthUserSetting.UserName);
             Assert.Equal("bob-pw", v79Data.Authentication.UserCollection[0].AuthUserSetting.Password);
         }
+
+        [Fact]
+        public void EntriesMovedFromV30ToV79FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        {
+            // One free slot, the last one, and the start index on it; two source entries of each kind.
+            var v30 = NewV30Data();
+            var fax2 = new V30.Address.CAbbr();
+            fax2.Name = "Second fax";
+            fax2.EditFlag = V30.Common.CEnumDefine.EEditFlag.Registered;
+            fax2.SendConfiguration.AddressInfo.SendMode = "Fax";
+            fax2.SendConfiguration.AddressInfo.FaxMode.PhoneNumber = "0987654321";
+            v30.Address.AbbrCollection.Add(fax2);
+            var user2 = new V30.UserAuth.CUserInfo();
+            user2.AuthUserSetting.UserName = "carol";
+            user2.EditFlag = V30.Common.CEnumDefine.EEditFlag.Appended;
+            v30.Authentication.UserCollection.Add(user2);
+            var track2 = new V30.UserAuth.CTrackInfo();
+            track2.TrackSetting.TrackName = "Sales";
+            track2.EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified;
+            v30.Authentication.TrackCollection.Add(track2);
+
+            var abbrs = new V79.Address.CAbbrCollection();
+            abbrs.Add(new V79.Address.CAbbr());
+            abbrs.Add(new V79.Address.CAbbr { EditFlag = V79.Common.CEnumDefine.EEditFlag.Modified });
+            var users = new V79.UserAuth.CUserInfoCollection();
+            users.Add(new V79.UserAuth.CUserInfo());
+            users.Add(new V79.UserAuth.CUserInfo { EditFlag = V79.Common.CEnumDefine.EEditFlag.Appended });
+            var tracks = new V79.UserAuth.CTrackInfoCollection();
+            tracks.Add(new V79.UserAuth.CTrackInfo());
+            tracks.Add(new V79.UserAuth.CTrackInfo { EditFlag = V79.Common.CEnumDefine.EEditFlag.Modified });
+
+            Assert.Equal(1, V30toV79.Address.CAbbr.MoveCollection(v30.Address.AbbrCollection, ref abbrs, 1));
+            Assert.Equal("Office fax", abbrs[1].Name);
+            Assert.Equal(1, V30toV79.UserAuth.CUser.MoveCollection(v30.Authentication.UserCollection, ref users, 1, new CAppOption()));
+            Assert.Equal("alice", users[1].AuthUserSetting.UserName);
+            Assert.Equal(1, V30toV79.UserAuth.CTrack.MoveCollection(v30.Authentication.TrackCollection, ref tracks, 1));
+            Assert.Equal("Accounting", tracks[1].TrackSetting.TrackName);
+        }
     }
 }
