@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address
       int j = 0;
 
       // append範囲をチェック
-      if (intStartIndex < destList.Count - 1)
+      if (intStartIndex <= destList.Count - 1)
       {
         // 編集対象のみのindexを取り出す
         for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
@@ -81,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address
 
               // Source entries fill the collected slots in order. For example, with reusable slots
               // at 5 and 8, the first accepted entry goes to slot 5 and the second to slot 8.
+              if (j >= i) break;
               DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr destItem = destList[aryIndex[j]];
               ConvertItem(_Abbr, ref destItem);
               j++;

@@ -45,9 +45,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.Address
             int intEditCount = 0;
             int intMoveCount = 0;
 
-            // Nothing is moved when intStartIndex is the last index or beyond it. For example,
-            // with Count 5 only start indexes 0 to 3 go on to scan.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //追加・削除数を確認
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -81,8 +80,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.Address
                              //★2016/10/11 Offcie Canon のみ送信モードの変換が異なる Ver4.0で追加 
                             if (IsEnableSendMode(source))
                             {
-                                // The index comes from intEditFlagList, and there is no check here
-                                // that intMoveCount stays below intEditCount.
+                                // Once every collected slot is used, the remaining source entries
+                                // are not written.
+                                if (intMoveCount >= intEditCount) break;
                                 v3D.Device.Address.CAbbr dest = destList[intEditFlagList[intMoveCount]];
                                 ConvertItem(source, ref dest);
                                 intMoveCount += 1;

@@ -47,10 +47,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.Address
             int intValidItemCount = 0;
             int intNextIndex = 0;
 
-            // The scan runs only when intStartIndex is below the last position, so a start index
-            // equal to the last position, or an empty destination list, moves nothing and returns
-            // 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int index;
                 //// リストから対象index番号を抽出
@@ -99,11 +97,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.Address
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 {
                                     // 転送処理
-                                    if (IsEnableSendMode(sourceItem))
+                                    if (IsEnableSendMode(sourceItem) && intNextIndex < intValidItemCount)
                                     {
-                                        // intNextIndex is not checked against intValidItemCount,
-                                        // so more eligible source entries than collected slots
-                                        // would index past the end of intAdd.
+                                        // Once every collected slot is used, the remaining source
+                                        // entries are not written.
                                         DataObjectV345.Device.Address.CAbbr destItem = destList[intAdd[intNextIndex]];
                                         // ConvertItem overwrites the existing destination entry in
                                         // place, including its EditFlag, instead of adding a new

@@ -53,9 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV42.Address
             int IndexCount = 0;
             int i = 0;
             V41.CAbbrCollection work = destList;
-            // The strict comparison means nothing is done when intStartIndex is the last index or
-            // beyond, so a start on the final slot fills nothing and returns 0.
-            if (intStartIndex < work.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= work.Count - 1)
             {
                 for (int j = intStartIndex; j <= work.Count - 1; j++)
                 {
@@ -84,9 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV42.Address
                             case V79Com.CEnumDefine.EEditFlag.Deleted :
                                 if (IsEnableSendMode(source))
                                 {
-                                    // Assumes there are at least as many Change or Delete slots as
-                                    // qualifying source entries. If there are more qualifying
-                                    // entries than slots, indexes[i] runs past the end and throws.
+                                    // Once every collected slot is used, the remaining source
+                                    // entries are not written.
+                                    if (i >= IndexCount) break;
                                     V41.CAbbr dest = destList[indexes[i]];
                                     ConvertItem(source, ref dest);
                                     i++;

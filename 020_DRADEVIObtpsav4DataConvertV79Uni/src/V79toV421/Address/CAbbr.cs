@@ -53,9 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.Address
             {
                 DataObjectV421.Device.Address.CAbbrCollection _listP = destList;
 
-                // With intStartIndex at Count - 1 or later nothing is moved and 0 is returned, so
-                // a start at the last element skips that element too.
-                if (intStartIndex < _listP.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= _listP.Count - 1)
                 {
                     for (int i = intStartIndex; i <= _listP.Count - 1; i++)
                     {
@@ -89,9 +88,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.Address
                                     if (true == IsEnableSendMode(_source))
                                     {
                                         // retVal is both the count moved so far and the index of
-                                        // the next free slot; if more source entries qualify than
-                                        // slots were collected, this indexing goes past the end of
-                                        // editItemIndex and throws.
+                                        // the next free slot. Once every collected slot is used,
+                                        // the remaining source entries are not written.
+                                        if (retVal >= pIdx) break;
                                         DataObjectV421.Device.Address.CAbbr _destItem = _listP[editItemIndex[retVal]];
                                         // The existing destination object is updated in place, so
                                         // the caller's list sees the change without any

@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
             int intMoveCount = 0;
 
             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbrCollection localDestList = destList;
-            // The strict less-than means a start index on the last slot, or beyond it, writes
-            // nothing and returns 0; an empty destList also returns 0.
-            if (intStartIndex < (localDestList.Count - 1))
+            // an empty destList also returns 0. Nothing is written and 0 is returned when
+            // intStartIndex is past the last index.
+            if (intStartIndex <= (localDestList.Count - 1))
             {
                 for (int i = intStartIndex; i <= localDestList.Count - 1; i++)
                 {
@@ -95,9 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(sourceItem))
                                 {
-                                    // intMoveCount is not checked against intCollectionCount, so
-                                    // more eligible source entries than collected slots runs past
-                                    // the end of intEditItemIndex.
+                                    // Once every collected slot is used, the remaining source
+                                    // entries are not written.
+                                    if (intMoveCount >= intCollectionCount) break;
                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr localdestItem = destList[intEditItemIndex[intMoveCount]];
                                     // localdestItem is non-null here, so ConvertItem overwrites
                                     // that existing object in place and destList keeps the same
@@ -233,8 +233,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
             localDest.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo;
             localDest.FaxConfiguration.FaxCommonMode.CommLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line;
 
-            // Both tests read Line. When
-            // either matches, CommLine is set to "None" while Line keeps the copied value.
+            // Both tests read Line. When either matches, CommLine is set to "None", which also sets
+            // Line to "None".
             if (source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") ||
                 source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4"))
             {
