@@ -51,10 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30.UserAuth
              */
             CUserInfoCollection _DestListWork = destList; 
 
-            // When intStartIndex is at or beyond the last index, nothing is written and 0 is
-            // returned. For example, with 5 destination items and a start index of 4, the method
-            // returns 0.
-            if ( intStartIndex < _DestListWork.Count - 1 )
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if ( intStartIndex <= _DestListWork.Count - 1 )
             {
                 /*
                     '変更不要な項目を処理スキップする。

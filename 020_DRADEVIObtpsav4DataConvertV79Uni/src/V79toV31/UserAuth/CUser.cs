@@ -60,10 +60,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.UserAuth
             int intCrCount = 0;
             int intCount = 0;
 
-            // Nothing is written unless intStartIndex is below the last index of destList;
-            // otherwise the method returns 0 and destList is untouched.
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
                 //開始Indexの次から最終行まで末尾へ移動する
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     int i = intStartIndex;
                     while (i <= destList.Count - 1)
@@ -104,6 +103,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.UserAuth
                                 case v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The existing entry is updated in place, so fields that
                                     // ConvertItem does not set keep their previous values.
+                                    if (intCount >= intCrCount) break;
                                     ConvertItem(source, destList[IndexList[intCount]], oAppOption);
 
                                     intCount += 1;

@@ -31,9 +31,8 @@ public class CTrack
         int intAddCount = ((int)(0));
         int intSourceIndex = ((int)(0));
 
-            // When intStartIndex is at or past the last index, nothing is filled and 0 is
-            // returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int intLoopCount = intStartIndex; intLoopCount <= destList.Count - 1; intLoopCount++)
                 {
@@ -56,13 +55,14 @@ public class CTrack
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                     {
                         // Source items flagged none, edit or addedit fill slots in order, and any
-                        // other flag is skipped. If more source items qualify than there are
-                        // slots, intAddList is indexed past its end and throws.
+                        // other flag is skipped. Once every collected slot is used, the remaining
+                        // source entries are not written.
                         switch (sourceItem.EditFlag)
                         {
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                                if (intSourceIndex >= intAddCount) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)sourceItem, destList[intAddList[intSourceIndex]]);
                                 intSourceIndex += 1;
                                 break;

@@ -39,9 +39,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.UserAuth
             int intAddCount = 0;
             int intMoveCount = 0;
 
-                // Slots are only searched when intStartIndex is below the last index. Otherwise
-                // nothing is written and 0 is returned.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (intDestIndex = intStartIndex; intDestIndex <= destList.Count - 1; intDestIndex++)
                     {
@@ -71,6 +70,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.UserAuth
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The existing slot object is updated in place, so the return
                                     // value is not needed here.
+                                    if (intMoveCount >= intAddCount) break;
                                     ConvertItem(sourceItem, destList[intIndex[intMoveCount]], oAppOption);
                                     intMoveCount += 1;
                                 break;

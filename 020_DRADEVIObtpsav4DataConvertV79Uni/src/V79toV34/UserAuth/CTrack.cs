@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.UserAuth
             int[] setIndex = null;
             int count = 0;
             int sum = 0;
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // TrackCounterについて、変更、削除のもの数を調べる。
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -62,6 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.UserAuth
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The existing slot object is overwritten in place, so destList
                                 // keeps its object references.
+                                if (sum >= count) break;
                                 ConvertItem(trackInfo, destList[setIndex[sum]]);
                                 sum += 1;
                             break;

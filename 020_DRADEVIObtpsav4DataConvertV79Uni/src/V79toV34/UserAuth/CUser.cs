@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.UserAuth
 			int intSetSourceItem = 0;
 
 			//新規・変更項目を取得する
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				int i = default(int);
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.UserAuth
 								case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
 									// Pairs items by order: the n-th source item flagged Changed,
 									// Unchange or NewData overwrites the n-th collected position.
+									if (intSetSourceItem >= intNewAuthNoCounter) break;
 									ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)sourceItem, destList[intNewAuthNo[intSetSourceItem]], oAppOption);
 									intSetSourceItem += 1;
 								    break;

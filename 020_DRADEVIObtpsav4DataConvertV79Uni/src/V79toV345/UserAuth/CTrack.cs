@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.UserAuth
 
 
                 // 変更、削除扱いになっているデータのインデックスを取得
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (intEditFlagIndex = intStartIndex; intEditFlagIndex <= destList.Count - 1; intEditFlagIndex++)
                     {
@@ -84,6 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.UserAuth
                             case OBJ_V79COMMON.CEnumDefine.EEditFlag.Registered:
                                 // Passing the existing item makes ConvertItem fill it in place
                                 // instead of creating a new entry.
+                                if (intNo >= intFindIndex) break;
                                 ConvertItem(oSource, destList[aryIndex[intNo]]);
                                 intNo += 1;
                             break;

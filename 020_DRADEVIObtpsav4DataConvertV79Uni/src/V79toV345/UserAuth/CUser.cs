@@ -44,9 +44,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.UserAuth
             int[] arrIndexes = null;
             int j = 0;
             int intConvertedItemCount = 0;
-                // Only entries from intStartIndex up to the end of destList are candidates. When
-                // intStartIndex is not below Count - 1, nothing is converted and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // Only entries from intStartIndex up to the end of destList are candidates. Nothing
+                // is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -81,9 +81,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.UserAuth
 
                                     // Eligible source items are written onto the collected target
                                     // entries strictly in order, so the Nth non-added source item
-                                    // updates the Nth UPDATED or ADD_UPDATED entry. The number of
-                                    // eligible source items must not exceed the number of
-                                    // collected indexes, or the arrIndexes lookup fails.
+                                    // updates the Nth UPDATED or ADD_UPDATED entry. Once every
+                                    // collected slot is used, the remaining source entries are not
+                                    // written.
+                                    if (intConvertedItemCount >= j) break;
                                     ConvertItem(sourceItem, destList[arrIndexes[intConvertedItemCount]], oAppOption);
                                     intConvertedItemCount += 1;
 

@@ -51,10 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV40.Address
 			int intRetCount = 0;
 
 			DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection destBuff = destList;
-			// Nothing is written and 0 is returned unless intStartIndex is below Count - 1. For
-			// example, with 5 entries a start index of 3 is processed and a start index of 4 is
-			// not.
-			if (intStartIndex < (destBuff.Count - 1))
+			// Nothing is written and 0 is returned when intStartIndex is past the last index.
+			if (intStartIndex <= (destBuff.Count - 1))
 			{
 				int intEndIndex = destBuff.Count - 1;
 

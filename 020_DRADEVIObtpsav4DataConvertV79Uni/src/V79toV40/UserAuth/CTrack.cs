@@ -29,9 +29,8 @@ public class CTrack
         int index = 0;
         int cc = 0;
 
-        // Nothing is copied and 0 is returned unless intStartIndex is before the last destination
-        // entry. With 5 entries, a start of 3 proceeds but a start of 4 does not.
-        if (intStartIndex < (destList.Count - 1))
+        // Nothing is written and 0 is returned when intStartIndex is past the last index.
+        if (intStartIndex <= (destList.Count - 1))
         {
             DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfoCollection dest = destList;
                 // Record, in order, the indexes of destination entries flagged DELETE or UPDATE.
@@ -59,6 +58,7 @@ public class CTrack
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                                if (cc >= index) break;
                                 ConvertItem(item, dest[idx[cc]]);
                                 cc = cc + 1;
                             break;

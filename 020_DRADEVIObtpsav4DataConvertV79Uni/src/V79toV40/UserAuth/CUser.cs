@@ -45,9 +45,9 @@ public class CUser
 		int[] intDestIndex = null;
 		int intIndexOfIntDestIndex = 0;
 		int intIndexOfSourceList = 0;
-			// Nothing is done and 0 is returned when intStartIndex is the last index or beyond.
+			// Nothing is done and 0 is returned when intStartIndex is past the last index.
 			// For example, Count 5 and start 2 scans slots 2 to 4.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
 				{
@@ -76,6 +76,7 @@ public class CUser
 							case V79Common.CEnumDefine.EEditFlag.Registered:
 							case V79Common.CEnumDefine.EEditFlag.Appended:
 							case V79Common.CEnumDefine.EEditFlag.Modified:
+								if (intIndexOfSourceList >= intIndexOfIntDestIndex) break;
 								ConvertItem(sourceItem, destList[intDestIndex[intIndexOfSourceList]], oAppOption);
 								intIndexOfSourceList += 1;
 						    break;

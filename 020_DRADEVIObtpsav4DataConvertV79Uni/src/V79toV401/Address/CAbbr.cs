@@ -92,11 +92,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV401.Address
                             case DataObjectCommon79.CEnumDefine.EEditFlag.Appended:
                             case DataObjectCommon79.CEnumDefine.EEditFlag.Registered:
                                 // Each source entry that passes this filter takes the next free
-                                // slot, so the first free slot gets the first such entry. When
-                                // accepted entries outnumber the free slots, indexList[count] runs
-                                // past the array and throws IndexOutOfRangeException.
+                                // slot, so the first free slot gets the first such entry. Once
+                                // every collected slot is used, the remaining source entries are
+                                // not written.
                                 if (IsEnableSendMode(source))
                                 {
+                                    if (count >= indexCount) break;
                                     DataObject401.CAbbr dest = destList[indexList[count]];
                                     // The slot object is overwritten in place through ref, so
                                     // destList needs no reassignment.

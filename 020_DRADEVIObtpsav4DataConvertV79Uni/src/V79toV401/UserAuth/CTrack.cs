@@ -23,7 +23,7 @@ public class CTrack
 		int editCount = 0;
 		int editIndex = 0;
 			// Scanning starts at intStartIndex, so entries before it are never overwritten.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				//編集数カウント
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -51,6 +51,7 @@ public class CTrack
 						{
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+								if (editIndex >= editCount) break;
 								ConvertItem(source, destList[indexMap[editIndex]]);
 								editIndex += 1;
 						    break;

@@ -87,9 +87,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.Address
                             // Reservation-mode items are skipped and do not use up a slot.
                             if (IsEnableSendMode(objSource))
                             {
-                                // Assumes there are at least as many replaceable slots as eligible
-                                // source items; one extra eligible item makes the index run past
-                                // intReplaceIndex and throws IndexOutOfRangeException.
+                                // Once every collected slot is used, the remaining source entries
+                                // are not written.
+                                if (intConvertItemCount >= intReplaceIndexLen) break;
                                 DataObjectV41.Device.Address.CAbbr refItem = destList[intReplaceIndex[intConvertItemCount]];
 
                                 // ConvertItem writes into the existing destination object in

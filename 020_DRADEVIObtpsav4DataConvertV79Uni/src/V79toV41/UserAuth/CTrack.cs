@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.UserAuth
             int[] intWorkTargetIndex = null;
             int intTargetCount = 0;
             int intCurrent = 0;
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                     {
@@ -68,6 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.UserAuth
                                 case DataObjV7941Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjV7941Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjV7941Common.CEnumDefine.EEditFlag.Modified:
+                                    if (intCurrent >= intTargetCount) break;
                                     ConvertItem(srcItem, destList[intWorkTargetIndex[intCurrent]]);
                                     intCurrent += 1;
                                 break;

@@ -35,7 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.UserAuth
             int imax = 0;
             int jmax = 0;
 
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -62,6 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.UserAuth
 
                                     // Source entries with any other flag are skipped and do not
                                     // use up a slot.
+                                    if (jmax >= imax) break;
                                     ConvertItem(oSource, destList[intIndexCol[jmax]], oAppOption);
                                     jmax += 1;
                                 break;

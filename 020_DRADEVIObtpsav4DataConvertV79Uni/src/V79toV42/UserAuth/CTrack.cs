@@ -49,7 +49,7 @@ public class CTrack
         int intCount = 0;
 
         // Nothing is moved and 0 is returned unless intStartIndex is below destList.Count - 1.
-        if ((intStartIndex < destList.Count - 1))
+        if ((intStartIndex <= destList.Count - 1))
         {
 
             // Collects, in order, the positions of CHANGED or DELETED items from intStartIndex to
@@ -81,6 +81,7 @@ public class CTrack
                             // Each NEW1, CHANGED or DELETED source item overwrites the next
                             // collected slot, in order. Source items with other flags are skipped
                             // and use no slot.
+                            if (intCount >= intSameArrCount) break;
                             ConvertItem(item, destList[arrIndex[intCount]]);
                             intCount += 1;
                         break;

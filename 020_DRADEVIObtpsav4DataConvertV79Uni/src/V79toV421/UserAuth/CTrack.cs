@@ -72,7 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.UserAuth
 
             // 1 item
                 // Check if have updating items.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Get updating indexes.
                     for (intListIndex = intStartIndex; intListIndex <= destList.Count - 1; intListIndex++)
@@ -110,9 +110,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.UserAuth
                                 case V79.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case V79.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case V79.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                    // The number of qualifying source items must not be more than
-                                    // intUpdateCount. One extra item indexes past arrUpdateIndexes
-                                    // and raises IndexOutOfRangeException.
+                                    // Once every collected slot is used, the remaining source
+                                    // entries are not written.
+                                    if (intIndex >= intUpdateCount) break;
                                     ConvertItem(sourceItem, destList[arrUpdateIndexes[intIndex]]);
                                     intIndex += 1; // Count up
                                 break;

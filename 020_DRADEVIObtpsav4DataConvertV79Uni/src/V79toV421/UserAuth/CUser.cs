@@ -47,7 +47,7 @@ public class CUser
         int i = 0;
         int j = 0;
         // When this check fails, nothing is scanned or written and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
             for (i = intStartIndex; i <= destList.Count - 1; i++)
             {
@@ -75,9 +75,10 @@ public class CUser
                         case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
-                            // There must be at least as many free entries as qualifying source
-                            // items, or oExtractList(j) throws IndexOutOfRangeException. The entry
-                            // is filled in place, so the returned object is not needed.
+                            // The entry is filled in place, so the returned object is not needed.
+                            // Once every collected slot is used, the remaining source entries are
+                            // not written.
+                            if (j >= isINdex) break;
                             ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)oSourceItem, destList[oExtractList[j]], oAppOption);
                             j += 1;
                         break;

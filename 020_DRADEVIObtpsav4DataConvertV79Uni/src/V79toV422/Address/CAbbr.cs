@@ -53,9 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV422.Address
             int outCount = 0;
 
             DataObjectV422.Device.Address.CAbbrCollection tmpList = destList;
-            // Work is done only when the start index is before the last element. For example, with
-            // Count 5 the start must be 0 to 3; otherwise nothing is written and 0 is returned.
-            if (intStartIndex < tmpList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= tmpList.Count - 1)
             {
                 //現在一時バッファに記憶されているリストの配列インデックスを作る
                 for (int idx = intStartIndex; idx <= tmpList.Count - 1; idx++)
@@ -100,13 +99,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV422.Address
                                 if (IsEnableSendMode(sWork))
                                 {
                                     //編集対象の配列のインデックスを取る
+                                    if (outCount >= iIndexArray) break;
                                     DataObjectV422.Device.Address.CAbbr dWork = tmpList[intWork[outCount]];
                                     //編集対象オブジェクトへの変換と取得
                                     ConvertItem(sWork, ref dWork);
                                     // The n-th accepted source entry is written into the n-th
-                                    // recorded slot. The source must not hold more accepted
-                                    // entries than there are slots, or intWork[outCount] runs past
-                                    // the array and throws IndexOutOfRangeException.
+                                    // recorded slot. Once every collected slot is used, the
+                                    // remaining source entries are not written.
                                     outCount += 1;
                                 }
                                 break;

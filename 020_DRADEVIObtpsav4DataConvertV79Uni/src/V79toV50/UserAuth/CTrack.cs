@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.UserAuth
 
 				// Slots are searched only from intStartIndex onward, so entries before it are
 				// never overwritten.
-				if (intStartIndex < destList.Count - 1)
+				if (intStartIndex <= destList.Count - 1)
 				{
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
 					{
@@ -81,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.UserAuth
 								case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
 									// ConvertItem writes into the existing destination item, so
 									// destList keeps its size and item references.
+									if (mergeCount >= add) break;
 									ConvertItem(sourceItem, destList[MarginIndexArray[mergeCount]], oAppOption, IsMonochrome);
 									mergeCount += 1;
 							    break;

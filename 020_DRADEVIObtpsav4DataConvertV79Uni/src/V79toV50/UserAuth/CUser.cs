@@ -40,10 +40,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.UserAuth
             int intMoveCount = 0;
             int intMoveDestListCount = 0;
             int i = default(int);
-                // Scanning runs only when intStartIndex is below the last index. With 5 entries, a
-                // start of 3 scans indexes 3 and 4, while a start of 4 scans nothing and returns
-                // 0.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -67,10 +65,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.UserAuth
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                    // The qualifying source entries must not outnumber the
-                                    // collected slots, or intMoveList is indexed past its end and
-                                    // throws. ConvertItem fills the existing dest item itself, so
-                                    // its return value is not needed here.
+                                    // ConvertItem fills the existing dest item itself, so its
+                                    // return value is not needed here. Once every collected slot is
+                                    // used, the remaining source entries are not written.
+                                    if (intMoveDestListCount >= intMoveCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)oUserInfo, destList[intMoveList[intMoveDestListCount]], oAppOption);
                                     intMoveDestListCount = intMoveDestListCount + 1;
                                 break;

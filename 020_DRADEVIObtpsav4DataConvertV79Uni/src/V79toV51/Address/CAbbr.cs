@@ -57,10 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.Address
             int intMaxIndex = 0;
             int intAddIndex = 0;
 
-            // Nothing is moved unless the start index is strictly below the last index; with a
-            // start equal to the last index, or an empty destination, the method returns 0 without
-            // touching either list.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in order, the destination slots at or after the start index whose edit
                 // flag is info_add or info_upd_necessary; these are the only slots that will be

@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.UserAuth
             int[] arrDestModifyIndex = null;
             int intDestModifyCount = 0;
             int intDestIndex = 0;
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                     for (int Index = intStartIndex; Index <= destList.Count - 1; Index++)
                     {
@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.UserAuth
                                 case V79.Device.Common.CEnumDefine.EEditFlag.Registered:
                                     // The return value is ignored because the existing destination
                                     // object is filled in place.
+                                    if (intDestIndex >= intDestModifyCount) break;
                                     CTrack.ConvertItem(infItem, destList[arrDestModifyIndex[intDestIndex]], oAppOption, IsMonochrome);
                                     intDestIndex += 1;
                                     break;

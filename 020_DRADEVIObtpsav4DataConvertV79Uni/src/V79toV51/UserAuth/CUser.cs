@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.UserAuth
 			// is written into the j-th collected item. For example, flags at 2 and 5 give index
 			// {2, 5}, so the first two qualifying source items go to items 2 and 5.
 				//Get index of destination to be changed.
-				if ((intStartIndex < destList.Count - 1))
+				if ((intStartIndex <= destList.Count - 1))
 				{
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
 					{
@@ -80,6 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.UserAuth
 							switch (userV74.EditFlag)
 							{
 								case device_v79.Common.CEnumDefine.EEditFlag.Modified:
+									if (j >= indexIndex) break;
 									ConvertItem(userV74, destList[index[j]], oAppOption);
 									j += 1;
 							    break;

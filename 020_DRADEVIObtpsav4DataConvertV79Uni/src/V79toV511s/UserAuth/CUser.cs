@@ -27,9 +27,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.UserAuth
       int[] NewEditInfo = null;
       ReDim_Count = 0;
       int j = 0;
-      // Nothing is converted and 0 is returned unless intStartIndex is below the last index of
-      // destList.
-      if (intStartIndex < destList.Count - 1)
+      // Nothing is written and 0 is returned when intStartIndex is past the last index.
+      if (intStartIndex <= destList.Count - 1)
       {
           // Collects the indexes of dest slots flagged Normal or Deleted. Only these slots may
           // receive a source user.
@@ -67,6 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.UserAuth
               // order, into the slots collected above and overwrite them in place. For example,
               // with slots 5 to 9 and Normal or Deleted flags only at 6 and 8, two such source
               // users go to slot 6 and then slot 8, and the method returns 2.
+              if (j >= ReDim_Count) break;
               ConvertItem(sourceItem, destList[NewEditInfo[j]], oAppOption);
               j += 1;
             }

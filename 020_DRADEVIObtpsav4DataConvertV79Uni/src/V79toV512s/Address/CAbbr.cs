@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.Address
             DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address.CAbbrCollection currentList = destList;
             
             //マシンアドレス帳の件数の方が少ない場合
-            if (intStartIndex < currentList.Count - 1)
+            if (intStartIndex <= currentList.Count - 1)
             {
                 //未編集のデータ数取得
                 for (int intLoopCnt = intStartIndex; intLoopCnt <= currentList.Count - 1; intLoopCnt++)

@@ -55,9 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.UserAuth
 
             V512s.Device.UserAuth.CTrackInfoCollection dest = default(V512s.Device.UserAuth.CTrackInfoCollection);
             dest = destList;
-            // Destination slots are only searched when intStartIndex is below the last index.
-            // Otherwise nothing is written and 0 is returned.
-            if (intStartIndex < dest.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= dest.Count - 1)
             {
                 for (int i = intStartIndex; i <= dest.Count - 1; i++)
                 {
@@ -90,6 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.UserAuth
                                 //---------------------------
                                 //New out Set
                                 //----------------------------
+                                if (cnt >= ni) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)src, dest[arrDestIndex[cnt]]);
                                 cnt += 1;
                             break;

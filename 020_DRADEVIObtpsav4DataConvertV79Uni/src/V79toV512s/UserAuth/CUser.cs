@@ -55,10 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.UserAuth
             int intSourceCounter = 0;
             int intCounter = default(int);
 
-                // Nothing happens unless at least two items lie at or after intStartIndex. With
-                // Count 5, a start of 3 scans items 3 and 4, while a start of 4 skips the whole
-                // merge and returns 0.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (intCounter = intStartIndex; intCounter <= destList.Count - 1; intCounter++)
                     {
@@ -80,8 +78,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.UserAuth
                     {
 
                         // Each source item flagged Normal, Add or Modify takes the next collected
-                        // slot in order. The number of such items must not exceed intDestCount,
-                        // since each one reads arrDest at the running counter.
+                        // slot in order. Once every collected slot is used, the remaining source
+                        // entries are not written.
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo objInfo in sourceList)
                         {
                             switch (objInfo.EditFlag)
@@ -91,6 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.UserAuth
                                 case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The result is discarded because ConvertItem writes into the
                                     // existing destination object passed in.
+                                    if (intSourceCounter >= intDestCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)objInfo, destList[arrDest[intSourceCounter]], oAppOption);
                                     intSourceCounter += 1;
                                 break;

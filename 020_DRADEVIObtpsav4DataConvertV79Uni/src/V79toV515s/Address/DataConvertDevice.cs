@@ -62,9 +62,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV515s.Address
 
                 if (intCopyCount > 0)
                 {
-                    // Source entries are paired with collected slots by position. iPos is not
-                    // checked against intCopyCount, so there must be no more eligible sources than
-                    // slots, or intSourceIndex[iPos] throws IndexOutOfRangeException.
+                    // Source entries are paired with collected slots by position. Once every
+                    // collected slot is used, the remaining source entries are not written.
                     foreach (DataObjectV79.Device.Address.CAbbr source in sourceList)
                     {
                         // Source entries flagged anything other than Nothing, Add or Update
@@ -81,6 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV515s.Address
                                     // ConvertItem does not replace it because dest is non-null.
                                     // destList therefore sees the changes without being
                                     // reassigned.
+                                    if (iPos >= intCopyCount) break;
                                     DataObjectV515s.Device.Address.CAbbr dest = destListGap[intSourceIndex[iPos]];
                                     ConvertItem(source, ref dest);
                                     iPos++;

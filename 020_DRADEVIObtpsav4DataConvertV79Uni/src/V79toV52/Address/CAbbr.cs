@@ -109,7 +109,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.Address
                         }
                     }
                 }
-            } // if (intStartIndex < destList.Count - 1)
+            } // if (intStartIndex <= destList.Count - 1)
 
             // Returns 0 when there is no room or no matching slot; otherwise returns the number of
             // slots overwritten.

@@ -33,9 +33,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.UserAuth
 			int index = 0;
 			int moveCounter = 0;
 			int i = default(int);
-			// Nothing is written unless intStartIndex lies before the last index of destList. In
-			// that case the result is 0.
-			if (intStartIndex < (destList.Count - 1))
+			// Nothing is written and 0 is returned when intStartIndex is past the last index.
+			if (intStartIndex <= (destList.Count - 1))
 			{
 				// Slots flagged Delete or Add count as free. Their indexes are collected in
 				// ascending order, so they are filled front to back.
@@ -64,6 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.UserAuth
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
 								// The returned object is ignored because ConvertItem fills the
 								// given slot object itself.
+								if (moveCounter >= index) break;
 								ConvertItem(item, destList[aryDeleteIndex[moveCounter]], oAppOption, IsMonochrome);
 								moveCounter = moveCounter + 1;
 						    break;

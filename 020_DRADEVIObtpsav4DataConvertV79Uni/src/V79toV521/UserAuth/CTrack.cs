@@ -40,7 +40,7 @@ public class CTrack
         int Cell = 0;
         //
         // インデックス作成
-        if ((intStartIndex < destList.Count - 1))
+        if ((intStartIndex <= destList.Count - 1))
         {
             int i = default(int);
             // Records which target positions may be reused. Only entries flagged None or Updated
@@ -72,6 +72,7 @@ public class CTrack
                         case SrcCommon.CEnumDefine.EEditFlag.Modified:
                             // The converted data goes straight into the existing target object
                             // through its properties, so the return value is not needed here.
+                            if (Cell >= Counter) break;
                             CTrack.ConvertItem(source: source, dest: destList[IndexTable[Cell]], oAppOption: oAppOption, IsMonochrome: IsMonochrome);
                             Cell += 1;
                         break;

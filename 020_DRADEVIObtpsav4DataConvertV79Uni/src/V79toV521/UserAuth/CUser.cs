@@ -41,8 +41,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.UserAuth
 			int[] aNewIndex = null;
 			int i = 0;
 			int intUpdatedCount = 0;
-				// Returns 0 with no changes when intStartIndex is the last index or beyond it.
-				if (intStartIndex < destList.Count - 1)
+				// Nothing is written and 0 is returned when intStartIndex is past the last index.
+				if (intStartIndex <= destList.Count - 1)
 				{
 					// Collects, in order, the positions of entries at or after intStartIndex that
 					// are flagged Add or Update. Only those positions receive converted data.
@@ -73,6 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.UserAuth
 								case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
 								case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
 								case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+									if (intUpdatedCount >= aNewIndex.Length) break;
 									ConvertItem(item, destList[aNewIndex[intUpdatedCount]], oAppOption);
 									intUpdatedCount += 1;
 							    break;

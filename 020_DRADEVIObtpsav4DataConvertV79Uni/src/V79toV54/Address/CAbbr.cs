@@ -90,9 +90,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV54.Address
                             case CEnumV79.EEditFlag.Deleted:    // [削除]
                                 if (IsEnableSendMode(source))
                                 {
-                                    // Each movable source fills the next collected slot in order;
-                                    // there is no check that the slot count covers every movable
-                                    // source.
+                                    // Each movable source fills the next collected slot in order.
+                                    // Once every collected slot is used, the remaining source
+                                    // entries are not written.
+                                    if (intSendMode >= intTmp) break;
                                     CDataObjV54.CAbbr dest = destList[index[intSendMode]];
                                     ConvertItem(source, ref dest);
                                     intSendMode++;

@@ -67,6 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV54.UserAuth
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The existing destination object is filled in place, so the
                                     // collection keeps its own instance.
+                                    if (intSrcIdx >= intMoveCnt) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)sSource, destList[arrIdx[intSrcIdx]], oAppOption);
                                     intSrcIdx = intSrcIdx + 1;
                                 break;

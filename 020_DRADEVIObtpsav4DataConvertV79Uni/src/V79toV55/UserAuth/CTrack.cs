@@ -45,9 +45,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.UserAuth
             int intIndexCounter = 0;
             int intMovedCounter = 0;
 
-                // Collection runs only when intStartIndex is below the last index. For example,
-                // with Count 5, intStartIndex must be 3 or less, and otherwise 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // 削除・更新の競合がある場合に更新の直前に移し替えるためのIndex配列作成
                     for (int index = intStartIndex; index <= destList.Count - 1; index++)
@@ -77,10 +76,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.UserAuth
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // Pairing is by position, not by TrackID. The n-th source item
                                     // flagged Same, Modify or DbNull overwrites the n-th collected
-                                    // slot. Such source items must not outnumber the collected
-                                    // slots, because arrIndex is read with intMovedCounter. The
-                                    // returned object is not used because the list item itself is
-                                    // filled in.
+                                    // slot. The returned object is not used because the list item
+                                    // itself is filled in. Once every collected slot is used, the
+                                    // remaining source entries are not written.
+                                    if (intMovedCounter >= intIndexCounter) break;
                                     ConvertItem(item, destList[arrIndex[intMovedCounter]], oAppOption, IsMonochrome);
                                     intMovedCounter = intMovedCounter + 1;
                                 break;

@@ -35,9 +35,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.UserAuth
 			int intCntSrc = 0;
 			int intDestIndex = default(int);
 			DataObjectV55.Device.UserAuth.CUserInfoCollection destinationList = destList;
-			// Nothing is converted unless intStartIndex is below the last destination index. In
-			// that case 0 is returned.
-			if (intStartIndex < destinationList.Count - 1)
+			// Nothing is written and 0 is returned when intStartIndex is past the last index.
+			if (intStartIndex <= destinationList.Count - 1)
 			{
 				// 処理単位の開始位置から要素数分のループ
 				for (intDestIndex = intStartIndex; intDestIndex <= destinationList.Count - 1; intDestIndex++)
@@ -70,6 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.UserAuth
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
 							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
+								if (intCntSrc >= intCntConvert) break;
 								ConvertItem(sourceItem, destinationList[arrIntIndex[intCntSrc]], oAppOption);
 								intCntSrc += 1;
 							    break;

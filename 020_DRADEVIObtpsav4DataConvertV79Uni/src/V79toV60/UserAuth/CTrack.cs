@@ -58,9 +58,8 @@ public class CTrack
         int i = default(int);
 
 
-            // The scan runs only when intStartIndex is below the last index of destList. Otherwise
-            // nothing is touched and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 //■コピーすべきデータがあるかどうか、ソースコレクションをスキャン
@@ -99,6 +98,7 @@ public class CTrack
                                 // destList item is changed in place and the return value is not
                                 // needed. The nth source with a matching flag fills the nth
                                 // collected slot.
+                                if (arrCopyFlagCount >= intCopyCounter) break;
                                 ConvertItem(source, destList[arrCopyFlag[arrCopyFlagCount]], oAppOption, IsMonochrome);
                                 arrCopyFlagCount += 1;
                             break;

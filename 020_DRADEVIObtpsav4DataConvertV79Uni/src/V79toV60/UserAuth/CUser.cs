@@ -52,9 +52,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.UserAuth
             int intTempCtr = 0;
             int intDestCount = 0;
 
-            // Nothing is collected unless intStartIndex is below the last index. A start at the
-            // last entry or beyond, or an empty destList, returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intDestCount = intStartIndex; intDestCount <= destList.Count - 1; intDestCount++)
                 {
@@ -80,12 +79,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.UserAuth
                         if (EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered  || EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered  || EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Pairing is by position: the nth source item flagged Original, Queued
-                            // or dDelete overwrites the nth recorded destination entry. The number
-                            // of such source items must not exceed the recorded positions, or
-                            // intChangedItemNo is indexed past its end. Example: with a destList
-                            // of 5, intStartIndex 1, and entries 2 and 4 flagged UpDate, the
-                            // positions are {2, 4}. The first two qualifying source items go to
-                            // destList(2) and destList(4), and 2 is returned.
+                            // or dDelete overwrites the nth recorded destination entry. Example:
+                            // with a destList of 5, intStartIndex 1, and entries 2 and 4 flagged
+                            // UpDate, the positions are {2, 4}. The first two qualifying source
+                            // items go to destList(2) and destList(4), and 2 is returned. Once
+                            // every collected slot is used, the remaining source entries are not
+                            // written.
+                            if (intTempCtr >= intChangedItemCount) break;
                             CUser.ConvertItem(oinfo, destList[intChangedItemNo[intTempCtr]], oAppOption);
                             intTempCtr = intTempCtr + 1;
                         }

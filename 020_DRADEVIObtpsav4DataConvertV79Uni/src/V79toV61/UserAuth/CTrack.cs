@@ -37,9 +37,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.UserAuth
 			int intLoopCount1 = 0;
 			int intLoopCount2 = 0;
 
-			// For example, with 5 destination items a start index of 4 also returns 0, so only
-			// start indices up to Count - 2 lead to any scan.
-			if (intStartIndex >= destList.Count - 1) // 前頭カーソルが、件数を超えていたら、処理不要
+			// Nothing is written and 0 is returned when intStartIndex is past the last index.
+			if (intStartIndex > destList.Count - 1) // 前頭カーソルが、件数を超えていたら、処理不要
 			{
 				return intLoopCount2;
 			}
@@ -73,6 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.UserAuth
 							case C74_Common.CEnumDefine.EEditFlag.Modified:
 								// The existing destination object is overwritten in place, so the
 								// collection keeps the same item references.
+								if (intLoopCount2 >= intLoopCount1) break;
 								ConvertItem(item, destList[intIndex1[intLoopCount2]], oAppOption, IsMonochrome);
 								intLoopCount2 += 1;
 						    break;

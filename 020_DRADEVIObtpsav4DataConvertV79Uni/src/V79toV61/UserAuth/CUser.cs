@@ -38,7 +38,7 @@ public class CUser
         int intIndex = 0;
 
             //編集開始位置が最後の項目でない場合
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //空きのインデックスを抽出
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -78,9 +78,9 @@ public class CUser
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                                 // Free slots are filled in ascending index order, one per
-                                // qualifying source item. intIndex is not checked against
-                                // intEmptyIndexCount, so more qualifying items than free slots
-                                // raises IndexOutOfRangeException.
+                                // qualifying source item. Once every collected slot is used, the
+                                // remaining source entries are not written.
+                                if (intIndex >= intEmptyIndexCount) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)sourceItem, destList[intEmptyIndex[intIndex]], oAppOption);
                                 intIndex += 1;
 

@@ -46,9 +46,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.UserAuth
 
 
 
-                // Nothing is moved unless intStartIndex lies before the last index of destList.
-                // When it does not, the return value is 0.
-                if ((intStartIndex < destList.Count - 1))
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if ((intStartIndex <= destList.Count - 1))
                 {
 
                     for (int index = intStartIndex; index <= destList.Count - 1; index++)
@@ -87,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.UserAuth
                                     // The n-th accepted source item overwrites the n-th collected
                                     // slot. The slot already exists, so ConvertItem fills it in
                                     // place and its return value is not needed.
+                                    if (count >= targetCount) break;
                                     ConvertItem(item, destList[targetIndex[count]]  , oAppOption, IsMonochrome);
                                     count += 1;
                                 break;

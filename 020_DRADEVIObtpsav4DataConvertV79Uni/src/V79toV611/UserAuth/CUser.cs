@@ -53,7 +53,7 @@ public class CUser
 
             //2) インデックス指定のコピー先の位置から、EditFlagが”編集なし”以外のアイテムに、配列に各アイテムのインデックスを格納する
             //　　指定されたインデックスが最大の場合は、加工対象となる情報がないため、処理終了
-            if (intStartIndex >= destList.Count - 1) { goto END_PROC; }
+            if (intStartIndex > destList.Count - 1) { goto END_PROC; }
 
             // Collects, in ascending order, the indexes of items flagged eDelete or eEdit; every
             // other item is left alone and takes no slot.

@@ -45,9 +45,8 @@ public class CTrack
         int intItemCount = 0;
         int nextIndex = 0;
         int intIndex = default(int);
-            // Nothing is moved unless intStartIndex is below the last index of destList. In that
-            // case the function returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // get enum flag
                 for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
@@ -75,10 +74,11 @@ public class CTrack
                         {
                             // Only items flagged None, Modify or Reference are written, each into
                             // the next free slot. Items with other flags are skipped and use no
-                            // slot. There must be at least as many free slots as such items, or
-                            // arrItemIndex is read past its end.
+                            // slot. Once every collected slot is used, the remaining source entries
+                            // are not written.
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (nextIndex >= intItemCount) break;
                                 ConvertItem(item, destList[arrItemIndex[nextIndex]], oAppOption, IsMonochrome);
 
                                 nextIndex = nextIndex + 1;

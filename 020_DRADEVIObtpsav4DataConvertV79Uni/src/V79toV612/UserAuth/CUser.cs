@@ -39,8 +39,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.UserAuth
       int intSourceIndex = 0;
 
 
-        // When intStartIndex is at or past the last index, nothing is changed and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        // Nothing is written and 0 is returned when intStartIndex is past the last index.
+        if (intStartIndex <= destList.Count - 1)
         {
           //'更新もしくは追加のインデックスリストを作る
           for (int intDestIndex = intStartIndex; intDestIndex <= destList.Count - 1; intDestIndex++)
@@ -66,6 +66,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.UserAuth
                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                  if (intSourceIndex >= intEditCount) break;
                   ConvertItem(source, destList[arrEditIndex[intSourceIndex]], oAppOption);
                   intSourceIndex += 1;
                   break;

@@ -43,9 +43,8 @@ public class CTrack
         int intCheckIndex = 0;
         int intMoveCount = 0;
 
-            // With intStartIndex at or beyond the last index, nothing is scanned and 0 is
-            // returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //EditFlagがUpdate or Insertの移動先インデックスを求める
                 for (int lngCounter = intStartIndex; lngCounter <= destList.Count - 1; lngCounter++)
@@ -77,11 +76,12 @@ public class CTrack
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // Each source item flagged None, Insert or Delete fills the next
-                                // collected slot, in source order. There must be no more such
-                                // items than collected slots, or arrDestIndex(intMoveCount) throws
-                                // IndexOutOfRangeException. Example: Count 5, start 1, flags at
-                                // 1..4 Update, None, Insert, Update gives slots {1, 3, 4}; three
-                                // qualifying items go to 1, 3 and 4, and 3 is returned.
+                                // collected slot, in source order. Example: Count 5, start 1, flags
+                                // at 1..4 Update, None, Insert, Update gives slots {1, 3, 4}; three
+                                // qualifying items go to 1, 3 and 4, and 3 is returned. Once every
+                                // collected slot is used, the remaining source entries are not
+                                // written.
+                                if (intMoveCount >= intCheckIndex) break;
                                 ConvertItem(srcItem, destList[arrDestIndex[intMoveCount]], oAppOption, IsMonochrome);
                                 intMoveCount += 1;
 

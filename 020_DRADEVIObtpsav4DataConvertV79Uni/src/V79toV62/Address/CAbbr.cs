@@ -114,9 +114,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 							if (IsEnableSendMode(source))
 							{
 
-								// iIndex is not bounds-checked here; this relies on there being at
-								// least as many Added/Modify slots as qualifying source entries,
-								// otherwise an IndexOutOfRangeException is thrown.
+								// Once every collected slot is used, the remaining source entries
+								// are not written.
+								if (iNowKou >= iTotalCount) break;
 								DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbr dest = AcddrList[iIndex[iNowKou]];
 								// The ref local is pre-filled with an existing entry, so
 								// ConvertItem overwrites it in place rather than allocating a new

@@ -41,9 +41,8 @@ public class CTrack
         int intMoveCounter = 0;
         V62.Device.UserAuth.CTrackInfoCollection destList2 = destList;
 
-        // Nothing is written unless intStartIndex is below Count - 1. For example, with 5
-        // destination entries a start of 4 returns 0.
-        if (intStartIndex < destList2.Count - 1) //移動先は1件以上である
+        // Nothing is written and 0 is returned when intStartIndex is past the last index.
+        if (intStartIndex <= destList2.Count - 1) //移動先は1件以上である
         {
             for (int i = intStartIndex; i <= destList2.Count - 1; i++)
             {
@@ -68,9 +67,9 @@ public class CTrack
                         case V79.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                             // Each Add, Modify or Delete source takes the next collected slot, in
-                            // order. Reference items use no slot. The caller must supply at least
-                            // as many slots as non-Reference sources, or intIndexList is indexed
-                            // past its end.
+                            // order. Reference items use no slot. Once every collected slot is
+                            // used, the remaining source entries are not written.
+                            if (intIndex >= intCounter) break;
                             ConvertItem(oSource, destList2[intIndexList[intIndex]], oAppOption, IsMonochrome);
                             intIndex = intIndex + 1;
                             break;

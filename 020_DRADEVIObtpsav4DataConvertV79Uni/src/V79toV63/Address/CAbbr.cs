@@ -109,9 +109,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.Address
                         {
                             if (IsEnableSendMode(source))
                             {
-                                // Target slots are taken in order, one per accepted source entry;
-                                // if accepted entries outnumber the slots found, this index runs
-                                // past the array and throws.
+                                // Target slots are taken in order, one per accepted source entry.
+                                // Once every collected slot is used, the remaining source entries
+                                // are not written.
+                                if (intCount >= indexSendList.Length) break;
                                 NOP.Address.CAbbr dest2 = dest[indexSendList[intCount]];
                                 // Overwrites the existing destination object in place, so the list
                                 // entry itself changes and nothing new is added.

@@ -42,9 +42,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
             int count = 0;
             int[] intDestIndex = null;
 
-            // Nothing is converted, and 0 is returned, unless intStartIndex is below the last
-            // index of destList, so the range scanned below always has at least two items.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // This collects, in order, the positions of destination items flagged Update or
                 // Add. For example, flags None, Add, Update and Add from index 0 give positions 1,
@@ -64,11 +63,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
 
                 if (count > 0)
                 {
-                    // Source items flagged None, Update or Add are matched one-to-one, in order,
-                    // to the collected positions, and each overwrites its destination item in
-                    // place. Source items with any other flag are skipped and use no position. The
-                    // number of matching source items must not exceed count, or
-                    // intDestIndex(intIndex) is out of range.
+                    // Source items flagged None, Update or Add are matched one-to-one, in order, to
+                    // the collected positions, and each overwrites its destination item in place.
+                    // Source items with any other flag are skipped and use no position. Once every
+                    // collected slot is used, the remaining source entries are not written.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo objTrackInfo in sourceList)
                     {
                         switch (objTrackInfo.EditFlag)
@@ -76,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                                if (intIndex >= count) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)objTrackInfo, destList[intDestIndex[intIndex]], oAppOption, IsMonochrome);
                                 intIndex = intIndex + 1;
                             break;

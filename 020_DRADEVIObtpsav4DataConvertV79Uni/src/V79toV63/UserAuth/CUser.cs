@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
             int lngMoveCount = 0;
 
             // 未設定の領域があるかチェック
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
 
                 // 未設定領域インデックス検証
@@ -86,7 +86,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
                 {
 
                     // Each record flagged None, Update or Delete takes the next collected slot in
-                    // order. The number of such records must not exceed lngIndexCount.
+                    // order. Once every collected slot is used, the remaining source entries are
+                    // not written.
                     foreach (SrcUserAuth.CUserInfo oSourceUserInfo in sourceList)
                     {
 
@@ -97,6 +98,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
                             case SrcCommon.CEnumDefine.EEditFlag.Deleted:
 
                                 // 未設定領域にデータ移送
+                                if (lngMoveCount >= lngIndexCount) break;
                                 ConvertItem(oSourceUserInfo, destList[aryIndex[lngMoveCount]], oAppOption);
                                 // ConvertItem writes into the list item itself, so its return
                                 // value is not needed here.

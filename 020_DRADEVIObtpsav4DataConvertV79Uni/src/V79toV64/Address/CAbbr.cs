@@ -74,8 +74,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.Address
             if (i > 0)
             {
                 // Source entries with DELETE, ADD or UPDATE and a send mode the older format can
-                // hold are paired in order with the collected positions. The count of such entries
-                // must not be larger than i, or indexList[n] goes past the end.
+                // hold are paired in order with the collected positions. Once every collected slot
+                // is used, the remaining source entries are not written.
                 foreach (DataObjectV79.Device.Address.CAbbr cAbbr in sourceList)
                 {
                     switch (cAbbr.EditFlag)
@@ -88,6 +88,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.Address
                                 // The destination item is overwritten in place through the ref
                                 // argument; ConvertItem does not replace it because the reference
                                 // is not null.
+                                if (n >= indexList.Length) break;
                                 AppData.Address.CAbbr CAbbr = destList[indexList[n]];
                                 ConvertItem(cAbbr, ref CAbbr);
                                 n++;

@@ -83,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.UserAuth
                 {
                     case V74.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                         // 有効な設定（ユーザーカウンター）なら・・・
+                        if (intSourceCounter >= intUpdateCounter) break;
                         ConvertItem(tmp, destList[intUpdateArr[intSourceCounter]], oAppOption, IsMonochrome);
                         intSourceCounter += 1;
                     break;

@@ -86,10 +86,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV65.Address
 				//編集不可Indexがあれればデータ移行
 				if (0 < intMoveDstIndex)
 				{
-					// Source entries fill the collected slots one by one in order. The loop does
-					// not stop when the slots run out. If more source entries qualify than there
-					// are slots, reading intNoEditIndexArray[intCurrentNo] throws
-					// IndexOutOfRangeException.
+					// Source entries fill the collected slots one by one in order. Once every
+					// collected slot is used, the remaining source entries are not written.
 					foreach (SourceAbbr srcData in sourceList)
 					{
 						//移行元
@@ -110,6 +108,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV65.Address
 									break;
 								}
 								//移行先データ編集不可データ以外に上書きしないための考慮
+								if (intCurrentNo >= intMoveDstIndex) break;
 								DestAbbr dstData = dstList[intNoEditIndexArray[intCurrentNo]];
 								// ConvertItem overwrites the existing slot object in place,
 								// because dstData is not null. Any field it does not set keeps its

@@ -39,9 +39,8 @@ public class CTrack
         int idsCount = 0;
         int copyCount = 0;
 
-        // When intStartIndex is the last index of destList or beyond it, nothing is collected and
-        // 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        // Nothing is written and 0 is returned when intStartIndex is past the last index.
+        if (intStartIndex <= destList.Count - 1)
         {
             for (int index = intStartIndex; index <= destList.Count - 1; index += 1)
             {
@@ -72,6 +71,7 @@ public class CTrack
                         case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // データ追加
+                            if (copyCount >= idsCount) break;
                             ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)sourceItem, destList[ids[copyCount]], oAppOption, IsMonochrome);
                             copyCount += 1;
                         break;

@@ -27,9 +27,8 @@ public class CUser
         int cnt_AddIndex = 0;
         int cntUserInfo = 0;
 
-            // Scanning only runs when intStartIndex is below the last index. Otherwise nothing is
-            // converted and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int i = default(int);
                 // intStartIndex以降で追加されたアイテムのインデックスを取得
@@ -60,9 +59,10 @@ public class CUser
                             case Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // Pairing is by position. The nth source user flagged Unknown,
                                 // NoChange or Update overwrites the nth destination entry recorded
-                                // above. If more source users qualify than entries were recorded,
-                                // intAddIndex is read past its end and throws. Source users with
-                                // any other flag are skipped and use up no index.
+                                // above. Source users with any other flag are skipped and use up no
+                                // index. Once every collected slot is used, the remaining source
+                                // entries are not written.
+                                if (cntUserInfo >= cnt_AddIndex) break;
                                 ConvertItem(userInfo, destList[intAddIndex[cntUserInfo]], oAppOption);
                                 cntUserInfo += 1;
                             break;

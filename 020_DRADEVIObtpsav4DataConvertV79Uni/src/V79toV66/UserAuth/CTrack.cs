@@ -33,9 +33,8 @@ public class CTrack
         int[] arryDestIndex = null;
         int intDestLength = 0;
         int intDestIndex = 0;
-            // When intStartIndex is Count - 1 or more, no slot is collected and the function
-            // returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
@@ -59,6 +58,7 @@ public class CTrack
                             case V79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case V79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case V79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (intDestIndex >= intDestLength) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)oItem, destList[arryDestIndex[intDestIndex]], oAppOption, IsMonochrome);
                                 intDestIndex += 1;
                             break;

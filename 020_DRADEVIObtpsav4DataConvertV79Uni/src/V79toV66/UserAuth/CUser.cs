@@ -49,9 +49,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66.UserAuth
             int intEdidIndexCount = 0;
             //変換元処理件数
             int iCnt = 0;
-            // When intStartIndex is the last index of destList or beyond it, nothing is scanned or
-            // moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int iIndex = intStartIndex; iIndex <= destList.Count - 1; iIndex++)
                 {
@@ -83,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66.UserAuth
                             case (DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag)EEditFlag.Registered:
                             case (DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag)EEditFlag.Appended:
                                 //確定更新/新規ログイン情報/詳細ログイン情報
+                                if (iCnt >= intEdidIndexCount) break;
                                 ConvertItem(sourceItem, destList[iEditIndex[iCnt]], oAppOption);
                                 //移動件数加算
                                 iCnt = iCnt + 1;

@@ -29,9 +29,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.UserAuth
             int[] aintSearchIndex = null;
             int intSearchIndexCnt = 0;
 
-            // Runs only when intStartIndex lies before the last destination index, so a start on
-            // the last index, or past it, returns 0 and changes nothing.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // for search target's index
                 for (intDestIndex = intStartIndex; intDestIndex <= destList.Count - 1; intDestIndex++)
@@ -63,6 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.UserAuth
                                 // destination indexes. The first matching source item overwrites
                                 // the first Modify or Copy slot, and so on. Other source flags are
                                 // skipped and use no slot.
+                                if (i >= intSearchIndexCnt) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)oData, destList[aintSearchIndex[i]], oAppOption, IsMonochrome);
                                 i += 1;
                             break;

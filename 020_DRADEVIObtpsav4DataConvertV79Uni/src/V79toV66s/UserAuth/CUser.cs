@@ -58,10 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.UserAuth
 
 
 
-                // Scanning happens only when intStartIndex is below the last index. With Count 5
-                // and intStartIndex 3, indices 3 and 4 are scanned; with intStartIndex 4, nothing
-                // is scanned and 0 is returned.
-                if (intStartIndex < (((System.Collections.ICollection)(destList)).Count - 1))
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= (((System.Collections.ICollection)(destList)).Count - 1))
                 {
                     for (i = intStartIndex; i <= ((System.Collections.ICollection)(destList)).Count - 1; i++)
                     {
@@ -93,6 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.UserAuth
                                 case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The existing destination object is converted in place, so no
                                     // entry is added to or removed from destList.
+                                    if (ii >= MDPNum) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)sourceItem, destList[ModifyDeletePosition[ii]], oAppOption);
                                     ii += 1;
                                     break;

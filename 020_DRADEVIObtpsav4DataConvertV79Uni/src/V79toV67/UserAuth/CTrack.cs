@@ -43,9 +43,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.UserAuth
             int[] iCurrent = null;
             int intIndex = 0;
             int intCounter = 0;
-                // If intStartIndex is at or past the last destination index, nothing is converted
-                // and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -76,6 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.UserAuth
                                     // intStartIndex. Items with other flags are skipped and use no
                                     // slot. For example, source flags [None, Deleted, Added] fill
                                     // the first two slots.
+                                    if (intCounter >= intIndex) break;
                                     ConvertItem(itm, destList[iCurrent[intCounter]], oAppOption, IsMonochrome);
                                     intCounter += 1;
                                 break;

@@ -44,9 +44,8 @@ public class CUser
         int[] intIndexList = null;
         int intIndex = 0;
         int intMoveIndex = 0;
-            // If intStartIndex is the last index or beyond it, nothing is scanned or converted and
-            // 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -74,6 +73,7 @@ public class CUser
                             // one consumes the next slot in ascending index order.
                             case V79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case V79.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                                if (intMoveIndex >= intIndex) break;
                                 CUser.ConvertItem(oSource, destList[intIndexList[intMoveIndex]], oAppOption);
                                 intMoveIndex += 1;
                             break;

@@ -42,10 +42,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.UserAuth
             int editListCountIndex = 0;
             int i = default(int);
                 v71.Device.UserAuth.CTrackInfo destParams = default(v71.Device.UserAuth.CTrackInfo);
-                // Nothing is moved and 0 is returned unless intStartIndex is before the last
-                // index. For example, with 5 slots, a start of 4 or more leaves destList
-                // untouched.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -76,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.UserAuth
                                     // The slot object is filled in place, so the return value is
                                     // not needed. ConvertItem replaces the slot's SET/DEL flag
                                     // with the converted source flag.
+                                    if (editListMaxCount >= editListCountIndex) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo)sourceParams, destList[indexList[editListMaxCount]], oAppOption, IsMonochrome);
                                     editListMaxCount += 1;
                                 break;

@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV77.Address
             // iarrChanged, so the nth qualifying source entry goes into the nth collected slot.
             int iMoveCount = 0;
             // 変更された要素のインデックを格納
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Scans from intStartIndex to the last element, including the last one.
                 int intMax = destList.Count - 1;
@@ -104,9 +104,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV77.Address
                             continue;// if文の外
                     }// switch文の外
 
-                    // Takes the next recorded slot in the order the scan found it. If the source
-                    // has more qualifying entries than there are recorded slots, this index goes
-                    // past the end of iarrChanged.
+                    // Takes the next recorded slot in the order the scan found it. Once every
+                    // collected slot is used, the remaining source entries are not written.
+                    if (iMoveCount >= iCountChange) break;
                     OldAddress.CAbbr destItem = destList[iarrChanged[iMoveCount]];
                     // The existing slot object is passed in, so ConvertItem updates it in place
                     // and it stays in the same place in destList.

@@ -65,10 +65,8 @@ public class CUser
         int intSearchIndex = 0;
 
         int intDestCount = default(int);
-            // Runs only when the start index is below the last index. With five entries, a start
-            // of 3 scans indexes 3 and 4, while a start of 4 or more changes nothing and the
-            // method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intDestCount = intStartIndex; intDestCount <= destList.Count - 1; intDestCount++)
                 {
@@ -108,6 +106,7 @@ public class CUser
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                                if (intSearchIndex >= intLoop) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserInfo)objTempData, destList[intChangedArray[intSearchIndex]], oAppOption);
 
                                 intSearchIndex += 1;
