@@ -114,5 +114,35 @@ namespace DataConvertCs.Tests
             Assert.Equal(1, V30toV79.UserAuth.CTrack.MoveCollection(v30.Authentication.TrackCollection, ref tracks, 1));
             Assert.Equal("Accounting", tracks[1].TrackSetting.TrackName);
         }
+
+        [Fact]
+        public void TracksMovedDownToV30FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        {
+            var dest = new V30.UserAuth.CTrackInfoCollection();
+            var slot = new V30.UserAuth.CTrackInfo();
+            slot.EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified;
+            dest.Add(slot);
+            var source = new V79.UserAuth.CTrackInfoCollection();
+            for (int i = 1; i <= 2; i++)
+            {
+                var track = new V79.UserAuth.CTrackInfo();
+                track.TrackSetting.TrackID = i.ToString();
+                track.TrackSetting.TrackName = "Track" + i;
+                track.EditFlag = V79.Common.CEnumDefine.EEditFlag.Registered;
+                source.Add(track);
+            }
+
+            // The one slot is the last one: the first track fills it, the second has no slot left.
+            Assert.Equal(1, V79toV30.UserAuth.CTrack.MoveCollection(source, ref dest, 0));
+            Assert.Equal("Track1", dest[0].TrackSetting.TrackName);
+        }
+
+        [Fact]
+        public void ConversionToV30WithoutAnAppOptionFailsInsteadOfDroppingTheUsers()
+        {
+            V79.CDeviceData v79Data = V30toV79.CConvertDevice.DataDatatoV79(NewV30Data(), new CAppOption(), false);
+
+            Assert.ThrowsAny<System.Exception>(() => V79toV30.CConvertDevice.DataDataToV30(v79Data, null));
+        }
     }
 }
