@@ -185,11 +185,13 @@ Public Class CFileImport
         Dim frm As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
         frm.EnableConfirm = False
         If frm.ShowDialog(m_ParentForm) <> System.Windows.Forms.DialogResult.OK Then
+            frm.Dispose()
             UserCancel = True
             Return False
 
         End If
         Dim strKey As String = frm.Key
+        frm.Dispose()
 
         '' Analyze the file 
         Dim _ImportDevice As DataObjectV41.CDevice = CLocalFileConctol.ImportLocalFile(fileName, strKey)
