@@ -10,4 +10,13 @@ Public Class FuncDecodeTests
         Assert.Equal("reader=KeyboardEmulation", codec.StringDeciphe(cipher, "secret"))
         Assert.NotEqual("reader=KeyboardEmulation", codec.StringDeciphe(cipher, "other"))
     End Sub
+
+    <Fact>
+    Public Sub ZeroRoundTripsAndAFileUnderAnotherKeyGivesNothing()
+        Dim codec As New FuncDecode()
+        Assert.Equal("0", codec.StringDeciphe(codec.StringCipher("0", "secret"), "secret"))
+        Dim cipher = codec.FileCipher(System.Text.Encoding.UTF8.GetBytes("user,1234"), "secret")
+        Assert.Equal("user,1234", System.Text.Encoding.UTF8.GetString(codec.FileDeciphe(cipher, "secret")))
+        Assert.Null(codec.FileDeciphe(cipher, "other"))
+    End Sub
 End Class
