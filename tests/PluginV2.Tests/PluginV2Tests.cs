@@ -14,12 +14,14 @@ namespace PluginV2.Tests
     public class Plugin048Tests : PluginV2Tests
     {
         protected override AbstractDevicePlugin CreatePlugin() { return new DRADEVIO.bt.psa.v2.Plugin.Phase2Plugin.CPhase2Plugin(); }
+        protected override CEnumDefine.EFunction LastStamped { get { return CEnumDefine.EFunction.EBox; } }
     }
 
     /// <summary>Plug-in 083 (R2Ph20).</summary>
     public class Plugin083Tests : PluginV2Tests
     {
         protected override AbstractDevicePlugin CreatePlugin() { return new DRADEVIO.bt.psa.v2.Plugin.R2Ph20Plugin.CR2Ph20Plugin(); }
+        protected override CEnumDefine.EFunction LastStamped { get { return CEnumDefine.EFunction.Auth; } }
     }
 
     /// <summary>
@@ -59,6 +61,9 @@ namespace PluginV2.Tests
         }
 
         protected abstract AbstractDevicePlugin CreatePlugin();
+
+        /// <summary>The last function whose access date the plug-in's NotifyLastAccessDate stamps.</summary>
+        protected abstract CEnumDefine.EFunction LastStamped { get; }
 
         /// <summary>The plug-in set up as the program sets it up for a device it opens.</summary>
         private AbstractDevicePlugin NewPlugin(OpenApiDevice.DeviceServer device)
@@ -192,6 +197,20 @@ namespace PluginV2.Tests
             Assert.False(result);
             Answering(() => result = plugin.ConfirmAdmin(Password, null));
             Assert.True(result);
+        }
+
+        [Fact]
+        public void AnAccessDateStampedAloneInALocalFileIsReported()
+        {
+            AbstractDevicePlugin plugin = NewPlugin(StartDevice());
+            CDeviceManagementInfo info = plugin.TargetDeviceManagementInfo;
+            info.IsLocalFileManagement = true;
+            foreach (CLoadConfig config in info.LoadConfigList) config.DoLoad = config.FunctionKind == LastStamped;
+            CDeviceManagementInfo reported = null;
+            plugin.OnChangeDeviceManagement += changed => reported = changed;
+            // As 042 calls it when the device's window closes.
+            plugin.GetType().GetMethod("NotifyLastAccessDate").Invoke(plugin, new object[] { info });
+            Assert.NotEqual(DateTime.MinValue, Assert.IsType<CDeviceManagementInfo>(reported).LoadConfigList.ItemByFunction(LastStamped).LastAccessDate);
         }
     }
 }
