@@ -66,9 +66,8 @@ public class CTrack
                     }
                     switch (item.EditFlag)
                     {
-                        // Source items with any other flag are skipped and use no slot. The
-                        // matching items must not outnumber the collected slots, or junIndex is
-                        // indexed past its end.
+                        // Source items with any other flag are skipped and use no slot. Once every
+                        // collected slot is used, the remaining matching items are not written.
                         case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified:

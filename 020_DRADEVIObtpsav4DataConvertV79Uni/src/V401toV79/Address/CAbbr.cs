@@ -96,9 +96,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.Address
                                     else
                                     {
                                         // The n-th eligible source entry overwrites the n-th
-                                        // recorded slot. The caller must make sure the eligible
-                                        // source entries do not outnumber the recorded slots, or
-                                        // addIndex is indexed past its end. The slot object is not
+                                        // recorded slot; once every recorded slot is used, the
+                                        // remaining entries are not written. The slot object is not
                                         // Nothing, so its fields are overwritten in place.
                                         { var refDest = destList[addIndex[moveCount]]; ConvertItem(sourceSubItem, ref refDest); destList[addIndex[moveCount]] = refDest; }
                                         moveCount = moveCount + 1;

@@ -59,12 +59,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V41toV79.Address
             int[] _DestIndexArray = null;
             int _intDestIndexCount = 0;
             int _intSourceCount = 0;
-            //開始位置が最終要素より前でない場合は何もしない
+            //開始位置が最終要素を超える場合は何もしない
             if (intStartIndex > destList.Count - 1)
             {
-                // With intStartIndex at or past the last index, nothing is moved and 0 is
-                // returned; for example, with Count 5, a start of 4 already returns 0, so the last
-                // slot can never be the first target.
+                // With intStartIndex past the last index, nothing is moved and 0 is returned.
                 return _intSourceCount;
             }
             //index取得

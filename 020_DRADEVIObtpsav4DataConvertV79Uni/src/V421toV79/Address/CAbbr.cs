@@ -71,9 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.Address
                 if (intCount > 0)
                 {
                     // Source entries are written onto the edited destination entries in order: the
-                    // nth kept source entry overwrites the nth ADD/UPDATE slot. The source must
-                    // hold no more kept entries than intCount, or intModifiedIndex is read past
-                    // its end.
+                    // nth kept source entry overwrites the nth ADD/UPDATE slot. Kept entries beyond
+                    // intCount are not written.
                     foreach (DataObjectV421.Device.Address.CAbbr EachAbbr in sourceList)
                     {
                         if (intIndex3 >= intCount)

@@ -79,8 +79,8 @@ public class CUser
                             case EEditFlag.Modified:
                                 // Each non-Delete source fills the next recorded slot in order.
                                 // For example, sources [Non, Delete, Edit] with slots [3, 7] write
-                                // source 0 into entry 3 and source 2 into entry 7. More non-Delete
-                                // sources than slots would index past updateFlagIndex and throw.
+                                // source 0 into entry 3 and source 2 into entry 7. Non-Delete
+                                // sources beyond the slots are not written.
                                 ConvertItem(_source, ((DataObjectV79.Device.UserAuth.CUserInfo)(destList[updateFlagIndex[actionCount]])), oAppOption);
                                 actionCount += 1;
                                 break;

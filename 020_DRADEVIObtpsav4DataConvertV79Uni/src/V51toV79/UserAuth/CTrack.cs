@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.UserAuth
                                 // Source entries flagged Create, Update or NoChange are paired in
                                 // order with the collected destination slots: the nth such source
                                 // overwrites the nth Update or UpdNew entry. Other source entries
-                                // use up no slot. If more source entries qualify than slots were
-                                // found, indexing past the array throws.
+                                // use up no slot. Qualifying entries beyond the slots found are
+                                // not written.
                                 ConvertItem(s, destList[intUpdateIndex[intUpdateCount]], IsMonochrome);
                                 intUpdateCount += 1;
                             break;

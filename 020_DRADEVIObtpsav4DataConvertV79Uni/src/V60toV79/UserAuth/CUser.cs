@@ -95,8 +95,8 @@ public class CUser
 
                                 // The k-th source item flagged Create, Update or Delete is written
                                 // into the k-th flagged destination index, so order, not identity,
-                                // pairs them. More flagged source items than recorded indices
-                                // would read past intHistoryArray and throw.
+                                // pairs them. Flagged source items beyond the recorded indices are
+                                // not written.
                                 ConvertItem(OldItem, destList[intHistoryArray[intNo]], oAppOption, IsMonochrome);
                                 intNo += 1;
 

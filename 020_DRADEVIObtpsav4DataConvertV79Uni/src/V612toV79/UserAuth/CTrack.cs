@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.UserAuth
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Changed:
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // Each qualifying source item overwrites the next collected target
-                            // slot in order, so there must be no more such source items than
-                            // collected slots.
+                            // slot in order; source items beyond the collected slots are not
+                            // written.
                             ConvertItem(item, destList[arySoureIndex[snIdx]], IsMonochrome);
                             snIdx += 1;
                         break;

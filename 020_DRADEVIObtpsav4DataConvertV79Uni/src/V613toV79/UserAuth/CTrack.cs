@@ -49,8 +49,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.UserAuth
 						    break;
 						}
 					}
-					// Each qualifying source item takes the next collected slot in order, so there
-					// must be no more of them than collected slots.
+					// Each qualifying source item takes the next collected slot in order; items
+					// beyond the collected slots are not written.
 					if (arrCount > 0)
 					{
 						foreach (DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo source in sourceList)

@@ -75,8 +75,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.UserAuth
                     {
                         // Sources and destinations are paired by position. The n-th source flagged
                         // none, delete or add is converted into the n-th edited or re-got entry
-                        // collected above. There must be no more such sources than collected
-                        // indices, or intIndex(intResultCount) reads past the array and throws.
+                        // collected above. Such sources beyond the collected indices are not
+                        // converted.
                         foreach (CUserInfo oSource in sourceList)
                         {
                             if (intResultCount >= intCount)

@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.UserAuth
                 //ソース情報によって更新が必要なリストを検索
                 if (intStartIndex <= destList.Count - 1)
                 {
-                    // Scanning happens only when intStartIndex is below the last index of
+                    // Scanning happens only when intStartIndex is at or below the last index of
                     // destList. All slot indices are gathered before any conversion, so the
                     // EditFlag that ConvertItem rewrites cannot change which slots are chosen.
                     for (int ii = intStartIndex; ii <= destList.Count - 1; ii++)

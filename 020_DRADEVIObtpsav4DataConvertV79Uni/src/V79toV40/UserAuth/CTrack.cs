@@ -50,8 +50,8 @@ public class CTrack
                 if (index > 0)
                 {
                     // Source items flagged INVALID, ADD or REFERENCE fill the recorded slots one
-                    // by one, in source order. There must be no more such items than recorded
-                    // slots, or idx(cc) throws.
+                    // by one, in source order. Such items beyond the recorded slots are not
+                    // written.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CTrackInfo item in sourceList)
                     {
                         switch (item.EditFlag)

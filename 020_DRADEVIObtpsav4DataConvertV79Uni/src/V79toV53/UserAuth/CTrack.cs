@@ -58,8 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.UserAuth
                                 case V79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The nth qualifying source entry overwrites the nth collected
                                     // destination slot in place, and the return value is not
-                                    // needed. There must be no more qualifying source entries than
-                                    // collected slots, or arrSrc(n) is out of range.
+                                    // needed. Qualifying entries beyond the collected slots are
+                                    // not written.
                                     if (n >= cnt) break;
                                     ConvertItem(element, destList[arrSrc[n]],  oAppOption, IsMonochrome);
                                     n += 1;

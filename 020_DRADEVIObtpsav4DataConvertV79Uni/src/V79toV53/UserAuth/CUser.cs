@@ -63,7 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.UserAuth
             int i = 0;
             int j = 0;
             int k = 0;
-                // Nothing is scanned when intStartIndex is the last index or beyond it, and the
+                // Nothing is scanned when intStartIndex is past the last index, and the
                 // function then returns 0.
                 if ((intStartIndex <= destList.Count - 1))
                 {

@@ -91,7 +91,7 @@ public class CUser
             }
 
         // This is the number of items written, not a position in destList. It is 0 when
-        // intStartIndex is at or past the last item, or when no slot is flagged Add or Delete.
+        // intStartIndex is past the last item, or when no slot is flagged Add or Delete.
         return intIndex;
     }
     public static DataObjectV61.Device.UserAuth.CUserInfo ConvertItem(DataObjectV79.Device.UserAuth.CUserInfo source, DataObjectV61.Device.UserAuth.CUserInfo dest, bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption oAppOption)

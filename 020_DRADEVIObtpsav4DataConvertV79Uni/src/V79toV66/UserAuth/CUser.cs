@@ -72,8 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66.UserAuth
                 {
                     // Matching source items fill the collected slots in order, so the n-th item
                     // with None, New_ or Detail goes into the n-th InsertDiff/RemoveDiff slot.
-                    // There must be no more matching source items than collected slots, or
-                    // iEditIndex(iCnt) goes out of range.
+                    // Matching items beyond the collected slots are not written.
                     foreach (DataObjectV79.Device.UserAuth.CUserInfo sourceItem in sourceList)
                     {
                         switch (sourceItem.EditFlag)

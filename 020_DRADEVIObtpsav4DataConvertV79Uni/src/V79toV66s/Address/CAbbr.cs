@@ -90,8 +90,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.Address
                             {
                                 // Slots are filled in order; the nth qualifying source entry goes
                                 // to the nth ADD/AUTOADD slot. Example: slots at 5 and 7, and
-                                // three qualifying sources; the third needs changeIndex[2], which
-                                // does not exist.
+                                // three qualifying sources; the third finds no slot and is not
+                                // written.
                                 DataObjectV66s.Device.Address.CAbbr dest = temporaryList[changeIndex[futureIndex]];
                                 ConvertItem(source, ref dest);
                                 futureIndex++;
