@@ -164,12 +164,13 @@ Namespace V345toV61.UserAuth
                             ' printing is allowed the value is "All"; otherwise, if
                             ' black-and-white printing is allowed, it is "BlackOnly". For example,
                             ' IsEnablePrint True, ColorPrint.IsPrint False and BwPrint.IsPrint
-                            ' True give "BlackOnly". If neither is allowed, no branch assigns, and
-                            ' the value dest already held is kept.
+                            ' True give "BlackOnly". If neither is allowed, the value is "Off".
                             If source.PublicUserSetting.ColorPrint.IsPrint Then
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             ' A disabled function is "Off" whatever the colour flags are.
@@ -180,14 +181,15 @@ Namespace V345toV61.UserAuth
                                 .EnablePrintSend2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         Else
                             .EnablePrintSend2 = "Off"
                         End If
                         If source.PublicUserSetting.FunctionLimit.IsEnableScan Then
                             ' Scan and FaxSend depend on ColorSend alone. Without colour send they
-                            ' become "BlackOnly", so unlike the print-based three they are always
-                            ' assigned.
+                            ' become "BlackOnly", so they are always assigned.
                             If source.PublicUserSetting.ColorSend.IsSend Then
                                 .EnableScan2 = "All"
                             Else
@@ -203,6 +205,8 @@ Namespace V345toV61.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
