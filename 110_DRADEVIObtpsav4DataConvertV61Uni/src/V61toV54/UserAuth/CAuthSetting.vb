@@ -204,11 +204,11 @@ Namespace V61toV54.UserAuth
                     'PublicUserSetting : FunctionLimit
                     ' From v120-sprint4-3 add-----------------------------------------------------------------------------------------------
                     With .FunctionLimit
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         ' To v120-sprint4-3 add-------------------------------------------------------------------------------------------------
                         ' From v120-sprint5-1-1 add---------------------------------------------------------------------------------
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
