@@ -134,6 +134,10 @@ Public Class CLDAPImportController
             myResult.Status = Fixed.EStatus.NONE
             '【リザルト】【データオブジェクト】null
             myResult.DataObject = Nothing
+        Finally
+            For Each objPage As Object In myLDAPImportData.Forms
+                DirectCast(objPage, Form).Dispose()
+            Next
         End Try
     End Sub
 
@@ -187,9 +191,11 @@ Public Class CLDAPImportController
                 Case DialogResult.No
 
                     '【フォーム】【カウント：-1】を削除
+                    objForm.Dispose()
                     .Forms((.Forms.Count - 1)) = Nothing
                     .Forms.RemoveAt((.Forms.Count - 1))
                     '【フォーム】【カウント：-1】を削除
+                    DirectCast(.Forms((.Forms.Count - 1)), Form).Dispose()
                     .Forms((.Forms.Count - 1)) = Nothing
                     .Forms.RemoveAt((.Forms.Count - 1))
 
