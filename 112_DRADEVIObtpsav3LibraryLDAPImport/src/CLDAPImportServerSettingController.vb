@@ -89,7 +89,7 @@ Public Class CLDAPImportServerSettingController
         Try
 
             'フォームの設定
-            Dim objForm As New GUI.Settings.FServerList(myProviderDataController)
+            Using objForm As New GUI.Settings.FServerList(myProviderDataController)
 
             If myDialogSlide = True Then
 
@@ -116,6 +116,7 @@ Public Class CLDAPImportServerSettingController
 
             'フォームの表示
             Call objForm.ShowDialog(myParentForm)
+            End Using
 
         Catch ex As Exception
         End Try
