@@ -701,7 +701,11 @@ Partial Friend Class FSearchAbbrUser
                 MessageUtl.Warning(Me, myGetResource(32))
                 Return False
 
-            ' NO_DATA has no case of its own here and reaches this message.
+            Case LDAPSearchLib.Constant.Fixed.ESearchStatus.NO_DATA
+                MessageUtl.Warning(Me, myGetResource(34))
+                Return False
+
+            ' Any other status reaches this message.
             Case Else
                 MessageUtl.Warning(Me, myGetResource(33))
                 Return False
