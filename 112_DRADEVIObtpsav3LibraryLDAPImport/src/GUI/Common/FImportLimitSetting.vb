@@ -63,6 +63,13 @@ Friend Class FImportLimitSetting
                         ' Hiding a radio does not uncheck it. E-mail stays checked by default even
                         ' if it is hidden.
                         Me.rdoEmail_Acs.Visible = .Email
+                        If Not .Email Then
+                            If .Fax Then
+                                Me.rdoFax_Acs.Checked = True
+                            Else
+                                Me.rdoIFax_Acs.Checked = True
+                            End If
+                        End If
                         Me.rdoFax_Acs.Visible = .Fax
                         Me.rdoIFax_Acs.Visible = .IFax
                     End With
@@ -90,7 +97,8 @@ Friend Class FImportLimitSetting
                 '取込開始行がONの場合は先頭行から、OFFの場合は選択行から.
                 If .ImportStartRow = True Then
                     Me.rdoFromStartRowCount_Acs.Checked = True
-                Else
+                ElseIf Me.myLDAPImportData.Request.ImportLimitSetting.Limit = Fixed.ELimit.LIST_SELECT AndAlso _
+                       Me.myLDAPImportData.Request.ImportLimitSetting.ListSelectRowCount >= 1 Then
                     Me.rdoFromSelectRowCount_Acs.Checked = True
                 End If
 
