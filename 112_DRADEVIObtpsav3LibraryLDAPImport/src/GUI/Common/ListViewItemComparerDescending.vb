@@ -25,13 +25,10 @@ Friend Class ListViewItemComparerDescending
     Public Function [Compare](ByVal x As [Object], ByVal y As [Object]) _
         As Int32 Implements System.Collections.IComparer.Compare
 
-        ' A result of 1 (x sorts after y) returns -1 so that x goes first, giving descending
-        ' order; every other result, including equal text, returns 1.
-        If [String].Compare(CType(x, ListViewItem).SubItems(col).Text, _
-                            CType(y, ListViewItem).SubItems(col).Text) = 1 Then
-            Return -1
-        End If
-        Return 1
+        ' Comparing y against x reverses the order, giving descending
+        ' order; equal text returns 0.
+        Return [String].Compare(CType(y, ListViewItem).SubItems(col).Text, _
+                                CType(x, ListViewItem).SubItems(col).Text)
     End Function
 
 End Class
