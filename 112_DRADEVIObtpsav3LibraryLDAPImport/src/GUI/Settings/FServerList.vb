@@ -183,6 +183,8 @@ Partial Friend Class FServerList
 
         End Select
 
+        fsrvSetting.Dispose()
+
         ' Focus returns to the list whatever the dialog result.
         Call lstDirectory.Focus()
 
@@ -227,6 +229,8 @@ Partial Friend Class FServerList
                 Call Me.setEditEnabled()
 
         End Select
+
+        fsrvSetting.Dispose()
 
         Call lstDirectory.Focus()
 
