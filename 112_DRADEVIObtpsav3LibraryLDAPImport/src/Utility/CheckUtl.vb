@@ -408,7 +408,7 @@ Namespace Utility
                 ' 32 is the space byte, so passing True lets spaces through the test below.
                 iSpace = 32
             Else
-                iSpace = 33
+                iSpace = 48
             End If
             byt = System.Text.Encoding.UTF8.GetBytes(strCheckValue)
             Dim i As Integer
