@@ -109,12 +109,12 @@ Namespace SdkLibV63.ComSequence
 			'=========================================================
 			'　サポートファンクション情報の取得
 			'=========================================================
-			If Not GetDeviceInfo_SupportFunction() Then
-				LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-				Return False
-			End If
-
 			Try
+				If Not GetDeviceInfo_SupportFunction() Then
+					LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+					Return False
+				End If
+
 				'=========================================================
 				'　デバイスロック
 				'=========================================================
@@ -136,6 +136,7 @@ Namespace SdkLibV63.ComSequence
 					Dim SM As New CMessageBox
 					progressResume()
 					CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+					LastError = ESDKLIBERROR.USER_CANCEL
 					Return False
 				ElseIf auditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then
 					Dim SM As New CMessageBox
@@ -213,6 +214,7 @@ Namespace SdkLibV63.ComSequence
 				bRet = CBackupDataFactory.SaveWithCryptoTo(counterCBC, counterBackupFileName, m_CryptoKey)
 				If Not bRet Then
 					LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+					counterBackupFileName = ""
 					Return False
 				End If
 
@@ -502,7 +504,7 @@ Namespace SdkLibV63.ComSequence
 								   "<BoxInfo>" &
 								   "<BoxID>{4}</BoxID>" &
 								   "</BoxInfo>" &
-								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, changedBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerindexValue.ToString()), changedBoxInfo.BoxID)
+								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(changedBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerindexValue.ToString()), changedBoxInfo.BoxID)
 						Else
 							oRequest = String.Format("<AppReqChangeUserBoxOwner>" &
 								   "<OperatorInfo>" &
@@ -517,7 +519,7 @@ Namespace SdkLibV63.ComSequence
 								   "<BoxInfo>" &
 								   "<BoxID>{4}</BoxID>" &
 								   "</BoxInfo>" &
-								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, changedBoxInfo.CreateInf.UserName, "", changedBoxInfo.BoxID)
+								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(changedBoxInfo.CreateInf.UserName), "", changedBoxInfo.BoxID)
 						End If
 
 						myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", oRequest)
