@@ -14,7 +14,8 @@ Namespace SdkLibV63.ComSequence
             Dim m_BackupDeviceManagementInfo As New CBackupDeviceManagementInfo
             With m_BackupDeviceManagementInfo
                 .AccessLimitOn = source.AccessLimitOn
-                .AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+                Dim m_AccessPermissionList As CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
+                If m_AccessPermissionList IsNot Nothing Then .AccessPermissionList = m_AccessPermissionList.Copy
                 .AdminInfo.Password = source.AdminInfo.Password
                 .FWVersion = source.FWVersion
                 .GroupName = source.GroupName
@@ -50,18 +51,19 @@ Namespace SdkLibV63.ComSequence
 
 
         ''' <summary>
-        ''' Builds a new collection with one entry per source entry, in the same order; Nothing in
-        ''' gives Nothing out.
+        ''' Builds a new collection with one entry per source entry the backup names, in the same
+        ''' order; Nothing in gives Nothing out.
         ''' </summary>
         Private Shared Function convertAccessPermessionList(ByVal sourceList As v2.Plugin.InterfaceDefine.DeviceManagement.CAccessPermissionCollection) As CAccessPermissionCollection
             If sourceList Is Nothing Then Return Nothing
             Dim targetList As New CAccessPermissionCollection
             Dim m_AccessPermission As CAccessPermission
             For iLoop As Integer = 0 To sourceList.Count - 1
+                ' The program passes a permission for every function; BackupV63 names fewer, and the others have no place here.
+                If Not [Enum].IsDefined(GetType(BackupV63.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(iLoop).FunctionKind.ToString) Then Continue For
                 m_AccessPermission = New CAccessPermission
                 ' Maps the enum by member name, not by number. ToString gives the plugin name and
-                ' Parse looks up that name in the backup EFunction. A name the backup enum lacks
-                ' makes Enum.Parse throw ArgumentException.
+                ' Parse looks up that name in the backup EFunction.
                 m_AccessPermission.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV63.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList(iLoop).FunctionKind.ToString), BackupV63.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_AccessPermission.HavePermission = sourceList(iLoop).HavePermission
                 targetList.Add(m_AccessPermission)
@@ -70,14 +72,16 @@ Namespace SdkLibV63.ComSequence
         End Function
 
         ''' <summary>
-        ''' Same contract as the access permission conversion: same order, one entry each, Nothing
-        ''' for Nothing.
+        ''' Same contract as the access permission conversion: same order, one entry each the backup
+        ''' names, Nothing for Nothing.
         ''' </summary>
         Private Shared Function convertLoadConfigList(ByVal sourceList As v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfigCollection) As CLoadConfigCollection
             If sourceList Is Nothing Then Return Nothing
             Dim targetList As New CLoadConfigCollection
             Dim m_LoadConfig As CLoadConfig
             For iLoop As Integer = 0 To sourceList.Count - 1
+                ' The program passes a LoadConfig for every function; BackupV63 names fewer, and the others have no place here.
+                If Not [Enum].IsDefined(GetType(BackupV63.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString) Then Continue For
                 m_LoadConfig = New CLoadConfig
                 m_LoadConfig.FunctionKind = DirectCast(System.Enum.Parse(GetType(BackupV63.MfpData.DeviceManagement.CEnumDefine.EFunction), sourceList.Item(iLoop).FunctionKind.ToString), BackupV63.MfpData.DeviceManagement.CEnumDefine.EFunction)
                 m_LoadConfig.CanOperate = sourceList.Item(iLoop).CanOperate
