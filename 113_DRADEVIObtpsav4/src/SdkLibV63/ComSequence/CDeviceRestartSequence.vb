@@ -255,6 +255,7 @@ Public Class CDeviceRestartSequence
                 ' not after.
                 Me.progressResume()   ' 2015/02/15 再起動時でも停止中なので再開する
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                Me.LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             End If
 
