@@ -161,7 +161,7 @@ Partial Public MustInherit Class CSdkSequence
                         ' The random suffix keeps file names apart when the same AuthNo is written
                         ' more than once into m_DataFolder. m_rnd and m_DataFolder must be set
                         ' before this is called.
-                        Dim attachFile As String = String.Format(Me.m_DataFolder & "\authtemp_{0}{1}.bin", currentUserInfo.AuthUserSetting.AuthNo, m_rnd.Next)
+                        Dim attachFile As String = Me.m_DataFolder & String.Format("\authtemp_{0}{1}.bin", currentUserInfo.AuthUserSetting.AuthNo, m_rnd.Next)
                         'BF2808-141 V2 c8-24 Added if for extra cardtype_117
                         If currentUserInfo.UserAuthData.CardType.Equals("ExtraCardType_117") Then
                             CMessageUtility.MakeAttachDataFileExtraCardType_117(attachFile, currentUserInfo.UserAuthData.AuthData, authDataLen)
@@ -180,7 +180,14 @@ Partial Public MustInherit Class CSdkSequence
                         Dim msgRespd As String
 
                         attachSend = True
-                        msgRespd = m_Req.Request("AppReqSetUserAuthData", timeoutCounzt, timeout, setUserAuthDataString, attachFile, attachSend)
+                        Try
+                            msgRespd = m_Req.Request("AppReqSetUserAuthData", timeoutCounzt, timeout, setUserAuthDataString, attachFile, attachSend)
+                        Catch
+                            If File.Exists(attachFile) Then
+                                File.Delete(attachFile)
+                            End If
+                            Throw
+                        End Try
 
                         myLogger.XmlLog("WriteUserAuthData_Out", msgRespd)
                         m_Response = msgRespd
@@ -300,7 +307,14 @@ Partial Public MustInherit Class CSdkSequence
                 Dim msgRespd As String
 
                 attachSend = True
-                msgRespd = m_Req.Request("AppReqSetSMime", timeoutCounzt, timeout, setAbbrSMimeString, attachFile, attachSend)
+                Try
+                    msgRespd = m_Req.Request("AppReqSetSMime", timeoutCounzt, timeout, setAbbrSMimeString, attachFile, attachSend)
+                Catch
+                    If File.Exists(attachFile) Then
+                        File.Delete(attachFile)
+                    End If
+                    Throw
+                End Try
 
 
                 myLogger.XmlLog("WriteAbbrSmime_Out", msgRespd)
