@@ -170,10 +170,10 @@ Namespace SdkLibV63.ComSequence
 
                 Next
             Catch ex As Exception
-
+                Return False
             End Try
 
-
+            Return True
         End Function
 
     End Class
