@@ -731,6 +731,7 @@ Namespace SdkLibV63.ComSequence
                         detailText.Append(" faultstring:")
                         detailText.Append(m_Fault.faultstring)
                     End If
+                    If m_Fault.detail IsNot Nothing AndAlso m_Fault.detail.Result IsNot Nothing Then
                     detailText.Append(" FaultRequest:")
                     detailText.Append(m_Fault.detail.Result.FaultRequest)
                     detailText.Append(" ErrorDetails:")
@@ -739,6 +740,7 @@ Namespace SdkLibV63.ComSequence
                     If m_Fault.detail.Result.ErrorDescription IsNot Nothing Then
                         detailText.Append(" ErrorDescription:")
                         detailText.Append(m_Fault.detail.Result.ErrorDescription)
+                    End If
                     End If
                     m_ErrorDetail = detailText.ToString
                 Else
