@@ -294,7 +294,7 @@ Namespace SdkLibV63.Logger
 			Dim sReturnString As String
 			' Nothing or an empty base namespace falls back to DEFAULT_NAMESPACE.
 			If (baseNameSpace Is Nothing OrElse baseNameSpace.Equals("")) Then
-				sReturnString = DEFAULT_NAMESPACE & "Message." & _MessageId
+				sReturnString = DEFAULT_NAMESPACE & _MessageId
 			Else
 				sReturnString = baseNameSpace & ".Message." & _MessageId
 			End If
@@ -362,7 +362,6 @@ Namespace SdkLibV63.Logger
 				resourceKey = sRootNamespace & "." & target.Name
 			End If
 
-			resourceKey = sRootNamespace & "." & target.Name
 			Dim strReturn As String = GetResource(resourceKey)
 			Return strReturn
 		End Function
