@@ -119,6 +119,8 @@ Namespace AdminSetting.DetailInfo.Parameter
                 Return SsdTypeEnum.Ssd1G
             End If
 
+            Return SsdTypeEnum.SsdNothing
+
         End Function
 #End Region
 
