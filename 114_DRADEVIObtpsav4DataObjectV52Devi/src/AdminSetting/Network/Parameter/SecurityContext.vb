@@ -127,7 +127,7 @@ Namespace AdminSetting.Network.Parameter
 			Dim retList As New CSecurityContextList
 			Dim i As Integer
 			For i = 0 To Me.Count - 1
-				retList.Add(Me(i))
+				retList.Add(Me(i).Copy())
 			Next
 			Return retList
 		End Function
