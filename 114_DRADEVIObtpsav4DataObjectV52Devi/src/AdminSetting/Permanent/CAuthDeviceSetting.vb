@@ -191,8 +191,11 @@ Namespace AdminSetting.Permanent
                 Return False
             End If
 
-            ' LoadAuthDeviceName is copied but not checked, so two settings that differ only in it
-            ' compare equal.
+            ' LoadAuthDeviceName is compared as text; Nothing equals only Nothing.
+            If (String.Equals(Me.LoadAuthDeviceName, objInfo.LoadAuthDeviceName) = False) Then
+                Return False
+            End If
+
             Return True
         End Function
 
