@@ -406,7 +406,7 @@ Namespace Box
             _builder.Append(Password + vbTab)
             _builder.Append(SearchKey + vbTab)
             _builder.Append(vbTab) 'BoxInfoLifeTimeがでないので
-            _builder.Append(vbTab) 'BoxInfoLifeTimeMinuteがでないので
+            _builder.Append(String.Empty) 'BoxInfoLifeTimeMinuteがでないので
 
 
             Return _builder.ToString
