@@ -493,13 +493,16 @@ Namespace UserAuth.Parameter
         ''' デフォルトにセット
         ''' </summary>
         Public Sub SetDefault()
-            ' Nested objects are reset in place, not replaced, so references to them held
-            ' elsewhere still point at this record's data.
+            ' Nested objects other than the custom patterns are reset in place, not replaced,
+            ' so references to them held elsewhere still point at this record's data.
+            ' The custom patterns are replaced with new default instances.
             myAuthNo = ""
             myUserType = "User"
             myAddress = ""
             myUserName = ""
+            myOverWritePassword = "True"
             myPassword = ""
+            myTargetTrackType = "TrackName"
             myTrackID = ""
             myTrackName = ""
             myFunctionLimit.SetDefault()
@@ -518,6 +521,8 @@ Namespace UserAuth.Parameter
             myAccountStop = CAuthUserSetting.FUNC_OFF
             myNumberOfBox = "0"
             myBoxOperation = "Public"
+            myCopyCustomPattern = New CAuthCustomPattern  '5.5Release
+            myScanCustomPattern = New CAuthCustomPattern  '5.5Release
         End Sub
 
         ''' <summary>
