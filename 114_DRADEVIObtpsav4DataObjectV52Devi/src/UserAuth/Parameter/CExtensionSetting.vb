@@ -75,13 +75,13 @@ Public Class CExtensionSetting
     ''' オブジェクトの値比較
     ''' </summary>
     Public Function Equals(ByVal objInfo As CExtensionSetting) As Boolean
-        ' objInfo must not be Nothing. This object's Id, Type and Name must not be Nothing either,
+        ' objInfo must not be Nothing. This object's Id and Type must not be Nothing either,
         ' since each one receives the String.Equals call. A Nothing on the other side just
         ' compares unequal.
         With objInfo
             If Not Id.Equals(.Id) Then Return False
             If Not Type.Equals(.Type) Then Return False
-            If Not Name.Equals(.Name) Then Return False
+            If Not String.Equals(Name, .Name) Then Return False
         End With
         Return True
     End Function
