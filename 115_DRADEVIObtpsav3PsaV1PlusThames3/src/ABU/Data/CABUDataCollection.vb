@@ -228,7 +228,13 @@ Namespace ABU.Data
 				Return CType(List(intIndex), Info.CABUDataInfo)
 			End Get
 			Set(ByVal Value As Info.CABUDataInfo)
+				Dim Old_Key As String = CInt(CType(List(intIndex), Info.CABUDataInfo).Info.OneTouchNo).ToString.PadLeft(3, CChar("0"))
+				myDataTable.Remove(Old_Key)
+				myIndexTable.Remove(Old_Key)
 				List(intIndex) = Value
+				Dim ABU_Key As String = CInt(Value.Info.OneTouchNo).ToString.PadLeft(3, CChar("0"))
+				myDataTable(ABU_Key) = Value
+				myIndexTable(ABU_Key) = intIndex
 			End Set
 		End Property
 
