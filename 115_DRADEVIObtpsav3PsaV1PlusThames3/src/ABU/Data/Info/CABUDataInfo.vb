@@ -106,8 +106,8 @@ Namespace ABU.Data.Info
 			tempABUDataInfo.DataStatus = Me.DataStatus
 			tempABUDataInfo.StatusResource = Me.StatusResource
 			tempABUDataInfo.DetailInfo = Me.DetailInfo.Copy
-			' The sub-address object is assigned, not copied, so the copy and the source share it.
-			tempABUDataInfo.SubAddress = Me.SubAddress
+			' The sub-address object is copied, so the copy and the source do not share it.
+			If Not Me.SubAddress Is Nothing Then tempABUDataInfo.SubAddress = Me.SubAddress.Copy
 
 			Return tempABUDataInfo
 		End Function
@@ -199,7 +199,7 @@ Namespace ABU.Data.Info
 			Dim objTempSendInfo As Parameter.CSendInfo
 			objTempSendInfo = Me.Abbr.SendInfo
 
-			' Modes not listed here, including SIP-FAX, change nothing.
+			' Modes not listed here change nothing.
 			Select Case Me.Info.ComMode
 				Case "PC(Email)"
 					objTempSendInfo.EmailToPC.Address = sAddressPhone
@@ -219,6 +219,8 @@ Namespace ABU.Data.Info
 					objTempSendInfo.IPRelay.Phone = sAddressPhone
 				Case "PC(SMB)"
 					objTempSendInfo.PCSMB.IP_HostName = sAddressPhone
+				Case "SIP-FAX"
+					objTempSendInfo.SipFax.Phone = sAddressPhone
 			End Select
 			objTempSendInfo = Nothing
 		End Sub
