@@ -349,6 +349,7 @@ Namespace ABU.Data.Info.Parameter
                     (.N1 = Me.N1) AndAlso _
                     (.KM = Me.KM) AndAlso _
                     (.N2 = Me.N2) AndAlso _
+                    (.HDD = Me.HDD) AndAlso _
                     (.MODE000_3 = Me.MODE000_3) AndAlso _
                     (.MODE000_6 = Me.MODE000_6) AndAlso _
                     (.MODE000_7 = Me.MODE000_7) AndAlso _
@@ -633,6 +634,7 @@ Namespace ABU.Data.Info.Parameter
                     Case "0" : Return MODE_ZENKAKU
                     Case "1" : Return MODE_NOT_ZENKAKU
                     Case "2" : Return MODE_NOTHING
+                    Case Else : Return MODE_NOTHING
                 End Select
             Else
                 '' Page 124
@@ -785,6 +787,9 @@ Namespace ABU.Data.Info.Parameter
                 If Not IsNumeric(Me.MODE795_07) Then
                     Return MODE_NOTHING
                 End If
+                If CDbl(Me.MODE795_07) < 0 Then
+                    Return MODE_NOTHING
+                End If
 
                 Select Case Me.MODE795_07 'This is for maintening consistency. Currently, Me.MODE795_07 have minus number too. Be careful when adding case.
                     ' This shortcut returns the same 0 that the loop would give for eight zeros.
@@ -900,8 +905,8 @@ Namespace ABU.Data.Info.Parameter
                 Case "E-mail"
                     If ( _
                         Me.IsFalseComModeFromDeviceInformation(Me.NETWORK) OrElse _
-                        Me.IsFalseComModeFromDeviceInformation(Me.LAN_FAX) OrElse _
-                        Me.IsFalseComModeFromDeviceInformation(Me.MODE476_0)) Then
+                        Me.IsFalseComModeFromDeviceInformation(Me.E_mail) OrElse _
+                        Me.IsFalseComModeFromDeviceInformation(Me.MODE476_2)) Then
                         IsEnabledComMode = False
                     End If
                 Case "SIP-FAX"
@@ -918,8 +923,8 @@ Namespace ABU.Data.Info.Parameter
                 Case "LAN-FAX"
                     If ( _
                        Me.IsFalseComModeFromDeviceInformation(Me.NETWORK) OrElse _
-                       Me.IsFalseComModeFromDeviceInformation(Me.E_mail) OrElse _
-                       Me.IsFalseComModeFromDeviceInformation(Me.MODE476_2)) Then
+                       Me.IsFalseComModeFromDeviceInformation(Me.LAN_FAX) OrElse _
+                       Me.IsFalseComModeFromDeviceInformation(Me.MODE476_0)) Then
                         IsEnabledComMode = False
                     End If
                 Case "IP-Relay"
