@@ -35,8 +35,8 @@ Namespace ABU.Data.Info.Parameter
 
         ''' <summary>
         ''' String.Equals is ordinal and case-sensitive, and it throws if a field on this instance
-        ''' is Nothing, unlike the &lt;&gt; used elsewhere. ColorAbility is not compared, so entries
-        ''' that differ only in colour mode count as equal.
+        ''' is Nothing, unlike the &lt;&gt; used elsewhere. ColorAbility is also compared, so entries
+        ''' that differ only in colour mode are not equal.
         ''' </summary>
         Public Function Equals(ByVal oLanFax As CLanFax) As Boolean
             If Me.IP_HostName.Equals(oLanFax.IP_HostName) = False Then Return False
@@ -46,6 +46,7 @@ Namespace ABU.Data.Info.Parameter
             If Me.PortNumber.Equals(oLanFax.PortNumber) = False Then Return False
             If Me.SMTPUserID.Equals(oLanFax.SMTPUserID) = False Then Return False
             If Me.SMTPPassword.Equals(oLanFax.SMTPPassword) = False Then Return False
+            If String.Equals(Me.ColorAbility, oLanFax.ColorAbility) = False Then Return False
             Return True
         End Function
 
