@@ -254,7 +254,7 @@ Namespace ABU.Data.Info.Parameter
                 ElseIf Me.LanguageSelectedCOM <> .LanguageSelectedCOM Then
                     Return False
                 ElseIf Me.SelectedAbbrList Is Nothing And .SelectedAbbrList Is Nothing Then
-                    Return True
+                    Return Me.ColorMode = .ColorMode AndAlso Me.Preparation = .Preparation AndAlso Me.Resolution = .Resolution AndAlso Me.FileFormat = .FileFormat AndAlso Me.PageDivision = .PageDivision
                 ElseIf Me.SelectedAbbrList Is Nothing Or .SelectedAbbrList Is Nothing Then
                     Return False
                 ElseIf UBound(Me.SelectedAbbrList) <> UBound(.SelectedAbbrList) Then
@@ -270,6 +270,8 @@ Namespace ABU.Data.Info.Parameter
                     If Not Me.ColorMode.Equals(.ColorMode) Then
                         Return False
                     ElseIf Me.Preparation <> .Preparation Then
+                        Return False
+                    ElseIf Me.Resolution <> .Resolution Then
                         Return False
                     Else
                         If Me.FileFormat <> .FileFormat Then
