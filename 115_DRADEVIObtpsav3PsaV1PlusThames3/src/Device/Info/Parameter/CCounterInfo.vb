@@ -91,8 +91,8 @@ Namespace Device.Info.Parameter
         '----------------------------------------------------------------------
         Public Function Copy() As CCounterInfo
 
-            ' The returned object is new, but through CopyToObject its four counters are the same
-            ' instances as in this one.
+            ' The returned object is new, and through CopyToObject it gets its own copies of the
+            ' counters.
             Dim info As New CCounterInfo
             Copy = CopyToObject(info)
 
@@ -106,13 +106,13 @@ Namespace Device.Info.Parameter
         '----------------------------------------------------------------------
         Public Function CopyToObject(ByVal objInfo As CCounterInfo) As CCounterInfo
 
-            ' This assigns the same four counter instances, not copies of them, so source and
-            ' target share their counters. A field changed through either one shows in both. Call
-            ' each counter's own Copy where independent counters are needed.
+            ' This assigns copies of the counters made by each counter's own Copy, so source
+            ' and target hold independent counters. CSysSizeCounter holds no value, so its
+            ' instance is shared.
             With objInfo
-                .GeneralCounter = myGeneralCounter
-                .PrintFunctionCounter = myPrintFunctionCounter
-                .ScanFunctionCounter = myScanFunctionCounter
+                .GeneralCounter = myGeneralCounter.Copy()
+                .PrintFunctionCounter = myPrintFunctionCounter.Copy()
+                .ScanFunctionCounter = myScanFunctionCounter.Copy()
                 .SysSizeCounter = mySysSizeCounter
             End With
             CopyToObject = objInfo
