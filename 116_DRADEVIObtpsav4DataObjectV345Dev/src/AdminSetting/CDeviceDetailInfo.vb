@@ -134,8 +134,8 @@ Namespace AdminSetting
         ''' <remarks>
         ''' </remarks>
         Public Function Copy() As CDeviceDetailInfo
-            ' DeviceGeneralInfo, LoadingOption, ControllerInfList and SupportFunction must not be
-            ' Nothing, or their Copy call throws.
+            ' DeviceGeneralInfo, LoadingOption, ControllerInfList, SupportFunction and
+            ' ExtensionFunction must not be Nothing, or their Copy call throws.
             Dim objInfo As New CDeviceDetailInfo
             With objInfo
                 .DeviceGeneralInfo = DeviceGeneralInfo.Copy
@@ -143,7 +143,7 @@ Namespace AdminSetting
                 .ControllerInfList = ControllerInfList.Copy
                 .SupportFunction = SupportFunction.Copy
                 If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
-                .ExtensionFunction = ExtensionFunction
+                .ExtensionFunction = ExtensionFunction.Copy
             End With
             Return objInfo
         End Function
