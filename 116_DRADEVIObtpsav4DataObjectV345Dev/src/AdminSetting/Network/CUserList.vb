@@ -173,15 +173,14 @@ Public Class CUserList
         Dim lObjItem As Parameter.CSnmpUser
 
         ' ReadWrite is checked before ReadOnly, and either entry with an auth or privacy password
-        ' enabled gives True. Both entries must exist, since members are read on the result
-        ' without a Nothing check.
+        ' enabled gives True. A missing entry is skipped.
         lObjItem = GetItemByAccessType("ReadWrite")
-        If lObjItem.IsEnableAuthPassword Or lObjItem.IsEnablePrivacyPassword Then
+        If lObjItem IsNot Nothing AndAlso (lObjItem.IsEnableAuthPassword Or lObjItem.IsEnablePrivacyPassword) Then
             Return True
         End If
 
         lObjItem = GetItemByAccessType("ReadOnly")
-        If lObjItem.IsEnableAuthPassword Or lObjItem.IsEnablePrivacyPassword Then
+        If lObjItem IsNot Nothing AndAlso (lObjItem.IsEnableAuthPassword Or lObjItem.IsEnablePrivacyPassword) Then
             Return True
         End If
 
