@@ -315,7 +315,7 @@ Namespace UserAuth
             SB.Append(Me.TrackSetting.ColorPrint.Print & vbTab)
             SB.Append(Me.TrackSetting.ColorPrint.Limit & vbTab)
 
-            SB.Append(Me.TrackSetting.ColorSend.Send & vbTab)
+            SB.Append(Me.TrackSetting.ColorSend.Send)
 
             Return SB.ToString
         End Function
