@@ -45,10 +45,14 @@ Public Class CTransferByReflection
                         '再帰構造
                         oSourceData = pSourceInfo.GetValue(inSource, Nothing)
                         oTargetData = p.GetValue(outTarget, Nothing)
-                        ' Non-string values are never assigned. The existing target object is
-                        ' filled recursively instead, so Nothing on either side leaves the
-                        ' target property as it was.
+                        ' Value-type values of a matching type are assigned directly. Any other
+                        ' existing target object is filled recursively, and Nothing on either
+                        ' side leaves the target property as it was.
                         If (oSourceData Is Nothing) OrElse (oTargetData Is Nothing) Then
+                            Continue For
+                        End If
+                        If p.PropertyType.IsValueType AndAlso p.PropertyType.IsAssignableFrom(pSourceInfo.PropertyType) Then
+                            p.SetValue(outTarget, oSourceData, Nothing)
                             Continue For
                         End If
                         Transfer(oSourceData, oTargetData)
