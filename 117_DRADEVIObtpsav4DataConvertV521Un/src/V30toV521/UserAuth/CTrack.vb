@@ -27,9 +27,9 @@ Public Class CTrack
   'then, search free object to save
   'freeObj means delete object and unused object
   With destList
-   ' Nothing is moved and 0 is returned unless at least two slots remain from intStartIndex to the
+   ' Nothing is moved and 0 is returned unless at least one slot remains from intStartIndex to the
    ' end of destList.
-   If intStartIndex < .Count - 1 Then
+   If intStartIndex < .Count Then
     For i = intStartIndex To .Count - 1
      Select Case .Item(i).EditFlag
       ' Slots flagged eNew or eFree count as free and are collected in ascending index order.
