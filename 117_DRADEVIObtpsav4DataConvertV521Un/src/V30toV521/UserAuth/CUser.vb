@@ -32,10 +32,10 @@ Namespace V30toV521.UserAuth
             cnt = 0
             Dim sourceCnt As Integer = 0
             With destList
-                ' The scan runs only while intStartIndex is below Count - 1; otherwise nothing is
-                ' written and 0 is returned. Example: with Count 5 and intStartIndex 4, there is
+                ' The scan runs only while intStartIndex is below Count; otherwise nothing is
+                ' written and 0 is returned. Example: with Count 5 and intStartIndex 5, there is
                 ' no scan.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For idx = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -61,6 +61,7 @@ Namespace V30toV521.UserAuth
                                      DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is filled in place, so the
                                     ' return value is not needed.
+                                    If sourceCnt >= cnt Then Exit For
                                     ConvertItem(source, .Item(intIdx(sourceCnt)), oAppOption)
                                     sourceCnt = sourceCnt + 1
                             End Select
@@ -128,6 +129,7 @@ Namespace V30toV521.UserAuth
                         Next
                     End With
                 End If
+                If Not source.AuthUserSetting Is Nothing Then
                 ' This reads source.AuthUserSetting and writes dest's setting, so both must be
                 ' non-Nothing here.
                 With .AuthUserSetting.ReferLicence.ReferLevelSetting
@@ -144,6 +146,7 @@ Namespace V30toV521.UserAuth
                         .ReferGroupList.Add(DestReferGroup)
                     Next
                 End With
+                End If
                 ' Uses the V30-to-V521 common helper, not the V31-to-V30 CCommon in this library.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV521.UnityToUnity.V30toV521.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
