@@ -32,9 +32,9 @@ Namespace V31toV521.UserAuth
             Dim iListCounter As Integer = 0
 
             With DirectCast(destList, v4.DataObjectV521.Device.UserAuth.CTrackInfoCollection)
-                ' Nothing is done unless at least two entries exist from intStartIndex onward. For
-                ' example, with intStartIndex 3 and Count 4, 3 < 3 fails and 0 is returned.
-                If intStartIndex < .Count - 1 Then            '移行元にある場合
+                ' Nothing is done unless at least one entry exists from intStartIndex onward. For
+                ' example, with intStartIndex 4 and Count 4, 4 <= 3 fails and 0 is returned.
+                If intStartIndex <= .Count - 1 Then            '移行元にある場合
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged Add or Delete are taken as targets, in ascending
                         ' index order. Slots with any other flag are left as they are.
