@@ -48,7 +48,7 @@ Namespace V322toV521.UserAuth
 
             With destList
                 '空きインデックスの取得
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For intCnt = intStartIndex To .Count - 1
                         ' Only items already flagged Modify or Add are reused as slots. Their
                         ' indexes are collected in ascending order and filled in that order.
