@@ -42,7 +42,7 @@ Namespace V32toV521.UserAuth
             intCount = 0
             With destList
                 'VersionUpで追加された要素には変更フラグを立てる
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For n = intStartIndex To .Count - 1
                         ' Only entries flagged EDIT_DELETE or EDIT_MODIFIED are reused as slots.
                         ' Entries with any other flag keep their current data.
@@ -73,6 +73,7 @@ Namespace V32toV521.UserAuth
                                         v3_2.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                         v3_2.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'データセット
+                                    If intCount >= intSetCount Then Exit For
                                     ConvertItem(srcItm, .Item(arySetIndexes(intCount)))
                                     intCount = intCount + 1
                             End Select
