@@ -44,7 +44,7 @@ Namespace V345toV521.UserAuth
             ' *** for init ******************************************
             With destList
                 ' makes array of storage point
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Collects the indexes of entries that may receive converted data, keeping
                     ' their order.
                     For shtStoragePoint = intStartIndex To (.Count - 1)
