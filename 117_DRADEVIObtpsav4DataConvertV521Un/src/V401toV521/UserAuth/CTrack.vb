@@ -45,9 +45,9 @@ Namespace V401toV521.UserAuth
 
             ' count update target
             With destList
-                ' This runs only when the start index is below Count - 1. Otherwise nothing is
+                ' This runs only when the start index is at most Count - 1. Otherwise nothing is
                 ' converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged New_Edited or Edited become write targets, collected
                         ' in ascending index order.
@@ -66,6 +66,7 @@ Namespace V401toV521.UserAuth
                                     ' The n-th added, edited or deleted source entry is written
                                     ' into the n-th collected destination slot. Entries are paired
                                     ' by order, not by TrackID.
+                                    If index >= copyCount Then Exit For
                                     ConvertItem(dataItem, .Item(copyIndexes(index)))
                                     index += 1
                             End Select
