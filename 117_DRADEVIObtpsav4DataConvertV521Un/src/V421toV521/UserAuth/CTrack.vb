@@ -52,9 +52,9 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is moved unless the start index is below the last position. With a start
-            ' index of Count - 1 or more, the method returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved unless the start index is within the list. With a start
+            ' index of Count or more, the method returns 0.
+            If intStartIndex < .Count Then
                 ' Only slots flagged Overwrite or AddOverwrite are collected as targets, in
                 ' ascending index order.
                 For intCount As Integer = intStartIndex To .Count - 1
