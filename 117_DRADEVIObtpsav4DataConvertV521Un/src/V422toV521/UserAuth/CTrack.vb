@@ -32,9 +32,9 @@ Namespace V422toV521.UserAuth
             Dim MoveItemCount As Integer = 0
 
             With destList
-                ' Returns 0 and leaves destList untouched unless intStartIndex is below Count - 1,
-                ' so a start index on the last item does nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Returns 0 and leaves destList untouched unless intStartIndex is at most Count - 1,
+                ' so a start index past the last item does nothing.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in index order, the destination slots flagged Update or Delete.
                     ' Only these slots are reused. For example, start 3 with flags Update, None,
                     ' Delete, Update at 3 to 6 gives slots 3, 5 and 6.
