@@ -52,12 +52,12 @@ Namespace V42toV521.UserAuth
             Dim intReserveIndex() As Integer = Nothing '更新予定インデックス配列
             Dim intCnt As Integer
             intIndex2 = 0
-            ' Nothing is done and 0 is returned unless intStartIndex is below the last index of
-            ' destList. With a 5-entry list, a start of 4 or more skips all the work.
+            ' Nothing is done and 0 is returned unless intStartIndex is at most the last index of
+            ' destList. With a 5-entry list, a start of 5 or more skips all the work.
             intCnt = 0
 
             '追加・変更・無変更 対象インデックスを控える
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
                         Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
