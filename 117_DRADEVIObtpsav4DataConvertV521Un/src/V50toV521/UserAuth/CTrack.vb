@@ -32,9 +32,9 @@ Namespace V50toV521.UserAuth
 			index = 0
 
 			With destList
-				' Returns 0 and writes nothing when intStartIndex is at or past the last index of
+				' Returns 0 and writes nothing when intStartIndex is past the last index of
 				' destList.
-				If intStartIndex >= .Count - 1 Then
+				If intStartIndex > .Count - 1 Then
 					Return index
 				End If
 
