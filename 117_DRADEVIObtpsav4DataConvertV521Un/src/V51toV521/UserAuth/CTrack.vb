@@ -36,7 +36,7 @@ Namespace V51toV521.UserAuth
             count = 0
             result = 0
             With destList
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Only rows from intStartIndex onward flagged Add or EditReplace count as free
                     ' slots.
                     For i = intStartIndex To .Count - 1
