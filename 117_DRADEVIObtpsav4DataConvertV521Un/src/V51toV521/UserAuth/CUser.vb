@@ -42,9 +42,9 @@ Namespace V51toV521.UserAuth
             Dim intEditIndex As Integer = 0
             Dim intConvertNum As New Integer
             With destList
-                ' The scan runs only when intStartIndex is below the last index; otherwise nothing
+                ' The scan runs only when intStartIndex is at most the last index; otherwise nothing
                 ' is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intDestCnt As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intDestCnt).EditFlag
                             Case v521.Device.Common.CEnumDefine.EEditFlag.Appended, v521.Device.Common.CEnumDefine.EEditFlag.Modified
