@@ -26,11 +26,11 @@ Namespace V521toV30
         Public Shared Function DataDataToV30(ByVal _DeviceData As v4.DataObjectV521.Device.CDeviceData, _
                                              ByVal _AppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption _
                                              ) As v3.DataObjectV30.Device.CDeviceData
-            ' Created before the Try so the caller always gets an object, even when a step throws.
+            ' Created before the Try and filled section by section.
             Dim _DeviceDataV30 As New v3.DataObjectV30.Device.CDeviceData
             Dim IsConvert As Boolean
-            ' Any exception ends conversion early. Sections converted before it remain, and the
-            ' final Return hands back the partial object.
+            ' Any exception ends conversion early and is passed on to the caller; no partial
+            ' object is returned.
             Try
 
                 '--------------------------
@@ -82,7 +82,7 @@ Namespace V521toV30
                 End If
                 Return _DeviceDataV30
             Catch ex As Exception
-
+                Throw
             End Try
             Return _DeviceDataV30
         End Function
