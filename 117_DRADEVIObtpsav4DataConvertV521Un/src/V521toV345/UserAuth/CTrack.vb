@@ -37,9 +37,9 @@ Namespace V521toV345.UserAuth
             Dim j As Integer = 0
             Dim k As Integer = 0
             With destList
-                ' Entries are scanned only when intStartIndex is below Count - 1, e.g. with Count
-                ' 5 the start must be 0 to 3.
-                If intStartIndex < .Count - 1 Then
+                ' Entries are scanned only when intStartIndex is below Count, e.g. with Count
+                ' 5 the start must be 0 to 4.
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' Only Add and Modify entries at or after intStartIndex become targets,
                         ' and their indexes are kept in list order.
@@ -56,12 +56,13 @@ Namespace V521toV345.UserAuth
                     If j > 0 Then
                         ' Each source flagged None, Delete or All takes the next collected slot in
                         ' list order; sources with other flags take none, and tmp holds only j
-                        ' slots.
+                        ' slots, so once they are used up the remaining sources are skipped.
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If k >= j Then Exit For
                                     ConvertItem(source, destList(tmp(k)))
                                     k += 1
                             End Select
