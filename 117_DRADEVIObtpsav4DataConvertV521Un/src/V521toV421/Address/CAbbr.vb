@@ -44,9 +44,9 @@ Namespace V521toV421.Address
             Dim j As Integer = 0
             Dim Abbrinfo As DataObjectV521.Device.Address.CAbbr
             With destList
-                ' Exit Function here returns 0, the Integer default, whenever intStartIndex is at
-                ' or beyond the last index of destList.
-                If intStartIndex >= (.Count - 1) Then
+                ' Exit Function here returns 0, the Integer default, whenever intStartIndex is
+                ' beyond the last index of destList.
+                If intStartIndex > (.Count - 1) Then
                     Exit Function
                 End If
                 ' Collect the indexes of Add and Update slots and skip every other flag. For
