@@ -53,9 +53,9 @@ Namespace V521toV421.UserAuth
 
             ' listArgsを検索し、追加分、変更分をarrListに入れておく。
             With destList
-                ' The scan runs only when intStartIndex is below the last index. Otherwise nothing
+                ' The scan runs only when intStartIndex is not past the last index. Otherwise nothing
                 ' is overwritten and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         ' Collects, in order, the indexes of destination items flagged Add or
                         ' Update. These are the slots that later receive source data.
