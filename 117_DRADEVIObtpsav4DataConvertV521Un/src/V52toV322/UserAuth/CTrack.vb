@@ -36,7 +36,7 @@ Namespace V52toV322.UserAuth
 
             'DestListの編集フラグを参照し、Updateされるインスタンスをリストアップする
             With destList
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For intListCounter = intStartIndex To .Count - 1
                         ' Only Delete and Empty slots are reusable. Their empty Case branches fall
                         ' through to the recording below, and every other flag skips the slot.
@@ -65,6 +65,7 @@ Namespace V52toV322.UserAuth
                                      Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      Device.Common.CEnumDefine.EEditFlag.Appended
                                     'Source Data がUpdateもしくはCreate時はdestの定義フィールドのみを変更する
+                                    If intDestCounter >= intEditDestLength Then Exit For
                                     ConvertItem(sourceItem, .Item(editDestList(intDestCounter)))
                                     intDestCounter = intDestCounter + 1
                             End Select
