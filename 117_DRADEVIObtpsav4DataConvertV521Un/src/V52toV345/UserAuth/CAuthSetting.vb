@@ -229,8 +229,8 @@ Public Class CAuthSetting
 
                         ' Overwrites the IsPrint values copied above. If print, print-send or copy
                         ' is "All" or "BlackOnly", both flags become True. Otherwise ColorPrint is
-                        ' True and BwPrint is False. For example, print "Off", print-send "Off",
-                        ' copy "BlackOnly" gives True and True; all three "Off" gives True and
+                        ' False and BwPrint is False. For example, print "Off", print-send "Off",
+                        ' copy "BlackOnly" gives True and True; all three "Off" gives False and
                         ' False.
                         If .EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All" Then
 
@@ -245,7 +245,7 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = True
 
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
