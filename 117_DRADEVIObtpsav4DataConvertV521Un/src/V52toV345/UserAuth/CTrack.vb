@@ -38,9 +38,9 @@ Public Class CTrack
 
         With destList
 
-            ' The strict comparison means nothing is refilled when intStartIndex is Count - 1 or
-            ' beyond. For example, Count 5 with a start of 4 returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is refilled when intStartIndex is Count or
+            ' beyond. For example, Count 5 with a start of 5 returns 0.
+            If intStartIndex <= .Count - 1 Then
 
                 For i = intStartIndex To .Count - 1
 
@@ -66,6 +66,7 @@ Public Class CTrack
                         ' entry at index ary(j).
                         Select Case source.EditFlag
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
+                                If j >= intCount Then Exit For
                                 ConvertItem(source, .Item(ary(j)))
                                 j = j + 1
                             Case CEnumDefine.EEditFlag.Deleted
