@@ -72,6 +72,7 @@ Namespace V52toV401.UserAuth
 
                     If (intTempCount > 0) Then
                         For Each sourceTrackInfo As CTrackInfo In sourceList
+                            If (intTempArrayIndex >= intTempCount) Then Exit For
                             Select Case sourceTrackInfo.EditFlag
                                 ' Only sources flagged None, Added or Edited are written; any
                                 ' other source is skipped and uses up no free slot.
