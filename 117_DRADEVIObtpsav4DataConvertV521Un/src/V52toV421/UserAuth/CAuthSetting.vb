@@ -264,11 +264,11 @@ Namespace V52toV421.UserAuth
                     End Select
 
                     ' Both IsPrint flags are derived from the print, print-send and copy options,
-                    ' replacing the values copied earlier. Any "All" or "BlackOnly" among them
-                    ' allows both color and black-and-white. Otherwise color stays allowed and
-                    ' black-and-white is denied. Example: Print "Off", PrintSend "BlackOnly" and
-                    ' Copy "Off" give both True. All three "Off" give ColorPrint True and BwPrint
-                    ' False.
+                    ' replacing the values copied earlier. Any "All" among them allows both color
+                    ' and black-and-white; failing that, any "BlackOnly" allows black-and-white
+                    ' only. Otherwise color stays allowed and black-and-white is denied. Example:
+                    ' Print "Off", PrintSend "BlackOnly" and Copy "Off" give ColorPrint False and
+                    ' BwPrint True. All three "Off" give ColorPrint True and BwPrint False.
                     If source.PublicUserSetting.FunctionLimit.EnablePrint2 = "All" OrElse _
                         source.PublicUserSetting.FunctionLimit.EnablePrintSend2 = "All" OrElse _
                         source.PublicUserSetting.FunctionLimit.EnableCopy2 = "All" Then
@@ -277,7 +277,7 @@ Namespace V52toV421.UserAuth
                     ElseIf source.PublicUserSetting.FunctionLimit.EnablePrint2 = "BlackOnly" OrElse _
                         source.PublicUserSetting.FunctionLimit.EnablePrintSend2 = "BlackOnly" OrElse _
                         source.PublicUserSetting.FunctionLimit.EnableCopy2 = "BlackOnly" Then
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
