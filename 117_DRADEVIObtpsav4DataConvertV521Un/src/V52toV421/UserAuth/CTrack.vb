@@ -36,10 +36,10 @@ Namespace V52toV421.UserAuth
             Dim intModifyIndex As Integer = 0
             Dim intSourceIndex As Integer = 0
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index, so a start at the
-                ' last slot, or at or past the end of the list, returns 0 and leaves destList
+                ' Nothing is moved unless intStartIndex is within the list, so a start at or past
+                ' the end of the list returns 0 and leaves destList
                 ' untouched.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     '-- 変更元コレクションの中でModify/Delete(Modify)対象となるIndexを保持する
                     For intOriginalIndex = intStartIndex To (.Count - 1)
                         Select Case .Item(intOriginalIndex).EditFlag
