@@ -29,7 +29,7 @@ Public Class CTrack
         With destList
 
             '更新先インデックス設定
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' The slots to overwrite are the ADD or NONE items from intStartIndex onward, in
                 ' list order.
                 For i = intStartIndex To .Count - 1
