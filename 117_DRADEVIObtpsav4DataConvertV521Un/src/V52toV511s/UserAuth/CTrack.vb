@@ -77,7 +77,7 @@ Namespace V52toV511s.UserAuth
 			With destList
 
 				'トラックの数だけ既存データのコピーに対して、未設定の
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For index = intStartIndex To .Count - 1
 						' Only Normal or Move slots may be overwritten. Slots already carrying
 						' Add, Modify or Delete are kept.
