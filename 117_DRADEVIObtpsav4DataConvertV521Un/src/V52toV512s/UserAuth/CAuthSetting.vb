@@ -232,13 +232,13 @@ Namespace V52toV512s.UserAuth
 								dest.PublicUserSetting.ColorPrint.IsPrint = False
 								dest.PublicUserSetting.BwPrint.IsPrint = False
 							End If
-							' Sending is turned off only when both scan and fax send are "Off".
+							' Color sending is turned on only when scan or fax send is "All".
 							' For example, scan "Off" with fax send "All" gives True.
-							If .EnableScan2() = "Off" AndAlso _
-							 .EnableFaxSend2() = "Off" Then
-								dest.PublicUserSetting.ColorSend.IsSend = False
-							Else
+							If .EnableScan2() = "All" OrElse _
+							 .EnableFaxSend2() = "All" Then
 								dest.PublicUserSetting.ColorSend.IsSend = True
+							Else
+								dest.PublicUserSetting.ColorSend.IsSend = False
 							End If
 
 						End With
