@@ -49,9 +49,9 @@ Public Class CTrack
         c = 0
         j = 0
         With destList
-            ' Runs only when intStartIndex is below Count - 1, so nothing is refilled when the
-            ' start is the last index or beyond.
-            If intStartIndex < .Count - 1 Then
+            ' Runs only when intStartIndex is below Count, so nothing is refilled when the
+            ' start is beyond the last index.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ' Collects, in order, the positions of Update or Add entries from
                     ' intStartIndex on; these are the slots that get refilled.
