@@ -51,9 +51,9 @@ Namespace V52toV521.UserAuth
             Dim intReturnVal As Integer
             Dim j As Integer = 0
 
-            ' Overwriting only runs when at least two destination entries lie from intStartIndex
+            ' Overwriting only runs when at least one destination entry lies from intStartIndex
             ' onward. Otherwise nothing is written and the result is 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intCount = intStartIndex To destList.Count - 1
                     ' This collects, in index order, the destination positions whose flag is
                     ' eModify or eNone. Entries with any other flag get no source data. For
