@@ -220,6 +220,7 @@ Namespace Address
 			' defaults.
 			myJobCommonConfiguration.SetDefault()
 			myScanConfiguration.SetDefault()
+			myPrintConfiguration.SetDefault()
 			mySendConfiguration.SetDefault()
 			myFaxConfiguration.SetDefault()
 		End Sub
