@@ -197,7 +197,9 @@ Partial Public Class CompleteWizardPanel
         ' Remembers the selected row so that a click or key press on empty space can restore it in
         ' the next call. Together with the block above, this keeps one row selected for the log
         ' button.
-        m_BeforeSelectedIndex = Me.lstDevice.SelectedIndices(0)
+        If Me.lstDevice.SelectedIndices.Count > 0 Then
+            m_BeforeSelectedIndex = Me.lstDevice.SelectedIndices(0)
+        End If
     End Sub
 
     Private Sub lstDevice_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles lstDevice.KeyUp
