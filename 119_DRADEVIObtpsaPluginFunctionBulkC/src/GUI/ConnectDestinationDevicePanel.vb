@@ -339,6 +339,9 @@ Public Class ConnectDestinationDevicePanel
             Dim bolDoCustomPattern As Boolean = m_WizardSetting.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.CustomPattern).DoLoad
             newAccess = New CBulkCopyDestinationConfirm(CWizardSetting.GetLogFolder, bolDoAuth, bolDoAddress, _
                                     _VLANCase, _DeviceInfo)
+            SyncLock m_AccessInfoTable
+                m_AccessInfoTable(newAccess) = _DeviceInfo
+            End SyncLock
             newAccess.HostAddress = _DeviceInfo.HostAddress
             newAccess.SysOID = _DeviceInfo.SysObjectId
             newAccess.RegisteredMfpName = _DeviceInfo.RegisterName
@@ -360,6 +363,9 @@ Public Class ConnectDestinationDevicePanel
 
             newAccess.Execute()
         Catch ex As Exception
+            If newAccess Is Nothing Then
+                Me.BeginInvoke(New setLoadErrorDelegate(AddressOf setLoadError), New Object() {_DeviceInfo})
+            End If
         End Try
 
         Return newAccess
@@ -477,10 +483,35 @@ Public Class ConnectDestinationDevicePanel
 
             Dim dr As New updateLoadResultDelegate(AddressOf updateLoadResult)
 
-            Me.BeginInvoke(dr, New Object() {device})
+            If device IsNot Nothing Then
+                Me.BeginInvoke(dr, New Object() {device})
+            End If
         Catch ex As Exception
         End Try
     End Sub
+
+    Private Delegate Sub setLoadErrorDelegate(ByVal _DeviceInfo As CDeviceManagementInfo)
+    Private Sub setLoadError(ByVal _DeviceInfo As CDeviceManagementInfo)
+        Dim both As Boolean = lstVLANBothSupportHostAddress.Contains(_DeviceInfo.HostAddress)
+        For Each info As CDeviceManagementInfo In m_WizardSetting.TargetDeviceManagementInfoList
+            If _DeviceInfo.HostAddress.Equals(info.HostAddress) AndAlso info.IsSelected2 AndAlso (both OrElse info Is _DeviceInfo) Then
+                info.ResultStatus = CDeviceManagementInfo.EResultStatus.ACCESS_ERROR
+                RaiseEvent OnChangeDeviceManagementInfo(info)
+                Dim item As ListViewItem
+                If info.TypeOfNetwork = "NW2" Then
+                    item = getTargetItemVLAN(info.HostAddress)
+                Else
+                    item = getTargetItem(info.HostAddress)
+                End If
+                If item IsNot Nothing Then
+                    item.Text = My.Resources.DRADEVIO_bt_psa_PluginFunction_BulkCopyPlus_IExecutableTaskErrorCodeCONNECT
+                    item.StateImageIndex = IMG_INDEX_ERROR
+                End If
+            End If
+        Next
+    End Sub
+
+    Private m_AccessInfoTable As New Dictionary(Of CAbstractMfpAccess, CDeviceManagementInfo)
     ''' <summary>
     ''' These are host addresses whose NW1 and NW2 rows are loaded by one access and share progress.
     ''' </summary>
@@ -633,8 +664,14 @@ Public Class ConnectDestinationDevicePanel
         sMsg = ""
         sMsg2 = ""
 
+        Dim loadedInfo As CDeviceManagementInfo = Nothing
+        SyncLock m_AccessInfoTable
+            m_AccessInfoTable.TryGetValue(_AbstractMfpAccess, loadedInfo)
+        End SyncLock
+
         For Each info As CDeviceManagementInfo In m_WizardSetting.TargetDeviceManagementInfoList
-            If hostAddress.Equals(info.HostAddress) AndAlso info.IsSelected2 Then
+            If hostAddress.Equals(info.HostAddress) AndAlso info.IsSelected2 AndAlso _
+                (loadedInfo Is Nothing OrElse info Is loadedInfo OrElse lstVLANBothSupportHostAddress.Contains(hostAddress)) Then
                 ' NW1 and "-" entries take their status from Result, and NW2 entries from
                 ' ResultVLAN. One paired access therefore settles both rows in a single call.
                 If info.TypeOfNetwork = "NW1" Or info.TypeOfNetwork = "-" Then
