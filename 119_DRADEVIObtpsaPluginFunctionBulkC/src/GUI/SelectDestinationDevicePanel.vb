@@ -459,6 +459,8 @@ Public Class SelectDestinationDevicePanel
                 If m_WizardSetting.TargetDeviceManagementInfoList(i).IsSelected2 = True AndAlso m_WizardSetting.TargetDeviceManagementInfoList(i).ResultStatus = v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo.EResultStatus.Fault Then
                     If m_WizardSetting.TargetDeviceManagementInfoList(i).FaultStatus = v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo.EFaultStatus.BulkCopyPolicyError Then
                         listItem.Text = My.Resources.DRADEVIO_bt_psa_PluginFunction_BulkCopyPlus_IExecutableTaskErrorCodeAUTH_NOT_NONE
+                    ElseIf m_WizardSetting.TargetDeviceManagementInfoList(i).FaultStatus = v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo.EFaultStatus.NotSunSNMP Then
+                        listItem.Text = My.Resources.DRADEVIO_bt_psa_PluginFunction_BulkCopyPlus_CommonConfirmConnectNotSupport
                     Else
                         listItem.Text = My.Resources.DRADEVIO_bt_psa_PluginFunction_BulkCopyPlus_CommonConfirmConnectError
                     End If
