@@ -300,7 +300,7 @@ Namespace GUI
             ' from a local file.
             If deviceManagementInfo.AdminInfo.SavePassword = False _
             AndAlso deviceManagementInfo.IsLocalFileManagement = False Then
-                Dim fAdminPassword_dia As New CommonForm.FAdminPassword
+                Using fAdminPassword_dia As New CommonForm.FAdminPassword
                 fAdminPassword_dia.TargetDeviceManagementInfo = deviceManagementInfo
                 CFormUtility.SetChildFormPosition(Me.ParentForm, fAdminPassword_dia)
 
@@ -312,6 +312,7 @@ Namespace GUI
                 ' The dialog's edited data is taken as a copy; it reaches the list only at the
                 ' write-back below, so nothing changes if the steps in between fail.
                 deviceManagementInfo = fAdminPassword_dia.TargetDeviceManagementInfo.Copy()
+                End Using
             End If
             ' Only one device may be the source, so every entry is deselected and its status reset
             ' to NONE. Resetting the status is what lets Next become available once a source is
@@ -607,6 +608,7 @@ Namespace GUI
                 index = Convert.ToInt32(listItem.Tag)
                 deviceManagementInfo = Me.m_WizardSetting.TargetDeviceManagementInfoList.Item(index)
                 fAdminPassword_dia = New CommonForm.FAdminPassword
+                Try
                 fAdminPassword_dia.TargetDeviceManagementInfo = deviceManagementInfo
                 CFormUtility.SetChildFormPosition(Me.ParentForm, fAdminPassword_dia)
 
@@ -623,6 +625,9 @@ Namespace GUI
                     updateSelectedLabel()
                     updateButtonEnableDisable()
                 End If
+                Finally
+                    fAdminPassword_dia.Dispose()
+                End Try
             Next
         End Sub
 
