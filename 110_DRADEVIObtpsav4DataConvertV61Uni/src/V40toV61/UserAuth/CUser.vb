@@ -113,8 +113,12 @@ Public Class CUser
             If source.AuthUserSetting IsNot Nothing Then
                 ' This replaces the whole setting object, so it must run before the card data and
                 ' reference settings below are written onto it. Otherwise they would be lost with
-                ' the old object.
+                ' the old object. The card data of the old object is kept for a biometric user.
+                Dim oOldSetting As V61Device.UserAuth.Parameter.CAuthUserSetting = .AuthUserSetting
                 .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                If oOldSetting IsNot Nothing Then
+                    .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
+                End If
             End If
 
             '基本認証情報
