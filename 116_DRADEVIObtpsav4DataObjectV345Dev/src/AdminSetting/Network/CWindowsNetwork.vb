@@ -174,6 +174,9 @@ Namespace AdminSetting.Network
                 If Me.DirectHosting.Equals(.DirectHosting) = False Then
                     Return False
                 End If
+                If Me.IsEnable <> .IsEnable Then
+                    Return False
+                End If
             End With
             Return True
         End Function
