@@ -106,7 +106,9 @@ Namespace V31toV53.UserAuth
 			If Not source.AuthUserSetting Is Nothing Then
 				' The existing AuthUserSetting is replaced by a new object rather than updated in
 				' place, so values not set by ConvertAuthUserSetting are lost.
+				Dim oOldSetting As CAuthUserSetting = obj.AuthUserSetting
 				obj.AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+				If oOldSetting IsNot Nothing Then obj.AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
 			End If
 			' DataObject Name
 			If Not source.UserAuthData Is Nothing Then

@@ -119,7 +119,9 @@ Namespace V31toV61.UserAuth
             With dest
                 '    '// 特記事項無し(プロパティ名変換のみ)
 
+                Dim oOldSetting As v4.DataObjectV61.Device.UserAuth.Parameter.CAuthUserSetting = .AuthUserSetting
                 If Not source.AuthUserSetting Is Nothing Then .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                If oOldSetting IsNot Nothing Then .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
 
                 If Not source.UserAuthData Is Nothing Then
                     ' This writes into the UserAuthData object dest already holds; nothing here

@@ -90,7 +90,9 @@ Public Class CUser
         If source.AuthUserSetting IsNot Nothing Then
             ' Passing Nothing makes a new setting object every time, so any AuthUserSetting
             ' already on dest is replaced rather than updated.
+            Dim oOldSetting As V53Device.UserAuth.Parameter.CAuthUserSetting = destItem.AuthUserSetting
             destItem.AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+            If oOldSetting IsNot Nothing Then destItem.AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
         End If
 
         'System権限はデータ返却されないため変換処理は動作せず

@@ -75,8 +75,10 @@ Public Class CUser
             ' Top
             If source.AuthUserSetting IsNot Nothing Then
                 ' Passing Nothing always creates a new setting object, so a reused slot does not
-                ' keep its previous user settings.
+                ' keep its previous user settings, its card data aside.
+                Dim oOldSetting As CAuthUserSetting = .AuthUserSetting
                 .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                If oOldSetting IsNot Nothing Then .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
             End If
 
 

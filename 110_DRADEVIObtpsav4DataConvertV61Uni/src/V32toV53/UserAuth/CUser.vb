@@ -79,7 +79,9 @@ Namespace V32toV53.UserAuth
                 If source.AuthUserSetting IsNot Nothing Then
                     ' Always replaces the destination's AuthUserSetting with a newly built object
                     ' rather than updating the existing one.
+                    Dim oOldSetting As CAuthUserSetting = .AuthUserSetting
                     .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                    If oOldSetting IsNot Nothing Then .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
                 End If
                 '
                 If source.UserAuthData IsNot Nothing Then

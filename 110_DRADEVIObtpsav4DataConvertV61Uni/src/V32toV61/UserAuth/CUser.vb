@@ -128,8 +128,10 @@ Namespace V32toV61.UserAuth
                 '利用者権限情報(CUser)はV30からなし
                 'Thisが所有している認証利用者を試験的に空渡し
                 refAuthUserSetting = Nothing
+                Dim oOldSetting As CAuthUserSetting = destRef.AuthUserSetting
                 destRef.AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, _
                     refAuthUserSetting, oAppOption)
+                If oOldSetting IsNot Nothing Then destRef.AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
             End If
 
             '認証ユーザーパラメータ

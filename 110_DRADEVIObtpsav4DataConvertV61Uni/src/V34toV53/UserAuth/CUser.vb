@@ -102,8 +102,10 @@ Namespace V34toV53.UserAuth
                 '認証ユーザー設定
                 If source.AuthUserSetting IsNot Nothing Then
                     ' Passing Nothing always creates a fresh setting, so any setting already held
-                    ' by dest is discarded.
+                    ' by dest is discarded, its card data aside.
+                    Dim oOldSetting As CAuthUserSetting = .AuthUserSetting
                     .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                    If oOldSetting IsNot Nothing Then .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
                 End If
 
                 '認証データ

@@ -102,8 +102,10 @@ Namespace V34toV61.UserAuth
                     ' Passing Nothing builds a fresh setting that replaces dest.AuthUserSetting,
                     ' including on updates. Anything set on the old object before this line is
                     ' lost.
+                    Dim oOldSetting As DestParameter.CAuthUserSetting = .AuthUserSetting
                     .AuthUserSetting = _
                         ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                    If oOldSetting IsNot Nothing Then .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
                 End If
 
                 ' UserAuthData

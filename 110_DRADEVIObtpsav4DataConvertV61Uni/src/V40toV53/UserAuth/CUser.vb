@@ -105,7 +105,9 @@ Namespace V40toV53.UserAuth
                 If Not source.AuthUserSetting Is Nothing Then
                     ' Nothing is passed as the target, so AuthUserSetting is always replaced by a
                     ' new object, even when dest was supplied.
+                    Dim oOldSetting As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CAuthUserSetting = .AuthUserSetting
                     .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
+                    If oOldSetting IsNot Nothing Then .AuthUserSetting.CardAuthData = oOldSetting.CardAuthData
                 End If
                 If Not source.UserAuthData Is Nothing Then
                     With .UserAuthData
