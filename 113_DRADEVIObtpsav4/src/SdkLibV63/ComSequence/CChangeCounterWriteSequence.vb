@@ -134,8 +134,9 @@ Namespace SdkLibV63.ComSequence
 				' with USER_CANCEL.
 				If auditLogStatus = CSdkSequence.EAuditLogStatus.Full Then
 					Dim SM As New CMessageBox
-					progressResume()
+					progressSuspend()
 					CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+					progressResume()
 					LastError = ESDKLIBERROR.USER_CANCEL
 					Return False
 				ElseIf auditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then
@@ -399,6 +400,7 @@ Namespace SdkLibV63.ComSequence
 				Return True
 
 			Catch ex As Exception
+				If LastError = ESDKLIBERROR.NO_ERROR Then LastError = ESDKLIBERROR.UNKNOWN
 				Return False
 
 			Finally

@@ -886,7 +886,7 @@ Public Class CDetailInfoLoadSequence
         Catch ex As Exception
 
         End Try
-        Return Nothing
+        Return True
     End Function 'UpdateCardTypeForMnvZeus5th
     'アリア２で追加--------EEE
 

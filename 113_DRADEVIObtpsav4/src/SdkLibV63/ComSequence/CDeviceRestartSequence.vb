@@ -304,6 +304,7 @@ Public Class CDeviceRestartSequence
             Return True
 
         Catch ex As Exception
+            If LastError = ESDKLIBERROR.NO_ERROR Then LastError = ESDKLIBERROR.UNKNOWN
             Return False
 
         Finally
@@ -320,8 +321,7 @@ Public Class CDeviceRestartSequence
 
                 Else
 
-                    ' GetLastOpenApiError is skipped when no error code was set. An exception
-                    ' thrown after NO_ERROR was assigned leaves the code unchanged.
+                    ' GetLastOpenApiError is skipped when no error code was set.
                     If LastError <> ESDKLIBERROR.NO_ERROR Then
                         GetLastOpenApiError()
                     End If
