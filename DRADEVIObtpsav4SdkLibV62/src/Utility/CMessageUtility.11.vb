@@ -70,9 +70,9 @@ Namespace Utility
                         ElseIf "FelicaPrivate".Equals(_CardType) Then
                             intLength = 16
                         ElseIf "Multiple".Equals(_CardType) Then
-                            ' With Integer.MaxValue, ReDim Preserve below would try to size the
-                            ' array to that many bytes.
-                            intLength = Integer.MaxValue
+                            ' With 0, ReDim Preserve below is skipped and the decoded data keeps
+                            ' its own length.
+                            intLength = 0
                         ElseIf "Android".Equals(_CardType) Then
                             intLength = 16
                         Else
@@ -278,6 +278,7 @@ Namespace Utility
 
                 '暗号化した文字列をファイルから読み込む
                 fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                If userInfo.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Multiple Then intLength = CInt(fs.Length)
                 Dim cipherBin() As Byte = New Byte(intLength - 1) {}
                 ' The buffer starts zero-filled, and bytes that Read does not fill stay zero. For
                 ' example, Felica reserves 8 bytes; a 5-byte file leaves 3 trailing zeros in

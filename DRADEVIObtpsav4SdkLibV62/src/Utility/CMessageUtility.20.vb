@@ -439,17 +439,20 @@ Partial Public Class CMessageUtility
         Dim xmlElement As Xml.XmlElement
 
         Try
-            ' This clears CN on the caller's object, not on a copy.
+            ' This clears CN on a copy, not on the caller's object.
+            target = target.Copy
             target.WebService.WebService.VerificationStrength.CN = Nothing
             Dim messageXml As String = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DRADEVIO.bt.psa.v4.DataObjectV62.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
             xmlDoc.LoadXml(messageXml)
             'UI No.120_WebシステムファイルとPDFカスタムボックスファイルのフォーマットの不整合---Start
             xmlNodeList = xmlDoc.SelectNodes("//ProxySettingList/ProxySetting")
             'UI No.120_WebシステムファイルとPDFカスタムボックスファイルのフォーマットの不整合---End
-            xmlContainerNode = xmlNodeList(0).ParentNode
-            xmlElement = xmlDoc.CreateElement("ArraySize")
-            xmlElement.InnerText = xmlNodeList.Count.ToString
-            xmlContainerNode.InsertBefore(xmlElement, xmlContainerNode.FirstChild)
+            If xmlNodeList.Count > 0 Then
+                xmlContainerNode = xmlNodeList(0).ParentNode
+                xmlElement = xmlDoc.CreateElement("ArraySize")
+                xmlElement.InnerText = xmlNodeList.Count.ToString
+                xmlContainerNode.InsertBefore(xmlElement, xmlContainerNode.FirstChild)
+            End If
             ' InnerXml of the document keeps the WebService wrapper element, unlike the
             ' TcpipGeneral messages.
             messageXml = xmlDoc.InnerXml

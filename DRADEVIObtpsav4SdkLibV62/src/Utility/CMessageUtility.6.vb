@@ -110,11 +110,9 @@ Partial Public Class CMessageUtility
                         Machinesetting.Index = xmlnode.Value
                     End If
 
-                    ' Address is paired by position in the document, with // between Machine and
-                    ' Address so the text may sit at any depth below Machine. Item returns Nothing
-                    ' when count is past the last match, which leaves Address unset instead of
-                    ' throwing.
-                    xmlnode = item.SelectNodes("//Machine//Address/text()", mng).Item(count)
+                    ' Address is also read from this Machine's own element, with .// so the text
+                    ' may sit at any depth below Machine. A missing Address leaves it unset.
+                    xmlnode = item.SelectSingleNode(".//Address/text()", mng)
                     If Not xmlnode Is Nothing Then
                         Machinesetting.Address = xmlnode.Value
                     End If

@@ -324,11 +324,11 @@ Partial Public Class CMessageUtility
             TonerStatusList = New DataObjectV62.Device.AdminInfo.PartStatus.CTonerStatusList
             For Each xn As XmlNode In xmlNodeList
                 TonerStatus = New DataObjectV62.Device.AdminInfo.PartStatus.CTonerStatus
-                TonerStatus.Color = isNullStr(xn.SelectNodes("//TonerStatus/Color/text()", xmlNamespaceManager).Item(t))
-                TonerStatus.Exist = isNullStr(xn.SelectNodes("//TonerStatus/Exist/text()", xmlNamespaceManager).Item(t))
-                TonerStatus.LevelPer = isNullStr(xn.SelectNodes("//TonerStatus/LevelPer/text()", xmlNamespaceManager).Item(t))
-                TonerStatus.Status = isNullStr(xn.SelectNodes("//TonerStatus/Status/text()", xmlNamespaceManager).Item(t))
-                TonerStatus.TemporaryRescue = isNullStr(xn.SelectNodes("//TonerStatus/TemporaryRescue/text()", xmlNamespaceManager).Item(t))
+                TonerStatus.Color = isNullStr(xn.SelectSingleNode("Color/text()", xmlNamespaceManager))
+                TonerStatus.Exist = isNullStr(xn.SelectSingleNode("Exist/text()", xmlNamespaceManager))
+                TonerStatus.LevelPer = isNullStr(xn.SelectSingleNode("LevelPer/text()", xmlNamespaceManager))
+                TonerStatus.Status = isNullStr(xn.SelectSingleNode("Status/text()", xmlNamespaceManager))
+                TonerStatus.TemporaryRescue = isNullStr(xn.SelectSingleNode("TemporaryRescue/text()", xmlNamespaceManager))
                 TonerStatusList.Add(TonerStatus.Copy)
                 t += 1
             Next
@@ -358,15 +358,15 @@ Partial Public Class CMessageUtility
             AdfStatus.Type = xmlDocument.SelectSingleNode("//Adf/Type/text()", xmlNamespaceManager).Value
             xmlNode = xmlDocument.SelectSingleNode("//Adf/Open")
             If Not (xmlNode Is Nothing) Then
-                AdfStatus.Open = xmlNode.Value
+                AdfStatus.Open = xmlNode.InnerText
             End If
             xmlNode = xmlDocument.SelectSingleNode("//Adf/PaperExist")
             If Not (xmlNode Is Nothing) Then
-                AdfStatus.PaperExist = xmlNode.Value
+                AdfStatus.PaperExist = xmlNode.InnerText
             End If
             xmlNode = xmlDocument.SelectSingleNode("//Adf/TemporaryRescue")
             If Not (xmlNode Is Nothing) Then
-                AdfStatus.TemporaryRescue = xmlNode.Value
+                AdfStatus.TemporaryRescue = xmlNode.InnerText
             End If
             Return True
         Catch ex As Exception
@@ -459,11 +459,11 @@ Partial Public Class CMessageUtility
             Hdd.Exist = xmlDocument.SelectSingleNode("//Hdd/Exist/text()", xmlNamespaceManager).Value
             xmlNode = xmlDocument.SelectSingleNode("//Hdd/Status")
             If Not (xmlNode Is Nothing) Then
-                Hdd.Status = xmlNode.Value
+                Hdd.Status = xmlNode.InnerText
             End If
             xmlNode = xmlDocument.SelectSingleNode("//Hdd/TemporaryRescue")
             If Not (xmlNode Is Nothing) Then
-                Hdd.TemporaryRescue = xmlNode.Value
+                Hdd.TemporaryRescue = xmlNode.InnerText
             End If
             Return True
         Catch ex As Exception

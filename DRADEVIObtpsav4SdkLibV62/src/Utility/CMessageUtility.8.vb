@@ -297,23 +297,22 @@ Namespace Utility
                     Dim ComsumableInfo As DataObjectV62.Device.AdminInfo.Comsumable.CConsumable _
                         = New DataObjectV62.Device.AdminInfo.Comsumable.CConsumable()
 
-                    ' The n-th Consumable is paired with the n-th text of each path across the
-                    ' whole document. isNullStr receives Nothing where that index has no text
-                    ' node.
-                    ComsumableInfo.Color = isNullStr(userboxInfoNode.SelectNodes("//Consumable/Color/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.Name = isNullStr(userboxInfoNode.SelectNodes("//Consumable/Name/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.Type = isNullStr(userboxInfoNode.SelectNodes("//Consumable/Type/text()", nameSpaceManager).Item(UserBoxListCount))
+                    ' Each path is read within this Consumable. isNullStr receives Nothing where
+                    ' it has no text node.
+                    ComsumableInfo.Color = isNullStr(userboxInfoNode.SelectSingleNode("Color/text()", nameSpaceManager))
+                    ComsumableInfo.Name = isNullStr(userboxInfoNode.SelectSingleNode("Name/text()", nameSpaceManager))
+                    ComsumableInfo.Type = isNullStr(userboxInfoNode.SelectSingleNode("Type/text()", nameSpaceManager))
 
-                    ComsumableInfo.CurrentLevel.LevelPer = isNullStr(userboxInfoNode.SelectNodes("//Consumable/CurrentLevel/LevelPer/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.CurrentLevel.LevelState = isNullStr(userboxInfoNode.SelectNodes("//Consumable/CurrentLevel/LevelState/text()", nameSpaceManager).Item(UserBoxListCount))
+                    ComsumableInfo.CurrentLevel.LevelPer = isNullStr(userboxInfoNode.SelectSingleNode("CurrentLevel/LevelPer/text()", nameSpaceManager))
+                    ComsumableInfo.CurrentLevel.LevelState = isNullStr(userboxInfoNode.SelectSingleNode("CurrentLevel/LevelState/text()", nameSpaceManager))
 
-                    ComsumableInfo.StartDate.Year = isNullStr(userboxInfoNode.SelectNodes("//Consumable/StartDate/Year/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.StartDate.Month = isNullStr(userboxInfoNode.SelectNodes("//Consumable/StartDate/Month/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.StartDate.Day = isNullStr(userboxInfoNode.SelectNodes("//Consumable/StartDate/Day/text()", nameSpaceManager).Item(UserBoxListCount))
+                    ComsumableInfo.StartDate.Year = isNullStr(userboxInfoNode.SelectSingleNode("StartDate/Year/text()", nameSpaceManager))
+                    ComsumableInfo.StartDate.Month = isNullStr(userboxInfoNode.SelectSingleNode("StartDate/Month/text()", nameSpaceManager))
+                    ComsumableInfo.StartDate.Day = isNullStr(userboxInfoNode.SelectSingleNode("StartDate/Day/text()", nameSpaceManager))
 
-                    ComsumableInfo.EndForecast.Year = isNullStr(userboxInfoNode.SelectNodes("//Consumable/EndForecast/Year/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.EndForecast.Month = isNullStr(userboxInfoNode.SelectNodes("//Consumable/EndForecast/Month/text()", nameSpaceManager).Item(UserBoxListCount))
-                    ComsumableInfo.EndForecast.Day = isNullStr(userboxInfoNode.SelectNodes("//Consumable/EndForecast/Day/text()", nameSpaceManager).Item(UserBoxListCount))
+                    ComsumableInfo.EndForecast.Year = isNullStr(userboxInfoNode.SelectSingleNode("EndForecast/Year/text()", nameSpaceManager))
+                    ComsumableInfo.EndForecast.Month = isNullStr(userboxInfoNode.SelectSingleNode("EndForecast/Month/text()", nameSpaceManager))
+                    ComsumableInfo.EndForecast.Day = isNullStr(userboxInfoNode.SelectSingleNode("EndForecast/Day/text()", nameSpaceManager))
 
                     ConsumableList.Add(ComsumableInfo.Copy)
                     UserBoxListCount = UserBoxListCount + 1

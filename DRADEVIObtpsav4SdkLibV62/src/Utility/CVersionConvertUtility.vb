@@ -215,10 +215,9 @@ Namespace Utility
 
                 ' This step runs after the mode switch and before the notification step. A backup
                 ' whose FaxCapability is exactly "true" therefore restores NotificationMode and
-                ' EmailInfo even when communication settings were off. The backup's FaxCommonMode
-                ' must exist here. Otherwise the Catch ends the update and every later step is
-                ' skipped, including SendGroup.
-                If "true".Equals(backupProgramKey.FaxConfiguration.FaxCommonMode.FaxCapability) Then
+                ' EmailInfo even when communication settings were off. A backup without
+                ' FaxCommonMode skips this step.
+                If backupProgramKey.FaxConfiguration.FaxCommonMode IsNot Nothing AndAlso "true".Equals(backupProgramKey.FaxConfiguration.FaxCommonMode.FaxCapability) Then
                     target.IsEnableCommunicationSetting = True
                 End If
 
@@ -562,6 +561,7 @@ Namespace Utility
             If targetAuth.DeviceAuthMethod.Equals("None") = True Then
                 sourceAuth.CardAuthSetting = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                 sourceAuth.BiometricAuthSetting = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CBiometricAuthSetting()
+                sourceAuth.DeviceAuthMethod = "None"
                 Return
             ElseIf targetAuth.DeviceAuthMethod.Equals(sourceAuth.DeviceAuthMethod) = False Then
                 sourceAuth.CardAuthSetting = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()

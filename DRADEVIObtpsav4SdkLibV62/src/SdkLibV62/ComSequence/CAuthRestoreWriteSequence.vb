@@ -323,6 +323,7 @@ Namespace SdkLibV62.ComSequence
                     RaiseEvent PauseProgress(True)
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf AuditLogStatus = EAuditLogStatus.NearFull Then
                     Dim m_Msg As New CMessageBox

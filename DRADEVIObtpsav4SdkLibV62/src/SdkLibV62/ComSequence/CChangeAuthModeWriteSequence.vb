@@ -129,8 +129,10 @@ Namespace SdkLibV62.ComSequence
                 If stAuditLogStatus = EAuditLogStatus.Full Then
                     '監査ログがFullの場合
                     Dim oWriteSeqErrorMsg As CMessageBox = New CMessageBox
-                    Me.progressResume()
+                    Me.progressSuspend()
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                    Me.progressResume()
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf stAuditLogStatus = EAuditLogStatus.NearFull Then
                     '監査ログがNearFullの場合
@@ -570,10 +572,10 @@ Namespace SdkLibV62.ComSequence
 
                         If ht.Contains(oUserBox.ServerName) Then
                             sServerIndex = Convert.ToInt16(ht(oUserBox.ServerName))
-                            sSendData = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBox.CreateInf.UserName, _
+                            sSendData = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBox.CreateInf.UserName), _
                                                       String.Format("<ServerIndex>{0}</ServerIndex>", sServerIndex.ToString), oUserBox.BoxID)
                         Else
-                            sSendData = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBox.CreateInf.UserName, "", oUserBox.BoxID)
+                            sSendData = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBox.CreateInf.UserName), "", oUserBox.BoxID)
                         End If
 
                         Me.myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", sSendData)

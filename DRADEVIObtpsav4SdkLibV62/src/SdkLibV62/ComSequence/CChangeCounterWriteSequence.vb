@@ -109,12 +109,12 @@ Namespace SdkLibV62.ComSequence
 			'=========================================================
 			'　サポートファンクション情報の取得
 			'=========================================================
-			If Not GetDeviceInfo_SupportFunction() Then
-				LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-				Return False
-			End If
-
 			Try
+				If Not GetDeviceInfo_SupportFunction() Then
+					LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+					Return False
+				End If
+
 				'=========================================================
 				'　デバイスロック
 				'=========================================================
@@ -134,8 +134,10 @@ Namespace SdkLibV62.ComSequence
 				' with USER_CANCEL.
 				If auditLogStatus = CSdkSequence.EAuditLogStatus.Full Then
 					Dim SM As New CMessageBox
-					progressResume()
+					progressSuspend()
 					CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+					progressResume()
+					LastError = ESDKLIBERROR.USER_CANCEL
 					Return False
 				ElseIf auditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then
 					Dim SM As New CMessageBox
@@ -213,6 +215,7 @@ Namespace SdkLibV62.ComSequence
 				bRet = CBackupDataFactory.SaveWithCryptoTo(counterCBC, counterBackupFileName, m_CryptoKey)
 				If Not bRet Then
 					LastError = ESDKLIBERROR.SAVE_BACKUP_ERROR
+					counterBackupFileName = ""
 					Return False
 				End If
 
@@ -397,6 +400,7 @@ Namespace SdkLibV62.ComSequence
 				Return True
 
 			Catch ex As Exception
+				If LastError = ESDKLIBERROR.NO_ERROR Then LastError = ESDKLIBERROR.UNKNOWN
 				Return False
 
 			Finally
@@ -502,7 +506,7 @@ Namespace SdkLibV62.ComSequence
 								   "<BoxInfo>" &
 								   "<BoxID>{4}</BoxID>" &
 								   "</BoxInfo>" &
-								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, changedBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerindexValue.ToString()), changedBoxInfo.BoxID)
+								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(changedBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerindexValue.ToString()), changedBoxInfo.BoxID)
 						Else
 							oRequest = String.Format("<AppReqChangeUserBoxOwner>" &
 								   "<OperatorInfo>" &
@@ -517,7 +521,7 @@ Namespace SdkLibV62.ComSequence
 								   "<BoxInfo>" &
 								   "<BoxID>{4}</BoxID>" &
 								   "</BoxInfo>" &
-								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, changedBoxInfo.CreateInf.UserName, "", changedBoxInfo.BoxID)
+								   "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(changedBoxInfo.CreateInf.UserName), "", changedBoxInfo.BoxID)
 						End If
 
 						myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", oRequest)

@@ -14,7 +14,8 @@ Namespace SdkLibV62.ComSequence
             Dim m_BackupDeviceManagementInfo As New CBackupDeviceManagementInfo
             With m_BackupDeviceManagementInfo
                 .AccessLimitOn = source.AccessLimitOn
-                .AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+                Dim m_AccessPermissionList As CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
+                If m_AccessPermissionList IsNot Nothing Then .AccessPermissionList = m_AccessPermissionList.Copy
                 .AdminInfo.Password = source.AdminInfo.Password
                 .FWVersion = source.FWVersion
                 .GroupName = source.GroupName

@@ -22,16 +22,17 @@ Namespace SdkLibV62.ComSequence
             ' DoEvents lets queued window messages run before work starts on the UI thread.
             System.Windows.Forms.Application.DoEvents()
 
-            ' Progress reaches 100 before Device is replaced, so a listener reacting to 100 may
-            ' still see the old Device.
+            ' Progress reaches 100 before Device is filled.
             RaiseEvent NextProgress(100)
 
-            ' Device reads this same field, so after Execute it returns a new, empty CDevice, and
-            ' any Device set by the caller is dropped.
-            m_targetDevice = New DRADEVIO.bt.psa.v4.DataObjectV62.CDevice
+            ' A new, empty CDevice is created only when none was set through Device, so any
+            ' Device set by the caller stays.
+            If m_targetDevice Is Nothing Then
+                m_targetDevice = New DRADEVIO.bt.psa.v4.DataObjectV62.CDevice
+            End If
 
 
-            ' Raised after the replacement, so TakEnd handlers reading Device get the new object.
+            ' Raised after Device is filled, so TakEnd handlers reading Device get a device.
             RaiseEvent TakEnd()
         End Sub
 
@@ -61,7 +62,7 @@ Namespace SdkLibV62.ComSequence
         ''' <remarks></remarks>
         Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV62.CDevice Implements IComExecutable.Device
             Get
-                ' Backed by m_targetDevice, the field Execute overwrites.
+                ' Backed by m_targetDevice, the field Execute fills when it is empty.
                 Return m_targetDevice
             End Get
             Set(ByVal value As DRADEVIO.bt.psa.v4.DataObjectV62.CDevice)

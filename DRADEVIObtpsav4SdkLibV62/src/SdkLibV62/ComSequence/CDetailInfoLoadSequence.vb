@@ -96,11 +96,15 @@ Public Class CDetailInfoLoadSequence
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Me.m_LastError = ESDKLIBERROR.USER_CANCEL
+                        frmAdminPasswordInputView.Dispose()
+                        frmAdminPasswordInputView = Nothing
                         Return
                     End If
                     ' The edited info from the dialog replaces the current one, so later steps
                     ' connect with the entered password.
                     Me.m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                    frmAdminPasswordInputView.Dispose()
+                    frmAdminPasswordInputView = Nothing
                     progressResume()
 
                 End If
@@ -200,6 +204,10 @@ Public Class CDetailInfoLoadSequence
 
         Catch ex As System.Exception
             'これ以外のエラーはOpenAPIの想定外のException
+            Me.m_ExecuteResult = False
+            If Me.m_LastError = ESDKLIBERROR.NO_ERROR Then
+                Me.m_LastError = ESDKLIBERROR.UNKNOWN
+            End If
         Finally
             ' TakEnd and 100% are raised on every exit path, including the early Return after a
             ' cancelled password prompt.
@@ -295,11 +303,15 @@ Public Class CDetailInfoLoadSequence
                     If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
+                        frmCommunicationSetting.Dispose()
+                        frmCommunicationSetting = Nothing
                         Return False
                     End If
                     progressResume()
                     '再接続
                     m_DeviceManagementInfo = Me.frmCommunicationSetting.DeviceManagementInfoData
+                    frmCommunicationSetting.Dispose()
+                    frmCommunicationSetting = Nothing
                     If Me.Connect(m_DeviceManagementInfo) = False Then
                         Me.LastError = ESDKLIBERROR.CONNECT
                         Return False
@@ -345,10 +357,12 @@ Public Class CDetailInfoLoadSequence
                     Else
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
+                        frmSSLWarning.Dispose()
+                        frmSSLWarning = Nothing
                         Return False
                     End If
 
-                    ' The warning form is disposed only on the accept path.
+                    ' The warning form is disposed on both the accept and the cancel path.
                     frmSSLWarning.Dispose()
                     frmSSLWarning = Nothing
                     '通信の再開
@@ -367,6 +381,8 @@ Public Class CDetailInfoLoadSequence
                     frmSSLNone_Warning.GroupName = m_DeviceManagementInfo.GroupName
                     frmSSLNone_Warning.ModelName = m_DeviceManagementInfo.ModelName
                     m_ParentForm.Invoke(New showMessageDelegate(AddressOf ShowSSLNone_WarningMessage))
+                    frmSSLNone_Warning.Dispose()
+                    frmSSLNone_Warning = Nothing
                     ' Only OK continues without SSL. Any other result counts as a user cancel.
                     If myDialogResult <> Windows.Forms.DialogResult.OK Then
                         progressResume()
@@ -400,9 +416,13 @@ Public Class CDetailInfoLoadSequence
                     If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
+                        frmAdminPasswordInputView.Dispose()
+                        frmAdminPasswordInputView = Nothing
                         Return False
                     End If
                     Me.m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                    frmAdminPasswordInputView.Dispose()
+                    frmAdminPasswordInputView = Nothing
 
                     '通信の再開
                     progressResume()
@@ -727,11 +747,15 @@ Public Class CDetailInfoLoadSequence
                     If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
+                        frmCommunicationSetting.Dispose()
+                        frmCommunicationSetting = Nothing
                         Return False
                     End If
                     progressResume()
                     '再接続
                     m_DeviceManagementInfo = Me.frmCommunicationSetting.DeviceManagementInfoData
+                    frmCommunicationSetting.Dispose()
+                    frmCommunicationSetting = Nothing
                     If Me.Connect(m_DeviceManagementInfo) = False Then
                         Me.LastError = ESDKLIBERROR.CONNECT
                         Return False
@@ -761,9 +785,13 @@ Public Class CDetailInfoLoadSequence
                     If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
+                        frmAdminPasswordInputView.Dispose()
+                        frmAdminPasswordInputView = Nothing
                         Return False
                     End If
                     Me.m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
+                    frmAdminPasswordInputView.Dispose()
+                    frmAdminPasswordInputView = Nothing
 
                     '通信の再開
                     progressResume()
@@ -858,7 +886,7 @@ Public Class CDetailInfoLoadSequence
         Catch ex As Exception
 
         End Try
-        Return Nothing
+        Return True
     End Function 'UpdateCardTypeForMnvZeus5th
     'アリア２で追加--------EEE
 

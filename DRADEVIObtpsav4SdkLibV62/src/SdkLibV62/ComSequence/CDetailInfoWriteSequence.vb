@@ -164,11 +164,12 @@ Namespace SdkLibV62.ComSequence
 
                 'フルなら上書き以外不可
                 If (auditLogStatus = EAuditLogStatus.Full) Then
-                    ' A full audit log stops the write before anything is sent. LastError is not
-                    ' changed here.
+                    ' A full audit log stops the write before anything is sent, with USER_CANCEL.
                     Dim oMessageBox As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 
@@ -306,10 +307,11 @@ Namespace SdkLibV62.ComSequence
                 Return True
 
             Catch ex As Exception
+                If Me.LastError = ESDKLIBERROR.NO_ERROR Then Me.LastError = ESDKLIBERROR.UNKNOWN
             Finally
 
                 ' An exception in the main Try is swallowed and the function ends returning False,
-                ' with LastError left at whatever value it had.
+                ' with UNKNOWN in LastError when no other code was set.
                 RaiseEvent NextDevice("")
                 Try
                     ' The device error detail is fetched only for failed runs, and before unlock
@@ -1396,7 +1398,6 @@ Namespace SdkLibV62.ComSequence
                                             rptlog(String.Format(GetMessageResource("CreatePrivateBox") & "({1})", errobj.ID, errobj.SetErrorCode), False)
                                         Next
                                     End If
-                                    m_nAbbrTargetCount = m_nAbbrTargetCount - executedCount
                             End Select
 
                         End If

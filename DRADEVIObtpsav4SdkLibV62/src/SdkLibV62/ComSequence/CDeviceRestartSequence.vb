@@ -255,6 +255,7 @@ Public Class CDeviceRestartSequence
                 ' not after.
                 Me.progressResume()   ' 2015/02/15 再起動時でも停止中なので再開する
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                Me.LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             End If
 
@@ -303,6 +304,7 @@ Public Class CDeviceRestartSequence
             Return True
 
         Catch ex As Exception
+            If LastError = ESDKLIBERROR.NO_ERROR Then LastError = ESDKLIBERROR.UNKNOWN
             Return False
 
         Finally
@@ -319,8 +321,7 @@ Public Class CDeviceRestartSequence
 
                 Else
 
-                    ' GetLastOpenApiError is skipped when no error code was set. An exception
-                    ' thrown after NO_ERROR was assigned leaves the code unchanged.
+                    ' GetLastOpenApiError is skipped when no error code was set.
                     If LastError <> ESDKLIBERROR.NO_ERROR Then
                         GetLastOpenApiError()
                     End If

@@ -374,14 +374,15 @@ Namespace SdkLibV62.ComSequence
         End Function
 
         ''' <summary>
-        ''' Returns the first device of the loaded container directly. There are no checks and no
-        ''' Copy, unlike GetDeviceData.
+        ''' Returns the first device of the loaded container directly. Only a container that fails
+        ''' to load is checked, and there is no Copy, unlike GetDeviceData.
         ''' </summary>
         Public Shared Function ImportLocalFile( _
                             ByVal _FileName As String, _
                             ByVal cryptoKey As String _
                             ) As CDevice
             Dim ContainerImport As CCommonBackupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If ContainerImport Is Nothing Then Return Nothing
 
             Dim tmpDevice As CDevice = ContainerImport.MfpDataList(0).IntegratedMfpData.Device
             Return tmpDevice

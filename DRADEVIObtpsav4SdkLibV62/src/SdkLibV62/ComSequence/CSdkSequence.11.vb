@@ -161,7 +161,7 @@ Partial Public MustInherit Class CSdkSequence
                         ' The random suffix keeps file names apart when the same AuthNo is written
                         ' more than once into m_DataFolder. m_rnd and m_DataFolder must be set
                         ' before this is called.
-                        Dim attachFile As String = String.Format(Me.m_DataFolder & "\authtemp_{0}{1}.bin", currentUserInfo.AuthUserSetting.AuthNo, m_rnd.Next)
+                        Dim attachFile As String = Me.m_DataFolder & String.Format("\authtemp_{0}{1}.bin", currentUserInfo.AuthUserSetting.AuthNo, m_rnd.Next)
                         'BF2808-141 V2 c8-24 Added if for extra cardtype_117
                         If currentUserInfo.UserAuthData.CardType.Equals("ExtraCardType_117") Then
                             CMessageUtility.MakeAttachDataFileExtraCardType_117(attachFile, currentUserInfo.UserAuthData.AuthData, authDataLen)
@@ -180,7 +180,14 @@ Partial Public MustInherit Class CSdkSequence
                         Dim msgRespd As String
 
                         attachSend = True
-                        msgRespd = m_Req.Request("AppReqSetUserAuthData", timeoutCounzt, timeout, setUserAuthDataString, attachFile, attachSend)
+                        Try
+                            msgRespd = m_Req.Request("AppReqSetUserAuthData", timeoutCounzt, timeout, setUserAuthDataString, attachFile, attachSend)
+                        Catch
+                            If File.Exists(attachFile) Then
+                                File.Delete(attachFile)
+                            End If
+                            Throw
+                        End Try
 
                         myLogger.XmlLog("WriteUserAuthData_Out", msgRespd)
                         m_Response = msgRespd
@@ -289,7 +296,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 SMimeSetting = SMimeList.Item(i)
 
-                Dim attachFile As String = String.Format(Me.m_DataFolder & "\abbrcerttemp_{0}{1}.bin", SMimeSetting.AddressNo, m_rnd.Next)
+                Dim attachFile As String = Me.m_DataFolder & String.Format("\abbrcerttemp_{0}{1}.bin", SMimeSetting.AddressNo, m_rnd.Next)
                 ' attachLen is declared without a value and shared by all entries. CertSize sends
                 ' whatever it holds after MakeAttachDataFile.
                 CMessageUtility.MakeAttachDataFile(attachFile, SMimeSetting.CertData, attachLen)
@@ -300,7 +307,14 @@ Partial Public MustInherit Class CSdkSequence
                 Dim msgRespd As String
 
                 attachSend = True
-                msgRespd = m_Req.Request("AppReqSetSMime", timeoutCounzt, timeout, setAbbrSMimeString, attachFile, attachSend)
+                Try
+                    msgRespd = m_Req.Request("AppReqSetSMime", timeoutCounzt, timeout, setAbbrSMimeString, attachFile, attachSend)
+                Catch
+                    If File.Exists(attachFile) Then
+                        File.Delete(attachFile)
+                    End If
+                    Throw
+                End Try
 
 
                 myLogger.XmlLog("WriteAbbrSmime_Out", msgRespd)
@@ -395,7 +409,7 @@ Partial Public MustInherit Class CSdkSequence
                         If photoData IsNot Nothing AndAlso photoData.Length > 0 Then
 
                             RaiseEvent NowExcutingStatus(progressStatusMessage & (i + 1) & totalIdCount)
-                            Dim attachFile As String = String.Format(Me.m_DataFolder & "\abbrphototemp_{0}{1}.bin", currentAbbr.AbbrNo, m_rnd.Next)
+                            Dim attachFile As String = Me.m_DataFolder & String.Format("\abbrphototemp_{0}{1}.bin", currentAbbr.AbbrNo, m_rnd.Next)
                             CMessageUtility.MakeAttachDataFile(attachFile, photoData, attachLen)
                             ' AddressKind is always Public, whatever the entry.
                             Dim setAbbrPhotoString = String.Format("<AppReqSetPhotoData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AddressKind>Public</AddressKind><AddressNo>{2}</AddressNo><PhotoSize>{3}</PhotoSize></AppReqSetPhotoData>", m_AuthKey, m_LockKey, currentAbbr.AbbrNo, attachLen)
@@ -404,7 +418,14 @@ Partial Public MustInherit Class CSdkSequence
 
                             attchSend = True
                             'BF2704-020 BFAPI-5552 A115-162 V2 SDK Security Error were shown up
-                            msgRespd = m_Req.Request("AppReqSetPhotoData", timeoutCounzt, timeout, setAbbrPhotoString, attachFile, attchSend)
+                            Try
+                                msgRespd = m_Req.Request("AppReqSetPhotoData", timeoutCounzt, timeout, setAbbrPhotoString, attachFile, attchSend)
+                            Catch
+                                If File.Exists(attachFile) Then
+                                    File.Delete(attachFile)
+                                End If
+                                Throw
+                            End Try
 
                             myLogger.XmlLog("WriteAbbrPhotoData_Out", msgRespd)
                             m_Response = msgRespd
@@ -491,14 +512,21 @@ Partial Public MustInherit Class CSdkSequence
                     If cardData IsNot Nothing Then
                         If cardData.Length > 0 Then
                             'attchment file
-                            Dim attachFile As String = String.Format(Me.m_DataFolder & "\progrcerttemp_{0}{1}.bin", SMimeSetting.KeyNo, m_rnd.Next)
+                            Dim attachFile As String = Me.m_DataFolder & String.Format("\progrcerttemp_{0}{1}.bin", SMimeSetting.KeyNo, m_rnd.Next)
                             CMessageUtility.MakeAttachDataFile(attachFile, cardData, attachLen)
                             Dim setPId = String.Format("<AppReqSetSMime><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AddressType>ProgramKey</AddressType><AddressNo>{2}</AddressNo><CertSize>{3}</CertSize></AppReqSetSMime>", m_AuthKey, m_LockKey, SMimeSetting.KeyNo, attachLen)
                             myLogger.XmlLog("WriteProgramKeySmime_In", setPId)
                             Dim msgRespd As String
 
                             attachSend = True
-                            msgRespd = m_Req.Request("AppReqSetSMime", timeoutCounzt, timeout, setPId, attachFile, attachSend)
+                            Try
+                                msgRespd = m_Req.Request("AppReqSetSMime", timeoutCounzt, timeout, setPId, attachFile, attachSend)
+                            Catch
+                                If File.Exists(attachFile) Then
+                                    File.Delete(attachFile)
+                                End If
+                                Throw
+                            End Try
 
                             myLogger.XmlLog("WriteProgramKeySmime_Out", msgRespd)
                             m_Response = msgRespd

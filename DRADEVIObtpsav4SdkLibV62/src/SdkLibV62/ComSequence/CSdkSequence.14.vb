@@ -289,6 +289,7 @@ Partial Public MustInherit Class CSdkSequence
             ' 2012.05.09 #796 Added End
 
             If CMessageUtility.IsAck(response, Me.m_MessageNamespace) Then
+                iExecutedCount = hashAbbr.Count
                 log("SetPackageData", True, GetMessageResource("Abbr"))
 
             Else
@@ -1018,8 +1019,8 @@ Partial Public MustInherit Class CSdkSequence
                         '32127_V4.1 ログ出力　正常化　add end
                         Dim sResult As String = ""
                         ' The inner Try keeps a fault-parsing exception from leaving the loop. A
-                        ' rejected group is logged and the loop goes on, so the method still
-                        ' returns True after some groups fail, and m_Fault holds the last fault.
+                        ' rejected group is logged and the loop goes on, so the method returns
+                        ' False after the loop when some groups fail, and m_Fault holds the last fault.
                         If m_Fault IsNot Nothing Then
                             sResult = m_Fault.detail.Result.ErrorDetails
                         End If
@@ -1032,10 +1033,10 @@ Partial Public MustInherit Class CSdkSequence
             Next
 
             '< --[v4.0:#699]
-            Return True
+            Return (iExecutedCount = iCount)
 
         Catch ex As Exception
-            ' Only an exception outside the inner Try returns False from this method.
+            ' An exception outside the inner Try also returns False from this method.
             Return False
         Finally
             grp = Nothing

@@ -398,13 +398,13 @@ Partial Public MustInherit Class CSdkSequence
                             strErrorDetails = m_Fault.detail.Result.ErrorDetails
                         End If
                         ' Unlike RegistProgramKey, a rejected entry is only logged and the loop
-                        ' goes on. This method returns True even after device rejections; only an
-                        ' exception gives False.
+                        ' goes on. This method returns False if any device rejection occurred or
+                        ' an exception was raised.
                         log("RegistProgramKey", False, pg.Name)
                     End If
                 End If
             Next
-            Return True
+            Return executedCount = fileCount
         Catch ex As Exception
             Return False
         Finally

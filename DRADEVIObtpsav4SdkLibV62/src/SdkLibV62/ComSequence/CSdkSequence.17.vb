@@ -150,7 +150,7 @@ Partial Public MustInherit Class CSdkSequence
 
             ' A random suffix keeps separate icon fetches from sharing one file name. Two calls
             ' can still draw the same number, which is why an existing file is deleted first.
-            iconFile = String.Format(m_DataFolder & "Icontemp_App_{0}.bin", m_rnd.Next())
+            iconFile = m_DataFolder & String.Format("Icontemp_App_{0}.bin", m_rnd.Next())
             ' Remove file to be sure not having file already
             If IO.File.Exists(iconFile) Then IO.File.Delete(iconFile)
 
@@ -292,7 +292,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim index As Integer = Convert.ToInt32(sIndex)
         Try
 
-            iconFile = String.Format(m_DataFolder & "Icontemp_App_{0}.bin", m_rnd.Next())
+            iconFile = m_DataFolder & String.Format("Icontemp_App_{0}.bin", m_rnd.Next())
             ' Remove file to be sure not having file already
             If IO.File.Exists(iconFile) Then IO.File.Delete(iconFile)
 

@@ -120,6 +120,8 @@ Partial Public MustInherit Class CSdkSequence
             End If
 
         Catch ex As Exception
+            log("GetUbiquitousPrintSetting", False)
+            LastError = ESDKLIBERROR.GET_OPTION
             Return False
         End Try
 

@@ -341,16 +341,16 @@ Namespace SdkLibV62.ComSequence
                                 iPriBufferSize = uInfo.UserAuthData.AuthData.Length \ 2
                             End If
                     End Select
-                    If Not authDeviceMethod.Equals("") AndAlso Not uInfo.UserAuthData.AuthData Is Nothing OrElse _
-                            (uInfo.UserAuthData.AuthData.Length > 0 AndAlso uInfo.UserAuthData.AuthData2 IsNot Nothing) _
-                            OrElse uInfo.UserAuthData.AuthData2.Length > 0 Then
+                    If Not authDeviceMethod.Equals("") AndAlso _
+                            ((uInfo.UserAuthData.AuthDataArea.Equals("FirstArea") AndAlso Not String.IsNullOrEmpty(uInfo.UserAuthData.AuthData)) _
+                            OrElse (uInfo.UserAuthData.AuthDataArea.Equals("SecondArea") AndAlso Not String.IsNullOrEmpty(uInfo.UserAuthData.AuthData2))) Then
                         ' Progress is numbered by position in the whole collection, so skipped
                         ' users leave gaps in the count.
                         RaiseEvent NowExcutingStatus(exeText & (i + 1).ToString & userCount)
                         ' The random suffix keeps two users with the same AuthNo from getting the
                         ' same file name. For example, AuthNo 5 and random 12345 give
                         ' "authtemp_512345.bin".
-                        tmpFileName = String.Format(m_DataFolder & "\authtemp_{0}{1}.bin", uInfo.AuthUserSetting.AuthNo, m_rnd.Next())
+                        tmpFileName = m_DataFolder & String.Format("\authtemp_{0}{1}.bin", uInfo.AuthUserSetting.AuthNo, m_rnd.Next())
 
                         If uInfo.UserAuthData.AuthDataArea.Equals("FirstArea") Then
                             ' AuthData is padded with 'F' to twice iPriBufferSize, two characters
@@ -399,7 +399,14 @@ Namespace SdkLibV62.ComSequence
                         bAttachDataFlag = True
                         myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", req.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>***</AuthKey>"))
 
-                        res = m_Req.Request("AppReqSetUserAuthData", iLoopCount, iTimeOut, req, tmpFileName, bAttachDataFlag)
+                        Try
+                            res = m_Req.Request("AppReqSetUserAuthData", iLoopCount, iTimeOut, req, tmpFileName, bAttachDataFlag)
+                        Catch
+                            If IO.File.Exists(tmpFileName) Then
+                                IO.File.Delete(tmpFileName)
+                            End If
+                            Throw
+                        End Try
 
                         myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", res)
 

@@ -379,6 +379,7 @@ Partial Public MustInherit Class CSdkSequence
         End If
         ' The archive is extracted into the same WSDL folder that holds the zip files.
         CZipUtility.ExtractZip(WsdlPath, m_DataFolder & "\Define\MnvDRAVATROPh10Plugin\WSDL")
+        Return True
     End Function
 
     Protected Shared Function toIpAddress(ByVal source As String) As String

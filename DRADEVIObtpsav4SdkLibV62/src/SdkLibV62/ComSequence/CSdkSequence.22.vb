@@ -151,8 +151,10 @@ Namespace SdkLibV62.ComSequence
                 Return True
             Catch ex As Exception
                 ' Any exception, from building the package, serializing or sending, ends as False.
-                ' m_Fault is not set on this path, so it still holds whatever an earlier call left
-                ' there.
+                ' m_Fault is cleared on this path, so it holds nothing an earlier call left there,
+                ' and the failure is logged.
+                m_Fault = Nothing
+                log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                 Return False
 
             Finally
@@ -280,6 +282,8 @@ Namespace SdkLibV62.ComSequence
                 '
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
+                log("DeletePackageData", False, GetMessageResource("AbbrSmime"))
                 Return False
 
             Finally

@@ -176,10 +176,10 @@ Namespace SdkLibV62.ComSequence
 
                 Next
             Catch ex As Exception
-
+                Return False
             End Try
 
-
+            Return True
         End Function
 
     End Class

@@ -221,7 +221,7 @@ Namespace SdkLibV62.ComSequence
             ' m_rnd.Next suffix makes name clashes between calls sharing the folder unlikely.
             Try
                 '添付ファイル作成
-                filePath = String.Format(m_DataFolder & "Icontemp_App_{0}.bin", m_rnd.Next)
+                filePath = m_DataFolder & String.Format("Icontemp_App_{0}.bin", m_rnd.Next)
                 CMessageUtility.MakeAttachDataFile_IconData(filePath, m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList(0).IconData, fileSize)
 
 
@@ -323,7 +323,7 @@ Namespace SdkLibV62.ComSequence
             ' temp files apart from the app icon's.
             Try
                 '添付ファイル作成
-                filePath = String.Format(m_DataFolder & "Icontemp_App_{0}.bin", m_rnd.Next)
+                filePath = m_DataFolder & String.Format("Icontemp_App_{0}.bin", m_rnd.Next)
                 CMessageUtility.MakeAttachDataFile_IconData(filePath, m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppGroupList(Index - 1).IconData, fileSize)
 
                 Dim reqOpenapiAppIcon As String = String.Format("<AppReqSetOpenapiAppIcon><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><ApplicationList>Group</ApplicationList><OpenapiAppGroup><Index>{2}</Index></OpenapiAppGroup><FileSize>15414</FileSize></AppReqSetOpenapiAppIcon>", New Object() {m_AuthKey, m_LockKey, sIndex})

@@ -675,7 +675,7 @@ Namespace SdkLibV62.ComSequence
                     Try
 
                         '添付ファイルのパスを作成
-                        AttachmentFile = String.Format(Me.m_DataFolder & "\abbrsmimetemp_{0}_{1}.bin", setAbbr.AbbrNo, m_rnd.Next)
+                        AttachmentFile = Me.m_DataFolder & String.Format("\abbrsmimetemp_{0}_{1}.bin", setAbbr.AbbrNo, m_rnd.Next)
 
                         If System.IO.File.Exists(AttachmentFile) = True Then
                             System.IO.File.Delete(AttachmentFile)
@@ -776,7 +776,7 @@ Namespace SdkLibV62.ComSequence
                     Try
 
                         '添付ファイルのパスを作成
-                        AttachmentFile = String.Format(Me.m_DataFolder & "\abbrphototemp_{0}_{1}.bin", setAbbr.AbbrNo, m_rnd.Next)
+                        AttachmentFile = Me.m_DataFolder & String.Format("\abbrphototemp_{0}_{1}.bin", setAbbr.AbbrNo, m_rnd.Next)
 
                         If System.IO.File.Exists(AttachmentFile) = True Then
                             System.IO.File.Delete(AttachmentFile)
@@ -872,7 +872,7 @@ Namespace SdkLibV62.ComSequence
                     Try
 
                         '添付ファイルのパスを作成
-                        AttachmentFile = String.Format(Me.m_DataFolder & "\progsmimetemp_{0}_{1}.bin", setAbbr.KeyNo, m_rnd.Next)
+                        AttachmentFile = Me.m_DataFolder & String.Format("\progsmimetemp_{0}_{1}.bin", setAbbr.KeyNo, m_rnd.Next)
 
                         If System.IO.File.Exists(AttachmentFile) = True Then
                             System.IO.File.Delete(AttachmentFile)

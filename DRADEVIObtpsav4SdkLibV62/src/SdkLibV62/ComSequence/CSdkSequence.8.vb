@@ -690,7 +690,7 @@ Namespace SdkLibV62.ComSequence
                         ' One temp file per user, for example authtemp_12_123456.bin for AuthNo
                         ' 12. The random suffix varies the name between calls. Any file already at
                         ' that path is deleted first so old data is not read as this user's.
-                        tempAuthData = String.Format(m_DataFolder & "\authtemp_{0}_{1}.bin", userInfo.AuthUserSetting.AuthNo, m_rnd.Next())
+                        tempAuthData = m_DataFolder & String.Format("\authtemp_{0}_{1}.bin", userInfo.AuthUserSetting.AuthNo, m_rnd.Next())
 
                         If File.Exists(tempAuthData) Then
                             File.Delete(tempAuthData)
@@ -796,7 +796,7 @@ Namespace SdkLibV62.ComSequence
                         Try
                             ' Same naming as the other per-user download: AuthNo plus a random
                             ' suffix, with any existing file removed first.
-                            tempAuthData = String.Format(m_DataFolder & "\authtemp_{0}_{1}.bin", userInfo.AuthUserSetting.AuthNo, m_rnd.Next())
+                            tempAuthData = m_DataFolder & String.Format("\authtemp_{0}_{1}.bin", userInfo.AuthUserSetting.AuthNo, m_rnd.Next())
 
                             If File.Exists(tempAuthData) Then
                                 File.Delete(tempAuthData)

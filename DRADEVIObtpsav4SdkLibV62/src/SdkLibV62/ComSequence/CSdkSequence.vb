@@ -730,6 +730,7 @@ Namespace SdkLibV62.ComSequence
                         detailText.Append(" faultstring:")
                         detailText.Append(m_Fault.faultstring)
                     End If
+                    If m_Fault.detail IsNot Nothing AndAlso m_Fault.detail.Result IsNot Nothing Then
                     detailText.Append(" FaultRequest:")
                     detailText.Append(m_Fault.detail.Result.FaultRequest)
                     detailText.Append(" ErrorDetails:")
@@ -738,6 +739,7 @@ Namespace SdkLibV62.ComSequence
                     If m_Fault.detail.Result.ErrorDescription IsNot Nothing Then
                         detailText.Append(" ErrorDescription:")
                         detailText.Append(m_Fault.detail.Result.ErrorDescription)
+                    End If
                     End If
                     m_ErrorDetail = detailText.ToString
                 Else

@@ -56,7 +56,7 @@ Namespace SdkLibV62.ComSequence
 
 #Region "Support for log"
         Private Function getAttachFileName(ByVal coreName As String) As String
-            Dim ret As String = String.Format(m_DataFolder + "\{0}_{1}_{2}.txt", coreName, m_DeviceManagementInfo.HostAddress.Replace(".", "_"), m_rnd.Next())
+            Dim ret As String = m_DataFolder + String.Format("\{0}_{1}_{2}.txt", coreName, m_DeviceManagementInfo.HostAddress.Replace(".", "_"), m_rnd.Next())
             Return ret
         End Function
 #End Region
@@ -114,6 +114,7 @@ Namespace SdkLibV62.ComSequence
                 ' exception, m_Fault is not touched and may still hold an older fault.
                 Dim rc As Boolean = CMessageUtility.IsAck(retXml, m_MessageNamespace)
                 If (rc = True) Then
+                    m_AuthKey = CMessageUtility.ExtractAuthKey(retXml, m_MessageNamespace)
                 Else
                     m_Fault = CMessageUtility.GetFault(retXml, m_MessageNamespace)
                     GetOpenApiError()

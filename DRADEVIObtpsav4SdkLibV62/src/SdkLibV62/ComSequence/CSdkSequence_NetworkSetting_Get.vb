@@ -597,9 +597,9 @@ Partial Public MustInherit Class CSdkSequence
             ' The logged body contains m_AuthKey and m_LockKey exactly as sent.
             myLogger.XmlLog("RestartDevice_In", requestBody)
 
-            ' The reboot timeout is set on the shared m_Req before sending and is not reset
-            ' afterwards. Any later GetNetworkSetting_ call through the same m_Req runs with
-            ' REBOOT_TIMEOUT.
+            ' The reboot timeout is set on the shared m_Req before sending, and the previous
+            ' timeout is put back once the Request call has finished.
+            Dim prevTimeout = m_Req.Timeout
             m_Req.Timeout = REBOOT_TIMEOUT
 
             ' This inner Try holds only the Request call, so a dropped connection is told apart
@@ -613,6 +613,8 @@ Partial Public MustInherit Class CSdkSequence
                 ' the request. On this path nothing is logged as output and m_Response keeps its
                 ' earlier value.
                 Return True
+            Finally
+                m_Req.Timeout = prevTimeout
             End Try
 
             myLogger.XmlLog("RestartDevice_Out", strResponse)

@@ -259,9 +259,9 @@ Namespace SdkLibV62.ComSequence
                         ' name ends in the Catch and returns False.
                         If oAuthenticationServerList.Contains(oUserBox.ServerName) Then
                             ServerIndex = Convert.ToInt16(oAuthenticationServerList(oUserBox.ServerName))
-                            sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBox.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oUserBox.BoxID)
+                            sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBox.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oUserBox.BoxID)
                         Else
-                            sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBox.CreateInf.UserName, "", oUserBox.BoxID)
+                            sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBox.CreateInf.UserName), "", oUserBox.BoxID)
                         End If
                         myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_In", sReq)
                         sRes = m_Req.Request("AppReqChangeUserBoxOwner", iRetryCount, TimeOut, sReq)
@@ -402,11 +402,13 @@ Namespace SdkLibV62.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TakEnd()
+                        frmAdminPasswordInputView.Dispose()
+                        Return
                     Else
                         'ユーザーが入力した情報を吸い上げる
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
                     End If
+                    frmAdminPasswordInputView.Dispose()
                     progressResume()
                 End If
 
@@ -426,11 +428,13 @@ Namespace SdkLibV62.ComSequence
                         If myDialogResult = DialogResult.Cancel Then
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
+                            frmCommunicationSetting.Dispose()
                             Return
                         End If
                         progressResume()
                         'ユーザーが入力した情報を吸い上げる
                         m_DeviceManagementInfo = frmCommunicationSetting.DeviceManagementInfoData
+                        frmCommunicationSetting.Dispose()
 
                         If Connect(m_DeviceManagementInfo) = False Then
                             ' OpenAPI user name and password are cleared after the retry when they
@@ -469,17 +473,19 @@ Namespace SdkLibV62.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TakEnd()
+                        frmAdminPasswordInputView.Dispose()
+                        Return
                     Else
                         'ユーザーが入力した情報を吸い上げる
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
                     End If
+                    frmAdminPasswordInputView.Dispose()
                     progressResume()
                     'パスワードを書き換えて再度ログインをおこなう
                     If Login() = False Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TakEnd()
+                        Return
                     End If
 
                 End If
@@ -490,7 +496,7 @@ Namespace SdkLibV62.ComSequence
                 If GetDeviceInfo_SupportFunction() = False Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TakEnd()
+                    Return
                 End If
 
                 'デバイスロック
@@ -516,11 +522,13 @@ Namespace SdkLibV62.ComSequence
                     Dim myMessageBox As Gui.Utility.CMessageBox
                     myMessageBox = New Gui.Utility.CMessageBox
 
-                    progressResume()
+                    progressSuspend()
                     'ユーザーに全返しまたはログクリア
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
 
                     'フルの場合は強制Exit
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     m_result = False
                     Return
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then

@@ -74,8 +74,8 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
             myLogger = Nothing
         End If
         m_LogFileName = logFileName
-        ' This logger belongs to the task and is closed in the Finally of LoadDeviceInfo on every
-        ' path.
+        ' This logger belongs to the task and is closed in the Finally of LoadDeviceInfo, or in the
+        ' Finally of Execute when LoadDeviceInfo does not run.
         myLogger = New CFileLogger(m_LogFolder, m_LogFileName)
         ' The options are read once here and passed to every data conversion in Device and
         ' DeviceDataList.
@@ -211,8 +211,16 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
             End If
 
         Catch ex As Exception
-
+            m_ExecuteResult = False
         Finally
+            Try
+                If Not myLogger Is Nothing Then
+                    myLogger.Close()
+                    myLogger = Nothing
+                End If
+            Catch ex As Exception
+
+            End Try
             'タスク終了を通知する
             RaiseEvent TaskEnd()
         End Try
@@ -304,6 +312,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
                     m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                 Else
                     progressResume()
+                    FormSSLWarning.Dispose()
                     LastError = ESDKLIBERROR.USER_CANCEL
                     loadResult = False
                     Exit Try
@@ -325,10 +334,12 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
                     '読み込み継続
                 Else
                     progressResume()
+                    frmSSLNone.Dispose()
                     LastError = ESDKLIBERROR.USER_CANCEL
                     loadResult = False
                     Exit Try
                 End If
+                frmSSLNone.Dispose()
                 progressResume()
             End If
             '-----------------------------------------------
@@ -518,6 +529,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
                 Try
                     If Not myLogger Is Nothing Then
                         myLogger.Close()
+                        myLogger = Nothing
                     End If
                 Catch ex As Exception
 

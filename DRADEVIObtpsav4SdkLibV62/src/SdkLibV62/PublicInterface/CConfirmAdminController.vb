@@ -35,11 +35,12 @@ Namespace SdkLibV62.PublicInterface
 		''' LoadResult and LastError afterwards.
 		''' </summary>
 		Public Sub Execute()
-			Dim fProgress As New FCommonProgress()
-			fProgress.ComExecutable = Me.m_ComExecutable
-			' Lets pending window messages be handled before the modal loop starts.
-			System.Windows.Forms.Application.DoEvents()
-            fProgress.ShowDialog()
+			Using fProgress As New FCommonProgress()
+				fProgress.ComExecutable = Me.m_ComExecutable
+				' Lets pending window messages be handled before the modal loop starts.
+				System.Windows.Forms.Application.DoEvents()
+				fProgress.ShowDialog()
+			End Using
         End Sub
 
         Public ReadOnly Property DeviceManagementInfo() As Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo

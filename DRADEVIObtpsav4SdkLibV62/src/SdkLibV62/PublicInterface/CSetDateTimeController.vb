@@ -45,10 +45,11 @@ Namespace SdkLibV62.PublicInterface
 		''' through the properties below.
 		''' </summary>
 		Public Sub Execute()
-			Dim fProgress As New FCommonProgress()
-			fProgress.ComExecutable = Me.m_ComExecutable
-			System.Windows.Forms.Application.DoEvents()
-            fProgress.ShowDialog(Me.m_ParentForm)
+			Using fProgress As New FCommonProgress()
+				fProgress.ComExecutable = Me.m_ComExecutable
+				System.Windows.Forms.Application.DoEvents()
+				fProgress.ShowDialog(Me.m_ParentForm)
+			End Using
         End Sub
 
         Public ReadOnly Property DeviceManagementInfo() As Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
