@@ -119,21 +119,18 @@ Namespace AdminSetting.Network
         End Function
 
         ''' <summary>
-        ''' Needs both a "ReadWrite" and a "ReadOnly" user. If either is missing, the With block
-        ''' gets Nothing and throws NullReferenceException. Or does not short-circuit, so both
+        ''' A missing "ReadWrite" or "ReadOnly" user is skipped. Or does not short-circuit, so both
         ''' password flags are read.
         ''' </summary>
         Public Function IsSetPassword() As Boolean
-            With GetItemByAccessType("ReadWrite")
-                If .IsEnableAuthPassword Or .IsEnablePrivacyPassword Then
-                    Return True
-                End If
-            End With
-            With GetItemByAccessType("ReadOnly")
-                If .IsEnableAuthPassword Or .IsEnablePrivacyPassword Then
-                    Return True
-                End If
-            End With
+            Dim objUser As Parameter.CSnmpUser = GetItemByAccessType("ReadWrite")
+            If objUser IsNot Nothing AndAlso (objUser.IsEnableAuthPassword Or objUser.IsEnablePrivacyPassword) Then
+                Return True
+            End If
+            objUser = GetItemByAccessType("ReadOnly")
+            If objUser IsNot Nothing AndAlso (objUser.IsEnableAuthPassword Or objUser.IsEnablePrivacyPassword) Then
+                Return True
+            End If
             Return False
         End Function
 
