@@ -407,14 +407,15 @@ Namespace UserAuth.Parameter
 		''' デフォルト値に設定
 		''' </summary>
 		Public Sub SetDefault()
-			' OverWritePassword and TargetTrackType keep their current values. Nested settings are
-			' reset in place through their own SetDefault, so references obtained earlier see the
-			' reset.
+			' Nested settings are reset in place through their own SetDefault, so references obtained
+			' earlier see the reset.
 			myAuthNo = ""
 			myUserType = "User"
 			myAddress = ""
 			myUserName = ""
+			myOverWritePassword = "True"
 			myPassword = ""
+			myTargetTrackType = "TrackName"
 			myTrackID = ""
 			myTrackName = ""
 			myFunctionLimit.SetDefault()

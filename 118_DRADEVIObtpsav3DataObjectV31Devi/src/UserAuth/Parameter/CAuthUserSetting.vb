@@ -316,14 +316,16 @@ Public Class CAuthUserSetting
 
     ''' <summary>設定項目を全てデフォルト化する。 </summary>
     Public Sub SetDefault()
-        ' OverWritePassword and TargetTrackType keep their current values. Nested limits are reset
-        ' in place through their SetDefault(), so references to them held elsewhere also see the
-        ' reset. CAuthenticationServerInfo.SetDefault instead swaps in new objects.
+        ' Nested limits are reset in place through their SetDefault(), so references to them held
+        ' elsewhere also see the reset. CAuthenticationServerInfo.SetDefault instead swaps in new
+        ' objects.
         myAuthNo = ""
         myUserType = "User"
         myAddress = ""
         myUserName = ""
+        myOverWritePassword = "True"
         myPassword = ""
+        myTargetTrackType = "TrackName"
         myTrackID = ""
         myTrackName = ""
         myFunctionLimit.SetDefault()
