@@ -45,9 +45,8 @@ Namespace V30toV521.Address
             Dim intAddCount As Integer = 0
             Dim intMoveCount As Integer = 0
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below destList.Count -
-            ' 1.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
 
                 ' Collects, in ascending order, the positions from intStartIndex onward whose flag
                 ' is Add or Changed. Only these slots are overwritten.
@@ -79,6 +78,7 @@ Namespace V30toV521.Address
                                     ' The slot is not Nothing, so ConvertItem writes into the
                                     ' existing object. Its EditFlag is overwritten too and takes
                                     ' the source item's mapped flag.
+                                    If intMoveCount >= intAddCount Then Exit For
                                     ConvertItem(sourceItem, destList(intAddIndex(intMoveCount)))
                                     intMoveCount += 1
                                     ' 対象がなくなったらすぐに抜ける

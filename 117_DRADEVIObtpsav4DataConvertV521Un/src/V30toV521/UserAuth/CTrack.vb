@@ -52,6 +52,7 @@ Public Class CTrack
         DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
         DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
        ' The existing object in the slot is overwritten in place, not replaced.
+       If intMoveIndex >= intFreeIndexArraySize Then Exit For
        Call ConvertItem(srcItem, .Item(intFreeIndexArray1(intMoveIndex)))
        intMoveIndex += 1
       End Select

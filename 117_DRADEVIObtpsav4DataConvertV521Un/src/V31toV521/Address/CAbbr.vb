@@ -55,9 +55,8 @@ Namespace V31toV521.Address
             intMoveIndex = 0
 
             With destList
-                ' Work happens only when intStartIndex is below .Count - 1. Otherwise nothing is
-                ' touched and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' 更新対象項目の取得
                     For intIndex = intStartIndex To .Count - 1
                         ' This collects, in ascending order, the destination positions from
@@ -78,9 +77,8 @@ Namespace V31toV521.Address
 
                     ' ソース内容を宛先に移送
                     If intUpdateSourceIndexTable_Len > 0 Then
-                        ' The k-th qualifying source entry fills the k-th collected slot. There
-                        ' must be no more qualifying sources than slots, or the slot lookup throws
-                        ' IndexOutOfRangeException.
+                        ' The k-th qualifying source entry fills the k-th collected slot. Once
+                        ' the slots are used up, the remaining qualifying sources are skipped.
                         For Each recInfoTable As v3.DataObjectV31.Device.Address.CAbbr In sourceList
                             ' Source entries with any other edit flag are skipped and do not use
                             ' up a slot.
@@ -95,6 +93,7 @@ Namespace V31toV521.Address
                                         ' overwrites its fields in place instead of allocating
                                         ' one. Fields it does not assign keep the slot's previous
                                         ' values.
+                                        If intMoveIndex >= intUpdateSourceIndexTable_Len Then Exit For
                                         Call ConvertItem(recInfoTable, _
                                                          destList(intUpdateSourceIndexTable(intMoveIndex)))
 

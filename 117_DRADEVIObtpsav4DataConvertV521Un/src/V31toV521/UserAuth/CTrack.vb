@@ -59,6 +59,7 @@ Namespace V31toV521.UserAuth
                                     ' The target object is filled in place. Its TrackSetting is
                                     ' replaced by a new object, and its counter lists are rebuilt
                                     ' whenever the source has a TrackCounter.
+                                    If iListCounter >= iIndexCount Then Exit For
                                     ConvertItem(src, .Item(iIndexes(iListCounter)))
                                     iListCounter += 1
                             End Select

@@ -50,9 +50,8 @@ Namespace V31toV521.UserAuth
 
             Dim shCount As Integer = 0
             With destList
-                ' Needs at least two entries from intStartIndex to the end; otherwise nothing is
-                ' changed and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -74,8 +73,9 @@ Namespace V31toV521.UserAuth
                                 Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' There must be no more matching source entries than recorded
-                                    ' destination positions, since iIndex is read at shCount.
+                                    ' Once every recorded destination position is used, the remaining sources are
+                                    ' not written.
+                                    If shCount >= shEditFlagCount Then Exit For
                                     ConvertItem(oSourceInstance, .Item(iIndex(shCount)), oAppOption)
                                     shCount += 1
                             End Select

@@ -30,7 +30,7 @@ Namespace V322toV521.Address
             Dim j As Integer = 0
 
             'Delete
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intCount = intStartIndex To destList.Count - 1
 
                     Select Case destList(intCount).EditFlag
@@ -51,10 +51,9 @@ Namespace V322toV521.Address
                         Select Case src.EditFlag
                             Case 0, 1, 3
                                 If IsEnableSendMode(src) = True Then
-                                    ' Slots are filled in ascending index order. There must be no
-                                    ' more matching source entries than collected slots, or
-                                    ' arrCounter(j) throws IndexOutOfRangeException. Slots left
-                                    ' over keep their previous content.
+                                    ' Slots are filled in ascending index order. Once they are used up, the
+                                    ' remaining sources are skipped. Slots left over keep their previous content.
+                                    If j >= i Then Exit For
                                     ConvertItem(src, destList(arrCounter(j)))
                                     j += 1
                                 End If

@@ -60,9 +60,8 @@ Namespace V322toV521.UserAuth
             Dim destObj As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CUserInfo
 
             With destList
-                ' Nothing is merged and 0 is returned unless intStartIndex is below Count - 1.
-                ' When the start index is the last item, that item is not scanned either.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex <= (.Count - 1)) Then
                     For idx = intStartIndex To (.Count - 1)
                         Select Case .Item(idx).EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -89,9 +88,8 @@ Namespace V322toV521.UserAuth
 
                                     ' Pairing is by position only: the n-th qualifying source
                                     ' record is written onto the n-th collected destination index.
-                                    ' If the source has more Add/Update/Notification records than
-                                    ' indices were collected, sourceIdxList(sourceCount) goes past
-                                    ' the end and throws.
+                                    ' Once every collected index is used, the remaining records are not written.
+                                    If sourceCount >= count Then Exit For
                                     destObj = .Item(sourceIdxList(sourceCount))
                                     ConvertItem(sourceObj, destObj, oAppOption)
                                     sourceCount += 1

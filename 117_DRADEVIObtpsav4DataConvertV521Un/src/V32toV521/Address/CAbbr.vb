@@ -58,9 +58,8 @@ Namespace V32toV521.Address
             Dim localCounter As Integer = 0
             Dim intResult As Integer = 0
 
-            ' When intStartIndex is destList.Count - 1 or beyond, nothing is overwritten and 0 is
-            ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
 
                 For i = intStartIndex To destList.Count - 1
 
@@ -89,15 +88,14 @@ Namespace V32toV521.Address
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The nth qualifying source entry is written to slot
-                                ' localIndex(n). The qualifying source entries must not outnumber
-                                ' the collected slots, otherwise localIndex(intResult) is out of
-                                ' range and an IndexOutOfRangeException is thrown. Surplus slots
-                                ' are left untouched.
+                                ' localIndex(n). Once the collected slots are used up, the remaining
+                                ' qualifying entries are skipped. Surplus slots are left untouched.
                                 If IsEnableSendMode(element) = True Then
                                     ' dest is a reference type, so ConvertItem changes the
                                     ' existing list item itself and its return value is not
                                     ' needed. The item's EditFlag also takes the source entry's
                                     ' mapped flag.
+                                    If intResult >= localCounter Then Exit For
                                     ConvertItem(element, destList.Item(localIndex(intResult)))
                                     intResult = intResult + 1
                                 End If

@@ -90,6 +90,7 @@ Namespace V345toV521.Address
                                 If IsEnableSendMode(targetBase) Then
                                     '変換が可能な送信モードである場合
                                     '宛先変換関連で実装　2009-04-24
+                                    If iSourceIndexCount >= iCountTargets Then Exit For
                                     ConvertItem(targetBase, destList(iSourceIndex(iSourceIndexCount)))
                                     '宛先変換関連で実装　2009-04-24
                                     iSourceIndexCount += 1

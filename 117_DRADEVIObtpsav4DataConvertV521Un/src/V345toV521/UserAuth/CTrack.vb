@@ -84,6 +84,7 @@ Namespace V345toV521.UserAuth
                                  DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing destination object is filled in place, so the
                                 ' returned reference is not needed.
+                                If sCount >= intActStroagePointLen Then Exit For
                                 ConvertItem(sourceTrack, .Item(intStrageRecord(sCount)), IsMonochrome)
                                 sCount += 1
                                 Continue For

@@ -45,8 +45,8 @@ Namespace V345toV521.UserAuth
             c = 0
             Dim intDestCount As Integer = 0
             With destList
-                ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' Example: Count 5, intStartIndex 1 and flags eNormal, eAdd, eDelete, eNormal
                     ' at 1..4 give intListIndex {1, 3, 4} and c = 3. Slots flagged eAdd in the
                     ' destination are never reused.
@@ -72,6 +72,7 @@ Namespace V345toV521.UserAuth
                                     ' and the returned reference is not needed. A source record
                                     ' with any other edit flag takes no slot, so the next eligible
                                     ' one goes into the same slot.
+                                    If intDestCount >= c Then Exit For
                                     Call CUser.ConvertItem(oItem, .Item(intListIndex(intDestCount)), oAppOption)
                                     ' intDestCount is both the position of the next slot in
                                     ' intListIndex and the final result.

@@ -54,9 +54,8 @@ Namespace V34toV521.Address
             Dim intCopyCount As Integer = 0
 
             With destList
-                ' Nothing is done, and 0 is returned, unless intStartIndex is below the last index
-                ' of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -79,6 +78,7 @@ Namespace V34toV521.Address
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that object's fields and the entry keeps its position in
                                         ' destList.
+                                        If intCopyCount >= intassistCount Then Exit For
                                         ConvertItem(src, .Item(intassistIndex(intCopyCount)))
                                         intCopyCount = intCopyCount + 1
                                     End If

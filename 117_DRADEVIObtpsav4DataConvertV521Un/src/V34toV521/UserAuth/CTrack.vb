@@ -53,10 +53,8 @@ Namespace V34toV521.UserAuth
             Dim objItem As DataObjectV34.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Work is done only when at least two entries lie from intStartIndex to the end.
-                ' Example: with Count 5, start 3 scans positions 3 and 4, and start 4 does nothing
-                ' and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     'インデックス退避
                     For intLoopCounter = intStartIndex To .Count - 1
                         Select Case .Item(intLoopCounter).EditFlag
@@ -71,9 +69,8 @@ Namespace V34toV521.UserAuth
 
                     'データ移送
                     If intArrCounter > 0 Then
-                        ' Eligible source items fill the slots in order. Their number must not
-                        ' exceed the slots found, otherwise arrIndex(intCounter) runs past the end
-                        ' and raises IndexOutOfRangeException.
+                        ' Eligible source items fill the slots in order. Once the slots found are
+                        ' used up, the remaining items are not written.
                         For Each objItem In sourceList
                             Select Case objItem.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -81,6 +78,7 @@ Namespace V34toV521.UserAuth
                                 	DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot's existing object is filled in place, so the return
                                     ' value is not needed.
+                                    If intCounter >= intArrCounter Then Exit For
                                     ConvertItem(objItem, .Item(arrIndex(intCounter)))
                                     intCounter += 1
                             End Select

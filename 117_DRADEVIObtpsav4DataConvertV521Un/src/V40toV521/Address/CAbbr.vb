@@ -55,11 +55,10 @@ Namespace V40toV521.Address
             Dim intV5EditNo() As Integer = Nothing
             size = 0
             Dim t As Integer = 0
-            ' Scanning happens only when intStartIndex < Count - 1. With one or no entries from
-            ' intStartIndex on, nothing is moved and 0 is returned.
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
             With destList
                 '指定された開始コレクション以降の連想配列をチェック
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' 登録_v4のコレクション中のifelse文：登録チェックを行う
                         Select Case .Item(i).EditFlag
@@ -100,6 +99,7 @@ Namespace V40toV521.Address
                                     ' Slots left over keep their old contents and flag.
                                     If IsEnableSendMode(item) Then
                                         '引き渡し先の送信先種別に合ったものに変換
+                                        If t >= size Then Exit For
                                         ConvertItem(item, destList(intV5EditNo(t)))
                                         '合計数カウントアップ
                                         t += 1

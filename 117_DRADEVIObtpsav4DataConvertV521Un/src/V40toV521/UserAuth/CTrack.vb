@@ -37,9 +37,8 @@ Namespace V40toV521.UserAuth
             Dim intsourceIndex As Integer = 0
 
             With destList
-                ' When intStartIndex is at or past the last index, nothing is scanned and 0 is
-                ' returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case dest.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -64,9 +63,9 @@ Namespace V40toV521.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                      DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    ' Matching source entries must not outnumber the collected
-                                    ' slots, because an extra one indexes past arytargetIndex and
-                                    ' throws IndexOutOfRangeException.
+                                    ' Once every collected slot is used, the remaining matching source entries are
+                                    ' not written.
+                                    If intsourceIndex >= intCount Then Exit For
                                     ConvertItem(source, .Item(arytargetIndex(intsourceIndex)))
                                     intsourceIndex += 1
 

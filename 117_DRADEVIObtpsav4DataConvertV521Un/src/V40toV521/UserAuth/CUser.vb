@@ -33,9 +33,8 @@ Namespace V40toV521.UserAuth
 			Dim intArrayIndex() As Integer = Nothing
 			Dim source As DataObjectV40.Device.UserAuth.CUserInfo
 			With destList
-				' Nothing is moved when intStartIndex is at or past the last index of destList,
-				' and the function then returns 0.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -56,6 +55,7 @@ Namespace V40toV521.UserAuth
 									' Pairing is by position. The n-th source record with a NONE,
 									' NEW or UPDATE flag overwrites the n-th collected slot, and
 									' any other source record is skipped without using a slot.
+									If intCount >= intNum Then Exit For
 									ConvertItem(source, .Item(intArrayIndex(intCount)), oAppOption)
 									intCount += 1
 								Case Else

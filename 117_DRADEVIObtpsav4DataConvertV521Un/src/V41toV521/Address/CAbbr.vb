@@ -53,10 +53,8 @@ Namespace V41toV521.Address
             _count = 0
 
             With destList
-                ' The slots are searched only when intStartIndex is below .Count - 1; otherwise
-                ' nothing is written and 0 is returned. Example: with 5 entries, a start index of
-                ' 4 or more writes nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     'Confirm Existing record on v1
                     For i = intStartIndex To .Count - 1
                         ' _editFlag holds list positions, not flags. Example: from index 0, flags
@@ -94,12 +92,11 @@ CONTINUE_COLLECTION:
 
                                     'Not Condition
                                     If IsEnableSendMode(_item) = True Then
-                                        ' Each qualifying source entry takes the next slot, so
-                                        ' there must not be more of them than slots found. One
-                                        ' more would index past _editFlag and raise
-                                        ' IndexOutOfRangeException. The existing entry is filled
-                                        ' in place, so any field ConvertItem does not set keeps
-                                        ' its previous value.
+                                        ' Each qualifying source entry takes the next slot; once
+                                        ' the slots found are used up, the rest are skipped. The
+                                        ' existing entry is filled in place, so any field
+                                        ' ConvertItem does not set keeps its previous value.
+                                        If _count >= _encRecordNumber Then Exit For
                                         ConvertItem(_item, .Item(_editFlag(_count)))
                                         _count = _count + 1
                                     End If

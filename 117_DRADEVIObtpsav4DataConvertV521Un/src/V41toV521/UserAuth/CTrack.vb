@@ -24,9 +24,8 @@ Public Class CTrack
         Dim idx As Integer
         Dim cnt As Integer = 0
         With destList
-            ' Nothing is touched unless intStartIndex is below Count - 1. With Count = 5, a start
-            ' index of 4 or more leaves destList unchanged and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 Dim cntSrc As Integer = 0
                 Dim iSrc() As Integer
                 Dim itm As DataObjectV41.Device.UserAuth.CTrackInfo
@@ -55,6 +54,7 @@ Public Class CTrack
                             Case Else
                                 Continue For
                         End Select
+                        If cnt >= cntSrc Then Exit For
                         ConvertItem(itm, .Item(iSrc(cnt)))
                         cnt += 1
                     Next

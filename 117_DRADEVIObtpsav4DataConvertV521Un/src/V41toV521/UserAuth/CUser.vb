@@ -25,9 +25,8 @@ Namespace V41toV521.UserAuth
             Dim nCnt As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below the last index. Otherwise 0 is returned
-                ' and destList is untouched.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -46,14 +45,14 @@ Namespace V41toV521.UserAuth
                     Next
 
                     If nCountUp > 0 Then
-                        ' Eligible source entries must not outnumber the collected slots. An extra
-                        ' one would read past the end of nIndex and throw
-                        ' IndexOutOfRangeException.
+                        ' Once the collected slots are used up, the remaining eligible source
+                        ' entries are not written.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The return value is discarded, so the overwrite relies on
                                     ' ConvertItem changing the passed entry itself.
+                                    If nCnt >= nCountUp Then Exit For
                                     ConvertItem(item, .Item(nIndex(nCnt)), oAppOption)
                                     nCnt += 1
                                     Exit Select

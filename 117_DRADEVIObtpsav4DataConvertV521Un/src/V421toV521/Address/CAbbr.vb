@@ -49,9 +49,8 @@ Namespace V421toV521.Address
             Dim source As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr
 
             With destList
-                ' Scanning runs only when intStartIndex is below Count - 1. Otherwise nothing is
-                ' moved and 0 is returned; for example, Count 10 with intStartIndex 9 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For li = intStartIndex To .Count - 1
                         ' Slots flagged Delete or Unused count as free and are recorded in
                         ' ascending index order. For example, start 2 with slots 3 and 7 free
@@ -70,13 +69,14 @@ Namespace V421toV521.Address
                             Select Case source.EditFlag
                                 ' Only sources flagged NoEdit, Add or Update that have a supported
                                 ' send mode take a slot, in source order, each taking the next
-                                ' free index. There must be at least as many free slots as such
-                                ' sources, since freeIndexList holds exactly freeCount entries.
+                                ' free index. freeIndexList holds exactly freeCount entries, so once
+                                ' they are used, the remaining sources are skipped.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
                                         ' The existing slot object is overwritten in place. Its
                                         ' fields that ConvertItem does not set keep their old
                                         ' values, and its EditFlag is taken from the source.
+                                        If moveCount >= freeCount Then Exit For
                                         ConvertItem(source, .Item(freeIndexList(moveCount)))
                                         moveCount += 1
                                     End If

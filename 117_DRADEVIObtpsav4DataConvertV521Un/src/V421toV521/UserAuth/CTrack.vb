@@ -72,8 +72,8 @@ Public Class CTrack
 
                 If intPointCount > 0 Then
                     ' Source items flagged Add, AddOverwrite or NotChanged fill the collected
-                    ' slots in order. They must not outnumber the slots, or aryPointList is
-                    ' indexed past its end.
+                    ' slots in order. Once the slots are used up, the remaining items are not
+                    ' written.
                     For Each trackinfo As DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                         Select Case trackinfo.EditFlag
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -81,6 +81,7 @@ Public Class CTrack
                                 , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The item is converted in place into the existing destination
                                 ' object. The return value is not needed.
+                                If intSourceCount >= intPointCount Then Exit For
                                 ConvertItem(trackinfo, .Item(aryPointList(intSourceCount)), IsMonochrome)
                                 intSourceCount += 1
                             Case Else

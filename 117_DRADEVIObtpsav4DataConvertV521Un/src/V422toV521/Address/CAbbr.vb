@@ -46,9 +46,8 @@ Namespace V422toV521.Address
             Dim cntTarget As Integer = 0
             Dim cnt As Integer = 0
 
-            ' Runs only when at least two entries remain from intStartIndex. With 5 entries, a
-            ' start index of 4 or more returns 0 and leaves destList untouched.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
 
                 For i = intStartIndex To destList.Count - 1
                     ' Only entries flagged ADD or DELETE count as reusable slots, and entries with
@@ -78,10 +77,10 @@ Namespace V422toV521.Address
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
-                                    ' targetsIdx holds exactly cntTarget entries, so sourceList
-                                    ' must not yield more qualifying items than there are slots.
-                                    ' The slot is filled in place and keeps any field ConvertItem
-                                    ' does not set.
+                                    ' targetsIdx holds exactly cntTarget entries; once they are used, the
+                                    ' remaining qualifying items are skipped. The slot is filled in place and
+                                    ' keeps any field ConvertItem does not set.
+                                    If cnt >= cntTarget Then Exit For
                                     ConvertItem(source, destList.Item(targetsIdx(cnt)))
                                     cnt += 1
                                 End If

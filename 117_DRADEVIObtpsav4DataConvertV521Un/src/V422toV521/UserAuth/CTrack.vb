@@ -50,9 +50,8 @@ Namespace V422toV521.UserAuth
 
                     If j > 0 Then
                         ' Source items flagged Create, None or Update fill the collected slots in
-                        ' order. Delete items are skipped and use no slot. The count of qualifying
-                        ' source items must not exceed the slot count, or DeleteList is indexed
-                        ' past its end.
+                        ' order. Delete items are skipped and use no slot. Once the slots are used
+                        ' up, the remaining qualifying source items are not written.
                         For Each TrackInfo As KoanFW.Device.UserAuth.CTrackInfo In sourceList
                             Select Case TrackInfo.EditFlag
                                 Case KoanFW.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -60,6 +59,7 @@ Namespace V422toV521.UserAuth
                                 KoanFW.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot object is changed in place, so the return value is
                                     ' not needed.
+                                    If MoveItemCount >= j Then Exit For
                                     ConvertItem(TrackInfo, .Item(DeleteList(MoveItemCount)), IsMonochrome)
                                     MoveItemCount += 1
                             End Select

@@ -59,8 +59,8 @@ Namespace V422toV521.UserAuth
             With destList
 
                 '編集対象インデックスをカウント
-                If intStartIndex < .Count - 1 Then
-                    ' This runs only when intStartIndex is below the last index of destList.
+                If intStartIndex <= .Count - 1 Then
+                    ' This runs only when intStartIndex is not past the last index of destList.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -99,6 +99,7 @@ Namespace V422toV521.UserAuth
                             End Select
 
                             '変換処理呼出
+                            If intCount >= intDestEditCount Then Exit For
                             ConvertItem(source, .Item(intDestEditIndexs(intCount)), oAppOption)
 
                             '更新件数カウントアップ

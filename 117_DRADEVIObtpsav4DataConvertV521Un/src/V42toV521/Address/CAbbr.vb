@@ -35,9 +35,8 @@ Public Class CAbbr
         Dim loopNum As Integer = 0
 
         With destList
-            ' Nothing is done and 0 is returned unless intStartIndex is below Count - 1. A start
-            ' index at the last item also gives 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in ascending order, the indices from intStartIndex onward whose flag
                 ' is Edited or NoChange_Added. For example, flags [Edited, Deleted,
                 ' NoChange_Added] starting at 3 give ary = {3, 5}.
@@ -65,9 +64,9 @@ Public Class CAbbr
                                  DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If (IsEnableSendMode(abbr)) = True Then
-                                    ' There must be no more qualifying source entries than
-                                    ' collected slots. Otherwise ary(loopNum) runs past the array
-                                    ' and throws IndexOutOfRangeException.
+                                    ' Once every collected slot is used, the remaining qualifying
+                                    ' source entries are not written.
+                                    If loopNum >= intNum Then Exit For
                                     ConvertItem(abbr, .Item(ary(loopNum)))
                                     loopNum = loopNum + 1
                                 End If

@@ -82,13 +82,13 @@ Namespace V42toV521.UserAuth
                         'EditFlagにより処理を分ける
                         Select Case srcInfo.EditFlag
                             ' Each source entry flagged Update_, Add_ or NoChange_ takes the next
-                            ' reserved slot, while other flags are skipped and use no slot. These
-                            ' entries must not outnumber the reserved slots, or
-                            ' intReserveIndex(intCnt) throws IndexOutOfRangeException.
+                            ' reserved slot, while other flags are skipped and use no slot. Once the
+                            ' reserved slots are used up, the remaining entries are not written.
                             Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                          DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                          DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '更新・変更 Move
+                                If intCnt >= intIndex2 Then Exit For
                                 ConvertItem(srcInfo, destList(intReserveIndex(intCnt)), IsMonochrome)
                                 ' The count of written entries is also the position of the next
                                 ' reserved slot.

@@ -64,9 +64,8 @@ Public Class CUser
             ' 対象データのインデックスを取得
             '----------------------------------------
             ' インデックス取得
-            If intStartIndex < .Count - 1 Then
-                ' Reached only when intStartIndex is below the last index: with 5 entries, a start
-                ' of 4 or more collects nothing and returns 0.
+            If intStartIndex <= .Count - 1 Then
+                ' Reached only when intStartIndex is not past the last index.
                 Dim i As Integer
                 For i = intStartIndex To .Count - 1     ' MAXに変更は除外
                     ' Only Add and Delete entries of the destination become slots; any other flag
@@ -97,10 +96,10 @@ Public Class CUser
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by position: the nth source item flagged Add, Delete
-                                ' or Update is written into the nth collected slot. Such source
-                                ' items must not outnumber the slots, or intIndex is read past its
-                                ' end and throws. The object returned is the slot itself, filled
-                                ' in place, its EditFlag included.
+                                ' or Update is written into the nth collected slot. Once the slots
+                                ' run out, the remaining items are not written. The object returned
+                                ' is the slot itself, filled in place, its EditFlag included.
+                                If intConvertCount >= intValidCount Then Exit For
                                 ConvertItem(Item, .Item(intIndex(intConvertCount)), oAppOption)
                                 intConvertCount = intConvertCount + 1
                         End Select

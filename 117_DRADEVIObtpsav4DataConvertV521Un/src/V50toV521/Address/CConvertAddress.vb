@@ -50,9 +50,8 @@ Namespace V50toV521.Address
             Dim arrEditItemList() As Integer = Nothing
             Dim intIdx As Integer
             With destList
-                ' The slot search runs only when intStartIndex is below the last index. Otherwise
-                ' nothing is changed and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For intIdx = intStartIndex To (.Count - 1)
                         ' Only destination entries flagged Add or Update become slots, in index
                         ' order. Entries flagged Delete or anything else are passed over.
@@ -86,10 +85,10 @@ Namespace V50toV521.Address
                                         ' either.
                                         If (IsEnableSendMode(source)) Then
                                             ' Each qualifying source entry takes the next slot in
-                                            ' order, so there must be at least as many slots as
-                                            ' qualifying source entries. With slots {2, 4}, the
-                                            ' first qualifying entry fills index 2 and the second
-                                            ' fills index 4.
+                                            ' order, and once the slots run out the rest are skipped.
+                                            ' With slots {2, 4}, the first qualifying entry fills
+                                            ' index 2 and the second fills index 4.
+                                            If retRegCount >= intEditItemIdx Then Exit For
                                             Call ConvertItem(source, destList.Item(arrEditItemList(retRegCount)))
                                             retRegCount += 1
                                         End If

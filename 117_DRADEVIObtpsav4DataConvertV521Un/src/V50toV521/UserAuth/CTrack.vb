@@ -63,9 +63,9 @@ Namespace V50toV521.UserAuth
 
 								' Source and destination are paired by position: the nth source
 								' flagged Original, Delete or Update overwrites the nth collected
-								' slot. There must be at least as many collected slots as such
-								' source items, or arrIndex(index) throws
-								' IndexOutOfRangeException.
+								' slot. Once the collected slots are used up, the remaining source
+								' items are not written.
+								If index >= cnt Then Exit For
 								ConvertItem(source, .Item(arrIndex(index)), IsMonochrome)
 								index += 1
 

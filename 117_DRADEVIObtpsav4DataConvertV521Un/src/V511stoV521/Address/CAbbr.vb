@@ -42,8 +42,8 @@ Namespace V511stoV521.Address
 			intCntTarget = 0
 			intCntIndex = 0
 			Dim destWork As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbrCollection = destList
-			' Nothing is moved and 0 is returned unless intStartIndex is below destList.Count - 1.
-			If intStartIndex < destWork.Count - 1 Then
+			' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex <= destWork.Count - 1 Then
 
 				' Collects, in ascending order, the indexes of destination slots flagged EDIT or
 				' DELETE. For example, flags [INIT, EDIT, ADD, DELETE] with start 0 give targets
@@ -74,6 +74,7 @@ Namespace V511stoV521.Address
 									' The existing slot object is written in place, so its
 									' EditFlag is replaced by the flag converted from the source
 									' entry.
+									If intCntIndex >= intCntTarget Then Exit For
 									ConvertItem(item, destWork(aryTargetIndex(intCntIndex)))
 									intCntIndex += 1
 								End If

@@ -43,9 +43,8 @@ Public Class CTrack
         Dim ccnt As Integer = 0
         ''編集対象のindexと配列番号を取得
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1. With Count 5, start
-            ' indexes 0 to 3 are scanned, while 4 or more return 0 and leave the list as it was.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ''変換元がEditのものの配列を取得
                     Select Case .Item(i).EditFlag
@@ -68,11 +67,10 @@ Public Class CTrack
                                 ' Pairing is by position: the n-th qualifying source item goes
                                 ' into the n-th collected destination index. Example: destination
                                 ' hits at 2 and 5 take the first and second qualifying source
-                                ' items. Both lists must keep their edited items in the same
-                                ' order. The source must not have more qualifying items than were
-                                ' collected, or aryIndex(ccnt) runs past the array end. The return
-                                ' value is dropped because the existing destination object is
-                                ' changed in place.
+                                ' items. Once the collected indexes are used up, the remaining
+                                ' source items are skipped. The return value is dropped because
+                                ' the existing destination object is changed in place.
+                                If ccnt >= aryIndexL Then Exit For
                                 ConvertItem(source, destList(aryIndex(ccnt)), IsMonochrome)
                                 ccnt += 1
                         End Select

@@ -44,9 +44,8 @@ Public Class CUser
         Dim ccnt As Integer = 0
         ''編集対象のindexと配列番号を取得
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1. With Count 3, starts 0 and
-            ' 1 are scanned, while 2 or more return 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ''変換元がEditのものの配列を取得
                     Select Case .Item(i).EditFlag
@@ -64,10 +63,10 @@ Public Class CUser
                         Select Case source.EditFlag
                             Case V511s.Device.Common.CEnumDefine.EEditFlag.Modified, V511s.Device.Common.CEnumDefine.EEditFlag.Deleted, V511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The n-th qualifying source user fills the n-th collected
-                                ' destination index, so both lists must keep the same order. More
-                                ' qualifying source users than collected indexes would run
-                                ' aryIndex(ccnt) past its end. The object is changed in place, so
-                                ' the return value is not needed.
+                                ' destination index; once they are used up, the remaining users are
+                                ' skipped. The object is changed in place, so the return value is
+                                ' not needed.
+                                If ccnt >= aryIndexL Then Exit For
                                 ConvertItem(source, destList(aryIndex(ccnt)), oAppOption)
                                 ccnt += 1
                         End Select

@@ -40,9 +40,8 @@ Public Class CAbbr
         Dim intCount As Integer = 0
         Dim intSendPoint As Integer = 0
 
-        ' Runs only when intStartIndex is before the last index. Otherwise nothing is overwritten
-        ' and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 ' Only slots at or after intStartIndex that are flagged Add or Update are reused.
                 ' Slots with any other edit flag stay untouched.
@@ -65,10 +64,9 @@ Public Class CAbbr
                         Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                             If (IsEnableSendMode(source)) Then
-                                ' The existing dest entry is overwritten in place. An eligible
-                                ' source beyond the number of slots indexes past the end of
-                                ' intMove and raises IndexOutOfRangeException, so callers must not
-                                ' supply more than intCount of them.
+                                ' The existing dest entry is overwritten in place. Once intCount
+                                ' slots are used, the remaining eligible sources are skipped.
+                                If intSendPoint >= intCount Then Exit For
                                 ConvertItem(source, destList.Item(intMove(intSendPoint)))
                                 intSendPoint += 1
                             End If

@@ -45,9 +45,8 @@ Public Class CUser
         Dim intWriteCount As Integer = 0
 
         With destList
-            ' The overwrite pass runs only when intStartIndex is below Count - 1. With 5 items, a
-            ' start of 4 or more writes nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' Only destination items from intStartIndex on that are flagged
                     ' DeleteThenInsert or Modify become overwrite slots, kept in ascending index
@@ -69,9 +68,10 @@ Public Class CUser
                                 ' Each source item flagged Add, Delete or Modify fills the next
                                 ' collected slot in order. With slots 2 and 5, the first such item
                                 ' overwrites index 2 and the second overwrites index 5. Items with
-                                ' other flags use no slot. There must be at least as many slots as
-                                ' flagged source items, or reading past the slot array throws. The
-                                ' result is ignored because the existing item is filled in place.
+                                ' other flags use no slot, and once the slots are used up the rest
+                                ' are skipped. The result is ignored because the existing item is
+                                ' filled in place.
+                                If intWriteCount >= intOverwriteItemCount Then Exit For
                                 ConvertItem(sourceItem, destList(intOverwriteItemIndexArray(intWriteCount)), oAppOption)
                                 intWriteCount += 1
                             Case Else

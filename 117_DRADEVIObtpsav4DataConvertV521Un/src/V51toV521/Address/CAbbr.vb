@@ -48,7 +48,7 @@ Namespace V51toV521.Address
             ' position. The return value is the number of slots overwritten.
             With destList
                 '編集フラグが'該当のアイテムを検索
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
                             Case V521Def.EEditFlag.Modified, V521Def.EEditFlag.Appended
@@ -71,9 +71,9 @@ Namespace V51toV521.Address
                                 Case V51Def.EEditFlag.Registered, V51Def.EEditFlag.Modified, V51Def.EEditFlag.Deleted
                                     If (IsEnableSendMode(itemSource) = True) Then
                                         ' The nth qualifying source item fills the nth recorded
-                                        ' slot. There must be no more qualifying source items than
-                                        ' recorded slots (intCount), or the index runs past the
-                                        ' end of intEditList.
+                                        ' slot; once the recorded slots (intCount) are used, the
+                                        ' rest are skipped.
+                                        If intMoveCount >= intCount Then Exit For
                                         ConvertItem(itemSource, .Item(intEditList(intMoveCount))) 'copy data
                                         intMoveCount = intMoveCount + 1
                                     End If

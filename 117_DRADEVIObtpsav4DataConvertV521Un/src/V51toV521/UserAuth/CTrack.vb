@@ -50,13 +50,13 @@ Namespace V51toV521.UserAuth
                     If (count > 0) Then
                         ' Qualifying source rows fill the collected slots in order. For example,
                         ' slots at indices 3 and 5 take the first and second qualifying source
-                        ' rows. There must be at least as many slots as qualifying source rows, or
-                        ' arrIndex(result) is read past its end.
+                        ' rows. Once the slots are used up, the remaining rows are not written.
                         For Each source As V51UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case V51Common.CEnumDefine.EEditFlag.Deleted, V51Common.CEnumDefine.EEditFlag.Modified, V51Common.CEnumDefine.EEditFlag.Registered
                                     ' The return value is not needed because the existing
                                     ' destination object is changed in place.
+                                    If result >= count Then Exit For
                                     ConvertItem(source, .Item(arrIndex(result)), IsMonochrome)
                                     result += 1
                             End Select

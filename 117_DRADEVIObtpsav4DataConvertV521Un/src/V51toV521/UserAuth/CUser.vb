@@ -64,6 +64,7 @@ Namespace V51toV521.UserAuth
                         For Each srcItem As v51.Device.UserAuth.CUserInfo In sourceList
                             Select Case srcItem.EditFlag
                                 Case v51.Device.Common.CEnumDefine.EEditFlag.Appended, v51.Device.Common.CEnumDefine.EEditFlag.Deleted, v51.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intConvertNum >= intEditIndex Then Exit For
                                     ConvertItem(srcItem, .Item(indexList(intConvertNum)), oAppOption, IsMonochrome)
                                     intConvertNum += 1
 

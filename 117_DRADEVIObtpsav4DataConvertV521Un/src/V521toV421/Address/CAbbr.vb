@@ -84,6 +84,7 @@ Namespace V521toV421.Address
                             ' The slot entry is not Nothing because its EditFlag was read above,
                             ' so ConvertItem overwrites its fields rather than allocating a new
                             ' entry.
+                            If j >= listCount Then Exit For
                             ConvertItem(Abbrinfo, destList.Item(indexList(j)))
                             j = j + 1
                         End If

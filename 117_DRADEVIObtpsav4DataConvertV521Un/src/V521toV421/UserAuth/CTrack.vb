@@ -74,11 +74,12 @@ Namespace V521toV421.UserAuth
                     If intCountAdd > 0 Then
                         ' Source items flagged Delete, None or Update are paired with those slots
                         ' purely by position: the first such source item fills arrList(0), the
-                        ' next arrList(1), and so on. There must be no more of these source items
-                        ' than collected slots, or the index into arrList goes out of range.
+                        ' next arrList(1), and so on. Once the collected slots are used up, the
+                        ' remaining source items are not written.
                         For Each itemSource In sourceList
                             Select Case itemSource.EditFlag
                                 Case EEditFlag5.Deleted, EEditFlag5.Registered, EEditFlag5.Modified
+                                    If intCount >= intCountAdd Then Exit For
                                     ConvertItem(itemSource, .Item(arrList(intCount)))
                                     intCount += 1
                                 Case Else

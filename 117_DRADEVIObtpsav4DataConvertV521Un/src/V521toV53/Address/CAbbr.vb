@@ -51,10 +51,8 @@ Public Class CAbbr
         Dim index As Integer = 0
         Dim intIndex As Integer = 0
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1. For example, with Count 5
-            ' and start 3, positions 3 and 4 are examined. Otherwise nothing is moved and 0 is
-            ' returned.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (.Count - 1) Then
                 For n As Integer = intStartIndex To .Count - 1
                     ' Only destination slots already marked Update or Delete are collected as
                     ' targets. All other slots are kept as they are.
@@ -94,6 +92,7 @@ Public Class CAbbr
                                     ' the first goes to the first collected position, the second
                                     ' to the next. The slot's existing entry is overwritten field
                                     ' by field.
+                                    If intIndex >= index Then Exit For
                                     CAbbr.ConvertItem(SourceItem, .Item(aryEditPostion(intIndex)))
                                     intIndex = intIndex + 1
                                 End If

@@ -54,7 +54,7 @@ Namespace V521toV53.UserAuth
             Dim intIndexCnt As Integer = 0
             Dim intSrcCnt As Integer = 0
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
                 '// now
                 For index = intStartIndex To destList.Count - 1
@@ -90,9 +90,8 @@ Namespace V521toV53.UserAuth
                         ' Source entries fill the collected slots in list order. For example, if
                         ' slots 2..5 have flags UPDATABLE, other, DELETABLE, UPDATABLE and
                         ' intStartIndex is 2, three eligible entries land in 2, 4 and 5. A fourth
-                        ' eligible entry would index past intIndex and raise
-                        ' IndexOutOfRangeException, so callers must not pass more eligible entries
-                        ' than there are free slots.
+                        ' eligible entry is not written.
+                        If intSrcCnt >= intIndexCnt Then Exit For
                         ConvertItem(item, destList(intIndex(intSrcCnt)), IsMonochrome)
                         intSrcCnt = intSrcCnt + 1
                     Next

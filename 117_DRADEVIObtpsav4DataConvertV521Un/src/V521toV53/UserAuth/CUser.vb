@@ -42,9 +42,8 @@ Namespace V521toV53.UserAuth
             Dim intTgtAry() As Integer = Nothing
             intTgtCount = 0
             Dim intActCount As Integer = 0
-            ' The scan starts at intStartIndex and only runs when intStartIndex is less than
-            ' destList.Count - 1. Otherwise nothing is updated and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     '編集フラグを基に更新対象決定
                     Select Case destList.Item(i).EditFlag
@@ -76,9 +75,9 @@ Namespace V521toV53.UserAuth
                             DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.REGISTERED, _
                             DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because ConvertItem updates the
-                                ' given dest object in place. There must be no more qualifying
-                                ' sources than intTgtCount, or intTgtAry(intActCount) throws
-                                ' IndexOutOfRangeException.
+                                ' given dest object in place. Once intTgtCount slots are used, the
+                                ' remaining sources are not written.
+                                If intActCount >= intTgtCount Then Exit For
                                 ConvertItem(userInfo, destList.Item(intTgtAry(intActCount)), oAppOption, IsMonochrome)
                                 intActCount += 1
                         End Select

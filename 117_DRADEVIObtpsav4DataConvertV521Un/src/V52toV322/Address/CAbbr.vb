@@ -50,9 +50,8 @@ Public Class CAbbr
         Dim itr As DataObjectV521.Device.Address.CAbbr
 
         With destList
-            ' Runs only when intStartIndex is at most Count - 2. Otherwise nothing is scanned and
-            ' 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 ''Free entries
                 For intIndex = intStartIndex To .Count - 1
                     ' A slot counts as free when its EditFlag is Delete or Empty. Other slots are
@@ -85,6 +84,7 @@ Public Class CAbbr
                                     ' entries, since intMoveCount indexes arrIndex directly. The
                                     ' slot object is written in place, and fields ConvertItem does
                                     ' not copy keep the slot's previous values.
+                                    If intMoveCount >= intCount Then Exit For
                                     ConvertItem(itr, .Item(arrIndex(intMoveCount)))
                                     intMoveCount += 1
                                 End If

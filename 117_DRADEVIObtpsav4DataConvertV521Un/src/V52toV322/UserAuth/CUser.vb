@@ -47,9 +47,8 @@ Namespace V52toV322.UserAuth
             Dim intWriteIndex As Integer = 0
             Dim sourceData As CUserInfo
             With destList
-                ' Writing happens only when intStartIndex is below the last row. Otherwise, or for
-                ' an empty list, 0 is returned and nothing changes.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' 書き込み位置を格納配列に格納
                     For intRow = intStartIndex To .Count - 1
                         ' Only rows flagged Add or Modify from intStartIndex onward are recorded
@@ -67,14 +66,14 @@ Namespace V52toV322.UserAuth
                         ' ソース情報を書き込み
                         For Each sourceData In sourceList
                             Select Case sourceData.EditFlag
-                                ' Qualifying source items fill the Add/Modify slots in row order.
-                                ' Their number must not exceed the slots found, since each one
-                                ' indexes intWriteArray by intWriteIndex. Example: slots at rows 2
-                                ' and 5 with two NoChange source items overwrite those rows and
+                                ' Qualifying source items fill the Add/Modify slots in row order, and
+                                ' once the slots found are used up the rest are skipped. Example: slots
+                                ' at rows 2 and 5 with two NoChange source items overwrite those rows and
                                 ' return 2.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing row object is updated in place, so the return
                                     ' value is not needed.
+                                    If intWriteIndex >= intWriteCount Then Exit For
                                     ConvertItem(sourceData, .Item(intWriteArray(intWriteIndex)), oAppOption)
                                     intWriteIndex += 1
                             End Select

@@ -54,9 +54,8 @@ Namespace V52toV345.Address
             With destList
                 cntNew = 0
                 destRangeIndex = 0
-                ' When intStartIndex is Count - 1 or higher, no slot is collected and 0 is
-                ' returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     '1. create a DestIndexList
                     For i = intStartIndex To .Count - 1
                         ' Step 1 records the free slot indexes in ascending order. For example,
@@ -91,6 +90,7 @@ Namespace V52toV345.Address
                                         ' it in place instead of creating one. Fields that
                                         ' ConvertItem does not assign keep the values of the entry
                                         ' that was in that slot before.
+                                        If destRangeIndex >= destIndexCount Then Exit For
                                         ConvertItem(value, .Item(destIndexList(destRangeIndex)))
                                         destRangeIndex = destRangeIndex + 1
                                     End If

@@ -52,11 +52,10 @@ Namespace V52toV401.Address
             Dim intIndexCount As Integer = 0 '実際の数とは異なる
             Dim intMoveCount As Integer = 0 '実際の数
 
-            ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1, so a
-            ' start index equal to the last slot scans no slot.
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
             With destList
                 'IFAX以外の開始インデックスを抽出
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged Delete or None count as free. Slots holding Normal,
                         ' Update or Add data are left untouched.
@@ -83,8 +82,8 @@ Namespace V52toV401.Address
                                     If CAbbr.IsEnableSendMode(source) Then
                                         ' The slot object is not Nothing, so ConvertItem writes
                                         ' into it in place. Each qualifying source takes the next
-                                        ' free slot, and callers must supply no more qualifying
-                                        ' sources than free slots found.
+                                        ' free slot; once they are used up, the rest are skipped.
+                                        If intMoveCount >= intIndexCount Then Exit For
                                         CAbbr.ConvertItem(source, .Item(intIndexList(intMoveCount)))
                                         intMoveCount += 1
                                     End If

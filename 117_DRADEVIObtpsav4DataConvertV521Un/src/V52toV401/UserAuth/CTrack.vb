@@ -46,9 +46,8 @@ Namespace V52toV401.UserAuth
             'Count dest list.
             '****************************************************
             With destList
-                ' Free slots are searched only when the start index is below Count - 1; otherwise
-                ' nothing is moved and 0 is returned.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex <= (.Count - 1)) Then
                     For i = intStartIndex To (.Count - 1)
                         ' Only items flagged Additional or Deleted count as free slots; every
                         ' other flag skips to the next index.

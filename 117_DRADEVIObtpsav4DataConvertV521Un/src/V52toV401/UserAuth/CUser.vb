@@ -42,9 +42,8 @@ Namespace V52toV401.UserAuth
             Dim intEditCount    As Integer = 0
             Dim intCount        As Integer = 0
             With destList
-                ' Work is done only when intStartIndex is before the last index. With Count 5, a
-                ' start of 3 scans indices 3 and 4, but a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case V521Device.Common.CEnumDefine.EEditFlag.Appended
@@ -57,9 +56,8 @@ Namespace V52toV401.UserAuth
                         intEditCount += 1
                     Next
                     If intEditCount > 0 Then
-                        ' Each matching source item takes the next recorded slot. sourceList may
-                        ' hold no more such items than intEditCount, since one more would index
-                        ' past arrEditList and throw.
+                        ' Each matching source item takes the next recorded slot; once the
+                        ' intEditCount slots are used, the remaining items are not written.
                         For Each source As V521Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case V521Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -68,6 +66,7 @@ Namespace V52toV401.UserAuth
 
                                     ' The slot item is passed as dest, so ConvertItem writes into
                                     ' it instead of creating a new item.
+                                    If intCount >= intEditCount Then Exit For
                                     ConvertItem(source, .Item(arrEditList(intCount)), oAppOption)
                                     intCount += 1
                             End Select

@@ -56,9 +56,8 @@ Public Class CAbbr
         intEditAbbrPos = 0
         ' ディストコレクション内で変更が発生しているアドレスのインデックス位置をリスト化する。
         With destList
-            ' Nothing is collected or written unless intStartIndex is below the last index of
-            ' destList. In that case the method returns 0 and destList is left as it was.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     ' Only eDelete and eUpdate entries at or after intStartIndex count as free
                     ' slots. All other entries keep their content.
@@ -86,9 +85,9 @@ Public Class CAbbr
                                 If IsEnableSendMode(source) Then
                                     ' The existing entry is overwritten in place, field by field.
                                     ' Fields that ConvertItem does not assign keep their old
-                                    ' values. Callers must not supply more qualifying sources than
-                                    ' there are slots, because the slot array is indexed without a
-                                    ' bound check.
+                                    ' values. Once the slots are used up, the remaining qualifying
+                                    ' sources are skipped.
+                                    If intEditAbbrPos >= intEditAbbrCount Then Exit For
                                     ConvertItem(source, .Item(intEditAbbrIndex(intEditAbbrPos)))
                                     intEditAbbrPos = intEditAbbrPos + 1
                                 End If

@@ -64,6 +64,7 @@ Namespace V52toV421.UserAuth
                                     ' The return value is ignored because the existing destList
                                     ' item is overwritten in place. No item is added to or removed
                                     ' from destList.
+                                    If intSourceIndex >= intModifyIndex Then Exit For
                                     ConvertItem(sourceItem, .Item(aryModifyIndex(intSourceIndex)))
                                     intSourceIndex += 1
                                 Case Else

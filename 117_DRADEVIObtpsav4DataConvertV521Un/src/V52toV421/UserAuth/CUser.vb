@@ -42,9 +42,8 @@ Public Class CUser
         Dim x As Integer = 0
 
         With destList
-            ' Nothing is moved unless at least two destination rows lie at or after intStartIndex.
-            ' For example, Count = 3 with intStartIndex = 2 returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 For intRow = intStartIndex To destList.Count - 1
                     Select Case .Item(intRow).EditFlag
                         Case CommonObjectDataV521.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -76,6 +75,7 @@ Public Class CUser
 
                         ' The destination row is updated in place, so the return value is not
                         ' needed.
+                        If x >= y Then Exit For
                         ConvertItem(item, .Item(iarry(x)), oAppOption)
 
                         x += 1

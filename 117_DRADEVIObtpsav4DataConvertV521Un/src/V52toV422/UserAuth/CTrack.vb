@@ -45,12 +45,12 @@ Public Class CTrack
                 Next i
 
                 If destIndexCount > 0 Then
-                    ' NOCHANGE, UPDATE and DELETE source items fill those slots in order. There
-                    ' must be at least as many slots as such items, or destIndex is read past its
-                    ' end.
+                    ' NOCHANGE, UPDATE and DELETE source items fill those slots in order. Once
+                    ' the slots are used up, the remaining items are not written.
                     For Each sourceItem As CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
+                                If destCount >= destIndexCount Then Exit For
                                 ConvertItem(sourceItem, .Item(destIndex(destCount)))
                                 destCount += 1
                         End Select

@@ -43,10 +43,10 @@ Public Class CUser
 		move_index = 0
 		Dim sourceindex As Integer = 0
 
-		' Nothing is written unless intStartIndex is below Count - 1; otherwise 0 is returned.
+		' Nothing is written and 0 is returned when intStartIndex is past the last index.
 		With destList
 			'New追加方式
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				' Collects, in order, the positions from intStartIndex onward whose EditFlag is
 				' NewAdd or Delete. These are the slots that edited source entries overwrite.
 				For index = intStartIndex To .Count - 1
@@ -73,6 +73,7 @@ Public Class CUser
 							Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+								If sourceindex >= move_index Then Exit For
 								ConvertItem(sourceItem, .Item(index_buf(sourceindex)), oAppOption)
 								sourceindex += 1
 							Case Else

@@ -49,8 +49,8 @@ Namespace V52toV511s.Address
             Dim ret As Integer = 0
             Dim s As DataAddress.CAbbr
             With destList
-                ' When intStartIndex is not below Count - 1, nothing is written and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case EEditFlag.Appended, EEditFlag.Modified
@@ -66,12 +66,13 @@ Namespace V52toV511s.Address
                     If Count > 0 Then
                         ' Only source entries that are not themselves being inserted or modified
                         ' are used. Each one with a supported send mode fills the next collected
-                        ' slot, so the source may hold no more such entries than there are slots.
+                        ' slot; once the slots are used up, the rest are skipped.
                         For Each s In sourceList
                             Select Case s.EditFlag
                                 Case EEditFlag.Deleted, EEditFlag.Registered, EEditFlag.Registered
                                     ' 有効なモードだった場合
                                     If IsEnableSendMode(s) Then
+                                        If ret >= Count Then Exit For
                                         ConvertItem(s, .Item(arry(ret)))
                                         ret += 1
                                     End If

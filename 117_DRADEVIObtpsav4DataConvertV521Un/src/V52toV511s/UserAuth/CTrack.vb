@@ -113,6 +113,7 @@ Namespace V52toV511s.UserAuth
 									' The slot object is updated in place and the return value is
 									' not needed. Its TrackSetting is replaced, and its
 									' TrackCounter is replaced only when the source has one.
+									If resultCount >= intTrackCount Then Exit For
 									ConvertItem(itme, .Item(arrList(resultCount)))
 									resultCount += 1
 

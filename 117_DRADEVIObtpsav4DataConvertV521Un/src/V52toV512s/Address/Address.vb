@@ -58,7 +58,7 @@ Namespace V52toV512s.Address
 
             With destList
                 '差分位置の抽出
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' A slot counts as free only when its EditFlag is None or Empty, so slots
                         ' already holding edited data keep their contents.
@@ -81,10 +81,10 @@ Namespace V52toV512s.Address
                                     CEnumDefine.EEditFlag.Modified, _
                                     CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceAddr) = True Then
-                                        ' There must be at least as many free slots as edited,
-                                        ' usable source entries. One more would read past the end
-                                        ' of intIndex and raise IndexOutOfRangeException. The
-                                        ' slot's existing object is overwritten in place.
+                                        ' Once every free slot is used, the remaining edited
+                                        ' source entries are skipped. The slot's existing object
+                                        ' is overwritten in place.
+                                        If intDestIndex >= j Then Exit For
                                         ConvertItem(sourceAddr, .Item(intIndex(intDestIndex)))
                                         intDestIndex = intDestIndex + 1
                                     End If

@@ -69,6 +69,7 @@ Public Class CTrack
                     For Each source As DataObjectV521.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If j >= c Then Exit For
                                 ConvertItem(source, .Item(idx(j)))
                                 j = j + 1
                         End Select

@@ -42,9 +42,8 @@ Namespace V52toV512s.UserAuth
             Dim intEditFlagNullIndex As Integer = 0
             Dim intEditFlagNotNullIndex As Integer = 0
             Dim arrIndex() As Integer = Nothing
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index. For
-            ' example, with Count 5 only starts 0 to 3 do any work.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     ' Collects, in ascending order, the positions from intStartIndex on whose user
                     ' is flagged Delete or AddDelete. For example, flags at 1 and 4 give arrIndex
@@ -62,13 +61,14 @@ Namespace V52toV512s.UserAuth
 
                     If intEditFlagNullIndex > 0 Then
                         ' Users flagged Nothing, Add or Update fill the collected slots in order,
-                        ' and other users use no slot. There must be no more such users than
-                        ' slots, or arrIndex is read past its end and throws.
+                        ' and other users use no slot. Once the slots are used up, the remaining
+                        ' users are not written.
                         For Each oSourceItem As CUserInfo In sourceList
                             Select Case oSourceItem.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' The existing object in destList is overwritten in place, so
                                     ' the return value is not needed.
+                                    If intEditFlagNotNullIndex >= intEditFlagNullIndex Then Exit For
                                     ConvertItem(oSourceItem, destList(arrIndex(intEditFlagNotNullIndex)), oAppOption)
                                     intEditFlagNotNullIndex += 1
                             End Select

@@ -49,10 +49,8 @@ Namespace V52toV521.Address
             Dim lngMoveIndex As Integer = 0
 
             With destList
-                ' Nothing is moved and 0 is returned unless intStartIndex is below .Count - 1. For
-                ' example, with Count 5 a start index of 4 returns 0 even if item 4 is flagged
-                ' Update.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For lngIndex = intStartIndex To .Count - 1
                         Select Case .Item(lngIndex).EditFlag
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -75,11 +73,11 @@ Namespace V52toV521.Address
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) = True Then
 
-                                        ' There must be a free slot for every qualifying source
-                                        ' entry. With 3 slots, a fourth qualifying entry indexes
-                                        ' past editFlagList and throws. The slot item is not
-                                        ' Nothing, so ConvertItem fills it in place and any field
-                                        ' it does not copy keeps its old value.
+                                        ' Each qualifying source entry takes the next free slot;
+                                        ' once they are used up, the rest are skipped. The slot item
+                                        ' is not Nothing, so ConvertItem fills it in place and any
+                                        ' field it does not copy keeps its old value.
+                                        If lngMoveIndex >= lngIndex2 Then Exit For
                                         ConvertItem(source, .Item(editFlagList(lngMoveIndex)))
                                         lngMoveIndex = lngMoveIndex + 1
                                     End If

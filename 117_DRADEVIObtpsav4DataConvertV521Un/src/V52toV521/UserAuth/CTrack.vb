@@ -88,6 +88,7 @@ Namespace V52toV521.UserAuth
                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '修正・無し・削除だった場合、データを上書き
+                                If j >= DESTATA_BASE Then Exit For
                                 ConvertItem(infoItem, destList.Item(ary_Index(j)), IsMonochrome)
                                 j += 1
                         End Select

@@ -44,7 +44,7 @@ Public Class CUser
 
 		With destList
 			'intStartIndexを開始位置として保存先リスト数までのループ
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				For intIndex = intStartIndex To .Count - 1
 					'データ更新と新規登録の位置を退避する
 					Select Case .Item(intIndex).EditFlag
@@ -68,6 +68,7 @@ Public Class CUser
 								' The nth qualifying source item goes into the nth saved position.
 								' ConvertItem fills the existing object, so the entry in destList
 								' is changed without being replaced.
+								If intSourceIndexNo >= intDestIndexNo Then Exit For
 								ConvertItem(sourceItem, .Item(intDestIndexList(intSourceIndexNo)), oAppOption, IsMonochrome)
 								intSourceIndexNo = intSourceIndexNo + 1
 						End Select
