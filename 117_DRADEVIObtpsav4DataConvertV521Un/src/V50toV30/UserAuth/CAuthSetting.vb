@@ -201,9 +201,9 @@ Namespace V50toV30.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
-                            ' Sending stays allowed unless scan and fax are both "Off". Scan "Off"
-                            ' with fax "BlackOnly" still gives True.
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                            ' Sending stays allowed unless scan and fax are each "Off" or "BlackOnly".
+                            ' Scan "Off" with fax "All" still gives True.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

@@ -240,9 +240,9 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
-                        ' IsSend ends False only when both scan and fax send are "Off". Scan "Off"
-                        ' with fax send set to any other value still gives True.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' IsSend ends False only when scan and fax send are each "Off" or "BlackOnly".
+                        ' Scan "Off" with fax send "All" still gives True.
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

@@ -192,14 +192,14 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Colour sending is off only when both scan and fax send are "Off". For
-                        ' example, EnableScan2 = "Off" with EnableFaxSend2 = "BlackOnly" gives
-                        ' IsSend = True. This replaces the value copied above.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' Colour sending is off only when scan and fax send are each "Off" or
+                        ' "BlackOnly". For example, EnableScan2 = "Off" with EnableFaxSend2 = "All"
+                        ' gives IsSend = True. This replaces the value copied above.
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

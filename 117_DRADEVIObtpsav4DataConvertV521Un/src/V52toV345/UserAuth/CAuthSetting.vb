@@ -228,10 +228,10 @@ Public Class CAuthSetting
                         End If
 
                         ' Overwrites the IsPrint values copied above. If print, print-send or copy
-                        ' is "All" or "BlackOnly", both flags become True. Otherwise ColorPrint is
-                        ' False and BwPrint is False. For example, print "Off", print-send "Off",
-                        ' copy "BlackOnly" gives True and True; all three "Off" gives False and
-                        ' False.
+                        ' is "All", both flags become True; failing that, "BlackOnly" gives
+                        ' ColorPrint False and BwPrint True. Otherwise both are False. For example,
+                        ' print "Off", print-send "Off", copy "BlackOnly" gives False and True; all
+                        ' three "Off" gives False and False.
                         If .EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All" Then
 
                             '2014/07/10
@@ -241,7 +241,7 @@ Public Class CAuthSetting
                         ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
 
                             '2014/07/10
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
 
                         Else
@@ -249,9 +249,9 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
-                        ' Overwrites the copied IsSend. It is False only when both scan and fax
-                        ' send are "Off"; scan "Off" with fax "On" gives True.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' Overwrites the copied IsSend. It is False only when scan and fax send are
+                        ' each "Off" or "BlackOnly"; scan "Off" with fax "All" gives True.
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

@@ -215,8 +215,8 @@ Public Class CAuthSetting
                         End If
 
                         ' Overrides the copied IsSend value. Colour send stays on unless scan and
-                        ' fax send are both exactly "Off".
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                        ' fax send are each "Off" or "BlackOnly".
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
                             dest.PublicUserSetting.ColorSend.IsSend = True

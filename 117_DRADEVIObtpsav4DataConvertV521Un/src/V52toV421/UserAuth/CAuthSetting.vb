@@ -266,9 +266,9 @@ Namespace V52toV421.UserAuth
                     ' Both IsPrint flags are derived from the print, print-send and copy options,
                     ' replacing the values copied earlier. Any "All" among them allows both color
                     ' and black-and-white; failing that, any "BlackOnly" allows black-and-white
-                    ' only. Otherwise color stays allowed and black-and-white is denied. Example:
-                    ' Print "Off", PrintSend "BlackOnly" and Copy "Off" give ColorPrint False and
-                    ' BwPrint True. All three "Off" give ColorPrint True and BwPrint False.
+                    ' only. Otherwise both are denied. Example: Print "Off", PrintSend "BlackOnly"
+                    ' and Copy "Off" give ColorPrint False and BwPrint True. All three "Off" give
+                    ' both False.
                     If source.PublicUserSetting.FunctionLimit.EnablePrint2 = "All" OrElse _
                         source.PublicUserSetting.FunctionLimit.EnablePrintSend2 = "All" OrElse _
                         source.PublicUserSetting.FunctionLimit.EnableCopy2 = "All" Then
@@ -280,15 +280,15 @@ Namespace V52toV421.UserAuth
                         dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = False
                     End If
 
-                    ' Color sending is denied only when both scan and fax send are "Off". For
-                    ' example, scan "Off" with fax "BlackOnly" still allows it. This replaces the
-                    ' IsSend value copied earlier.
-                    If source.PublicUserSetting.FunctionLimit.EnableScan2 = "Off" AndAlso _
-                        source.PublicUserSetting.FunctionLimit.EnableFaxSend2 = "Off" Then
+                    ' Color sending is denied only when scan and fax send are each "Off" or
+                    ' "BlackOnly". For example, scan "Off" with fax "All" still allows it. This
+                    ' replaces the IsSend value copied earlier.
+                    If (source.PublicUserSetting.FunctionLimit.EnableScan2 = "Off" OrElse source.PublicUserSetting.FunctionLimit.EnableScan2 = "BlackOnly") AndAlso _
+                        (source.PublicUserSetting.FunctionLimit.EnableFaxSend2 = "Off" OrElse source.PublicUserSetting.FunctionLimit.EnableFaxSend2 = "BlackOnly") Then
                         dest.PublicUserSetting.ColorSend.IsSend = False
                     Else
                         dest.PublicUserSetting.ColorSend.IsSend = True

@@ -229,10 +229,10 @@ Namespace V52toV422.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
-                            ' Color sending is turned off only when both scan and fax send are
-                            ' "Off". Any other value of either keeps it on, so the
-                            ' ColorSend.IsSend copied above is always replaced.
-                            If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
+                            ' Color sending is turned off only when scan and fax send are each
+                            ' "Off" or "BlackOnly". The ColorSend.IsSend copied above is
+                            ' always replaced.
+                            If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
                                 dest.PublicUserSetting.ColorSend.IsSend = False
                             Else
                                 dest.PublicUserSetting.ColorSend.IsSend = True

@@ -217,8 +217,8 @@ Public Class CAuthSetting
                         End If
                         'ScanToOther.
                         'FaxToOther.
-                        If .EnableScan2 = "Off" AndAlso .EnableFaxSend2 = "Off" Then
-                            ' Colour send is off only when both scan and fax are exactly "Off";
+                        If (.EnableScan2 = "Off" OrElse .EnableScan2 = "BlackOnly") AndAlso (.EnableFaxSend2 = "Off" OrElse .EnableFaxSend2 = "BlackOnly") Then
+                            ' Colour send is off only when scan and fax are each "Off" or "BlackOnly";
                             ' this overwrites the IsSend copied from source.
                             dest.PublicUserSetting.ColorSend.IsSend = False
                         Else
