@@ -134,9 +134,9 @@ Public Class CheckCharacter
         If bInSpace Then
             bytSpace = 32   'スペース
         Else
-            ' 33 moves the lower cut-off past space, so byte 32 falls under "< bytSpace" and is
-            ' rejected.
-            bytSpace = 33
+            ' 48 ("0") moves the lower cut-off past space and the symbols, so bytes 32 to 47
+            ' fall under "< bytSpace" and are rejected.
+            bytSpace = 48
         End If
 
         bytArr = Encoding.UTF8.GetBytes(strCheckValue)
