@@ -357,7 +357,7 @@ Public Class SelectDestinationDevicePanel
 
             If Not applyOther AndAlso Not deviceMgmtInfo.AdminInfo.SavePassword Then
                 notSavePasswordCount = notSavePasswordCount - 1
-                Dim frm As New FAdminPassword
+                Using frm As New FAdminPassword
                 frm.TargetDeviceManagementInfo = deviceMgmtInfo
                 If notSavePasswordCount > 0 Then
                     frm.EnalbeApplyOtherMfp = True
@@ -372,6 +372,7 @@ Public Class SelectDestinationDevicePanel
                 ' iteration.
                 deviceMgmtInfo = frm.TargetDeviceManagementInfo.Copy()
                 applyOther = frm.ApplyOther
+                End Using
                 If applyOther Then
                     enablePass = deviceMgmtInfo.AdminInfo.SavePassword
                     pass = deviceMgmtInfo.AdminInfo.Password
@@ -522,7 +523,7 @@ Public Class SelectDestinationDevicePanel
 
             If Not applyOther Then
                 selectedCount -= 1
-                Dim frm As New FAdminPassword
+                Using frm As New FAdminPassword
                 frm.TargetDeviceManagementInfo = targetDeviceManagementInfo
                 ' "Apply to others" is offered only while more highlighted rows follow.
                 If selectedCount > 0 Then
@@ -537,6 +538,7 @@ Public Class SelectDestinationDevicePanel
                 targetDeviceManagementInfo.AdminInfo = frm.TargetDeviceManagementInfo.AdminInfo.Copy()
                 targetDeviceManagementInfo.OpenApiInfo = frm.TargetDeviceManagementInfo.OpenApiInfo.Copy()
                 applyOther = frm.ApplyOther
+                End Using
                 If applyOther Then
                     deviceManagementInfoOther = targetDeviceManagementInfo.Copy()
                 End If
