@@ -57,4 +57,16 @@ Public Class Thm3Ph10ConvertTests
         Assert.Equal("alice", slots(0).UserName)
     End Sub
 
+    ''' <summary>
+    ''' The device information the conversion is handed: e-mail and network fax each read their own
+    ''' switches, and a negative pause limit (which the device may hold) reads as unset.
+    ''' </summary>
+    <Fact>
+    Public Sub Thames3DeviceInformationReadsEachModesOwnSwitchesAndANegativePauseLimitAsUnset()
+        Dim info As New Thm3.ABU.Data.Info.Parameter.CABUDeviceInformation With {.LAN_FAX = "0", .MODE476_0 = "0", .MODE795_07 = "-1"}
+        Assert.True(info.IsEnabledComMode("E-mail", False))
+        Assert.False(info.IsEnabledComMode("LAN-FAX", False))
+        Assert.Equal(Thm3.ABU.Data.Info.Parameter.CABUDeviceInformation.MODE_NOTHING, info.GetPauseLimit())
+    End Sub
+
 End Class
