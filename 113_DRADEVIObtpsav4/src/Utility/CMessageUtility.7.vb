@@ -303,8 +303,8 @@ Partial Public Class CMessageUtility
     '* 共通コーディングルール 2.5.5
     Public Shared Function SetDevicePartsStatus_Toner(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef TonerStatusList As DataObjectV63.Device.AdminInfo.PartStatus.CTonerStatusList) As Boolean
 
-        ' Replaces TonerStatusList with a new list, one entry per TonerStatus element. The
-        ' document-wide Item(t) rule applies to every field.
+        ' Replaces TonerStatusList with a new list, one entry per TonerStatus element. Each
+        ' field is read within its own TonerStatus element.
         Dim xmlDocument As New XmlDocument
         Dim xmlNamespaceManager As XmlNamespaceManager
         Dim xmlNode As XmlNode
@@ -318,7 +318,6 @@ Partial Public Class CMessageUtility
         TonerStatusList = Nothing
 
         Try
-            Dim t As Integer = 0
             xmlNodeList = xmlDocument.SelectNodes("//Toner/TonerStatusList/TonerStatus")
             TonerStatusList = Nothing
             TonerStatusList = New DataObjectV63.Device.AdminInfo.PartStatus.CTonerStatusList
@@ -330,7 +329,6 @@ Partial Public Class CMessageUtility
                 TonerStatus.Status = isNullStr(xn.SelectSingleNode("Status/text()", xmlNamespaceManager))
                 TonerStatus.TemporaryRescue = isNullStr(xn.SelectSingleNode("TemporaryRescue/text()", xmlNamespaceManager))
                 TonerStatusList.Add(TonerStatus.Copy)
-                t += 1
             Next
             Return True
         Catch ex As Exception

@@ -23,7 +23,6 @@ Partial Public Class CMessageUtility
 
         Dim xmldocument As New System.Xml.XmlDocument
         Dim mng As XmlNamespaceManager
-        Dim count As Integer = 0
 
         Dim Machinesetting As DataObjectV62.Device.AdminSetting.Permanent.Parameter.CMachineSetting
         Dim XmlNodeList As XmlNodeList
@@ -118,9 +117,7 @@ Partial Public Class CMessageUtility
                     End If
 
                     UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(Machinesetting)
-                    count += 1
                 Next item
-                count = 0
             End If
             Return True
         Catch ex As Exception

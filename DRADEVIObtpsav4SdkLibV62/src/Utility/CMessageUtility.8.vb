@@ -287,7 +287,6 @@ Namespace Utility
             ConsumableList = Nothing
 
             Try
-                Dim UserBoxListCount As Integer = 0
                 Dim UserBoxInfoList As System.Xml.XmlNodeList = xmlDocument.SelectNodes("//ConsumableList/Consumable")
 
                 ConsumableList = Nothing
@@ -315,7 +314,6 @@ Namespace Utility
                     ComsumableInfo.EndForecast.Day = isNullStr(userboxInfoNode.SelectSingleNode("EndForecast/Day/text()", nameSpaceManager))
 
                     ConsumableList.Add(ComsumableInfo.Copy)
-                    UserBoxListCount = UserBoxListCount + 1
                 Next
                 Return True
             Catch ex As Exception
