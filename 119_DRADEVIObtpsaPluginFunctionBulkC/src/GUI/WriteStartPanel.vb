@@ -51,10 +51,15 @@ Namespace GUI
         Private culture As Globalization.CultureInfo
 
         ''' <summary>
-        ''' This holds the VLANCase chosen for the device most recently started in DoNext;
-        ''' updateLoadProgress also reads it.
+        ''' This holds the VLANCase chosen for the device most recently started in DoNext.
         ''' </summary>
         Private m_eVLAN As CDevice.VLANCase
+
+        ''' <summary>
+        ''' This maps host address to the VLANCase its write was started with; updateLoadProgress
+        ''' reads it.
+        ''' </summary>
+        Private m_VLANList As New Hashtable
 
 #End Region
 
@@ -419,9 +424,10 @@ Namespace GUI
                                 ' 処理（主回線）
                                 m_eVLAN = CDevice.VLANCase.Both
                                 ' The delegate runs on a thread pool thread, so all devices start
-                                ' without waiting for each other. Passing asyncMethod as the state
-                                ' lets the callback call EndInvoke on the same delegate.
-                                result = asyncMethod.BeginInvoke(targetDevices(i), m_eVLAN, AddressOf endWriteToDeviceCallback, asyncMethod)
+                                ' without waiting for each other. The host address is passed as the
+                                ' state so the callback can find the rows even if the write fails.
+                                m_VLANList.Item(Convert.ToString(targetDevices(i).HostAddress)) = m_eVLAN
+                                result = asyncMethod.BeginInvoke(targetDevices(i), m_eVLAN, AddressOf endWriteToDeviceCallback, Convert.ToString(targetDevices(i).HostAddress))
 
                                 ' 処理（副回線）
                                 i = i + 1 '@ TypeOfNetwork=NW2 は 次の処理で行うので、次へスキップ
@@ -447,7 +453,8 @@ Namespace GUI
                     End If
 
                     '主回線、副回線以外の場合
-                    result = asyncMethod.BeginInvoke(targetDevices(i), m_eVLAN, AddressOf endWriteToDeviceCallback, asyncMethod)
+                    m_VLANList.Item(Convert.ToString(targetDevices(i).HostAddress)) = m_eVLAN
+                    result = asyncMethod.BeginInvoke(targetDevices(i), m_eVLAN, AddressOf endWriteToDeviceCallback, Convert.ToString(targetDevices(i).HostAddress))
                 Next
             End If
             ' Always returns False, so the wizard stays on this page. ObserverTimer_Tick raises
@@ -514,22 +521,49 @@ Namespace GUI
         Private Sub endWriteToDeviceCallback(ByVal ar As IAsyncResult)
             Dim del As New updateLoadResultDelegate(AddressOf updateLoadResult)
             Dim _ar2 As IAsyncResult
+            ' AsyncState is the host address passed as the fourth argument to BeginInvoke in
+            ' DoNext.
+            Dim hostAddress As String = Convert.ToString(ar.AsyncState)
             Try
-                ' AsyncState is the delegate passed as the fourth argument to BeginInvoke in
-                ' DoNext.
-                Dim asyncMethod As MfpAccessAsyncDelegate = CType(ar.AsyncState, MfpAccessAsyncDelegate)
+                Dim asyncMethod As MfpAccessAsyncDelegate = CType(CType(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, MfpAccessAsyncDelegate)
                 ' This runs on the worker thread. EndInvoke returns the object built by
                 ' startWriteToDevice, which can be Nothing if construction threw.
                 Dim abstractMfpAccess As CAbstractMfpAccess = asyncMethod.EndInvoke(ar)
+                If abstractMfpAccess Is Nothing Then
+                    _ar2 = Me.BeginInvoke(New markLoadErrorDelegate(AddressOf markLoadError), hostAddress)
+                    Return
+                End If
 
                 ' The key is the host address, so both lines of a shared host map to one log path.
-                m_LogFileNameList.Item(abstractMfpAccess.HostAddress) = m_LogFolder & "\" & abstractMfpAccess.LogFileName
+                SyncLock m_LogFileNameList.SyncRoot
+                    m_LogFileNameList.Item(abstractMfpAccess.HostAddress) = m_LogFolder & "\" & abstractMfpAccess.LogFileName
+                End SyncLock
 
                 ' 結果は別スレッドから受け取る
                 _ar2 = Me.BeginInvoke(del, abstractMfpAccess)
             Catch ex As Exception
+                Try
+                    _ar2 = Me.BeginInvoke(New markLoadErrorDelegate(AddressOf markLoadError), hostAddress)
+                Catch
+                End Try
             End Try
 
+        End Sub
+
+        Private Delegate Sub markLoadErrorDelegate(ByVal hostAddress As String)
+
+        Private Sub markLoadError(ByVal hostAddress As String)
+            For Each dvcManageInfo As CDeviceManagementInfo In m_WizardSetting.TargetDeviceManagementInfoList
+                If hostAddress.Equals(dvcManageInfo.HostAddress) Then
+                    dvcManageInfo.ResultStatus = CDeviceManagementInfo.EResultStatus.Error
+                End If
+            Next
+            For Each lvItem As ListViewItem In lstDevice.Items
+                If hostAddress.Equals(Convert.ToString(lvItem.Tag)) Then
+                    lvItem.Text = My.Resources.DRADEVIO_bt_psa_PluginFunction_BulkCopyPlus_CommonCompleteError
+                    lvItem.StateImageIndex = IMG_INDEX_ERROR
+                End If
+            Next
         End Sub
 
         Private Delegate Sub OnCloseEventDelegate()
@@ -613,7 +647,7 @@ Namespace GUI
                     ' becomes "8" and is padded to " 8"; 100 stays "100".
                     lvItem.Text = String.Format(m_strStatus_1, progressValue.ToString("0").PadLeft(2))
                     lvItem.StateImageIndex = IMG_INDEX_PROCESS
-                    Select Case m_eVLAN
+                    Select Case CType(m_VLANList.Item(hostAddress), CDevice.VLANCase)
                         Case CDevice.VLANCase.Both
                             ' For a Both write, the NW2 row follows its NW1 row in lstDevice,
                             ' because updateListView and DoNext walk
