@@ -47,7 +47,7 @@ Public Class CWizardControl
                     .StartPosition = FormStartPosition.CenterParent
                     .FileRead = aFileRead
                     .RegisteredUserList = m_RegisteredDatas
-                    .DataLength = 16
+                    .DataLength = m_DataLength
                     .ShowInTaskbar = False
                     .CardType = eHidCardtype
                     ' m_Result is only replaced on OK; on cancel or an exception it keeps its
