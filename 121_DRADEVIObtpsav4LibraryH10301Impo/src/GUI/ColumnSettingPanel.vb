@@ -33,8 +33,8 @@ Namespace GUI
 
         '蛻晄悄蛹匁凾縺ｮ蜃ｦ逅・
         Private Sub ColumnSettingPanel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-            m_strListTitle12 = CResourceUtility.GetResourceMessage("Message.ListTitle11")
-            m_strListTitle11 = CResourceUtility.GetResourceMessage("Message.ListTitle12")
+            m_strListTitle12 = CResourceUtility.GetResourceMessage("Message.ListTitle12")
+            m_strListTitle11 = CResourceUtility.GetResourceMessage("Message.ListTitle11")
             m_strListTitle21 = CResourceUtility.GetResourceMessage("Message.ListTitle21")
             m_strImportItem1 = CResourceUtility.GetResourceMessage("Message.ImportItem1")
             m_strImportItem2 = CResourceUtility.GetResourceMessage("Message.ImportItem2")
