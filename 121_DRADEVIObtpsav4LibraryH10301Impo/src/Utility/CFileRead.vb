@@ -142,7 +142,7 @@ Public Class CFileRead
         Dim rowNum As Integer
         Dim j As Integer
 
-        ' Read errors are swallowed. On failure the buffer may be partial and the row flags keep
+        ' Read errors are passed to the caller. On failure the buffer may be partial and the row flags keep
         ' their previous size.
         Try
             'CH11003
@@ -166,6 +166,7 @@ Public Class CFileRead
                 m_ExportRow(j) = False
             Next
         Catch ex As Exception
+            Throw
         Finally
             If Not stream Is Nothing Then
                 Try
