@@ -27,6 +27,7 @@ Public Class CGuiUtil
     ''' <summary>ListView Style2 Setting</summary>
     Public Shared Sub SetListViewStyle2(ByVal target As ListView)
         With target
+            .BeginUpdate()
             .Clear()
             .View = View.Details
             .GridLines = True
