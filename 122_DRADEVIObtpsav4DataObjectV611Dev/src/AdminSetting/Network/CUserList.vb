@@ -106,7 +106,7 @@ Namespace AdminSetting.Network
                     Return i
                 End If
             Next
-            Return Nothing
+            Return -1
         End Function
 
         ''' <summary>
