@@ -321,7 +321,11 @@ Namespace AdminSetting.Permanent
                 End If
 
                 'アドレス書き込み禁止設定
-                If Not Me.IsAddressLock.Equals(objInfo.IsAddressLock) Then
+                If IsAddressLockName(Me.AddressLock) OrElse IsAddressLockName(objInfo.AddressLock) Then
+                    If Not String.Equals(Me.AddressLock, objInfo.AddressLock) Then
+                        Return False
+                    End If
+                ElseIf Not Me.IsAddressLock.Equals(objInfo.IsAddressLock) Then
                     Return False
                 End If
 
@@ -373,6 +377,11 @@ Namespace AdminSetting.Permanent
 
             ' すべての項目が一致した場合
             Return True
+        End Function
+
+        ''' <summary>AddressLockの定数定義のいずれかであるか</summary>
+        Private Shared Function IsAddressLockName(ByVal value As String) As Boolean
+            Return AddressLock_Allow.Equals(value) OrElse AddressLock_FixedAdmin.Equals(value) OrElse AddressLock_PriorityUser.Equals(value)
         End Function
 
 #End Region
@@ -448,10 +457,13 @@ Namespace AdminSetting.Permanent
         Public Property IsAddressLock() As Boolean
             Get
                 ' CBool does not accept AddressLock's named constants (Allow, FixedAdminAddr,
-                ' PriorityUserAddr). This view, and the Equals that uses it, read the field only
-                ' when it holds "True", "False" or numeric text.
+                ' PriorityUserAddr). For those this view reads True for every constant except
+                ' Allow, and Equals compares the text itself.
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CStr(False)
+                End If
+                If IsAddressLockName(myAddressLock) Then
+                    Return Not myAddressLock.Equals(AddressLock_Allow)
                 End If
                 Return CBool(myAddressLock)
             End Get
