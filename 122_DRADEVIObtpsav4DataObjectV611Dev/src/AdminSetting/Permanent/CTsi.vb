@@ -11,7 +11,7 @@ Public Class CTsi
     ''' reads as False.
     ''' </summary>
     Private Const COMMON_ON As String = "On"
-    Private Const COMMON_OFF As String = "Of"
+    Private Const COMMON_OFF As String = "Off"
 #End Region
 
 #Region "Constructor"
