@@ -870,13 +870,12 @@ Namespace UserAuth.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Overloads ReadOnly Property TotalCounter(ByVal IsMonochrom As Boolean) As String
             Get
-                ' The monochrome total is Bw parsed as UShort. Anything that is not a whole number
-                ' from 0 to 65535, including Nothing, yields "0" instead of an error. Example:
-                ' "70000" becomes "0".
+                ' The monochrome total is Bw parsed as ULong. Anything that is not a non-negative
+                ' whole number, including Nothing, yields "0" instead of an error.
                 If IsMonochrom = True Then
-                    Dim Return_Value As UShort = 0
-                    Dim current_value As UShort = 0
-                    If UShort.TryParse(CType(Me.myTotalCounterList.GetCounterValue("Bw"), String), _
+                    Dim Return_Value As ULong = 0
+                    Dim current_value As ULong = 0
+                    If ULong.TryParse(CType(Me.myTotalCounterList.GetCounterValue("Bw"), String), _
                                  current_value) = True Then
                         Return_Value = current_value
                     End If
