@@ -154,8 +154,8 @@ Namespace AdminSetting.Network
         ''' <returns>生成オブジェクト</returns>
         ''' <remarks></remarks>
         Public Function Copy() As CWindowsNetwork
-            ' myEnable is not carried over, so the copy always starts with IsEnable False whatever
-            ' this object holds. Child records are copied through their own Copy.
+            ' myEnable is carried over as held, so the copy keeps the same IsEnable state.
+            ' Child records are copied through their own Copy.
             Dim objInfo As CWindowsNetwork = New CWindowsNetwork()
 
             With objInfo
@@ -166,6 +166,7 @@ Namespace AdminSetting.Network
                 .PrintFunction = Me.PrintFunction.Copy
                 .Wins = Me.Wins.Copy
                 .DirectHosting = Me.DirectHosting
+                .myEnable = Me.myEnable
             End With
 
             Return (objInfo)
