@@ -297,10 +297,15 @@ Public Class COperationLevel
     <System.Xml.Serialization.XmlIgnoreAttribute()> _
     Public Property IsAddressLock() As Boolean
         Get
-            ' Same rules as IsPriorityJobChangeLock. The AddressLock string is read here only as
-            ' Boolean text.
+            ' Same rules as IsPriorityJobChangeLock. The AddressLock_ constants are also read here:
+            ' Allow reads as False, FixedAdmin and PriorityUser as True.
             If myAddressLock Is Nothing OrElse myAddressLock.Length = 0 Then
                 myAddressLock = CBool(False)
+            End If
+            If myAddressLock = AddressLock_Allow Then
+                Return False
+            ElseIf myAddressLock = AddressLock_FixedAdmin OrElse myAddressLock = AddressLock_PriorityUser Then
+                Return True
             End If
             Return CBool(myAddressLock)
         End Get
