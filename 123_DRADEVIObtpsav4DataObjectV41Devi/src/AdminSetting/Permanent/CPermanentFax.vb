@@ -79,6 +79,7 @@ Namespace AdminSetting.Permanent
                 .FaxSender = Me.FaxSender.Copy
                 .PCFaxSetting = Me.PCFaxSetting.Copy
                 .ReceiveInfoApportion = Me.ReceiveInfoApportion
+                .SenderInfoApportion = Me.SenderInfoApportion
                 .Forwarding2 = Me.Forwarding2.Copy
                 .PCFaxSetting2 = Me.PCFaxSetting2.Copy
             End With
@@ -113,6 +114,7 @@ Namespace AdminSetting.Permanent
                 If Not FaxSender.Equals(.FaxSender) Then Return False
                 If Not PCFaxSetting.Equals(.PCFaxSetting) Then Return False
                 If Not ReceiveInfoApportion.Equals(.ReceiveInfoApportion) Then Return False
+                If Not String.Equals(SenderInfoApportion, .SenderInfoApportion) Then Return False
                 If Not Forwarding2.Equals(.Forwarding2) Then Return False
                 If Not PCFaxSetting2.Equals(.PCFaxSetting2) Then Return False
             End With
