@@ -284,7 +284,7 @@ Public Class CTrackInfo
         stbData.Append(Me.TrackSetting.ColorPrint.LimitOn + vbTab)
         stbData.Append(Me.TrackSetting.ColorPrint.Print + vbTab)
         stbData.Append(Me.TrackSetting.ColorPrint.Limit + vbTab)
-        stbData.Append(Me.TrackSetting.ColorSend.Send + vbTab)
+        stbData.Append(Me.TrackSetting.ColorSend.Send)
 
         Return stbData.ToString
     End Function
