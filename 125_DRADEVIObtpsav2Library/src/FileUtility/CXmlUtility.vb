@@ -66,11 +66,11 @@ Public Class CXmlUtility
         If Not checkFName(System.IO.Path.GetFileName(strFileName)) Then
             Return strFName
         End If
-        ' Only the file name of the system temp file is borrowed. The path in the target directory
+        ' Only a random file name is generated. The path in the target directory
         ' is then built from that name.
-        Dim strTemp As String = System.IO.Path.GetFileName(System.IO.Path.GetTempFileName())
+        Dim strTemp As String = System.IO.Path.GetRandomFileName()
         Dim strDir As String = System.IO.Path.GetDirectoryName(strFileName)
-        strFName = strDir + System.IO.Path.DirectorySeparatorChar + strTemp
+        strFName = System.IO.Path.Combine(strDir, strTemp)
         System.IO.File.Delete(strFName)
         Return strFName
     End Function
@@ -176,7 +176,7 @@ Public Class CXmlUtility
         Try
             '例外が発生する可能性のあるコードは、try-catch文でかこんでおきます。
             serializer = GetSerializer(_target.GetType)
-            _stream = New System.IO.FileStream(_FileName, FileMode.Open)
+            _stream = New System.IO.FileStream(_FileName, FileMode.Open, FileAccess.Read)
             _target = DirectCast(serializer.Deserialize(_stream), Object)
             _stream.Close()
             Return _target
