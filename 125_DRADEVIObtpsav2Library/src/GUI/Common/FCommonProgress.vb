@@ -53,7 +53,7 @@ Public Class FCommonProgress
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         If Me.ProgressBar1.Value < Me.ProgressBar1.Maximum Then
-            Me.ProgressBar1.Value += 10
+            Me.ProgressBar1.Value = Math.Min(Me.ProgressBar1.Value + 10, Me.ProgressBar1.Maximum)
         ElseIf Me.myThread Is Nothing OrElse Me.myThread.IsAlive = False Then
             Me.DialogResult = Windows.Forms.DialogResult.Yes
             Me.Close()
