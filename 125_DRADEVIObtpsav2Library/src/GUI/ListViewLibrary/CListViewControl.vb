@@ -231,10 +231,11 @@ Namespace GUI.ListViewLibrary
             If col > item2.SubItems.Count - 1 Then col = item2.SubItems.Count - 1
 
             ' Do the comparison
-            If Not myColumnModes Is Nothing And myColumnModes.Length > col Then
+            Dim dataCol As Integer = convertDisplayColumnToDataColumn(col)
+            If Not myColumnModes Is Nothing And myColumnModes.Length > dataCol Then
                 ' When no mode is found, sortMode keeps its default of String, the first enum
                 ' value.
-                sortMode = myColumnModes(col)
+                sortMode = myColumnModes(dataCol)
             End If
 
             Select Case sortMode
@@ -243,7 +244,7 @@ Namespace GUI.ListViewLibrary
 
                 ' Both texts must parse as Int32; Int32.Parse throws otherwise.
                 Case EComparerMode.Integer
-                    result = Int32.Parse(item1.SubItems(col).Text) - Int32.Parse(item2.SubItems(col).Text)
+                    result = Int32.Parse(item1.SubItems(col).Text).CompareTo(Int32.Parse(item2.SubItems(col).Text))
 
                 ' Both texts must parse as dates in the current culture; DateTime.Parse throws
                 ' otherwise.
