@@ -13,7 +13,7 @@ Public Class Country
     ''' <summary>
     ''' 英国
     ''' </summary>
-    Public Const COUNTRY_NAME_ENGLAND As String = "England"
+    Public Const COUNTRY_NAME_ENGLAND As String = "United Kingdom"
     ''' <summary>
     ''' ドイツ
     ''' </summary>
