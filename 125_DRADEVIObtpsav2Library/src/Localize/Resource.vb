@@ -148,10 +148,10 @@ Public Class Resource
 
         'リソース文字列を取得
         Dim [nameSpace] As String
-        ' Nothing or "" gives "DRADEVIO.PSA.Message.Message.E001" for "E001".
+        ' Nothing or "" gives "DRADEVIO.PSA.Message.E001" for "E001".
         If baseNameSpace Is Nothing OrElse baseNameSpace.Equals("") Then
             'デフォルト
-            [nameSpace] = DEFAULT_NAMESPACE & "Message." & _MessageId
+            [nameSpace] = DEFAULT_NAMESPACE & _MessageId
         Else
 
             [nameSpace] = baseNameSpace & ".Message." & _MessageId
