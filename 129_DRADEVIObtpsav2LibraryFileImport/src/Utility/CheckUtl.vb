@@ -399,7 +399,7 @@ Namespace Utility
             If bInSpace = True Then
                 bytFirstChar = &H20
             Else
-                bytFirstChar = &H21
+                bytFirstChar = &H30
             End If
 
             Dim byt() As Byte
