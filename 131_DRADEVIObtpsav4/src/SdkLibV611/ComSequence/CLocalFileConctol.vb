@@ -508,6 +508,9 @@ Namespace SdkLibV611.ComSequence
 
             Dim backupcontainer As BackupV611.CCommonBackupContainer
             backupcontainer = BackupV611.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If backupcontainer Is Nothing Then
+                Return Nothing
+            End If
             Return backupcontainer.MfpDataList(0).IntegratedMfpData.Device
 
         End Function
