@@ -634,6 +634,7 @@ Partial Public MustInherit Class CSdkSequence
             '結果確認
             If (CMessageUtility.IsAck(sResponse, m_MessageNamespace)) Then
                 '４．レスポンスがACKの場合
+                iExecutedCount = _TrackInfoCollection.Count
                 log("SetPackageData", True, GetMessageResource("TrackSetting"))
             Else
                 'NACK
