@@ -97,9 +97,8 @@ Namespace SdkLibV611.ComSequence
 
                 Next
 
-                ' True is returned even when the device refused some entries; only an exception
-                ' returns False.
-                Return True
+                ' True is returned only when the device accepted every entry that was sent.
+                Return successforRegistProgramKey = failforRegistProgramKey
             Catch ex As Exception
                 Return False
             Finally
