@@ -234,6 +234,8 @@ Namespace SdkLibV611.ComSequence
                 Utility.CZipUtility.ExtractZip(zipPath, m_DataFolder & "\Define\IT5Ph40Plugin\WSDL")
             End If
 
+            Return True
+
         End Function
 
         ''' <summary>
