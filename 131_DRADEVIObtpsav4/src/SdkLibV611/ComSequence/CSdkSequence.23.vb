@@ -534,7 +534,7 @@ Namespace SdkLibV611.ComSequence
                 myLogger.log(AddrAttachFileName, "DeleteUserAuthDataByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(addrMngResponseXml, m_MessageNamespace) Then
-                    log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     m_Fault = CMessageUtility.GetFault(addrMngResponseXml, m_MessageNamespace)
                     ' Faultの時の処理
