@@ -605,6 +605,7 @@ Partial Public MustInherit Class CSdkSequence
 
             If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                 ' OpenAPI REQ 成功時
+                retCount += 1
                 Me.log("SetPackageData", True, Me.GetMessageResource("UserSetting"))
             Else
                 ' OpenAPI REQ 失敗時
