@@ -249,6 +249,12 @@ Partial Public MustInherit Class CSdkSequence
             Return True
         Catch ex As Exception
             log("SetUserAuthData", False, "Exception")
+            Try
+                If System.IO.File.Exists(attatchFileName) Then
+                    System.IO.File.Delete(attatchFileName)
+                End If
+            Catch delEx As Exception
+            End Try
             Return False
         Finally
             ' Set in Finally so the caller gets the number of accepted users even after an early
