@@ -506,7 +506,7 @@ Namespace SdkLibV611.ComSequence
                 ' 例外発生時は書換えを行わない
             End Try
 
-
+            Return True
         End Function
 
 #End Region
