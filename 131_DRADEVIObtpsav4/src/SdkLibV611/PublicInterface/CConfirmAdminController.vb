@@ -38,6 +38,7 @@ Namespace SdkLibV611.PublicInterface
 			' With no owner argument the active window owns the dialog. The call blocks until the
 			' dialog closes.
 			dlg.ShowDialog()
+			dlg.Dispose()
 		End Sub
 		''' <summary>
 		''' 入力及び出力値 カウンタ情報
