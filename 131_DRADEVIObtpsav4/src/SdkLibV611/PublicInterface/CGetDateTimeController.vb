@@ -41,7 +41,7 @@ Namespace SdkLibV611.PublicInterface
 		''' </summary>
 		Public Sub [Execute]()
 
-			Dim dlg As FCommonProgress = New FCommonProgress
+			Using dlg As FCommonProgress = New FCommonProgress
 			dlg.ComExecutable = m_ComExecutable
 
 			' Lets pending window messages run before the modal loop starts.
@@ -49,6 +49,7 @@ Namespace SdkLibV611.PublicInterface
 			' Blocks until the dialog closes, with the form from the constructor as owner. Read
 			' the result properties after this returns.
 			dlg.ShowDialog(m_ParentForm)
+			End Using
 		End Sub
 
 		''' <summary>
