@@ -45,7 +45,7 @@ Namespace SdkLibV611.PublicInterface
 		''' </summary>
 		Public Sub [Execute]()
 
-			Dim dlg As FCommonProgress = New FCommonProgress
+			Using dlg As FCommonProgress = New FCommonProgress
 			dlg.ComExecutable = m_ComExecutable
 
 			' Lets pending window messages run before the modal loop starts.
@@ -53,6 +53,7 @@ Namespace SdkLibV611.PublicInterface
 			' Blocks until the dialog closes. A Nothing parent behaves like ShowDialog() without
 			' an argument.
 			dlg.ShowDialog(m_ParentForm)
+			End Using
 		End Sub
 
 		''' <summary>
