@@ -38,7 +38,7 @@ Namespace V32toV40.UserAuth
             Dim intDestIndex As Integer = 0
             With destList
                 '追加・変更データ数を取得
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Collects only the destination slots from intStartIndex on that are flagged
                     ' ADD or EDIT. Example: flags ADD, None, EDIT starting at index 5 give slots 5
                     ' and 7.
@@ -63,6 +63,7 @@ Namespace V32toV40.UserAuth
                         For Each sourceItem As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intDestIndex >= intCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intArray(intDestIndex)))
                                     intDestIndex += 1
 
