@@ -55,7 +55,7 @@ Namespace V345toV40.UserAuth
                 '-----------------------------------------
                 'get new added item index
                 '-----------------------------------------
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i As Integer = intStartIndex To (.Count - 1) Step 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
