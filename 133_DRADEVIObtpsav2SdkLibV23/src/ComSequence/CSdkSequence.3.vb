@@ -341,7 +341,7 @@ Namespace ComSequence
         ''' </summary>
         Protected Function GetGroupAbbrAll() As Boolean
             '入力情報用のデータ構造宣言
-            Dim ipData As cGetGroupAbbrIPData
+            Dim ipData As New cGetGroupAbbrIPData
             '出力情報用のデータ構造宣言
             Dim opData As New cGetGroupAbbrOPData
             Dim lastError As Integer
