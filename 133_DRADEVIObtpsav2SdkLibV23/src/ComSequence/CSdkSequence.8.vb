@@ -312,6 +312,8 @@ Partial Public Class CSdkSequence
             If trackinfo.TrackSetting.TrackID Is Nothing OrElse trackinfo.TrackSetting.TrackID.Equals("0") OrElse trackinfo.TrackSetting.TrackID.Equals("") Then
                 ip.CreateCondition.Auto = True
                 ip.TrackSetting.TrackID = 1
+            Else
+                ip.CreateCondition.Auto = False
             End If
             myLogger.XmlLog("RegistTrackSetting_In", XmlSerializeToString(ip))
             ret = m_sdk.Set_Track_Setting(ip, op, err)
