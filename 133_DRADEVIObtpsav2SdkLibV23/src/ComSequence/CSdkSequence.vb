@@ -762,36 +762,43 @@ Namespace ComSequence
 
             'Get ConsumableList
             If (GetConsumableList() = False) Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             'Get ControllerInfList
             If (GetControllerInfList() = False) Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             'Get CopyConfiguration
             If (GetCopyConfiguration() = False) Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             'Get DevicePartsStatus for Main Body
             If (GetDevicePartsStatus() = False) Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             'Get PanelSetting for Main Body
             If (GetPanelSetting() = False) Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             'Get StorageInf for Main Body
             If GetStorageInf() = False Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             'Get Tsi Setting for FaxOne (Available for FaxOne only)
             If (GetTsiSetting() = False) Then
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
