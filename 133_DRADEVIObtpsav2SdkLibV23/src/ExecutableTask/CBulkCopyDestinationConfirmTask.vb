@@ -98,6 +98,11 @@ Public Class CBulkCopyDestinationConfirmTask
       End If
 
     Catch ex As Exception
+      m_ExecuteResult = False
+      m_ErrorCode = IExecutableTask.EErrorCode.UNDEFINED
+      If Not m_DeviceManagementInfo Is Nothing Then
+        Me.m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.UNDEFINED_ERROR
+      End If
     Finally
       ' The inner Try keeps a failing handler from stopping TaskEnd.
       Try
@@ -106,7 +111,7 @@ Public Class CBulkCopyDestinationConfirmTask
       Catch ex As Exception
 
       End Try
-      ' Raised on every path, including after a swallowed exception.
+      ' Raised on every path, including after a caught exception.
       RaiseEvent TaskEnd()
     End Try
   End Sub
@@ -222,6 +227,7 @@ Public Class CBulkCopyDestinationConfirmTask
 
       Return True
     Catch ex As Exception
+      m_ErrorCode = IExecutableTask.EErrorCode.UNDEFINED
     Finally
       ' Runs on every return and on an exception, which leaves the default result False. It logs
       ' out and disconnects even when Connect failed, and closes the logger.
