@@ -352,9 +352,9 @@ Namespace Logger
 
 
             Dim strResourceName As String
-            ' With Nothing or "", the key becomes DEFAULT_NAMESPACE, then "Message.", then the ID.
+            ' With Nothing or "", the key becomes DEFAULT_NAMESPACE, which already ends in "Message.", then the ID.
             If baseNameSpace Is Nothing OrElse baseNameSpace.Equals("") Then
-                strResourceName = DEFAULT_NAMESPACE & "Message." & _MessageId
+                strResourceName = DEFAULT_NAMESPACE & _MessageId
             Else
                 strResourceName = baseNameSpace & ".Message." & _MessageId
             End If
@@ -423,7 +423,6 @@ Namespace Logger
                 strResourceID = sRootNamespace & "." & target.Name
             End If
 
-            strResourceID = sRootNamespace & "." & target.Name
             Dim strResourceValue As String = GetResource(strResourceID)
             Return strResourceValue
         End Function
