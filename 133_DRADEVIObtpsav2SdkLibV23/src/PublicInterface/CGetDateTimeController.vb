@@ -42,12 +42,12 @@ Namespace PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim fp As New Gui.FCommonProgress
-            fp.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            ' Returns when the dialog closes. LoadResult and LastError then hold the outcome.
-            fp.ShowDialog(m_ParentForm)
-            fp.Dispose()
+            Using fp As New Gui.FCommonProgress
+                fp.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                ' Returns when the dialog closes. LoadResult and LastError then hold the outcome.
+                fp.ShowDialog(m_ParentForm)
+            End Using
         End Sub
 
         'DOM TYPE.
