@@ -45,11 +45,11 @@ Namespace PublicInterface
         End Sub
 
         Public Sub Execute()
-            Dim fp As New Gui.FCommonProgress
-            fp.ComExecutable = m_ComExecutable
-            Application.DoEvents()
-            fp.ShowDialog(m_ParentForm)
-            fp.Dispose()
+            Using fp As New Gui.FCommonProgress
+                fp.ComExecutable = m_ComExecutable
+                Application.DoEvents()
+                fp.ShowDialog(m_ParentForm)
+            End Using
         End Sub
 
         'DOM TYPE.
