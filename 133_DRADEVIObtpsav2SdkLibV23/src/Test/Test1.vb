@@ -100,7 +100,7 @@ Namespace Test
           Exit Sub
         End If
         ' 電話FAX設定を設定
-        m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax
+        m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Copy
         m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.CircuitParameter.OuterTelephone.CallTime = "1"
         If Me.WriteFaxSetting() = False Then
           Exit Sub
