@@ -379,6 +379,7 @@ Namespace SdkLibV74.ComSequence
             'ログイン実施
             If Not Login() Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.Close()
                 Return False
             End If
 
@@ -392,6 +393,8 @@ Namespace SdkLibV74.ComSequence
             'サポート機能の確認
             If Not Me.GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -811,6 +814,9 @@ Namespace SdkLibV74.ComSequence
                 Return True
 
             Catch ex As System.Exception
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 Try
 
@@ -910,6 +916,8 @@ Namespace SdkLibV74.ComSequence
             'サポート機能の確認
             If Not Me.GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -1221,6 +1229,9 @@ Namespace SdkLibV74.ComSequence
                 Return True
 
             Catch ex As System.Exception
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 Try
 
