@@ -123,6 +123,8 @@ Namespace SdkLibV74.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             ' m_ResultDevice starts as a copy of the target, so a failed run leaves the Device
@@ -184,6 +186,7 @@ Namespace SdkLibV74.ComSequence
             RaiseEvent NextProgress(30)
             If Login() = False Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.Close()
                 Return False
             End If
 
@@ -194,6 +197,8 @@ Namespace SdkLibV74.ComSequence
             End If
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
             ' Every exit from here on, by return or by exception, runs the Finally block that
@@ -758,6 +763,9 @@ Namespace SdkLibV74.ComSequence
 
                 Return True
             Catch ex As Exception
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 ' An exception during cleanup is swallowed so it cannot escape Finally. It also
                 ' skips the remaining steps: a throw in ExitDeviceLock leaves Logout uncalled and
