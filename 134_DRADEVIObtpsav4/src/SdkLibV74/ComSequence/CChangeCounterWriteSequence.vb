@@ -109,11 +109,14 @@ Public Class CChangeCounterWriteSequence
 
         If Me.GetDeviceInfo_SupportFunction = False Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            Logout()
+            myLogger.Close()
             Return False
         End If
 
         ' Connect, Login and the support-function check return before this Try, so their failures
-        ' skip the Finally: no lock release, no logout, no restore info and no log footer.
+        ' skip the Finally: no lock release, no restore info and no log footer. The
+        ' support-function check logs out and closes the log itself.
         Try
             If Not EnterDeviceLock() Then
                 LastError = ESDKLIBERROR.DEVICE_LOCK
@@ -127,8 +130,10 @@ Public Class CChangeCounterWriteSequence
                 Return False
             ElseIf loglevel = EAuditLogStatus.Full Then
                 Dim Messanger As New CMessageBox
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 
                 Return False
             ElseIf loglevel = EAuditLogStatus.NearFull Then
