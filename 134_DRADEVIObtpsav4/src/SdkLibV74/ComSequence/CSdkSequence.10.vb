@@ -364,7 +364,7 @@ Namespace SdkLibV74.ComSequence
                 'ACK/NAK確認.
                 If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                     'ACKならTrue.
-                    log("WriteNetworkMailReceive", True)
+                    log("WriteNetworkMailReceiveSmtp", True)
                 Else
                     'Fault取得.
                     Try
@@ -373,12 +373,12 @@ Namespace SdkLibV74.ComSequence
                     Catch ex As Exception
                         'Do nothing.
                     End Try
-                    log("WriteNetworkMailReceive", False)
+                    log("WriteNetworkMailReceiveSmtp", False)
                     Return False
                 End If
                 Return True
             Catch ex As Exception
-                log("WriteNetworkMailReceive", False)
+                log("WriteNetworkMailReceiveSmtp", False)
                 Return False
             End Try
         End Function
