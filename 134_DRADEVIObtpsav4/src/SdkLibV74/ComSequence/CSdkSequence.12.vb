@@ -37,7 +37,7 @@ Partial Public MustInherit Class CSdkSequence
 
         Dim requestMessage As String
         Dim responseMessage As String
-        Dim attachFilePath As String
+        Dim attachFilePath As String = Nothing
         Dim size As Integer
 
         Dim requestTimeout As Integer = 0 '図10のMDT
@@ -181,7 +181,7 @@ Partial Public MustInherit Class CSdkSequence
                             ' The temporary file is deleted before the response is checked, so it
                             ' is removed on both success and failure. A failed delete is ignored
                             ' and leaves the file in m_DataFolder. An exception thrown by Request
-                            ' jumps to the outer Catch and skips this cleanup.
+                            ' jumps to the outer Catch, which deletes the file there.
                             myLogger.log(attachFilePath, "WriteUserAuthData_AttachmentFile", "")
                             Try
                                 If File.Exists(attachFilePath) Then
@@ -224,6 +224,12 @@ Partial Public MustInherit Class CSdkSequence
             Return True
         Catch ex As Exception
             log("SetUserAuthData", False, "Exception")
+            Try
+                If File.Exists(attachFilePath) Then
+                    File.Delete(attachFilePath)
+                End If
+            Catch
+            End Try
             Return False
         Finally
             ' executedCount is set in Finally, so the caller gets the number of accepted users on
