@@ -369,8 +369,9 @@ Namespace SdkLibV74.ComSequence
             Catch ex As Exception
 
                 ' Any exception from the request or from parsing ends here with False, and this
-                ' method does not log it. m_Fault is left as it was, so it may still hold the
+                ' method logs it. m_Fault is left as it was, so it may still hold the
                 ' fault from an earlier call rather than describe this failure.
+                myLogger.XmlLog("GetNetworkSetting_Bonjour_Error", MaskAuthKey(ex.ToString()))
                 Return False
 
             End Try
