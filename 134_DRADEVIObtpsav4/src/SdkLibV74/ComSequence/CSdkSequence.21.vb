@@ -73,7 +73,9 @@ Partial Public MustInherit Class CSdkSequence
             End If
 
         Catch ex As Exception
+            myLogger.XmlLog("GetDevicePartsStatus_OutputTray_Exception", ex.ToString())
             log("GetDevicePartsStatus", False)
+            LastError = ESDKLIBERROR.GET_OPTION
             Return False
         End Try
 
