@@ -149,7 +149,7 @@ Namespace SdkLibV74.ComSequence
                     End Select
 
                     '対象ユーザー情報がCard/Bio認証でない場合やカード認証データの入ったファイルが存在しない場合は次のユーザーを処理
-                    If ((Not ActionType.Equals("")) AndAlso Not AuthUser.UserAuthData.AuthData Is Nothing) OrElse (AuthUser.UserAuthData.AuthData.Length() > 0 AndAlso Not AuthUser.UserAuthData.AuthData2 Is Nothing OrElse AuthUser.UserAuthData.AuthData2.Length() > 0) Then
+                    If (Not ActionType.Equals("")) AndAlso ((Not AuthUser.UserAuthData.AuthData Is Nothing AndAlso AuthUser.UserAuthData.AuthData.Length() > 0) OrElse (Not AuthUser.UserAuthData.AuthData2 Is Nothing AndAlso AuthUser.UserAuthData.AuthData2.Length() > 0)) Then
 
                         '進捗表示用イベント
                         RaiseEvent NowExcutingStatus(msg & (i + 1) & targetMsg)
@@ -247,7 +247,8 @@ Namespace SdkLibV74.ComSequence
                         Else
 
                             ' If parsing the fault throws, the exception is dropped, and m_Fault
-                            ' keeps whatever it held before.
+                            ' stays cleared.
+                            m_Fault = Nothing
                             Try
 
                                 m_Fault = CMessageUtility.GetFault(res, m_MessageNamespace)
