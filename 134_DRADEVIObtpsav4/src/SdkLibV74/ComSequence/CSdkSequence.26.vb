@@ -449,7 +449,7 @@ Namespace SdkLibV74.ComSequence
                 'ヘルパーメソッドは共通メンバーに依存するため利用は必須ではないが利用は推奨
                 If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                     'log 設定情報を変更しました。 機能：{0}
-                    log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
                     GetOpenApiError()
