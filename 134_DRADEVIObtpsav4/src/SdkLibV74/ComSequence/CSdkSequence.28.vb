@@ -434,7 +434,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim attachBinaryFileFlg As Boolean = False
         Dim _userInfo As DataObjectV74.Device.UserAuth.CUserInfo
         Dim cardType As String = ""
-        Dim strAuthTempFile As String
+        Dim strAuthTempFile As String = Nothing
 
         ' Declared outside the loop, so a user whose branch does not set it reuses the previous
         ' user's size.
@@ -548,7 +548,7 @@ Partial Public MustInherit Class CSdkSequence
                 End Select
 
                 If (Not attachFileName.Equals("") AndAlso Not _userInfo.UserAuthData.AuthData Is Nothing) OrElse
-                    (_userInfo.UserAuthData.AuthData.Length > 0 AndAlso Not _userInfo.UserAuthData.AuthData2 Is Nothing) OrElse _userInfo.UserAuthData.AuthData2.Length > 0 Then
+                    (Not _userInfo.UserAuthData.AuthData Is Nothing AndAlso _userInfo.UserAuthData.AuthData.Length > 0 AndAlso Not _userInfo.UserAuthData.AuthData2 Is Nothing) OrElse (Not _userInfo.UserAuthData.AuthData2 Is Nothing AndAlso _userInfo.UserAuthData.AuthData2.Length > 0) Then
 
                     RaiseEvent NowExcutingStatus(ShowSetUserMsg & (i + 1) & SetUserAllMsg)
 
@@ -651,6 +651,12 @@ Partial Public MustInherit Class CSdkSequence
             log("SetUserAuthDataVLAN", False, "Exception")
             Return False
         Finally
+            Try
+                If strAuthTempFile IsNot Nothing AndAlso File.Exists(strAuthTempFile) Then
+                    File.Delete(strAuthTempFile)
+                End If
+            Catch ex As Exception
+            End Try
             _userInfo = Nothing
         End Try
     End Function
