@@ -647,7 +647,7 @@ Namespace SdkLibV74.ComSequence
             Dim iTimeout As Integer = 1000
 
             Dim SMime As CSMimeSetting
-            Dim strAttachCertFile As String
+            Dim strAttachCertFile As String = ""
             Dim iSize_AttachFile As Integer
 
             Dim bForceSrc As Boolean = False
@@ -730,6 +730,12 @@ Namespace SdkLibV74.ComSequence
                 Return False
             Finally
                 SMime = Nothing
+                Try
+                    If File.Exists(strAttachCertFile) Then
+                        File.Delete(strAttachCertFile)
+                    End If
+                Catch ex As Exception
+                End Try
             End Try
         End Function
 
