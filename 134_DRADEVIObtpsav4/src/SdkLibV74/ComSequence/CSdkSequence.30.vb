@@ -203,8 +203,9 @@ Namespace SdkLibV74.ComSequence
 				Next
 				Return True
 			Catch ex As Exception
-				' An exception here returns False without calling log, unlike the group and
+				' An exception here is logged and returns False, like the group and
 				' program key deletes.
+				log("DeleteAbbr", False, "Exception")
 				Return False
 			End Try
 
@@ -429,6 +430,7 @@ Namespace SdkLibV74.ComSequence
 				Next
 				Return True
 			Catch ex As Exception
+				log("Delete_SMIME", False, "Exception")
 				Return False
 			Finally
 				pSMime = Nothing
@@ -508,6 +510,7 @@ Namespace SdkLibV74.ComSequence
 
 				Return True
 			Catch ex As Exception
+				log("DeletePackageData", False, GetMessageResource("UserSetting"))
 				Return False
 			Finally
 				' The attachment is removed in every outcome (ack, fault or exception), and only
@@ -584,6 +587,7 @@ Namespace SdkLibV74.ComSequence
 				Return True
 
 			Catch ex As Exception
+				log("SetPackageData", False, GetMessageResource("UserSetting"))
 				Return False
 			Finally
 				executedCount = i
