@@ -118,7 +118,7 @@ Namespace SdkLibV74.ComSequence
                 myLogger.log(currentAttachFile, "DeleteUserAuthDataByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(responseMessageString, m_MessageNamespace) Then
-                    log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     ' m_Fault is filled from the response before GetOpenApiError runs.
                     m_Fault = CMessageUtility.GetFault(responseMessageString, m_MessageNamespace)
@@ -607,8 +607,9 @@ Namespace SdkLibV74.ComSequence
                 If CMessageUtility.IsAck(responseMessageString, m_MessageNamespace) Then
                     log("DeletePackageData", True, GetMessageResource("ProgramKey"))
                 Else
-                    ' On a fault only m_Fault is set here before the failure is logged.
+                    ' m_Fault is filled from the response before GetOpenApiError runs.
                     m_Fault = CMessageUtility.GetFault(responseMessageString, m_MessageNamespace)
+                    GetOpenApiError()
 
                     log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
