@@ -100,6 +100,7 @@ Partial Public MustInherit Class CSdkSequence
 
 					Catch ex As Exception
 						log("GetUserAuthData", False)
+						Return False
 					Finally
 						If (File.Exists(strAttachmentFileName)) Then
 							File.Delete(strAttachmentFileName)
@@ -189,6 +190,7 @@ Partial Public MustInherit Class CSdkSequence
 
 					Catch ex As Exception
 						log("GetUserAuthData", False)
+						Return False
 					Finally
 						If (File.Exists(strAttachmentFileName)) Then
 							File.Delete(strAttachmentFileName)
