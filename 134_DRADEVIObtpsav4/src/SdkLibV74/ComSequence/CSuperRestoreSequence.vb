@@ -260,7 +260,7 @@ Namespace SdkLibV74.ComSequence
                             strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>" _
                                     + "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" _
                                     + "<BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-                                    m_AuthKey, m_LockKey, oUserBoxInfo.CreateInf.UserName _
+                                    m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName) _
                                     , String.Format("<ServerIndex>{0}</ServerIndex>", sServerIndex.ToString) _
                                     , oUserBoxInfo.BoxID)
                         Else
@@ -268,7 +268,7 @@ Namespace SdkLibV74.ComSequence
                             strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>" _
                                     + "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" _
                                     + "<BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-                                    m_AuthKey, m_LockKey, oUserBoxInfo.CreateInf.UserName _
+                                    m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName) _
                                     , "" _
                                     , oUserBoxInfo.BoxID)
                         End If
@@ -492,7 +492,6 @@ Namespace SdkLibV74.ComSequence
                     If Me.myDialogResult = DialogResult.Cancel Then
                         Me.progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TakEnd()
                         Exit Sub
                     Else
                         Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
@@ -559,7 +558,6 @@ Namespace SdkLibV74.ComSequence
                     If Me.myDialogResult = DialogResult.Cancel Then
                         Me.progressResume()
                         Me.LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TakEnd()
                         Exit Sub
                     Else
                         Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
@@ -569,7 +567,6 @@ Namespace SdkLibV74.ComSequence
                     Else
                         Me.LastError = ESDKLIBERROR.LOGIN
                         Me.m_result = False
-                        RaiseEvent TakEnd()
                         Exit Sub
                     End If
                 End If
@@ -585,7 +582,6 @@ Namespace SdkLibV74.ComSequence
                 Else
                     Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Me.m_result = False
-                    RaiseEvent TakEnd()
                     Exit Sub
                 End If
 
@@ -615,6 +611,7 @@ Namespace SdkLibV74.ComSequence
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
 
                     '" 警告メッセージが表示されたので、処理は中断される。"
+                    Me.LastError = ESDKLIBERROR.UNKNOWN
                     Me.m_result = False
                     Return
                 ElseIf AuditStatus = EAuditLogStatus.NearFull Then
