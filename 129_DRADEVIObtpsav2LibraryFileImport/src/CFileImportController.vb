@@ -69,6 +69,7 @@ Public Class CFileImportController
                 ' shown.
                 If chkFile() = False Then
                     myResult = .Result.Copy
+                    System.Windows.Forms.Cursor.Current = Cursors.Default
                     Return myResult
                 Else
                     ' Set before the first page is built, so messages shown through MessageUtl
