@@ -61,6 +61,7 @@ Public Class CFileImportController
                 ' shown, with the status set by chkFile.
                 If Not (chkFile()) Then
                     myResult = .Result.Copy
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                     Return myResult
                 End If
 
