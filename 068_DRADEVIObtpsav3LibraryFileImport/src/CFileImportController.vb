@@ -94,6 +94,7 @@ Public Class CFileImportController
                     ' When the file check fails, no page is shown and the caller gets the status
                     ' chkFile wrote.
                     myResult = .Result.Copy()
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                     Return myResult
                 End If
                 '-------------------------------------------------
