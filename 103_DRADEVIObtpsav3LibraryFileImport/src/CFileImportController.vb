@@ -61,6 +61,7 @@ Public Class CFileImportController
                 ' the status from chkFile is returned.
                 If chkFile() = False Then
                     myResult = .Result.Copy
+                    Cursor.Current = Cursors.Default
                     Return myResult
                 End If
                 '==============================================================================
