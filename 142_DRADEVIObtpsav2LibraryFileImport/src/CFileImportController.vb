@@ -112,6 +112,7 @@ Public Class CFileImportController
                     ' Result.Status already carries the error set by chkFile, so the caller
                     ' sees the reason without any page having been shown.
                     myResult = .Result.Copy()
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                     Return myResult
                 End If
                 ' メッセージタイトルの設定
