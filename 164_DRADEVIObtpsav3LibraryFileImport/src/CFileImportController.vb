@@ -144,6 +144,7 @@ Public Class CFileImportController
                     myResult = .Result.Copy
                     ' A file check failure returns the status set by chkFile without showing any
                     ' page.
+                    Cursor.Current = Cursors.Default
                     Return myResult
                 End If
             End With
