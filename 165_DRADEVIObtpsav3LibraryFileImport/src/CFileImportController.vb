@@ -84,6 +84,7 @@ Public Class CFileImportController
                 ' ファイル形式チェック
                 If chkFile() = False Then
                     myResult = .Result.Copy()
+                    Cursor.Current = Cursors.Default
                     Return myResult
                 End If
                 ' ######################################
