@@ -383,7 +383,7 @@ Namespace Utility
                 spaceWaku = 32
             Else
                 '枠（スペースは許可しない）
-                spaceWaku = 33
+                spaceWaku = 48
             End If
 
             kiwaku = System.Text.Encoding.UTF8.GetBytes(strCheckValue)
