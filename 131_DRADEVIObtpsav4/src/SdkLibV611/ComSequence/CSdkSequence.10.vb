@@ -56,9 +56,7 @@ Namespace SdkLibV611.ComSequence
                         Continue For
                     End If
 
-                    ' The converted type is stored back into AuthDataType, so the next entry's
-                    ' conversion starts from this entry's result rather than from the
-                    ' GetAuthDataType() value.
+                    ' Each entry is converted from the device's type (GetAuthDataType), not from the entry before.
                     AuthDataType = ConvertAuthDataType(GetAuthDataType(), uiDst.UserAuthData.AuthDataType)
 
                     ' Biometric maps to BiometricAuth and every card variant maps to CardAuth. Any
