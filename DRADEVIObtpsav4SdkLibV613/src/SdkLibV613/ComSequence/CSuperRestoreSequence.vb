@@ -317,6 +317,7 @@ Namespace SdkLibV613.ComSequence
                         Me.progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         RaiseEvent TaskEnd()
+                        Return
                     Else
                         '2005-08-05
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -397,6 +398,7 @@ Namespace SdkLibV613.ComSequence
                         Me.progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         RaiseEvent TaskEnd()
+                        Return
                     Else
                         '2005-08-05
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -409,6 +411,7 @@ Namespace SdkLibV613.ComSequence
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
                         RaiseEvent TaskEnd()
+                        Return
                     End If
                 End If
                 ' Thread.Sleep takes milliseconds; a value of zero skips the pause.
@@ -421,6 +424,7 @@ Namespace SdkLibV613.ComSequence
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
                     RaiseEvent TaskEnd()
+                    Return
 
                 End If
 
@@ -445,6 +449,7 @@ Namespace SdkLibV613.ComSequence
                     Dim msgbx_super As CMessageBox = New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.UNKNOWN
                     m_result = False
                     Return
                 ElseIf (todo_status = EAuditLogStatus.NearFull) Then
