@@ -355,8 +355,8 @@ Public Class CDetailInfoWriteSequence
 
             ' Subscribes OnNextDevice to the event named "NowExcutingStatus" through reflection.
             ' The name must match the declared event exactly. If GetEvent returns Nothing, the
-            ' next line throws and the Catch turns it into False. Each call adds another handler,
-            ' and nothing here removes it.
+            ' next line throws and the Catch turns it into False. A handler left by an earlier
+            ' call is removed before it is added again.
             Dim eventInfo As Reflection.EventInfo = Me.GetType().GetEvent("NowExcutingStatus")
             Dim handlerType As Type = eventInfo.EventHandlerType
 
@@ -366,6 +366,7 @@ Public Class CDetailInfoWriteSequence
 
             Dim args1() As Object = {handler}
 
+            eventInfo.GetRemoveMethod().Invoke(Me, args1)
             addHandler1.Invoke(Me, args1)
 
 
@@ -434,7 +435,7 @@ Public Class CDetailInfoWriteSequence
                 Else
                     ' Without the device lock, the ActiveJobChk variant runs. It passes True as
                     ' the package flag and writes no public boxes, TSI, FAX or scan settings.
-                    ' checkDeviceLockRequire sends public-box and scan-setting changes to the
+                    ' checkDeviceLockRequire sends public-box, scan, TSI and FAX changes to the
                     ' locked path.
                     If Me.WriteAddressData_ActiveJobChk() = False Then
                         Return False
@@ -531,7 +532,7 @@ Public Class CDetailInfoWriteSequence
     Private Sub checkDeviceLockRequire()
         ' Decides whether the device lock is taken. Admin data always needs it. Otherwise, an
         ' authentication change (including TSI and FAX settings) needs it, as does an address
-        ' change that registers public-box entries or changes scan settings. The first reason
+        ' change that registers public-box entries or changes scan, TSI or FAX settings. The first reason
         ' found ends the check.
         Me.m_DeviceLockRequire = False
         If Me.m_DeviceManagementInfo.IsLoadFunction(EFunction.AdminData) Then
@@ -601,7 +602,7 @@ Public Class CDetailInfoWriteSequence
 
 
                 'ScanSettingNo Modified
-                If Me.CheckScanSettingModified Then m_DeviceLockRequire = True
+                If Me.CheckScanSettingModified OrElse Me.isModifiedTsiSetting OrElse Me.isModifiedFaxSetting Then m_DeviceLockRequire = True
 
             End If
 
@@ -873,6 +874,7 @@ Public Class CDetailInfoWriteSequence
             If isPublicOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                 If WritePublicUser() = False Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
+                    Return False
                 End If
             End If
 
@@ -2358,6 +2360,7 @@ Public Class CDetailInfoWriteSequence
             If isPublicOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                 If WritePublicUser() = False Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
+                    Return False
                 End If
             End If
 
