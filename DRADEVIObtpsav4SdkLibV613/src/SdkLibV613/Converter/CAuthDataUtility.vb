@@ -872,9 +872,9 @@ Namespace SdkLibV613.Converter
                     SourceTrackInfo.TrackSetting.TrackID = "0"
                 Else
                     Select Case SourceTrackInfo.EditFlag
-                        ' Only these flags reserve their IDs. Append and Delete IDs stay free to
+                        ' Only these flags reserve their IDs. Delete IDs stay free to
                         ' hand out, and non-numeric IDs are skipped by TryParse.
-                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended
                             If Integer.TryParse(SourceTrackInfo.TrackSetting.TrackID, counter) Then
                                 trackIdCounterList.Remove(counter)
                             End If
