@@ -62,6 +62,8 @@ Namespace SdkLibV613.ComSequence
 
             If Me.m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Return
             End If
 
             ' The result starts as a copy of the target, so the target's own data is not changed
@@ -167,9 +169,11 @@ Namespace SdkLibV613.ComSequence
 
                     Dim oMessageBox As New Gui.Utility.CMessageBox
 
-                    ProgressResume()
+                    ProgressSuspend()
 
                     oMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+
+                    ProgressResume()
 
                     Return False
 
