@@ -508,6 +508,9 @@ Namespace SdkLibV613.ComSequence
 
             Dim backupcontainer As BackupV613.CCommonBackupContainer
             backupcontainer = BackupV613.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If backupcontainer Is Nothing Then
+                Return Nothing
+            End If
             Return backupcontainer.MfpDataList(0).IntegratedMfpData.Device
 
         End Function
