@@ -447,8 +447,9 @@ Namespace SdkLibV613.ComSequence
                 ' and No ends it as USER_CANCEL.
                 If (todo_status = EAuditLogStatus.Full) Then
                     Dim msgbx_super As CMessageBox = New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
                     LastError = ESDKLIBERROR.UNKNOWN
                     m_result = False
                     Return
