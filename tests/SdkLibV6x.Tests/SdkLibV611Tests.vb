@@ -55,4 +55,33 @@ Public Class SdkLibV611Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load().Device.DeviceDataB02))
     End Sub
 
+    <Fact>
+    Public Sub TrackListForThePackageGivesANewTrackAnUnusedId()
+        ' An added track that carries its ID keeps it, and the unnumbered one takes the next free ID.
+        Dim device As New CDevice
+        device.DeviceData.Authentication.AuthCapability.MaxEntry = "3"
+        For Each id As String In {"1", "0"}
+            Dim track As New Device.UserAuth.CTrackInfo
+            track.TrackSetting.TrackID = id
+            track.EditFlag = EditFlag.Appended
+            device.DeviceData.Authentication.TrackCollection.Add(track)
+        Next
+
+        Dim list = DRADEVIO.bt.psa.v4.SdkLibV611.Converter.CAuthDataUtility.CreateRegistTrackListForPackage(device)
+
+        Assert.Equal({"1", "2"}, list.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackID).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ImportOfAFileThatDoesNotLoadGivesNothing()
+        ' A file of another kind or key: the import answers Nothing, which the caller reports.
+        Dim file As String = Path.GetTempFileName()
+        Try
+            System.IO.File.WriteAllText(file, "not a backup")
+            Assert.Null(DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.CLocalFileConctol.ImportLocalFile(file, "key"))
+        Finally
+            System.IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
