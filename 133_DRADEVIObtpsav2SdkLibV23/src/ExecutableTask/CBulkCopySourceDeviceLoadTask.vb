@@ -196,7 +196,9 @@ Namespace ExecutableTask
                     SslNoneForm.GroupName = m_DeviceManagementInfo.GroupName
                     SslNoneForm.ModelName = m_DeviceManagementInfo.ModelName
                     '   2012/01/17-SSL無効装置の場合のメッセージ表示不具合対応	MODIFY	BEGIN
-                    If SslNoneForm.ShowDialog(m_Parent) <> Windows.Forms.DialogResult.OK Then
+                    Dim sslNoneResult As Windows.Forms.DialogResult = SslNoneForm.ShowDialog(m_Parent)
+                    SslNoneForm.Dispose()
+                    If sslNoneResult <> Windows.Forms.DialogResult.OK Then
                         '   2012/01/17-SSL無効装置の場合のメッセージ表示不具合対応	MODIFY	END
                         progressResume()
                         LastError = SdkLibV23.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
@@ -276,8 +278,8 @@ Namespace ExecutableTask
                 If m_DeviceManagementInfo.IsLoadFunction(CEnumDefine.EFunction.F3_LocalTab) OrElse _
                     m_DeviceManagementInfo.IsLoadFunction(CEnumDefine.EFunction.F2_Wsdl) Then
                     ' The box count comes from the admin data read by GetAdminDataCommon above, so
-                    ' this step must stay after it. If the conversion throws, the Catch swallows
-                    ' it and the function returns False.
+                    ' this step must stay after it. If the conversion throws, the Catch sets
+                    ' Common_OTHER_ERROR and the function returns False.
                     If Not GetBoxData(Convert.ToInt32(m_targetDevice.DeviceDataB02.DeviceBox.BoxConfigurationInfo.BoxConfiguration.User.MaxNumberOfBox)) Then
                         Return False
                     End If
@@ -285,6 +287,7 @@ Namespace ExecutableTask
                 'End Add ver1.1
                 Return True
             Catch ex As Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.Common_OTHER_ERROR
             Finally
                 ' Finally runs on every exit, including Return True: progress goes to 100, the
                 ' error is mapped, and logout, disconnect and logger close always happen.
