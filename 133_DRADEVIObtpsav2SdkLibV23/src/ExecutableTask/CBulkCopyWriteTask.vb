@@ -246,7 +246,7 @@ Namespace ExecutableTask
                 Try
                     ' The device-side error detail is fetched before unlock, logout and
                     ' disconnect, while the session is still open.
-                    If LastError <> CSdkSequence.ESDKLIBERROR.NO_ERROR Then
+                    If LastError <> CSdkSequence.ESDKLIBERROR.NO_ERROR OrElse Not m_ExecuteResult Then
                         GetLastOpenApiError()
                     End If
                     RaiseEvent NextProgress(100)
