@@ -75,7 +75,7 @@ Public Class Test1
             If Not Me.GetFaxSetting() Then
                 Exit Sub
             End If
-            Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax = Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax
+            Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax = Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Copy
             Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.CircuitParameter.OuterTelephone.CallTime = "1"
             If Not Me.WriteFaxSetting() Then
                 Exit Sub
