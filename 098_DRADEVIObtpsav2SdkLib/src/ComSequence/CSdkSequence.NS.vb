@@ -551,33 +551,38 @@ Namespace ComSequence
                 Return False
             End If
 
-            ' From this step on, a failure returns without setting LastError, so LastError keeps
-            ' its earlier value. Only LastSdkError and the log show which step failed.
             If GetConsumableList() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             If GetControllerInfList() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             If GetCopyConfiguration() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             If GetDevicePartsStatus() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             If GetPanelSetting() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             If GetStorageInf() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
             If GetTsiSetting() = False Then
+                LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
 
