@@ -703,34 +703,41 @@ Namespace ComSequence
                 Return False
             End If
 
-            ' From here on, a failure returns False without setting LastError, except in
-            ' GetReferLicenceSetting. Callers then see whatever LastError held before.
+            ' From the consumable list to the TSI read a failure sets GET_OPTION. Only
+            ' GetAuthDeviceSetting returns False without setting LastError.
             If Not GetConsumableList() Then
                 'ConsumablesList
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetControllerInfList() Then
                 'ControllerInfList
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetCopyConfiguration() Then
                 'CopyConfiguration
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetDevicePartsStatus() Then
                 'DevicePartsStatus
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetPanelSetting() Then
                 'PanelSetting
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetStorageInf() Then
                 'Storages
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetTsiSetting() Then
                 'TsiSetting
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 Return False
             End If
             If Not GetReferLicenceSetting() Then
