@@ -188,7 +188,7 @@ Namespace ExecutableTask
                 Try
                     ' On error, the device API error detail is fetched first, while still
                     ' connected.
-                    If (Me.LastError <> ESDKLIBERROR.NO_ERROR) Then Me.GetLastOpenApiError()
+                    If (Me.LastError <> ESDKLIBERROR.NO_ERROR) OrElse Not m_ExecuteResult Then Me.GetLastOpenApiError()
                     RaiseEvent NextProgress(100)
                     ' Called even when EnterDeviceLock failed or was never reached.
                     ExitDeviceLock()
