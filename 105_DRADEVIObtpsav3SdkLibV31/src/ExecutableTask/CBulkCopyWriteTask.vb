@@ -285,7 +285,7 @@ Namespace ExecutableTask
             Finally
                 Try
                     'エラー内容をログに記録
-                    If Me.LastError <> CSdkSequence.ESDKLIBERROR.NO_ERROR Then
+                    If Me.LastError <> CSdkSequence.ESDKLIBERROR.NO_ERROR OrElse Not m_ExecuteResult Then
                         GetLastOpenApiError()
                     End If
 
