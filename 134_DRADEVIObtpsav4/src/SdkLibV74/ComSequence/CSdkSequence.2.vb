@@ -533,7 +533,7 @@ Namespace SdkLibV74.ComSequence
                 Me.m_LockKey = CMessageUtility.ExtractLockKey(Me.m_Response, Me.m_MessageNamespace)
 
                 If Me.m_LockKey Is Nothing OrElse "".Equals(m_LockKey) = True Then
-                    Me.log("EnterDeviceLock", False, Me.m_Fault.detail.Result.ErrorDetails)
+                    Me.log("EnterDeviceLock", False)
                     Return False
                 End If
                 Me.log("EnterDeviceLock", True)
