@@ -196,6 +196,8 @@ Namespace SdkLibV74.ComSequence
 								Return False
 							End If
 						Catch ex As Exception
+							log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
+							Return False
 						Finally
 							If (IO.File.Exists(strfileName)) Then
 								IO.File.Delete(strfileName)
@@ -282,6 +284,8 @@ Namespace SdkLibV74.ComSequence
 								Return False
 							End If
 						Catch ex As Exception
+							log("GetProgramKeySmime", False, addressProgramKey.KeyNo)
+							Return False
 						Finally
 							If (IO.File.Exists(strfileName)) Then
 								IO.File.Delete(strfileName)
