@@ -54,8 +54,7 @@ Namespace SdkLibV74.ComSequence
 					addressAbbr = m_targetDevice.DeviceDataB02.Address.AbbrCollection(i)
 					' スパロー機では内部構造が異なるため取得方法を変更
 					If addressAbbr.SendConfiguration.AddressInfo.IsSmimeExist() = True Then
-						' An exception for one entry is caught here and the loop goes on to the
-						' next entry, so one bad entry does not make the method return False.
+						' An exception for one entry is logged here and the method returns False.
 						Try
 							' The attachment Request writes is stored under this name. The random
 							' suffix keeps two requests for the same entry apart, e.g. AbbrNo 12
@@ -104,9 +103,11 @@ Namespace SdkLibV74.ComSequence
 								Return False
 							End If
 						Catch ex As Exception
+							log("Get_SMIME", False)
+							Return False
 						Finally
-							' This Finally also runs on the early Return False and after a
-							' swallowed exception, so the attachment file for this entry is
+							' This Finally also runs on the early Return False and after an
+							' exception, so the attachment file for this entry is
 							' deleted on every path.
 							If (IO.File.Exists(strfileName)) Then
 								IO.File.Delete(strfileName)
