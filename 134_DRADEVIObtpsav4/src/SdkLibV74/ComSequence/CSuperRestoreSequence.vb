@@ -337,7 +337,7 @@ Namespace SdkLibV74.ComSequence
                             strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>" _
                                     + "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" _
                                     + "<BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-                                    m_AuthKey, m_LockKey, oUserBoxInfo.CreateInf.UserName _
+                                    m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName) _
                                     , String.Format("<ServerIndex>{0}</ServerIndex>", sServerIndex.ToString) _
                                     , oUserBoxInfo.BoxID)
                         Else
@@ -345,7 +345,7 @@ Namespace SdkLibV74.ComSequence
                             strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey>" _
                                     + "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" _
                                     + "<BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-                                    m_AuthKey, m_LockKey, oUserBoxInfo.CreateInf.UserName _
+                                    m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName) _
                                     , "" _
                                     , oUserBoxInfo.BoxID)
                         End If
