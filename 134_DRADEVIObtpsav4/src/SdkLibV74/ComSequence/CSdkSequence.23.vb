@@ -285,6 +285,12 @@ Namespace SdkLibV74.ComSequence
                 ' Any exception in the loop, including a Nothing user or auth data, ends the run
                 ' with False; users written before it stay on the device.
                 log("SetUserAuthData", False, "Exception")
+                Try
+                    If System.IO.File.Exists(AttachmentFilePath) Then
+                        System.IO.File.Delete(AttachmentFilePath)
+                    End If
+                Catch
+                End Try
                 Return False
             Finally
                 ' Clears the loop reference whatever way the method exits.
