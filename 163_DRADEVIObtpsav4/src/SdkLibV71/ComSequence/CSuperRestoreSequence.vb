@@ -296,7 +296,7 @@ Public Class CSuperRestoreSequence
                            "</AppReqChangeUserBoxOwner>",
                            Me.m_AuthKey,
                            Me.m_LockKey,
-                           UserBox.CreateInf.UserName,
+                           System.Security.SecurityElement.Escape(UserBox.CreateInf.UserName),
                            String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString),
                            UserBox.BoxID)
                     Else
@@ -317,7 +317,7 @@ Public Class CSuperRestoreSequence
                            "</AppReqChangeUserBoxOwner>",
                            Me.m_AuthKey,
                            Me.m_LockKey,
-                           UserBox.CreateInf.UserName,
+                           System.Security.SecurityElement.Escape(UserBox.CreateInf.UserName),
                            String.Empty,
                            UserBox.BoxID)
                     End If
@@ -418,7 +418,7 @@ Public Class CSuperRestoreSequence
                            "</AppReqChangeUserBoxOwner>",
                            Me.m_AuthKey,
                            Me.m_LockKey,
-                           UserBox.CreateInf.UserName,
+                           System.Security.SecurityElement.Escape(UserBox.CreateInf.UserName),
                            String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString),
                            UserBox.BoxID)
                     Else
@@ -439,7 +439,7 @@ Public Class CSuperRestoreSequence
                            "</AppReqChangeUserBoxOwner>",
                            Me.m_AuthKey,
                            Me.m_LockKey,
-                           UserBox.CreateInf.UserName,
+                           System.Security.SecurityElement.Escape(UserBox.CreateInf.UserName),
                            String.Empty,
                            UserBox.BoxID)
                     End If
@@ -623,7 +623,6 @@ Public Class CSuperRestoreSequence
             If myDialogResult = DialogResult.Cancel Then
                 progressResume()
                 LastError = ESDKLIBERROR.USER_CANCEL
-                RaiseEvent TaskEnd()
                 Exit Try
             End If
             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -680,7 +679,6 @@ Public Class CSuperRestoreSequence
             If myDialogResult = DialogResult.Cancel Then
                 progressResume()
                 LastError = ESDKLIBERROR.USER_CANCEL
-                RaiseEvent TaskEnd()
                 Exit Try
             End If
             m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -689,7 +687,6 @@ Public Class CSuperRestoreSequence
             If Login() = False Then
                 LastError = ESDKLIBERROR.LOGIN
                 m_result = False
-                RaiseEvent TaskEnd()
                 Exit Try
             End If
         End If
@@ -701,7 +698,6 @@ Public Class CSuperRestoreSequence
         If GetDeviceInfo_SupportFunction() = False Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
             m_result = False
-            RaiseEvent TaskEnd()
             Exit Try
         End If
 
@@ -728,6 +724,7 @@ Public Class CSuperRestoreSequence
             messageDlg = New CMessageBox
             progressResume()
             CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+            LastError = ESDKLIBERROR.UNKNOWN
             m_result = False
             Exit Try
         End If
