@@ -660,7 +660,7 @@ Namespace SdkLibV71.ComSequence
                     End Select
 
 
-                    If (Not sAuthType.Equals("") AndAlso Not WwwAuth.UserAuthData.AuthData Is Nothing) OrElse ((WwwAuth.UserAuthData.AuthData.Length > 0 AndAlso Not WwwAuth.UserAuthData.AuthData2 Is Nothing) OrElse WwwAuth.UserAuthData.AuthData2.Length > 0) Then
+                    If (Not sAuthType.Equals("") AndAlso Not WwwAuth.UserAuthData.AuthData Is Nothing) OrElse ((Not WwwAuth.UserAuthData.AuthData Is Nothing AndAlso WwwAuth.UserAuthData.AuthData.Length > 0 AndAlso Not WwwAuth.UserAuthData.AuthData2 Is Nothing) OrElse (Not WwwAuth.UserAuthData.AuthData2 Is Nothing AndAlso WwwAuth.UserAuthData.AuthData2.Length > 0)) Then
 
                         RaiseEvent NowExcutingStatus(Str & (r + 1) & Str2)
                         ' The file name combines AuthNo with a random number so that users sharing
@@ -776,6 +776,12 @@ Namespace SdkLibV71.ComSequence
 
             Catch ex As Exception
                 log("SetUserAuthDataVLAN", False, New Object() {"Exception"})
+                Try
+                    If System.IO.File.Exists(sAttachDataPath) Then
+                        System.IO.File.Delete(sAttachDataPath)
+                    End If
+                Catch
+                End Try
                 Return False
             Finally
                 ' Runs on every exit, including the early returns inside the loop.
