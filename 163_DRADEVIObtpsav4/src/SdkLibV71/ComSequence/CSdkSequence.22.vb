@@ -237,6 +237,12 @@ Namespace SdkLibV71.ComSequence
                 ' Any exception ends the batch with False. It is logged as "Exception" rather than
                 ' under a user name.
                 log("SetUserAuthData", False, "Exception")
+                Try
+                    If System.IO.File.Exists(attachFile) Then
+                        System.IO.File.Delete(attachFile)
+                    End If
+                Catch
+                End Try
                 Return False
 
             Finally
