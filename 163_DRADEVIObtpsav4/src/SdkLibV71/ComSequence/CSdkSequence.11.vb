@@ -256,6 +256,12 @@ Namespace SdkLibV71.ComSequence
 
             Catch ex As Exception
                 log("SetUserAuthData", False, "Exception")
+                Try
+                    If System.IO.File.Exists(attachFileName) Then
+                        System.IO.File.Delete(attachFileName)
+                    End If
+                Catch
+                End Try
                 Return False
             Finally
                 ' Runs on success, failure and exception alike, so the caller always gets the
