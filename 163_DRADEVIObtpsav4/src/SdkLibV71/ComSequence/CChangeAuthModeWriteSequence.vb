@@ -45,6 +45,8 @@ Namespace SdkLibV71.ComSequence
 
 			If m_targetDevice Is Nothing Then
 				m_ExecuteResult = False
+				RaiseEvent TakEnd()
+				Return
 			End If
 
             m_ResultDevice = m_targetDevice.Copy
@@ -121,6 +123,8 @@ Namespace SdkLibV71.ComSequence
 
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -718,6 +722,9 @@ Namespace SdkLibV71.ComSequence
                 ' function with the default Boolean value, False.
                 Return True
             Catch ex As Exception
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 ' Cleanup has its own Try so that an exception while unlocking, logging out or
                 ' closing the log never leaves this function. The order is unlock, wait, read
