@@ -441,6 +441,8 @@ Namespace SdkLibV71.ComSequence
             '対応機能取得
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -793,10 +795,12 @@ Namespace SdkLibV71.ComSequence
 
 
                 ' Any exception in the Try is caught, and the function then returns False, the
-                ' default for Boolean, with LastError unchanged. Finally still runs.
+                ' default for Boolean, with SET_AUTHSETTING unless a step set LastError. Finally still runs.
                 Return True
             Catch ex As Exception
-
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 '異常が発生した時の処理
                 Try
@@ -900,6 +904,8 @@ Namespace SdkLibV71.ComSequence
             '対応機能取得
             If GetDeviceInfo_SupportFunction() = False Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()
+                myLogger.Close()
                 Return False
             End If
 
@@ -1201,7 +1207,9 @@ Namespace SdkLibV71.ComSequence
 
                 Return True
             Catch ex As Exception
-
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.SET_AUTHSETTING
+                End If
             Finally
                 '異常が発生した時の処理
                 Try
