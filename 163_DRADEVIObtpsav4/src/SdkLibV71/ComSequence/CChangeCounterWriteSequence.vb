@@ -125,10 +125,12 @@ Public Class CChangeCounterWriteSequence
 
         If Not GetDeviceInfo_SupportFunction() Then
             LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+            Logout()
+            myLogger.Close()
             Return False
         End If
         ' Only the steps from here on are covered by the Finally that unlocks, logs out and closes
-        ' the logger.
+        ' the logger; the support-function check logs out and closes the log itself.
         Try
             'デバイスロック
             If Not EnterDeviceLock() Then
@@ -145,8 +147,10 @@ Public Class CChangeCounterWriteSequence
             ' log lets the user choose, and answering No ends the run with USER_CANCEL.
             If auditLogStatus = EAuditLogStatus.Full Then
                 Dim msgBox As New CMessageBox()
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 
                 Return False
             ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
