@@ -357,6 +357,12 @@ Partial Public MustInherit Class CSdkSequence
         Catch ex As Exception
             Dim errmsg As String = ex.Message
             log("WriteAbbrSmime", False, "Exception")
+            Try
+                If System.IO.File.Exists(attachFilePath) Then
+                    System.IO.File.Delete(attachFilePath)
+                End If
+            Catch
+            End Try
             Return False
         Finally
             sMimeSet = Nothing
