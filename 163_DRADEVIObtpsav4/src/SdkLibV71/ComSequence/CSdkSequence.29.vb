@@ -698,6 +698,12 @@ Namespace SdkLibV71.ComSequence
             Catch ex As Exception
                 Dim exstr As String = ex.Message
                 log("WriteAbbrSmime", False, "Exception")
+                Try
+                    If System.IO.File.Exists(certFile) Then
+                        System.IO.File.Delete(certFile)
+                    End If
+                Catch
+                End Try
                 Return False
             Finally
                 targetSmime = Nothing
