@@ -27,8 +27,8 @@ Namespace SdkLibV71.ComSequence
         ''' <summary>
         ''' Reads stored card or biometric login data for each user on the device and hands it to
         ''' that user's record. Returns True when the device does not support users or auth devices,
-        ''' so callers treat that as nothing to do. A Nak reply stops the loop and returns False. An
-        ''' exception for one user is only logged, and the loop goes on with the next user.
+        ''' so callers treat that as nothing to do. A Nak reply or an exception for one user stops the
+        ''' loop and returns False.
         ''' </summary>
         Public Function GetUserAuthData() As Boolean
 
@@ -114,9 +114,8 @@ Namespace SdkLibV71.ComSequence
                             End If
 
                         Catch ex As Exception
-                            ' The exception is swallowed, so one failing user does not make the
-                            ' call fail. The method still returns True after the loop.
                             log("GetUserAuthData", False)        '履歴採取
+                            Return False
                         Finally
                             ''認証データのファイルが作成されていたら、削除する
                             If System.IO.File.Exists(AttachmentFileFolder) Then
@@ -128,8 +127,8 @@ Namespace SdkLibV71.ComSequence
 
                     End If
                 Next
-                ' Reached when every user was skipped, succeeded or threw. Only a Nak reply or an
-                ' outer exception gives False.
+                ' Reached when every user was skipped or succeeded. A Nak reply or an exception
+                ' gives False.
                 Return True
             Catch ex As Exception
                 log("GetUserAuthData", False)        '履歴採取
@@ -224,6 +223,7 @@ Namespace SdkLibV71.ComSequence
 
                         Catch ex As Exception
                             log("GetUserAuthData", False)        '履歴採取
+                            Return False
                         Finally
                             ''認証データのファイルが作成されていたら、削除する
                             If System.IO.File.Exists(AttachmentFileFolder) Then
