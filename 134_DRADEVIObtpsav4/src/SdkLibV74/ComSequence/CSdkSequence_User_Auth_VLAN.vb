@@ -735,9 +735,8 @@ Partial Public MustInherit Class CSdkSequence
 
                 If Not userType.Equals("") Then
 
-                    ' An exception for one user is logged and the loop moves on to the next user,
-                    ' while a fault reply ends the method with False. In every case Finally
-                    ' removes this user's temporary file.
+                    ' An exception for one user or a fault reply ends the method with False. In
+                    ' every case Finally removes this user's temporary file.
                     Try
                         '' 一時ファイルの名称を変更、ユーザー単位で一時ファイルを作成
                         tmpfile = String.Format(m_DataFolder & "\authtemp_{0}_{1}.bin", userinfo.AuthUserSetting.AuthNo, m_rnd.Next())
@@ -783,6 +782,7 @@ Partial Public MustInherit Class CSdkSequence
 
                     Catch ex As System.Exception
                         log("GetUserAuthData", False)
+                        Return False
                     Finally
                         If IO.File.Exists(tmpfile) Then
                             IO.File.Delete(tmpfile)
