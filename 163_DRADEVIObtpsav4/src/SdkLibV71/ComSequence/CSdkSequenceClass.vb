@@ -688,6 +688,7 @@ Namespace SdkLibV71.ComSequence
                             End If
                         Catch ex As Exception
                             log("GetUserAuthData", False)
+                            Return False
                         Finally
                             If File.Exists(AttachmentFileBak71) Then
                                 File.Delete(AttachmentFileBak71)
