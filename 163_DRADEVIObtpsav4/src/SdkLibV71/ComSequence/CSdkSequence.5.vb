@@ -46,8 +46,8 @@ Namespace SdkLibV71.ComSequence
 
                     abbr = m_targetDevice.DeviceDataB02.Address.AbbrCollection.Item(index)
                     If abbr.SendConfiguration.AddressInfo.IsSmimeExist Then
-                        ' An exception thrown for one entry is caught by this inner Try. That
-                        ' entry is skipped and the loop moves on to the next one.
+                        ' An exception thrown for one entry is caught by this inner Try, logged
+                        ' and ends the method with False.
                         Try
                             Dim rndsmime As Integer = m_rnd.Next
                             ' For example, m_DataFolder "C:\data", AbbrNo 5 and a random value of
@@ -91,6 +91,8 @@ Namespace SdkLibV71.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("Get_SMIME", False)
+                            Return False
                         Finally
                             ' Finally also runs on the Return False inside the Try. The temporary
                             ' file is therefore deleted after every request, whether it succeeded,
@@ -170,6 +172,8 @@ Namespace SdkLibV71.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetAbbrPhoto", False, CResourceUtility.GetResourceMessage("Photo"))
+                            Return False
                         Finally
                             If System.IO.File.Exists(AttachedFile) Then
                                 System.IO.File.Delete(AttachedFile)
@@ -244,6 +248,8 @@ Namespace SdkLibV71.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, prgk.KeyNo)
+                            Return False
                         Finally
                             If System.IO.File.Exists(AttachedFile) Then
                                 System.IO.File.Delete(AttachedFile)
