@@ -396,10 +396,7 @@ Namespace SdkLibV71.ComSequence
 
                 '受信電文チェック
                 If CMessageUtility.IsAck(buf, m_MessageNamespace) = True Then
-                    ' Success and failure are logged under the name WriteNetworkMailReceive, the
-                    ' same name the plain MailReceive write uses. Only the XmlLog tags carry the
-                    ' Smtp name.
-                    log("WriteNetworkMailReceive", True)
+                    log("WriteNetworkMailReceiveSmtp", True)
                 Else
                     Try
                         m_Fault = CMessageUtility.GetFault(buf, m_MessageNamespace)
@@ -408,11 +405,11 @@ Namespace SdkLibV71.ComSequence
                         'Nop
                     End Try
 
-                    log("WriteNetworkMailReceive", False)
+                    log("WriteNetworkMailReceiveSmtp", False)
                     Return False
                 End If
             Catch ex As Exception
-                log("WriteNetworkMailReceive", False)
+                log("WriteNetworkMailReceiveSmtp", False)
                 Return False
             End Try
 
