@@ -460,7 +460,7 @@ Partial Public MustInherit Class CSdkSequence
 
             myLogger.log(strAttachFile, "DeleteUserAuthDataByPackage_AttachmentFile", "")
             If CMessageUtility.IsAck(ResMsg, m_MessageNamespace) Then
-                log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                log("DeletePackageData", True, GetMessageResource("UserAuthData"))
             Else
                 m_Fault = CMessageUtility.GetFault(ResMsg, m_MessageNamespace)
                 GetOpenApiError()
