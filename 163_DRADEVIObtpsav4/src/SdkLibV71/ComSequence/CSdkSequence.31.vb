@@ -569,7 +569,7 @@ Namespace SdkLibV71.ComSequence
                 myLogger.log(strAttachFileName, "DeleteUserAuthDataByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(response, Me.m_MessageNamespace) Then
-                    log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                     GetOpenApiError()
