@@ -26,7 +26,7 @@ Namespace AdminSetting.Permanent
         ''' <summary>
         ''' C“I‚ÌİŒvİ’èƒIƒt
         ''' </summary>
-        Private Const COMMON_OFF As String = "Of"
+        Private Const COMMON_OFF As String = "Off"
 
 #End Region
 
