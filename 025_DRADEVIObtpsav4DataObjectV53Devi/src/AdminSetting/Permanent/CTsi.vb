@@ -43,7 +43,7 @@ Namespace AdminSetting.Permanent
     ''' <summary>
     ''' Value of current setting. (Common transmission setting / common reception setting)
     ''' </summary>
-    Private Const COMMON_OFF As String = "Of"
+    Private Const COMMON_OFF As String = "Off"
 
     ''' <summary>
     ''' Fax/Tel identification (TSI Transmission ID)
