@@ -6,7 +6,7 @@ Namespace AdminSetting.Permanent
 Public Class CTsi
 
     Private Const COMMON_ON As String = "On"
-    Private Const COMMON_OFF As String = "Of"
+    Private Const COMMON_OFF As String = "Off"
 
     ''' <summary>
     ''' Kept as "False" text, unlike the On/Off fields, and no Boolean view exists for it here.
