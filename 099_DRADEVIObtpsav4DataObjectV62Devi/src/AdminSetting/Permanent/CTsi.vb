@@ -146,7 +146,7 @@ Namespace AdminSetting.Permanent
 #End Region
 
         Private Const COMMON_ON As String = "On"
-        Private Const COMMON_OFF As String = "Of"
+        Private Const COMMON_OFF As String = "Off"
 
 #Region " Constructor "
         ''--------------------------------------------------------------    
