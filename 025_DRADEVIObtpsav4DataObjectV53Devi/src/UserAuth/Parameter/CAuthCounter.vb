@@ -178,16 +178,16 @@ Namespace UserAuth.Parameter
                 ' This is the default property: counter(True) gives the B/W count and
                 ' counter(False) gives the total.
                 If IsMonochrom Then
-                    Dim rslt As UShort = 0
-                    Dim BwValue As UShort = 0
-                    ' A "Bw" value that does not parse as UShort, such as "", "-1" or "70000",
-                    ' yields "0" instead of throwing. The accepted range is 0 to 65535.
-                    If UShort.TryParse(myTotalCounterList.GetCounterValue("Bw"), BwValue) Then
+                    Dim rslt As ULong = 0
+                    Dim BwValue As ULong = 0
+                    ' A "Bw" value that does not parse as ULong, such as "" or "-1", yields "0"
+                    ' instead of throwing.
+                    If ULong.TryParse(myTotalCounterList.GetCounterValue("Bw"), BwValue) Then
                         rslt = BwValue
                     End If
                     Return CType(rslt, String)
                 Else
-                    ' Returned as stored, without parsing and without the UShort limit applied to
+                    ' Returned as stored, without the parsing applied to
                     ' B/W.
                     Return myTotalCounterList.GetCounterValue("Total")
                 End If
