@@ -277,7 +277,7 @@ Namespace UserAuth
         End Function
 
         ''' <summary>
-        ''' Writes one record in header order, with each of the 16 values followed by a tab. Adding
+        ''' Writes one record in header order, its 16 values separated by tabs. Adding
         ''' a field requires a matching name in the shared constructor at the same position.
         ''' </summary>
         Public Function GetPackageDataRecord() As String
@@ -298,7 +298,7 @@ Namespace UserAuth
                 sBuilder.Append(.ColorPrint.LimitOn + vbTab)
                 sBuilder.Append(.ColorPrint.Print + vbTab)
                 sBuilder.Append(.ColorPrint.Limit + vbTab)
-                sBuilder.Append(.ColorSend.Send + vbTab)
+                sBuilder.Append(.ColorSend.Send)
             End With
             Return sBuilder.ToString()
         End Function
