@@ -4,10 +4,9 @@ Namespace AdminSetting.Network.Parameter
     Public Class CIPv6Rejection
 
         ''' <summary>
-        ''' Starts as "False", which is neither "On" nor "Off". IsEnable reads it as False and does
-        ''' not rewrite it because it is not empty, so "False" is kept until IsEnable is set.
+        ''' Starts as "Off", so a new instance reads as disabled and serializes a valid value.
         ''' </summary>
-        Private myEnable As String = "False"
+        Private myEnable As String = COMMON_OFF
 
         ''' <summary>
         ''' Created at the declaration, so the list exists even though the constructor is empty.
