@@ -38,6 +38,7 @@ Namespace RTUAFileLib.Utility
             ' Unlike style 1, this uses the grey Control background and leaves AllowColumnReorder
             ' and HoverSelection as they are.
             With target
+                .BeginUpdate()
                 .Clear()
                 .View = View.Details
                 .GridLines = True
