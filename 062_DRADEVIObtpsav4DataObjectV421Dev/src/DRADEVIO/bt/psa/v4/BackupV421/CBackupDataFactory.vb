@@ -198,7 +198,7 @@ Public Class CBackupDataFactory
 
         getFName = IO.Path.GetRandomFileName()
         getDir = IO.Path.GetDirectoryName(strFileName)
-        strTempFName = getDir + Path.DirectorySeparatorChar + getFName
+        strTempFName = Path.Combine(getDir, getFName)
         ' Clears any file of that name in the target directory before writing starts.
         System.IO.File.Delete(strTempFName)
 
