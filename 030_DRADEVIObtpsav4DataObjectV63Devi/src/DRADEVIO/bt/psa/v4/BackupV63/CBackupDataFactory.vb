@@ -200,11 +200,11 @@ Public Class CBackupDataFactory
         Else
         End If
 
-        ' Only the name of a system temp file is reused, placed in the target's folder so the
+        ' A random file name is used, placed in the target's folder so the
         ' later moves stay within one folder. Any file of that name there is deleted first.
-        sTempFileName = System.IO.Path.GetFileName(System.IO.Path.GetTempFileName())
+        sTempFileName = System.IO.Path.GetRandomFileName()
         strDir = System.IO.Path.GetDirectoryName(CStr(CStr(strFileName)))
-        sTempPath = strDir & CStr(System.IO.Path.DirectorySeparatorChar) & sTempFileName
+        sTempPath = System.IO.Path.Combine(strDir, sTempFileName)
         System.IO.File.Delete(sTempPath)
         Return sTempPath
     End Function
