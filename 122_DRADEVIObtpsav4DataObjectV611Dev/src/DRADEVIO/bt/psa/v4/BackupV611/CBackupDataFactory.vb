@@ -189,9 +189,9 @@ Public Class CBackupDataFactory
             Return strTempFName
         End If
 
-        getFName = IO.Path.GetFileName(IO.Path.GetTempFileName)
+        getFName = IO.Path.GetRandomFileName()
         getDir = IO.Path.GetDirectoryName(strFileName)
-        strTempFName = getDir + Path.DirectorySeparatorChar + getFName
+        strTempFName = Path.Combine(getDir, getFName)
         ' Clears any file of that name in the target directory before writing starts.
         System.IO.File.Delete(strTempFName)
 
