@@ -416,11 +416,10 @@ Public Class CResourceUtility
     Public Shared Function GetResourceMessage(ByVal baseNameSpace As String, ByVal _MessageId As String) As String
         ' 名前空間にもとづき、baseNameSpaceの存在する場合、baseNameSpaceを利用する
         Dim [nameSpace] As String
-        ' Nothing or "" uses the default branch, which gives "DRADEVIO.PSA.Message.Message.E001"
-        ' for "E001". That key differs from the one the one-argument overload builds.
+        ' Nothing or "" gives "DRADEVIO.PSA.Message.E001" for "E001", as the one-argument overload does.
         If baseNameSpace Is Nothing OrElse baseNameSpace.Equals("") Then
             'デフォルト
-            [nameSpace] = DEFAULT_NAMESPACE & "Message." & _MessageId
+            [nameSpace] = DEFAULT_NAMESPACE & _MessageId
         Else
             [nameSpace] = baseNameSpace & ".Message." & _MessageId
         End If
