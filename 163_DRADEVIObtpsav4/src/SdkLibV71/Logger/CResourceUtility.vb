@@ -281,7 +281,7 @@ Public Class CResourceUtility
 
         ' Nothing or an empty namespace falls back to a fixed message namespace.
         If baseNameSpace Is Nothing OrElse baseNameSpace.Equals(String.Empty) = True Then
-            resourceId = DEFAULT_NAMESPACE & "Message." & _MessageId
+            resourceId = DEFAULT_NAMESPACE & _MessageId
         Else
             resourceId = baseNameSpace & ".Message." & _MessageId
         End If
