@@ -306,9 +306,9 @@ Namespace SdkLibV64s.Logger
         Public Shared Function GetResourceMessage(ByVal baseNameSpace As String, ByVal _MessageId As String) As String
             Dim ResourceId As String
 
-            ' Nothing or "" falls back to the default namespace plus "Message.".
+            ' Nothing or "" falls back to the default namespace.
             If baseNameSpace Is Nothing OrElse baseNameSpace.Equals("") Then
-                ResourceId = DEFAULT_NAMESPACE & "Message." & _MessageId
+                ResourceId = DEFAULT_NAMESPACE & _MessageId
             Else
                 ResourceId = baseNameSpace & ".Message." & _MessageId
             End If
