@@ -69,7 +69,7 @@ Public Class CListViewComparer
                     result = [String].Compare(itemX.SubItems(Me.myColumn).Text, itemY.SubItems(Me.myColumn).Text)
                 Case EComparerMode.Integer
                     ' Parse throws when the text is not an integer.
-                    result = Integer.Parse(itemX.SubItems(Me.myColumn).Text) - Integer.Parse(itemY.SubItems(Me.myColumn).Text)
+                    result = Integer.Parse(itemX.SubItems(Me.myColumn).Text).CompareTo(Integer.Parse(itemY.SubItems(Me.myColumn).Text))
                 Case EComparerMode.DateTime
                     result = DateTime.Compare(DateTime.Parse(itemX.SubItems(Me.myColumn).Text), DateTime.Parse(itemY.SubItems(Me.myColumn).Text))
                 Case EComparerMode.IPAddress
