@@ -77,6 +77,20 @@ Public Class CardImportWizardTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub H10301WizardMarksAFacilityNumberBeyondIntegerRangeAsAnError()
+        Dim reader As H10301.Utility.CFileRead = ReadCsv(Of H10301.Utility.CFileRead)(
+            "user,facility,card", "alice,1,1", "carol,3000000000,1")
+        Using wizard As New H10301.GUI.FWizardMain
+            wizard.FileRead = reader
+            wizard.RegisteredUserList = RegisteredUsers
+            Dim records As ListView = ShowRecordPanel(wizard, 3)
+
+            Assert.Equal("", records.Items(0).Text)
+            Assert.Equal(H10301.Utility.CResourceUtility.GetResourceMessage("Message.Error"), records.Items(1).Text)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' Writes the lines to a file and reads it as CWizardControl.Execute does, with the first
     ''' line as the header.
