@@ -148,7 +148,7 @@ Namespace Utility
             If startPos = -1 Then
                 Dim emptyTag As String = deleteTag
                 emptyTag = emptyTag.Insert(emptyTag.Length - 1, " /")
-                If xmlString.IndexOf(emptyTag) > 0 Then
+                If xmlString.IndexOf(emptyTag) >= 0 Then
                     xmlString = xmlString.Replace(emptyTag, "")
                 End If
                 Return xmlString
