@@ -398,19 +398,21 @@ Partial Public Class CMessageUtility
 		Dim refNode As XmlNode
 
 		Try
-			' This sets CN on the caller's target, not on a copy.
-			target.WebService.WebService.VerificationStrength.CN = Nothing
-			strXmlOut = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DataObjectV613.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
+			' This sets CN on a copy, not on the caller's target.
+			Dim copied_target As DataObjectV613.Device.AdminSetting.CDeviceNetworkSetting = target.Copy()
+			copied_target.WebService.WebService.VerificationStrength.CN = Nothing
+			strXmlOut = CXmlSerializeUtility.GetSerializedXml(copied_target.WebService, GetType(DataObjectV613.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
 			OneValueSetting.LoadXml(strXmlOut)
 
 			' ProxySetting
 			nodelists = OneValueSetting.SelectNodes("//ProxySettingList/ProxySetting")
-			' There is no count check here: with no ProxySetting, nodelists(0) is Nothing, the
-			' call throws and the function returns Nothing.
-			refNode = nodelists(0).ParentNode
-			insertElement = OneValueSetting.CreateElement("ArraySize")
-			insertElement.InnerText = nodelists.Count.ToString()
-			refNode.InsertBefore(insertElement, refNode.FirstChild)
+			' ArraySize is added only when at least one ProxySetting exists.
+			If nodelists.Count > 0 Then
+				refNode = nodelists(0).ParentNode
+				insertElement = OneValueSetting.CreateElement("ArraySize")
+				insertElement.InnerText = nodelists.Count.ToString()
+				refNode.InsertBefore(insertElement, refNode.FirstChild)
+			End If
 			' Document InnerXml keeps the root element, unlike the TcpipGeneral message.
 			strXmlOut = OneValueSetting.InnerXml
 
