@@ -223,9 +223,9 @@ Namespace Utility
                             MachineSetting.Index = xmlNode.Value
                         End If
 
-                        ' Machine//Address matches an Address at any depth below a Machine
+                        ' .//Address matches an Address at any depth below this Machine
                         ' element.
-                        xmlNode = node.SelectNodes("//Machine//Address/text()", namespaceMGR).Item(Index)
+                        xmlNode = node.SelectSingleNode(".//Address/text()", namespaceMGR)
                         If xmlNode IsNot Nothing Then
                             MachineSetting.Address = xmlNode.Value
                         End If
