@@ -61,18 +61,14 @@ Namespace Utility
                 For Each xn As XmlNode In nodelist
                     node = xn
                     weeklySetting = New CWeeklyTimerSetting()
-                    ' The leading "//" makes each path search the whole document rather than just
-                    ' xn, so cnt pairs the Nth WeeklyTimerSetting with the Nth matching text node
-                    ' anywhere in the reply. If a setting has an empty or missing child, later
-                    ' entries shift. For example, with three settings where the second lacks Week,
-                    ' setting two takes the third's Week, and setting three finds Item(2) to be
-                    ' Nothing, so .Value throws and the method returns False.
-                    weeklySetting.Enable = xn.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(cnt).Value
-                    weeklySetting.Week = xn.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(cnt).Value
-                    weeklySetting.OnTime.Hour = xn.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(cnt).Value
-                    weeklySetting.OnTime.Minute = xn.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(cnt).Value
-                    weeklySetting.OffTime.Hour = xn.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(cnt).Value
-                    weeklySetting.OffTime.Minute = xn.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(cnt).Value
+                    ' Each path is relative to xn, so every value comes from this WeeklyTimerSetting.
+                    ' An empty or missing child gives an empty value for that field only.
+                    weeklySetting.Enable = isNullStr(xn.SelectSingleNode("Enable/text()"))
+                    weeklySetting.Week = isNullStr(xn.SelectSingleNode("Week/text()"))
+                    weeklySetting.OnTime.Hour = isNullStr(xn.SelectSingleNode("OnTime/Hour/text()"))
+                    weeklySetting.OnTime.Minute = isNullStr(xn.SelectSingleNode("OnTime/Minute/text()"))
+                    weeklySetting.OffTime.Hour = isNullStr(xn.SelectSingleNode("OffTime/Hour/text()"))
+                    weeklySetting.OffTime.Minute = isNullStr(xn.SelectSingleNode("OffTime/Minute/text()"))
 
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklySetting.Copy())
                     cnt = cnt + 1
@@ -342,16 +338,16 @@ Namespace Utility
                 'RESPONSE  CA-08 : Only "Type" is displayed  >>>
                 node = doc.SelectSingleNode("//Adf/Open")
                 If (Not (node Is Nothing)) Then
-                    AdfStatus.Open = node.Value
+                    AdfStatus.Open = node.InnerText
                 End If
                 node = doc.SelectSingleNode("//Adf/PaperExist")
                 If (Not (node Is Nothing)) Then
-                    AdfStatus.PaperExist = node.Value
+                    AdfStatus.PaperExist = node.InnerText
                 End If
                 'RESPONSE  CA-08 : Only "Type" is displayed <<<
                 node = doc.SelectSingleNode("//Adf/TemporaryRescue")
                 If Not (node Is Nothing) Then
-                    AdfStatus.TemporaryRescue = node.Value
+                    AdfStatus.TemporaryRescue = node.InnerText
                 End If
 
                 Return True
@@ -432,11 +428,11 @@ Namespace Utility
                 'RESPONSE  CA-08 ：
                 node = doc.SelectSingleNode("//Hdd/Status")
                 If (Not (node Is Nothing)) Then
-                    Hdd.Status = node.Value
+                    Hdd.Status = node.InnerText
                 End If
                 node = doc.SelectSingleNode("//Hdd/TemporaryRescue")
                 If (Not (node Is Nothing)) Then
-                    Hdd.TemporaryRescue = node.Value
+                    Hdd.TemporaryRescue = node.InnerText
                 End If
 
                 Return True
