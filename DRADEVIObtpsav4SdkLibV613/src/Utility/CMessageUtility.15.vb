@@ -54,13 +54,13 @@ Namespace Utility
                             With workAuthServerInfo.LdapServerInfo
                                 ' Blank or whitespace-only LDAP values become Nothing, for example
                                 ' "  " for PortNo.
-                                If workAuthServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(workAuthServerInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If workAuthServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(workAuthServerInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If workAuthServerInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(workAuthServerInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
