@@ -412,7 +412,7 @@ Namespace Utility
                 If fault Is Nothing Then fault = xml.SelectSingleNode("//Fault")
                 If fault Is Nothing Then Return False
                 ' Read with .Value, so a missing ErrorDetails throws and the Catch leads to False.
-                retVal.detail.Result.ErrorDetails = xml.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                retVal.detail.Result.ErrorDetails = fault.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
 
                 If GENERAL_DURING_JOB_EXIST.Equals(retVal.detail.Result.ErrorDetails) Then
                     Dim i As Integer
