@@ -325,7 +325,7 @@ Namespace Utility
 
                         ' With automatic original size, the explicit size fields are dropped, so
                         ' only the automatic setting remains.
-                        If DirectCast(target.ScanConfiguration.OriginalSize.AutoInfo, String).Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -347,7 +347,7 @@ Namespace Utility
                         target.ScanConfiguration.Bind = oBackup.ScanConfiguration.Bind.Copy
                         ' This follows the same rule as the original size: automatic binding keeps
                         ' no direction, enable flag or value.
-                        If DirectCast(target.ScanConfiguration.Bind.AutoInfo, String).Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
