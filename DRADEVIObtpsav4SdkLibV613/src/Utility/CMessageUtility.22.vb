@@ -137,6 +137,7 @@ Namespace Utility
             ' each "&quot;", "&lt;" and "&gt;" would be escaped again, so a quote would come out
             ' as "&amp;quot;".
             str = Regex.Replace(str, """", "&quot;")
+            str = Regex.Replace(str, "'", "&#39;")
             str = Regex.Replace(str, "<", "&lt;")
             str = Regex.Replace(str, ">", "&gt;")
             ' This runs after "<" and ">" are escaped, so the "<br>" it adds stays live markup.
