@@ -137,7 +137,9 @@ Namespace Utility
                     ' Each element is reparsed as its own document so the "//" queries in
                     ' SetExternalCertificate see only this certificate. Querying the outer
                     ' document would give the first certificate's values every time.
-                    SetExternalCertificate(exinfoNode.OuterXml, MessageNamespace, oExternalCertificateInfo, sType, DateTimeSetting)
+                    If Not SetExternalCertificate(exinfoNode.OuterXml, MessageNamespace, oExternalCertificateInfo, sType, DateTimeSetting) Then
+                        Return False
+                    End If
                     oExternalCertificateInfoList.Add(oExternalCertificateInfo)
                 Next
                 Return True
@@ -264,6 +266,7 @@ Namespace Utility
                     End If
 
                 End If
+                Return True
 
 
             Catch ex As Exception
@@ -318,6 +321,10 @@ Namespace Utility
                     ' Device offset minutes of 30 become .5 hours, as above.
                     If MinuteZone = "30" Then
                         MinuteZone = "5"
+                    ElseIf MinuteZone = "45" Then
+                        MinuteZone = "75"
+                    ElseIf MinuteZone = "15" Then
+                        MinuteZone = "25"
                     End If
 
                     ' An East offset is subtracted to reach GMT and a West offset is added, then
@@ -325,12 +332,12 @@ Namespace Utility
                     ' a local offset of +05:30, gives 10 - 9.0 + 5.5 = 06:30:00.
                     If (DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper() = "EAST") Then
                         GMTTimezoneCalc = String.Format("-{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, MinuteZone)
-                        currentDateTime = currentDateTime.AddHours(CType(GMTTimezoneCalc, Double))
-                        currentDateTime = currentDateTime.AddHours(CType((dtzzz.Replace(":", ".")), Double))
+                        currentDateTime = currentDateTime.AddHours(Double.Parse(GMTTimezoneCalc, System.Globalization.CultureInfo.InvariantCulture))
+                        currentDateTime = currentDateTime.AddHours(Double.Parse(dtzzz.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     ElseIf (DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper() = "WEST") Then
                         GMTTimezoneCalc = String.Format("{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, MinuteZone)
-                        currentDateTime = currentDateTime.AddHours(CType(GMTTimezoneCalc, Double))
-                        currentDateTime = currentDateTime.AddHours(CType((dtzzz.Replace(":", ".")), Double))
+                        currentDateTime = currentDateTime.AddHours(Double.Parse(GMTTimezoneCalc, System.Globalization.CultureInfo.InvariantCulture))
+                        currentDateTime = currentDateTime.AddHours(Double.Parse(dtzzz.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     Else
                         ' A direction other than EAST or WEST leaves the date unconverted and
                         ' still reports success.
