@@ -33,9 +33,9 @@ Public Class CUser
         Dim addIndex() As Integer = Nothing
         Dim setIndex As Integer = 0
         With destList
-            ' Nothing is converted unless intStartIndex is below .Count - 1. For example, with 5
-            ' entries, a start of 3 scans indices 3 and 4, while a start of 4 returns 0 at once.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is converted unless intStartIndex is within the list. For example, with 5
+            ' entries, a start of 3 scans indices 3 and 4, and a start of 4 scans index 4.
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
 
@@ -53,8 +53,8 @@ Public Class CUser
                         Select Case element.EditFlag
                             Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Qualifying source items are matched to those slots in order.
-                                ' There must be no more ADD, CHANGE or NOTCHANGE source items than
-                                ' collected slots, or addIndex(setIndex) goes out of range.
+                                ' When the slots run out, the remaining items are not moved.
+                                If setIndex >= cnt Then Exit For
                                 ConvertItem(element, destList(addIndex(setIndex)))
                                 setIndex += 1
                         End Select
