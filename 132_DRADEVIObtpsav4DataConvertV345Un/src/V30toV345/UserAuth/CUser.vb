@@ -55,7 +55,7 @@ Public Class CUser
         Dim idxDest As Integer = 0
 
         '削除以外をコピーしていく
-        If intStartIndex < destList.Count - 1 Then            'コピー先にコピー可能なアイテムがある
+        If intStartIndex <= destList.Count - 1 Then            'コピー先にコピー可能なアイテムがある
             '-- 新規コピー必要な項目数のカウント(ダミーレコードを除き対象外は以下条件に含まないこと --
             For index As Integer = intStartIndex To destList.Count - 1
                 ' Only destination slots whose flag is Modified or Appended from intStartIndex on count as
