@@ -85,6 +85,8 @@ Namespace SdkLibV613.ComSequence
             '２．デバイス設定読込情報の差し替え
             If m_targetDevice Is Nothing Then
                 Me.m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' Runs only when counters are not to be restored, and before the snapshots below. The
@@ -272,6 +274,9 @@ Namespace SdkLibV613.ComSequence
             'ログヘッダー出力
             myLogger.LogHeader(Logger.CResourceUtility.GetResourceMessage("Common.Function.AuthRestore"))
 
+            ' From here on, every exit passes through the Finally block.
+            Try
+
             ' 接続
             If Not Me.Connect(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.CONNECT
@@ -298,9 +303,6 @@ Namespace SdkLibV613.ComSequence
             End If
 
 
-            Try
-
-                ' From here on, every exit passes through the Finally block.
                 If EnterDeviceLock() = False Then
                     LastError = ESDKLIBERROR.DEVICE_LOCK
                     Return False
