@@ -137,6 +137,8 @@ Namespace SdkLibV613.ExecutableTask
                     End If
                 End If
             Catch ex As Exception
+                m_ExecuteResult = False
+                m_ErrorCode = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask.EErrorCode.OTHER_ERROR
             Finally
                 ' TaskEnd is raised whether the load succeeded, failed or threw, so listeners
                 ' always get the end notice.
@@ -186,6 +188,7 @@ Namespace SdkLibV613.ExecutableTask
                         progressSuspend()
                         If fDlg.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
                             progressResume()
+                            fDlg.Dispose()
                             LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                             Return False
                         End If
@@ -193,6 +196,7 @@ Namespace SdkLibV613.ExecutableTask
                         ' The management info edited in the dialog replaces the current one, and
                         ' the reconnect below uses it.
                         Me.m_DeviceManagementInfo = fDlg.DeviceManagementInfoData
+                        fDlg.Dispose()
                         If Me.Connect(Me.m_DeviceManagementInfo) = False Then
                             LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.CONNECT
                             Return False
@@ -220,6 +224,7 @@ Namespace SdkLibV613.ExecutableTask
                     fDlg.Term = m_targetDevice.AdminDeviceInfo.TbsCertificateInf.Validity.GetTerm
                     If fDlg.ShowDialog(m_Parent) <> Windows.Forms.DialogResult.Yes Then
                         progressResume()
+                        fDlg.Dispose()
                         LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
@@ -238,9 +243,11 @@ Namespace SdkLibV613.ExecutableTask
                     dlg.ModelName = Me.m_DeviceManagementInfo.ModelName
                     If dlg.ShowDialog(m_Parent) <> Windows.Forms.DialogResult.OK Then
                         progressResume()
+                        dlg.Dispose()
                         LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    dlg.Dispose()
                     progressResume()
                 End If
 
@@ -260,12 +267,14 @@ Namespace SdkLibV613.ExecutableTask
                             progressSuspend()
                             If dlg.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Cancel Then
                                 progressResume()
+                                dlg.Dispose()
                                 LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL
                                 Return False
                             End If
                             ' The edited management info, with the new admin password, is used by
                             ' the second Login call.
                             Me.m_DeviceManagementInfo = dlg.DeviceManagementInfo
+                            dlg.Dispose()
                             progressResume()
                         End If
                     End If
@@ -345,6 +354,7 @@ Namespace SdkLibV613.ExecutableTask
 
                 Return True
             Catch ex As Exception
+                LastError = DRADEVIO.bt.psa.v4.SdkLibV613.ComSequence.CSdkSequence.ESDKLIBERROR.UNKNOWN
             Finally
                 ' The Finally block runs on every Return above, on success too. It always raises
                 ' progress 100, maps LastError to m_ErrorCode, logs out and closes the logger.
