@@ -200,8 +200,10 @@ Namespace SdkLibV613.ComSequence
                 ' user choose to continue.
                 If AudiLog = EAuditLogStatus.Full Then
                     Dim mb As New Gui.Utility.CMessageBox
-                    progressResume()
+                    progressSuspend()
                     Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf AudiLog = EAuditLogStatus.NearFull Then
                     Dim mb As New Gui.Utility.CMessageBox
