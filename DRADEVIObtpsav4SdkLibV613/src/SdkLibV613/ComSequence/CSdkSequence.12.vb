@@ -117,13 +117,14 @@ Namespace SdkLibV613.ComSequence
                                                             m_targetDevice.DeviceData.Address.AbbrCollection)
                     Else
 
-                        ' Reading the fault may throw, and that error is swallowed. In that case
-                        ' m_Fault keeps whatever value it held before.
+                        ' Reading the fault may throw. In that case m_Fault is cleared so that no
+                        ' earlier value is reported, and the failure is logged.
                         Try
                             m_Fault = CMessageUtility.GetFault(strRes, m_MessageNamespace)
                             GetOpenApiError()
                         Catch ex As Exception
-
+                            m_Fault = Nothing
+                            log("RegistAbbr", False, New String() {"Exception"})
                         End Try
 
                         resultStr = ""
