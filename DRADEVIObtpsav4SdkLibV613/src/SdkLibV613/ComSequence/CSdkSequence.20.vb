@@ -214,12 +214,12 @@ Namespace SdkLibV613.ComSequence
                         ' user is still sent when AuthData is non-empty and AuthData2 exists, or
                         ' when AuthData2 is non-empty. Otherwise the user is skipped with no
                         ' status event and no log entry.
-                        If targetUserInfo.UserAuthData.AuthData.Length > 0 AndAlso targetUserInfo.UserAuthData.AuthData2 IsNot Nothing Then
+                        If targetUserInfo.UserAuthData.AuthData IsNot Nothing AndAlso targetUserInfo.UserAuthData.AuthData.Length > 0 AndAlso targetUserInfo.UserAuthData.AuthData2 IsNot Nothing Then
 
                         Else
 
 
-                            If targetUserInfo.UserAuthData.AuthData2.Length > 0 Then
+                            If targetUserInfo.UserAuthData.AuthData2 IsNot Nothing AndAlso targetUserInfo.UserAuthData.AuthData2.Length > 0 Then
 
                             Else
 
@@ -301,7 +301,15 @@ Namespace SdkLibV613.ComSequence
                     myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_In", sigCommString.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>****</AuthKey>"))               'version4.0
 
                     'リクエスト送出
-                    sRes = m_Req.Request("AppReqSetUserAuthData", BioAuthInformationSize, Timeout, sigCommString, AttachmentDataFile, AttachmentFlag)
+                    Try
+                        sRes = m_Req.Request("AppReqSetUserAuthData", BioAuthInformationSize, Timeout, sigCommString, AttachmentDataFile, AttachmentFlag)
+                    Catch
+                        '   認証者情報を格納したファイルを削除
+                        If File.Exists(AttachmentDataFile) Then
+                            File.Delete(AttachmentDataFile)
+                        End If
+                        Throw
+                    End Try
 
                     'XML出力
                     myLogger.XmlLog("WriteUserAuthData_with_UserInfoCollection_Out", sRes)                  'version4.0
