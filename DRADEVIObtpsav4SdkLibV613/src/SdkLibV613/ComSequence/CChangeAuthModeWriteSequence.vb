@@ -127,8 +127,9 @@ Public Class CChangeAuthModeWriteSequence
             ' Execute or Invoke throws.
             If auditlogStatus = EAuditLogStatus.Full Then
                 Dim msg As CMessageBox = New CMessageBox()
-                Me.progressResume()
+                Me.progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                Me.progressResume()
                 Return False
             ElseIf auditlogStatus = EAuditLogStatus.NearFull Then
                 Dim msg As CMessageBox = New CMessageBox()
