@@ -148,7 +148,7 @@ Namespace SdkLibV69.ComSequence
             Dim isAttachmentFile As Boolean = False
             Dim userInfo As CUserInfo
             Dim userInfoB02 As CUserInfo
-            Dim authDataFile As String
+            Dim authDataFile As String = Nothing
             Dim cardTypeString As String = ""
 
             ' The counter is reset here, so the caller sees the count from this call alone.
@@ -336,6 +336,12 @@ Namespace SdkLibV69.ComSequence
                 Next
                 Return True
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(authDataFile) Then
+                        System.IO.File.Delete(authDataFile)
+                    End If
+                Catch
+                End Try
                 Try
                     If (System.IO.File.Exists(authDataFile)) Then
                         System.IO.File.Delete(authDataFile)
