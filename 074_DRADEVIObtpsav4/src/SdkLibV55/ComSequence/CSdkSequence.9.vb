@@ -521,7 +521,7 @@ Namespace SdkLibV55.ComSequence
             Dim statusMessage As String = CResourceUtility.GetResourceMessage("SetUserAuthDataMsg")
             ' The total includes users that will be skipped.
             Dim countText As String = "/" & m_targetDevice.DeviceData.Authentication.UserCollection.Count
-            Dim tempFilePath As String
+            Dim tempFilePath As String = Nothing
             Dim requestBody As String
             Dim responseBody As String
 
@@ -697,6 +697,12 @@ Namespace SdkLibV55.ComSequence
                 Next
                 Return True
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(tempFilePath) Then
+                        System.IO.File.Delete(tempFilePath)
+                    End If
+                Catch
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 Return False
             Finally
