@@ -476,7 +476,7 @@ Partial Public MustInherit Class CSdkSequence
 
         Dim userInfo As CUserInfo
         Dim uiDataBefour As CUserInfo
-        Dim filePath As String
+        Dim filePath As String = Nothing
         Dim setAuthDataRequestMsgTemp As String
         Dim setAuthDataRequestMsg As String
         Dim setAuthDataResponseMsg As String
@@ -718,6 +718,12 @@ Partial Public MustInherit Class CSdkSequence
             Next
             Return True
         Catch ex As Exception
+            Try
+                If System.IO.File.Exists(filePath) Then
+                    System.IO.File.Delete(filePath)
+                End If
+            Catch
+            End Try
             log("SetUserAuthData", False, "Exception")
             Return False
         Finally
