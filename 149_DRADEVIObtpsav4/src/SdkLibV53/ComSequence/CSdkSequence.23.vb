@@ -64,7 +64,7 @@ Namespace SdkLibV53.ComSequence
             Dim moveCount As Integer = 100
             Dim bNamespace As Boolean = False
 
-            Dim RequestFile As String
+            Dim RequestFile As String = Nothing
             Dim RequestString As String
             Dim Response As String
             Dim bt As Integer
@@ -255,6 +255,12 @@ Namespace SdkLibV53.ComSequence
                 Return True
 
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(RequestFile) Then
+                        System.IO.File.Delete(RequestFile)
+                    End If
+                Catch
+                End Try
                 Me.log("SetUserAuthData", False, "Exception")
                 Return False
             Finally
