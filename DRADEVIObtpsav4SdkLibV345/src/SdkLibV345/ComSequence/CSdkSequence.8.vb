@@ -360,7 +360,7 @@ Namespace SdkLibV345.ComSequence
 
             Dim user As CUserInfo
             Dim userOrg As CUserInfo
-            Dim filename As String
+            Dim filename As String = Nothing
             Try
                 For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
                     user = m_targetDevice.DeviceData.Authentication.UserCollection(i)
@@ -454,6 +454,12 @@ Namespace SdkLibV345.ComSequence
                     End If
                 Next
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(filename) Then
+                        System.IO.File.Delete(filename)
+                    End If
+                Catch
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 Return False
             Finally
