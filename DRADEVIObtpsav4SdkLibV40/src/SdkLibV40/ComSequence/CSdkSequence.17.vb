@@ -500,7 +500,7 @@ Exit_Function:
             Dim overallResult As Boolean = False
             Dim appIndex As Integer = 0
             Dim auth As CUserInfo
-            Dim authDataFilePath As String
+            Dim authDataFilePath As String = Nothing
             Dim cardtype As String = ""
             Dim authSize As Integer
             Dim sucCount As Integer = 0
@@ -622,6 +622,12 @@ Exit_Function:
                 result = True
 
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(authDataFilePath) Then
+                        System.IO.File.Delete(authDataFilePath)
+                    End If
+                Catch
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 result = False
             Finally
