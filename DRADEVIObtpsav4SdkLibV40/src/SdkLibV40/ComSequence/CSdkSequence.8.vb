@@ -370,7 +370,7 @@ Namespace SdkLibV40.ComSequence
 
             Dim user As CUserInfo
             Dim userOrg As CUserInfo
-            Dim filename As String
+            Dim filename As String = Nothing
             Try
                 For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
                     user = m_targetDevice.DeviceData.Authentication.UserCollection(i)
@@ -464,6 +464,12 @@ Namespace SdkLibV40.ComSequence
                     End If
                 Next
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(filename) Then
+                        System.IO.File.Delete(filename)
+                    End If
+                Catch
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 Return False
             Finally
