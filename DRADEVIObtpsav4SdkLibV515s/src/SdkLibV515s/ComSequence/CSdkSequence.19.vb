@@ -404,7 +404,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim nSuccessCount As Integer
 
         Dim oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfo
-        Dim strAttachFile As String
+        Dim strAttachFile As String = Nothing
         Dim strCardType As String = ""
         Dim nDataSize As Integer
         Dim strBioAuthType As String
@@ -588,6 +588,12 @@ Partial Public MustInherit Class CSdkSequence
             Next i
             Return True
         Catch ex As Exception
+            Try
+                If System.IO.File.Exists(strAttachFile) Then
+                    System.IO.File.Delete(strAttachFile)
+                End If
+            Catch
+            End Try
             log("SetUserAuthData", False, "Exception")
             Return False
         Finally
