@@ -539,7 +539,14 @@ Namespace SdkLibV515s.ComSequence
             End If
             myLogger.XmlLog("WriteUserAuthData_In", strMessage)
             myAuthFna = True
-            strResponse = m_Req.Request("AppReqSetUserAuthData", num, timeout, strMessage, FILEpath, myAuthFna)
+            Try
+              strResponse = m_Req.Request("AppReqSetUserAuthData", num, timeout, strMessage, FILEpath, myAuthFna)
+            Catch
+              If File.Exists(FILEpath) Then
+                File.Delete(FILEpath)
+              End If
+              Throw
+            End Try
 
             myLogger.XmlLog("WriteUserAuthData_Out", strResponse)
 
