@@ -105,7 +105,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim StartIndex As Integer = 0
         Dim MaxCount As Integer = 1000
         Dim activeJobCheck As Boolean = False
-        Dim attatchFileName As String
+        Dim attatchFileName As String = Nothing
         ' Card cases never reassign this, so card requests carry this default value in
         ' BiometricAuthDeviceType.
         Dim biometricauthDeviceType As String = "Au101"
@@ -248,6 +248,12 @@ Partial Public MustInherit Class CSdkSequence
             Next ii
             Return True
         Catch ex As Exception
+            Try
+                If System.IO.File.Exists(attatchFileName) Then
+                    System.IO.File.Delete(attatchFileName)
+                End If
+            Catch
+            End Try
             log("SetUserAuthData", False, "Exception")
             Return False
         Finally
