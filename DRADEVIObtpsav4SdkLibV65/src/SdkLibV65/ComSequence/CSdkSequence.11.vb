@@ -466,7 +466,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim Size As Integer = 100
         Dim bExecute As Boolean = False
 
-        Dim Filename As String
+        Dim Filename As String = Nothing
         Dim TempUser As String = ""
         Dim userCount As Integer = 0
 
@@ -641,6 +641,12 @@ Partial Public MustInherit Class CSdkSequence
             Return True
 
         Catch ex As Exception
+            Try
+                If System.IO.File.Exists(Filename) Then
+                    System.IO.File.Delete(Filename)
+                End If
+            Catch
+            End Try
             log(ResourceBaseName, False, "Exception")
             Return False
         Finally
