@@ -42,7 +42,7 @@ Namespace SdkLibV65.ComSequence
             Dim isAttachData As Boolean = False
             Dim c As Integer
             Dim _UserInfo As CUserInfo
-            Dim _AuthDataFile As String
+            Dim _AuthDataFile As String = Nothing
             Dim cardType As String = ""
             Dim bioAuthType As String = "Au102"
             Dim successCount As Integer = 0
@@ -235,6 +235,12 @@ Namespace SdkLibV65.ComSequence
                 ' Also reached when every user was skipped.
                 Return True
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(_AuthDataFile) Then
+                        System.IO.File.Delete(_AuthDataFile)
+                    End If
+                Catch
+                End Try
                 ' Exception.
                 log("SetUserAuthData", False, "Exception")
                 Return False
