@@ -50,7 +50,7 @@ Namespace SdkLibV67.ComSequence
 
             Dim result As Boolean = False
             Dim req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
-            Dim attachfilename As String
+            Dim attachfilename As String = Nothing
             Dim res As String
             Dim userinfo As CUserInfo
             Dim userinfob02 As CUserInfo
@@ -218,6 +218,12 @@ Namespace SdkLibV67.ComSequence
                 ' True is also returned when no user needed writing.
                 Return True
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(attachfilename) Then
+                        System.IO.File.Delete(attachfilename)
+                    End If
+                Catch
+                End Try
                 'fatal
                 log("SetUserAuthData", False, "Exception")
                 Return False
