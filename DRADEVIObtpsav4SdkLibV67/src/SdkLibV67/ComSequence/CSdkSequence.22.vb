@@ -94,7 +94,7 @@ Namespace SdkLibV67.ComSequence
             Dim attachlimit As Integer = 1000
             Dim maxapilimit As Integer = 100
             Dim bfilepath As Boolean = False
-            Dim attachfilepath As String
+            Dim attachfilepath As String = Nothing
             Dim tmpSdkLibError As String
             Dim request, response As String
             Dim cardidentify As String = ""
@@ -312,6 +312,12 @@ Namespace SdkLibV67.ComSequence
 
                 Return True
             Catch ex As Exception
+                Try
+                    If System.IO.File.Exists(attachfilepath) Then
+                        System.IO.File.Delete(attachfilepath)
+                    End If
+                Catch
+                End Try
                 log("SetUserAuthData", False, "Exception")
                 ' Users sent before the exception stay written on the device; only the method
                 ' result reports the failure.
