@@ -197,10 +197,8 @@ Namespace Utility
                             machineSetting.Index = node.Value
                         End If
 
-                        ' "//Address" matches an Address at any depth under a Machine. The count
-                        ' of those texts must line up with the Machine elements for each address
-                        ' to land on its own machine.
-                        node = subnode.SelectNodes("//Machine//Address/text()", nsmgr).Item(index)
+                        ' ".//Address" matches an Address at any depth under this Machine.
+                        node = subnode.SelectSingleNode(".//Address/text()", nsmgr)
                         If node IsNot Nothing Then
                             machineSetting.Address = node.Value
                         End If
