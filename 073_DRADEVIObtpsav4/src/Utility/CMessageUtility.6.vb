@@ -81,26 +81,20 @@ Namespace Utility
                     For Each node In MList
                         obj = New DataObjectV64.Device.AdminSetting.Permanent.Parameter.CMachineSetting
 
-                        ' The leading // makes this search the whole document, not just the
-                        ' current Machine. Item(listCnt) takes the n-th Index in document order
-                        ' for the n-th Machine, so the pairing holds only while every Machine
-                        ' carries exactly one Index. For example, with three machines, the second
-                        ' Machine reads the second Index text in the reply.
-                        xmlNode = node.SelectNodes("//Machine/Index/text()", xmlNnm).Item(listCnt)
+                        ' The Index is read from this Machine's own element. A Machine without one
+                        ' keeps its Index unset.
+                        xmlNode = node.SelectSingleNode("Index/text()", xmlNnm)
                         If xmlNode IsNot Nothing Then
                             obj.Index = xmlNode.Value
                         End If
 
-                        ' Same pairing by position as Index above. The // before Address also
-                        ' counts an Address nested at any depth inside a Machine.
-                        xmlNode = node.SelectNodes("//Machine//Address/text()", xmlNnm).Item(listCnt)
+                        ' .//Address matches an Address at any depth inside this Machine.
+                        xmlNode = node.SelectSingleNode(".//Address/text()", xmlNnm)
                         If xmlNode IsNot Nothing Then
                             obj.Address = xmlNode.Value
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(obj)
-                        ' The counter must advance once per Machine to keep the positional pairing
-                        ' with the document-wide lists.
                         listCnt = listCnt + 1
                     Next node
                     listCnt = 0
