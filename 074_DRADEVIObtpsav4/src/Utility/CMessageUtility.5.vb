@@ -454,10 +454,9 @@ Namespace Utility
                             MachineSetting.Index = Node.SelectSingleNode("Index/text()", ns).Value
                         End If
 
-                        ' "//Address" below Machine matches at any depth, so nodeNO pairs
-                        ' correctly only if each Machine holds a single Address with text.
-                        If Not Node.SelectNodes("//Machine//Address/text()", ns).Item(nodeNO) Is Nothing Then
-                            MachineSetting.Address = Node.SelectNodes("//Machine//Address/text()", ns).Item(nodeNO).Value
+                        ' ".//Address" matches an Address at any depth below this Machine.
+                        If Not Node.SelectSingleNode(".//Address/text()", ns) Is Nothing Then
+                            MachineSetting.Address = Node.SelectSingleNode(".//Address/text()", ns).Value
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(MachineSetting)
