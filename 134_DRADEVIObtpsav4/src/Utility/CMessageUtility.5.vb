@@ -750,9 +750,8 @@ Namespace Utility
                         If xmlNode IsNot Nothing Then
                             machineSetting.Index = xmlNode.Value
                         End If
-                        ' The double slash matches Address at any depth under a Machine, and those
-                        ' matches are paired by position.
-                        xmlNode = machineNode.SelectNodes("//Machine//Address/text()", xmlns).Item(i)
+                        ' .//Address matches an Address at any depth under this Machine.
+                        xmlNode = machineNode.SelectSingleNode(".//Address/text()", xmlns)
                         If xmlNode IsNot Nothing Then
                             machineSetting.Address = xmlNode.Value
                         End If
