@@ -655,10 +655,9 @@ Partial Public Class CMessageUtility
                         machine.Index = node.Value
                     End If
 
-                    ' The double slash matches Address at any depth below any Machine in the
-                    ' message, and the j-th match is taken. A missing value leaves the field unset
-                    ' instead of failing the read, because Item returns Nothing past the end.
-                    node = nodeMachine.SelectNodes("//Machine//Address/text()", nsmgr).Item(j)
+                    ' .//Address matches an Address at any depth below this Machine. A missing
+                    ' value leaves the field unset instead of failing the read.
+                    node = nodeMachine.SelectSingleNode(".//Address/text()", nsmgr)
                     If node IsNot Nothing Then
                         machine.Address = node.Value
                     End If
