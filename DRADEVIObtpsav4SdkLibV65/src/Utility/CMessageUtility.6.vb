@@ -88,16 +88,13 @@ Namespace Utility
                             obj.Index = xmlNode.Value
                         End If
 
-                        ' Address is paired by position in the whole document. The // before Address
-                        ' also counts an Address nested at any depth inside a Machine.
-                        xmlNode = node.SelectNodes("//Machine//Address/text()", xmlNnm).Item(listCnt)
+                        ' .//Address matches an Address at any depth inside this Machine.
+                        xmlNode = node.SelectSingleNode(".//Address/text()", xmlNnm)
                         If xmlNode IsNot Nothing Then
                             obj.Address = xmlNode.Value
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(obj)
-                        ' The counter must advance once per Machine to keep the positional pairing
-                        ' with the document-wide lists.
                         listCnt = listCnt + 1
                     Next node
                     listCnt = 0
