@@ -112,18 +112,15 @@ Namespace Utility
                         If UbiquitousPrintNode IsNot Nothing Then
                             MachineSettingData.Index = UbiquitousPrintNode.Value
                         End If
-                        ' This lookup is document-wide, unlike Index. The // before Address
-                        ' matches an Address at any depth under a Machine, so each Machine must
-                        ' hold exactly one Address text for iCount to line up.
-                        UbiquitousPrintNode = MachineSettingNode.SelectNodes("//Machine//Address/text()", NsMgr).Item(iCount)
+                        ' Like Index, this lookup is relative to this Machine. .//Address
+                        ' matches an Address at any depth under it.
+                        UbiquitousPrintNode = MachineSettingNode.SelectSingleNode(".//Address/text()", NsMgr)
                         If UbiquitousPrintNode IsNot Nothing Then
                             MachineSettingData.Address = UbiquitousPrintNode.Value
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(MachineSettingData)
 
-                        ' iCount is the position of the current Machine in document order and
-                        ' feeds the Item lookups above.
                         iCount = iCount + 1
 
                     Next
