@@ -242,11 +242,11 @@ Namespace Utility
         ''' 2010.09.07 新規作成
         ''' </history>
         Public Shared Function GetDeviceNetworkSetting_WebService(ByVal target As DataObjectV422.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
-            ' CN is cleared on the caller's own object, not on a copy. It therefore stays Nothing
-            ' after this call, even if serialization then fails.
+            ' CN is cleared on a copy, not on the caller's own object.
             Try
                 'Web Service取得
                 '2010.10.15 余分な要素を削除する BEGIN
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
                 ' The WebDav XML is appended directly after this one, so the result is two
                 ' fragments with no common root element.
