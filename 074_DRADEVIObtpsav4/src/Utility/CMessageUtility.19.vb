@@ -130,20 +130,21 @@ Namespace Utility
 
             Try
                 '加工後データをシリアル化
+                ' CN is cleared on a copy, so the caller's object keeps its value.
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
-                ' CN was cleared on target itself, not on a copy, so the caller's object keeps
-                ' that change after the call.
                 Dim str As String = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DataObjectV55.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
                 doc.LoadXml(str)
 
                 Dim nodelist As XmlNodeList = doc.SelectNodes("//ProxySettingList/ProxySetting")
 
-                ' At least one ProxySetting must be present. With none, the indexer gives Nothing,
-                ' the next access throws, and the method returns Nothing.
-                Dim nodeparent As XmlNode = nodelist(0).ParentNode
-                Dim Nodelen As XmlElement = doc.CreateElement("ArraySize")
-                Nodelen.InnerText = nodelist.Count.ToString
-                nodeparent.InsertBefore(Nodelen, nodeparent.FirstChild)
+                ' ArraySize is added only when at least one ProxySetting exists.
+                If nodelist.Count > 0 Then
+                    Dim nodeparent As XmlNode = nodelist(0).ParentNode
+                    Dim Nodelen As XmlElement = doc.CreateElement("ArraySize")
+                    Nodelen.InnerText = nodelist.Count.ToString
+                    nodeparent.InsertBefore(Nodelen, nodeparent.FirstChild)
+                End If
 
                 ' Unlike the other builders, this keeps the root element, because it takes the
                 ' whole document rather than a node's inner XML.
