@@ -589,18 +589,19 @@ Namespace Utility
             Dim _xmlElements As XmlElement
             Dim _xmlParentNode As XmlNode
             Try
-                ' CN is cleared on the caller's target itself, not on a copy, so it stays Nothing
-                ' after the call.
+                ' CN is cleared on a copy, not on the caller's target.
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
                 _Message = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
                 _xmlDoc.LoadXml(_Message)
                 _xmlNodeList = _xmlDoc.SelectNodes("//ProxySettingList/ProxySetting")
-                ' Item(0) is Nothing when there is no ProxySetting, so the next line throws and
-                ' the method returns Nothing; at least one proxy entry is required.
-                _xmlParentNode = _xmlNodeList.Item(0).ParentNode
-                _xmlElements = _xmlDoc.CreateElement("ArraySize")
-                _xmlElements.InnerText = _xmlNodeList.Count.ToString
-                _xmlParentNode.InsertBefore(_xmlElements, _xmlParentNode.FirstChild)
+                ' ArraySize is added only when at least one ProxySetting exists.
+                If _xmlNodeList.Count > 0 Then
+                    _xmlParentNode = _xmlNodeList.Item(0).ParentNode
+                    _xmlElements = _xmlDoc.CreateElement("ArraySize")
+                    _xmlElements.InnerText = _xmlNodeList.Count.ToString
+                    _xmlParentNode.InsertBefore(_xmlElements, _xmlParentNode.FirstChild)
+                End If
 
                 ' Unlike the other builders, the whole document is kept, including its root
                 ' element.
