@@ -465,19 +465,21 @@ Partial Public Class CMessageUtility
         Dim xmlData As New XmlDocument
 
         Try
-            ' This clears CN on the caller's target itself, not on a copy.
+            ' This clears CN on a copy, not on the caller's target.
+            target = target.Copy()
             target.WebService.WebService.VerificationStrength.CN = Nothing
             sFinal = CXmlSerializeUtility.GetSerializedXml( _
                 target.WebService, GetType(DataObjectV71.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
             xmlData.LoadXml(sFinal)
 
             Dim xn As XmlNodeList = xmlData.SelectNodes("//ProxySettingList/ProxySetting")
-            ' At least one ProxySetting must exist. With none, xn(0) throws and the method returns
-            ' Nothing.
-            Dim xnode As XmlNode = xn(0).ParentNode
-            Dim xElm As XmlElement = xmlData.CreateElement("ArraySize")
-            xElm.InnerText = xn.Count.ToString()
-            xnode.InsertBefore(xElm, xnode.FirstChild)
+            ' ArraySize is added only when at least one ProxySetting exists.
+            If xn.Count > 0 Then
+                Dim xnode As XmlNode = xn(0).ParentNode
+                Dim xElm As XmlElement = xmlData.CreateElement("ArraySize")
+                xElm.InnerText = xn.Count.ToString()
+                xnode.InsertBefore(xElm, xnode.FirstChild)
+            End If
 
             ' The result is two serialized pieces joined one after the other.
             sFinal = xmlData.InnerXml() & _
