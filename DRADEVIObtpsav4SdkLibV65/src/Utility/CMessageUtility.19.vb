@@ -444,18 +444,20 @@ Namespace Utility
             Dim sibling As XmlNode
 
             Try
-                ' No copy is taken, so this clears CN on the caller's target.
+                ' This clears CN on a copy, not on the caller's target.
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
                 context = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DataObjectV65.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
                 doc.LoadXml(context)
 
                 nodeList = doc.SelectNodes("//ProxySettingList/ProxySetting")
-                ' With no ProxySetting element, nodeList(0) is Nothing, ParentNode throws and the
-                ' method returns Nothing.
-                sibling = nodeList(0).ParentNode
-                eleAttribute = doc.CreateElement("ArraySize")
-                eleAttribute.InnerText = nodeList.Count.ToString()
-                sibling.InsertBefore(eleAttribute, sibling.FirstChild)
+                ' ArraySize is added only when at least one ProxySetting exists.
+                If nodeList.Count > 0 Then
+                    sibling = nodeList(0).ParentNode
+                    eleAttribute = doc.CreateElement("ArraySize")
+                    eleAttribute.InnerText = nodeList.Count.ToString()
+                    sibling.InsertBefore(eleAttribute, sibling.FirstChild)
+                End If
 
                 ' Unlike the TcpipGeneral builders, this keeps the whole document, root element
                 ' included.
