@@ -120,7 +120,7 @@ Namespace Utility
                 ' "<B>" becomes "<B />".
                 deleteCloseTag = deleteCloseTag.Insert(deleteCloseTag.Length - 1, " /")
 
-                If xmlString.IndexOf(deleteCloseTag) > 0 Then
+                If xmlString.IndexOf(deleteCloseTag) >= 0 Then
                     ' Replace removes every self-closing occurrence, not just the first.
                     xmlString = xmlString.Replace(deleteCloseTag, "")
                 End If
