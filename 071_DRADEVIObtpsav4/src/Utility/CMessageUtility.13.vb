@@ -508,9 +508,9 @@ Namespace Utility
                 'If Tag not find, check taglike, for example <DataType /> or <DataType/>.
                 Dim tagblank As String = deleteTag
                 ' Only the form with a space, "<DataType />", is matched. All its occurrences are
-                ' removed, provided the first one is not at position 0.
+                ' removed.
                 tagblank = tagblank.Insert(tagblank.Length - 1, " /")
-                If xmlString.IndexOf(tagblank) > 0 Then
+                If xmlString.IndexOf(tagblank) >= 0 Then
                     xmlString = xmlString.Replace(tagblank, "")
                 End If
                 Return xmlString
