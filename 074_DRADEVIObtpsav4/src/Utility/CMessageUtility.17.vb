@@ -92,12 +92,12 @@ Namespace Utility
 
 
             ' Without a start tag, the self-closing form is tried instead, for example "<Mdn />".
-            ' All of its occurrences are removed, but only if the first one is past position 0.
+            ' All of its occurrences are removed.
             If startidx = -1 Then
 
                 Dim el As String = deleteTag
                 el = el.Insert(el.Length - 1, " /")
-                If xmlString.IndexOf(el) > 0 Then
+                If xmlString.IndexOf(el) >= 0 Then
                     xmlString = xmlString.Replace(el, "")
                 End If
                 Return xmlString
