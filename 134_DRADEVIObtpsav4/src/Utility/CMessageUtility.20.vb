@@ -149,7 +149,7 @@ Partial Public Class CMessageUtility
             Dim singleTag As String = deleteTag
             ' "<Box>" becomes "<Box />", which is the only self-closing spelling looked for.
             singleTag = singleTag.Insert(singleTag.Length - 1, " /")
-            If xmlString.IndexOf(singleTag) > 0 Then
+            If xmlString.IndexOf(singleTag) >= 0 Then
                 xmlString = xmlString.Replace(singleTag, "")
             End If
             Return xmlString
