@@ -52,7 +52,7 @@ Namespace Utility
                 Dim newDeleteTag As String
                 newDeleteTag = deleteTag
                 newDeleteTag = newDeleteTag.Insert(newDeleteTag.Length - 1, " /")
-                If xmlString.IndexOf(newDeleteTag) > 0 Then
+                If xmlString.IndexOf(newDeleteTag) >= 0 Then
                     xmlString = xmlString.Replace(newDeleteTag, "")
                 End If
                 Return xmlString
