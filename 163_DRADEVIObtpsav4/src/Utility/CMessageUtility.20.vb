@@ -149,7 +149,7 @@ Partial Public Class CMessageUtility
             ' Without an open tag, the self-closing form is tried, e.g. "<Server>" becomes
             ' "<Server />". Replace removes every such occurrence, not only the first.
             nullEndTag = nullEndTag.Insert(nullEndTag.Length - 1, " /")
-            If (xmlString.IndexOf(nullEndTag) > 0) Then
+            If (xmlString.IndexOf(nullEndTag) >= 0) Then
                 Return xmlString.Replace(nullEndTag, "")
             End If
             Return xmlString
