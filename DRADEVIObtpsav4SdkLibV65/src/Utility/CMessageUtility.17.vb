@@ -448,7 +448,7 @@ Namespace Utility
             ' Builds the self-closing form, e.g. "<b>" becomes "<b />". Every occurrence of it is
             ' removed.
             emptyTag = emptyTag.Insert(emptyTag.Length - 1, " /")
-            If xmlString.IndexOf(emptyTag) > 0 Then xmlString = xmlString.Replace(emptyTag, "")
+            If xmlString.IndexOf(emptyTag) >= 0 Then xmlString = xmlString.Replace(emptyTag, "")
             Return xmlString
         Else
             xmlString = xmlString.Remove(point1, point2 - point1)
