@@ -414,7 +414,7 @@ Partial Public Class CMessageUtility
             Dim wkTag As String = deleteTag
             wkTag = wkTag.Insert(wkTag.Length - 1, " /")
 
-            If xmlString.IndexOf(wkTag) > 0 Then
+            If xmlString.IndexOf(wkTag) >= 0 Then
                 xmlString = xmlString.Replace(wkTag, "")
             End If
 
