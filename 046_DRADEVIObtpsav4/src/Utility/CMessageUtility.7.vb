@@ -60,17 +60,14 @@ Namespace Utility
                     'Set xmlNode
                     xmlNode = node
                     WeeklyTimerSetting = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' These paths start with "//", so each one searches the whole document, not
-                    ' just node, and takes the index-th match. This relies on every
-                    ' WeeklyTimerSetting holding each child, so that the n-th Enable, Week, OnTime
-                    ' and OffTime belong to the n-th setting. A missing text makes Item return
-                    ' Nothing, and reading Value throws, which ends with False.
-                    WeeklyTimerSetting.Enable = node.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(index).Value
-                    WeeklyTimerSetting.Week = node.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(index).Value
-                    WeeklyTimerSetting.OnTime.Hour = node.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(index).Value
-                    WeeklyTimerSetting.OnTime.Minute = node.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(index).Value
-                    WeeklyTimerSetting.OffTime.Hour = node.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(index).Value
-                    WeeklyTimerSetting.OffTime.Minute = node.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(index).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    WeeklyTimerSetting.Enable = isNullStr(node.SelectSingleNode("Enable/text()"))
+                    WeeklyTimerSetting.Week = isNullStr(node.SelectSingleNode("Week/text()"))
+                    WeeklyTimerSetting.OnTime.Hour = isNullStr(node.SelectSingleNode("OnTime/Hour/text()"))
+                    WeeklyTimerSetting.OnTime.Minute = isNullStr(node.SelectSingleNode("OnTime/Minute/text()"))
+                    WeeklyTimerSetting.OffTime.Hour = isNullStr(node.SelectSingleNode("OffTime/Hour/text()"))
+                    WeeklyTimerSetting.OffTime.Minute = isNullStr(node.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(WeeklyTimerSetting.Copy())
                     index = index + 1
                 Next
