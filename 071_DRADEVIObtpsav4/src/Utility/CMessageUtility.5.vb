@@ -294,17 +294,14 @@ Namespace Utility
                 For Each nItem As Xml.XmlNode In nWeeklyTimerSettingList
                     nWeeklyTimer_OverTime_Password = nItem
                     nWeeklyTimerSetting = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' A path that starts with // searches the whole document, not just nItem.
-                    ' Item(i) therefore pairs the i-th setting with the i-th match of each child.
-                    ' For example, the third setting (i = 2) takes the third Week text in the
-                    ' document. This holds only if every WeeklyTimerSetting has each child exactly
-                    ' once, with text.
-                    nWeeklyTimerSetting.Enable = nItem.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
-                    nWeeklyTimerSetting.Week = nItem.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
-                    nWeeklyTimerSetting.OnTime.Hour = nItem.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
-                    nWeeklyTimerSetting.OnTime.Minute = nItem.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
-                    nWeeklyTimerSetting.OffTime.Hour = nItem.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
-                    nWeeklyTimerSetting.OffTime.Minute = nItem.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    nWeeklyTimerSetting.Enable = isNullStr(nItem.SelectSingleNode("Enable/text()"))
+                    nWeeklyTimerSetting.Week = isNullStr(nItem.SelectSingleNode("Week/text()"))
+                    nWeeklyTimerSetting.OnTime.Hour = isNullStr(nItem.SelectSingleNode("OnTime/Hour/text()"))
+                    nWeeklyTimerSetting.OnTime.Minute = isNullStr(nItem.SelectSingleNode("OnTime/Minute/text()"))
+                    nWeeklyTimerSetting.OffTime.Hour = isNullStr(nItem.SelectSingleNode("OffTime/Hour/text()"))
+                    nWeeklyTimerSetting.OffTime.Minute = isNullStr(nItem.SelectSingleNode("OffTime/Minute/text()"))
 
                     ' What is stored is whatever Copy returns. The local object is rebuilt on each
                     ' pass anyway.
