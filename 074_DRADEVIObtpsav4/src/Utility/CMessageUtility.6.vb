@@ -261,18 +261,14 @@ Namespace Utility
                 For Each node5 In node4
                     node = node5
                     setting = New CWeeklyTimerSetting
-                    ' A path starting with "//" searches the whole document, not just node5.
-                    ' Item(num) therefore takes the num-th match in the document; for example, the
-                    ' third WeeklyTimerSetting (num = 2) reads the third Enable text overall. This
-                    ' lines up with the current setting only while every setting has each child
-                    ' exactly once. A missing child leaves Item returning Nothing, and .Value
-                    ' throws into the Catch.
-                    setting.Enable = node5.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(num).Value
-                    setting.Week = node5.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(num).Value
-                    setting.OnTime.Hour = node5.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(num).Value
-                    setting.OnTime.Minute = node5.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(num).Value
-                    setting.OffTime.Hour = node5.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(num).Value
-                    setting.OffTime.Minute = node5.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(num).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    setting.Enable = isNullStr(node5.SelectSingleNode("Enable/text()"))
+                    setting.Week = isNullStr(node5.SelectSingleNode("Week/text()"))
+                    setting.OnTime.Hour = isNullStr(node5.SelectSingleNode("OnTime/Hour/text()"))
+                    setting.OnTime.Minute = isNullStr(node5.SelectSingleNode("OnTime/Minute/text()"))
+                    setting.OffTime.Hour = isNullStr(node5.SelectSingleNode("OffTime/Hour/text()"))
+                    setting.OffTime.Minute = isNullStr(node5.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(setting.Copy)
                     num = (num + 1)
                 Next
