@@ -655,17 +655,14 @@ Namespace Utility
                 For Each childNode As Xml.XmlNode In nodeList
                     nodeDevice = childNode
                     weeklyTimerSetting = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' This searches the whole document without the namespace manager, so count
-                    ' pairs the n-th WeeklyTimerSetting with the n-th Enable, Week, OnTime and
-                    ' OffTime text node anywhere in the message. Each setting must carry all six
-                    ' values exactly once. A missing one shifts the later settings, or throws into
-                    ' the Catch once the index runs past the end.
-                    weeklyTimerSetting.Enable = childNode.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(count).Value
-                    weeklyTimerSetting.Week = childNode.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(count).Value
-                    weeklyTimerSetting.OnTime.Hour = childNode.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(count).Value
-                    weeklyTimerSetting.OnTime.Minute = childNode.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(count).Value
-                    weeklyTimerSetting.OffTime.Hour = childNode.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(count).Value
-                    weeklyTimerSetting.OffTime.Minute = childNode.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(count).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    weeklyTimerSetting.Enable = isNullStr(childNode.SelectSingleNode("Enable/text()"))
+                    weeklyTimerSetting.Week = isNullStr(childNode.SelectSingleNode("Week/text()"))
+                    weeklyTimerSetting.OnTime.Hour = isNullStr(childNode.SelectSingleNode("OnTime/Hour/text()"))
+                    weeklyTimerSetting.OnTime.Minute = isNullStr(childNode.SelectSingleNode("OnTime/Minute/text()"))
+                    weeklyTimerSetting.OffTime.Hour = isNullStr(childNode.SelectSingleNode("OffTime/Hour/text()"))
+                    weeklyTimerSetting.OffTime.Minute = isNullStr(childNode.SelectSingleNode("OffTime/Minute/text()"))
                     'パラメータセットID：1721201
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklyTimerSetting.Copy)
                     count += 1
