@@ -342,18 +342,14 @@ Namespace Utility
                 For Each innerNode As System.Xml.XmlNode In xmlNodeList
                     xmlNode = innerNode
                     tempWeeklyTimerSetting = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' The path starts with "//", so it searches the whole document rather than
-                    ' this WeeklyTimerSetting, and index picks the match that belongs to the
-                    ' current element. The pairing holds only while every WeeklyTimerSetting
-                    ' carries each child exactly once; otherwise later entries take values from
-                    ' the following element. When there are fewer matches than elements, Item
-                    ' returns Nothing, reading Value throws, and the method returns False.
-                    tempWeeklyTimerSetting.Enable = innerNode.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(index).Value
-                    tempWeeklyTimerSetting.Week = innerNode.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(index).Value
-                    tempWeeklyTimerSetting.OnTime.Hour = innerNode.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(index).Value
-                    tempWeeklyTimerSetting.OnTime.Minute = innerNode.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(index).Value
-                    tempWeeklyTimerSetting.OffTime.Hour = innerNode.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(index).Value
-                    tempWeeklyTimerSetting.OffTime.Minute = innerNode.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(index).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    tempWeeklyTimerSetting.Enable = isNullStr(innerNode.SelectSingleNode("Enable/text()"))
+                    tempWeeklyTimerSetting.Week = isNullStr(innerNode.SelectSingleNode("Week/text()"))
+                    tempWeeklyTimerSetting.OnTime.Hour = isNullStr(innerNode.SelectSingleNode("OnTime/Hour/text()"))
+                    tempWeeklyTimerSetting.OnTime.Minute = isNullStr(innerNode.SelectSingleNode("OnTime/Minute/text()"))
+                    tempWeeklyTimerSetting.OffTime.Hour = isNullStr(innerNode.SelectSingleNode("OffTime/Hour/text()"))
+                    tempWeeklyTimerSetting.OffTime.Minute = isNullStr(innerNode.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(tempWeeklyTimerSetting.Copy)
                     index = index + 1
                 Next
