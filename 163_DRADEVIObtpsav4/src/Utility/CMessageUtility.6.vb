@@ -581,16 +581,14 @@ Namespace Utility
 
                     'Set Node For Press
                     weeklytimerSettingObj = New DataObjectV71.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' As with the disks, "//" indexes across the whole document. Each
-                    ' WeeklyTimerSetting must carry exactly one of each of the six fields, or
-                    ' values shift to the wrong entry. Item past the end returns Nothing, and the
-                    ' .Value access then returns False through the Catch.
-                    weeklytimerSettingObj.Enable = xmlNodeChildD.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(IntLoop).Value
-                    weeklytimerSettingObj.Week = xmlNodeChildD.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(IntLoop).Value
-                    weeklytimerSettingObj.OnTime.Hour = xmlNodeChildD.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(IntLoop).Value
-                    weeklytimerSettingObj.OnTime.Minute = xmlNodeChildD.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(IntLoop).Value
-                    weeklytimerSettingObj.OffTime.Hour = xmlNodeChildD.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(IntLoop).Value
-                    weeklytimerSettingObj.OffTime.Minute = xmlNodeChildD.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(IntLoop).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    weeklytimerSettingObj.Enable = isNullStr(xmlNodeChildD.SelectSingleNode("Enable/text()"))
+                    weeklytimerSettingObj.Week = isNullStr(xmlNodeChildD.SelectSingleNode("Week/text()"))
+                    weeklytimerSettingObj.OnTime.Hour = isNullStr(xmlNodeChildD.SelectSingleNode("OnTime/Hour/text()"))
+                    weeklytimerSettingObj.OnTime.Minute = isNullStr(xmlNodeChildD.SelectSingleNode("OnTime/Minute/text()"))
+                    weeklytimerSettingObj.OffTime.Hour = isNullStr(xmlNodeChildD.SelectSingleNode("OffTime/Hour/text()"))
+                    weeklytimerSettingObj.OffTime.Minute = isNullStr(xmlNodeChildD.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklytimerSettingObj.Copy)
                     IntLoop += 1
                 Next
