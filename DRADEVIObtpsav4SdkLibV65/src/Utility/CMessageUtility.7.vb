@@ -73,18 +73,14 @@ Namespace Utility
                 For Each item As XmlNode In itemNodes
                     xmlnode = item
                     OneWTS = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' A path that starts with "//" searches the whole document, not just the
-                    ' current item. So Item(i) pairs the i-th Enable text in the message with the
-                    ' i-th setting. This only holds while every WeeklyTimerSetting has every field
-                    ' with non-empty text. For example, with two settings and an empty Week in the
-                    ' first, setting 0 takes setting 1's Week and setting 1 gets Nothing. Its
-                    ' Value then throws, and the function returns False.
-                    OneWTS.Enable = item.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
-                    OneWTS.Week = item.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
-                    OneWTS.OnTime.Hour = item.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
-                    OneWTS.OnTime.Minute = item.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
-                    OneWTS.OffTime.Hour = item.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
-                    OneWTS.OffTime.Minute = item.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    OneWTS.Enable = isNullStr(item.SelectSingleNode("Enable/text()"))
+                    OneWTS.Week = isNullStr(item.SelectSingleNode("Week/text()"))
+                    OneWTS.OnTime.Hour = isNullStr(item.SelectSingleNode("OnTime/Hour/text()"))
+                    OneWTS.OnTime.Minute = isNullStr(item.SelectSingleNode("OnTime/Minute/text()"))
+                    OneWTS.OffTime.Hour = isNullStr(item.SelectSingleNode("OffTime/Hour/text()"))
+                    OneWTS.OffTime.Minute = isNullStr(item.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(OneWTS.Copy)
                     i = i + 1
                 Next
