@@ -67,18 +67,14 @@ Partial Public Class CMessageUtility
             For Each n2 In wts_list
                 nd = n2
                 wts = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                ' Each path starts at the document root with "//", so the list holds every
-                ' matching text node in the whole message, not just those under n2. Item(i) pairs
-                ' the i-th setting with the i-th node, which lines up only when every
-                ' WeeklyTimerSetting has every child. For example, with three settings where the
-                ' second has no Week text, the third setting's Item(2) of the Week list is
-                ' Nothing, .Value throws, and the function returns False.
-                wts.Enable = n2.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
-                wts.Week = n2.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
-                wts.OnTime.Hour = n2.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
-                wts.OnTime.Minute = n2.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
-                wts.OffTime.Hour = n2.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
-                wts.OffTime.Minute = n2.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                ' An empty or missing child gives an empty value for that field only.
+                wts.Enable = isNullStr(n2.SelectSingleNode("Enable/text()"))
+                wts.Week = isNullStr(n2.SelectSingleNode("Week/text()"))
+                wts.OnTime.Hour = isNullStr(n2.SelectSingleNode("OnTime/Hour/text()"))
+                wts.OnTime.Minute = isNullStr(n2.SelectSingleNode("OnTime/Minute/text()"))
+                wts.OffTime.Hour = isNullStr(n2.SelectSingleNode("OffTime/Hour/text()"))
+                wts.OffTime.Minute = isNullStr(n2.SelectSingleNode("OffTime/Minute/text()"))
                 WeeklyTimer.WeeklyTimerSettingList.Add(wts.Copy())
                 i += 1
             Next
