@@ -131,11 +131,11 @@ Namespace Utility
                 Hdd.Exist = xmlDocument.SelectSingleNode("//Hdd/Exist/text()", nsMgr).Value
                 nodTarget = xmlDocument.SelectSingleNode("//Hdd/Status")
                 If nodTarget IsNot Nothing Then
-                    Hdd.Status = nodTarget.Value
+                    Hdd.Status = nodTarget.InnerText
                 End If
                 nodTarget = xmlDocument.SelectSingleNode("//Hdd/TemporaryRescue")
                 If nodTarget IsNot Nothing Then
-                    Hdd.TemporaryRescue = nodTarget.Value
+                    Hdd.TemporaryRescue = nodTarget.InnerText
                 End If
                 Return True
             Catch ex As Exception
