@@ -210,17 +210,17 @@ Namespace Utility
                 ' matching property keeps whatever value it had before the call.
                 nodeList = document.SelectSingleNode("//Adf/Open")
                 If nodeList IsNot Nothing Then
-                    AdfStatus.Open = nodeList.Value
+                    AdfStatus.Open = nodeList.InnerText
                 End If
                 nodeList = document.SelectSingleNode("//Adf/PaperExist")
                 If nodeList IsNot Nothing Then
-                    AdfStatus.PaperExist = nodeList.Value
+                    AdfStatus.PaperExist = nodeList.InnerText
                 End If
 
                 'Xg{IΉΜΩR[hǋU
                 nodeList = document.SelectSingleNode("//Adf/TemporaryRescue")
                 If nodeList IsNot Nothing Then
-                    AdfStatus.TemporaryRescue = nodeList.Value
+                    AdfStatus.TemporaryRescue = nodeList.InnerText
                 End If
             Catch ex As Exception
                 'GNZvVH
@@ -354,13 +354,13 @@ Namespace Utility
                 Hdd.Exist = document.SelectSingleNode("//Hdd/Exist/text()", namespaceManager).Value
                 nodeList = document.SelectSingleNode("//Hdd/Status")
                 If nodeList IsNot Nothing Then
-                    Hdd.Status = nodeList.Value
+                    Hdd.Status = nodeList.InnerText
                 End If
 
                 'Xg{IΉΜΩR[hǋU
                 nodeList = document.SelectSingleNode("//Hdd/TemporaryRescue")
                 If nodeList IsNot Nothing Then
-                    Hdd.TemporaryRescue = nodeList.Value
+                    Hdd.TemporaryRescue = nodeList.InnerText
                 End If
             Catch ex As Exception
                 'GNZvVH
