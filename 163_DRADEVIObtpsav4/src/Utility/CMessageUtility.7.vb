@@ -187,15 +187,15 @@ Partial Public Class CMessageUtility
             AdfStatus.Type = xmlDocument.SelectSingleNode("//Adf/Type/text()", xmlNsMgr).Value
             xmlNod = xmlDocument.SelectSingleNode("//Adf/Open")
             If xmlNod IsNot Nothing Then
-                AdfStatus.Open = xmlNod.Value
+                AdfStatus.Open = xmlNod.InnerText
             End If
             xmlNod = xmlDocument.SelectSingleNode("//Adf/PaperExist")
             If xmlNod IsNot Nothing Then
-                AdfStatus.PaperExist = xmlNod.Value
+                AdfStatus.PaperExist = xmlNod.InnerText
             End If
             xmlNod = xmlDocument.SelectSingleNode("//Adf/TemporaryRescue")
             If xmlNod IsNot Nothing Then
-                AdfStatus.TemporaryRescue = xmlNod.Value
+                AdfStatus.TemporaryRescue = xmlNod.InnerText
             End If
             Return True
         Catch ex As Exception
@@ -306,12 +306,12 @@ Partial Public Class CMessageUtility
             Hdd.Exist = xmlDocument.SelectSingleNode("//Hdd/Exist/text()", xmlNsMgr).Value
             xmlNod = xmlDocument.SelectSingleNode("//Hdd/Status")
             If xmlNod IsNot Nothing Then
-                Hdd.Status = xmlNod.Value
+                Hdd.Status = xmlNod.InnerText
             End If
 
             xmlNod = xmlDocument.SelectSingleNode("//Hdd/TemporaryRescue")
             If xmlNod IsNot Nothing Then
-                Hdd.TemporaryRescue = xmlNod.Value
+                Hdd.TemporaryRescue = xmlNod.InnerText
             End If
 
             Return True
