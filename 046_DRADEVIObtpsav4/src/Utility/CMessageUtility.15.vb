@@ -478,16 +478,14 @@ Namespace Utility
                         Case CEnumDefine.AuthServerType.LDAP
                             one.LdapServerInfo = backup.LdapServerInfo
                             With one.LdapServerInfo
-                                ' Trim is called with no null check, and this method has no Try. A
-                                ' null TimeOut, SslPortNo or PortNo therefore throws up to the
-                                ' caller's Catch, which returns "".
-                                If one.LdapServerInfo.TimeOut.Trim().Length = 0 Then
+                                ' Nothing, blank or whitespace-only values become Nothing.
+                                If String.IsNullOrWhiteSpace(one.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If one.LdapServerInfo.SslPortNo.Trim().Length = 0 Then
+                                If String.IsNullOrWhiteSpace(one.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If one.LdapServerInfo.PortNo.Trim().Length = 0 Then
+                                If String.IsNullOrWhiteSpace(one.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
