@@ -91,17 +91,16 @@ Namespace Utility
                             End If
                         Case CEnumDefine.AuthServerType.Ldap
                             authServerInfo.LdapServerInfo = authenticationServerInfo.LdapServerInfo
-                            ' For InetSimpleAuth, LdapServerInfo and its TimeOut, SslPortNo and
-                            ' PortNo must not be Nothing, or Trim throws. Blank or whitespace-only
-                            ' values become Nothing.
+                            ' For InetSimpleAuth, LdapServerInfo must not be Nothing. Blank or
+                            ' whitespace-only values become Nothing.
                             With authServerInfo.LdapServerInfo
-                                If authServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If authServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If authServerInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
