@@ -151,15 +151,15 @@ Namespace Utility
                         Case DataObjectV422.Device.Common.CEnumDefine.AuthServerType.Ldap
                             authInfo.LdapServerInfo = oldAuthInfo.LdapServerInfo
                             With authInfo.LdapServerInfo
-                                ' Trim needs non-Nothing values here. Blank or whitespace-only
-                                ' timeout and port numbers are left out instead of sent empty.
-                                If authInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                ' Blank or whitespace-only timeout and port numbers are left out
+                                ' instead of sent empty.
+                                If String.IsNullOrWhiteSpace(authInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If authInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If authInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
