@@ -473,17 +473,16 @@ Namespace Utility
                             serverInfo.LdapServerInfo = originalAuthServer.LdapServerInfo
 
                             With serverInfo.LdapServerInfo
-                                ' Trim requires TimeOut, SslPortNo and PortNo to be non-Nothing; a
-                                ' value with only blanks is treated as empty.
-                                If serverInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                ' A value with only blanks is treated as empty.
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
 
-                                If serverInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
 
-                                If serverInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
