@@ -474,17 +474,14 @@ Partial Public Class CMessageUtility
                         authServerInfo.LdapServerInfo = backupAuthServerInfo.LdapServerInfo
 
                         With authServerInfo.LdapServerInfo
-                            ' Trim on a Nothing TimeOut, SslPortNo or PortNo throws, and nothing
-                            ' in this method catches it. The exception reaches the Catch in
-                            ' GetAuthSettingMessage and the whole message becomes "".
                             ' Whitespace-only values are set to Nothing.
-                            If (authServerInfo.LdapServerInfo.TimeOut.Trim().Length = 0) Then
+                            If (String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.TimeOut)) Then
                                 .TimeOut = Nothing
                             End If
-                            If (authServerInfo.LdapServerInfo.SslPortNo.Trim().Length = 0) Then
+                            If (String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.SslPortNo)) Then
                                 .SslPortNo = Nothing
                             End If
-                            If (authServerInfo.LdapServerInfo.PortNo.Trim().Length = 0) Then
+                            If (String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.PortNo)) Then
                                 .PortNo = Nothing
                             End If
                         End With
