@@ -65,17 +65,16 @@ Partial Public Class CMessageUtility
                         With oAuthenticationServerInfo.LdapServerInfo
                             ' Blank or whitespace-only TimeOut, SslPortNo and PortNo become
                             ' Nothing so the element is omitted rather than sent empty. For LDAP
-                            ' entries, LdapServerInfo and these three values must not be Nothing
-                            ' here.
-                            If oAuthenticationServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                            ' entries, LdapServerInfo must not be Nothing here.
+                            If String.IsNullOrWhiteSpace(oAuthenticationServerInfo.LdapServerInfo.TimeOut) Then
                                 .TimeOut = Nothing
                             End If
 
-                            If oAuthenticationServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                            If String.IsNullOrWhiteSpace(oAuthenticationServerInfo.LdapServerInfo.SslPortNo) Then
                                 .SslPortNo = Nothing
                             End If
 
-                            If oAuthenticationServerInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                            If String.IsNullOrWhiteSpace(oAuthenticationServerInfo.LdapServerInfo.PortNo) Then
                                 .PortNo = Nothing
                             End If
                         End With
