@@ -571,19 +571,19 @@ Namespace Utility
                             With svr.LdapServerInfo
 
                                 ' ?¡Á3¨¬??¡ê?¨°¨®¦Ì?¡Á
-                                If CStr(svr.LdapServerInfo.TimeOut).Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(CStr(svr.LdapServerInfo.TimeOut)) Then
                                     ' Blank or whitespace-only TimeOut, SslPortNo and PortNo
                                     ' become Nothing, so only values with some content stay.
                                     .TimeOut = Nothing
                                 End If
 
                                 ' SslPortNo ?¨°¨®¦Ì?¡Á
-                                If CStr(svr.LdapServerInfo.SslPortNo).Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(CStr(svr.LdapServerInfo.SslPortNo)) Then
                                     .SslPortNo = Nothing
                                 End If
 
                                 ' PortNo ?¨°¨®¦Ì?¡Á
-                                If CStr(svr.LdapServerInfo.PortNo).Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(CStr(svr.LdapServerInfo.PortNo)) Then
                                     .PortNo = Nothing
                                 End If
                             End With
