@@ -379,15 +379,14 @@ Partial Public Class CMessageUtility
                         temp.ActiveDirectoryInfo = temp2.ActiveDirectoryInfo
                     Case CEnumDefine.AuthServerType.Ldap
                         temp.LdapServerInfo = temp2.LdapServerInfo
-                        ' Trim on a Nothing value throws here, and nothing in this method catches
-                        ' it, so it reaches the caller's handler.
-                        If temp.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                        ' A Nothing, blank or whitespace-only value becomes Nothing.
+                        If String.IsNullOrWhiteSpace(temp.LdapServerInfo.TimeOut) Then
                             temp.LdapServerInfo.TimeOut = Nothing
                         End If
-                        If temp.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                        If String.IsNullOrWhiteSpace(temp.LdapServerInfo.SslPortNo) Then
                             temp.LdapServerInfo.SslPortNo = Nothing
                         End If
-                        If temp.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                        If String.IsNullOrWhiteSpace(temp.LdapServerInfo.PortNo) Then
                             temp.LdapServerInfo.PortNo = Nothing
                         End If
                     Case CEnumDefine.AuthServerType.Ntlm, CEnumDefine.AuthServerType.Ntlmv2
