@@ -69,11 +69,10 @@ Namespace Utility
                             serverInfo.LdapServerInfo = cloneHolded.LdapServerInfo
                             With serverInfo.LdapServerInfo
 
-                                ' Trim requires TimeOut, SslPortNo and PortNo to be non-null here.
                                 ' A whitespace-only value becomes Nothing.
-                                If serverInfo.LdapServerInfo.TimeOut.Trim().Length() = 0 Then .TimeOut = Nothing
-                                If serverInfo.LdapServerInfo.SslPortNo.Trim().Length() = 0 Then .SslPortNo = Nothing
-                                If serverInfo.LdapServerInfo.PortNo.Trim().Length() = 0 Then .PortNo = Nothing
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.TimeOut) Then .TimeOut = Nothing
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.SslPortNo) Then .SslPortNo = Nothing
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.PortNo) Then .PortNo = Nothing
                             End With
 
                         Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.AuthServerType.Ntlm
