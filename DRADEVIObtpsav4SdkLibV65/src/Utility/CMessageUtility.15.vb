@@ -589,13 +589,13 @@ Namespace Utility
                             With server.LdapServerInfo
                                 ' Whitespace-only LDAP timeout and port values are sent as absent,
                                 ' the same as empty ones.
-                                If (server.LdapServerInfo.TimeOut.Trim().Length = 0) Then
+                                If (String.IsNullOrWhiteSpace(server.LdapServerInfo.TimeOut)) Then
                                     .TimeOut = Nothing
                                 End If
-                                If (server.LdapServerInfo.SslPortNo.Trim().Length = 0) Then
+                                If (String.IsNullOrWhiteSpace(server.LdapServerInfo.SslPortNo)) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If (server.LdapServerInfo.PortNo.Trim().Length = 0) Then
+                                If (String.IsNullOrWhiteSpace(server.LdapServerInfo.PortNo)) Then
                                     .PortNo = Nothing
                                 End If
                             End With
