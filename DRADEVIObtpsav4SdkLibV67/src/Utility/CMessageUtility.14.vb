@@ -527,14 +527,14 @@ Partial Public Class CMessageUtility
                         With server.LdapServerInfo
                             ' Blank or whitespace-only LDAP timeout and port values become
                             ' Nothing.
-                            If server.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                            If String.IsNullOrWhiteSpace(server.LdapServerInfo.TimeOut) Then
                                 .TimeOut = Nothing
                             End If
 
-                            If server.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                            If String.IsNullOrWhiteSpace(server.LdapServerInfo.SslPortNo) Then
                                 .SslPortNo = Nothing
                             End If
-                            If server.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                            If String.IsNullOrWhiteSpace(server.LdapServerInfo.PortNo) Then
                                 .PortNo = Nothing
                             End If
 
