@@ -560,24 +560,25 @@ Namespace Utility
             Dim parent As XmlNode
 
             Try
-                ' This changes the caller's target, not a copy, so CN stays Nothing after the
-                ' call.
+                ' This changes a copy, not the caller's target.
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
 
                 'messageの作成
                 webSetting = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
                 resultDocument.LoadXml(webSetting)
 
-                ' At least one ProxySetting is required. With none, Item(0) is Nothing, ParentNode
-                ' throws, and the function returns Nothing.
+                ' ArraySize is added only when at least one ProxySetting exists.
                 arraySizeList = resultDocument.SelectNodes("//ProxySettingList/ProxySetting")
-                '親要素の取得
-                parent = arraySizeList.Item(0).ParentNode
-                '子要素の作成
-                arraySize = resultDocument.CreateElement("ArraySize")
-                arraySize.InnerText = arraySizeList.Count.ToString
+                If arraySizeList.Count > 0 Then
+                    '親要素の取得
+                    parent = arraySizeList.Item(0).ParentNode
+                    '子要素の作成
+                    arraySize = resultDocument.CreateElement("ArraySize")
+                    arraySize.InnerText = arraySizeList.Count.ToString
 
-                parent.InsertBefore(arraySize, parent.FirstChild)
+                    parent.InsertBefore(arraySize, parent.FirstChild)
+                End If
 
                 webSetting = resultDocument.InnerXml
 
