@@ -499,6 +499,8 @@ Namespace Utility
             Dim doc As XmlDocument = New XmlDocument
 
             Try
+                ' CN is cleared on a copy, not on the caller's target.
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
 
                 Dim targetString As String = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DataObjectV74.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
@@ -506,12 +508,13 @@ Namespace Utility
 
                 ' ProxySettingListの要素数を取得する
                 Dim targetNodes As XmlNodeList = doc.SelectNodes("//ProxySettingList/ProxySetting")
-                ' With no ProxySetting element, targetNodes(0) throws and the function returns
-                ' Nothing.
-                Dim parentNode As XmlNode = targetNodes(0).ParentNode
-                Dim addElement As XmlElement = doc.CreateElement("ArraySize")
-                addElement.InnerText = targetNodes.Count.ToString()
-                parentNode.InsertBefore(addElement, parentNode.FirstChild)
+                ' ArraySize is added only when at least one ProxySetting exists.
+                If targetNodes.Count > 0 Then
+                    Dim parentNode As XmlNode = targetNodes(0).ParentNode
+                    Dim addElement As XmlElement = doc.CreateElement("ArraySize")
+                    addElement.InnerText = targetNodes.Count.ToString()
+                    parentNode.InsertBefore(addElement, parentNode.FirstChild)
+                End If
 
                 ' Unlike the TcpipGeneral builders, this keeps the full document, including its
                 ' root tag.
