@@ -318,7 +318,7 @@ Namespace Utility
                 End If
 
                 ' A missing or empty ErrorDetails throws, and the Catch returns False.
-                fault.detail.Result.ErrorDetails = xmlDoc.SelectSingleNode("//env:Fault/detail/m:Result/ErrorDetails/text()", nsmgr).Value
+                fault.detail.Result.ErrorDetails = node.SelectSingleNode("detail/m:Result/ErrorDetails/text()", nsmgr).Value
                 If GENERAL_DURING_JOB_EXIST.Equals(fault.detail.Result.ErrorDetails) Then
                     For i As Integer = 1 To abbrList.Count
                         ' Only the first entry with the same AbbrNo is flagged, because the Return
