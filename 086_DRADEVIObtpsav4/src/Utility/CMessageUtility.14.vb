@@ -190,7 +190,8 @@ Namespace Utility
 
             Try
                 Dim rtnstrWeb As String
-                ' This clears CN on the caller's object, and the change remains after return.
+                ' This changes a copy, not the caller's target.
+                target = target.Copy()
                 target.WebService.WebService.VerificationStrength.CN = Nothing
 
                 rtnstrWeb = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(DataObjectV42.Device.AdminSetting.Network.CWebServiceSetting), MessageNamespace)
