@@ -647,17 +647,20 @@ Namespace Utility
       Try
         'WebService
         'ProxySettingList
+        ' This changes a copy, not the caller's target.
+        target = target.Copy()
         target.WebService.WebService.VerificationStrength.CN = Nothing
         msg = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
         xdoc_gera.LoadXml(msg)
 
         node = xdoc_gera.SelectNodes("//ProxySettingList/ProxySetting")
-        ' There is no Count check here. With no ProxySetting element, node(0) gives Nothing, the
-        ' next line throws, and the method returns Nothing.
-        Endnode = node(0).ParentNode
-        Element = xdoc_gera.CreateElement("ArraySize")
-        Element.InnerText = node.Count.ToString
-        Endnode.InsertBefore(Element, Endnode.FirstChild)
+        ' ArraySize is added only when at least one ProxySetting exists.
+        If node.Count > 0 Then
+          Endnode = node(0).ParentNode
+          Element = xdoc_gera.CreateElement("ArraySize")
+          Element.InnerText = node.Count.ToString
+          Endnode.InsertBefore(Element, Endnode.FirstChild)
+        End If
 
         ' Unlike the other methods, this keeps the document's root element.
         msg = xdoc_gera.InnerXml
