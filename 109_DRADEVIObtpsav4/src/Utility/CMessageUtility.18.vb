@@ -595,12 +595,13 @@ Namespace Utility
 
                 TargetNodes = doc.SelectNodes("//ProxySettingList/ProxySetting")
 
-                ' The XmlNodeList indexer returns Nothing when there is no ProxySetting.
-                ' ParentNode then throws, and the whole method returns Nothing.
-                ParentNode = TargetNodes(0).ParentNode
-                ElementNode = doc.CreateElement("ArraySize")
-                ElementNode.InnerText = TargetNodes.Count.ToString
-                ParentNode.InsertBefore(ElementNode, ParentNode.FirstChild)
+                ' ArraySize is added only when at least one ProxySetting exists.
+                If TargetNodes.Count > 0 Then
+                    ParentNode = TargetNodes(0).ParentNode
+                    ElementNode = doc.CreateElement("ArraySize")
+                    ElementNode.InnerText = TargetNodes.Count.ToString
+                    ParentNode.InsertBefore(ElementNode, ParentNode.FirstChild)
+                End If
                 ' Unlike the other builders, this keeps the whole document, including the root
                 ' element.
                 serializedXml = doc.InnerXml
