@@ -414,17 +414,19 @@ Partial Public Class CMessageUtility
         Dim xe As Xml.XmlElement
         Dim n As Xml.XmlNode
         Try
-            ' This clears CN on the object passed in, not on a copy.
+            ' This changes a copy, not the caller's target.
+            target = target.Copy()
             target.WebService.WebService.VerificationStrength.CN = Nothing
             strXmlSerial = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
             xmlDoc.LoadXml(strXmlSerial)
             nl = xmlDoc.SelectNodes("//ProxySettingList/ProxySetting")
-            ' There is no count check here. With no ProxySetting, nl(0) throws and the method
-            ' returns Nothing.
-            n = nl(0).ParentNode
-            xe = xmlDoc.CreateElement("ArraySize")
-            xe.InnerText = nl.Count.ToString
-            n.InsertBefore(xe, n.FirstChild)
+            ' ArraySize is added only when at least one ProxySetting exists.
+            If nl.Count > 0 Then
+                n = nl(0).ParentNode
+                xe = xmlDoc.CreateElement("ArraySize")
+                xe.InnerText = nl.Count.ToString
+                n.InsertBefore(xe, n.FirstChild)
+            End If
             ' Unlike the TCP/IP methods, this keeps the wrapper element because it takes the whole
             ' document's InnerXml.
             strXmlSerial = xmlDoc.InnerXml
