@@ -537,7 +537,7 @@ Namespace Utility
                 ' example "<Name>" becomes "<Name />". All occurrences of that form are replaced.
                 Dim tagEmpty As String = deleteTag
                 tagEmpty = tagEmpty.Insert(tagEmpty.Length - 1, " /")
-                If xmlString.IndexOf(tagEmpty) > 0 Then
+                If xmlString.IndexOf(tagEmpty) >= 0 Then
                     xmlString = xmlString.Replace(tagEmpty, "")
                 End If
                 Return xmlString
