@@ -447,7 +447,7 @@ Namespace Utility
                 ' Builds the self-closing form, for example "<Name>" becomes "<Name />". Every
                 ' occurrence of that form is removed.
                 empTag = empTag.Insert(empTag.Length - 1, " /")
-                If xmlString.IndexOf(empTag) > 0 Then
+                If xmlString.IndexOf(empTag) >= 0 Then
                     xmlString = xmlString.Replace(empTag, "")
                 End If
                 Return xmlString
