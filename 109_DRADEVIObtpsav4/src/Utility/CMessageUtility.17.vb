@@ -47,7 +47,7 @@ Namespace Utility
             If (startingPosition = -1) Then
                 Dim shortTag As String = deleteTag
                 shortTag = shortTag.Insert(shortTag.Length - 1, " /")
-                If xmlString.IndexOf(shortTag) > 0 Then
+                If xmlString.IndexOf(shortTag) >= 0 Then
                     xmlString = xmlString.Replace(shortTag, "")
                 End If
                 Return xmlString
