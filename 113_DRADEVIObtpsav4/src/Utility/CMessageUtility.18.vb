@@ -531,7 +531,7 @@ Namespace Utility
                 tempTag = tempTag.Insert(tempTag.Length - 1, " /")
 
                 '空タグが存在する場合のみ削除する
-                If xmlString.IndexOf(tempTag) > 0 Then
+                If xmlString.IndexOf(tempTag) >= 0 Then
                     xmlString = xmlString.Replace(tempTag, "")
                 End If
 
