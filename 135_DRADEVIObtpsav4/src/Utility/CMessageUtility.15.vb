@@ -300,7 +300,7 @@ Namespace Utility
                 ' that form is removed, while the paired form is removed only once.
                 deleteTagEN = deleteTagEN.Insert(deleteTagEN.Length - 1, " /")
 
-                If xmlString.IndexOf(deleteTagEN) > 0 Then
+                If xmlString.IndexOf(deleteTagEN) >= 0 Then
                     '要素がない場合は単独タグとなる。単独タグの場合は、" />"で終わっている
                     '" />"と""></Tag>"は違うタグである。(デシリアライズでエラーになるため）
                     xmlString = xmlString.Replace(deleteTagEN, "")
