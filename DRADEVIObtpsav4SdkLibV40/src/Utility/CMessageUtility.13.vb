@@ -540,11 +540,10 @@ Namespace Utility
                 'このスペースは補間で追加されたもの
                 Dim chkSpace As String = deleteTag
                 ' "<b>" becomes "<b />", the spaced form of an empty element. Unlike the normal
-                ' path, Replace removes every occurrence. A match at position 0 is left in place
-                ' because the check is > 0.
+                ' path, Replace removes every occurrence.
                 chkSpace = chkSpace.Insert(chkSpace.Length - 1, " /")
 
-                If xmlString.IndexOf(chkSpace) > 0 Then
+                If xmlString.IndexOf(chkSpace) >= 0 Then
                     xmlString = xmlString.Replace(chkSpace, "")
                 End If
 
