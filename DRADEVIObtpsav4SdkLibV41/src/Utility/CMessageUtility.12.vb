@@ -520,7 +520,7 @@ Namespace Utility
                 Dim workEmp As String = deleteTag
                 workEmp = workEmp.Insert(workEmp.Length - 1, " /")
 
-                If (xmlString.IndexOf(workEmp) > 0) Then
+                If (xmlString.IndexOf(workEmp) >= 0) Then
                     Return xmlString.Replace(workEmp, "")
                 Else
                     Return xmlString
