@@ -326,17 +326,14 @@ Namespace Utility
                 For Each obj In objlist
                     _xmlNode = obj
                     Dim _WeeklyTimerSetting As New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' Each path starts with "//", so it searches the whole document and not just
-                    ' obj. Index picks this entry's own value only if every WeeklyTimerSetting
-                    ' carries all five children. If one child is missing, later entries take their
-                    ' neighbours' values. At the end Item returns Nothing, .Value throws and the
-                    ' method returns False.
-                    _WeeklyTimerSetting.Enable = obj.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(index).Value
-                    _WeeklyTimerSetting.Week = obj.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(index).Value
-                    _WeeklyTimerSetting.OnTime.Hour = obj.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(index).Value
-                    _WeeklyTimerSetting.OnTime.Minute = obj.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(index).Value
-                    _WeeklyTimerSetting.OffTime.Hour = obj.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(index).Value
-                    _WeeklyTimerSetting.OffTime.Minute = obj.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(index).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    _WeeklyTimerSetting.Enable = isNullStr(obj.SelectSingleNode("Enable/text()"))
+                    _WeeklyTimerSetting.Week = isNullStr(obj.SelectSingleNode("Week/text()"))
+                    _WeeklyTimerSetting.OnTime.Hour = isNullStr(obj.SelectSingleNode("OnTime/Hour/text()"))
+                    _WeeklyTimerSetting.OnTime.Minute = isNullStr(obj.SelectSingleNode("OnTime/Minute/text()"))
+                    _WeeklyTimerSetting.OffTime.Hour = isNullStr(obj.SelectSingleNode("OffTime/Hour/text()"))
+                    _WeeklyTimerSetting.OffTime.Minute = isNullStr(obj.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(_WeeklyTimerSetting.Copy)
 
                     index += 1
