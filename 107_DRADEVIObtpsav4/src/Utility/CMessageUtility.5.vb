@@ -211,22 +211,16 @@ Namespace Utility
                     node = xNode
                     WeeklyTimerSetting = New DataObjectV322.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
 
-                    ' The paths start with //, so they search the whole document, not just xNode.
-                    ' Item(index) takes the index-th match in document order and pairs it with the
-                    ' index-th WeeklyTimerSetting. This holds only while every entry has each
-                    ' child once with text. If entry 2 lacks Week, entry 3's Week is read into
-                    ' entry 2, and the last entry gets Nothing, which throws and makes the call
-                    ' return False.
-                    WeeklyTimerSetting.Enable = xNode.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(index).Value
-                    WeeklyTimerSetting.Week = xNode.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(index).Value
-                    WeeklyTimerSetting.OnTime.Hour = xNode.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(index).Value
-                    WeeklyTimerSetting.OnTime.Minute = xNode.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(index).Value
-                    WeeklyTimerSetting.OffTime.Hour = xNode.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(index).Value
-                    WeeklyTimerSetting.OffTime.Minute = xNode.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(index).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    WeeklyTimerSetting.Enable = isNullStr(xNode.SelectSingleNode("Enable/text()"))
+                    WeeklyTimerSetting.Week = isNullStr(xNode.SelectSingleNode("Week/text()"))
+                    WeeklyTimerSetting.OnTime.Hour = isNullStr(xNode.SelectSingleNode("OnTime/Hour/text()"))
+                    WeeklyTimerSetting.OnTime.Minute = isNullStr(xNode.SelectSingleNode("OnTime/Minute/text()"))
+                    WeeklyTimerSetting.OffTime.Hour = isNullStr(xNode.SelectSingleNode("OffTime/Hour/text()"))
+                    WeeklyTimerSetting.OffTime.Minute = isNullStr(xNode.SelectSingleNode("OffTime/Minute/text()"))
 
                     WeeklyTimer.WeeklyTimerSettingList.Add(WeeklyTimerSetting.Copy)
-                    ' index must advance in step with the For Each so that Item(index) stays lined
-                    ' up with xNode.
                     index = index + 1
                 Next xNode
 
