@@ -320,17 +320,14 @@ Namespace Utility
                 Dim i As Integer = 0
                 For Each item As XmlNode In tmpNodeList
                     tmpElement = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting()
-                    ' The path starts with //, so it searches the whole document rather than under
-                    ' item, and Item(i) takes the i-th match in document order. The i-th values
-                    ' pair with the i-th setting only while every WeeklyTimerSetting has each
-                    ' child. If one is missing, a later index returns Nothing, .Value throws and
-                    ' the method returns False.
-                    tmpElement.Enable = item.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
-                    tmpElement.Week = item.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
-                    tmpElement.OnTime.Hour = item.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
-                    tmpElement.OnTime.Minute = item.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
-                    tmpElement.OffTime.Hour = item.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
-                    tmpElement.OffTime.Minute = item.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    tmpElement.Enable = isNullStr(item.SelectSingleNode("Enable/text()"))
+                    tmpElement.Week = isNullStr(item.SelectSingleNode("Week/text()"))
+                    tmpElement.OnTime.Hour = isNullStr(item.SelectSingleNode("OnTime/Hour/text()"))
+                    tmpElement.OnTime.Minute = isNullStr(item.SelectSingleNode("OnTime/Minute/text()"))
+                    tmpElement.OffTime.Hour = isNullStr(item.SelectSingleNode("OffTime/Hour/text()"))
+                    tmpElement.OffTime.Minute = isNullStr(item.SelectSingleNode("OffTime/Minute/text()"))
 
                     WeeklyTimer.WeeklyTimerSettingList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting))
                     i = i + 1
