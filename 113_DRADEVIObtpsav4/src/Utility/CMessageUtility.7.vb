@@ -59,17 +59,14 @@ Partial Public Class CMessageUtility
 
                 xmlNode = wxn
                 tmpWeeklyTimerSetting = New DataObjectV63.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                ' The leading // makes each query search the whole document rather than only wxn,
-                ' so Item(t) takes the t-th match in document order. This pairs a setting with its
-                ' own values only while every WeeklyTimerSetting holds each child exactly once.
-                ' With fewer matches than settings, Item(t) returns Nothing and .Value throws. The
-                ' Catch then returns False, and the entries already added stay in the list.
-                tmpWeeklyTimerSetting.Enable = wxn.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(t).Value
-                tmpWeeklyTimerSetting.Week = wxn.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(t).Value
-                tmpWeeklyTimerSetting.OnTime.Hour = wxn.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(t).Value
-                tmpWeeklyTimerSetting.OnTime.Minute = wxn.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(t).Value
-                tmpWeeklyTimerSetting.OffTime.Hour = wxn.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(t).Value
-                tmpWeeklyTimerSetting.OffTime.Minute = wxn.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(t).Value
+                ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                ' An empty or missing child gives an empty value for that field only.
+                tmpWeeklyTimerSetting.Enable = isNullStr(wxn.SelectSingleNode("Enable/text()"))
+                tmpWeeklyTimerSetting.Week = isNullStr(wxn.SelectSingleNode("Week/text()"))
+                tmpWeeklyTimerSetting.OnTime.Hour = isNullStr(wxn.SelectSingleNode("OnTime/Hour/text()"))
+                tmpWeeklyTimerSetting.OnTime.Minute = isNullStr(wxn.SelectSingleNode("OnTime/Minute/text()"))
+                tmpWeeklyTimerSetting.OffTime.Hour = isNullStr(wxn.SelectSingleNode("OffTime/Hour/text()"))
+                tmpWeeklyTimerSetting.OffTime.Minute = isNullStr(wxn.SelectSingleNode("OffTime/Minute/text()"))
                 WeeklyTimer.WeeklyTimerSettingList.Add(tmpWeeklyTimerSetting.Copy)
                 t += 1
             Next
