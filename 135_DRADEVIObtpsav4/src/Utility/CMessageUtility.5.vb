@@ -596,15 +596,14 @@ Partial Public Class CMessageUtility
                 ' End 
 
                 obj = New CWeeklyTimerSetting
-                ' These paths start at the document root, so Item(count) takes the count-th match
-                ' in the whole message and pairs it with the count-th WeeklyTimerSetting. No
-                ' namespace manager is passed here, so a prefixed path would not resolve.
-                obj.Enable = node.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(count).Value '設定
-                obj.Week = node.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(count).Value '曜日
-                obj.OnTime.Hour = node.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(count).Value 'オンタイム時間
-                obj.OnTime.Minute = node.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(count).Value 'オンタイム分
-                obj.OffTime.Hour = node.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(count).Value 'オフタイム時間
-                obj.OffTime.Minute = node.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(count).Value 'オフタイム分
+                ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                ' An empty or missing child gives an empty value for that field only.
+                obj.Enable = isNullStr(node.SelectSingleNode("Enable/text()")) '設定
+                obj.Week = isNullStr(node.SelectSingleNode("Week/text()")) '曜日
+                obj.OnTime.Hour = isNullStr(node.SelectSingleNode("OnTime/Hour/text()")) 'オンタイム時間
+                obj.OnTime.Minute = isNullStr(node.SelectSingleNode("OnTime/Minute/text()")) 'オンタイム分
+                obj.OffTime.Hour = isNullStr(node.SelectSingleNode("OffTime/Hour/text()")) 'オフタイム時間
+                obj.OffTime.Minute = isNullStr(node.SelectSingleNode("OffTime/Minute/text()")) 'オフタイム分
 
                 WeeklyTimer.WeeklyTimerSettingList.Add(obj.Copy)
 
