@@ -199,21 +199,15 @@ Namespace Utility
                     NodeComponent = Setting
 
                     weeklytimersetting = New MFP.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                    ' A path starting with // searches the whole document, not just Setting. Each
-                    ' call therefore returns this field from every WeeklyTimerSetting, and
-                    ' Item(index) picks the one belonging to the current node. For example, with
-                    ' three settings the second pass takes Item(1) of three Enable nodes. If any
-                    ' setting lacks a field, later positions shift. Running past the end gives
-                    ' Nothing, whose Value throws and yields False.
-                    weeklytimersetting.Enable = Setting.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(index).Value
-                    weeklytimersetting.Week = Setting.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(index).Value
-                    weeklytimersetting.OnTime.Hour = Setting.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(index).Value
-                    weeklytimersetting.OnTime.Minute = Setting.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(index).Value
-                    weeklytimersetting.OffTime.Hour = Setting.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(index).Value
-                    weeklytimersetting.OffTime.Minute = Setting.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(index).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    weeklytimersetting.Enable = isNullStr(Setting.SelectSingleNode("Enable/text()"))
+                    weeklytimersetting.Week = isNullStr(Setting.SelectSingleNode("Week/text()"))
+                    weeklytimersetting.OnTime.Hour = isNullStr(Setting.SelectSingleNode("OnTime/Hour/text()"))
+                    weeklytimersetting.OnTime.Minute = isNullStr(Setting.SelectSingleNode("OnTime/Minute/text()"))
+                    weeklytimersetting.OffTime.Hour = isNullStr(Setting.SelectSingleNode("OffTime/Hour/text()"))
+                    weeklytimersetting.OffTime.Minute = isNullStr(Setting.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklytimersetting.Copy)
-                    ' index must advance once per loop node to stay in step with the position used
-                    ' in the lookups above.
                     index = index + 1
                 Next
                 Return True
