@@ -323,19 +323,14 @@ Namespace Utility
                 For Each xn In weeklyTimerSettingList
                     xmlElement = xn
                     wt = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting()
-                    ' Because the path starts with //, SelectNodes searches the whole document,
-                    ' not just the subtree under xn. Item(i) therefore picks the i-th Enable in
-                    ' document order, so i must advance exactly once per loop pass. Example: with
-                    ' three settings, the second pass reads the second Enable, Week, Hour and
-                    ' Minute texts in the document. If one setting lacks a child, that child's
-                    ' values shift for every later setting. If a list comes up short, Item returns
-                    ' Nothing, the Value access throws, and the method returns False.
-                    wt.Enable = xn.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
-                    wt.Week = xn.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
-                    wt.OnTime.Hour = xn.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
-                    wt.OnTime.Minute = xn.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
-                    wt.OffTime.Hour = xn.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
-                    wt.OffTime.Minute = xn.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+                    ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
+                    ' An empty or missing child gives an empty value for that field only.
+                    wt.Enable = isNullStr(xn.SelectSingleNode("Enable/text()"))
+                    wt.Week = isNullStr(xn.SelectSingleNode("Week/text()"))
+                    wt.OnTime.Hour = isNullStr(xn.SelectSingleNode("OnTime/Hour/text()"))
+                    wt.OnTime.Minute = isNullStr(xn.SelectSingleNode("OnTime/Minute/text()"))
+                    wt.OffTime.Hour = isNullStr(xn.SelectSingleNode("OffTime/Hour/text()"))
+                    wt.OffTime.Minute = isNullStr(xn.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(wt.Copy())
                     i = i + 1
                 Next
