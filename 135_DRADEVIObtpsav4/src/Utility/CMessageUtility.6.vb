@@ -253,15 +253,15 @@ Partial Public Class CMessageUtility
             ' keeps the value the caller's object already had.
             node = targetXmlDoc.SelectSingleNode("//Adf/Open")
             If node IsNot Nothing Then
-                AdfStatus.Open = node.Value
+                AdfStatus.Open = node.InnerText
             End If
             node = targetXmlDoc.SelectSingleNode("//Adf/PaperExist")
             If node IsNot Nothing Then
-                AdfStatus.PaperExist = node.Value
+                AdfStatus.PaperExist = node.InnerText
             End If
             node = targetXmlDoc.SelectSingleNode("//Adf/TemporaryRescue")
             If node IsNot Nothing Then
-                AdfStatus.TemporaryRescue = node.Value
+                AdfStatus.TemporaryRescue = node.InnerText
             End If
 
             Return True
@@ -381,11 +381,11 @@ Partial Public Class CMessageUtility
             ' When Status or TemporaryRescue is absent, that field keeps its prior value.
             nd = targetXmlDoc.SelectSingleNode("//Hdd/Status")
             If nd IsNot Nothing Then
-                Hdd.Status = nd.Value
+                Hdd.Status = nd.InnerText
             End If
             nd = targetXmlDoc.SelectSingleNode("//Hdd/TemporaryRescue")
             If nd IsNot Nothing Then
-                Hdd.TemporaryRescue = nd.Value
+                Hdd.TemporaryRescue = nd.InnerText
             End If
 
 
