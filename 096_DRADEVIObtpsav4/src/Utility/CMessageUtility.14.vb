@@ -469,17 +469,17 @@ Namespace Utility
                             ' [中身の整理]
                             Dim curLdap As DataObjectV521.Device.UserAuth.Parameter.CLdapServerInfo = authServerInfo.LdapServerInfo
                             ' タイムアウトが空の場合
-                            If (authServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0) Then
+                            If (String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.TimeOut)) Then
                                 ' 無し(Nothing)で置き換え
                                 curLdap.TimeOut = Nothing
                             End If
                             ' SSLポート番号が空の場合
-                            If (authServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0) Then
+                            If (String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.SslPortNo)) Then
                                 ' 無し(Nothing)で置き換え
                                 curLdap.SslPortNo = Nothing
                             End If
                             ' ポート番号が空の場合
-                            If (authServerInfo.LdapServerInfo.PortNo.Trim.Length = 0) Then
+                            If (String.IsNullOrWhiteSpace(authServerInfo.LdapServerInfo.PortNo)) Then
                                 ' 無し(Nothing)で置き換え
                                 curLdap.PortNo = Nothing
                             End If
