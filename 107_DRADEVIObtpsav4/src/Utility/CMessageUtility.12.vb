@@ -139,16 +139,15 @@ Namespace Utility
                         Case Device.Common.CEnumDefine.AuthServerType.Ldap
                             tmpAuthenticationServerInfo.LdapServerInfo = tmpSetting.LdapServerInfo
                             With tmpAuthenticationServerInfo.LdapServerInfo
-                                ' TimeOut, SslPortNo and PortNo must not be Nothing here, because
-                                ' Trim is called on them. Blank or whitespace-only values become
-                                ' Nothing, so the serializer leaves the element out.
-                                If tmpAuthenticationServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                ' Blank or whitespace-only values become Nothing, so the serializer
+                                ' leaves the element out.
+                                If String.IsNullOrWhiteSpace(tmpAuthenticationServerInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If tmpAuthenticationServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(tmpAuthenticationServerInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If tmpAuthenticationServerInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(tmpAuthenticationServerInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
