@@ -411,14 +411,13 @@ Namespace Utility
                             authServerSetting.LdapServerInfo = wkEditAuthSvInfo.LdapServerInfo
                             With authServerSetting.LdapServerInfo
                                 ' Values made only of blanks (for example "  ") become Nothing.
-                                ' Trim requires these three values to be non-Nothing.
-                                If authServerSetting.LdapServerInfo.TimeOut.Trim().Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authServerSetting.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If authServerSetting.LdapServerInfo.SslPortNo.Trim().Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authServerSetting.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If authServerSetting.LdapServerInfo.PortNo.Trim().Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authServerSetting.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
