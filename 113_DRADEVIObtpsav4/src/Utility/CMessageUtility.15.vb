@@ -656,16 +656,14 @@ Namespace Utility
                         Case Common.CEnumDefine.AuthServerType.Ldap
                             serverInfo.LdapServerInfo = serverinfoClone.LdapServerInfo
                             With serverInfo.LdapServerInfo
-                                ' TimeOut, SslPortNo and PortNo must not be Nothing here, since
-                                ' Trim is called on them. Blank or whitespace-only values such as
-                                ' "  " become Nothing.
-                                If serverInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                ' Blank or whitespace-only values such as "  " become Nothing.
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If serverInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If serverInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(serverInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
