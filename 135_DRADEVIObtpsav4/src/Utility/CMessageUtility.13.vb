@@ -398,16 +398,16 @@ Namespace Utility
 
                             ' 空文字のプロパティは削除する。
                             With authenticationServerInfo.LdapServerInfo
-                                ' Whitespace-only counts as empty. LdapServerInfo and each of
-                                ' these three strings must be non-Nothing, or the exception
-                                ' propagates and GetAuthSettingMessage returns "".
-                                If authenticationServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                ' Whitespace-only counts as empty. LdapServerInfo must be
+                                ' non-Nothing, or the exception propagates and
+                                ' GetAuthSettingMessage returns "".
+                                If String.IsNullOrWhiteSpace(authenticationServerInfo.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If authenticationServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authenticationServerInfo.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If authenticationServerInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(authenticationServerInfo.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
