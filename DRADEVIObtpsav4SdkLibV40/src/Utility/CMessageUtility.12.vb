@@ -148,18 +148,17 @@ Partial Public Class CMessageUtility
                         aOrgInfo.ActiveDirectoryInfo = oOrgInfo.ActiveDirectoryInfo
                     Case CEnumDefine.AuthServerType.Ldap
                         aOrgInfo.LdapServerInfo = oOrgInfo.LdapServerInfo
-                        ' LdapServerInfo and its TimeOut, SslPortNo and PortNo must not be Nothing
-                        ' here. The exception is not caught in this method and makes
-                        ' GetAuthSettingMessage return an empty string. Whitespace-only values
-                        ' such as "  " become Nothing.
+                        ' LdapServerInfo must not be Nothing here. The exception is not caught in
+                        ' this method and makes GetAuthSettingMessage return an empty string.
+                        ' Whitespace-only values such as "  " become Nothing.
                         With aOrgInfo.LdapServerInfo
-                            If aOrgInfo.LdapServerInfo.TimeOut.Trim.Length() = 0 Then
+                            If String.IsNullOrWhiteSpace(aOrgInfo.LdapServerInfo.TimeOut) Then
                                 .TimeOut = Nothing
                             End If
-                            If aOrgInfo.LdapServerInfo.SslPortNo.Trim.Length() = 0 Then
+                            If String.IsNullOrWhiteSpace(aOrgInfo.LdapServerInfo.SslPortNo) Then
                                 .SslPortNo = Nothing
                             End If
-                            If aOrgInfo.LdapServerInfo.PortNo.Trim.Length() = 0 Then
+                            If String.IsNullOrWhiteSpace(aOrgInfo.LdapServerInfo.PortNo) Then
                                 .PortNo = Nothing
                             End If
                         End With
