@@ -153,18 +153,16 @@ Partial Public Class CMessageUtility
                         orgServerInfo.LdapServerInfo = workserverInfo.LdapServerInfo
                         Dim wLdapServerInfo As CLdapServerInfo = orgServerInfo.LdapServerInfo
 
-                        ' TimeOut, SslPortNo and PortNo must be non-null here, because Trim on
-                        ' Nothing throws and GetAuthSettingMessage then returns an empty string.
                         ' Blank or whitespace-only values are treated as not set.
-                        If orgServerInfo.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                        If String.IsNullOrWhiteSpace(orgServerInfo.LdapServerInfo.TimeOut) Then
                             wLdapServerInfo.TimeOut = Nothing
                         End If
 
-                        If orgServerInfo.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                        If String.IsNullOrWhiteSpace(orgServerInfo.LdapServerInfo.SslPortNo) Then
                             wLdapServerInfo.SslPortNo = Nothing
                         End If
 
-                        If orgServerInfo.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                        If String.IsNullOrWhiteSpace(orgServerInfo.LdapServerInfo.PortNo) Then
                             wLdapServerInfo.PortNo = Nothing
                         End If
 
