@@ -479,16 +479,14 @@ Namespace Utility
                         Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.Ldap
                             info.LdapServerInfo = auth.LdapServerInfo
                             With info.LdapServerInfo
-                                ' Blank or whitespace-only values become Nothing. A Nothing value
-                                ' throws on Trim, and the whole message then comes back as an
-                                ' empty string.
-                                If info.LdapServerInfo.TimeOut.Trim.Length = 0 Then
+                                ' Blank or whitespace-only values become Nothing.
+                                If String.IsNullOrWhiteSpace(info.LdapServerInfo.TimeOut) Then
                                     .TimeOut = Nothing
                                 End If
-                                If info.LdapServerInfo.SslPortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(info.LdapServerInfo.SslPortNo) Then
                                     .SslPortNo = Nothing
                                 End If
-                                If info.LdapServerInfo.PortNo.Trim.Length = 0 Then
+                                If String.IsNullOrWhiteSpace(info.LdapServerInfo.PortNo) Then
                                     .PortNo = Nothing
                                 End If
                             End With
