@@ -157,15 +157,16 @@ Namespace GUI
                     m_LengthErrorRow.Add(index)
                 Else															'番号にあてはまる場合
                     sCardID = ""
+                    Dim iffValue As Integer, cardValue As Integer
                     If m_CardType = CConst.HIDCardTypes.ECardType_H10301 Then
-                        If Integer.TryParse(iffNum, Nothing) AndAlso Integer.TryParse(cText, Nothing) Then
-                            sCardID = CH10301Format.ConvertToProx(Convert.ToInt32(iffNum), Convert.ToInt32(cText))      'カードIDに変換
+                        If Integer.TryParse(iffNum, iffValue) AndAlso Integer.TryParse(cText, cardValue) Then
+                            sCardID = CH10301Format.ConvertToProx(iffValue, cardValue)      'カードIDに変換
                         End If
                     ElseIf m_CardType = CConst.HIDCardTypes.ECardType_H10302 Then
                         sCardID = CH10302Format.ConvertToProx(Convert.ToUInt64(cText))      'カードIDに変換
                     ElseIf m_CardType = CConst.HIDCardTypes.ECardType_H10304 Then
-                        If Integer.TryParse(iffNum, Nothing) AndAlso Integer.TryParse(cText, Nothing) Then
-                            sCardID = CH10304Format.ConvertToProx(Convert.ToInt32(iffNum), Convert.ToInt32(cText))      'カードIDに変換
+                        If Integer.TryParse(iffNum, iffValue) AndAlso Integer.TryParse(cText, cardValue) Then
+                            sCardID = CH10304Format.ConvertToProx(iffValue, cardValue)      'カードIDに変換
                         End If
 
                     End If
