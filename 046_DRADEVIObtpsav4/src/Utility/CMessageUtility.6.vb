@@ -127,11 +127,9 @@ Namespace Utility
             Dim node As XmlNode
             Dim nsmgr As XmlNamespaceManager
             Dim machineSetting As KqClass.Device.AdminSetting.Permanent.Parameter.CMachineSetting
-            Dim index As Integer
 
             doc = New XmlDocument
             doc.XmlResolver = Nothing
-            index = 0
 
             Call doc.LoadXml(xmlMessage)
             nsmgr = New XmlNamespaceManager(doc.NameTable)
@@ -204,9 +202,7 @@ Namespace Utility
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(machineSetting)
-                        index = index + 1
                     Next
-                    index = 0
                 End If
 
                 Return True

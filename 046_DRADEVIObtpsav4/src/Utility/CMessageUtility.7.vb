@@ -55,7 +55,6 @@ Namespace Utility
                 ' list keeps the entries added before the failure.
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 WeeklyTimer.WeeklyTimerSettingList = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
-                Dim index As Integer = 0
                 For Each node As XmlNode In xmlNodeList
                     'Set xmlNode
                     xmlNode = node
@@ -69,7 +68,6 @@ Namespace Utility
                     WeeklyTimerSetting.OffTime.Hour = isNullStr(node.SelectSingleNode("OffTime/Hour/text()"))
                     WeeklyTimerSetting.OffTime.Minute = isNullStr(node.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(WeeklyTimerSetting.Copy())
-                    index = index + 1
                 Next
 
                 ' A missing Enable sets IsEnable to False and leaves Enable untouched. When Enable

@@ -290,7 +290,6 @@ Namespace Utility
                 ' The list is replaced before the loop. Items from any earlier call are dropped,
                 ' and zero matching elements leaves an empty list with True.
                 WeeklyTimer.WeeklyTimerSettingList = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
-                Dim i As Integer = 0
                 For Each nItem As Xml.XmlNode In nWeeklyTimerSettingList
                     nWeeklyTimer_OverTime_Password = nItem
                     nWeeklyTimerSetting = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
@@ -306,7 +305,6 @@ Namespace Utility
                     ' What is stored is whatever Copy returns. The local object is rebuilt on each
                     ' pass anyway.
                     WeeklyTimer.WeeklyTimerSettingList.Add(nWeeklyTimerSetting.Copy)
-                    i += 1
                 Next
                 Return True
             Catch ex As Exception

@@ -390,7 +390,6 @@ Namespace Utility
             Dim NodeList As XmlNodeList
             Dim ns As XmlNamespaceManager
             Dim MachineSetting As CMachineSetting
-            Dim nodeNO As Integer = 0
             doc.XmlResolver = Nothing
             doc.LoadXml(xmlMessage)
             ns = New XmlNamespaceManager(doc.NameTable)
@@ -460,9 +459,7 @@ Namespace Utility
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(MachineSetting)
-                        nodeNO = nodeNO + 1
                     Next Node
-                    nodeNO = 0
                 End If
 
                 Return True

@@ -188,7 +188,6 @@ Namespace Utility
                 ' The list is rebuilt on each call, so earlier entries are dropped. If a later
                 ' setting fails, the list holds only the settings read before it.
                 WeeklyTimer.WeeklyTimerSettingList = New DRADEVIO.bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
-                Dim index As Integer = 0
                 For Each Setting As XmlNode In SettingNodeList
                     NodeComponent = Setting
 
@@ -202,9 +201,6 @@ Namespace Utility
                     weeklytimersetting.OffTime.Hour = isNullStr(Setting.SelectSingleNode("OffTime/Hour/text()"))
                     weeklytimersetting.OffTime.Minute = isNullStr(Setting.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklytimersetting.Copy)
-                    ' index must advance once per loop node to stay in step with the position used
-                    ' in the lookups above.
-                    index = index + 1
                 Next
                 Return True
             Catch ex As Exception

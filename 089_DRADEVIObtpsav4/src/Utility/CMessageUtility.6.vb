@@ -18,7 +18,6 @@ Namespace Utility
             Dim xmlNnm As XmlNamespaceManager
             Dim node As XmlNode = Nothing
             Dim MList As XmlNodeList
-            Dim listCnt As Integer = 0
             Dim obj As DataObjectV64s.Device.AdminSetting.Permanent.Parameter.CMachineSetting
 
             ' Without a resolver, no external DTD or entity is fetched while the reply is parsed.
@@ -95,9 +94,7 @@ Namespace Utility
                         End If
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(obj)
-                        listCnt = listCnt + 1
                     Next node
-                    listCnt = 0
                 End If
 
                 ' An exception leaves the Catch and ends the function with the Boolean default,

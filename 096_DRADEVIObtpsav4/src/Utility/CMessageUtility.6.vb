@@ -321,7 +321,6 @@ Namespace Utility
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 WeeklyTimer.WeeklyTimerSettingList = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection()
 
-                Dim index As Integer = 0
                 Dim obj As XmlNode
                 For Each obj In objlist
                     _xmlNode = obj
@@ -336,7 +335,6 @@ Namespace Utility
                     _WeeklyTimerSetting.OffTime.Minute = isNullStr(obj.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(_WeeklyTimerSetting.Copy)
 
-                    index += 1
                 Next
 
                 ' An absent Enable sets IsEnable to False and leaves Enable as it was.
@@ -359,7 +357,6 @@ Namespace Utility
                 WeeklyTimer.LearningSetting.LearningTimerList = Nothing
                 WeeklyTimer.LearningSetting.LearningTimerList = New Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection()
                 Dim _LearningSetting As Device.AdminSetting.Permanent.Parameter.CLearningTimer = Nothing
-                index = 0
 
                 For Each obj In objlist
                     _xmlNode = obj
@@ -403,7 +400,6 @@ Namespace Utility
                     End If
                     WeeklyTimer.LearningSetting.LearningTimerList.Add(_LearningSetting.Copy)
 
-                    index += 1
                 Next
 
                 Return True

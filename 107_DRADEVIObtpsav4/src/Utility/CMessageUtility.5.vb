@@ -201,7 +201,6 @@ Namespace Utility
                 ' result.
                 WeeklyTimer.WeeklyTimerSettingList = New DataObjectV322.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
-                Dim index As Integer = 0
                 ' ノード分ループしてコレクションへ追加
                 Dim xNode As XmlNode
                 ' A reply with no WeeklyTimerSetting elements still returns True with an empty
@@ -221,7 +220,6 @@ Namespace Utility
                     WeeklyTimerSetting.OffTime.Minute = isNullStr(xNode.SelectSingleNode("OffTime/Minute/text()"))
 
                     WeeklyTimer.WeeklyTimerSettingList.Add(WeeklyTimerSetting.Copy)
-                    index = index + 1
                 Next xNode
 
                 Return True

@@ -317,7 +317,6 @@ Namespace Utility
                 ' A fresh collection replaces the old one. A failure part-way leaves the list
                 ' holding only the settings read so far.
                 WeeklyTimer.WeeklyTimerSettingList = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection()
-                Dim i As Integer = 0
                 For Each item As XmlNode In tmpNodeList
                     tmpElement = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting()
                     ' Each path is relative to this WeeklyTimerSetting, so every value comes from it.
@@ -330,7 +329,6 @@ Namespace Utility
                     tmpElement.OffTime.Minute = isNullStr(item.SelectSingleNode("OffTime/Minute/text()"))
 
                     WeeklyTimer.WeeklyTimerSettingList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting))
-                    i = i + 1
                 Next
 
                 tmpNode = doc.SelectSingleNode("//WeeklyTimer/LearningSetting/Enable/text()", nsmgr)
@@ -359,7 +357,6 @@ Namespace Utility
                 WeeklyTimer.LearningSetting.LearningTimerList = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection()
                 Dim tempElement As DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer = Nothing
 
-                i = 0
                 For Each item1 As XmlNode In tmpNodeList
                     tempElement = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer
                     ' Each value is read from this timer's own element. A value the timer lacks
@@ -402,7 +399,6 @@ Namespace Utility
 
                     WeeklyTimer.LearningSetting.LearningTimerList.Add(CType(tempElement.Copy, DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer))
 
-                    i = i + 1
                 Next
 
                 Return True

@@ -57,7 +57,6 @@ Namespace Utility
                 ' partially filled new list, along with the fields already set above.
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 WeeklyTimer.WeeklyTimerSettingList = New CWeeklyTimerSettingCollection
-                Dim cnt As Integer = 0
                 For Each xn As XmlNode In nodelist
                     node = xn
                     weeklySetting = New CWeeklyTimerSetting()
@@ -71,7 +70,6 @@ Namespace Utility
                     weeklySetting.OffTime.Minute = isNullStr(xn.SelectSingleNode("OffTime/Minute/text()"))
 
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklySetting.Copy())
-                    cnt = cnt + 1
                 Next
 
                 ' A missing Enable clears IsEnable, while a present one is written through Enable.
@@ -97,7 +95,6 @@ Namespace Utility
                 WeeklyTimer.LearningSetting.LearningTimerList = Nothing
                 WeeklyTimer.LearningSetting.LearningTimerList = New CLearningTimerListCollection
                 learnTimer = Nothing
-                cnt = 0
                 For Each xn As XmlNode In nodelist
                     node = xn
                     learnTimer = New CLearningTimer()
@@ -141,7 +138,6 @@ Namespace Utility
 
 
                     WeeklyTimer.LearningSetting.LearningTimerList.Add(learnTimer.Copy())
-                    cnt = cnt + 1
                 Next
                 Return True
             Catch ex As Exception

@@ -681,7 +681,6 @@ Namespace Utility
             Dim xmlNode As Xml.XmlNode
             Dim xmlnodes As Xml.XmlNodeList
             Dim machineSetting As DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent.Parameter.CMachineSetting
-            Dim i As Integer = 0
 
             ' LoadXml is outside the Try, so malformed XML throws to the caller.
             xml.LoadXml(xmlMessage)
@@ -756,9 +755,7 @@ Namespace Utility
                             machineSetting.Address = xmlNode.Value
                         End If
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(machineSetting)
-                        i += 1
                     Next
-                    i = 0
                 End If
 
                 Return True

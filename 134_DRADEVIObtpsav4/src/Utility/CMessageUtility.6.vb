@@ -650,7 +650,6 @@ Namespace Utility
                 WeeklyTimer.WeeklyTimerSettingList = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
                 Dim weeklyTimerSetting As DataObjectV74.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                Dim count As Integer = 0
 
                 For Each childNode As Xml.XmlNode In nodeList
                     nodeDevice = childNode
@@ -665,7 +664,6 @@ Namespace Utility
                     weeklyTimerSetting.OffTime.Minute = isNullStr(childNode.SelectSingleNode("OffTime/Minute/text()"))
                     'パラメータセットID：1721201
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklyTimerSetting.Copy)
-                    count += 1
                 Next
 
                 '要素の取得
@@ -699,7 +697,6 @@ Namespace Utility
                 WeeklyTimer.LearningSetting.LearningTimerList = Nothing
                 WeeklyTimer.LearningSetting.LearningTimerList = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection
                 Dim learningTimer As DataObjectV74.Device.AdminSetting.Permanent.Parameter.CLearningTimer = Nothing
-                count = 0
                 For Each childNode As Xml.XmlNode In nodeList
                     nodeDevice = childNode
                     learningTimer = New DataObjectV74.Device.AdminSetting.Permanent.Parameter.CLearningTimer
@@ -745,7 +742,6 @@ Namespace Utility
                         WeeklyTimer.LearningSetting.LearningTimerList.Add(.Copy)
                     End With
 
-                    count += 1
                 Next
                 Return True
 

@@ -589,7 +589,6 @@ Partial Public Class CMessageUtility
             WeeklyTimer.WeeklyTimerSettingList = Nothing
             WeeklyTimer.WeeklyTimerSettingList = New CWeeklyTimerSettingCollection
 
-            Dim count As Integer = 0
             For Each node As XmlNode In nodes
                 ' Start 選択要素を追加
                 pNode = node
@@ -607,9 +606,6 @@ Partial Public Class CMessageUtility
 
                 WeeklyTimer.WeeklyTimerSettingList.Add(obj.Copy)
 
-                ' count must rise once per WeeklyTimerSetting so the Item index stays aligned with
-                ' the loop.
-                count = count + 1
             Next
             '## 2011/08/02 Upd end
 
@@ -644,7 +640,6 @@ Partial Public Class CMessageUtility
 
             newLearningTimer = Nothing
 
-            count = 0
             For Each node As XmlNode In LearningTimerListnodes
                 ' Start 選択要素を追加
                 pNode = node
@@ -666,7 +661,7 @@ Partial Public Class CMessageUtility
 
                 'オンタイム時間
                 CompulsionNode = node.SelectSingleNode("OnTime/Hour/text()", nsmgr)
-                ' Hour and Minute fall back to "0" when the count-th value is absent. An
+                ' Hour and Minute fall back to "0" when the value is absent. An
                 ' incomplete LearningTimer entry is therefore still added, not rejected.
                 If CompulsionNode Is Nothing Then
                     newLearningTimer.OnTime.Hour = "0" 'デフォルト値を設定
@@ -704,7 +699,6 @@ Partial Public Class CMessageUtility
 
                 WeeklyTimer.LearningSetting.LearningTimerList.Add(newLearningTimer.Copy)
 
-                count = count + 1
             Next
             '### 2011/06/21 Dev-12 Add(End)
 

@@ -338,7 +338,6 @@ Namespace Utility
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 WeeklyTimer.WeeklyTimerSettingList = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
-                Dim index As Integer = 0
                 For Each innerNode As System.Xml.XmlNode In xmlNodeList
                     xmlNode = innerNode
                     tempWeeklyTimerSetting = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
@@ -351,7 +350,6 @@ Namespace Utility
                     tempWeeklyTimerSetting.OffTime.Hour = isNullStr(innerNode.SelectSingleNode("OffTime/Hour/text()"))
                     tempWeeklyTimerSetting.OffTime.Minute = isNullStr(innerNode.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(tempWeeklyTimerSetting.Copy)
-                    index = index + 1
                 Next
 
                 Dim tmpNode As System.Xml.XmlNode
@@ -383,7 +381,6 @@ Namespace Utility
                 WeeklyTimer.LearningSetting.LearningTimerList = New Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection
 
                 Dim temLearningTimer As DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Permanent.Parameter.CLearningTimer = Nothing
-                index = 0
                 For Each innerNode As System.Xml.XmlNode In tmpLearningNodeList
                     xmlNode = innerNode
                     temLearningTimer = New Device.AdminSetting.Permanent.Parameter.CLearningTimer
@@ -430,7 +427,6 @@ Namespace Utility
                     End If
 
                     WeeklyTimer.LearningSetting.LearningTimerList.Add(temLearningTimer.Copy)
-                    index = index + 1
                 Next
 
                 Return True

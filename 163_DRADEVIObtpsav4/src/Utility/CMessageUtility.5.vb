@@ -595,7 +595,6 @@ Partial Public Class CMessageUtility
         Dim machines As XmlNodeList
 
         Dim machine As Parameter.CMachineSetting
-        Dim j As Integer = 0
 
         document.LoadXml(xmlMessage)
         nsmgr = New XmlNamespaceManager(document.NameTable)
@@ -663,9 +662,7 @@ Partial Public Class CMessageUtility
                     End If
 
                     UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(machine)
-                    j = j + 1
                 Next
-                j = 0
             End If
 
 

@@ -573,7 +573,6 @@ Namespace Utility
 
                 Dim xmlNodeChildD As XmlNode
                 Dim weeklytimerSettingObj As DataObjectV71.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                Dim IntLoop As Integer = 0
                 For Each xmlNodeChildD In xmlNodelist
 
                     '3-06-02　Weekly Timer設定取得実行　step05（2）
@@ -590,7 +589,6 @@ Namespace Utility
                     weeklytimerSettingObj.OffTime.Hour = isNullStr(xmlNodeChildD.SelectSingleNode("OffTime/Hour/text()"))
                     weeklytimerSettingObj.OffTime.Minute = isNullStr(xmlNodeChildD.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklytimerSettingObj.Copy)
-                    IntLoop += 1
                 Next
 
                 ' CS-06 学習時間機能追加 2017/09/19 INS Start
@@ -623,7 +621,6 @@ Namespace Utility
                 Dim learningTimerObj As DataObjectV71.Device.AdminSetting.Permanent.Parameter.CLearningTimer
                 Dim learningTimerObjNd As XmlNode
                 learningTimerObj = Nothing
-                IntLoop = 0
                 For Each xmlNodeChildD In xmlNodelist
                     ''memory XPath start
                     xmlNode = xmlNodeChildD
@@ -668,7 +665,6 @@ Namespace Utility
                     End If
 
                     WeeklyTimer.LearningSetting.LearningTimerList.Add(learningTimerObj.Copy)
-                    IntLoop += 1
                 Next
                 ' CS-06 学習時間機能追加 2017/09/19 INS End
                 Return True

@@ -194,7 +194,6 @@ Namespace Utility
                 ' The list is rebuilt on each call, so earlier entries are dropped. If a later
                 ' setting fails, the list holds only the settings read before it.
                 WeeklyTimer.WeeklyTimerSettingList = New MFP.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
-                Dim index As Integer = 0
                 For Each Setting As XmlNode In SettingNodeList
                     NodeComponent = Setting
 
@@ -208,7 +207,6 @@ Namespace Utility
                     weeklytimersetting.OffTime.Hour = isNullStr(Setting.SelectSingleNode("OffTime/Hour/text()"))
                     weeklytimersetting.OffTime.Minute = isNullStr(Setting.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(weeklytimersetting.Copy)
-                    index = index + 1
                 Next
                 Return True
             Catch ex As Exception

@@ -316,7 +316,6 @@ Namespace Utility
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 WeeklyTimer.WeeklyTimerSettingList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection()
 
-                Dim i As Integer = 0
                 Dim xn As Xml.XmlNode
                 Dim wt As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
 
@@ -332,7 +331,6 @@ Namespace Utility
                     wt.OffTime.Hour = isNullStr(xn.SelectSingleNode("OffTime/Hour/text()"))
                     wt.OffTime.Minute = isNullStr(xn.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(wt.Copy())
-                    i = i + 1
                 Next
                 Return True
             Catch ex As Exception

@@ -54,7 +54,6 @@ Partial Public Class CMessageUtility
             WeeklyTimer.WeeklyTimerSettingList = Nothing
             WeeklyTimer.WeeklyTimerSettingList = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
-            Dim t As Integer = 0
             For Each wxn As XmlNode In xmlNodeList
 
                 xmlNode = wxn
@@ -68,7 +67,6 @@ Partial Public Class CMessageUtility
                 tmpWeeklyTimerSetting.OffTime.Hour = isNullStr(wxn.SelectSingleNode("OffTime/Hour/text()"))
                 tmpWeeklyTimerSetting.OffTime.Minute = isNullStr(wxn.SelectSingleNode("OffTime/Minute/text()"))
                 WeeklyTimer.WeeklyTimerSettingList.Add(tmpWeeklyTimerSetting.Copy)
-                t += 1
             Next
 
             ' BTOブランドはLearningSettingがオプション要素

@@ -69,7 +69,6 @@ Namespace Utility
                 WeeklyTimer.WeeklyTimerSettingList = Nothing
                 WeeklyTimer.WeeklyTimerSettingList = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection '2010.04.14 Upd 
 
-                Dim i As Integer = 0
                 For Each item As XmlNode In itemNodes
                     xmlnode = item
                     OneWTS = New Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
@@ -82,7 +81,6 @@ Namespace Utility
                     OneWTS.OffTime.Hour = isNullStr(item.SelectSingleNode("OffTime/Hour/text()"))
                     OneWTS.OffTime.Minute = isNullStr(item.SelectSingleNode("OffTime/Minute/text()"))
                     WeeklyTimer.WeeklyTimerSettingList.Add(OneWTS.Copy)
-                    i = i + 1
                 Next
 
                 'Learning TimerList 設定

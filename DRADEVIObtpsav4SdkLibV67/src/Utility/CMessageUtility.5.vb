@@ -25,10 +25,8 @@ Namespace Utility
             Dim ChildNodeList As Xml.XmlNodeList
             Dim UbiquitousPrintNode As Xml.XmlNode
             Dim MachineSettingNode As Xml.XmlNode
-            Dim iCount As Integer
             Dim MachineSettingData As DataObjectV67.Device.AdminSetting.Permanent.Parameter.CMachineSetting
 
-            iCount = 0
             '-------------------------------------------------------------------------
             'パラメータ格納クラスを作成
             '-------------------------------------------------------------------------
@@ -121,10 +119,8 @@ Namespace Utility
 
                         UbiquitousPrintSetting.GroupSetting.MachineSettingList.Add(MachineSettingData)
 
-                        iCount = iCount + 1
 
                     Next
-                    iCount = 0
                 End If
                 ' True is returned even when optional values were absent. Only a missing
                 ' UbiquitousPrint or an exception gives False.

@@ -51,7 +51,6 @@ Partial Public Class CMessageUtility
         nd = xmlDoc.SelectSingleNode("//WeeklyTimer/OverTime/Password")
         If nd IsNot Nothing Then WeeklyTimer.OverTime.Password = nd.InnerText
 
-        Dim i As Integer
         Dim wt As DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CLearningTimer
         Dim nl As System.Xml.XmlNodeList
         Dim n1, n2, n3 As System.Xml.XmlNode
@@ -63,7 +62,6 @@ Partial Public Class CMessageUtility
             WeeklyTimer.WeeklyTimerSettingList = Nothing
             WeeklyTimer.WeeklyTimerSettingList = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
-            i = 0
             For Each n2 In wts_list
                 nd = n2
                 wts = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
@@ -76,7 +74,6 @@ Partial Public Class CMessageUtility
                 wts.OffTime.Hour = isNullStr(n2.SelectSingleNode("OffTime/Hour/text()"))
                 wts.OffTime.Minute = isNullStr(n2.SelectSingleNode("OffTime/Minute/text()"))
                 WeeklyTimer.WeeklyTimerSettingList.Add(wts.Copy())
-                i += 1
             Next
 
             '学習のON/OFF
@@ -107,7 +104,6 @@ Partial Public Class CMessageUtility
             ' read so far.
             WeeklyTimer.LearningSetting.LearningTimerList = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection
             wt = Nothing
-            i = 0
             For Each n3 In nl
                 nd = n3
                 wt = New DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Permanent.Parameter.CLearningTimer
@@ -149,7 +145,6 @@ Partial Public Class CMessageUtility
                 End If
 
                 WeeklyTimer.LearningSetting.LearningTimerList.Add(wt.Copy())
-                i += 1
             Next
 
             Return True
