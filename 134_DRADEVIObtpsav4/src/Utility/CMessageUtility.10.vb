@@ -490,7 +490,7 @@ Namespace Utility
                         ElseIf "FelicaPrivate".Equals(_CardType) Then
                             iMaxDataLenth = 16
                         ElseIf "Multiple".Equals(_CardType) Then
-                            iMaxDataLenth = Integer.MaxValue
+                            iMaxDataLenth = 0
                         ElseIf "Android".Equals(_CardType) Then
                             iMaxDataLenth = 16
                         Else
@@ -533,7 +533,7 @@ Namespace Utility
                         AuthData2 = xmlDoc.SelectSingleNode("//AuthData2/text()").Value
                         Dim num2() As Byte = System.Convert.FromBase64String(AuthData2)
                         If iMaxDataLenth <> 0 Then
-                            ReDim Preserve num(iMaxDataLenth - 1)
+                            ReDim Preserve num2(iMaxDataLenth - 1)
                         End If
                         If "ExtraCardType_117".Equals(_CardType) Then   '1.4.703.0 fix for uCode
                             AuthData2 = byteArrayToString(num2)
