@@ -74,6 +74,9 @@ Partial Public Class CMessageUtility
         Try
             'Open file
             Fstrm = New FileStream(fileName, FileMode.Open)
+            If userInfo.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.ExtraCardType Then
+                DataSize = CInt(Math.Min(Fstrm.Length, DataSize))
+            End If
             ReDim CountBuf(DataSize - 1)
             ' CountBuf is not trimmed to RW_Size. A shorter file leaves trailing zero bytes in
             ' AuthData. A type missing from the Select above leaves DataSize at 0, and CountBuf is
