@@ -375,6 +375,7 @@ Namespace Utility
             Catch ex As Exception
                 ' Any failure returns "", including a NullReferenceException from a subtree that
                 ' the chosen AuthDataType expects. Callers must treat an empty string as failure.
+                System.Diagnostics.Trace.TraceError(cFunctionName & ": " & ex.ToString())
                 Return ""
             Finally
                 If Writer IsNot Nothing Then
