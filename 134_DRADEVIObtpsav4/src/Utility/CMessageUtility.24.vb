@@ -495,9 +495,8 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Device.Address.CProgramKey.GetSmimePackageHeader(False))
 
             For i As Integer = 0 To SMimeList.Count - 1
-                ' The match ignores case, but AddressType must not be Nothing. A Nothing value
-                ' throws, and the whole call returns False.
-                If SMimeList(i).AddressType.ToUpper.Equals("PROGRAMKEY".ToUpper) Then
+                ' The match ignores case. Entries whose AddressType is Nothing are skipped.
+                If Not SMimeList(i).AddressType Is Nothing AndAlso SMimeList(i).AddressType.ToUpper.Equals("PROGRAMKEY".ToUpper) Then
                     ' Entries with no matching program key are skipped, and keys stay contiguous
                     ' from 1.
                     oProgramKey = oProgramKeyCollection.ItemByKeyNo(SMimeList(i).AddressNo)
