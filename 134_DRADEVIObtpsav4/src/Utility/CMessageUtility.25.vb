@@ -646,6 +646,9 @@ Namespace Utility
                 ' An empty list is filled with ten entries so indexes 0 to 9 exist. A list that
                 ' already holds entries is used as it is.
                 If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New Permanent.Parameter.CDiscriminationCodeList
+                    End If
                     For i As Integer = 0 To 9
                         target.Ssfc.DiscriminationCodeList.Add(New Permanent.Parameter.CDiscriminationCodeinf())
                     Next
