@@ -247,6 +247,7 @@ Partial Public Class CMessageUtility
                 End If
 
             End If
+            Return True
         Catch ex As Exception
 
         End Try
