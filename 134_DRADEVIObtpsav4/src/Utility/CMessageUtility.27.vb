@@ -124,7 +124,7 @@ Partial Public Class CMessageUtility
 						' written at most once.
 						If oUserInfo.HasAuthData(deviceCardType2, "") Then
 							'Cardもしくは、の上の段でBiometricを書き込むことにしているので、ここではBiometric以外が来ることにる
-							objWriter.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sAuthDataType, deviceAuthType, sBioType, True)))
+							objWriter.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord("CardAuth", deviceCardType2, "", True)))
 							lNum += 1
 							htIDTable(lNum) = oUserInfo.AuthUserSetting.UserName
 						End If
