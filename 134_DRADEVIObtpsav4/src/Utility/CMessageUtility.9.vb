@@ -372,7 +372,7 @@ Namespace Utility
                         ' These paths also search the whole document, not only inside xnTsiCfg2.
                         Tsi.TsiConfiguration2.Enable = xmlData.SelectSingleNode("//TsiConfiguration2/Enable/text()", nmspcMngr).Value
                         Tsi.TsiConfiguration2.NotExistSpecifiedBox = xmlData.SelectSingleNode("//TsiConfiguration2/NotExistSpecifiedBox/text()", nmspcMngr).Value
-                        Tsi.TsiConfiguration2.PrintAfterReceived = xmlData.SelectSingleNode("//TsiConfiguration2/PrintAfterReceived/text()", nmspcMngr).Value
+                        Tsi.TsiConfiguration2.PrintAfterReceived = xmlData.SelectSingleNode("//TsiConfiguration2/PrintAfterReceived", nmspcMngr).InnerText
                         Dim xnTsiCfg2List As XmlNodeList = xmlData.SelectNodes("//TsiConfiguration2/TsiList/Tsi")
                         ' A fresh collection is assigned so entries from this message are never
                         ' appended to an earlier list.
