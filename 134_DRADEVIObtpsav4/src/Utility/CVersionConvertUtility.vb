@@ -23,8 +23,8 @@ Namespace Utility
             Try
                 ' The copy must be taken before the clearing below, because every kept value is
                 ' restored from it. SendMode itself is never cleared, so the Select Case still
-                ' sees the incoming mode. Any exception ends the conversion without a report, and
-                ' target keeps only the steps done before it.
+                ' sees the incoming mode. Any exception ends the conversion and is passed to the
+                ' caller, and target keeps only the steps done before it.
                 Dim sourceAbbr As CAbbr = target.Copy
 
                 target.SendConfiguration.AddressInfo.AbbrNo = Nothing
@@ -95,6 +95,7 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
+                Throw
             Finally
 
             End Try
@@ -247,7 +248,7 @@ Namespace Utility
                 End If
 
                 If target.IsEnableCommunicationSetting Then
-                    target.SendConfiguration.NotificationMode = sourceKey.SendConfiguration.NotificationMode.Copy()
+                    If sourceKey.SendConfiguration.NotificationMode IsNot Nothing Then target.SendConfiguration.NotificationMode = sourceKey.SendConfiguration.NotificationMode.Copy()
                     target.SendConfiguration.EmailInfo = sourceKey.SendConfiguration.EmailInfo.Copy()
                 End If
 
@@ -308,8 +309,8 @@ Namespace Utility
                         target.ScanConfiguration.OriginalSize = sourceKey.ScanConfiguration.OriginalSize.Copy()
                         ' With automatic size detection on, the explicit Dimension, SizeCode and
                         ' FeedDirection are dropped. Bind below works the same way with Direction,
-                        ' Enable and Value.
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' Enable and Value. A missing AutoInfo counts as not automatic.
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -323,7 +324,7 @@ Namespace Utility
                         target.ScanConfiguration.OutputPageMode = sourceKey.ScanConfiguration.OutputPageMode
                         target.ScanConfiguration.OriginalErase = sourceKey.ScanConfiguration.OriginalErase.Copy()
                         target.ScanConfiguration.Bind = sourceKey.ScanConfiguration.Bind.Copy()
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -340,22 +341,22 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.DateStamp = sourceKey.PrintConfiguration.TextPrintInfo.DateStamp.Copy()
                     target.PrintConfiguration.TextPrintInfo.PageStamp = sourceKey.PrintConfiguration.TextPrintInfo.PageStamp.Copy()
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = sourceKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy()
-                    ' A stamp that is off, or has an empty Enable, is cleared completely and left
+                    ' A stamp that is off, or has an empty or missing Enable, is cleared completely and left
                     ' with only Enable set to the off value. HeaderFooterStamp uses "Off" as that
                     ' value, while the other three use "false".
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
@@ -572,6 +573,7 @@ Namespace Utility
             If targetAuth.DeviceAuthMethod.Equals("None") Then
                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                 sourceAuth.BiometricAuthSetting = New CBiometricAuthSetting
+                sourceAuth.DeviceAuthMethod = "None"
             ElseIf Not targetAuth.DeviceAuthMethod.Equals(sourceAuth.DeviceAuthMethod) Then
                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                 sourceAuth.BiometricAuthSetting = New CBiometricAuthSetting
