@@ -302,8 +302,8 @@ Namespace SdkLibV50.ComSequence
                                 "Common.Function.AuthRestore"))
 
             ' Connect, login and the support-function read fail before the Try below. On these
-            ' paths the Finally block does not run, so there is no lock release, no logout and no
-            ' log footer.
+            ' paths the Finally block does not run, so there is no lock release and no log footer;
+            ' a failed support-function read logs out and closes the logger itself.
             If Not Connect(m_DeviceManagementInfo) Then
                 Me.LastError = ESDKLIBERROR.CONNECT
                 Return False
@@ -325,6 +325,8 @@ Namespace SdkLibV50.ComSequence
 
             If Not GetDeviceInfo_SupportFunction() Then ' Delegate Layer - 02
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Logout()    'Delegate Layer - 02
+                myLogger.Close()
                 Return False
             End If
 
@@ -641,7 +643,9 @@ Namespace SdkLibV50.ComSequence
 
                 '########## リストア処理 ##########
 
-                File.Delete(strReZipFileName)
+                If blnRemoveFile Then
+                    File.Delete(strReZipFileName)
+                End If
 
                 '機器から情報取得(再読み込み)
                 blnRet = GetAuthData()
