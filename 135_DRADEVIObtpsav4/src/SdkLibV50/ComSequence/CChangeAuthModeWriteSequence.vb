@@ -147,12 +147,14 @@ Public Class CChangeAuthModeWriteSequence
                 Return False
             End If
 
-            ' A full audit log ends the run after the error dialog is shown. LastError is not set
+            ' A full audit log ends the run after the error dialog is shown. LastError is set
             ' on this path.
             If auditLogStatus = EAuditLogStatus.Full Then
                 Dim msgbox As New CMessageBox
-                progressResume()
+                progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                progressResume()
+                LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
             ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                 Dim msgbox As New CMessageBox
@@ -500,6 +502,9 @@ Public Class CChangeAuthModeWriteSequence
             Return True
 
         Catch ex As Exception
+            If LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR Then
+                LastError = CSdkSequence.ESDKLIBERROR.SET_AUTHSETTING
+            End If
 
         Finally
 
