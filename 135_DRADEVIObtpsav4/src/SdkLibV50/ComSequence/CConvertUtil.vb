@@ -17,7 +17,8 @@ Namespace SdkLibV50.ComSequence
             Dim result As New BackupV50.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+            Dim accessPermissionList As BackupV50.MfpData.DeviceManagement.CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
+            result.AccessPermissionList = If(accessPermissionList Is Nothing, Nothing, accessPermissionList.Copy)
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName
