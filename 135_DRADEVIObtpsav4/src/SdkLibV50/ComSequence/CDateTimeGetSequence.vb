@@ -67,9 +67,11 @@ Namespace SdkLibV50.ComSequence
             ' A rate of 100 is reported at once, before the device is replaced and before TakEnd.
             RaiseEvent NextProgress(100)
 
-            ' This replaces any device set earlier through Device. A TakEnd handler reading Device
-            ' gets this new instance, not the earlier one.
-            m_targetDevice = New CDevice
+            ' A new device is created only when none was set earlier through Device. A TakEnd
+            ' handler reading Device gets the device set earlier, if any.
+            If m_targetDevice Is Nothing Then
+                m_targetDevice = New CDevice
+            End If
 
             ' This is raised last, after the device swap, so handlers see the final state.
             RaiseEvent TakEnd()
