@@ -579,9 +579,8 @@ Namespace SdkLibV50.ComSequence
                 ' ロックキーが入手できているか確認
                 If m_LockKey Is Nothing OrElse "".Equals(m_LockKey) Then
                     ' An ACK without a usable key is treated as failure. m_Fault was not set by
-                    ' this call here, so it holds an earlier fault or Nothing. Nothing makes this
-                    ' line throw, and the Catch returns False without logging.
-                    log("EnterDeviceLock", False, m_Fault.detail.Result.ErrorDetails)
+                    ' this call here, so no fault details are logged with it.
+                    log("EnterDeviceLock", False)
                     Return False
                 End If
 
