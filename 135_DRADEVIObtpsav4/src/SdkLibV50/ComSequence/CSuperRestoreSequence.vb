@@ -234,7 +234,7 @@ Public Class CSuperRestoreSequence
                              "</AppReqChangeUserBoxOwner>", _
                              m_AuthKey, _
                              m_LockKey, _
-                             box.CreateInf.UserName, _
+                             System.Security.SecurityElement.Escape(box.CreateInf.UserName), _
                              String.Format("<ServerIndex>{0}</ServerIndex>", server_index.ToString), _
                              box.BoxID)
 
@@ -255,7 +255,7 @@ Public Class CSuperRestoreSequence
                              "</AppReqChangeUserBoxOwner>", _
                              m_AuthKey, _
                              m_LockKey, _
-                             box.CreateInf.UserName, _
+                             System.Security.SecurityElement.Escape(box.CreateInf.UserName), _
                              "", _
                              box.BoxID)
 
@@ -425,7 +425,7 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     progressResume()
                     LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                 Else
                     'OKならデータ取り込み
                     m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -498,7 +498,7 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     progressResume()
                     LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                 Else
                     'OKならデータ取り込み
                     m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -509,7 +509,7 @@ Public Class CSuperRestoreSequence
                 If Not Login() Then
                     LastError = ESDKLIBERROR.LOGIN
                     m_result = False
-                    RaiseEvent TaskEnd()
+                    Exit Sub
                 End If
             End If
             ' The configured pause follows login, and the Finally block pauses again around
@@ -521,7 +521,7 @@ Public Class CSuperRestoreSequence
             If Not GetDeviceInfo_SupportFunction() Then
                 LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
-                RaiseEvent TaskEnd()
+                Exit Sub
             End If
             'デバイスロックを取得
             If Not EnterDeviceLock() Then
