@@ -55,12 +55,13 @@ Namespace SdkLibV50.PublicInterface
     Public Sub Execute()
 
       'キャンセル可能なフォーム
-      Dim frm As New FCommonProgress
+      Using frm As New FCommonProgress
       '実行オブジェクトの設定
       frm.ComExecutable = m_ComExecutable
       System.Windows.Forms.Application.DoEvents()
       ' Blocks until the dialog closes, after which the result properties hold this run's outcome.
       frm.ShowDialog(m_ParentForm)
+      End Using
 
     End Sub
 
