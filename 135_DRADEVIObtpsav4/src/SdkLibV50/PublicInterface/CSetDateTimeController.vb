@@ -56,12 +56,13 @@ Namespace SdkLibV50.PublicInterface
     Public Sub Execute()
 
       'キャンセル可能なフォーム
-      Dim frm As New FCommonProgress
-      '実行オブジェクトの設定
-      frm.ComExecutable = m_ComExecutable
-      System.Windows.Forms.Application.DoEvents()
-      ' A Nothing owner is allowed, and the dialog then has no explicit owner.
-      frm.ShowDialog(m_ParentForm)
+      Using frm As New FCommonProgress
+        '実行オブジェクトの設定
+        frm.ComExecutable = m_ComExecutable
+        System.Windows.Forms.Application.DoEvents()
+        ' A Nothing owner is allowed, and the dialog then has no explicit owner.
+        frm.ShowDialog(m_ParentForm)
+      End Using
 
     End Sub
 
