@@ -53,10 +53,10 @@ Namespace V30tov52.UserAuth
             With destList
 
                 '*** TrackInfoObj  Start Index
-                If (intStartIndex < .Count - 1) Then
-                    ' The scan runs only when intStartIndex is below the last index. With five
-                    ' items, a start of 3 scans items 3 and 4, while a start of 4 or more scans
-                    ' nothing and the method returns 0.
+                If (intStartIndex < .Count) Then
+                    ' The scan runs only when intStartIndex is a valid index. With five
+                    ' items, a start of 3 scans items 3 and 4, a start of 4 scans item 4, while a
+                    ' start of 5 or more scans nothing and the method returns 0.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
