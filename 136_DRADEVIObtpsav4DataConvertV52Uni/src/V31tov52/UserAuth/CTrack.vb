@@ -45,7 +45,7 @@ Namespace V31tov52.UserAuth
             With destList
 
                 ' StartIndex より後で未使用のデータを検索
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intWkIndex = intStartIndex To .Count - 1
                         ' A slot flagged Add or Init counts as free, and its index is recorded in
                         ' order, so index(n) is the n-th free slot at or after intStartIndex.
