@@ -33,7 +33,7 @@ Namespace V322tov52.UserAuth
 
 			With destList
 				' -- Prepare ---------------------------------------------------
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					' Searching index of Add/Edit item 
 					For Index = intStartIndex To .Count - 1
 						Select Case .Item(Index).EditFlag
