@@ -39,9 +39,9 @@ Namespace V32tov52.UserAuth
             Dim currentCount As Integer = 0
 
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
+                ' Nothing is written and 0 is returned unless intStartIndex is at or below the last
                 ' destination index.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             'ADD, UPDATE
@@ -69,6 +69,7 @@ Namespace V32tov52.UserAuth
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If currentCount >= intCount Then Exit For
                                     ' The existing destination object is updated in place, so the
                                     ' collection entry keeps its identity.
                                     ConvertItem(objItem, .Item(arrIndex(currentCount)))
