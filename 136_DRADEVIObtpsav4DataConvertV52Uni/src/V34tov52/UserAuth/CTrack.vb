@@ -66,11 +66,12 @@ Namespace V34tov52.UserAuth
                     If intCnt > 0 Then
                         Dim source As SourceUserAuth.CTrackInfo
                         ' Each source entry flagged Add, Update or Delete takes the next collected
-                        ' slot in order, so the first such entry lands in the lowest collected
+                        ' slot in order while slots remain, so the first such entry lands in the lowest collected
                         ' index. Entries with any other flag consume no slot.
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case SourceCommon.CEnumDefine.EEditFlag.Appended, SourceCommon.CEnumDefine.EEditFlag.Modified, SourceCommon.CEnumDefine.EEditFlag.Deleted
+                                    If intDelCnt >= intCnt Then Exit For
                                     ConvertItem(source, .Item(aryIndex(intDelCnt)))
                                     intDelCnt += 1
                                 Case Else
