@@ -149,8 +149,8 @@ Namespace V40tov52.UserAuth
                                         If i < 19 Then
                                             ' At most 19 domain entries are added (i from 0 to
                                             ' 18), so together with the primary entry the list
-                                            ' holds up to 20 real entries. Each keeps the Index
-                                            ' copied from its source item. Example: three domains
+                                            ' holds up to 20 real entries. Each takes its source
+                                            ' item's Index plus one. Example: three domains
                                             ' give intRemainCount 2 + 3 = 5.
                                             .AuthenticationServerInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Item(i)))
                                             intRemainCount += 1
@@ -393,7 +393,7 @@ Namespace V40tov52.UserAuth
             Dim objDest As New DataObjectV52.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 
             With objDest
-                .Index = source.Index
+                .Index = (CInt(source.Index) + 1).ToString()
 
                 .IsEntryInfo = DataConvertV52.UnityToUnity.V40tov52.Common.CCommon.ChengeBoolean(source.Entry)
 
