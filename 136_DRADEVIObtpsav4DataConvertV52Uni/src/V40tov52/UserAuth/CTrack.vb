@@ -68,6 +68,7 @@ Public Class CTrack
                         ' Only NoEdit, Add and IsDefault source items are written, filling the
                         ' slots in order. The first such item goes to slot 1 and the second to
                         ' slot 3. Other source items neither use a slot nor count.
+                        If i >= intNewLength Then Exit For
                         Select Case sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
