@@ -59,6 +59,7 @@ Namespace V421tov52.UserAuth
 							Select Case source.EditFlag
 								Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, V421.Device.Common.CEnumDefine.EEditFlag.Modified _
 								, V421.Device.Common.CEnumDefine.EEditFlag.Deleted
+									If i >= c Then Exit For
 									ConvertItem(source, .Item(intTargetIndex(i)))
 									i += 1
 								Case Else
