@@ -69,6 +69,7 @@ Public Class CTrack
 
                 'A1-Set destination items from source
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
+                    If sourceListLength >= destLength Then Exit For
                     If (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended) OrElse _
                     (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified) OrElse _
                     (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered) Then
