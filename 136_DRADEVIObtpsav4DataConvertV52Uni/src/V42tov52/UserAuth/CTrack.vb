@@ -34,7 +34,7 @@ Namespace V42tov52.UserAuth
 
             With destList
                 'EditFlag=NEW, UPDATE のものだけ、ローカルインデックスキー順のテーブルを作る
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Example: with intStartIndex 2, Count 6, and entries 3 and 5 marked NEW, the
                     ' table becomes {3, 5} and j is 2.
                     For i = intStartIndex To .Count - 1
