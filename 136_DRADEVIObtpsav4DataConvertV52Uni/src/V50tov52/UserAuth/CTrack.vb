@@ -45,6 +45,7 @@ Namespace V50tov52.UserAuth
                         For Each source As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intDestCount >= intEditFlagCount Then Exit For
                                     ' The return value is ignored because the existing destination
                                     ' object is filled in place.
                                     ConvertItem(CType(source, DataObjectV50.Device.UserAuth.CTrackInfo), .Item(intEditFlag(intDestCount)))
