@@ -59,6 +59,7 @@ Public Class CTrack
                 ' If no free or added slot is found, no source item is copied and 0 is returned.
                 If intTargetIndex > 0 Then
                     For Each cTrackInfo As DataObjectV511s.Device.UserAuth.CTrackInfo In sourceList
+                        If maxCount >= intTargetIndex Then Exit For
                         Select Case cTrackInfo.EditFlag
                             ' Only these source flags are copied. Items with any other flag are
                             ' skipped and use up no slot.
