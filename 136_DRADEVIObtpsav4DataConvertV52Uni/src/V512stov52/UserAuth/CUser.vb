@@ -50,9 +50,9 @@ Namespace V512stov52.UserAuth
 			Dim count As Integer = 0
 
 			With destList
-				' Scanning runs only when intStartIndex is below .Count - 1. Otherwise no item is
+				' Scanning runs only when intStartIndex is below .Count. Otherwise no item is
 				' written and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					For i = intStartIndex To .Count - 1
 
 						'Edit区分による設定
