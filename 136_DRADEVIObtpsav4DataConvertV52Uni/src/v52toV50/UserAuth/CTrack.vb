@@ -31,7 +31,7 @@ Namespace v52toV50.UserAuth
             Dim listCount As Integer = 0    'リストカウント
 
             '更新（新規登録を含まない）データのvFinのインデックス番号を記憶する
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only entries flagged Add or Update become targets. Their indices are kept in
                     ' list order, e.g. flags [Update, None, Add] from index 0 give bufList = {0,
@@ -169,7 +169,7 @@ Namespace v52toV50.UserAuth
                     .LimitOn = source.BoxNumberLimit.LimitOn
                     .LimitValue = source.BoxNumberLimit.LimitValue
                 End With
-                With source.FunctionLimit
+                With .FunctionLimit
                     .IsEnableBox = source.FunctionLimit.IsEnableBox
                     .IsEnableScanToUsb = source.FunctionLimit.IsEnableScanToUsb
                     .EnableAddressManualInput = source.FunctionLimit.EnableAddressManualInput
