@@ -78,13 +78,20 @@ Public Class CLocalIpInfo
                         CLogger.WriteLog("CLocalIpInfo Init() ipv4Properties.Mtu : " + ipv4Properties.Mtu.ToString())
                         ' For example, adapters with IPv4 index 12 and then 7 leave DeviceIndex at
                         ' 7, with that adapter's details.
-                        If ipv4Properties.Index < CurrentDeviceIndex Then
+                        Dim ipv4Address As UnicastIPAddressInformation = Nothing
+                        For Each unicastAddress As UnicastIPAddressInformation In properties.UnicastAddresses
+                            If unicastAddress.Address.AddressFamily = Sockets.AddressFamily.InterNetwork Then
+                                ipv4Address = unicastAddress
+                                Exit For
+                            End If
+                        Next
+                        If ipv4Address IsNot Nothing AndAlso ipv4Properties.Index < CurrentDeviceIndex Then
                             CurrentDeviceIndex = ipv4Properties.Index
                             DeviceIndex = CurrentDeviceIndex
-                            ' When an adapter has several addresses, only the first unicast
+                            ' When an adapter has several addresses, only the first IPv4 unicast
                             ' address and the first gateway are taken.
-                            IPAddress = properties.UnicastAddresses(0).Address.ToString
-                            Subnet = properties.UnicastAddresses(0).IPv4Mask.ToString
+                            IPAddress = ipv4Address.Address.ToString
+                            Subnet = ipv4Address.IPv4Mask.ToString
                             MACAddress = GetMacAddress(adapter.GetPhysicalAddress)
                             ' An adapter without a gateway yields an empty string rather than
                             ' Nothing.
