@@ -276,9 +276,9 @@ Public Class CSetIpv6Setting
                                 WriteLog("CSetIpv6Setting Execute() Exception ex.HResult : " & ex.HResult)
                                 WriteLog("CSetIpv6Setting Execute() Exception ex.Source : " & ex.Source)
                                 WriteLog("CSetIpv6Setting Execute() Exception ex.TargetSite.Name : " & ex.TargetSite.Name)
-                                For Each entry As KeyValuePair(Of String, String) In ex.Data
-                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Key : " & entry.Key)
-                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Value : " & entry.Value)
+                                For Each entry As System.Collections.DictionaryEntry In ex.Data
+                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Key : " & Convert.ToString(entry.Key))
+                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Value : " & Convert.ToString(entry.Value))
                                 Next
 
                                 Dim innerEx As Exception = ex.InnerException
@@ -292,9 +292,9 @@ Public Class CSetIpv6Setting
                                     WriteLog("CSetIpv6Setting Execute() Exception exception.Source : " & innerEx.Source)
                                     WriteLog("CSetIpv6Setting Execute() Exception exception.TargetSite.Name : " & innerEx.TargetSite.Name)
 
-                                    For Each entry As KeyValuePair(Of String, String) In innerEx.Data
-                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Key : " & entry.Key)
-                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Value : " & entry.Value)
+                                    For Each entry As System.Collections.DictionaryEntry In innerEx.Data
+                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Key : " & Convert.ToString(entry.Key))
+                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Value : " & Convert.ToString(entry.Value))
                                     Next
                                 End If
 
@@ -310,9 +310,9 @@ Public Class CSetIpv6Setting
                                 WriteLog("CSetIpv6Setting Execute() Exception ex.HResult : " & ex.HResult)
                                 WriteLog("CSetIpv6Setting Execute() Exception ex.Source : " & ex.Source)
                                 WriteLog("CSetIpv6Setting Execute() Exception ex.TargetSite.Name : " & ex.TargetSite.Name)
-                                For Each entry As KeyValuePair(Of String, String) In ex.Data
-                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Key : " & entry.Key)
-                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Value : " & entry.Value)
+                                For Each entry As System.Collections.DictionaryEntry In ex.Data
+                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Key : " & Convert.ToString(entry.Key))
+                                    WriteLog("CSetIpv6Setting Execute() Exception entry.Value : " & Convert.ToString(entry.Value))
                                 Next
                                 Dim innerEx As Exception = ex.InnerException
                                 If innerEx Is Nothing Then
@@ -326,9 +326,9 @@ Public Class CSetIpv6Setting
                                     WriteLog("CSetIpv6Setting Execute() Exception exception.HResult : " & innerEx.HResult)
                                     WriteLog("CSetIpv6Setting Execute() Exception exception.Source : " & innerEx.Source)
                                     WriteLog("CSetIpv6Setting Execute() Exception exception.TargetSite.Name : " & innerEx.TargetSite.Name)
-                                    For Each entry As KeyValuePair(Of String, String) In innerEx.Data
-                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Key : " & entry.Key)
-                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Value : " & entry.Value)
+                                    For Each entry As System.Collections.DictionaryEntry In innerEx.Data
+                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Key : " & Convert.ToString(entry.Key))
+                                        WriteLog("CSetIpv6Setting Execute() Exception exception entry.Value : " & Convert.ToString(entry.Value))
                                     Next
                                 End If
                             End Try
@@ -352,9 +352,9 @@ Public Class CSetIpv6Setting
             WriteLog("CSetIpv6Setting Execute() Exception main ex.HResult : " & ex.HResult)
             WriteLog("CSetIpv6Setting Execute() Exception main ex.Source : " & ex.Source)
             WriteLog("CSetIpv6Setting Execute() Exception main ex.TargetSite.Name : " & ex.TargetSite.Name)
-            For Each entry As KeyValuePair(Of String, String) In ex.Data
-                WriteLog("CSetIpv6Setting Execute() Exception main entry.Key : " & entry.Key)
-                WriteLog("CSetIpv6Setting Execute() Exception main entry.Value : " & entry.Value)
+            For Each entry As System.Collections.DictionaryEntry In ex.Data
+                WriteLog("CSetIpv6Setting Execute() Exception main entry.Key : " & Convert.ToString(entry.Key))
+                WriteLog("CSetIpv6Setting Execute() Exception main entry.Value : " & Convert.ToString(entry.Value))
             Next
             Return False
         Finally
