@@ -485,9 +485,10 @@ Public Class CAbbr
         , "Furigana" _
         , "Language" _
         }
-        ' Exporting overwrites this entry's AddressKind with "Public" before the columns are read.
-        ' The AddressKind column therefore always reads "Public", and the entry keeps that value
-        ' after the call.
+        ' Exporting sets this entry's AddressKind to "Public" while the columns are read.
+        ' The AddressKind column therefore always reads "Public", and the entry's own value is
+        ' put back after the columns are read.
+        Dim savedAddressKind As String = Me.AddressKind
         Me.AddressKind = "Public"
         For i As Integer = 0 To pathList.Length - 1
             Dim path As String = pathList(i)
@@ -496,6 +497,7 @@ Public Class CAbbr
                 mystr.Append(vbTab)
             End If
         Next
+        Me.AddressKind = savedAddressKind
 
         Return mystr.ToString
     End Function
