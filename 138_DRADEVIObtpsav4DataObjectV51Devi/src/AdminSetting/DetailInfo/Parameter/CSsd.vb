@@ -75,6 +75,7 @@ Namespace AdminSetting.DetailInfo.Parameter
 					Return SsdTypeEnum.Ssd1G
 				End If
 			End If
+			Return SsdTypeEnum.SsdNothing
 		End Function
 		
 		#End Region
