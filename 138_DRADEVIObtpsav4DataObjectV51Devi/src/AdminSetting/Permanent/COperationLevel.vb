@@ -369,7 +369,7 @@ Public Class COperationLevel
                 Return False
             ElseIf Me.IsOverlayLock.Equals(.IsOverlayLock) = False Then
                 Return False
-            ElseIf Me.IsAddressLock.Equals(.IsAddressLock) = False Then
+            ElseIf String.Equals(AddressLockText(Me.AddressLock), AddressLockText(.AddressLock)) = False Then
                 Return False
             ElseIf Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) = False Then
                 Return False
@@ -393,6 +393,23 @@ Public Class COperationLevel
         ' Reached only when every compared field matched.
         Return True
 
+    End Function
+
+    ''' <summary>
+    ''' Scan/Fax Address lock の比較用テキスト
+    ''' </summary>
+    ''' <param name="value">AddressLock の値</param>
+    ''' <returns>Boolean として読める値はその表記、それ以外は元の値</returns>
+    ''' <remarks></remarks>
+    Private Shared Function AddressLockText(ByVal value As String) As String
+        If value = Nothing Then
+            Return Boolean.FalseString
+        End If
+        Try
+            Return CBool(value).ToString()
+        Catch ex As InvalidCastException
+            Return value
+        End Try
     End Function
 
     ''' <summary>
