@@ -87,8 +87,9 @@ Namespace UserAuth
                     ' Tracks whose ID is not numeric are skipped instead of being converted. The
                     ' first match is returned, so "007" and "7" both match 7. The result is
                     ' Nothing when nothing matches.
+                    Dim parsedID As Integer
                     If IsNumeric(Me.Item(index).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me.Item(index).TrackSetting.TrackID) = [TrackID] Then
+                        If Integer.TryParse(Convert.ToString(Me.Item(index).TrackSetting.TrackID), parsedID) AndAlso parsedID = [TrackID] Then
                             Return (Me.Item(index))
                         End If
                     End If
