@@ -31,8 +31,7 @@ Namespace V322toV30
         ''' <returns>Thông tin dữ liệu của máy sử dụng phiên bản V30</returns>
         Public Shared Function DataDataToV30(ByVal _DeviceData As DataObjectV322.Device.CDeviceData) As v3.DataObjectV30.Device.CDeviceData
             Dim _ReturnValue As New v3.DataObjectV30.Device.CDeviceData
-            ' Any exception raised below is caught and discarded, and the caller gets back
-            ' whatever was filled in before the failure.
+            ' Any exception raised below is passed on to the caller.
             Try
                 ' Address is always created, so the result's Address is never Nothing.
                 ' Authentication stays unset when the source has none.
@@ -51,7 +50,7 @@ Namespace V322toV30
                 If _DeviceData.Authentication IsNot Nothing Then
                     _ReturnValue.Authentication = New v3.DataObjectV30.Device.CAuthentication
                     ' AuthSetting is converted without a Nothing check. If this throws, the Catch
-                    ' below absorbs it, and UserCollection and TrackCollection stay unset.
+                    ' below passes it on to the caller.
                     _ReturnValue.Authentication.AuthSetting = V322toV30.UserAuth.CAuthSetting.ConvertItem(_DeviceData.Authentication.AuthSetting, Nothing)
                     If _DeviceData.Authentication.UserCollection IsNot Nothing Then
                         _ReturnValue.Authentication.UserCollection = V322toV30.UserAuth.CUser.CreateCollection(_DeviceData.Authentication.UserCollection)
@@ -61,6 +60,7 @@ Namespace V322toV30
                     End If
                 End If
             Catch ex As Exception
+                Throw
             End Try
             Return _ReturnValue
         End Function
