@@ -42,9 +42,9 @@ Namespace V322toV40.UserAuth
             Dim intEditFlagCount As Integer = 0
             Dim intSearchCount As Integer = 0
 
-            ' Nothing is applied and 0 is returned unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is applied and 0 is returned unless intStartIndex is at or below the last
+            ' index of destList.
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in order, the indexes of destination items from intStartIndex on that
                 ' are marked modified or deleted. Updates may only go to these slots.
                 For i = intStartIndex To destList.Count - 1
