@@ -49,7 +49,7 @@ Public Class CAbbr
         With destList
 
             'コピー元格納
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For idx = intStartIndex To .Count - 1
                     Select Case destList.Item(idx).EditFlag
                         Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
