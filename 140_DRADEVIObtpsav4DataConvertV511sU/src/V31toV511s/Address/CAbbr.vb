@@ -66,9 +66,9 @@ Namespace V31toV511s.Address
             '***********************************************************************
             With destList
 
-                ' Work is done only when intStartIndex is below the last index of destList.
+                ' Work is done only when intStartIndex is at or below the last index of destList.
                 ' Otherwise nothing is touched and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
 
                     '-------------------------------------------------------------------
                     'Listの項目数分処理を繰り返す
