@@ -50,9 +50,9 @@ Public Class CUser
         Dim index As Integer = 0
 
         With destList
-            ' Nothing is moved unless intStartIndex is below Count - 1. With 5 entries, start
-            ' index 3 qualifies but 4 does not, and the function returns 0.
-            If (intStartIndex < .Count - 1) Then
+            ' Nothing is moved unless intStartIndex is below Count. With 5 entries, start
+            ' index 4 qualifies but 5 does not, and the function returns 0.
+            If (intStartIndex < .Count) Then
 
                 '編集データのインデックスをスタックに格納
                 For i = intStartIndex To .Count - 1
