@@ -61,9 +61,9 @@ Namespace V32toV511s.Address
             Dim iListIndex As Integer = 0
 
             '   スタートインデックスから移動確認
-            If intStartIndex < destList.Count - 1 Then
-                ' This runs only when intStartIndex is below destList.Count - 1. With Count 5,
-                ' start indexes 0 to 3 are scanned, and 4 or higher return 0 with nothing changed.
+            If intStartIndex <= destList.Count - 1 Then
+                ' This runs only when intStartIndex is at most destList.Count - 1. With Count 5,
+                ' start indexes 0 to 4 are scanned, and 5 or higher return 0 with nothing changed.
                 For index As Integer = intStartIndex To destList.Count - 1
                     ' Destination entries already marked UPDATE or DELETED are the slots that
                     ' edited source entries may overwrite. They are recorded in ascending index
