@@ -55,7 +55,7 @@ Namespace V34toV40.UserAuth
 			Dim intMoveCount As Integer = 0
 
 			With destList
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For i = intStartIndex To (.Count - 1)
 						'登録内容を書き換える以外で編集される可能性のある項目の番号一覧を取得する(追加または更新)
 						Select Case .Item(i).EditFlag
@@ -85,6 +85,7 @@ Namespace V34toV40.UserAuth
 									' collection sees the change without the return value. The
 									' slot's Add or Update flag is replaced by the source entry's
 									' flag.
+									If intMoveCount >= intEditFlagCnt Then Exit For
 									ConvertItem(sourceInfo, .Item(intEditFlagItemList(intMoveCount)))
 
 									intMoveCount += 1
