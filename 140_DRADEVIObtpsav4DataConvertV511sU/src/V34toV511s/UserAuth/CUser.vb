@@ -34,7 +34,7 @@ Namespace V34toV511s.UserAuth
          , ByRef destList As DataObjectV511s.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer) _
          As Integer
             ' Returns the number of source entries written into destList. It returns 0 when
-            ' intStartIndex is not below Count - 1 or when no slot qualifies.
+            ' intStartIndex is not below Count or when no slot qualifies.
             Dim i As Integer
             Dim intCount As Integer = 0
             Dim intCnt2 As Integer = 0
@@ -42,7 +42,7 @@ Namespace V34toV511s.UserAuth
 
             With destList
                 '変換元から変換先へ設定されている情報分コピーを行います
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     '開始インデックスから既存のリスト項目を検索
                     For i = intStartIndex To .Count - 1
                         ' A destination slot can be reused only if its flag is NONE_EDIT or
