@@ -61,9 +61,9 @@ Namespace V40toV511s.Address
             Dim j As Integer = 0
 
             ' InvalidÇ≈Ç»Ç¢ç≈èâÇÃí∑Ç≥ÇÃí∑Ç≥Ç™ÇÕÇ¡Ç´ÇË -1 ÇµÇƒÇ‚ÇÈÇ∆ UnDefçœÇÃ 1ÇÕà≥ídÇµÇƒÇ»Ç¢
-            If intStartIndex < destList.Count - 1 Then
-                ' This loop only runs when intStartIndex is below destList.Count - 1. With Count =
-                ' 5, a start index of 4 or more writes nothing and returns 0.
+            If intStartIndex < destList.Count Then
+                ' This loop only runs when intStartIndex is below destList.Count. With Count =
+                ' 5, a start index of 5 or more writes nothing and returns 0.
                 For i = intStartIndex To destList.Count - 1
 
                     ' ïœä∑ëŒè€äO
@@ -98,9 +98,12 @@ Namespace V40toV511s.Address
                                     Continue For
                                 End If
 
-                                ' j has no bound check, so more qualifying sources than collected
-                                ' slots throws IndexOutOfRangeException. The slot object is filled
-                                ' in place, its EditFlag included.
+                                ' Once every collected slot is filled, remaining qualifying sources
+                                ' are not written. The slot object is filled in place, its
+                                ' EditFlag included.
+                                If j >= intArrayCount Then
+                                    Exit For
+                                End If
                                 ConvertItem(source, destList(intaryPointer(j)))
                                 j = j + 1
 
