@@ -46,9 +46,9 @@ Namespace V40toV511s.UserAuth
             '新しいコレクション（以後編集）
             With destList
 
-                ' Work happens only when intStartIndex is below .Count - 1. With 5 entries, start
-                ' 3 proceeds while start 4 returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Work happens only when intStartIndex is at most .Count - 1. With 5 entries, start
+                ' 4 proceeds while start 5 returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     Dim i As Integer
 
                     'get updated list.
