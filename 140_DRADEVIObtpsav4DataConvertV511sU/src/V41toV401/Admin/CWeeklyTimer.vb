@@ -23,6 +23,7 @@ Public Class CWeeklyTimer
         dest.StartDisp.RestrictTime = source.StartDisp.RestrictTime
         ' End Enable/Disable
         dest.EndDisp.RestrictDate = source.EndDisp.RestrictDate
+        dest.EndDisp.RestrictTime = source.EndDisp.RestrictTime
         ' Start Operate Time
         dest.StartPermitTime = ConvertOverTime(source.StartPermitTime, dest.StartPermitTime)
         ' End Operate Time
