@@ -195,6 +195,7 @@ Public Class ConnectSourceDevicePanel
         targetDevice.MacAddress = deviceInfo.MacAddress
         targetDevice.SysObjectId = deviceInfo.SysObjectId
         targetDevice.HostAddress = deviceInfo.HostAddress
+        Dim locked As Boolean = False
 
         ' Start Get Infomation
         Try
@@ -218,6 +219,7 @@ Public Class ConnectSourceDevicePanel
                 AddHandler .OnRunWorkerCompleted, AddressOf GetBG_RunWorkerCompleted
                 ' To check Device lock
                 RaiseEvent OnDeviceLockEvent(deviceInfo, False)
+                locked = True
                 RaiseEvent OnDeviceAccessEvent(deviceInfo, False, 0, "", "")
 
                 '  Execute
@@ -226,6 +228,7 @@ Public Class ConnectSourceDevicePanel
             End With
 
         Catch ex As Exception
+            Me.Invoke(New FailLoadProgressDelegate(AddressOf EndProgressFailure), New Object() {deviceInfo, locked, targetDevice})
         End Try
     End Sub
     Private Sub GetBG_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
@@ -333,6 +336,35 @@ Public Class ConnectSourceDevicePanel
             If Not myDev Is Nothing Then
                 RaiseEvent OnDeviceAccessEvent(myDev, True, resultCode, resultComment, "")
                 RaiseEvent OnDeviceLockEvent(myDev, True)
+            End If
+        End Try
+    End Sub
+
+    Delegate Sub FailLoadProgressDelegate(ByVal deviceInfo As CDeviceManagementInfo, ByVal locked As Boolean, ByVal device As CDevice)
+
+    Private Sub EndProgressFailure(ByVal deviceInfo As CDeviceManagementInfo, ByVal locked As Boolean, ByVal device As CDevice)
+        Try
+            For Each item As ListViewItem In ltvDeviceList.Items
+                If deviceInfo.MacAddress.Equals(Convert.ToString(item.Tag)) Then
+                    item.Text = CResourceUtility.GetResourceMessage("ConstFailureLabel")
+                End If
+            Next
+            m_DeviceList.Add(device)
+            If myRunningHush.ContainsKey(deviceInfo.MacAddress) Then
+                myRunningHush.Remove(deviceInfo.MacAddress)
+            End If
+            If myRunningHush.Count = 0 Then
+                m_WizardSetting.DeviceList = m_DeviceList
+                m_WizardSetting.MaintenanceDevice = CMaintenanceDataUtility.GetMaintenanceData(m_WizardSetting.TargetDeviceManagementInfoList, m_DeviceList)
+                m_Title = CResourceUtility.GetResourceMessage("Info_Result_Reading")
+                setEnableBotton(True)
+            End If
+        Catch ex As Exception
+
+        Finally
+            If locked Then
+                RaiseEvent OnDeviceAccessEvent(deviceInfo, True, -2, CResourceUtility.GetResourceMessage("CommonCompleteError"), "")
+                RaiseEvent OnDeviceLockEvent(deviceInfo, True)
             End If
         End Try
     End Sub
