@@ -110,9 +110,11 @@ Public Class FWizardMain
             RemoveHandler destroyPanel.OnBackEvent, AddressOf panel_onBack
             RemoveHandler destroyPanel.OnNextEvent, AddressOf panel_onNext
             RemoveHandler destroyPanel.OnButtonEnableChanged, AddressOf panel_OnButtonEnableChanged
+            RemoveHandler destroyPanel.OnChangeDeviceManagementInfo, AddressOf OnChangeDeviceManagement
             RemoveHandler destroyPanel.OnDeviceAccessEvent, AddressOf OnDeviceAccess
             RemoveHandler destroyPanel.OnDeviceLockEvent, AddressOf OnDeviceLock
             pnlClient_No.Controls.RemoveAt(0)
+            CType(destroyPanel, Control).Dispose()
         End If
 
         ' The new panel is added only after the old one is removed, so Controls(0) is always the
@@ -204,9 +206,9 @@ Public Class FWizardMain
         ' move. Otherwise the next page would get stale values.
         m_WizardSetting = currentPanel.WizardSetting
 
-        ' On the last counted page (index 4), Next ends the dialog with OK instead of loading a
-        ' panel.
-        If m_CurrentPageIndex = TOTAL_PAGE_COUNT - 1 Then
+        ' On the last counted page (index 4), or on index 5 reached through the skip, Next ends
+        ' the dialog with OK instead of loading a panel.
+        If m_CurrentPageIndex >= TOTAL_PAGE_COUNT - 1 Then
             'allow user close wizard
             m_CloseAllow = True
             Me.DialogResult = DialogResult.OK
