@@ -439,6 +439,7 @@ Partial Public Class SelectDestinationDevicePanel
         item.SubItems.Add(oCertinfo.ExternalCertificateDetails.Issuer.CommonName)
         item.SubItems.Add(oCertinfo.ExternalCertificateDetails.Subject.CommonName)
         item.SubItems.Add(oCertinfo.ValidStart.GetDateStrings() & " - " & oCertinfo.ValidEnd.GetDateStrings())
+        item.SubItems.Add(m_WizardSetting.MaintenanceDevice.TargetDeviceCollection(dataIndex).Count.ToString & "/" & m_WizardSetting.DeviceList.Count.ToString) ' 適用対象
 
         ltvDeviceList.BeginUpdate()        ' 「ビジー状態にしない
         ' All other rows are deselected so that only the new row is selected and focused.
@@ -1153,10 +1154,10 @@ Partial Public Class SelectDestinationDevicePanel
         item = ltvDeviceList.Items.Item(rowIndex)
         Call setImageIndex(item, oCertinfo)
 
-        item.SubItems.Add(GetCertTypeString(oCertinfo.CertType))
-        item.SubItems.Add(oCertinfo.ExternalCertificateDetails.Issuer.CommonName)
-        item.SubItems.Add(oCertinfo.ExternalCertificateDetails.Subject.CommonName)
-        item.SubItems.Add(oCertinfo.ValidStart.GetDateStrings() & " - " & oCertinfo.ValidEnd.GetDateStrings())
+        item.SubItems.Item(1).Text = GetCertTypeString(oCertinfo.CertType)
+        item.SubItems.Item(2).Text = oCertinfo.ExternalCertificateDetails.Issuer.CommonName
+        item.SubItems.Item(3).Text = oCertinfo.ExternalCertificateDetails.Subject.CommonName
+        item.SubItems.Item(4).Text = oCertinfo.ValidStart.GetDateStrings() & " - " & oCertinfo.ValidEnd.GetDateStrings()
 
         If (m_WizardSetting.MaintenanceDevice.DataSync(dataIndex)) Then
             item.SubItems.Item(5).Text = CResourceUtility.GetResource("EditStatus_APPEND")
