@@ -515,7 +515,10 @@ Public Class WriteCertDataResult
                 Me.ltvDeviceList.Focus()
             End If
         Catch ex As Exception
-
+            If myRunningHush.Count = 0 Then
+                setEnableBotton(True)
+            End If
+            CMessageBox.ShowError(ex.Message)
         Finally
             ' Skipped when no row matched this MAC. Finally makes the release events fire even if
             ' the update above throws.
