@@ -61,7 +61,7 @@ Namespace Library
         Public Shared Function ShowFileSaveDialog(ByVal fileType As EFileType, ByVal _parent As System.Windows.Forms.Form) As String
             Dim openFileDialog As New Windows.Forms.SaveFileDialog
             Dim selectedFile As String = ""
-            ' Exceptions are swallowed, so a failure returns an empty string, the same as Cancel.
+            ' A failure shows an error message and returns an empty string, the same as Cancel.
             Try
                 ' initialize
                 openFileDialog.DefaultExt = ".psa"
@@ -77,6 +77,7 @@ Namespace Library
                 ' post process
                 selectedFile = openFileDialog.FileName
             Catch ex As Exception
+                ShowError(ex.Message)
             Finally
                 ' Finally also runs after the Return above, so the dialog is disposed on every
                 ' path.
@@ -107,6 +108,7 @@ Namespace Library
                 ' post process
                 selectedFile = openFileDialog.FileName
             Catch ex As Exception
+                ShowError(ex.Message)
             Finally
                 openFileDialog.Dispose()
                 openFileDialog = Nothing
