@@ -341,7 +341,7 @@ Public Class FSelectCertType
                                     End If
                                 Else
                                     iPos = InStr(myData(i), "C=")
-                                    If iPos > 0 Then
+                                    If iPos = 1 Then
                                         If sCountry.Length > 0 Then
                                             sCountry += "," + myData(i).Substring(2, myData(i).Length - 2)
                                         Else
