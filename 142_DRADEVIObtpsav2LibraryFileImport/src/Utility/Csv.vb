@@ -132,11 +132,14 @@ Friend Class Csv
                     ElseIf Csv.isQuotationMarkAndCrLf(strCsvData, i, chrQuotationMark) = True Then
                         '   改行を含む区切りマーク
                         blnQuotationMark = False
+                    ElseIf i = strCsvData.Length - 1 AndAlso strCsvData.Substring(i, 1) = chrQuotationMark Then
+                        '   終端の区切りマーク
+                        blnQuotationMark = False
                     Else
                         ' Any other character inside quotes is field text, including a delimiter
-                        ' or a CR+LF with no quote before it. A closing quote is dropped only when
-                        ' a delimiter or CR+LF follows it, so a quote as the last character of the
-                        ' data stays in the value.
+                        ' or a CR+LF with no quote before it. A closing quote is dropped when a
+                        ' delimiter or CR+LF follows it or when it is the last character of the
+                        ' data.
                         strDataArray(intColumn, intLine) += strCsvData.Substring(i, 1)
                     End If
                 Else
