@@ -31,6 +31,9 @@ Friend Class FileReader
         Dim objFileOpen As System.Windows.Forms.OpenFileDialog
         Dim objFileStream As StreamReader
         Dim objReadStream As StreamReader
+        Dim strName As String
+        Dim strData As String
+        Dim strLineData() As String
 
         Try
 
@@ -42,37 +45,41 @@ Friend Class FileReader
                 ) = System.Windows.Forms.DialogResult.OK Then
                 With objFileImportData.SettingData.FileData
 
-                    .Name = objFileOpen.FileName()
+                    strName = objFileOpen.FileName()
                     ' The file is read twice with the system ANSI code page (Encoding.Default):
                     ' once whole into Data, then line by line into LineData.
-                    objFileStream = New StreamReader(.Name, System.Text.Encoding.Default)
-                    .Data = objFileStream.ReadToEnd()
+                    objFileStream = New StreamReader(strName, System.Text.Encoding.Default)
+                    strData = objFileStream.ReadToEnd()
                     objFileStream.Close()
                     objFileStream = Nothing
 
 
-                    If .Name = "" Then
+                    If strName = "" Then
                         Return False
                     Else
-                        objReadStream = New StreamReader(.Name, System.Text.Encoding.Default)
-                        .LineData = Nothing
+                        objReadStream = New StreamReader(strName, System.Text.Encoding.Default)
+                        strLineData = Nothing
                         ' ReadLine drops the CR/LF endings. An empty file leaves LineData as
                         ' Nothing.
                         Do While 0 <= objReadStream.Peek
 
-                            If .LineData Is Nothing Then
-                                ReDim .LineData(0)
+                            If strLineData Is Nothing Then
+                                ReDim strLineData(0)
                             Else
                                 ' LineData grows by one slot per line, and the earlier lines are
                                 ' kept.
-                                ReDim Preserve .LineData(.LineData.GetUpperBound(0) + 1)
+                                ReDim Preserve strLineData(strLineData.GetUpperBound(0) + 1)
                             End If
 
-                            .LineData(.LineData.GetUpperBound(0)) = objReadStream.ReadLine()
+                            strLineData(strLineData.GetUpperBound(0)) = objReadStream.ReadLine()
 
                         Loop
 
                         objReadStream.Close()
+
+                        .Name = strName
+                        .Data = strData
+                        .LineData = strLineData
 
                     End If
 
