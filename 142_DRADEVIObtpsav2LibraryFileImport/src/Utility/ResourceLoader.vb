@@ -55,13 +55,16 @@ Friend Class ResourceLoader
 
         Try
             ' ResourceManager.GetString returns Nothing for a missing key after trying parent
-            ' cultures, rather than throwing. The English lookup and the id fallback run only when
-            ' the lookup throws, for example when no resource set is found.
+            ' cultures, rather than throwing. The English lookup and the id fallback run when the
+            ' result is Nothing or when the lookup throws, for example when no resource set is found.
             rString = resMan.GetString(id, currCulture)
+            If rString Is Nothing Then rString = resMan.GetString(id, currCultureEN)
+            If rString Is Nothing Then rString = id
         Catch ex As System.Exception
 
             Try
                 rString = resMan.GetString(id, currCultureEN)
+                If rString Is Nothing Then rString = id
             Catch ex2 As System.Exception
                 rString = id
             End Try
@@ -109,9 +112,12 @@ Friend Class ResourceLoader
             ' The key is the namespace, a dot, and the number padded to five digits: ("Msg", 42)
             ' gives "Msg.00042". Longer numbers are not cut, so 123456 gives "Msg.123456".
             rString = resMan.GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c), currCulture)
+            If rString Is Nothing Then rString = resMan.GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c), currCultureEN)
+            If rString Is Nothing Then rString = strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c)
         Catch ex As System.Exception
             Try
                 rString = resMan.GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c), currCultureEN)
+                If rString Is Nothing Then rString = strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c)
             Catch ex2 As System.Exception
                 rString = strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c)
             End Try
