@@ -70,8 +70,10 @@ Namespace AdminSetting.DetailInfo.Parameter
         Public Property IsInstalled() As Boolean
             Get
                 ' CBool accepts "True" or "False" in any letter case, and numeric text, where "0"
-                ' is False and other numbers are True. The initial "" cannot be converted and
-                ' throws InvalidCastException.
+                ' is False and other numbers are True. The initial "" reads as not installed.
+                If String.IsNullOrEmpty(Me.myInstalled) Then
+                    Return False
+                End If
                 Return CBool(Me.myInstalled)
             End Get
             Set(ByVal value As Boolean)
