@@ -112,16 +112,14 @@ Namespace AdminSetting.Network
         '''機器にSNMPv3パスワードが設定されていればTrue
         ''' </summary>
         Public Function IsSetPassword() As Boolean
-            ' A "ReadWrite" user must exist, and also a "ReadOnly" one unless the first has a
-            ' password set. Otherwise the lookup returns Nothing and the property access throws
-            ' NullReferenceException.
+            ' A missing "ReadWrite" or "ReadOnly" user counts as having no password set.
             Dim objInfo As CSnmpUser
             objInfo = GetItemByAccessType("ReadWrite")
-            If objInfo.IsEnableAuthPassword Or objInfo.IsEnablePrivacyPassword Then
+            If Not objInfo Is Nothing AndAlso (objInfo.IsEnableAuthPassword Or objInfo.IsEnablePrivacyPassword) Then
                 Return True
             Else
                 objInfo = GetItemByAccessType("ReadOnly")
-                If objInfo.IsEnableAuthPassword Or objInfo.IsEnablePrivacyPassword Then
+                If Not objInfo Is Nothing AndAlso (objInfo.IsEnableAuthPassword Or objInfo.IsEnablePrivacyPassword) Then
                     Return True
                 End If
             End If
