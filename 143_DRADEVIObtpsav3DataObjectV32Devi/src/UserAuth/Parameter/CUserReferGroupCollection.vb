@@ -124,6 +124,7 @@ Public Class CUserReferGroupCollection
 
             'ƒf[ƒ^——‰Šú‰»
             Dim i As Integer = 1
+            Me.Clear()
             ' Do...Loop While tests after the body: i runs 1 to 20 and stops at 21, so exactly
             ' MAX_COUNT (20) groups are added per call.
             Do
