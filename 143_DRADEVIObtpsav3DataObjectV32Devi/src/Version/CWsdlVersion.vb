@@ -45,8 +45,8 @@ Namespace Version
         ''' ƒRƒ“ƒXƒgƒ‰ƒNƒ^
         ''' </summary>
         Public Sub New()
-            ' Both parts start as empty strings rather than Nothing, so Equals can call
-            ' Major.Equals and Minor.Equals on a new object.
+            ' Both parts start as empty strings rather than Nothing, so Equals compares
+            ' them as text on a new object.
             Me.myMajor = ""
             Me.myMinor = ""
         End Sub
@@ -72,13 +72,16 @@ Namespace Version
         ''' <returns>“¯“™’l(True=“¯“™)</returns>
         Public Overloads Function Equals(ByVal objInfo As CWsdlVersion) As Boolean
             Dim wkInfo As CWsdlVersion
+            If objInfo Is Nothing Then
+                Return False
+            End If
             wkInfo = objInfo
             ' Major and Minor are compared as text, not as numbers: "1" and "01", or "2" and
             ' "2.0", count as different versions.
-            If Me.Major.Equals(wkInfo.Major) = False Then
+            If String.Equals(Me.Major, wkInfo.Major) = False Then
                 Return False
             End If
-            If Me.Minor.Equals(wkInfo.Minor) = False Then
+            If String.Equals(Me.Minor, wkInfo.Minor) = False Then
                 Return False
             End If
             wkInfo = Nothing
