@@ -56,7 +56,8 @@ Namespace V322tov52.UserAuth
 									' The n-th source item flagged INITIAL, ADD or EDIT overwrites
 									' the n-th ADD/EDIT entry of the destination found from
 									' intStartIndex on, so both lists must keep the same relative
-									' order of those items.
+									' order of those items. The move stops once those entries are used.
+									If i >= intCount Then Exit For
 									ConvertItem(source, .Item(arrIndex(i)))
 									i = i + 1
 							End Select
