@@ -79,9 +79,8 @@ Namespace V30tov52.UserAuth
                                     ' Source items flagged Add, Edit or Delete are paired by
                                     ' position with the slots found above. The first flagged
                                     ' source item overwrites the first slot, the second overwrites
-                                    ' the second, and so on. There must be no more flagged source
-                                    ' items than slots, since each one reads intEditObj at the
-                                    ' next index.
+                                    ' the second, and so on, until the slots are used.
+                                    If intCount >= intEditFlag Then Exit For
                                     ConvertItem(objTrackInfo, .Item(intEditObj(intCount)))
                                     intCount += 1
                                 Case Else
