@@ -64,9 +64,9 @@ Namespace V345tov52.UserAuth
 
             ' basInfoCollectionにMasterとSlaveがある場合
             With destList
-                ' Nothing is merged unless at least two entries exist from intStartIndex onward. A
-                ' start at the last index, or past it, returns 0 and leaves destList untouched.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is merged unless an entry exists from intStartIndex onward. A start
+                ' past the last index returns 0 and leaves destList untouched.
+                If intStartIndex <= .Count - 1 Then
                     '-- 編集フラグの設定 
                     For i = intStartIndex To .Count - 1
                         ' BasicInfoのEditFlagのマッピング
@@ -96,14 +96,14 @@ Namespace V345tov52.UserAuth
                         For Each baseSrc As DataObjectV345.Device.UserAuth.CTrackInfo In sourceList
                             ' The nth source entry flagged Sent, Edited or Deleted overwrites the
                             ' nth recorded destination slot, so pairing is purely by order. Other
-                            ' source entries are skipped and use no slot. There must not be more
-                            ' matching source entries than intCount, or editFlag(intSlaveIndex) is
-                            ' out of range.
+                            ' source entries are skipped and use no slot. The merge stops once
+                            ' intCount slots are used.
                             Select Case baseSrc.EditFlag
                                 Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered _
                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified _
                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' 戻り値の設定
+                                    If intSlaveIndex >= intCount Then Exit For
                                     Call CTrack.ConvertItem(baseSrc, .Item(editFlag(intSlaveIndex)))
                                     ' This counts destination entries overwritten in place, not
                                     ' entries appended, and it becomes the return value. It is at
