@@ -48,10 +48,10 @@ Namespace V34tov52.UserAuth
             Dim intDelCnt As Integer = 0
 
             With destList
-                ' Reuse only happens when at least two entries lie at or after intStartIndex. With
-                ' Count 5, intStartIndex must be 3 or less; otherwise nothing is overwritten and 0
-                ' is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Reuse only happens when an entry lies at or after intStartIndex. With Count 5,
+                ' intStartIndex must be 4 or less; otherwise nothing is overwritten and 0 is
+                ' returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' 削除対象インデックスを格納する
                         Select Case .Item(i).EditFlag
