@@ -27,11 +27,11 @@ Public Class CTrack
         Dim intRet As Integer
         Dim source As V401.Device.UserAuth.CTrackInfo
 
-        ' Nothing is changed and 0 is returned unless intStartIndex is below the last index of
-        ' destList. With 5 items, only a start index of 0 to 3 does any work.
+        ' Nothing is changed and 0 is returned unless intStartIndex is at or below the last index
+        ' of destList. With 5 items, only a start index of 0 to 4 does any work.
         With destList
             ' change List for destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in ascending order, the destination positions flagged Move or Update.
                 ' These are the only slots that get overwritten.
                 For i = intStartIndex To .Count - 1
@@ -50,10 +50,11 @@ Public Class CTrack
                     For Each source In sourceList
                         Select Case source.EditFlag
                             ' Stay counts here as well, so each source item flagged Move, Stay or
-                            ' Update takes the next collected destination position. There must not
-                            ' be more such source items than collected positions.
+                            ' Update takes the next collected destination position, until those
+                            ' positions are used.
                             Case V401.Device.Common.CEnumDefine.EEditFlag.Modified, V401.Device.Common.CEnumDefine.EEditFlag.Registered, V401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' change item
+                                If intCopyTargetIndex >= intChangeCount Then Exit For
                                 ConvertItem(source, .Item(arrIndex(intCopyTargetIndex)))
                                 ' This counts the overwritten destination items and becomes the
                                 ' return value.
