@@ -40,9 +40,9 @@ Public Class CTrack
         Dim i As Integer = 0
 
         With destList
-            ' Only the entries from intStartIndex onward are considered as targets. With fewer
-            ' than two entries left after it, nothing is written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Only the entries from intStartIndex onward are considered as targets. With no
+            ' entry left from it, nothing is written and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     ' Only Delete and Edited entries are collected as slots to overwrite; all
                     ' other entries are skipped and left untouched.
