@@ -35,9 +35,9 @@ Namespace V41tov52.UserAuth
             Dim sourceCounter As Integer = 0
 
             With destList
-                ' Nothing is done, and 0 is returned, unless at least two destination positions
-                ' remain from intStartIndex onward.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is done, and 0 is returned, unless a destination position remains
+                ' from intStartIndex onward.
+                If intStartIndex <= .Count - 1 Then
                     '登録済みのデータのindexを取得
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
@@ -58,6 +58,7 @@ Namespace V41tov52.UserAuth
                                 ' destination slot. Example: source flags None, Delete, Add write
                                 ' into items 2 and 4 and return 2.
                                 Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
+                                    If sourceCounter >= Cnt Then Exit For
                                     CTrack.ConvertItem(source, .Item(counts(sourceCounter)))
                                     sourceCounter += 1
                                 Case Else
