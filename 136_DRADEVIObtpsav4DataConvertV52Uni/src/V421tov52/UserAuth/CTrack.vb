@@ -34,8 +34,8 @@ Namespace V421tov52.UserAuth
 			Dim j As Integer
 
 			With destList
-				' Work is done only when the start index lies before the last element.
-				If intStartIndex < .Count - 1 Then
+				' Work is done only when the start index lies at or before the last element.
+				If intStartIndex <= .Count - 1 Then
 					' 開始位置の決定
 					For j = intStartIndex To .Count - 1
 						' Collect the indexes of entries marked Update or Delete, in order. For
