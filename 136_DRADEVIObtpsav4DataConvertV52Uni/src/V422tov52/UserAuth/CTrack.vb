@@ -46,9 +46,9 @@ Public Class CTrack
 
         With destList
 
-            ' Returns 0 when the start index is at or past the last destination item, so nothing
+            ' Returns 0 when the start index is past the last destination item, so nothing
             ' is converted in that case.
-            If intStartIndex >= .Count - 1 Then
+            If intStartIndex > .Count - 1 Then
                 Return destListLength
             End If
 
