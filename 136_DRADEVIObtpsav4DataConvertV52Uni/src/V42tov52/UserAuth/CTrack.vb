@@ -48,11 +48,12 @@ Namespace V42tov52.UserAuth
                     Next
                     If (j > 0) Then
                         ' Entries are paired by position. The n-th source entry marked NEW, UPDATE
-                        ' or StayWithoutChange goes into the n-th slot of the table. Every such
-                        ' source entry needs a slot of its own.
+                        ' or StayWithoutChange goes into the n-th slot of the table, until the
+                        ' table's slots are used.
                         For Each item In sourceList
                             Select Case item.EditFlag
                                 Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intIndex >= j Then Exit For
                                     CTrack.ConvertItem(item, .Item(intIndexTable(intIndex)))
                                     intIndex += 1
                             End Select
