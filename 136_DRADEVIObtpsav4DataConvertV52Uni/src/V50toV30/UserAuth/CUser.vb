@@ -31,7 +31,7 @@ Namespace V50toV30.UserAuth
 
             Dim intCounter As Integer = 0
             '新リストの未入力数分の現リスト位置
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Records, in ascending order, the positions of destList items flagged Invalid or
                 ' Delete. These are the free slots that converted items are written into.
                 With destList
@@ -52,13 +52,14 @@ Namespace V50toV30.UserAuth
                     ' Each source item flagged Create, Fix or Update takes the next free slot in
                     ' order. Other flags are skipped and use no slot. For example, with free slots
                     ' {4, 7}, the first two qualifying items overwrite destList items 4 and 7, and
-                    ' 2 is returned.
+                    ' 2 is returned. The move stops once the free slots are used.
                     For Each srcitem As v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                         Select Case srcitem.EditFlag
                             Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '作成、適用済、更新の場合コンバートする
+                                If intCounter >= intCurrentCount Then Exit For
                                 ConvertItem(srcitem, destList.Item(arrListLimitOn(intCounter)), oAppOption)
                                 intCounter += 1
                         End Select
