@@ -16,7 +16,7 @@ Namespace V50tov52.UserAuth
         ''' <summary>
         ''' Writes converted source entries over the destination entries flagged Append or Update,
         ''' from intStartIndex on, and returns how many were written. Nothing is written and 0 is
-        ''' returned when intStartIndex is not below destList.Count - 1.
+        ''' returned when intStartIndex is past destList.Count - 1.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV50.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV52.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
             Dim intEditFlag As Integer()
@@ -26,7 +26,7 @@ Namespace V50tov52.UserAuth
             With destList
                 ' Example: with intStartIndex 2 and Count 6, the loop scans indexes 2 to 5. If
                 ' only 3 and 5 are Append/Update, intEditFlag becomes {3, 5}.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
