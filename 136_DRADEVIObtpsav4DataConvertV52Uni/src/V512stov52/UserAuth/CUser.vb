@@ -79,6 +79,7 @@ Namespace V512stov52.UserAuth
 							Select Case source.EditFlag
 								Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 									' 処理対象
+									If count >= index Then Exit For
 									ConvertItem(source, .Item(arrTargetIndex(count)))
 									count += 1
 								Case Else
