@@ -52,13 +52,14 @@ Namespace v52toV50.UserAuth
                 '更新（新規登録を含まない）対象がある場合のみデータコンバートを実施
                 If bufListCount > 0 Then
                     ' Pairs by position: the n-th source item flagged Add, Update or Delete is
-                    ' written into the n-th recorded dest entry. Both lists must therefore hold
-                    ' their edited records in the same order.
+                    ' written into the n-th recorded dest entry, until those entries are used.
+                    ' Both lists must therefore hold their edited records in the same order.
                     For Each item As v52.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case v52.Device.Common.CEnumDefine.EEditFlag.Appended, v52.Device.Common.CEnumDefine.EEditFlag.Modified, v52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing dest object is filled in place, so the entry in
                                 ' destList changes without being reassigned.
+                                If listCount >= bufListCount Then Exit For
                                 ConvertItem(item, destList(bufList(listCount)))
                                 listCount = listCount + 1
                             Case Else
