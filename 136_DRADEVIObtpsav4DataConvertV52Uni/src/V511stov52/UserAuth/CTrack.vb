@@ -38,9 +38,9 @@ Public Class CTrack
         Dim maxCount As Integer = 0
 
         With destList
-            ' A start index at the last slot or beyond skips the search, so nothing is copied and
-            ' 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' A start index beyond the last slot skips the search, so nothing is copied and 0 is
+            ' returned.
+            If intStartIndex <= .Count - 1 Then
                 '上書き可能なトラック情報を検索
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
