@@ -27,8 +27,7 @@ Namespace V30toV322.UserAuth
         ''' <summary>
         ''' Refills existing destination items in place instead of adding new ones. From
         ''' intStartIndex on, the items flagged EDIT_ADD or EDIT_UPDATE are the slots, used in list
-        ''' order. Returns how many slots were filled, and 0 when intStartIndex is not below Count -
-        ''' 1.
+        ''' order. Returns how many slots were filled, and 0 when intStartIndex is past Count - 1.
         ''' </summary>
         Public Overloads Shared Function MoveCollection( _
                     ByVal sourceList As v3.DataObjectV30.Device.UserAuth.CUserInfoCollection _
@@ -43,7 +42,7 @@ Namespace V30toV322.UserAuth
             Dim intCurrentIndex As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
@@ -65,9 +64,7 @@ Namespace V30toV322.UserAuth
                         For Each sourceItem As v3.DataObjectV30.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Source items with any other flag are skipped and use no slot.
-                                ' The number of matching source items must not exceed
-                                ' intDestListCount, or intDestList(intCurrentIndex) is out of
-                                ' range.
+                                ' The move stops once intDestListCount slots are used.
                                 Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered _
                                         , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended _
                                         , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -77,6 +74,7 @@ Namespace V30toV322.UserAuth
                                     ' flags EDIT_NON, another flag, EDIT_UPDATE. The first source
                                     ' item fills item 3, the third fills item 5, and 2 is
                                     ' returned.
+                                    If intCurrentIndex >= intDestListCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intDestList(intCurrentIndex)))
                                     intCurrentIndex += 1
                             End Select
