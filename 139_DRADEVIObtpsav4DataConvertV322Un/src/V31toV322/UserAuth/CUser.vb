@@ -50,7 +50,7 @@ Namespace V31toV322.UserAuth
 
             With destList
                 ' When this check fails nothing is touched and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' 全量コピー対象のインデックス取得
                     For once = intStartIndex To .Count - 1
@@ -80,14 +80,13 @@ Namespace V31toV322.UserAuth
                         Dim _sourceItem As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo
                         For Each _sourceItem In sourceList
                             Select Case _sourceItem.EditFlag
-                                ' Precondition: matching source items must not outnumber the
-                                ' targets, otherwise targetIndex(i) throws
-                                ' IndexOutOfRangeException. Items are converted in place, so
-                                ' ConvertItem's return value is not needed.
+                                ' The copy stops once the targets are used. Items are converted
+                                ' in place, so ConvertItem's return value is not needed.
                                 Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
                                      DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' データコピー
+                                    If i >= intTargetIndex Then Exit For
                                     ConvertItem(_sourceItem, .Item(targetIndex(i)))
                                     ' カウントアップ
                                     i = i + 1
