@@ -65,13 +65,14 @@ Namespace V322toV40.UserAuth
                         ' Source items flagged unknown, added or modified fill those slots one by
                         ' one, in order. For example, destination flags none, modified, none,
                         ' deleted with start 0 give slots 1 and 3. The first two qualifying source
-                        ' items overwrite them and 2 is returned. If more source items qualify
-                        ' than there are slots, the array index throws.
+                        ' items overwrite them and 2 is returned. The move stops once the slots
+                        ' are used.
                         Select Case sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '更新情報を適用
+                                If intSearchCount >= intEditFlagCount Then Exit For
                                 Call CUser.ConvertItem(sourceItem, destList.Item(intEditFlagIndex(intSearchCount)))
                                 intSearchCount += 1
                             Case Else
