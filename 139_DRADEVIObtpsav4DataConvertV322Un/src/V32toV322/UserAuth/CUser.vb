@@ -47,9 +47,9 @@ Namespace V32toV322.UserAuth
             Dim intSourceArrayIndex As Integer = 0
 
             ' Annotation(Check) -- Check start index
-            If intStartIndex >= destList.Count - 1 Then
-                ' Returns 0 and writes nothing when the start index is at or past the last
-                ' destination index, so with Count 5 a start of 4 changes nothing.
+            If intStartIndex > destList.Count - 1 Then
+                ' Returns 0 and writes nothing when the start index is past the last
+                ' destination index, so with Count 5 a start of 5 changes nothing.
                 Return intSourceArrayIndex
             End If
 
@@ -80,12 +80,12 @@ Namespace V32toV322.UserAuth
                         Select Case item.EditFlag
                             ' The source filter also accepts None, unlike the destination filter,
                             ' so unchanged source users still use up a slot. Source items with any
-                            ' other flag are skipped and use no slot. The number of accepted
-                            ' source items must not exceed the slots gathered, or the index runs
-                            ' past the end of intDestArray. ConvertItem's return value is dropped
+                            ' other flag are skipped and use no slot. The fill stops once the
+                            ' slots gathered are used. ConvertItem's return value is dropped
                             ' because it changes the destination object passed to it.
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Annotation(Convert) -- Call create item to update value
+                                If intSourceArrayIndex >= intDestArrayIndex Then Exit For
                                 ConvertItem(item, .Item(intDestArray(intSourceArrayIndex)))
                                 ' The final count is returned. It is the number of source items
                                 ' written, not a destination index, so filling slots 1, 2 and 4
