@@ -43,9 +43,9 @@ Namespace V40toV322.UserAuth
 
             With destList
 
-                ' Slots are gathered only when intStartIndex is below the last index of destList;
-                ' otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Slots are gathered only when intStartIndex is at or below the last index of
+                ' destList; otherwise nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -65,8 +65,10 @@ Namespace V40toV322.UserAuth
                                 ' and the k-th such entry fills the k-th collected slot in place.
                                 ' For example, with slots 3 and 7 collected, the first matching
                                 ' source entry overwrites item 3 and the second overwrites item 7.
+                                ' The fill stops once the collected slots are used.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                    If UpDate >= arrayIndex Then Exit For
                                     ConvertItem(temp, .Item(array(UpDate)))
 
                                     UpDate += 1
