@@ -57,4 +57,33 @@ Public Class V52ConvertTests
         Assert.True(allowed.IsEnablePrint)
     End Sub
 
+    <Fact>
+    Public Sub BlackOnlyRightsOfATrackReachV30()
+        ' The V3.0 step reads the V5.0 track's function limits, so they must be written to the V5.0 track.
+        Dim v52Data As V52.CDeviceData = NewV52Data()
+        With v52Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit
+            .EnableCopy2 = "BlackOnly"
+            .EnablePrint2 = "BlackOnly"
+            .EnablePrintSend2 = "BlackOnly"
+        End With
+
+        Dim track = v52toV30.CConvertDevice.DataDataToV30(v52Data, New CAppOption).Authentication.TrackCollection(0).TrackSetting
+        Assert.True(track.BwPrint.IsPrint)
+        Assert.False(track.ColorPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub V40TracksMovedUpFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        Dim v40Tracks = V40ConvertTests.NewV40Data().Authentication.TrackCollection
+        v40Tracks.Add(V40ConvertTests.NewV40Data().Authentication.TrackCollection(0))
+        For Each t As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In v40Tracks
+            t.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim tracks As New V52.UserAuth.CTrackInfoCollection
+        tracks.Add(New V52.UserAuth.CTrackInfo With {.EditFlag = V52.Common.CEnumDefine.EEditFlag.Modified})
+
+        Assert.Equal(1, V40tov52.UserAuth.CTrack.MoveCollection(v40Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+    End Sub
+
 End Class
