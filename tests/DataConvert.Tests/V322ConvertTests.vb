@@ -55,4 +55,25 @@ Public Class V322ConvertTests
         Assert.Equal("10", V322toV32.CConvertDevice.DataDataToV32(v322Data).Authentication.TrackCollection(0).TrackSetting.TrackID)
     End Sub
 
+    <Fact>
+    Public Sub UsersMovedToV40FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        Dim v322Users = NewV322Data().Authentication.UserCollection
+        For Each u As V322.UserAuth.CUserInfo In v322Users
+            u.EditFlag = V322.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim users As New V40.UserAuth.CUserInfoCollection
+        users.Add(New V40.UserAuth.CUserInfo With {.EditFlag = V40.Common.CEnumDefine.EEditFlag.Modified})
+
+        Assert.Equal(1, V322toV40.UserAuth.CUser.MoveCollection(v322Users, users, 0))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub DataDataToV30PassesAFailedStepOn()
+        Dim v322Data As V322.CDeviceData = NewV322Data()
+        v322Data.Authentication.AuthSetting = Nothing
+
+        Assert.ThrowsAny(Of Exception)(Function() V322toV30.CConvertDevice.DataDataToV30(v322Data))
+    End Sub
+
 End Class
