@@ -37,8 +37,8 @@ Public Class CAbbr
     ''' Reuses existing destination slots instead of appending. Slots from intStartIndex onward
     ''' flagged HasChanged or NewItem are collected in ascending order. Qualifying source entries
     ''' (flag None, NewItem or DeleteActive, with a supported send mode) are then written into them
-    ''' in source order. Precondition: qualifying entries must not outnumber collected slots, or
-    ''' CopyIndex(moveidx) throws IndexOutOfRangeException. Slots left over keep their old contents.
+    ''' in source order. Once every collected slot is filled, the remaining qualifying entries are
+    ''' not written. Slots left over keep their old contents.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DataObjectV30.Device.Address.CAbbrCollection, ByRef destList As Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
         Dim idx As Integer
@@ -67,6 +67,7 @@ Public Class CAbbr
                     Select Case item.EditFlag
                         Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If IsEnableSendMode(item) Then
+                                If moveidx >= CopyCount Then Exit For
                                 ' The slot's existing object is overwritten in place.
                                 ConvertItem(item, destList.Item(CopyIndex(moveidx)))
                                 moveidx = moveidx + 1
