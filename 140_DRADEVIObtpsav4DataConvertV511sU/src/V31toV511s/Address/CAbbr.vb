@@ -98,8 +98,8 @@ Namespace V31toV511s.Address
 
                         ' Pairing is by order: the n-th qualifying source entry is written into
                         ' the n-th collected slot. Qualifying means INSERT, UPDATE or DELETE with
-                        ' an enabled send mode. The number of qualifying entries must not exceed
-                        ' intCount, or intIndex(iCount) is read past its end.
+                        ' an enabled send mode. Once every collected slot is filled, the remaining
+                        ' qualifying entries are not written.
                         For Each objSource As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr In sourceList
 
                             '***********************************************************************
@@ -118,6 +118,7 @@ Namespace V31toV511s.Address
                                         '-----------------------------------------------------------------
                                         'アイテムを移し変える
                                         '-----------------------------------------------------------------
+                                        If iCount >= intCount Then Exit For
                                         ConvertItem(objSource, .Item(intIndex(iCount)))
 
                                         iCount += 1
