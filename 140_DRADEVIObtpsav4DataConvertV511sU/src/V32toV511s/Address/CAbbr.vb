@@ -95,10 +95,10 @@ Namespace V32toV511s.Address
                                 com_v3.Common.CEnumDefine.EEditFlag.Modified, _
                                 com_v3.Common.CEnumDefine.EEditFlag.DELETED
 
-                                ' Each source that passes this check uses one slot. If there are
-                                ' more such sources than slots, intEditList(iListIndex) runs past
-                                ' its end and throws IndexOutOfRangeException.
+                                ' Each source that passes this check uses one slot. Once every
+                                ' slot is filled, the remaining sources are not written.
                                 If (IsEnableSendMode(source) = True) Then
+                                    If iListIndex >= i Then Exit For
                                     ' Every field of the slot is overwritten, including its
                                     ' EditFlag, which becomes the mapped flag of the source.
                                     ConvertItem(source, destList.Item(intEditList(iListIndex)))
