@@ -87,11 +87,11 @@ Namespace V34toV511s.Address
                                 ' A rejected send mode also does not consume a slot. The slot is
                                 ' then left for the next kept entry.
                                 If (IsEnableSendMode(sourceAbbrInfo)) Then
-                                    ' Kept source entries fill mapped slots in order. There must
-                                    ' be at least as many mapped slots as kept entries, or the map
-                                    ' lookup throws IndexOutOfRangeException. dest is not Nothing
-                                    ' here, so ConvertItem overwrites the existing entry's fields
-                                    ' in place.
+                                    ' Kept source entries fill mapped slots in order; once every
+                                    ' mapped slot is filled, the remaining ones are not written.
+                                    ' dest is not Nothing here, so ConvertItem overwrites the
+                                    ' existing entry's fields in place.
+                                    If intIndex >= intMapCount Then Exit For
                                     ConvertItem(sourceAbbrInfo, destList.Item(intAbbrInfoNewSearchMap(intIndex)))
                                     intIndex += 1
                                 End If
