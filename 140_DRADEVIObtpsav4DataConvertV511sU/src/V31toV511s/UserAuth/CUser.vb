@@ -76,8 +76,8 @@ Public Class CUser
 
                         ' Edited source entries (eDEL, eNEW, eUPD) fill the collected slots by
                         ' position: the first edited source overwrites the first flagged
-                        ' destination, and so on. Unedited entries take no slot. The number of
-                        ' edited sources must not exceed intItemCounterNum.
+                        ' destination, and so on. Unedited entries take no slot. Once every slot
+                        ' is filled, the remaining edited sources are not written.
                         Select Case source.EditFlag   'EditFlagで判定
 
                             '編集データの場合
@@ -87,6 +87,7 @@ Public Class CUser
 
                                 ' ConvertItem writes into the existing destination object, so its
                                 ' return value is not needed.
+                                If index >= intItemCounterNum Then Exit For
                                 ConvertItem(source, .Item(employStack(index)))
                                 index += 1
                         End Select
