@@ -66,14 +66,15 @@ Namespace V34toV511s.UserAuth
                     If intCount > 0 Then
                         ' Source entries flagged NONE_EDIT, DELETE or EDITED fill the collected
                         ' slots in order, one slot each. Entries with any other flag are skipped
-                        ' and use no slot. There must be at least as many slots as such entries,
-                        ' or the slot lookup raises IndexOutOfRangeException. ConvertItem updates
-                        ' the slot object in place, so its return value is not kept.
+                        ' and use no slot. Once every slot is filled, the remaining entries are
+                        ' not written. ConvertItem updates the slot object in place, so its return
+                        ' value is not kept.
                         For Each addItem As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                             Select Case addItem.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted _
                                  , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'フラグ更新(A→U,U→D・・・や値の代入を行う関数) 
+                                    If intCnt2 >= intCount Then Exit For
                                     ConvertItem(addItem, .Item(intIndex(intCnt2)))
                                     intCnt2 += 1
                                     Continue For
