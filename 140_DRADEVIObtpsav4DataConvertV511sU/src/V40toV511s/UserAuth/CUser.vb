@@ -77,13 +77,14 @@ Namespace V40toV511s.UserAuth
                     Dim Counter2 As Integer = 0
                     ' Source items flagged None, New or Updated are written by position. The first
                     ' such item overwrites slot SearchArray(0), the second SearchArray(1), and so
-                    ' on. Items with other flags are skipped and use no slot, so the source must
-                    ' not hold more qualifying items than slots were collected.
+                    ' on. Items with other flags are skipped and use no slot. Once every slot is
+                    ' filled, the remaining qualifying items are not written.
                     For Each item As DV40.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
                             Case DV40.Common.CEnumDefine.EEditFlag.Registered, _
                                  DV40.Common.CEnumDefine.EEditFlag.Appended, _
                                  DV40.Common.CEnumDefine.EEditFlag.Modified
+                                If Counter2 >= counter Then Exit For
                                 ConvertItem(item, .Item(SearchArray(Counter2)))
                                 Counter2 += 1
                         End Select
