@@ -44,8 +44,8 @@ Public Class CUser
         Dim col1 As v4.DataObjectV511s.Device.UserAuth.CUserInfoCollection
         '既存設定のデータを読み込む
         col1 = destList
-        ' Returns 0 when the start index is at or past the last row, so nothing is scanned.
-        If intStartIndex >= col1.Count - 1 Then Exit Function
+        ' Returns 0 when the start index is past the last row, so nothing is scanned.
+        If intStartIndex > col1.Count - 1 Then Exit Function
         For i = intStartIndex To col1.Count - 1
             Select Case col1(i).EditFlag
                 Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -65,6 +65,8 @@ Public Class CUser
                      v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                      v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' The row is filled in place, so the returned reference is not needed.
+                    ' Once every collected row is filled, the remaining items are not written.
+                    If intDestRowIndex >= intCount Then Exit For
                     CUser.ConvertItem(source, col1(intSourceRowIndex(intDestRowIndex)))
                     intDestRowIndex = intDestRowIndex + 1
             End Select
