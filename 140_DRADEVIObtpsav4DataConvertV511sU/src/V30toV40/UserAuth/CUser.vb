@@ -52,7 +52,7 @@ Namespace V30toV40.UserAuth
             intDevCtTmpCount = 0
             intObjIndex = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only dest entries from intStartIndex on that are flagged Edit or New are
                     ' collected as targets, in index order.
                     For intIndex = intStartIndex To .Count - 1
@@ -74,17 +74,17 @@ Namespace V30toV40.UserAuth
                         For Each objSourceCollection As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo _
                         In sourceList
                             ' Pairs the n-th source entry flagged Delete, Copy or Move with the
-                            ' n-th collected dest index. There must be no more such source entries
-                            ' than collected indexes, or indexList(intObjIndex) throws
-                            ' IndexOutOfRangeException. Example: targets at 3 and 5 and source
-                            ' flags Edit, Copy, Move put Copy into 3 and Move into 5, and the
-                            ' function returns 2.
+                            ' n-th collected dest index. Once every collected index is filled, the
+                            ' remaining such source entries are not written. Example: targets at 3
+                            ' and 5 and source flags Edit, Copy, Move put Copy into 3 and Move into
+                            ' 5, and the function returns 2.
                             Select Case objSourceCollection.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                      DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The dest entry is changed in place; destList itself is never
                                     ' replaced.
+                                    If intObjIndex >= intDevCtTmpCount Then Exit For
                                     ConvertItem(objSourceCollection, .Item(indexList(intObjIndex)))
                                     intObjIndex += 1
                             End Select
