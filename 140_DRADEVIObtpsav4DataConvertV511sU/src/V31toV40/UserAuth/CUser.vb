@@ -32,7 +32,7 @@ Namespace V31toV40.UserAuth
       Dim intSourceIndex As Integer = 0
 
       With destList
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For intIndex = intStartIndex To .Count - 1
             Select Case .Item(intIndex).EditFlag
               Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -51,7 +51,9 @@ Namespace V31toV40.UserAuth
                 , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
                   ' Source and destination are paired by position among the qualifying entries,
-                  ' not by any key.
+                  ' not by any key. Once every slot is filled, the remaining entries are not
+                  ' written.
+                  If intSourceIndex >= intDestIndexCount Then Exit For
                   ConvertItem(sourceItem, .Item(intDestIndex(intSourceIndex)))
                   intSourceIndex += 1
               End Select
