@@ -41,9 +41,9 @@ Namespace V32toV40.UserAuth
             Dim intRetCount As Integer
 
             With destList
-                ' Work only happens when intStartIndex is below Count - 1. With 5 items, a start
-                ' of 3 scans indexes 3 and 4, while a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Work only happens when intStartIndex is at most Count - 1. With 5 items, a start
+                ' of 4 scans index 4, while a start of 5 returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only DeleteBeforeInsertAfter and Update items count as reusable slots,
                         ' and their indexes are collected in ascending order.
@@ -64,6 +64,7 @@ Namespace V32toV40.UserAuth
                     If intEditDestCount > 0 Then
                         ' Insert, None and Delete source items fill the collected slots one by
                         ' one, in order. Items with any other flag are skipped and use no slot.
+                        ' Once every slot is filled, the remaining items are not written.
                         For Each wkSource As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case wkSource.EditFlag
                                 Case CEnumDefine.EEditFlag.Appended, _
@@ -71,6 +72,7 @@ Namespace V32toV40.UserAuth
                                     CEnumDefine.EEditFlag.Deleted
                                     ' ConvertItem writes into the existing destination object, so
                                     ' the change is visible through destList.
+                                    If intEditSourceNo >= intEditDestCount Then Exit For
                                     ConvertItem(wkSource, .Item(intEditDestNo(intEditSourceNo)))
                                     intEditSourceNo = intEditSourceNo + 1
                                 Case Else
