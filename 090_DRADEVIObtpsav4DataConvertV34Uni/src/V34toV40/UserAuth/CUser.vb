@@ -39,8 +39,8 @@ Namespace V34toV40.UserAuth
 			Dim intModifyItemCount As Integer = 0
 			With destList
 
-				' Nothing is moved unless intStartIndex is below the last index of destList.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is moved unless intStartIndex is at or below the last index of destList.
+				If intStartIndex <= .Count - 1 Then
 
 					For intIndex As Integer = intStartIndex To .Count - 1
 						Dim enumFlag As DestCommon.CEnumDefine.EEditFlag
@@ -69,11 +69,12 @@ Namespace V34toV40.UserAuth
 							enumFlag = item.EditFlag
 
 							' Each qualifying source item takes the next collected slot. With {2,
-							' 5}, the first goes into entry 2 and the second into entry 5. There
-							' must be no more qualifying items than collected slots, or the index
-							' array is read past its end.
+							' 5}, the first goes into entry 2 and the second into entry 5. Once
+							' every collected slot is used, the remaining qualifying items are not
+							' written.
 							Select Case enumFlag
 								Case SourceCommon.CEnumDefine.EEditFlag.Modified, SourceCommon.CEnumDefine.EEditFlag.Registered, SourceCommon.CEnumDefine.EEditFlag.Appended
+									If intModifyItemCount >= intItemCount Then Exit For
 									Call ConvertItem(item, .Item(intDeleteIndexes(intModifyItemCount)))
 									intModifyItemCount = intModifyItemCount + 1
 								' Other flags use no slot, so the next qualifying item takes that
