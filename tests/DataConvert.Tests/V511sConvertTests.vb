@@ -1,5 +1,7 @@
 Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device
+Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V511s = DRADEVIO.bt.psa.v4.DataObjectV511s.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV511s.UnityToUnity
 
@@ -35,6 +37,24 @@ Public Class V511sConvertTests
         Assert.Equal("Scans", fromV40.Address.AbbrCollection(2).Name)
         Assert.Equal("bob", fromV40.Authentication.UserCollection(1).AuthUserSetting.UserName)
         Assert.Equal("Accounting", fromV40.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub MoveCollectionFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first V4.0 entry fills it, the others are left.
+        Dim abbrs As New V511s.Address.CAbbrCollection
+        abbrs.Add(New V511s.Address.CAbbr With {.EditFlag = V511s.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V40toV511s.Address.CAbbr.MoveCollection(V20toV40.CConvertDevice.DataDataToV40(V23ConvertTests.NewV20Data()).Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        ' V3.4 users, both unchanged, onto one V4.0 Update slot.
+        Dim v34Users = V20toV34.CConvertDevice.DataDataToV34(V23ConvertTests.NewV20Data()).Authentication.UserCollection
+        v34Users(0).EditFlag = V34.Common.CEnumDefine.EEditFlag.Registered
+        v34Users(1).EditFlag = v34Users(0).EditFlag
+        Dim users As New V40.UserAuth.CUserInfoCollection
+        users.Add(New V40.UserAuth.CUserInfo With {.EditFlag = V40.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V34toV40.UserAuth.CUser.MoveCollection(v34Users, users, 0))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
 End Class
