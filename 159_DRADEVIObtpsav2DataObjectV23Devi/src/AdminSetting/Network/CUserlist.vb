@@ -71,19 +71,19 @@ Public Class CUserList
         Return Nothing
     End Function
     ''' <summary>
-    ''' Expects both a "ReadWrite" and a "ReadOnly" user: a missing one gives Nothing and the check
-    ''' throws. True when either user has an auth or privacy password enabled.
+    ''' A missing "ReadWrite" or "ReadOnly" user counts as having no password set. True when
+    ''' either user has an auth or privacy password enabled.
     ''' </summary>
     Public Function IsSetPassword() As Boolean
         Dim CSnmpUserInfo As CSnmpUser = GetItemByAccessType("ReadWrite")
-        If CSnmpUserInfo.IsEnableAuthPassword Or _
-            CSnmpUserInfo.IsEnablePrivacyPassword Then
+        If Not CSnmpUserInfo Is Nothing AndAlso (CSnmpUserInfo.IsEnableAuthPassword Or _
+            CSnmpUserInfo.IsEnablePrivacyPassword) Then
             Return True
         End If
 
         CSnmpUserInfo = GetItemByAccessType("ReadOnly")
-        If CSnmpUserInfo.IsEnableAuthPassword Or _
-            CSnmpUserInfo.IsEnablePrivacyPassword Then
+        If Not CSnmpUserInfo Is Nothing AndAlso (CSnmpUserInfo.IsEnableAuthPassword Or _
+            CSnmpUserInfo.IsEnablePrivacyPassword) Then
             Return True
         End If
         Return False
