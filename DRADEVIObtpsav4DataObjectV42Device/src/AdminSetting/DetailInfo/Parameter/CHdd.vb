@@ -17,7 +17,7 @@ Namespace AdminSetting.DetailInfo.Parameter
         Public Sub New()
 
             ' The empty defaults let Equals run without a Nothing check. The empty Installed value
-            ' cannot be read through IsInstalled, though; see the getter.
+            ' reads through IsInstalled as not installed.
             myInstalled = ""
             myCapacity = ""
 
@@ -97,8 +97,11 @@ Namespace AdminSetting.DetailInfo.Parameter
         <XmlIgnore()> _
         Public Property IsInstalled() As Boolean
             Get
-                ' CBool accepts "True", "False" or numeric text. The empty default cannot be
-                ' converted and throws InvalidCastException.
+                ' CBool accepts "True", "False" or numeric text. The empty default reads as not
+                ' installed.
+                If String.IsNullOrEmpty(Me.myInstalled) Then
+                    Return False
+                End If
                 Return CBool(Me.myInstalled)
             End Get
             Set(ByVal Value As Boolean)
