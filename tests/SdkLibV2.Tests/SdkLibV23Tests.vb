@@ -28,15 +28,17 @@ Public Class SdkLibV23Tests
         Directory.Delete(m_Folder, True)
     End Sub
 
-    Private Function MakeDeviceInfo(ByVal password As String) As CDeviceManagementInfo
+    Private Function MakeDeviceInfo(ByVal password As String, Optional ByVal admin As Boolean = False) As CDeviceManagementInfo
         Dim dmi As New CDeviceManagementInfo
         dmi.HostAddress = "127.0.0.1:" & m_Device.Port
         dmi.RegisterName = "stand-in"
         dmi.AdminInfo.Password = password
-        ' The address book and the users (Authentication) are read from the device, nothing else.
+        ' The address book and the users (Authentication) are read from the device, with admin also
+        ' the general settings, nothing else.
         For Each func As PluginDefine.CEnumDefine.EFunction In [Enum].GetValues(GetType(PluginDefine.CEnumDefine.EFunction)).Cast(Of PluginDefine.CEnumDefine.EFunction).Distinct()
             Dim config As New CLoadConfig(func)
-            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication)
+            config.DoLoad = (func = PluginDefine.CEnumDefine.EFunction.Address OrElse func = PluginDefine.CEnumDefine.EFunction.Authentication _
+                             OrElse (admin AndAlso func = PluginDefine.CEnumDefine.EFunction.一般))
             dmi.LoadConfigList.Add(config)
         Next
         Return dmi
@@ -103,6 +105,21 @@ Public Class SdkLibV23Tests
 
         Dim names As IEnumerable(Of String) = Load(dmi).Device.DeviceDataB02.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name)
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
+    End Sub
+
+    <Fact>
+    Public Sub SnmpWriteGoesThroughWhenTheDeviceHasNoSnmpV3Users()
+        ' The device answers the SNMP setting without any SNMPv3 user; the write asks the user list
+        ' whether a password is set.
+        Dim dmi As CDeviceManagementInfo = MakeDeviceInfo("12345678", True)
+        Dim device As DRADEVIO.bt.psa.v2.DataObjectV23.CDevice = Load(dmi).Device
+        device.DeviceDataB01 = device.DeviceDataB02.Copy
+        device.DeviceData.DeviceAdminSetting.NetworkSetting.Snmp.UdpPortNo = "1161"
+
+        Dim wc As New CWriteController(m_Folder, m_Folder, "", device, dmi, False, Nothing)
+        wc.Execute()
+        Assert.Equal(CSdkSequence.ESDKLIBERROR.NO_ERROR, wc.LastError)
+        Assert.True(wc.LoadResult)
     End Sub
 
 End Class
