@@ -169,7 +169,7 @@ Namespace Utility
 
             If chkNumeric(strCheckValue, blnNecessary, intMaxLength, enmErrorCode) = False Then
                 Return False
-            ElseIf CInt(strCheckValue) < intMinValue Or CInt(strCheckValue) > intMaxValue Then
+            ElseIf strCheckValue <> "" AndAlso (CInt(strCheckValue) < intMinValue Or CInt(strCheckValue) > intMaxValue) Then
                 enmErrorCode = FFixed.EChkErrorCode.RANGE
                 Return False
             End If
