@@ -102,7 +102,10 @@ Friend Class Ldif
 
                                 ReDim Preserve myDataArry(mySearchItemDataCollection.Count - 1, myDataArry.GetUpperBound(1) + 1)
 
-
+                            Else
+                                For j As Integer = 0 To mySearchItemDataCollection.Count - 1
+                                    myDataArry(j, myDataArry.GetUpperBound(1)) = Nothing
+                                Next
                             End If
                         End If
 
@@ -114,10 +117,10 @@ Friend Class Ldif
                         '   1行が複数行に分割されている場合の次行
                         If myLineArray(i).ToUpper.IndexOf(" ") = 0 Then
                             ' A line starting with a space continues the previous line, and its
-                            ' first two characters are cut before appending. A continuation line
+                            ' leading space is cut before appending. A continuation line
                             ' that comes before any other line throws, and the result is 9.
                             If myLineArray(i).Length > 1 Then
-                                strTempArray(strTempArray.GetUpperBound(0)) += myLineArray(i).Substring(2)
+                                strTempArray(strTempArray.GetUpperBound(0)) += myLineArray(i).Substring(1)
                             End If
 
                         Else
