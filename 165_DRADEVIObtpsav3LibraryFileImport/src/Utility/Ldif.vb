@@ -94,6 +94,10 @@ Namespace Utility
                                     '有効な場合は配列の再設定
                                     ReDim Preserve myDataArry(mySearchItemDataCollection.Count - 1, myDataArry.GetUpperBound(1) + 1)
 
+                                Else
+                                    For idxCount As Integer = 0 To mySearchItemDataCollection.Count - 1
+                                        myDataArry(idxCount, myDataArry.GetUpperBound(1)) = Nothing
+                                    Next
                                 End If
 
                             End If
@@ -110,7 +114,7 @@ Namespace Utility
                                 If myLineArray(idxLine).Length > 1 Then
 
                                     '取得データを連結する
-                                    myTempArray(myTempArray.GetUpperBound(0)) &= myLineArray(idxLine).Substring(2)
+                                    myTempArray(myTempArray.GetUpperBound(0)) &= myLineArray(idxLine).Substring(1)
 
                                 End If
 
