@@ -64,6 +64,10 @@ Friend Class Ldif
                             setDataArray(strTempArray)
                             If chkLastEditDataArray() Then
                                 ReDim Preserve myDataArry(mySearchItemDataCollection.Count - 1, myDataArry.GetUpperBound(1) + 1)
+                            Else
+                                For j As Integer = 0 To mySearchItemDataCollection.Count - 1
+                                    myDataArry(j, myDataArry.GetUpperBound(1)) = Nothing
+                                Next
                             End If
                         End If
 
