@@ -354,6 +354,7 @@ Public Class WriteCertDataResult
             RaiseEvent OnDeviceAccessEvent(mananegementInfo, False, 0, "", "")
             writeBG.Execute()
         Catch ex As Exception
+            updateResult(New CCertificateSettingResult With {.Device = wk_Device})
         End Try
     End Sub
     Private Sub GetBG_ProgressChanged(sender As Object, e As ProgressChangedEventArgs)
