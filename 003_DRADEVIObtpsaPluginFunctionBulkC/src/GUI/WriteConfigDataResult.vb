@@ -363,7 +363,7 @@ Public Class WriteConfigDataResult
 
             _setWorker.Execute()
         Catch ex As Exception
-
+            updateResult(New CCertificateSettingResult With {.Device = _Device})
         End Try
 
     End Sub
