@@ -136,9 +136,11 @@ Public Class FWizardMain
             RemoveHandler epanel.OnBackEvent, AddressOf panel_onBack
             RemoveHandler epanel.OnNextEvent, AddressOf panel_onNext
             RemoveHandler epanel.OnButtonEnableChanged, AddressOf panel_OnButtonEnableChanged
+            RemoveHandler epanel.OnChangeDeviceManagementInfo, AddressOf OnChangeDeviceManagement
             RemoveHandler epanel.OnDeviceAccessEvent, AddressOf OnDeviceAccess
             RemoveHandler epanel.OnDeviceLockEvent, AddressOf OnDeviceLock
             pnlClient_No.Controls.RemoveAt(0)
+            CType(epanel, Control).Dispose()
         End If
 
         pnlClient_No.Controls.Add(CType(oPanel, Control))
