@@ -366,8 +366,8 @@ Namespace SdkLibV515s.ComSequence
                     If groupabbr.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ngcount = ngcount + 1
 
-                        groupAbbrString = groupAbbrString.Replace("<SendGroup />", "")
                         groupAbbrString = CMessageUtility.GetGroupAbbrMessage(groupabbr, m_MessageNamespace)
+                        groupAbbrString = groupAbbrString.Replace("<SendGroup />", "")
 
                         request = String.Format("<AppReqSetGroupAbbr><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><CreateCondition><Auto>{1}</Auto><OverWrite>{2}</OverWrite></CreateCondition><LockKey>{3}</LockKey>{4}</AppReqSetGroupAbbr>", _
                                              m_AuthKey, _
