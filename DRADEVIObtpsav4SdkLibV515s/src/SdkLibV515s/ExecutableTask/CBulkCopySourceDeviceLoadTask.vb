@@ -150,7 +150,8 @@ Namespace SdkLibV515s.ExecutableTask
                     End If
                 End If
             Catch ex As Exception
-
+                m_ExecuteResult = False
+                m_ErrorCode = IExecutableTask.EErrorCode.UnknownError
             Finally
                 ' TaskEnd is raised in Finally so listeners are notified even after an exception.
                 RaiseEvent TaskEnd()
@@ -237,6 +238,7 @@ Namespace SdkLibV515s.ExecutableTask
                     If sslWarning.ShowDialog(m_Parent) = Windows.Forms.DialogResult.Yes Then
                         Me.m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
+                        sslWarning.Dispose()
                         Me.progressResume()
                         m_LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -255,10 +257,12 @@ Namespace SdkLibV515s.ExecutableTask
                     ' Only OK lets the load go on. Any other result cancels it.
                     If sslNone.ShowDialog(Me.Parent) = Windows.Forms.DialogResult.OK Then
                     Else
+                        sslNone.Dispose()
                         Me.progressResume()
                         m_LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     End If
+                    sslNone.Dispose()
                     Me.progressResume()
                 End If
 
@@ -376,7 +380,9 @@ Namespace SdkLibV515s.ExecutableTask
                 Return True
 
             Catch ex As Exception
-
+                If MyBase.m_LastError = ESDKLIBERROR.NO_ERROR Then
+                    MyBase.m_LastError = ESDKLIBERROR.UNKNOWN
+                End If
             Finally
                 ' This runs on every exit, including success and user cancel. Logout is attempted
                 ' even when Connect or Login never succeeded.
