@@ -450,6 +450,7 @@ Partial Public MustInherit Class CSdkSequence
 
         Utility.CZipUtility.ExtractZip(Filepath, ExtractPath)
 
+        Return True
     End Function
 
     Protected Shared Function toIpAddress(ByVal source As String) As String
