@@ -17,7 +17,8 @@ Namespace SdkLibV515s.ComSequence
             Dim result As New BackupV515s.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+            Dim accessPermissionList As BackupV515s.MfpData.DeviceManagement.CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
+            result.AccessPermissionList = If(accessPermissionList Is Nothing, Nothing, accessPermissionList.Copy)
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName
