@@ -398,6 +398,9 @@ Public Class CLocalFileConctol
     Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As CDevice
         ' Returns the device of the first MFP entry in the imported file, as stored.
         Dim backupContainer As CCommonBackupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+        If backupContainer Is Nothing Then
+            Return Nothing
+        End If
         Return backupContainer.MfpDataList(0).IntegratedMfpData.Device
     End Function
 
