@@ -72,7 +72,7 @@ Namespace SdkLibV515s.ComSequence
             Dim timeout As Integer = 0
             Dim retryCount As Integer = 1000
 
-            Dim attachFile As String
+            Dim attachFile As String = Nothing
             Dim base64photo As String
             Dim secureSize As Integer
 
@@ -196,6 +196,12 @@ Namespace SdkLibV515s.ComSequence
                 log("WriteAbbrPhoto", False, "Exception")
                 Return False
             Finally
+                Try
+                    If attachFile IsNot Nothing AndAlso IO.File.Exists(attachFile) Then
+                        File.Delete(attachFile)
+                    End If
+                Catch ex As Exception
+                End Try
 
             End Try
         End Function
@@ -224,7 +230,7 @@ Namespace SdkLibV515s.ComSequence
             Dim timeout As Integer = 0
             Dim retryCount As Integer = 1000
 
-            Dim attachFile As String
+            Dim attachFile As String = Nothing
             Dim base64cert As String
             Dim secureSize As Integer
 
@@ -321,6 +327,12 @@ Namespace SdkLibV515s.ComSequence
                 ' unsupported features happen before the Try and leave the caller's executedCount
                 ' unchanged.
                 executedCount = execCount
+                Try
+                    If attachFile IsNot Nothing AndAlso IO.File.Exists(attachFile) Then
+                        File.Delete(attachFile)
+                    End If
+                Catch ex As Exception
+                End Try
             End Try
         End Function
 
