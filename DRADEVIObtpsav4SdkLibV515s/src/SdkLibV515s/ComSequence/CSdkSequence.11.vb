@@ -407,6 +407,7 @@ Namespace SdkLibV515s.ComSequence
                             Dim errorDetail As String = ""
                             ' Fault parsing has its own Try, so a response that cannot be parsed
                             ' still reaches the failure log and a False result.
+                            Me.m_Fault = Nothing
                             Try
                                 Me.m_Fault = CMessageUtility.GetFault(ResponseContent, Me.m_MessageNamespace)                     '共通実装基盤にてNamespace取得では不具合なためセット
                                 Me.GetOpenApiError()
