@@ -576,9 +576,9 @@ Namespace SdkLibV515s.ComSequence
             Dim itemcode As Integer = 0
 
             Try
-                ' Only the AuthKey element is replaced in the logged request; the rest of the XML
-                ' is logged as is.
-                myLogger.XmlLog("GetWeeklyTimerSetting_In", strReq.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>***</AuthKey>"))
+                ' The AuthKey and BackUpPassword elements are replaced in the logged request; the
+                ' rest of the XML is logged as is.
+                myLogger.XmlLog("GetWeeklyTimerSetting_In", strReq.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>***</AuthKey>").Replace("<BackUpPassword>YOUR_BACKUP_PASSWORD</BackUpPassword>", "<BackUpPassword>***</BackUpPassword>"))
                 strRes = m_Req.Request("AppReqGetDevicePermanentSetting", category, itemcode, strReq)
                 myLogger.XmlLog("GetWeeklyTimerSetting_Out", strRes)
 
