@@ -123,11 +123,12 @@ Partial Public MustInherit Class CSdkSequence
     ''' </summary>
     Protected Function WriteAdminData() As Boolean
 
-        ' A failed general-setting write only records LastError and does not stop here. The
-        ' remaining sections are still written, and the function can still return True.
+        ' A failed general-setting write records LastError and returns False at once, so the
+        ' remaining sections are not sent.
         If Me.isModifiedDeviceGeneralSetting Then
             If Not WriteDeviceGeneralSetting() Then
                 Me.LastError = ESDKLIBERROR.GET_OPTION
+                Return False
             End If
         End If
 
