@@ -635,7 +635,7 @@ Namespace SdkLibV515s.ComSequence
                 myLogger.log(attachmentFile, "DeleteUserAuthDataByPackage_AttachmentFile", "")
                 ' finish change
                 If CMessageUtility.IsAck(response, Me.m_MessageNamespace) Then
-                    Me.log("DeltePackageData", True, GetMessageResource("UserAuthData"))
+                    Me.log("DeletePackageData", True, GetMessageResource("UserAuthData"))
                 Else
                     Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                     GetOpenApiError()
