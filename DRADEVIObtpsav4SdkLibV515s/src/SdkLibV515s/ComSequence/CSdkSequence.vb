@@ -759,6 +759,11 @@ Namespace SdkLibV515s.ComSequence
                 Me.log("Login", True)
                 Return True
             Catch ex As Exception
+                m_Fault = Nothing
+                Try
+                    Me.log("Login", False)
+                Catch ex2 As Exception
+                End Try
                 Return False
             End Try
 
