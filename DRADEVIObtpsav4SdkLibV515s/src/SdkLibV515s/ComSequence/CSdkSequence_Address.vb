@@ -489,6 +489,7 @@ Namespace SdkLibV515s.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            Return False
                         Finally
                             ' Finally runs on success, after an exception, and also on the fault
                             ' path's Return False, so no temp file is left behind in any case.
@@ -571,6 +572,7 @@ Namespace SdkLibV515s.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            Return False
                         Finally
                             ' This Finally also runs on the fault return, so the photo temp file
                             ' is always removed.
@@ -650,6 +652,7 @@ Namespace SdkLibV515s.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
+                            Return False
                         Finally
                             ' The temp file is removed on success, on exception and on the fault
                             ' return.
