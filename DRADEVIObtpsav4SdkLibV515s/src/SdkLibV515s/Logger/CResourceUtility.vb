@@ -518,7 +518,7 @@ Namespace SdkLibV515s.Logger
       End If
 
       'ベースネームは必ず必要 
-      baseName = sRootNamespace & "." & target.Name
+      If String.IsNullOrEmpty(baseName) Then baseName = sRootNamespace & "." & target.Name
 
       Dim value As String = GetResource(baseName)
 
