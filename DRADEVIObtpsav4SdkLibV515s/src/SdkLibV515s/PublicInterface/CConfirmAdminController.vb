@@ -50,7 +50,7 @@ Namespace SdkLibV515s.PublicInterface
     Public Sub Execute()
 
       'キャンセル可能なフォーム
-      Dim frm As New FCommonProgress
+      Using frm As New FCommonProgress
       '実行オブジェクトの設定
       frm.ComExecutable = m_ComExecutable
       ' Pending window messages are processed before the modal dialog starts its own loop.
@@ -58,6 +58,7 @@ Namespace SdkLibV515s.PublicInterface
       ' No owner is given here, unlike the other controllers. The call blocks until the dialog
       ' closes.
       frm.ShowDialog()
+      End Using
 
     End Sub
 
