@@ -155,7 +155,7 @@ Namespace SdkLibV515s.ComSequence
 
             ' The order is: connect, log in, read admin data, take the device lock, check the
             ' audit log, write the admin, authentication and address sections, then re-read boxes.
-            ' An exception is swallowed, and the function then returns its default False.
+            ' An exception is recorded as UNKNOWN, and the function then returns its default False.
             RaiseEvent NextProgress(20)
             Dim bConnectSuccess As Boolean = False
             Dim bLogInSuccess As Boolean = False
@@ -336,7 +336,9 @@ Namespace SdkLibV515s.ComSequence
 
                 Return True
             Catch ex As Exception
-
+                If LastError = ESDKLIBERROR.NO_ERROR Then
+                    LastError = ESDKLIBERROR.UNKNOWN
+                End If
             Finally
                 RaiseEvent NextDevice("")
                 Try
@@ -612,6 +614,7 @@ Namespace SdkLibV515s.ComSequence
                 If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                     If Not WritePublicUser() Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
                 'CH178対応 後でAdmin永続設定のPublicOffにマスク値を書き込んでしまわないよう追加 ED--
@@ -1230,7 +1233,6 @@ Namespace SdkLibV515s.ComSequence
                         resultMessage = CMessageUtility.SetDevRptSetPackageDataResult(e.OpenAPIMessage.OuterXml, m_MessageNamespace)
                         'SDK上での最終書込みかどうかを確認します。
                         If resultMessage.FileID = Me.FILEID_LAST Then
-                            m_ReceivedRptCallback = True ' デバイスからコールバックはあったという事を覚えておく
                             ' TUNE_20131030 IF詳細一括書込みロック対応はじめ-----------------------------------------------------------
                             If resultMessage.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 ' cSuccessResult is always True here. A successful final result
@@ -1239,6 +1241,7 @@ Namespace SdkLibV515s.ComSequence
                             Else
                                 m_PackageWriteResult = False
                             End If
+                            m_ReceivedRptCallback = True ' デバイスからコールバックはあったという事を覚えておく
                             ' TUNE_20131030 IF詳細一括書込みロック対応終わり-----------------------------------------------------------
                         Else
 
@@ -1831,6 +1834,7 @@ Namespace SdkLibV515s.ComSequence
                 If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                     If Not WritePublicUser() Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
                 'CH178対応 後でAdmin永続設定のPublicOffにマスク値を書き込んでしまわないよう追加 ED--
