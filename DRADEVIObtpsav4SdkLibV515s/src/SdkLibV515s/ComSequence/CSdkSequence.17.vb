@@ -33,7 +33,8 @@ Namespace SdkLibV515s.ComSequence
         ''' Fetches the interface description files for the device's API version into a per-host
         ''' cache folder. If the device does not ack, or sends no zip, the bundled copy under the
         ''' data folder is extracted instead, so True can mean either source. An exception from any
-        ''' step, including log compression, ends as False with no log entry and no LastError.
+        ''' step, including log compression, ends as False, logged as a failure. LastError is not set,
+        ''' as the callers go on without these files.
         ''' </summary>
         Protected Function GetWsdlInf() As Boolean
             Dim rtn As Boolean
@@ -135,6 +136,7 @@ Namespace SdkLibV515s.ComSequence
                 CZipUtility.CompressZip(Me.m_LogFolder)
                 GetWsdlInf = True
             Catch ex As Exception
+                Me.log("GetWsdl", False)
                 GetWsdlInf = False
             End Try
 
@@ -495,6 +497,8 @@ Namespace SdkLibV515s.ComSequence
                 End If
                 BooleanValue = True
             Catch ex As Exception
+                myLogger.XmlLog("GetEnableFunctionInfo_Err", ex.ToString())
+                Me.LastError = ESDKLIBERROR.GET_OPTION
                 BooleanValue = False
             End Try
             Return BooleanValue
