@@ -3,6 +3,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV50
 Imports EditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag
+Imports DRADEVIO.bt.psa.v4.SdkLibV50.ComSequence
 Imports DRADEVIO.bt.psa.v4.SdkLibV50.PublicInterface
 
 ''' <summary>
@@ -98,6 +99,15 @@ Public Class SdkLibV50Tests
 
         Assert.True(writer.LoadResult, writer.LastError.ToString())
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(NewDeviceInfo("12345678")).Device.DeviceDataB02))
+    End Sub
+
+    <Fact>
+    Public Sub ImportWithAnotherKeyGivesNoDevice()
+        Dim device As CDevice = Load(NewDeviceInfo("12345678")).Device
+        Dim file As String = Path.Combine(m_Folder, "export.dat")
+        Assert.True(CLocalFileConctol.ExportToFile(device, New CDeviceManagementInfo With {.HostAddress = "127.0.0.1", .ModelName = "Stand-in"}, file, "key"))
+
+        Assert.Null(CLocalFileConctol.ImportLocalFile(file, "another key"))
     End Sub
 
 End Class
