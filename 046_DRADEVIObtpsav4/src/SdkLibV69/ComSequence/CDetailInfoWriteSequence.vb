@@ -1630,12 +1630,12 @@ Public Class CDetailInfoWriteSequence
                     myRptSetPackage = CMessageUtility.SetDevRptSetPackageDataResult(e.OpenAPIMessage.OuterXml, m_MessageNamespace)
                     '全て処理完了の場合
                     If myRptSetPackage.FileID = FILEID_LAST Then
-                        m_ReceivedRptCallback = True
                         If myRptSetPackage.ResultInfo.Result = Utility.Message.CResultInfo.ResultEnum.Success Then
                             m_PackageWriteResult = m_PackageWriteResult And blnSuccess
                         Else
                             m_PackageWriteResult = False
                         End If
+                        m_ReceivedRptCallback = True
                     Else
                         If myRptSetPackage.ResultInfo.Result = Utility.Message.CResultInfo.ResultEnum.Success Then
                             msgHead = "I"
