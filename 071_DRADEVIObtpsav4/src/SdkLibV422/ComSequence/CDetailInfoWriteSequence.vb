@@ -1218,12 +1218,12 @@ SetProgramPageName:
                         ' keeps the accumulated result; a failed one forces it to False.
                         If DevRptSetPackageDataResultObj.FileID = FILEID_LAST Then
                             ' 最終メッセージを受信した場合は書き込み処理完了とする
-                            m_ReceivedRptCallback = True
                             If DevRptSetPackageDataResultObj.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 m_PackageWriteResult = m_PackageWriteResult And cd
                             Else
                                 m_PackageWriteResult = False
                             End If
+                            m_ReceivedRptCallback = True
                         Else
                             If DevRptSetPackageDataResultObj.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 resultType = "I"
