@@ -1250,7 +1250,6 @@ Namespace SdkLibV55.ComSequence
                     ' result, the log and the status line.
                     If DevRptSetPackageDataResult.FileID = FILEID_LAST Then
 
-                        m_ReceivedRptCallback = True
                         If DevRptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                             ' And-ing with True keeps the earlier value, so a successful last file
                             ' does not clear a failure that an earlier file reported.
@@ -1258,6 +1257,7 @@ Namespace SdkLibV55.ComSequence
                         Else
                             m_PackageWriteResult = False
                         End If
+                        m_ReceivedRptCallback = True
 
                     Else
 
