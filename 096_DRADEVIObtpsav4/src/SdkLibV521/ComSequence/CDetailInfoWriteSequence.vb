@@ -1378,7 +1378,6 @@ LastAddressJob:
                     ' files only AND their outcome into m_PackageWriteResult, so one failed file
                     ' makes the whole upload report False.
                     If setPackageResult.FileID = FILEID_LAST Then
-                        m_ReceivedRptCallback = True
                         If setPackageResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                             ' isSuccessFul is never changed from True, so a successful last file
                             ' keeps whatever the earlier files left in the result.
@@ -1386,6 +1385,7 @@ LastAddressJob:
                         Else
                             Me.m_PackageWriteResult = False
                         End If
+                        m_ReceivedRptCallback = True
                     Else
                         Dim severityLevel As String
                         If setPackageResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
