@@ -1323,7 +1323,6 @@ Namespace SdkLibV54.ComSequence
                         ' m_ReceivedRptCallback, which releases the waiting loop, and a failure in
                         ' it makes the whole package result False.
                         If SetPackageDataResult.FileID = Me.FILEID_LAST Then
-                            Me.m_ReceivedRptCallback = True
                             If SetPackageDataResult.ResultInfo.Result = bt.psa.v4.Utility.Message.CResultInfo.ResultEnum.Success Then
                                 ' Status is still True on this branch, so a successful last file
                                 ' leaves m_PackageWriteResult as the earlier reports made it.
@@ -1331,6 +1330,7 @@ Namespace SdkLibV54.ComSequence
                             Else
                                 m_PackageWriteResult = False
                             End If
+                            Me.m_ReceivedRptCallback = True
                         Else
 
                             Dim ErrorLevel As String
