@@ -2294,13 +2294,13 @@ Namespace SdkLibV74.ComSequence
 						' keeps the package result False.
 						If deviceSetPackageData.FileID = FILEID_LAST Then
 							' Received All Package Data
-							m_ReceivedRptCallback = True
 
 							If (deviceSetPackageData.ResultInfo.Result = CResultInfo.ResultEnum.Success) Then
 								m_PackageWriteResult = m_PackageWriteResult And isResult
 							Else
 								m_PackageWriteResult = False
 							End If
+							m_ReceivedRptCallback = True
 						Else
 
 							' Get Result of Execute Command
