@@ -1485,7 +1485,6 @@ WRITE_PROGRAM_PAGE_NAME:
                     ' m_ReceivedRptCallback. Every other FileID just contributes its own result
                     ' and counts.
                     If msgDevRptSetPackageDataResult.FileID = FILEID_LAST Then
-                        Me.m_ReceivedRptCallback = True
                         If msgDevRptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                             ' The result is accumulated with And, so a single failed report from
                             ' any item keeps the whole package result False for the rest of the
@@ -1494,6 +1493,7 @@ WRITE_PROGRAM_PAGE_NAME:
                         Else
                             Me.m_PackageWriteResult = Me.m_PackageWriteResult And False
                         End If
+                        Me.m_ReceivedRptCallback = True
                     Else
                         If msgDevRptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                             strResult = "I"
