@@ -2243,7 +2243,6 @@ Namespace SdkLibV71.ComSequence
                         ' False.
                         If RptSetPackageDataResult.FileID = FILEID_LAST Then
                             'FileID=999のときは、最後のデータ転送が完了したことを示す
-                            m_ReceivedRptCallback = True
 
                             If RptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 'すべて成功
@@ -2252,6 +2251,7 @@ Namespace SdkLibV71.ComSequence
                                 'パラメータチェックAPI(242302)、パッケージ書き込みAPI(234302)、パッケージ書き込みAPI(238302)失敗
                                 m_PackageWriteResult = False
                             End If
+                            m_ReceivedRptCallback = True
                         Else
                             If RptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 'DevRptSetPackageDataResultの結果 (成功)
