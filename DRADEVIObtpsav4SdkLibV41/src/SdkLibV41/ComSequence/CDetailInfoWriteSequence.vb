@@ -1516,7 +1516,6 @@ Namespace SdkLibV41.ComSequence
                     If osetres.FileID = FILEID_LAST Then
                         ' Only the result for FILEID_LAST ends the wait. Results for other file
                         ' IDs only fold into m_PackageWriteResult and update the counts.
-                        m_ReceivedRptCallback = True
 
                         If osetres.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                             ' resultData is never changed from True in this method. A successful
@@ -1526,6 +1525,7 @@ Namespace SdkLibV41.ComSequence
                         Else
                             m_PackageWriteResult = False
                         End If
+                        m_ReceivedRptCallback = True
                     Else
 
                         '******************************************************
