@@ -1707,12 +1707,12 @@ Public Class CDetailInfoWriteSequence
                     ' Its result is combined into m_PackageWriteResult with And, so one earlier
                     ' failed item keeps the whole package False.
                     If result.FileID = FILEID_LAST Then
-                        Me.m_ReceivedRptCallback = True
                         If result.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                             m_PackageWriteResult = m_PackageWriteResult And cg
                         Else
                             m_PackageWriteResult = False
                         End If
+                        Me.m_ReceivedRptCallback = True
                     Else
 
 
