@@ -1224,7 +1224,6 @@ Namespace SdkLibV62.ComSequence
                         ' writers. Per-item reports change the result and the counts but never set
                         ' m_ReceivedRptCallback.
                         If rptCs.FileID = FILEID_LAST Then  ' 全部受信
-                            Me.m_ReceivedRptCallback = True
                             If rptCs.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 ' ANDing with True keeps the value as it is, so a failure reported
                                 ' earlier for one item stays False.
@@ -1232,6 +1231,7 @@ Namespace SdkLibV62.ComSequence
                             Else
                                 Me.m_PackageWriteResult = False
                             End If
+                            Me.m_ReceivedRptCallback = True
                             Exit Try
                         Else
                             If rptCs.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
