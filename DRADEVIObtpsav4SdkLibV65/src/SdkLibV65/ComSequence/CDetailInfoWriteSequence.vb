@@ -1228,7 +1228,6 @@ Namespace SdkLibV65.ComSequence
             ' update happens for it.
             If oResult.FileID = Me.FILEID_LAST Then
               ' If last message, we stop
-              Me.m_ReceivedRptCallback = True
               If oResult.ResultInfo.Result = bt.psa.v4.Utility.Message.CResultInfo.ResultEnum.Success Then
                 ' retry is never changed from True. So a successful final report keeps whatever
                 ' the per-item reports accumulated, and a failed one forces the whole package to
@@ -1237,6 +1236,7 @@ Namespace SdkLibV65.ComSequence
               Else
                 Me.m_PackageWriteResult = False
               End If
+              Me.m_ReceivedRptCallback = True
             Else
               ' Write log based on Result value of SetPackageDataResult
               Dim oResultMsg As String
