@@ -1359,12 +1359,12 @@ Namespace SdkLibV67.ComSequence
                         ' the wait loop. A successful final report keeps the result accumulated so
                         ' far, and a failed one turns the whole package write to False.
                         If oSetPackageDataResult.FileID = Me.FILEID_LAST Then
-                            m_ReceivedRptCallback = True
                             If oSetPackageDataResult.ResultInfo.Result = Utility.Message.CResultInfo.ResultEnum.Success Then
                                 m_PackageWriteResult = m_PackageWriteResult And ack
                             Else
                                 m_PackageWriteResult = False
                             End If
+                            m_ReceivedRptCallback = True
                         Else
                             If oSetPackageDataResult.ResultInfo.Result = Utility.Message.CResultInfo.ResultEnum.Success Then
                                 strResult = "I"
