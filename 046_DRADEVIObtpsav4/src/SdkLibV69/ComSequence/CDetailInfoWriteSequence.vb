@@ -757,10 +757,11 @@ Public Class CDetailInfoWriteSequence
 
             'パブリック設定  
             If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
-                ' A failed public user write sets SET_AUTHSETTING but does not stop the method,
-                ' which can still return True with LastError set.
+                ' A failed public user write sets SET_AUTHSETTING and stops the method,
+                ' which then returns False.
                 If Not WritePublicUser() Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
+                    Return False
                 End If
             End If
 
@@ -2368,9 +2369,10 @@ Public Class CDetailInfoWriteSequence
 
             'パブリック設定  
             If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
-                ' A failure only sets LastError; the package continues.
+                ' A failure sets LastError and stops the package with False.
                 If Not WritePublicUser() Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
+                    Return False
                 End If
             End If
 
