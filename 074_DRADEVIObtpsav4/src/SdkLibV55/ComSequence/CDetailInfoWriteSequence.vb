@@ -617,10 +617,11 @@ Namespace SdkLibV55.ComSequence
 
                 'Publicユーザーの処理
                 If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
-                    ' A failure records SET_AUTHSETTING, but the remaining steps still run and the
-                    ' method can still return True.
+                    ' A failure records SET_AUTHSETTING and the method returns False; the remaining
+                    ' steps do not run.
                     If Me.WritePublicUser() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
 
@@ -1924,9 +1925,10 @@ Namespace SdkLibV55.ComSequence
 
                 'Publicユーザーの処理
                 If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
-                    ' A failure records SET_AUTHSETTING, but the remaining steps still run.
+                    ' A failure records SET_AUTHSETTING and returns False; the remaining steps do not run.
                     If Me.WritePublicUser() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
 
