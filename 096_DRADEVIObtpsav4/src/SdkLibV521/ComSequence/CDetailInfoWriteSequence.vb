@@ -690,6 +690,7 @@ Box:
             If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                 If Not WritePublicUser() Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                    Return False
                 End If
             End If
             '----------------------------------------------------------------
@@ -1970,6 +1971,7 @@ CheckCertificate:
             If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                 If Not WritePublicUser() Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                    Return False
                 End If
             End If
             '----------------------------------------------------------------
