@@ -691,6 +691,7 @@ Namespace SdkLibV54.ComSequence
                 If isPublicOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                     If Not WritePublicUser() Then
                         Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
                 ' Tracks are deleted before tracks are updated and before users change. The delete
@@ -1918,6 +1919,7 @@ Namespace SdkLibV54.ComSequence
                 If isPublicOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                     If Not WritePublicUser() Then
                         Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
                 ' Package order: track deletes, track writes, user deletes, user writes, auth
