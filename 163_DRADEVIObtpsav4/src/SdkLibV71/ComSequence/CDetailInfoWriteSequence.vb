@@ -943,6 +943,7 @@ Namespace SdkLibV71.ComSequence
 
                     If WritePublicUser() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
 
@@ -2943,6 +2944,7 @@ Namespace SdkLibV71.ComSequence
                 If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
                     If WritePublicUser() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
 
