@@ -583,10 +583,11 @@ Namespace SdkLibV62.ComSequence
 
                 'パブリックユーザーの登録
                 If (Me.isPublicOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting)) Then
-                    ' A failed public user write records SET_AUTHSETTING but does not stop the
-                    ' sequence.
+                    ' A failed public user write records SET_AUTHSETTING and stops the
+                    ' sequence with False.
                     If Not Me.WritePublicUser() Then
                         Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
 
@@ -1817,6 +1818,7 @@ Namespace SdkLibV62.ComSequence
                 If (Me.isPublicOn(Me.m_targetDevice.DeviceData.Authentication.AuthSetting)) Then
                     If Not Me.WritePublicUser() Then
                         Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
+                        Return False
                     End If
                 End If
 
