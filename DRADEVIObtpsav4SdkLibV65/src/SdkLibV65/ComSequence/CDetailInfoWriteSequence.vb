@@ -624,9 +624,10 @@ Namespace SdkLibV65.ComSequence
         m_targetDevice.DeviceDataB02.Authentication.AuthSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.Copy
 
         If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
-          ' A failure only records SET_AUTHSETTING. The sequence continues with tracks and users.
+          ' A failure records SET_AUTHSETTING and stops the sequence with False.
           If Not WritePublicUser() Then
             LastError = ESDKLIBERROR.SET_AUTHSETTING
+            Return False
           End If
         End If
 
@@ -1807,10 +1808,11 @@ Namespace SdkLibV65.ComSequence
         m_targetDevice.DeviceDataB02.Authentication.AuthSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.Copy
 
         ' As in the single-item path, a public-user failure records SET_AUTHSETTING and the
-        ' package continues.
+        ' package stops with False.
         If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
           If Not WritePublicUser() Then
             LastError = ESDKLIBERROR.SET_AUTHSETTING
+            Return False
           End If
         End If
 
