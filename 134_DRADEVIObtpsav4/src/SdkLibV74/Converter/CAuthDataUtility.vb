@@ -114,6 +114,8 @@ Public Class CAuthDataUtility
                         Else
                             regUser = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(user.AuthUserSetting.AuthNo)
                         End If
+                        If Not regUser Is Nothing Then
+                        regUser = regUser.Copy
 
                         'ICカードデータを初期化
                         tgtUser.AuthUserSetting.CardAuthData = ""
@@ -136,6 +138,7 @@ Public Class CAuthDataUtility
                         ' out of this list.
                         If regUser.Equals(tgtUser) Then
                             isAdd = False
+                        End If
                         End If
 
                         'ICカードデータ削除＋ユーザー情報(UserAuthData)を削除した際に修正(2014/02/26 End)
@@ -250,7 +253,7 @@ Public Class CAuthDataUtility
                     'カードデータがデータが前データにカードデータが設定されている場合は登録対象とする。
                     If Not souceUser Is Nothing _
                         AndAlso Not souceUser.UserAuthData Is Nothing _
-                        AndAlso Not "".Equals(souceUser.UserAuthData.AuthData) Then
+                        AndAlso Not String.IsNullOrEmpty(souceUser.UserAuthData.AuthData) Then
 
                         'ICカードのタイプは"Multiple"の場合に一旦"ExtraCardType_143"を設定してから、ICカード関連登録し直し(2014/02/17)
                         If (Not (user.UserAuthData Is Nothing) _
@@ -351,7 +354,7 @@ Public Class CAuthDataUtility
                     '生体データがデータが前データに生体データが設定されている場合は登録対象とする。
                     If Not souceUser Is Nothing _
                         AndAlso Not souceUser.UserAuthData Is Nothing _
-                        AndAlso Not "".Equals(souceUser.UserAuthData.AuthData) Then
+                        AndAlso Not String.IsNullOrEmpty(souceUser.UserAuthData.AuthData) Then
                         user.UserAuthData.AuthDataArea = "FirstArea"
                         retUserList.Add(user.Copy())
                     End If
@@ -368,7 +371,7 @@ Public Class CAuthDataUtility
                     '生体データがデータが前データに生体データが設定されている場合は登録対象とする。
                     If Not souceUser Is Nothing _
                         AndAlso Not souceUser.UserAuthData Is Nothing _
-                        AndAlso Not "".Equals(souceUser.UserAuthData.AuthData2) Then
+                        AndAlso Not String.IsNullOrEmpty(souceUser.UserAuthData.AuthData2) Then
                         user.UserAuthData.AuthDataArea = "SecondArea"
                         retUserList.Add(user.Copy())
                     End If
@@ -532,6 +535,8 @@ Public Class CAuthDataUtility
                         ' The user is compared against the device-side entry with the same number,
                         ' from DeviceDataB02.
                         regUser = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(user.AuthUserSetting.AuthNo)
+                        If Not regUser Is Nothing Then
+                        regUser = regUser.Copy
                         ' NO-AuthがセットされているInsertはClearしない(逆に初期設定になりかねない)
                         'ICカードデータを初期化
                         tgtUser.AuthUserSetting.CardAuthData = ""
@@ -548,6 +553,7 @@ Public Class CAuthDataUtility
 
                         If regUser.Equals(tgtUser) Then
                             isAdd = False
+                        End If
                         End If
 
                         'ICカードデータ削除＋ユーザー情報(UserAuthData)を削除した際に修正(2014/02/26 End)
@@ -707,6 +713,8 @@ Public Class CAuthDataUtility
                         tgtUser = user.Copy
                         Dim regUser As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo
                         regUser = device.DeviceDataB02VLAN.Authentication.UserCollection.ItemByAuthNo(user.AuthUserSetting.AuthNo)
+                        If Not regUser Is Nothing Then
+                        regUser = regUser.Copy
                         ' NO-AuthがセットされているInsertはClearしない(逆に初期設定になりかねない)
                         'ICカードデータを初期化
                         tgtUser.AuthUserSetting.CardAuthData = ""
@@ -723,6 +731,7 @@ Public Class CAuthDataUtility
 
                         If regUser.Equals(tgtUser) Then
                             isAdd = False
+                        End If
                         End If
 
                         'ICカードデータ削除＋ユーザー情報(UserAuthData)を削除した際に修正(2014/02/26 End)
