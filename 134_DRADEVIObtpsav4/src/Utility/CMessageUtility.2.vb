@@ -47,15 +47,11 @@ Partial Public Class CMessageUtility
             If node Is Nothing Then
                 Return 0
             End If
-            Dim count As Integer = 0
             NodeList = doc.SelectNodes("//AuthCounterList/AuthCounter")
             For Each xn As XmlNode In NodeList
-                ' The leading "//" searches the whole document, not just xn, so this returns every
-                ' AuthNo text in document order. Item(count) pairs the count-th AuthNo with the
-                ' count-th AuthCounter. An AuthCounter without AuthNo text shifts that pairing.
-                ' Running past the end gives Nothing, which throws here and ends the method with
-                ' 0.
-                Dim AuthNo As String = xn.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(count).Value
+                ' The AuthNo is read from xn itself. An empty AuthNo gives "" and matches no user.
+                ' An AuthCounter without an AuthNo element throws here and ends the method with 0.
+                Dim AuthNo As String = xn.SelectSingleNode("AuthNo", nsmgr).InnerText
                 If htuserList.Contains(AuthNo) = True Then
                     ' The table value is converted with CInt, so it must hold an integer index
                     ' that is valid for userLst.
@@ -170,9 +166,6 @@ Partial Public Class CMessageUtility
                     End If
                     AuthCounter = Nothing
                 End If
-                ' count advances for every AuthCounter, matched or not, to keep the positional
-                ' AuthNo lookup aligned.
-                count += 1
             Next
             ' With three AuthCounter elements and one known user, this returns 3.
             Return NodeList.Count
