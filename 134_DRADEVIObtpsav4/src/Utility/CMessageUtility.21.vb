@@ -302,8 +302,7 @@ Namespace Utility
         Public Overloads Shared Function GetDeviceNetworkSetting_Smime(ByVal target As DataObjectV74.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String, ByVal IsPkiMode As Boolean) As String
 
             Try
-                ' CN is cleared on every call before serializing, and this writes through target
-                ' without a copy.
+                ' CN is cleared on every call before serializing, on a copy of target.
                 Dim tmpTargetCopy As DataObjectV74.Device.AdminSetting.CDeviceNetworkSetting = target.Copy
                 tmpTargetCopy.Smime.VerificationStrength.CN = Nothing
                 Dim Xml As String = CXmlSerializeUtility.GetSerializedXml(tmpTargetCopy.Smime, GetType(DataObjectV74.Device.AdminSetting.Network.CSmimeSetting), MessageNamespace)
