@@ -231,6 +231,7 @@ Namespace Utility
 
                 End If
 
+                If copyTarget.TcpipGeneral.Ipsec IsNot Nothing Then
                 copyTarget.TcpipGeneral.Ipsec.IpsecError = Nothing
 
                 ' An empty SA list is cleared rather than sent as an empty list.
@@ -246,6 +247,7 @@ Namespace Utility
                         copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKeyString = Nothing
                     End If
                 Next
+                End If
 
                 ' シリアル化して 文字列にする
                 Dim targetString As String = CXmlSerializeUtility.GetSerializedXml(copyTarget.TcpipGeneral, GetType(DataObjectV74.Device.AdminSetting.Network.CTcpipGeneral), MessageNamespace)
