@@ -575,12 +575,9 @@ Namespace Utility
                 For Each childNode As XmlNode In nodeList
                     PaperSheetInfo = New CPaperSheetCounterInfo
                     PaperSheetInfo.Type = childNode.SelectNodes("//FullColorCounter/Type/text()", namespaceManager).Item(i).Value
-                    ' A missing Count becomes "0" instead of failing. Because Count is still
-                    ' picked by position, this only covers counters at the end. With three
-                    ' counters and two Count nodes, the third gets "0". But if the first counter
-                    ' is the one without Count, it takes the second's value and the second takes
-                    ' the third's.
-                    Dim node As XmlNode = childNode.SelectNodes("//FullColorCounter/Count/text()", namespaceManager).Item(i)
+                    ' A missing Count becomes "0" instead of failing. Count is read from this
+                    ' counter's own node, so the counter without Count is the one that gets "0".
+                    Dim node As XmlNode = childNode.SelectSingleNode("Count/text()", namespaceManager)
                     If node IsNot Nothing Then
                         PaperSheetInfo.Count = node.Value
                     Else
@@ -626,9 +623,9 @@ Namespace Utility
                 For Each childNode As XmlNode In nodeList
                     PaperSheetInfo = New CPaperSheetCounterInfo
                     PaperSheetInfo.Type = childNode.SelectNodes("//DoubleColorCounter/Type/text()", namespaceManager).Item(i).Value
-                    ' Same "0" default and the same positional pairing as the full-colour
+                    ' Same "0" default, read from the counter's own node, as the full-colour
                     ' counters.
-                    Dim node As XmlNode = childNode.SelectNodes("//DoubleColorCounter/Count/text()", namespaceManager).Item(i)
+                    Dim node As XmlNode = childNode.SelectSingleNode("Count/text()", namespaceManager)
                     If node IsNot Nothing Then
                         PaperSheetInfo.Count = node.Value
                     Else
