@@ -105,6 +105,8 @@ Namespace SdkLibV71.Converter
                             preUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
 
                         End If
+                        If preUserInfo IsNot Nothing Then
+                        preUserInfo = preUserInfo.Copy
                         ' Both sides must be blanked the same way. Blanking only one side would
                         ' make every user compare as changed.
                         withoutCardUserInfo.AuthUserSetting.CardAuthData = ""
@@ -121,6 +123,7 @@ Namespace SdkLibV71.Converter
                         ' card and biometric list methods.
                         If (preUserInfo.Equals(withoutCardUserInfo)) Then
                             needRegist = False
+                        End If
                         End If
                     End If
                     If needRegist Then
@@ -184,7 +187,7 @@ Namespace SdkLibV71.Converter
                     ' listed.
                     If Not sourceUser Is Nothing _
                         AndAlso Not sourceUser.UserAuthData Is Nothing _
-                        AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
+                        AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
                         'マルチカード対応
                         If Not userInfo.UserAuthData Is Nothing AndAlso userInfo.UserAuthData.CardType = "Multiple" Then
                             userInfo.UserAuthData.CardType = "ExtraCardType_143"
@@ -255,7 +258,7 @@ Namespace SdkLibV71.Converter
                     ' therefore passes this test.
                     If Not sourceUser Is Nothing _
                         AndAlso Not sourceUser.UserAuthData Is Nothing _
-                        AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
+                        AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
                         userInfo.UserAuthData.AuthDataArea = "FirstArea"
                         registerUserList.Add(userInfo.Copy)
                     End If
@@ -266,7 +269,7 @@ Namespace SdkLibV71.Converter
                     sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     If Not sourceUser Is Nothing _
                         AndAlso Not sourceUser.UserAuthData Is Nothing _
-                        AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData2) Then
+                        AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData2) Then
                         userInfo.UserAuthData.AuthDataArea = "SecondArea"
                         registerUserList.Add(userInfo.Copy)
                     End If
@@ -805,6 +808,8 @@ Namespace SdkLibV71.Converter
                         ' settings.
                         Dim withoutCardUserInfo As CUserInfo = userInfo.Copy
                         preUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                        If preUserInfo IsNot Nothing Then
+                        preUserInfo = preUserInfo.Copy
                         withoutCardUserInfo.AuthUserSetting.CardAuthData = ""
                         preUserInfo.AuthUserSetting.CardAuthData = ""
                         withoutCardUserInfo.AuthUserSetting.BiometricAuthData = ""
@@ -816,6 +821,7 @@ Namespace SdkLibV71.Converter
 
                         If (preUserInfo.Equals(withoutCardUserInfo)) Then
                             needRegist = False
+                        End If
                         End If
                     End If
                     If needRegist Then
@@ -954,6 +960,8 @@ Namespace SdkLibV71.Converter
                         ' Update that changes only that data is therefore not listed.
                         Dim withoutCardUserInfo As CUserInfo = userInfo.Copy
                         preUserInfo = device.DeviceDataB02VLAN.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                        If preUserInfo IsNot Nothing Then
+                        preUserInfo = preUserInfo.Copy
                         withoutCardUserInfo.AuthUserSetting.CardAuthData = ""
                         preUserInfo.AuthUserSetting.CardAuthData = ""
                         withoutCardUserInfo.AuthUserSetting.BiometricAuthData = ""
@@ -965,6 +973,7 @@ Namespace SdkLibV71.Converter
 
                         If (preUserInfo.Equals(withoutCardUserInfo)) Then
                             needRegist = False
+                        End If
                         End If
                     End If
                     If needRegist Then
