@@ -55,4 +55,46 @@ Public Class SdkLibV74Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(m_Device.DeviceInfo("12345678")).Device.DeviceDataB02))
     End Sub
 
+    ''' <summary>A user as the edit screens leave it: an edited entry with its number on the device.</summary>
+    Private Shared Function EditedUser(ByVal authNo As String, ByVal card As String) As Device.UserAuth.CUserInfo
+        Dim user As New Device.UserAuth.CUserInfo
+        user.AuthUserSetting.AuthNo = authNo
+        user.AuthUserSetting.CardAuthData = card
+        user.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+        Return user
+    End Function
+
+    <Fact>
+    Public Sub UserListForTheWriteComparesWithoutWipingTheDevicesUsers()
+        Dim device As New CDevice
+        device.DeviceDataB02.Authentication.UserCollection.Add(EditedUser("7", "stored-card"))
+        device.DeviceData.Authentication.UserCollection.Add(EditedUser("7", "new-card"))
+        device.DeviceData.Authentication.UserCollection.Add(EditedUser("9", "other-card"))
+
+        Dim list = DRADEVIO.bt.psa.v4.SdkLibV74.Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(device)
+
+        Assert.Equal({"9"}, list.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.AuthNo).ToArray())
+        Assert.Equal("stored-card", device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(7).AuthUserSetting.CardAuthData)
+    End Sub
+
+    <Fact>
+    Public Sub TcpipMessageCarriesADnsChangeWhileIpsecIsUnchanged()
+        ' The SdkLib's message builders (Utility.CMessageUtility, a name that every SdkLib holds).
+        Dim utility As Type = GetType(CLoadController).Assembly.GetType("DRADEVIO.bt.psa.v4.Utility.CMessageUtility")
+        Dim before As New Device.AdminSetting.CDeviceNetworkSetting
+        With before.TcpipGeneral.Dns
+            .HostName = "mfp-1"
+            .DnsSearchDomainAutoObtain = "false"
+            .Ipv6DnsServerAutoObtain = "false"
+            .Llmnr = "false"
+        End With
+        Dim edited As Device.AdminSetting.CDeviceNetworkSetting = before.Copy()
+        edited.TcpipGeneral.Dns.HostName = "mfp-2"
+
+        Dim message As String = CStr(utility.GetMethod("GetDeviceNetworkSetting_TcpipGeneral").Invoke(Nothing, New Object() {edited, "urn:m", before}))
+
+        Assert.NotNull(message)
+        Assert.Contains("mfp-2", message)
+    End Sub
+
 End Class
