@@ -82,10 +82,9 @@ Partial Public Class CMessageUtility
                         '生体認証以外の場合
                         If documentInfo.HasAuthData(deviceCardType2, "") Then
                             ' Reached only when the user has no data for the primary type. The
-                            ' check uses the second card type, but the record is built from
-                            ' deviceAuthType and sBioType. A biometric second type never takes
-                            ' this path.
-                            sw.WriteLine(normalizedForPackageData(documentInfo.GetAuthDataPackageDataRecord(device, deviceAuthType, sBioType, False)))
+                            ' record is built, like the check, for the second card type. A
+                            ' biometric second type never takes this path.
+                            sw.WriteLine(normalizedForPackageData(documentInfo.GetAuthDataPackageDataRecord("CardAuth", deviceCardType2, "", False)))
                             '保存レコードを追加
                             iCount = iCount + 1
                             htIDTable.Item(iCount) = documentInfo.AuthUserSetting.UserName
