@@ -64,7 +64,7 @@ Namespace Utility
                             End Select
 
                             If (oUserInfo.HasAuthData(deviceCardType2, "")) Then
-                                sw.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sDataType, deviceAuthType, sBioType, False)))
+                                sw.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord("CardAuth", deviceCardType2, "", False)))
                                 iID += 1
                                 htIDTable(iID) = oUserInfo.AuthUserSetting.UserName
                             End If
