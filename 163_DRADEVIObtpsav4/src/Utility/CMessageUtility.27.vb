@@ -84,10 +84,9 @@ Partial Public Class CMessageUtility
 
 						If oUserInfo.HasAuthData(deviceCardType2, "") Then
 
-							' Only the presence check above uses deviceCardType2; the record
-							' itself is still built from deviceAuthType and sBioType, as in the
-							' first branch.
-							oStream.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sCardType, deviceAuthType, sBioType, True)))
+							' The record is built, like the presence check above, for
+							' deviceCardType2.
+							oStream.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord("CardAuth", deviceCardType2, "", True)))
 							iLineCount += 1
 
 							' add hash data
