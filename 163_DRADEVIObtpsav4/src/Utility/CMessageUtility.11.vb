@@ -75,6 +75,9 @@ Namespace Utility
                 ' opened for read and write, so a read-only file also fails here. Any failure is
                 ' caught and leaves AuthData and the type fields unchanged.
                 fs = New FileStream(fileName, FileMode.Open)
+                If dataLength = Integer.MaxValue Then
+                    dataLength = CInt(Math.Min(fs.Length, dataLength))
+                End If
                 'データサイズ分のバイト配列を用意
                 ReDim buffer(dataLength - 1)
                 'ストリームから指定した長さ分を読み込み
