@@ -222,6 +222,7 @@ Partial Public Class CMessageUtility
                 Next
                 listProtocolAssignNo.Clear()
             End If
+            If work.TcpipGeneral.Ipsec IsNot Nothing Then
             'IpsecError
             work.TcpipGeneral.Ipsec.IpsecError = Nothing
             'IpsecManneal
@@ -236,6 +237,7 @@ Partial Public Class CMessageUtility
                     work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKeyString = Nothing
                 End If
             Next
+            End If
 
             sSerialized = CXmlSerializeUtility.GetSerializedXml( _
                 work.TcpipGeneral, GetType(DataObjectV71.Device.AdminSetting.Network.CTcpipGeneral), MessageNamespace) 'v71
