@@ -63,12 +63,13 @@ Namespace SdkLibV69.Converter
                         _UserInfo.AuthUserSetting.AuthNo = "0"
                     Else
                         Dim _UserInfo_copy As CUserInfo = _UserInfo.Copy
-                        ' CInt needs a numeric AuthNo. The lookup result is written to below, so
-                        ' an entry with this number must exist in DeviceDataB02.
+                        ' CInt needs a numeric AuthNo. The lookup result is blanked on a copy.
                         Dim _UserInfoB02 As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(_UserInfo.AuthUserSetting.AuthNo))
+                        If _UserInfoB02 IsNot Nothing Then
+                        _UserInfoB02 = _UserInfoB02.Copy
                         _UserInfo_copy.AuthUserSetting.CardAuthData = ""
-                        ' The DeviceDataB02 entry is edited in place, not copied. Its card data,
-                        ' biometric data and UserAuthData are blank after this call.
+                        ' The DeviceDataB02 entry is blanked on a copy, so it keeps its card data,
+                        ' biometric data and UserAuthData.
                         _UserInfoB02.AuthUserSetting.CardAuthData = ""
                         _UserInfo_copy.AuthUserSetting.BiometricAuthData = ""
                         _UserInfoB02.AuthUserSetting.BiometricAuthData = ""
@@ -82,6 +83,7 @@ Namespace SdkLibV69.Converter
                         ' biometric data is left out of the list.
                         If _UserInfoB02.Equals(_UserInfo_copy) Then
                             join = False
+                        End If
                         End If
                     End If
                     If join Then
@@ -694,10 +696,12 @@ searchNext:
                             _registerList.RemoveAt(0)
                         End If
                     Else
-                        ' Same comparison as in CreateRegistUserListOmitIcCard. The DeviceDataB02
-                        ' entry is again changed in place.
+                        ' Same comparison as in CreateRegistUserListOmitIcCard, again on a copy of
+                        ' the DeviceDataB02 entry.
                         Dim _UserInfo_copy As CUserInfo = _UserInfo.Copy
                         Dim _UserInfoB02 As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(_UserInfo.AuthUserSetting.AuthNo))
+                        If _UserInfoB02 IsNot Nothing Then
+                        _UserInfoB02 = _UserInfoB02.Copy
                         _UserInfo_copy.AuthUserSetting.CardAuthData = ""
                         _UserInfoB02.AuthUserSetting.CardAuthData = ""
                         _UserInfo_copy.AuthUserSetting.BiometricAuthData = ""
@@ -708,6 +712,7 @@ searchNext:
                         _UserInfoB02.UserAuthData = New CUserAuthData
                         If _UserInfoB02.Equals(_UserInfo_copy) Then
                             join = False
+                        End If
                         End If
                     End If
                     If join Then
