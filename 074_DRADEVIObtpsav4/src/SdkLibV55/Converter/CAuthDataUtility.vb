@@ -76,11 +76,11 @@ Namespace SdkLibV55.Converter
                         setuserinfo.AuthUserSetting.AuthNo = "0"
                     Else
                         work = setuserinfo.Copy
-                        ' dupInfo is the object returned by ItemByAuthNo, and it is blanked
-                        ' directly rather than through a copy. A MODIFY user with a nonzero AuthNo
-                        ' needs a matching entry in DeviceDataB02, because its fields are written
-                        ' without a Nothing check.
+                        ' dupInfo is a copy of the entry that ItemByAuthNo returns, so the blanking
+                        ' leaves DeviceDataB02 as it is. A user without an entry there is sent.
                         dupInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(setuserinfo.AuthUserSetting.AuthNo))
+                        If dupInfo IsNot Nothing Then
+                        dupInfo = dupInfo.Copy
                         work.AuthUserSetting.CardAuthData = ""
                         dupInfo.AuthUserSetting.CardAuthData = ""
                         work.AuthUserSetting.BiometricAuthData = ""
@@ -95,6 +95,7 @@ Namespace SdkLibV55.Converter
                         ' change limited to card or biometric data therefore produces no entry
                         ' here.
                         If (dupInfo.Equals(work)) Then AppendFlag = False
+                        End If
                     End If
                     If AppendFlag Then
                         ' The copy is taken from setuserinfo, not from work, so the card and
@@ -936,10 +937,11 @@ Namespace SdkLibV55.Converter
                     Else
                         'ICカード登録者を除く
                         Dim work As Device.UserAuth.CUserInfo = setuserinfo.Copy
-                        ' dupInfo is the object returned by ItemByAuthNo, and it is blanked
-                        ' directly rather than through a copy. Every MODIFY user with a real
-                        ' AuthNo needs a matching entry in DeviceDataB02 here.
+                        ' dupInfo is a copy of the entry that ItemByAuthNo returns, so the blanking
+                        ' leaves DeviceDataB02 as it is. A user without an entry there is sent.
                         dupInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(setuserinfo.AuthUserSetting.AuthNo))
+                        If dupInfo IsNot Nothing Then
+                        dupInfo = dupInfo.Copy
                         work.AuthUserSetting.CardAuthData = ""
                         dupInfo.AuthUserSetting.CardAuthData = ""
                         work.AuthUserSetting.BiometricAuthData = ""
@@ -953,6 +955,7 @@ Namespace SdkLibV55.Converter
                         '3.カード情報・認証＆ユーザー基本情報に差分が無い場合
                         '変更 無し の場合は対象外
                         If (dupInfo.Equals(work)) Then AppendFlag = False
+                        End If
 
                     End If
 
