@@ -74,10 +74,12 @@ Public Class CAuthDataUtility
                 'ICカードで追加されたユーザー情報を上書きするかチェックする
                 destInfo = userInfo.Copy
                 beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(Integer.Parse(userInfo.AuthUserSetting.AuthNo))
+                If beforeUserInfo IsNot Nothing Then
+                beforeUserInfo = beforeUserInfo.Copy
                 destInfo.AuthUserSetting.CardAuthData = ""
                 ' Card, biometric and UserAuthData are blanked on both sides so that the Equals
-                ' check below sees only the remaining settings. The assignments act on the object
-                ' that ItemByAuthNo returned, so they show wherever that object is held.
+                ' check below sees only the remaining settings. The assignments act on a copy of
+                ' the object that ItemByAuthNo returned.
                 beforeUserInfo.AuthUserSetting.CardAuthData = ""
 
                 destInfo.AuthUserSetting.BiometricAuthData = ""
@@ -92,6 +94,7 @@ Public Class CAuthDataUtility
                 ' left out of the list.
                 If beforeUserInfo.Equals(destInfo) Then
                     flag = False
+                End If
                 End If
 NEXT_LABEL:
                 If flag Then
@@ -458,6 +461,8 @@ SECOND_ROW:
                 'ICカードで追加されたユーザー情報を上書きするかチェックする
                 destInfo = userInfo.Copy
                 BEFOREuserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(Integer.Parse(userInfo.AuthUserSetting.AuthNo))
+                If BEFOREuserInfo IsNot Nothing Then
+                BEFOREuserInfo = BEFOREuserInfo.Copy
                 destInfo.AuthUserSetting.CardAuthData = ""
                 BEFOREuserInfo.AuthUserSetting.CardAuthData = ""
 
@@ -469,6 +474,7 @@ SECOND_ROW:
                 BEFOREuserInfo.UserAuthData = New CUserAuthData
                 If BEFOREuserInfo.Equals(destInfo) Then
                     flag = False
+                End If
                 End If
 NEXT_LABEL:
                 If flag Then
