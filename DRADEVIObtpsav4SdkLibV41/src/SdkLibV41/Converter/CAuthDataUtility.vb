@@ -99,9 +99,9 @@ Namespace SdkLibV41.Converter
                     userInfo.AuthUserSetting.AuthNo = "0"
                 Else
                     infomation = userInfo.Copy()
-                    ' A modified user with a nonzero AuthNo must have a matching entry in the
-                    ' previous state, because its fields are written directly below.
                     beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
+                    If beforeUserInfo IsNot Nothing Then
+                    beforeUserInfo = beforeUserInfo.Copy
                     ' Card data, biometric data and UserAuthData are blanked on both sides, so
                     ' Equals compares only the remaining settings.
                     infomation.AuthUserSetting.CardAuthData = ""
@@ -117,6 +117,7 @@ Namespace SdkLibV41.Converter
                     ' Equality after blanking means nothing changed outside card and biometric
                     ' data, so the user is not registered.
                     If beforeUserInfo.Equals(infomation) Then registFlg = False
+                    End If
                 End If
 
                 If registFlg = True Then registUserList.Add(userInfo.Copy)
@@ -891,10 +892,10 @@ Namespace SdkLibV41.Converter
                     Else
                         Dim infomation As CUserInfo = userInfo.Copy
 
-                        ' A modified user with a nonzero AuthNo must have a matching entry in the
-                        ' previous state, because its fields are written directly below.
                         Dim beforeUserInfo As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
 
+                        If beforeUserInfo IsNot Nothing Then
+                        beforeUserInfo = beforeUserInfo.Copy
                         ' Card data, biometric data and UserAuthData are blanked on both sides, so
                         ' Equals compares only the remaining settings. A user whose only edits are
                         ' card or biometric data is left out of this list.
@@ -910,6 +911,7 @@ Namespace SdkLibV41.Converter
                         beforeUserInfo.UserAuthData = New CUserAuthData
 
                         If beforeUserInfo.Equals(infomation) Then registFlg = False
+                        End If
                     End If
                     If registFlg = True Then
                         registUserList.Add(userInfo.Copy)
