@@ -90,9 +90,9 @@ Namespace SdkLibV515s.Converter
                         ' before Equals. A user who differs only in those is left out of this
                         ' list; IC card data is sent through CreateIcCardRegiserUserList instead.
                         cloneUser = sourceUser.Copy
-                        ' The result is used without a Nothing check, so every nonzero AuthNo of a
-                        ' Create or Modify entry must exist in DeviceDataB02.
                         oldCloneUser = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CType(sourceUser.AuthUserSetting.AuthNo, Integer))
+                        If oldCloneUser IsNot Nothing Then
+                        oldCloneUser = oldCloneUser.Copy
                         cloneUser.AuthUserSetting.CardAuthData = ""
                         oldCloneUser.AuthUserSetting.CardAuthData = ""
                         cloneUser.AuthUserSetting.BiometricAuthData = ""
@@ -103,6 +103,7 @@ Namespace SdkLibV515s.Converter
                         oldCloneUser.UserAuthData = New CUserAuthData
                         If oldCloneUser.Equals(cloneUser) Then
                             isModified = False
+                        End If
                         End If
 
                     End If
@@ -1035,9 +1036,9 @@ NEXT_SECOND:
                         ' As in CreateRegistUserListOmitIcCard, card, biometric and UserAuthData
                         ' are blanked on both sides. A user who differs only in those is left out.
                         Dim cloneUser As DataObjectV515s.Device.UserAuth.CUserInfo = sourceUser.Copy
-                        ' The result is used without a Nothing check, so every nonzero AuthNo here
-                        ' must exist in DeviceDataB02.
                         Dim oldCloneUser As DataObjectV515s.Device.UserAuth.CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CType(sourceUser.AuthUserSetting.AuthNo, Integer))
+                        If oldCloneUser IsNot Nothing Then
+                        oldCloneUser = oldCloneUser.Copy
                         cloneUser.AuthUserSetting.CardAuthData = ""
                         oldCloneUser.AuthUserSetting.CardAuthData = ""
                         cloneUser.AuthUserSetting.BiometricAuthData = ""
@@ -1048,6 +1049,7 @@ NEXT_SECOND:
                         oldCloneUser.UserAuthData = New CUserAuthData
                         If oldCloneUser.Equals(cloneUser) Then
                             isModified = False
+                        End If
                         End If
                         If isModified Then
                             oldUserList.Add(sourceUser.Copy)
