@@ -93,10 +93,10 @@ Namespace SdkLibV613.Converter
 
                         Rem 0以外の認証番号は少なくとも変更されていなければ登録対象としない。
                         TargetUserInfo = SourceUserInfo.Copy()
-                        ' This lookup result is used without a Nothing check, so the AuthNo must
-                        ' exist in DeviceDataB02.
                         TargetUserInfoB02 = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(SourceUserInfo.AuthUserSetting.AuthNo)
 
+                        If TargetUserInfoB02 IsNot Nothing Then
+                        TargetUserInfoB02 = TargetUserInfoB02.Copy
                         TargetUserInfo.AuthUserSetting.CardAuthData = ""
                         TargetUserInfoB02.AuthUserSetting.CardAuthData = ""
 
@@ -109,6 +109,7 @@ Namespace SdkLibV613.Converter
                         TargetUserInfoB02.UserAuthData = New CUserAuthData()
 
                         If TargetUserInfoB02.Equals(TargetUserInfo) Then isRegist = False
+                        End If
                     End If
 
                     ' The copy taken from the source still holds the card and biometric data
@@ -1023,10 +1024,10 @@ Namespace SdkLibV613.Converter
                         ' with card, biometric and UserAuthData blanked on both sides. If only
                         ' those fields differ, the user is not registered here.
                         Dim tmpInfo As CUserInfo = sourceUserInfo.Copy()
-                        ' Unlike the other lookups, this result is used without a Nothing check,
-                        ' so an entry with this AuthNo must exist in DeviceDataB02.
                         Dim TargetUserInfoB02 As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(sourceUserInfo.AuthUserSetting.AuthNo)
 
+                        If TargetUserInfoB02 IsNot Nothing Then
+                        TargetUserInfoB02 = TargetUserInfoB02.Copy
                         tmpInfo.AuthUserSetting.CardAuthData = ""
                         TargetUserInfoB02.AuthUserSetting.CardAuthData = ""
 
@@ -1039,6 +1040,7 @@ Namespace SdkLibV613.Converter
                         TargetUserInfoB02.UserAuthData = New CUserAuthData
 
                         If TargetUserInfoB02.Equals(tmpInfo) Then isRegist = False
+                        End If
 
                     End If
 
