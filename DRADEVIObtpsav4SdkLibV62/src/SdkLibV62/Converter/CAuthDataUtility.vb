@@ -67,6 +67,8 @@ Namespace SdkLibV62.Converter
                         ' data changed, so the user is left out of this list.
                         Dim AuPassK22 As CUserInfo = oUserInfo.Copy
                         Dim AuPass As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(oUserInfo.AuthUserSetting.AuthNo))
+                        If AuPass IsNot Nothing Then
+                        AuPass = AuPass.Copy
                         AuPassK22.AuthUserSetting.CardAuthData = ""
                         AuPass.AuthUserSetting.CardAuthData = ""
                         AuPassK22.AuthUserSetting.BiometricAuthData = ""
@@ -77,6 +79,7 @@ Namespace SdkLibV62.Converter
                         AuPass.UserAuthData = New Parameter.CUserAuthData
                         If AuPass.Equals(AuPassK22) Then
                             val = False
+                        End If
                         End If
                     End If
                     If val Then
@@ -776,6 +779,8 @@ Namespace SdkLibV62.Converter
                     Else
                         Dim AuPassK22 As CUserInfo = oUserInfo.Copy
                         Dim AuPass As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(oUserInfo.AuthUserSetting.AuthNo))
+                        If AuPass IsNot Nothing Then
+                        AuPass = AuPass.Copy
                         AuPassK22.AuthUserSetting.CardAuthData = ""
                         AuPass.AuthUserSetting.CardAuthData = ""
                         AuPassK22.AuthUserSetting.BiometricAuthData = ""
@@ -786,6 +791,7 @@ Namespace SdkLibV62.Converter
                         AuPass.UserAuthData = New Parameter.CUserAuthData
                         If AuPass.Equals(AuPassK22) Then
                             bool = False
+                        End If
                         End If
                     End If
                     If bool Then
