@@ -88,6 +88,8 @@ Namespace SdkLibV65.Converter
                         _afterUserInfo = userInfo.Copy()
                         _beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
 
+                        If _beforeUserInfo IsNot Nothing Then
+                        _beforeUserInfo = _beforeUserInfo.Copy
                         _afterUserInfo.AuthUserSetting.CardAuthData = ""
                         _beforeUserInfo.AuthUserSetting.CardAuthData = ""
 
@@ -101,6 +103,7 @@ Namespace SdkLibV65.Converter
                         _beforeUserInfo.UserAuthData = New Parameter.CUserAuthData
                         If _beforeUserInfo.Equals(_afterUserInfo) Then
                             result = False
+                        End If
                         End If
                     End If
                     If result Then
@@ -843,6 +846,8 @@ EndProcess:
                         afterUserInfo = userInfo.Copy()
                         beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
 
+                        If beforeUserInfo IsNot Nothing Then
+                        beforeUserInfo = beforeUserInfo.Copy
                         afterUserInfo.AuthUserSetting.CardAuthData = ""
                         beforeUserInfo.AuthUserSetting.CardAuthData = ""
 
@@ -856,6 +861,7 @@ EndProcess:
                         beforeUserInfo.UserAuthData = New Parameter.CUserAuthData
                         If beforeUserInfo.Equals(afterUserInfo) Then
                             classAnalysisResult = False
+                        End If
                         End If
                     End If
                     If classAnalysisResult Then
