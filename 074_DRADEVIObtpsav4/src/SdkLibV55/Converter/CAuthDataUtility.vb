@@ -175,7 +175,7 @@ Namespace SdkLibV55.Converter
 
                         ' "".Equals(Nothing) is False, so a source AuthData of Nothing counts as
                         ' present and the item is listed.
-                        If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
+                        If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
                             If item.UserAuthData IsNot Nothing AndAlso item.UserAuthData.CardType = "Multiple" Then
                                 item.UserAuthData.CardType = "ExtraCardType_143"
                             End If
@@ -260,7 +260,7 @@ Namespace SdkLibV55.Converter
                     If item.UserAuthData.AuthData Is Nothing OrElse "".Equals(item.UserAuthData.AuthData) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(item.AuthUserSetting.AuthNo))
 
-                        If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
+                        If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
                             item.UserAuthData.AuthDataArea = "FirstArea"
                             destCol.Add(item.Copy())
                         End If
@@ -275,7 +275,7 @@ Namespace SdkLibV55.Converter
                     If item.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(item.UserAuthData.AuthData2) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(item.AuthUserSetting.AuthNo))
 
-                        If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData2) Then
+                        If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData2) Then
                             item.UserAuthData.AuthDataArea = "SecondArea"
                             destCol.Add(item.Copy())
                         End If
