@@ -186,7 +186,7 @@ Namespace SdkLibV613.Converter
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                         ' Only an empty string counts as no data here; a source AuthData of
                         ' Nothing passes this check.
-                        If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
+                        If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
 
                             'カードデータあり
                             If Not user.UserAuthData Is Nothing AndAlso user.UserAuthData.CardType = "Multiple" Then
@@ -281,7 +281,7 @@ Namespace SdkLibV613.Converter
                 If user.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If user.UserAuthData.AuthData Is Nothing OrElse "".Equals(user.UserAuthData.AuthData) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
-                        If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
+                        If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
                             '第1領域データあり
                             user.UserAuthData.AuthDataArea = "FirstArea"
                             userListEntity.Add(user.Copy())
@@ -291,7 +291,7 @@ Namespace SdkLibV613.Converter
                 If user.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If user.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(user.UserAuthData.AuthData2) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
-                        If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData2) Then
+                        If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData2) Then
                             '第2領域データあり
                             user.UserAuthData.AuthDataArea = "SecondArea"
                             userListEntity.Add(user.Copy())
