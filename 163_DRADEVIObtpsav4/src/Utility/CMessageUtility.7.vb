@@ -500,10 +500,8 @@ Partial Public Class CMessageUtility
             For Each node As XmlNode In xmlNodList
                 PaperSheetCounterInfo = New CPaperSheetCounterInfo
                 PaperSheetCounterInfo.Type = node.SelectNodes("//FullColorCounter/Type/text()", xmlNsMgr).Item(i).Value
-                ' The query is document-wide and matched by position. Example: with two
-                ' FullColorCounter elements where only the second has Count, entry 0 gets the
-                ' second one's Count and entry 1 falls back to "0" because Item(1) is Nothing.
-                Dim tempNode As XmlNode = node.SelectNodes("//FullColorCounter/Count/text()", xmlNsMgr).Item(i)
+                ' Count is read from the entry itself; an entry without it falls back to "0".
+                Dim tempNode As XmlNode = node.SelectSingleNode("Count/text()", xmlNsMgr)
                 If tempNode IsNot Nothing Then
                     PaperSheetCounterInfo.Count = tempNode.Value
                 Else
@@ -544,7 +542,7 @@ Partial Public Class CMessageUtility
             For Each node As XmlNode In xmlNodList
                 PaperSheetCounterInfo = New CPaperSheetCounterInfo
                 PaperSheetCounterInfo.Type = node.SelectNodes("//DoubleColorCounter/Type/text()", xmlNsMgr).Item(i).Value
-                Dim tempNode As XmlNode = node.SelectNodes("//DoubleColorCounter/Count/text()", xmlNsMgr).Item(i)
+                Dim tempNode As XmlNode = node.SelectSingleNode("Count/text()", xmlNsMgr)
                 If tempNode IsNot Nothing Then
                     PaperSheetCounterInfo.Count = tempNode.Value
                 Else
