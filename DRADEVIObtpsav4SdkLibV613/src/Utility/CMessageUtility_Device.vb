@@ -126,11 +126,8 @@ Namespace Utility
                 For Each xmlNodePaperSheetCounter In xmlNodeList
                     Dim PaperSheetCounterInfo As New AdminInfo.Counter.Parameter.CPaperSheetCounterInfo
                     PaperSheetCounterInfo.Type = xmlNodePaperSheetCounter.SelectNodes("//FullColorCounter/Type/text()", xmlNSmgr).Item(i).Value
-                    ' Item(i) gives Nothing when fewer Count texts than entries exist. That
-                    ' entry's Count is then stored as "0" instead of failing. Each result is
-                    ' paired by position, so a gap before the last entry shifts later counts onto
-                    ' the wrong Type.
-                    Dim tmpNode As XmlNode = xmlNodePaperSheetCounter.SelectNodes("//FullColorCounter/Count/text()", xmlNSmgr).Item(i)
+                    ' An entry without Count text has its Count stored as "0" instead of failing.
+                    Dim tmpNode As XmlNode = xmlNodePaperSheetCounter.SelectSingleNode("Count/text()", xmlNSmgr)
                     If Not tmpNode Is Nothing Then
                         PaperSheetCounterInfo.Count = tmpNode.Value
                     Else
@@ -173,7 +170,7 @@ Namespace Utility
                 For Each xmlNodePaperSheetCounter In xmlNodeList
                     Dim PaperSheetCounterInfo As New AdminInfo.Counter.Parameter.CPaperSheetCounterInfo
                     PaperSheetCounterInfo.Type = xmlNodePaperSheetCounter.SelectNodes("//DoubleColorCounter/Type/text()", xmlNSmgr).Item(i).Value
-                    Dim tmpNode As XmlNode = xmlNodePaperSheetCounter.SelectNodes("//DoubleColorCounter/Count/text()", xmlNSmgr).Item(i)
+                    Dim tmpNode As XmlNode = xmlNodePaperSheetCounter.SelectSingleNode("Count/text()", xmlNSmgr)
                     If Not tmpNode Is Nothing Then
                         PaperSheetCounterInfo.Count = tmpNode.Value
                     Else
