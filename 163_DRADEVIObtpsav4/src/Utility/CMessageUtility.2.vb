@@ -35,15 +35,13 @@ Partial Public Class CMessageUtility
             If Node Is Nothing Then
                 Return 0
             End If
-            Dim cntTmp As Integer = 0
             NodeList = Doc.SelectNodes("//AuthCounterList/AuthCounter")
 
 
             For Each Subnd As XmlNode In NodeList
-                ' The path starts with "//", so it searches the whole document rather than Subnd.
-                ' The cntTmp-th AuthNo is taken as this node's key, which holds only while every
-                ' AuthCounter carries exactly one AuthNo.
-                Dim strKey As String = Subnd.SelectNodes("//AuthCounter/AuthNo/text()", NsManager).Item(cntTmp).Value
+                ' The AuthNo is read from Subnd itself. An AuthCounter without an AuthNo
+                ' element throws here, and the method returns 0.
+                Dim strKey As String = Subnd.SelectSingleNode("AuthNo", NsManager).InnerText
                 If htuserList.Contains(strKey) Then
                     ' For example, an entry "12" -> 3 sends the counters of AuthNo 12 to
                     ' userLst.Item(3).
@@ -167,9 +165,6 @@ Partial Public Class CMessageUtility
 
                     AuthCounter = Nothing
                 End If
-                ' Advanced for skipped nodes too, so cntTmp stays equal to this node's position
-                ' among all AuthCounter elements.
-                cntTmp = cntTmp + 1
             Next
 
             ' The count covers every AuthCounter in the message, including ones whose AuthNo is
