@@ -27,13 +27,11 @@ Namespace Utility
                 ' A reply without AuthCounterList leaves every user record untouched.
                 If targetnodes Is Nothing Then Return 0
 
-                Dim iCounts As Integer = 0
                 Dim xnl As Xml.XmlNodeList = doc.SelectNodes("//AuthCounterList/AuthCounter")
                 For Each xn As Xml.XmlNode In xnl
-                    ' The path starts with //, so it searches the whole document rather than xn.
-                    ' Item(iCounts) picks the AuthNo whose position matches this AuthCounter, so
-                    ' iCounts must rise once per loop pass, even when the user is skipped.
-                    Dim authID = xn.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(iCounts).Value
+                    ' The AuthNo is read from this AuthCounter itself.
+                    ' An AuthCounter without an AuthNo element throws here and the method returns 0.
+                    Dim authID = xn.SelectSingleNode("AuthNo", nsmgr).InnerText
                     Dim exist As Boolean = False
                     ' The lookup uses the AuthNo text as a string key. IDs that are not in
                     ' htuserList are skipped but still counted in the return value.
@@ -155,7 +153,6 @@ Namespace Utility
 
                         authcounter = Nothing
                     End If
-                    iCounts += 1
                 Next
                 ' The count includes AuthCounter elements whose AuthNo did not match any user.
                 Return xnl.Count
