@@ -558,10 +558,9 @@ Namespace Utility
 
                 For Each xNode As Xml.XmlNode In xmlNodes
 
-                    ' The key comes from a document-wide path indexed by Position, so the Nth
-                    ' AuthNo text is paired with the Nth AuthCounter. This holds only while every
-                    ' AuthCounter has exactly one non-empty AuthNo, in the same order.
-                    Dim Key As String = xNode.SelectNodes("//AuthCounter/AuthNo/text()", nsMgr).Item(Position).Value
+                    ' The AuthNo is read from this AuthCounter itself. An AuthCounter without an AuthNo
+                    ' element throws here and the method returns 0.
+                    Dim Key As String = xNode.SelectSingleNode("AuthNo", nsMgr).InnerText
 
 
                     hitFlag = False
