@@ -510,7 +510,7 @@ Partial Public Class CMessageUtility
         Dim RecCount As Integer
 
         Dim chkflg As Boolean
-        Dim i, j, cnt As Integer
+        Dim i, cnt As Integer
         Dim m_xml As XmlDocument = New XmlDocument With {.XmlResolver = Nothing}
         Dim MessageNode, Tnode, xtnode, ctnode, ptnode, stnode As XmlNode
         Dim xtnodeList, ctnodeList, ptnodeList, stnodeList As XmlNodeList
@@ -528,23 +528,18 @@ Partial Public Class CMessageUtility
                 Return 0
             Else
 
-                ' j counts every AuthCounter, matched or not, because it is the position used to
-                ' pick this entry's AuthNo out of a document-wide node list.
-                j = 0  'node count
                 xtnodeList = m_xml.SelectNodes("//AuthCounterList/AuthCounter")
 
 
 
                 For Each Tnode In xtnodeList
 
-                    ' The path is absolute, so it searches the whole document rather than Tnode
-                    ' alone, and Item(j) picks the j-th AuthNo overall. That matches the current
-                    ' AuthCounter only while every AuthCounter carries exactly one AuthNo with
-                    ' text.
-                    msg = Tnode.SelectNodes("//AuthCounter/AuthNo/text()", xPathNsMgr).Item(j).Value
+                    ' The AuthNo is read from this AuthCounter itself. An AuthCounter without an AuthNo
+                    ' element throws here and the method returns 0.
+                    msg = Tnode.SelectSingleNode("AuthNo", xPathNsMgr).InnerText
                     chkflg = False
                     ' htuserList maps an AuthNo string to an index into userLst. AuthNos not in it
-                    ' are skipped but still advance j.
+                    ' are skipped.
                     chkflg = htuserList.Contains(msg)
                     If chkflg Then
                         ' The stored value must convert to Integer and be a valid index into
@@ -635,9 +630,6 @@ Partial Public Class CMessageUtility
 
                         End With
                     End If
-
-                    j += 1
-
                 Next
                 ' This is the number of AuthCounter entries in the reply, not the number of users
                 ' updated. For example, 5 entries with 3 known AuthNos gives 5.
