@@ -496,7 +496,6 @@ Partial Public Class CMessageUtility
         Dim xmlNode4 As XmlNode
         Dim xmlNode5 As XmlNode
         Dim booperator As Boolean
-        Dim num As Integer
         Dim i As Integer = 0
         Dim userNumber As Integer
         Try
@@ -504,13 +503,10 @@ Partial Public Class CMessageUtility
             If xmlNode Is Nothing Then
                 Return 0
             End If
-            num = 0
             xmlNodeList = doc.SelectNodes("//AuthCounterList/AuthCounter")
             For Each node As XmlNode In xmlNodeList
-                ' The path starts with //, so it searches the whole reply rather than this entry.
-                ' Item(num) takes the num-th AuthNo in the reply and pairs it with the num-th
-                ' AuthCounter by position, so each entry is expected to carry exactly one AuthNo.
-                Dim authno As String = node.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(num).Value
+                ' The AuthNo is read from this AuthCounter itself.
+                Dim authno As String = node.SelectSingleNode("AuthNo", nsmgr).InnerText
                 booperator = False
                 ' htuserList maps an AuthNo to an index into userLst; entries whose AuthNo is not
                 ' a key are skipped without error.
@@ -608,9 +604,6 @@ Partial Public Class CMessageUtility
                         End If
                     End With
                 End If
-                ' num advances for every entry, matched or not, so the positional lookups stay
-                ' aligned with the current AuthCounter.
-                num = num + 1
             Next
             ' The result counts every AuthCounter entry in the reply, including ones with no
             ' matching user; for example, 5 entries of which 3 are in htuserList returns 5.
