@@ -542,7 +542,6 @@ Partial Public Class CMessageUtility
         Dim node As XmlNode
         Dim nsm As XmlNamespaceManager
 
-        Dim index As Integer = 0
         Dim selectIndex As Boolean = False
         Dim typeCount As New DataObjectV322.Device.UserAuth.Parameter.CTypeCounter
             Dim targetIndex As Integer = 0
@@ -560,14 +559,11 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            index = 0
             Dim authlist As XmlNodeList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter")
             For Each authnode As XmlNode In authlist
-                ' The path starts with //, so it searches the whole document, not just this
-                ' AuthCounter. The index pairs the nth AuthCounter with the nth AuthNo text in
-                ' document order. If an AuthNo is missing, Item returns Nothing, .Value throws,
-                ' and the Catch makes the function return False.
-                Dim authNo As String = authnode.SelectNodes("//AuthCounter/AuthNo/text()", nsm).Item(index).Value
+                ' The AuthNo is read from this AuthCounter itself. An AuthCounter without an AuthNo
+                ' element throws here, and the Catch makes the function return False.
+                Dim authNo As String = authnode.SelectSingleNode("AuthNo", nsm).InnerText
 
                 selectIndex = False
 
@@ -666,9 +662,6 @@ Partial Public Class CMessageUtility
 
 
                 End If
-                ' The index moves forward for every AuthCounter, matched or not, so the AuthNo
-                ' pairing stays aligned with the element order.
-                index += 1
             Next
 
             Return True
