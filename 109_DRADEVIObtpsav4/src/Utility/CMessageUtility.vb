@@ -543,7 +543,6 @@ Namespace Utility
             Dim resultnode As XmlNode
             Dim resultvalue As XmlNodeList
             Dim resultvalue2 As XmlNode
-            Dim Cnt As Integer
             Dim subCnt As Integer
             Dim authcounter As ccl.Device.UserAuth.Parameter.CAuthCounter
             Dim counter As ccl.Device.UserAuth.Parameter.CTypeCounter
@@ -557,16 +556,11 @@ Namespace Utility
                 If (resultnode Is Nothing) Then
                     rtn = 0
                 Else
-                    Cnt = 0
                     resultvalue = doc.SelectNodes("//AuthCounterList/AuthCounter")
-                    ' Cnt is the position of the current AuthCounter. The AuthNo lookup below
-                    ' is taken by that same position from a search over the whole document.
+                    ' The AuthNo is read from this AuthCounter itself.
                     For Each node As XmlNode In resultvalue
 
-                        ' The leading // searches the whole document, not just this node.
-                        ' Item(Cnt) therefore picks the Cnt-th AuthNo, so each AuthCounter must
-                        ' hold exactly one AuthNo with text, or the pairing shifts.
-                        authno = node.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(Cnt).Value
+                        authno = node.SelectSingleNode("AuthNo", nsmgr).InnerText
 
                         blnFound = False
                         ' Hashtable keys are compared with object equality, so the keys must be
@@ -657,8 +651,6 @@ Namespace Utility
                             End If
                             authcounter = Nothing
                         End If
-
-                        Cnt += 1
                     Next node
                     ' This is the total number of AuthCounter elements, not the number of users
                     ' that were updated.
