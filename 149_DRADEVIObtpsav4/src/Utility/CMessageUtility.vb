@@ -665,8 +665,7 @@ Namespace Utility
             Dim xnStack As XmlNode
             Dim hnStack As Integer      '' hash値保持用
             Dim bStack As Boolean
-            Dim cnt As Integer          '' レコード数カウント
-            Dim cnt_2 As Integer          '' レコード数カウント cntと使い分ける必要がある
+            Dim cnt_2 As Integer          '' レコード数カウント
             Dim nsmgr As XmlNamespaceManager
 
             ' メッセージ設定
@@ -683,21 +682,16 @@ Namespace Utility
                 End If
 
                 '' xmlメッセージ内のAuthCounterListセクションのslaveCount数の"user"の数だけループ
-                cnt = 0 'カウント初期化
                 xnList = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter")
-                ' Each AuthCounter is paired with the AuthNo text at the same position, because
-                ' the AuthNo path searches the whole document and is indexed by cnt. Every
-                ' AuthCounter must carry exactly one AuthNo with text. Otherwise the pairing
-                ' shifts, or Item(cnt) returns Nothing, .Value throws, and the Catch returns 0.
+                ' The AuthNo is read from this AuthCounter itself.
                 For Each xmlNode As XmlNode In xnList
                     '' userの取得
-                    Dim user As String = xmlNode.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(cnt).Value
+                    Dim user As String = xmlNode.SelectSingleNode("AuthNo", nsmgr).InnerText
 
                     '' userIDがuserLstに存在しない場合はスキップ
                     bStack = False '' 初期化
                     ' htuserList maps a user id to its index in userLst, and the id is compared as
-                    ' the raw AuthNo text. Ids missing from the table are skipped but still
-                    ' advance cnt, so positions stay aligned with the AuthCounter list.
+                    ' the raw AuthNo text. Ids missing from the table are skipped.
                     bStack = htuserList.Contains(user)
                     If bStack = True Then
 
@@ -825,7 +819,6 @@ Namespace Utility
                         ' keeps the lists just built.
                         target = Nothing
                     End If
-                    cnt = cnt + 1
                 Next
                 ' This is the number of AuthCounter elements in the reply, including ones skipped
                 ' because their user is not in htuserList. Example: three AuthCounter entries with
