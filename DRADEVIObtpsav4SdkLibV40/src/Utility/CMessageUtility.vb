@@ -544,7 +544,6 @@ Namespace Utility
             Dim ApiNodeList As XmlNodeList
             Dim ApiCounterNodeList As XmlNodeList
             Dim node As XmlNode
-            Dim i As Integer
             Dim k As Integer
             Dim authno As String
             Dim NodeBuffer As CTypeCounter
@@ -558,16 +557,11 @@ Namespace Utility
                 If node Is Nothing Then
                     Return False
                 End If
-                ' i counts AuthCounter elements in the order SelectNodes returns them, which is
-                ' document order.
-                i = 0
                 ApiNodeList = envDoc.SelectNodes("//AuthCounterList/AuthCounter")
                 For Each Apinode As XmlNode In ApiNodeList
-                    ' The path starts with "//", so it searches the whole document rather than
-                    ' Apinode. Item(i) therefore picks the i-th AuthNo in document order, which
-                    ' lines up with the i-th AuthCounter only while every AuthCounter carries
-                    ' exactly one AuthNo.
-                    authno = Apinode.SelectNodes("//AuthCounter/AuthNo/text()", envNsmgr).Item(i).Value
+                    ' The AuthNo is read from this AuthCounter itself. An AuthCounter without an AuthNo
+                    ' element throws here and the method returns False.
+                    authno = Apinode.SelectSingleNode("AuthNo", envNsmgr).InnerText
                     storeKey = False
                     ' Only the first user whose AuthNo matches gets the counters. An AuthCounter
                     ' with no matching user is skipped without error.
@@ -641,7 +635,6 @@ Namespace Utility
                             Exit For
                         End If
                     Next
-                    i += 1
                 Next
 
                 Return True
