@@ -606,13 +606,9 @@ Namespace Utility
                     'get the number of node of topics(users) if devinf is grasped from MFP. 
                     topic_nodelist = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter")
                     For Each topicNode As XmlNode In topic_nodelist
-                        ' The path starts with //, so it searches the whole document rather than
-                        ' topicNode, and Item(index) picks the AuthNo of the index-th AuthCounter
-                        ' in document order (the third AuthCounter, index 2, gets the third
-                        ' AuthNo). Every AuthCounter must therefore carry exactly one AuthNo, or
-                        ' the numbering shifts and a missing item makes the whole call return 0.
+                        ' The AuthNo is read from this AuthCounter itself.
                         str_index = _
-                         topicNode.SelectNodes("//AuthCounter/AuthNo/text()", nsmanager).Item(index).Value
+                         topicNode.SelectSingleNode("AuthNo", nsmanager).InnerText
 
                         flag = False
                         ' An AuthNo not in htuserList is skipped but still counted in the returned
