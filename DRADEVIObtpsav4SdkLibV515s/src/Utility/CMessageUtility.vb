@@ -466,7 +466,6 @@ Namespace Utility
             ' LoadXml is outside the Try, so malformed XML throws to the caller instead of
             ' returning 0.
             xmlDoc.LoadXml(xmlMessage)
-            Dim iloop As Integer
             Dim nsmgr = New XmlNamespaceManager(xmlDoc.NameTable)
             nsmgr.AddNamespace("m", MessageNamespace)
             Dim authCounterList As XmlNodeList
@@ -480,7 +479,6 @@ Namespace Utility
                     Return 0
                 End If
 
-                iloop = 0
                 Dim iPosition As Integer
                 Dim AuthNumber As String
                 Dim blnExistAuthNumber As Boolean = False
@@ -488,12 +486,9 @@ Namespace Utility
 
                 For Each authCounterNode In authCounterList
 
-                    ' The path starts from the document root, not from authCounterNode, so
-                    ' Item(iloop) picks the iloop-th AuthNo in the whole reply. It pairs with the
-                    ' current AuthCounter only while every AuthCounter carries exactly one AuthNo
-                    ' in the same order. Past the end, Item returns Nothing, .Value throws and the
-                    ' call returns 0.
-                    AuthNumber = authCounterNode.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(iloop).Value
+                    ' The AuthNo is read from this AuthCounter itself. An AuthCounter without an
+                    ' AuthNo element throws here and the call returns 0.
+                    AuthNumber = authCounterNode.SelectSingleNode("AuthNo", nsmgr).InnerText
                     blnExistAuthNumber = False
 
                     blnExistAuthNumber = htuserList.Contains(AuthNumber)
@@ -604,7 +599,6 @@ Namespace Utility
 
                         setAuthCounter = Nothing
                     End If
-                    iloop += 1
                 Next
                 Return authCounterList.Count
             Catch ex As Exception
