@@ -37,7 +37,6 @@ Namespace Utility
             Dim xNodeTotalCounterData As XmlNode
             Dim xNodeOtherCounterList As XmlNode
             Dim xNodeCounter As XmlNode
-            Dim i As Integer
             Dim j As Integer
             Dim isFound As Boolean
             Dim pos As Integer
@@ -60,16 +59,12 @@ Namespace Utility
                     Return 0
                 End If
 
-                i = 0
                 xAuthList = response.SelectNodes("//AuthCounterList/AuthCounter")
 
                 For Each xNodeAuth In xAuthList
-                    ' The leading // makes this XPath search the whole document, not just
-                    ' xNodeAuth. It returns every AuthNo in document order, and Item(i) picks the
-                    ' one for the current AuthCounter. This pairing holds only while each
-                    ' AuthCounter carries exactly one AuthNo. If Item(i) is Nothing, reading
-                    ' .Value throws and the Catch returns 0.
-                    strAuthNo = xNodeAuth.SelectNodes("//AuthCounter/AuthNo/text()", nsReq).Item(i).Value
+                    ' The AuthNo is read from this AuthCounter itself. An AuthCounter without an AuthNo
+                    ' element throws here and the Catch returns 0.
+                    strAuthNo = xNodeAuth.SelectSingleNode("AuthNo", nsReq).InnerText
                     isFound = False
                     isFound = htuserList.Contains(strAuthNo)
 
@@ -199,9 +194,6 @@ Namespace Utility
                             End If
                         End With
                     End If
-                    ' i must advance for every AuthCounter, matched or not, because it is the
-                    ' document-order index used with Item(i) for AuthNo.
-                    i = i + 1
                 Next
                 ' This counts every AuthCounter in the reply, including ones whose AuthNo was not
                 ' in htuserList, so it can exceed the number of users updated.
