@@ -591,8 +591,8 @@ Partial Public Class CMessageUtility
     ''' <param name="MessageNamespace">The namespace of XML Message.</param>
     ''' <returns>The number of AuthCounter entries, or 0 when there are none. </returns>
     Public Shared Function SetUserCounter(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef userLst As CUserInfoCollection, ByVal htuserList As Hashtable) As Integer
-        ' Entries are paired by position: the i-th AuthCounter and the i-th AuthNo are
-        ' treated as one user's data, so every AuthCounter must carry exactly one AuthNo.
+        ' Each AuthCounter carries one user's data, keyed by its own AuthNo. An AuthCounter
+        ' without an AuthNo element ends the method with 0.
         ' Each counter list is read from its own AuthCounter. The result is the number of
         ' AuthCounter entries, matched or not. 0 means there was no AuthCounterList or some
         ' step failed. Example: three entries with AuthNo 5, 9 and 12, and htuserList holding
@@ -605,7 +605,6 @@ Partial Public Class CMessageUtility
         Dim objNode As XmlNode
         Dim objNodeSub As XmlNode
         Dim typeCounter As CTypeCounter
-        Dim i As Integer
         Dim j As Integer
         Dim index As Integer
         Dim bresult As Boolean
@@ -616,13 +615,11 @@ Partial Public Class CMessageUtility
             If objNode Is Nothing Then
                 Return 0
             Else
-                i = 0
                 objNodeList = obj.SelectNodes("//AuthCounterList/AuthCounter")
 
                 For Each objNodeTemp As XmlNode In objNodeList
-                    ' The path is absolute, so it lists every AuthNo in the document, and Item(i)
-                    ' picks this entry's one by position.
-                    sAuthID = objNodeTemp.SelectNodes("//AuthCounter/AuthNo/text()", ns).Item(i).Value
+                    ' The AuthNo is read from this AuthCounter itself.
+                    sAuthID = objNodeTemp.SelectSingleNode("AuthNo", ns).InnerText
                     bresult = False
                     ' htuserList maps an AuthNo string to an index in userLst. Numbers that are
                     ' not in it are skipped but still counted in the result.
@@ -743,9 +740,6 @@ Partial Public Class CMessageUtility
 
                         End With
                     End If
-                    ' i advances for unmatched entries too, which keeps the positional pairing in
-                    ' step.
-                    i = i + 1
                 Next
 
                 Return objNodeList.Count()
