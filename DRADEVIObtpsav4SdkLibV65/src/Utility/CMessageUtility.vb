@@ -513,7 +513,6 @@ Partial Public Class CMessageUtility
         xmlNsmgr.AddNamespace("m", MessageNamespace)
         Dim nodes As XmlNodeList
         Dim node, nodeList As XmlNode
-        Dim i As Integer
         Dim nIndex As Integer
         Dim bIsContains As Boolean
         Dim TypeCounter As DataObjectV65.Device.UserAuth.Parameter.CTypeCounter
@@ -530,17 +529,14 @@ Partial Public Class CMessageUtility
             If node Is Nothing Then
                 Return Nothing
             Else
-                ' i is the position of the current AuthCounter. It indexes the document-wide AuthNo
-                ' list so that the i-th AuthNo belongs to this entry.
-                i = 0
+                ' The AuthNo is read from this AuthCounter itself.
                 nodes = xmlDoc.SelectNodes("//AuthCounterList/AuthCounter")
                 For Each nodeList In nodes
                     ' get number user 
-                    list_AuthNo = nodeList.SelectNodes("//AuthCounter/AuthNo/text()", xmlNsmgr).Item(i).Value
+                    list_AuthNo = nodeList.SelectSingleNode("AuthNo", xmlNsmgr).InnerText
                     bIsContains = False
                     bIsContains = htuserList.Contains(list_AuthNo)
-                    ' AuthNo values not in htuserList are skipped. i still advances, so positions
-                    ' stay aligned.
+                    ' AuthNo values not in htuserList are skipped.
                     If bIsContains = True Then
                         ' Takes this entry's counter list as a presence check. If it has none, this user's
                         ' list is left as it was.
@@ -666,8 +662,6 @@ Partial Public Class CMessageUtility
                         ' CUserInfo held in userLst.
                         CurrentUserAuthAtr = Nothing
                     End If
-
-                    i = i + 1
                 Next
                 ' Users matched before an exception keep their updated counters, even though the
                 ' call then returns 0.
