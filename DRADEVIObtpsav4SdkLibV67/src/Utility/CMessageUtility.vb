@@ -680,13 +680,9 @@ Namespace Utility
             Dim node As XmlNode
             Dim nodes As XmlNodeList
             Dim listNode As XmlNode
-            Dim recordCounter As Integer
             Dim recordCounter_indide As Integer
             Dim index As Integer
             Dim authNo As String
-
-            '初期化
-            recordCounter = 0
 
             Try
 
@@ -699,15 +695,12 @@ Namespace Utility
 
                 Dim typeCounter As CTypeCounter
                 '利用者別カウンター一覧の取得
-                recordCounter = 0
                 nodes = doc.SelectNodes("//AuthCounterList/AuthCounter")
-                ' The AuthNo path starts with //, so it searches the whole reply rather than n;
-                ' recordCounter picks this entry's AuthNo by position. This only lines up while
-                ' every AuthCounter has exactly one AuthNo with text, in document order.
+                ' The AuthNo is read from this AuthCounter itself.
                 For Each n As XmlNode In nodes
 
                     'AuthNoの取得
-                    authNo = n.SelectNodes("//AuthCounter/AuthNo/text()", nsmgr).Item(recordCounter).Value
+                    authNo = n.SelectSingleNode("AuthNo", nsmgr).InnerText
                     bRet = False
                     '利用者存在の確認
                     bRet = htuserList.Contains(authNo)
@@ -894,9 +887,6 @@ Namespace Utility
                         End If
                         counter = Nothing
                     End If
-                    ' Advanced for every AuthCounter, including users skipped because they are not
-                    ' in htuserList, so the positional lookup for AuthNo stays aligned with n.
-                    recordCounter = recordCounter + 1
                 Next
 
                 ' Counts every AuthCounter in the reply, including entries whose AuthNo is not in
