@@ -587,7 +587,7 @@ Partial Public Class CMessageUtility
 
             ' An Address element with no text has no text node, so Nothing is passed to isNullStr
             ' in that case. The same holds for InternalTelephone and Name.
-            xmlAdminData = xdMessage.SelectSingleNode("//Address")
+            xmlAdminData = xdMessage.SelectSingleNode("//Admin/Address")
             If xmlAdminData IsNot Nothing Then
                 Admin.Address = isNullStr(xdMessage.SelectSingleNode("//Admin/Address/text()", nsmgr))
             End If
