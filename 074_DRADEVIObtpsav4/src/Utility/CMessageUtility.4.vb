@@ -572,7 +572,7 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            node = xmlDoc.SelectSingleNode("//Address")
+            node = xmlDoc.SelectSingleNode("//Admin/Address")
             If Not node Is Nothing Then
                 Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", ns))
             End If
