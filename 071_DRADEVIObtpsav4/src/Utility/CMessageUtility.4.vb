@@ -353,7 +353,7 @@ Namespace Utility
 
         ' --- 取得した管理者情報をメモリ領域に設定 - start -- 
 
-        xmlNode = xmlDoc.SelectSingleNode("//Address")
+        xmlNode = xmlDoc.SelectSingleNode("//Admin/Address")
 
         ' 機器設置場所
         If xmlNode Is Nothing = False Then
