@@ -24,7 +24,7 @@ Partial Public Class CMessageUtility
                 Return False
             End If
 
-            node = document.SelectSingleNode("//Address")
+            node = document.SelectSingleNode("//Admin/Address")
             If node IsNot Nothing Then
                 Admin.Address = isNullStr(document.SelectSingleNode("//Admin/Address/text()", nsmgr))
             End If
