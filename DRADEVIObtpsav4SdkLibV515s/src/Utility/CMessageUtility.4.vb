@@ -577,7 +577,7 @@ Partial Public Class CMessageUtility
             End If
 
             '管理者住所の抽出
-            MessageAdminNode = Document.SelectSingleNode("//Address")
+            MessageAdminNode = Document.SelectSingleNode("//Admin/Address")
             If MessageAdminNode IsNot Nothing Then
                 Admin.Address = _
                  isNullStr(Document.SelectSingleNode("//Admin/Address/text()", NamespaceManager))
