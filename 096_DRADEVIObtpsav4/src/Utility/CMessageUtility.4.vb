@@ -569,7 +569,7 @@ Namespace Utility
                     Return False
                 Else
                     'Address
-                    node = xmlDoc.SelectSingleNode("//Address")
+                    node = xmlDoc.SelectSingleNode("//Admin/Address")
                     If node IsNot Nothing Then
                         ' isNullStr receives the text node, which may be Nothing when
                         ' Admin/Address is empty.
