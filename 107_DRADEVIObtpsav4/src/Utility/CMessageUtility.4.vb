@@ -206,7 +206,7 @@ Partial Public Class CMessageUtility
                 Return False
             Else
 
-                mainNode = currentXmlDoc.SelectSingleNode("//Address")
+                mainNode = currentXmlDoc.SelectSingleNode("//Admin/Address")
                 If mainNode IsNot Nothing Then
                     Admin.Address = (isNullStr(currentXmlDoc.SelectSingleNode("//Admin/Address/text()", nsm)))
                 End If
