@@ -367,7 +367,7 @@ Namespace Utility
                 End If
 
                 'アドレス情報
-                nodeList = XmlDoc.SelectSingleNode("//Address")
+                nodeList = XmlDoc.SelectSingleNode("//Admin/Address")
                 If Not nodeList Is Nothing Then
                     Admin.Address = isNullStr(XmlDoc.SelectSingleNode("//Admin/Address/text()", nameSpaceManager))
                 End If
