@@ -197,7 +197,7 @@ Namespace Utility
         End If
 
         ' Address
-        xmlNode = doc.SelectSingleNode("//Address")
+        xmlNode = doc.SelectSingleNode("//Admin/Address")
         If xmlNode IsNot Nothing Then
           Admin.Address = isNullStr(doc.SelectSingleNode("//Admin/Address/text()", xmlnsManager))
         End If
