@@ -567,7 +567,7 @@ Namespace Utility
 
                 ' The presence checks match an element of that name anywhere in the reply, while
                 ' the value is read from the path under Admin.
-                node = xmlDoc.SelectSingleNode("//Address")
+                node = xmlDoc.SelectSingleNode("//Admin/Address")
                 If node IsNot Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", ns))
                 End If
