@@ -701,7 +701,7 @@ Namespace Utility
 
                 With Admin
                     '/// Address要素
-                    node = updateMessage.SelectSingleNode("//Address")
+                    node = updateMessage.SelectSingleNode("//Admin/Address")
                     If node IsNot Nothing Then
                         .Address = isNullStr(updateMessage.SelectSingleNode("//Admin/Address/text()", nsmgr))
                         Debug.Print(".Address:{0}", .Address)
