@@ -594,7 +594,7 @@ Namespace Utility
 
                 ' The presence test matches Address anywhere in the reply, while the value is read
                 ' from Admin/Address only.
-                xmlNode = xmlDoc.SelectSingleNode("//Address")
+                xmlNode = xmlDoc.SelectSingleNode("//Admin/Address")
                 If xmlNode IsNot Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", xmlNsmng))
                 End If
