@@ -180,7 +180,7 @@ Namespace Utility
                 ' The presence test matches an Address element anywhere in the document, but the
                 ' value is taken only from Admin/Address. When that path has no text, isNullStr
                 ' receives Nothing. Name and InternalTelephone below are read the same way.
-                xmlnode = xmlDoc.SelectSingleNode("//Address")
+                xmlnode = xmlDoc.SelectSingleNode("//Admin/Address")
                 If xmlnode IsNot Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", xmlNsMgr))
                 End If
