@@ -212,7 +212,7 @@ Namespace Utility
                 ' The presence check finds Address anywhere in the document, but the value is read
                 ' only from Admin/Address. When Admin/Address has no text, isNullStr receives
                 ' Nothing.
-                Node = XMLDocument.SelectSingleNode("//Address")
+                Node = XMLDocument.SelectSingleNode("//Admin/Address")
                 If Node IsNot Nothing Then
                     '住所取得（Im-C4000、Bt-C280）
                     Admin.Address = isNullStr(XMLDocument.SelectSingleNode("//Admin/Address/text()", XNS))
