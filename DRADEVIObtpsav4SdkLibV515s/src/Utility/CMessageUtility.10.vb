@@ -134,7 +134,7 @@ Namespace Utility
                                     Else
                                         iId = iId + 1
                                         If iId > 1000 Then
-                                            Exit Do
+                                            Continue For
                                         End If
                                     End If
                                 Loop
@@ -145,8 +145,8 @@ Namespace Utility
                                 iId = iTempId
                             End If
                         End If
-                        ' This runs for all three branches above, so iId must already hold the
-                        ' number chosen by the branch that ran.
+                        ' This runs after each branch above that chose a number, so iId must
+                        ' already hold the number chosen by the branch that ran.
                         htIDTable(iId) = oUserInfo.AuthUserSetting.UserName
                     ElseIf oUserInfo.EditFlag = EEditFlag.Registered Then
                         swStreamWriter.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
@@ -536,6 +536,7 @@ Namespace Utility
                 ' SelectNodes is called without nsMgr, so only Track elements outside any
                 ' namespace are matched.
                 xnl = oXmlDoc.SelectNodes("//Track")
+                Dim parsedTracks As New System.Collections.Generic.List(Of CTrackInfo)
 
                 For Each xn In xnl
 
@@ -544,9 +545,12 @@ Namespace Utility
                     SetTrackInfo(xn.OuterXml, MessageNamespace, oTrackInfo)
 
                     ' A copy is added, so the collection does not share the parsed object.
-                    TrackInfoCollection.Add(oTrackInfo.Copy)
+                    parsedTracks.Add(oTrackInfo.Copy)
                 Next
-                ' On an exception this returns 0, but the tracks already added stay in the
+                For Each oParsed As CTrackInfo In parsedTracks
+                    TrackInfoCollection.Add(oParsed)
+                Next
+                ' On a parsing exception this returns 0 and no track is added to the
                 ' collection.
                 Return xnl.Count
             Catch ex As Exception
