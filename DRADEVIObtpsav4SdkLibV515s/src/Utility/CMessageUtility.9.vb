@@ -105,11 +105,12 @@ Namespace Utility
                 Next
 
                 ' The count is of AuthUserSetting nodes found. A failure part way skips this line,
-                ' so the function returns 0 while the entries added before the failure stay in the
-                ' collection.
+                ' so the exception goes to the caller while the entries added before the failure
+                ' stay in the collection.
                 Return UserInfoList.Count
             Catch ex As Exception
                 Dim Node As XmlNode = Nothing
+                Throw
             Finally
 
             End Try
@@ -207,14 +208,14 @@ Namespace Utility
                     ' AuthData2 gets "" and never the previous entry's value.
                     xmlAuthData = ""
                     xmlAuthData2 = ""
-                    ' AuthNo is required. Without it, Value is read from Nothing and the method
-                    ' returns 0.
+                    ' AuthNo is required. Without it, Value is read from Nothing and the exception
+                    ' goes to the caller.
                     xmlAuthDateNo = xmlDocOne.SelectSingleNode("//AuthNo/text()").Value
 
                     If Not xmlDocOne.SelectSingleNode("//AuthData/text()") Is Nothing Then
                         xmlAuthData = xmlDocOne.SelectSingleNode("//AuthData/text()").Value
-                        ' Text that is not valid Base64 throws here. The method then returns 0,
-                        ' while entries before this one are already updated.
+                        ' Text that is not valid Base64 throws here. The exception goes to the
+                        ' caller, while entries before this one are already updated.
                         xmlAuthDateOrg = System.Convert.FromBase64String(xmlAuthData)
                         ' ReDim Preserve forces the decoded bytes to exactly AuthDateSize. For
                         ' example, Mifare has a size of 4. Six decoded bytes keep only the first
@@ -248,6 +249,7 @@ Namespace Utility
                 Return AuthDataList.Count
             Catch ex As Exception
                 Dim Node As XmlNode = Nothing
+                Throw
             Finally
 
             End Try
@@ -332,11 +334,15 @@ Namespace Utility
 
             'AuthDataSizeを取得
             Dim AuthDateSize As Integer
-            ' The size comes only from AuthDataType. Bio is always 376 here, and UNDEFINED or any
-            ' unlisted type leaves the size at 0, which makes AuthData "".
+            ' The size comes from AuthDataType. Bio is 536 for Au102 and 376 otherwise, and
+            ' UNDEFINED or any unlisted type leaves the size at 0, which makes AuthData "".
             Select Case userInfo.UserAuthData.AuthDataType
                 Case CUserAuthData.AuthDataTypeEnum.Biometric
-                    AuthDateSize = 376
+                    If "Au102".Equals(userInfo.UserAuthData.BiometricAuthDeviceType) Then
+                        AuthDateSize = 536
+                    Else
+                        AuthDateSize = 376
+                    End If
                 Case CUserAuthData.AuthDataTypeEnum.Felica
                     AuthDateSize = 8
                 Case CUserAuthData.AuthDataTypeEnum.Mifare
@@ -394,8 +400,9 @@ Namespace Utility
                         'ver.S.AFES2.0 QVニーズ2190 Mifare Nid 対応
                         userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
                 End Select
+                Return 1
             Catch ex As Exception
-
+                Return 0
             Finally
                 ' The stream is closed on every path, and a failure while closing is ignored.
                 If Not fs Is Nothing Then
@@ -481,7 +488,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.SmimeSetting.AddressKind = xmlDoc.SelectSingleNode("//AddressKind/text()").Value
 
             Catch ex As Exception
-
+                Throw
             Finally
                 If Not fs Is Nothing Then
                     Try
@@ -829,6 +836,19 @@ Namespace Utility
 
                 Return True
             Catch ex As Exception
+                If Not fs Is Nothing Then
+                    Try
+                        fs.Close()
+                    Catch ex2 As Exception
+
+                    End Try
+                    fs = Nothing
+                    Try
+                        File.Delete(fileName)
+                    Catch ex2 As Exception
+
+                    End Try
+                End If
                 Return False
             Finally
                 If Not fs Is Nothing Then
