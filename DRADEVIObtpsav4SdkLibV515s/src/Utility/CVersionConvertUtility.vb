@@ -85,7 +85,7 @@ Public Class CVersionConvertUtility
             End With
 
         Catch ex As Exception
-
+            Throw
         Finally
         End Try
     End Sub
@@ -219,7 +219,7 @@ Public Class CVersionConvertUtility
                 End If
                 'If IsEnableCommunicationSetting is true then do below action from OAP4.0 or later
                 If target.IsEnableCommunicationSetting Then
-                    .SendConfiguration.NotificationMode = backup.SendConfiguration.NotificationMode.Copy()
+                    If backup.SendConfiguration.NotificationMode IsNot Nothing Then .SendConfiguration.NotificationMode = backup.SendConfiguration.NotificationMode.Copy()
                     .SendConfiguration.EmailInfo = backup.SendConfiguration.EmailInfo.Copy()
                 End If
 
@@ -276,8 +276,8 @@ Public Class CVersionConvertUtility
                         .ScanConfiguration.OriginalImage = backup.ScanConfiguration.OriginalImage.Copy()
                         .ScanConfiguration.OriginalSize = backup.ScanConfiguration.OriginalSize.Copy()
                         ' With automatic size detection, the explicit size, code and feed
-                        ' direction are dropped. AutoInfo must not be Nothing here.
-                        If .ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' direction are dropped. A missing AutoInfo counts as not automatic.
+                        If "true".Equals(.ScanConfiguration.OriginalSize.AutoInfo) Then
                             .ScanConfiguration.OriginalSize.Dimension = Nothing
                             .ScanConfiguration.OriginalSize.SizeCode = Nothing
                             .ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -292,8 +292,8 @@ Public Class CVersionConvertUtility
                         .ScanConfiguration.OriginalErase = backup.ScanConfiguration.OriginalErase.Copy()
                         .ScanConfiguration.Bind = backup.ScanConfiguration.Bind.Copy()
                         ' With automatic binding, direction, enable and value are dropped.
-                        ' AutoInfo must not be Nothing here.
-                        If .ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        ' A missing AutoInfo counts as not automatic.
+                        If "true".Equals(.ScanConfiguration.Bind.AutoInfo) Then
                             .ScanConfiguration.Bind.Direction = Nothing
                             .ScanConfiguration.Bind.Enable = Nothing
                             .ScanConfiguration.Bind.Value = Nothing
@@ -314,23 +314,23 @@ Public Class CVersionConvertUtility
                     .PrintConfiguration.TextPrintInfo.DateStamp = backup.PrintConfiguration.TextPrintInfo.DateStamp.Copy()
                     .PrintConfiguration.TextPrintInfo.PageStamp = backup.PrintConfiguration.TextPrintInfo.PageStamp.Copy()
                     .PrintConfiguration.TextPrintInfo.HeaderFooterStamp = backup.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy()
-                    ' A stamp that is disabled or blank is reduced to a single Enable value of
+                    ' A stamp that is disabled, blank or missing is reduced to a single Enable value of
                     ' "false". An enabled stamp keeps all of its copied settings.
-                    If ("".Equals(.PrintConfiguration.TextPrintInfo.Stamp.Enable)) OrElse (.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false")) Then
+                    If String.IsNullOrEmpty(.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse (.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false")) Then
                         clearSubObject(.PrintConfiguration.TextPrintInfo.Stamp)
                         .PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
 
-                    If ("".Equals(.PrintConfiguration.TextPrintInfo.DateStamp.Enable)) OrElse (.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false")) Then
+                    If String.IsNullOrEmpty(.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse (.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false")) Then
                         clearSubObject(.PrintConfiguration.TextPrintInfo.DateStamp)
                         .PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
-                    If ("".Equals(.PrintConfiguration.TextPrintInfo.PageStamp.Enable)) OrElse (.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false")) Then
+                    If String.IsNullOrEmpty(.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse (.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false")) Then
                         clearSubObject(.PrintConfiguration.TextPrintInfo.PageStamp)
                         .PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
                     ' HeaderFooterStamp uses "Off" rather than "false" as its disabled value.
-                    If ("".Equals(.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable)) OrElse (.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off")) Then
+                    If String.IsNullOrEmpty(.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse (.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off")) Then
                         clearSubObject(.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         .PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
