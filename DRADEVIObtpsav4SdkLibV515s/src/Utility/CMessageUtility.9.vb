@@ -893,6 +893,19 @@ Namespace Utility
 
                 Return True
             Catch ex As Exception
+                If Not fs Is Nothing Then
+                    Try
+                        fs.Close()
+                    Catch ex2 As Exception
+
+                    End Try
+                    fs = Nothing
+                    Try
+                        File.Delete(fileName)
+                    Catch ex2 As Exception
+
+                    End Try
+                End If
                 Return False
             Finally
                 If Not fs Is Nothing Then
