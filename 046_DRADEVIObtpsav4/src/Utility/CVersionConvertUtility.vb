@@ -300,9 +300,9 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalImage = oriImageInfo.ScanConfiguration.OriginalImage.Copy '17.0-
                     target.ScanConfiguration.OriginalSize = oriImageInfo.ScanConfiguration.OriginalSize.Copy '17.0-
                     ' With automatic size, the explicit size fields are removed and only the auto
-                    ' flag is sent. A Nothing AutoInfo throws and ends the conversion; the same
-                    ' applies to Bind below.
-                    If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                    ' flag is sent. A missing AutoInfo counts as not automatic; the same applies to
+                    ' Bind below.
+                    If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                         target.ScanConfiguration.OriginalSize.Dimension = Nothing '17.0-
                         target.ScanConfiguration.OriginalSize.SizeCode = Nothing '17.0-
                         target.ScanConfiguration.OriginalSize.FeedDirection = Nothing '17.0-
@@ -316,7 +316,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OutputPageMode = oriImageInfo.ScanConfiguration.OutputPageMode '16.0-
                     target.ScanConfiguration.OriginalErase = oriImageInfo.ScanConfiguration.OriginalErase.Copy '16.0-
                     target.ScanConfiguration.Bind = oriImageInfo.ScanConfiguration.Bind.Copy '16.0-
-                    If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                         target.ScanConfiguration.Bind.Direction = Nothing '16.0-
                         target.ScanConfiguration.Bind.Enable = Nothing '16.0-
                         target.ScanConfiguration.Bind.Value = Nothing '16.0-
@@ -336,22 +336,21 @@ Public Class CVersionConvertUtility
                 target.PrintConfiguration.TextPrintInfo.PageStamp = oriImageInfo.PrintConfiguration.TextPrintInfo.PageStamp.Copy '16.0-
                 target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = oriImageInfo.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy '17, 18.0
 
-                ' A stamp that is disabled or has an empty Enable is emptied and given an explicit
-                ' "false"; HeaderFooterStamp uses "Off" instead. A Nothing Enable passes the empty
-                ' test and throws on Equals.
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                ' A stamp that is disabled or has an empty or missing Enable is emptied and given
+                ' an explicit "false"; HeaderFooterStamp uses "Off" instead.
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp) '16.0-
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false" '16.0-
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp) '16.0-
                     target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false" '16.0-
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp) '16.0-
                     target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false" '16.0-
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp) '17, 18.0
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off" '17, 18.0
                 End If
