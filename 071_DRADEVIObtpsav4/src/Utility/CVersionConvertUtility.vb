@@ -320,7 +320,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalSize = s1.ScanConfiguration.OriginalSize.Copy()
                     ' With automatic size detection, the explicit dimension, size code and feed
                     ' direction are removed.
-                    If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                         target.ScanConfiguration.OriginalSize.Dimension = Nothing                   ' Removed Item              V4.2<
                         target.ScanConfiguration.OriginalSize.SizeCode = Nothing                    ' Removed Item              V4.2<
                         target.ScanConfiguration.OriginalSize.FeedDirection = Nothing               ' Removed Item              V4.2<
@@ -340,7 +340,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.Bind = s1.ScanConfiguration.Bind.Copy()
                     ' With automatic binding, the explicit direction, enable flag and value are
                     ' removed.
-                    If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                         target.ScanConfiguration.Bind.Direction = Nothing                           ' Removed Item              V4.2<
                         target.ScanConfiguration.Bind.Enable = Nothing                              ' Removed Item              V4.2<
                         target.ScanConfiguration.Bind.Value = Nothing                               ' Removed Item              V4.2<
@@ -363,21 +363,21 @@ Public Class CVersionConvertUtility
 
                 ' A stamp that is empty or disabled is reduced to Enable = "false" alone, so none
                 ' of its other fields carry over.
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) _
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) _
                     OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
 
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                 End If
 
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) _
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) _
                     OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
 
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                     target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                 End If
 
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) _
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) _
                     OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
 
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
@@ -385,7 +385,7 @@ Public Class CVersionConvertUtility
                 End If
 
                 ' This stamp uses "Off" rather than "false" as its disabled value.
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) _
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) _
                     OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
 
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
