@@ -301,7 +301,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalSize = original.ScanConfiguration.OriginalSize.Copy
                     ' With automatic size detection, the explicit dimension, size code and feed
                     ' direction are dropped.
-                    If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                         target.ScanConfiguration.OriginalSize.Dimension = Nothing
                         target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                         target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -319,7 +319,7 @@ Public Class CVersionConvertUtility
 
                     ' With automatic binding, the explicit direction, enable and value fields are
                     ' dropped.
-                    If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                         target.ScanConfiguration.Bind.Direction = Nothing
                         target.ScanConfiguration.Bind.Enable = Nothing
                         target.ScanConfiguration.Bind.Value = Nothing
@@ -342,19 +342,19 @@ Public Class CVersionConvertUtility
                 ' A stamp that is disabled or has an empty Enable keeps only Enable = "false"; its
                 ' other fields are cleared. The header and footer stamp uses "Off" in place of
                 ' "false".
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                     target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                     target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                 End If
