@@ -304,7 +304,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalSize = tmpPk.ScanConfiguration.OriginalSize.Copy()
                     ' With automatic size detection on, the explicit dimension, size code and feed
                     ' direction are removed.
-                    If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                         target.ScanConfiguration.OriginalSize.Dimension = Nothing
                         target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                         target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -320,7 +320,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.Bind = tmpPk.ScanConfiguration.Bind.Copy
                     ' With automatic binding on, the manual direction, enable flag and value are
                     ' removed.
-                    If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                    If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                         target.ScanConfiguration.Bind.Direction = Nothing
                         target.ScanConfiguration.Bind.Enable = Nothing
                         target.ScanConfiguration.Bind.Value = Nothing
@@ -344,15 +344,15 @@ Public Class CVersionConvertUtility
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                     target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                     target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                 End If
-                If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                 End If
