@@ -336,9 +336,9 @@ Namespace Utility
 
                         target.ScanConfiguration.OriginalImage = buffCProgramKey.ScanConfiguration.OriginalImage.Copy
                         target.ScanConfiguration.OriginalSize = buffCProgramKey.ScanConfiguration.OriginalSize.Copy
-                        ' With automatic size, the explicit size fields are dropped. AutoInfo must
-                        ' not be Nothing, or Equals throws into the empty Catch.
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' With automatic size, the explicit size fields are dropped. A missing
+                        ' AutoInfo counts as not automatic.
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -356,8 +356,8 @@ Namespace Utility
 
                         target.ScanConfiguration.Bind = buffCProgramKey.ScanConfiguration.Bind.Copy
                         ' Same rule as OriginalSize: automatic binding drops Direction, Enable and
-                        ' Value. AutoInfo must not be Nothing here either.
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        ' Value. A missing AutoInfo counts as not automatic here too.
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -375,26 +375,25 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.PageStamp = buffCProgramKey.PrintConfiguration.TextPrintInfo.PageStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = buffCProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
 
-                    ' A disabled stamp ("" or exactly "false") is cleared down to Enable =
+                    ' A disabled stamp (missing, "" or exactly "false") is cleared down to Enable =
                     ' "false". The match is case-sensitive, so "False" keeps the stamp's settings.
-                    ' An Enable of Nothing fails the first test and throws on the second.
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
 
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
 
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
 
                     ' HeaderFooterStamp uses "Off" as its disabled value, not "false".
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
