@@ -347,7 +347,7 @@ Namespace Utility
                         target.ScanConfiguration.OriginalSize = temp.ScanConfiguration.OriginalSize.Copy
                         '原稿Size設定AUTO対応
                         ' オートサイズが指定された場合、Dimension,SizeCode,FeedDirectionの設定を抜く
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -365,7 +365,7 @@ Namespace Utility
                         target.ScanConfiguration.OriginalErase = temp.ScanConfiguration.OriginalErase.Copy
                         target.ScanConfiguration.Bind = temp.ScanConfiguration.Bind.Copy
                         ' Bind項目AUTO対応
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -389,25 +389,25 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = temp.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
 
                     'Stamp初期化
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse
                        target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
                     'DateStamp初期化
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse
                        target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
                     'PageStamp初期化
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse
                        target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
                     'HeaderFooterStamp初期化
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse
                        target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
