@@ -319,10 +319,9 @@ Namespace Utility
                         target.ScanConfiguration.OriginalImage = old.ScanConfiguration.OriginalImage.Copy()
                         target.ScanConfiguration.OriginalSize = old.ScanConfiguration.OriginalSize.Copy
 
-                        ' With automatic size detection, the explicit size fields are dropped.
-                        ' AutoInfo must not be Nothing, or Equals throws and the Catch ends the
-                        ' method.
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' With automatic size detection, the explicit size fields are dropped. A
+                        ' missing AutoInfo counts as not automatic.
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -341,7 +340,7 @@ Namespace Utility
 
                         ' With automatic binding margin, the direction, enable and value fields
                         ' are dropped.
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -363,23 +362,22 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.DateStamp = old.PrintConfiguration.TextPrintInfo.DateStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.PageStamp = old.PrintConfiguration.TextPrintInfo.PageStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = old.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
-                    ' A stamp whose Enable is empty or "false" keeps no other fields, only Enable
-                    ' = "false". Enable must not be Nothing: String.Empty.Equals(Nothing) is
-                    ' False, and the second test then throws.
-                    If String.Empty.Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                    ' A stamp whose Enable is missing, empty or "false" keeps no other fields,
+                    ' only Enable = "false".
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
-                    If String.Empty.Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
-                    If String.Empty.Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
                     ' HeaderFooterStamp uses "Off" rather than "false" as its disabled value.
-                    If String.Empty.Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
