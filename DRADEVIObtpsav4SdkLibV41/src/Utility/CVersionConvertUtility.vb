@@ -324,9 +324,9 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalImage = backup.ScanConfiguration.OriginalImage.Copy()
                     target.ScanConfiguration.OriginalSize = backup.ScanConfiguration.OriginalSize.Copy()
                     ' With AutoInfo "true", the explicit size fields are dropped, leaving only
-                    ' automatic detection. An AutoInfo of Nothing throws here, and the rest of the
-                    ' method is skipped; Bind below behaves the same.
-                    If (target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true")) Then
+                    ' automatic detection. A missing AutoInfo counts as not automatic; Bind below
+                    ' behaves the same.
+                    If ("true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo)) Then
                         target.ScanConfiguration.OriginalSize.Dimension = Nothing
                         target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                         target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -341,7 +341,7 @@ Public Class CVersionConvertUtility
                     target.ScanConfiguration.OriginalErase = backup.ScanConfiguration.OriginalErase.Copy()
 
                     target.ScanConfiguration.Bind = backup.ScanConfiguration.Bind.Copy()
-                    If (target.ScanConfiguration.Bind.AutoInfo.Equals("true")) Then
+                    If ("true".Equals(target.ScanConfiguration.Bind.AutoInfo)) Then
                         target.ScanConfiguration.Bind.Direction = Nothing
                         target.ScanConfiguration.Bind.Enable = Nothing
                         target.ScanConfiguration.Bind.Value = Nothing
@@ -361,22 +361,21 @@ Public Class CVersionConvertUtility
                 target.PrintConfiguration.TextPrintInfo.DateStamp = backup.PrintConfiguration.TextPrintInfo.DateStamp.Copy()
                 target.PrintConfiguration.TextPrintInfo.PageStamp = backup.PrintConfiguration.TextPrintInfo.PageStamp.Copy()
                 target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = backup.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy()
-                ' A stamp whose Enable is "" or "false" is cleared down to Enable = "false". An
-                ' Enable of Nothing fails the first test and throws at the second.
-                ' HeaderFooterStamp below uses "Off" instead of "false".
-                If ("".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false")) Then
+                ' A stamp whose Enable is missing, "" or "false" is cleared down to Enable =
+                ' "false". HeaderFooterStamp below uses "Off" instead of "false".
+                If (String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false")) Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                     target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                 End If
-                If ("".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false")) Then
+                If (String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false")) Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                     target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                 End If
-                If ("".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false")) Then
+                If (String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false")) Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                     target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                 End If
-                If ("".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off")) Then
+                If (String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off")) Then
                     clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                 End If
