@@ -371,21 +371,21 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = oBackup.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
 
                     '値として、クリアするか
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.Stamp.Enable, String).Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.Stamp.Enable, String).Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable, String).Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable, String).Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
 
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable, String).Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable, String).Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
                     ' The header/footer stamp uses "Off" as its disabled value, not "false".
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable, String).Equals("Off") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse DirectCast(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable, String).Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
