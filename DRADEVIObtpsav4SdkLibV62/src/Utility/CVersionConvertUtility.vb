@@ -286,9 +286,9 @@ Namespace Utility
 
                         target.ScanConfiguration.OriginalImage = backupProgramKey.ScanConfiguration.OriginalImage.Copy()
                         target.ScanConfiguration.OriginalSize = backupProgramKey.ScanConfiguration.OriginalSize.Copy()
-                        ' With automatic size detection, the manual size fields are dropped.
-                        ' AutoInfo must not be Nothing, since Equals is called on it.
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' With automatic size detection, the manual size fields are dropped. A
+                        ' missing AutoInfo counts as not automatic.
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -310,9 +310,9 @@ Namespace Utility
 
 
                         target.ScanConfiguration.Bind = backupProgramKey.ScanConfiguration.Bind.Copy()
-                        ' With automatic binding, Direction, Enable and Value are dropped.
-                        ' AutoInfo must not be Nothing here.
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        ' With automatic binding, Direction, Enable and Value are dropped. A
+                        ' missing AutoInfo counts as not automatic.
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -335,23 +335,22 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.PageStamp = backupProgramKey.PrintConfiguration.TextPrintInfo.PageStamp.Copy()
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = backupProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy()
 
-                    ' A disabled stamp, with Enable "" or "false", keeps only Enable = "false",
-                    ' and all its other settings are removed. The header and footer stamp uses
-                    ' "Off" as its disabled value instead. Enable must not be Nothing, since
-                    ' Equals is called on it directly.
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                    ' A disabled stamp, with Enable missing, "" or "false", keeps only Enable =
+                    ' "false", and all its other settings are removed. The header and footer
+                    ' stamp uses "Off" as its disabled value instead.
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
