@@ -342,10 +342,9 @@ Namespace Utility
                         target.ScanConfiguration.OriginalOrientation = oCopyProgramKey.ScanConfiguration.OriginalOrientation.Copy
                         target.ScanConfiguration.OriginalImage = oCopyProgramKey.ScanConfiguration.OriginalImage.Copy
                         target.ScanConfiguration.OriginalSize = oCopyProgramKey.ScanConfiguration.OriginalSize.Copy
-                        ' With automatic size the manual size fields are removed. AutoInfo must
-                        ' not be Nothing here, or the Equals call throws and the remaining steps
-                        ' are skipped; the same holds for Bind below.
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' With automatic size the manual size fields are removed. A missing AutoInfo
+                        ' counts as not automatic; the same holds for Bind below.
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -360,7 +359,7 @@ Namespace Utility
                         target.ScanConfiguration.OutputPageMode = oCopyProgramKey.ScanConfiguration.OutputPageMode
                         target.ScanConfiguration.OriginalErase = oCopyProgramKey.ScanConfiguration.OriginalErase.Copy
                         target.ScanConfiguration.Bind = oCopyProgramKey.ScanConfiguration.Bind.Copy
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -378,23 +377,22 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.DateStamp = oCopyProgramKey.PrintConfiguration.TextPrintInfo.DateStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.PageStamp = oCopyProgramKey.PrintConfiguration.TextPrintInfo.PageStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = oCopyProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
-                    ' A stamp that is off or has an empty Enable is blanked and set back to an
-                    ' explicit "false". Enable must not be Nothing: "".Equals(Nothing) is False,
-                    ' so the second test is reached and throws.
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
+                    ' A stamp that is off or has an empty or missing Enable is blanked and set back
+                    ' to an explicit "false".
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
                     ' The header/footer stamp uses "Off" instead of "false" as its off value.
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
                     End If
