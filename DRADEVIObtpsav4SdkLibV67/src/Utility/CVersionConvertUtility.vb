@@ -343,9 +343,9 @@ Namespace Utility
                         target.ScanConfiguration.OriginalImage = cachedTarget.ScanConfiguration.OriginalImage.Copy()
                         target.ScanConfiguration.OriginalSize = cachedTarget.ScanConfiguration.OriginalSize.Copy()
                         ' With AutoInfo "true" the size is detected, so the explicit dimension,
-                        ' size code and feed direction are dropped. AutoInfo must not be Nothing,
-                        ' since Equals is called on it.
-                        If target.ScanConfiguration.OriginalSize.AutoInfo.Equals("true") Then
+                        ' size code and feed direction are dropped. A missing AutoInfo counts as
+                        ' not automatic.
+                        If "true".Equals(target.ScanConfiguration.OriginalSize.AutoInfo) Then
                             target.ScanConfiguration.OriginalSize.Dimension = Nothing
                             target.ScanConfiguration.OriginalSize.SizeCode = Nothing
                             target.ScanConfiguration.OriginalSize.FeedDirection = Nothing
@@ -364,8 +364,8 @@ Namespace Utility
                         target.ScanConfiguration.Bind = cachedTarget.ScanConfiguration.Bind.Copy
 
                         ' Same rule as OriginalSize: automatic binding drops direction, enable and
-                        ' value. AutoInfo must not be Nothing.
-                        If target.ScanConfiguration.Bind.AutoInfo.Equals("true") Then
+                        ' value. A missing AutoInfo counts as not automatic.
+                        If "true".Equals(target.ScanConfiguration.Bind.AutoInfo) Then
                             target.ScanConfiguration.Bind.Direction = Nothing
                             target.ScanConfiguration.Bind.Enable = Nothing
                             target.ScanConfiguration.Bind.Value = Nothing
@@ -385,27 +385,25 @@ Namespace Utility
                     target.PrintConfiguration.TextPrintInfo.DateStamp = cachedTarget.PrintConfiguration.TextPrintInfo.DateStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.PageStamp = cachedTarget.PrintConfiguration.TextPrintInfo.PageStamp.Copy
                     target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp = cachedTarget.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Copy
-                    ' A stamp that is off or empty is cleared completely and its Enable set back
-                    ' to "false", so no options from a disabled stamp are carried over. Enable
-                    ' must not be Nothing, because the "" test lets it through and Equals is then
-                    ' called on it.
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) _
+                    ' A stamp that is off, empty or missing is cleared completely and its Enable set
+                    ' back to "false", so no options from a disabled stamp are carried over.
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.Stamp.Enable) _
                             OrElse target.PrintConfiguration.TextPrintInfo.Stamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.Stamp)
                         target.PrintConfiguration.TextPrintInfo.Stamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) _
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.DateStamp.Enable) _
                             OrElse target.PrintConfiguration.TextPrintInfo.DateStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.DateStamp)
                         target.PrintConfiguration.TextPrintInfo.DateStamp.Enable = "false"
                     End If
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) _
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.PageStamp.Enable) _
                             OrElse target.PrintConfiguration.TextPrintInfo.PageStamp.Enable.Equals("false") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.PageStamp)
                         target.PrintConfiguration.TextPrintInfo.PageStamp.Enable = "false"
                     End If
                     ' HeaderFooterStamp uses "Off" instead of "false" as its disabled value.
-                    If "".Equals(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) _
+                    If String.IsNullOrEmpty(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable) _
                             OrElse target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable.Equals("Off") Then
                         clearSubObject(target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp)
                         target.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.Enable = "Off"
