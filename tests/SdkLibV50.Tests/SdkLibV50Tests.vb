@@ -110,4 +110,18 @@ Public Class SdkLibV50Tests
         Assert.Null(CLocalFileConctol.ImportLocalFile(file, "another key"))
     End Sub
 
+    <Fact>
+    Public Sub ProgramKeyWithoutAStampSwitchIsStillConvertedForTheTarget()
+        Dim key As New Device.Address.CProgramKey
+        key.SendConfiguration.AddressInfo.SendMode = "Email"
+        key.IsEnableScanSetting = True
+        key.PrintConfiguration.TextPrintInfo.Stamp.Enable = Nothing
+
+        DRADEVIO.bt.psa.v4.Utility.CVersionConvertUtility.UpdateProgramKey(key, New Specialized.StringCollection, New Specialized.StringCollection,
+                                                                           New DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion With {.Major = 5, .Minor = 0}, True)
+
+        Assert.Equal("false", key.PrintConfiguration.TextPrintInfo.Stamp.Enable)
+        Assert.Equal("Send", key.SendConfiguration.SendGroup)
+    End Sub
+
 End Class
