@@ -26,9 +26,7 @@ Namespace Utility
                 ' instead of returning False.
                 If xml.SelectSingleNode("//Admin") Is Nothing Then Return False
 
-                ' Presence is tested anywhere in the document, but the value is read only from
-                ' under Admin, so an Address elsewhere still triggers the read.
-                If xml.SelectSingleNode("//Address") IsNot Nothing Then
+                If xml.SelectSingleNode("//Admin/Address") IsNot Nothing Then
                     Admin.Address = isNullStr(xml.SelectSingleNode("//Admin/Address/text()", xmlns))
                 End If
 
