@@ -200,7 +200,6 @@ Partial Public Class CMessageUtility
             If node Is Nothing Then
                 Return 0
             End If
-            Dim count As Integer = 0
             NodeList = doc.SelectNodes("//TrackCounterList/TrackCounter")
             For Each xn As XmlNode In NodeList
                 ' The path is relative, so xn reads only its own TrackID. A TrackCounter
@@ -216,9 +215,6 @@ Partial Public Class CMessageUtility
 
                         TrackCounter.TotalCounterList = Nothing
                         TrackCounter.TotalCounterList = New Device.UserAuth.Parameter.CTypeCounterCollection()
-                        ' Lines up with the current TrackCounter only if every TrackCounter
-                        ' carries a TotalCounterList. A Nothing here throws and returns 0, while
-                        ' earlier tracks stay updated.
                         Dim TotalNodeList As XmlNode = node
                         Dim j As Integer = 0
                         For Each xnToal As XmlNode In TotalNodeList
@@ -312,8 +308,6 @@ Partial Public Class CMessageUtility
                     End If
                     TrackCounter = Nothing
                 End If
-                ' Advances for unmatched tracks too, so the TrackID lookup stays on the right position.
-                count += 1
             Next
             ' Counts every TrackCounter element, not only the matched ones.
             Return NodeList.Count
