@@ -401,7 +401,6 @@ Namespace SdkLibV42.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Return
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -472,7 +471,6 @@ Namespace SdkLibV42.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Return
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -481,7 +479,6 @@ Namespace SdkLibV42.ComSequence
                     If Not Login() Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
                         Return
                     End If
                 End If
@@ -494,7 +491,6 @@ Namespace SdkLibV42.ComSequence
                 If Not GetDeviceInfo_SupportFunction() Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Return
                 End If
 
