@@ -355,7 +355,6 @@ Namespace SdkLibV53.ComSequence
                     If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Exit Sub
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -431,7 +430,6 @@ Namespace SdkLibV53.ComSequence
                     If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Exit Sub
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
@@ -443,7 +441,6 @@ Namespace SdkLibV53.ComSequence
                     If Login() = False Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
                         Exit Sub
 
                     End If
@@ -461,7 +458,6 @@ Namespace SdkLibV53.ComSequence
                 If Not GetDeviceInfo_SupportFunction() Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Exit Sub
 
                 End If
