@@ -401,7 +401,7 @@ Namespace SdkLibV41.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Return
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
                     End If
@@ -470,7 +470,7 @@ Namespace SdkLibV41.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
+                        Return
                     Else
                         m_DeviceManagementInfo = frmAdminPasswordInputView.DeviceManagementInfo
                     End If
@@ -478,7 +478,7 @@ Namespace SdkLibV41.ComSequence
                     If Not Login() Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
+                        Return
                     End If
                 End If
 
@@ -490,7 +490,7 @@ Namespace SdkLibV41.ComSequence
                 If Not GetDeviceInfo_SupportFunction() Then
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
+                    Return
                 End If
 
                 ' From here on the Finally block releases this lock. It also calls ExitDeviceLock
