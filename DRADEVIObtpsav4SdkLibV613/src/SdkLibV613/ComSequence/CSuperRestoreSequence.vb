@@ -316,7 +316,6 @@ Namespace SdkLibV613.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         Me.progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Return
                     Else
                         '2005-08-05
@@ -397,7 +396,6 @@ Namespace SdkLibV613.ComSequence
                     If myDialogResult = DialogResult.Cancel Then
                         Me.progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
-                        RaiseEvent TaskEnd()
                         Return
                     Else
                         '2005-08-05
@@ -410,7 +408,6 @@ Namespace SdkLibV613.ComSequence
                     If (Not Login()) Then
                         LastError = ESDKLIBERROR.LOGIN
                         m_result = False
-                        RaiseEvent TaskEnd()
                         Return
                     End If
                 End If
@@ -423,7 +420,6 @@ Namespace SdkLibV613.ComSequence
 
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Return
 
                 End If
