@@ -395,7 +395,6 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
 
                 Else
@@ -471,7 +470,6 @@ Public Class CSuperRestoreSequence
                 If myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
 
                 Else
@@ -483,7 +481,6 @@ Public Class CSuperRestoreSequence
                 If Me.Login = False Then
                     Me.LastError = ESDKLIBERROR.LOGIN
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 End If
 
@@ -496,7 +493,6 @@ Public Class CSuperRestoreSequence
             If Me.GetDeviceInfo_SupportFunction() = False Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
-                RaiseEvent TaskEnd()
                 Exit Sub
             End If
 
