@@ -417,7 +417,6 @@ Public Class CSuperRestoreSequence
                 If Me.myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     Me.progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 Else
                     Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
@@ -478,7 +477,6 @@ Public Class CSuperRestoreSequence
                 If Me.myDialogResult = Windows.Forms.DialogResult.Cancel Then
                     Me.progressResume()
                     Me.LastError = ESDKLIBERROR.USER_CANCEL
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 Else
                     Me.m_DeviceManagementInfo = Me.frmAdminPasswordInputView.DeviceManagementInfo
@@ -488,7 +486,6 @@ Public Class CSuperRestoreSequence
                 If Me.Login() = False Then
                     Me.LastError = ESDKLIBERROR.LOGIN
                     m_result = False
-                    RaiseEvent TaskEnd()
                     Exit Sub
                 End If
             End If
@@ -503,7 +500,6 @@ Public Class CSuperRestoreSequence
             If Me.GetDeviceInfo_SupportFunction() = False Then
                 Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
-                RaiseEvent TaskEnd()
                 Exit Sub
             End If
 
