@@ -229,24 +229,21 @@ Namespace Utility
                     Next
                     ProtocolAssignList.Clear()
 
-                End If
+                    copyTarget.TcpipGeneral.Ipsec.IpsecError = Nothing
 
-                If copyTarget.TcpipGeneral.Ipsec IsNot Nothing Then
-                copyTarget.TcpipGeneral.Ipsec.IpsecError = Nothing
-
-                ' An empty SA list is cleared rather than sent as an empty list.
-                If copyTarget.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList.Count = 0 Then
-                    copyTarget.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList = Nothing
-                End If
-
-                ' Key fields are cleared for every address whose pre-shared key is off.
-                For index6 As Integer = 0 To copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Count - 1
-                    If copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).IsPreSharedKeyEnable = False Then
-                        copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKey = Nothing
-                        copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKeyHex = Nothing
-                        copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKeyString = Nothing
+                    ' An empty SA list is cleared rather than sent as an empty list.
+                    If copyTarget.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList.Count = 0 Then
+                        copyTarget.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList = Nothing
                     End If
-                Next
+
+                    ' Key fields are cleared for every address whose pre-shared key is off.
+                    For index6 As Integer = 0 To copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Count - 1
+                        If copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).IsPreSharedKeyEnable = False Then
+                            copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKey = Nothing
+                            copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKeyHex = Nothing
+                            copyTarget.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Item(index6).PreSharedKeyString = Nothing
+                        End If
+                    Next
                 End If
 
                 ' シリアル化して 文字列にする

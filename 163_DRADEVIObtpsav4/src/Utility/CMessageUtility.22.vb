@@ -221,22 +221,20 @@ Partial Public Class CMessageUtility
                     work.TcpipGeneral.Ipsec.ProtocolAssign.ProtocolAssignList.RemoveAt(listProtocolAssignNo.Values(key))
                 Next
                 listProtocolAssignNo.Clear()
-            End If
-            If work.TcpipGeneral.Ipsec IsNot Nothing Then
-            'IpsecError
-            work.TcpipGeneral.Ipsec.IpsecError = Nothing
-            'IpsecManneal
-            If work.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList.Count = 0 Then
-                work.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList = Nothing
-            End If
-            'PreSharedKey
-            For subTable As Integer = 0 To work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Count - 1
-                If Not work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).IsPreSharedKeyEnable Then
-                    work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKey = Nothing
-                    work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKeyHex = Nothing
-                    work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKeyString = Nothing
+                'IpsecError
+                work.TcpipGeneral.Ipsec.IpsecError = Nothing
+                'IpsecManneal
+                If work.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList.Count = 0 Then
+                    work.TcpipGeneral.Ipsec.IpsecSa.IpsecSaInfoList = Nothing
                 End If
-            Next
+                'PreSharedKey
+                For subTable = 0 To work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList.Count - 1
+                    If Not work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).IsPreSharedKeyEnable Then
+                        work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKey = Nothing
+                        work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKeyHex = Nothing
+                        work.TcpipGeneral.Ipsec.CorrespondencePartAddress.PfsInfoList(subTable).PreSharedKeyString = Nothing
+                    End If
+                Next
             End If
 
             sSerialized = CXmlSerializeUtility.GetSerializedXml( _
