@@ -517,9 +517,6 @@ Namespace SdkLibV50.Logger
 
       End If
 
-      'ベースネームは必ず必要 
-      If String.IsNullOrEmpty(baseName) Then baseName = sRootNamespace & "." & target.Name
-
       Dim value As String = GetResource(baseName)
 
       Return value
