@@ -209,9 +209,7 @@ Namespace Utility
                     Return False
                 End If
 
-                ' The presence check finds Address anywhere in the document, but the value is read
-                ' only from Admin/Address. When Admin/Address has no text, isNullStr receives
-                ' Nothing.
+                ' When Admin/Address has no text, isNullStr receives Nothing.
                 Node = XMLDocument.SelectSingleNode("//Admin/Address")
                 If Node IsNot Nothing Then
                     '住所取得（Im-C4000、Bt-C280）

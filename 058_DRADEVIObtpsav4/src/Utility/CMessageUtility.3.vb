@@ -503,8 +503,7 @@ Namespace Utility
                     Return False
                 End If
 
-                ' The presence check looks for an Address element anywhere in the reply. The value
-                ' is then taken from the text under Admin/Address.
+                ' The value is taken from the text under Admin/Address.
                 node = xmlDoc.SelectSingleNode("//Admin/Address")
                 If Not node Is Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", nsmgr))

@@ -177,9 +177,9 @@ Namespace Utility
                     Return False
                 End If
 
-                ' The presence test matches an Address element anywhere in the document, but the
-                ' value is taken only from Admin/Address. When that path has no text, isNullStr
-                ' receives Nothing. Name and InternalTelephone below are read the same way.
+                ' The value is taken only from Admin/Address. When that path has no text, isNullStr
+                ' receives Nothing. Name and InternalTelephone below are read from under Admin too,
+                ' while their presence tests match an element of that name anywhere.
                 xmlnode = xmlDoc.SelectSingleNode("//Admin/Address")
                 If xmlnode IsNot Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", xmlNsMgr))

@@ -565,8 +565,8 @@ Namespace Utility
                     Return False
                 End If
 
-                ' The presence checks match an element of that name anywhere in the reply, while
-                ' the value is read from the path under Admin.
+                ' Each value is read from the path under Admin. The InternalTelephone presence
+                ' check matches an element of that name anywhere in the reply.
                 node = xmlDoc.SelectSingleNode("//Admin/Address")
                 If node IsNot Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", ns))

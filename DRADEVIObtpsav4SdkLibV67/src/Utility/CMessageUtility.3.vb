@@ -500,15 +500,14 @@ Namespace Utility
                     Return False
                 End If
 
-                ' The presence check looks for an Address element anywhere in the reply. The value
-                ' is then taken from the text under Admin/Address.
+                ' The value is taken from the text under Admin/Address.
                 node = xmlDoc.SelectSingleNode("//Admin/Address")
                 If Not node Is Nothing Then
                     Admin.Address = isNullStr(xmlDoc.SelectSingleNode("//Admin/Address/text()", nsmgr))
                 End If
 
-                ' The same rule applies here: the presence check looks for InternalTelephone
-                ' anywhere, and the value comes from Admin/InternalTelephone text.
+                ' The presence check looks for InternalTelephone anywhere, and the value comes
+                ' from Admin/InternalTelephone text.
                 node = xmlDoc.SelectSingleNode("//InternalTelephone")
                 If Not node Is Nothing Then
                     Admin.InternalTelephone = isNullStr(xmlDoc.SelectSingleNode("//Admin/InternalTelephone/text()", nsmgr))

@@ -63,7 +63,7 @@ Namespace SdkLibV69.Converter
                         _UserInfo.AuthUserSetting.AuthNo = "0"
                     Else
                         Dim _UserInfo_copy As CUserInfo = _UserInfo.Copy
-                        ' CInt needs a numeric AuthNo. The lookup result is blanked on a copy.
+                        ' CInt needs a numeric AuthNo.
                         Dim _UserInfoB02 As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(_UserInfo.AuthUserSetting.AuthNo))
                         If _UserInfoB02 IsNot Nothing Then
                         _UserInfoB02 = _UserInfoB02.Copy

@@ -173,8 +173,6 @@ Namespace SdkLibV55.Converter
                     If item.UserAuthData.AuthData Is Nothing OrElse "".Equals(item.UserAuthData.AuthData) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(item.AuthUserSetting.AuthNo))
 
-                        ' "".Equals(Nothing) is False, so a source AuthData of Nothing counts as
-                        ' present and the item is listed.
                         If sourceUser IsNot Nothing AndAlso sourceUser.UserAuthData IsNot Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
                             If item.UserAuthData IsNot Nothing AndAlso item.UserAuthData.CardType = "Multiple" Then
                                 item.UserAuthData.CardType = "ExtraCardType_143"

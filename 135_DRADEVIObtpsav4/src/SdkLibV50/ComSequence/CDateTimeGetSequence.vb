@@ -64,7 +64,7 @@ Namespace SdkLibV50.ComSequence
             ' Pending window messages are handled first so the calling form can repaint before
             ' progress is reported.
             System.Windows.Forms.Application.DoEvents()
-            ' A rate of 100 is reported at once, before the device is replaced and before TakEnd.
+            ' A rate of 100 is reported at once, before the device is set and before TakEnd.
             RaiseEvent NextProgress(100)
 
             ' A new device is created only when none was set earlier through Device. A TakEnd
@@ -73,7 +73,7 @@ Namespace SdkLibV50.ComSequence
                 m_targetDevice = New CDevice
             End If
 
-            ' This is raised last, after the device swap, so handlers see the final state.
+            ' This is raised last, so handlers see the final state.
             RaiseEvent TakEnd()
 
         End Sub

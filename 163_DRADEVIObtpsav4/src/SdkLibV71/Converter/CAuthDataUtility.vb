@@ -254,8 +254,6 @@ Namespace SdkLibV71.Converter
                     userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted AndAlso _
                     (userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData)) Then
                     sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
-                    ' "".Equals on a Nothing AuthData is False. A source user with Nothing there
-                    ' therefore passes this test.
                     If Not sourceUser Is Nothing _
                         AndAlso Not sourceUser.UserAuthData Is Nothing _
                         AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then

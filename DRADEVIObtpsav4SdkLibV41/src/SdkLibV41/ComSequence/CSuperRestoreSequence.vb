@@ -574,8 +574,7 @@ Namespace SdkLibV41.ComSequence
                 ' Runs on every exit, including each Return above: fetches the OpenAPI error
                 ' detail only after a failure, releases the lock, waits, reads device status, logs
                 ' out, waits again, writes the footer and closes the log. Errors in here are
-                ' swallowed so that TaskEnd in the inner Finally is always raised. TaskEnd can
-                ' therefore reach listeners more than once in one run.
+                ' swallowed so that TaskEnd in the inner Finally is always raised.
                 Try
                     If LastError <> ESDKLIBERROR.NO_ERROR Then
                         'Exception handling

@@ -123,8 +123,9 @@ Partial Public MustInherit Class CSdkSequence
     ''' </summary>
     Protected Function WriteAdminData() As Boolean
 
-        ' A failed general-setting write records LastError and returns False at once, so the
-        ' remaining sections are not sent.
+        ' The first failed section write returns False at once and later sections are not sent.
+        ' Sections already written stay changed on the device, so the order of these blocks
+        ' decides which settings land before a failure.
         If Me.isModifiedDeviceGeneralSetting Then
             If Not WriteDeviceGeneralSetting() Then
                 Me.LastError = ESDKLIBERROR.GET_OPTION
@@ -132,9 +133,6 @@ Partial Public MustInherit Class CSdkSequence
             End If
         End If
 
-        ' From here on, the first failed section write returns False at once and later sections
-        ' are not sent. Sections already written stay changed on the device, so the order of these
-        ' blocks decides which settings land before a failure.
         If Me.isModifiedAdminPermanentSetting Then
             If Not WriteAdminPermanentSetting() Then
                 Me.LastError = ESDKLIBERROR.GET_OPTION

@@ -184,8 +184,6 @@ Namespace SdkLibV613.Converter
                 If user.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If (user.UserAuthData.AuthData Is Nothing OrElse "".Equals(user.UserAuthData.AuthData)) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
-                        ' Only an empty string counts as no data here; a source AuthData of
-                        ' Nothing passes this check.
                         If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not String.IsNullOrEmpty(sourceUser.UserAuthData.AuthData) Then
 
                             'カードデータあり
