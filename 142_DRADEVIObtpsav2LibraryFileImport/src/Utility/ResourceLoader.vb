@@ -107,22 +107,9 @@ Friend Class ResourceLoader
     '戻り値　　　：string id文字列
     '*****************************************************************************
     Friend Function GetString(ByVal strNamespace As String, ByVal intNumber As Integer) As String
-        Dim rString As String
-        Try
-            ' The key is the namespace, a dot, and the number padded to five digits: ("Msg", 42)
-            ' gives "Msg.00042". Longer numbers are not cut, so 123456 gives "Msg.123456".
-            rString = resMan.GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c), currCulture)
-            If rString Is Nothing Then rString = resMan.GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c), currCultureEN)
-            If rString Is Nothing Then rString = strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c)
-        Catch ex As System.Exception
-            Try
-                rString = resMan.GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c), currCultureEN)
-                If rString Is Nothing Then rString = strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c)
-            Catch ex2 As System.Exception
-                rString = strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c)
-            End Try
-        End Try
-        Return rString
+        ' The key is the namespace, a dot, and the number padded to five digits: ("Msg", 42)
+        ' gives "Msg.00042". Longer numbers are not cut, so 123456 gives "Msg.123456".
+        Return GetString(strNamespace + "." + intNumber.ToString().PadLeft(5, "0"c))
     End Function
 #End Region
 
