@@ -818,48 +818,18 @@ Namespace Utility
         Public Shared Function MakeAttachDataFile(ByVal fileName As String, ByVal strAttachData As String, ByRef outDataSize As Integer) As Boolean
 
             Dim dataByte As Byte()
-            Dim fs As FileStream = Nothing
 
+            ' The hex text is converted before the file is opened. A conversion failure
+            ' returns False without touching the file.
             Try
-                ' The hex text is converted before the file is opened. A conversion failure
-                ' returns False without touching the file.
                 dataByte = hexStringToByteArray(strAttachData)
-
-                ' outDataSize is set before the file is written, so it holds the byte count even
-                ' when writing then fails.
-                outDataSize = dataByte.Length
-
-                ' FileMode.Create overwrites an existing file and truncates it.
-                fs = New FileStream(fileName, FileMode.Create)
-
-                fs.Write(dataByte, 0, dataByte.Length)
-
-                Return True
             Catch ex As Exception
-                If Not fs Is Nothing Then
-                    Try
-                        fs.Close()
-                    Catch ex2 As Exception
-
-                    End Try
-                    fs = Nothing
-                    Try
-                        File.Delete(fileName)
-                    Catch ex2 As Exception
-
-                    End Try
-                End If
                 Return False
-            Finally
-                If Not fs Is Nothing Then
-                    Try
-                        fs.Close()
-                    Catch ex As Exception
-
-                    End Try
-                    fs = Nothing
-                End If
             End Try
+
+            ' The byte overload sets outDataSize before the file is written, so it holds the byte
+            ' count even when writing then fails, and it leaves no file behind after a failure.
+            Return MakeAttachDataFile(fileName, dataByte, outDataSize)
 
         End Function
 
