@@ -17,8 +17,7 @@ Namespace SdkLibV50.ComSequence
             Dim result As New BackupV50.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            Dim accessPermissionList As BackupV50.MfpData.DeviceManagement.CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
-            result.AccessPermissionList = If(accessPermissionList Is Nothing, Nothing, accessPermissionList.Copy)
+            result.AccessPermissionList = If(source.AccessPermissionList Is Nothing, Nothing, convertAccessPermessionList(source.AccessPermissionList).Copy)
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName

@@ -17,8 +17,7 @@ Namespace SdkLibV515s.ComSequence
             Dim result As New BackupV515s.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            Dim accessPermissionList As BackupV515s.MfpData.DeviceManagement.CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
-            result.AccessPermissionList = If(accessPermissionList Is Nothing, Nothing, accessPermissionList.Copy)
+            result.AccessPermissionList = If(source.AccessPermissionList Is Nothing, Nothing, convertAccessPermessionList(source.AccessPermissionList).Copy)
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName
