@@ -46,9 +46,9 @@ Namespace V31toV421.UserAuth
             MoveListCnt = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index; with 5 items a
-                ' start of 3 scans items 3 and 4, while a start of 4 moves nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at most the last index; with 5 items a
+                ' start of 3 scans items 3 and 4, while a start of 4 scans item 4 only.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in list order, the positions of destination items whose EditFlag
                     ' is 2 or 4; these are the only slots that get overwritten.
                     For i As Int32 = intStartIndex To .Count - 1
@@ -71,8 +71,10 @@ Namespace V31toV421.UserAuth
                                 Case 0, 1, 3
                                     ' The returned item is discarded because the converted values
                                     ' are written into the existing destination object itself.
-                                    ConvertItem(ver3Collection, .Item(EditCollectionLine(MoveListCnt)))
-                                    MoveListCnt = MoveListCnt + 1
+                                    If MoveListCnt < EditTargetCnt Then
+                                        ConvertItem(ver3Collection, .Item(EditCollectionLine(MoveListCnt)))
+                                        MoveListCnt = MoveListCnt + 1
+                                    End If
                             End Select
                         Next
                     End If
