@@ -42,9 +42,9 @@ Namespace V322toV422.UserAuth
             intCountEdit = 0
             Dim edit As Integer = 0
             With destList
-                ' Only runs when at least two entries lie from intStartIndex to the end. Otherwise
+                ' Only runs when at least one entry lies from intStartIndex to the end. Otherwise
                 ' it returns 0 and changes nothing.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     'Create EditList
                     For intCount = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
@@ -60,9 +60,10 @@ Namespace V322toV422.UserAuth
                             Select Case Item.EditFlag
                                 Case TSEnum.EEditFlag.Registered, TSEnum.EEditFlag.Appended, TSEnum.EEditFlag.Modified
                                     ' The n-th qualifying source user fills the n-th collected
-                                    ' slot. The source must not hold more NoAction, ADD or Update
-                                    ' users than there are slots, or arEditList(edit) is out of
-                                    ' range.
+                                    ' slot. NoAction, ADD or Update users beyond the number of
+                                    ' slots are not written, and the loop stops at the last
+                                    ' slot.
+                                    If edit >= intCountEdit Then Exit For
                                     ConvertItem(Item, .Item(arEditList(edit)))
                                     edit = edit + 1
                             End Select
