@@ -49,9 +49,9 @@ Namespace V32toV422.Address
             Dim SortTypeCount As Integer
 
             With destList
-                ' Nothing is converted unless at least two rows lie at or after intStartIndex.
+                ' Nothing is converted unless at least one row lies at or after intStartIndex.
                 ' Otherwise the function returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '全データ中より、検索条件にあてはまるインデックス（複数）を取得する
                     'intStartIndex -> Count - 1 -> (i)
                     For i = intStartIndex To .Count - 1
@@ -88,11 +88,9 @@ Namespace V32toV422.Address
                                 Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    If IsEnableSendMode(item) = True Then
-                                        ' If an eligible item remains after every recorded row is
-                                        ' used, index(SortTypeCount) throws
-                                        ' IndexOutOfRangeException. The number of eligible source
-                                        ' items must therefore not exceed indexCount.
+                                    If IsEnableSendMode(item) = True AndAlso SortTypeCount < indexCount Then
+                                        ' Eligible items that remain after every recorded row is
+                                        ' used are not converted.
                                         ConvertItem(item, .Item(index(SortTypeCount)))
                                         SortTypeCount += 1
                                     End If
