@@ -28,9 +28,9 @@ Namespace V345toV422.UserAuth
             'NEW,DELLとAdrStoreで修正されたアイテムをリストアップ
             Dim intCount As Integer = 0
             With destList
-                ' The scan runs only when intStartIndex is below the last index. For example, with
-                ' Count 5, a start index of 4 or more does nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' The scan runs only when intStartIndex is at or below the last index. For example, with
+                ' Count 5, a start index of 5 or more does nothing and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
