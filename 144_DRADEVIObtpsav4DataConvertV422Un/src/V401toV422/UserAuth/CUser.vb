@@ -56,7 +56,7 @@ Namespace V401toV422.UserAuth
 
             With destList
                 '削除されたデータは飛ばしてコピーする
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intI = intStartIndex To .Count - 1
                         Select Case .Item(intI).EditFlag
                             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted _
