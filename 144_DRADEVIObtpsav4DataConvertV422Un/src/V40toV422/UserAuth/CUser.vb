@@ -34,9 +34,9 @@ Namespace V40toV422.UserAuth
             intDest = 0
             index = 0
             With destList
-                ' Runs only when intStartIndex is below Count - 1. Otherwise destList is left as
+                ' Runs only when intStartIndex is below Count. Otherwise destList is left as
                 ' it is and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects, in order, the indexes of slots flagged Delete or Enable. For
                     ' example, start 2 with flags Enable, Update, Delete, Enable at 2..5 gives
                     ' indexes {2, 4, 5}.
