@@ -55,10 +55,10 @@ Namespace V41toV422.UserAuth
 
             With destList
 
-                ' Returns 0 with nothing moved unless at least two destination items lie at or
-                ' after intStartIndex. For example, with 5 items a start index of 4 or more moves
+                ' Returns 0 with nothing moved unless at least one destination item lies at or
+                ' after intStartIndex. For example, with 5 items a start index of 5 or more moves
                 ' nothing.
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex >= .Count Then
                     Return intReturnMovedCount
                 End If
 
