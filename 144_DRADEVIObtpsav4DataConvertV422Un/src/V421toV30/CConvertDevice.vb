@@ -67,9 +67,8 @@ Namespace V421toV30
 
                 Return objItem
             Catch ex As Exception
-                ' Any exception ends the conversion and returns the object as filled up to that
-                ' point; no error reaches the caller.
-                Return objItem
+                ' Any exception ends the conversion and is passed on to the caller.
+                Throw
             End Try
         End Function
 
