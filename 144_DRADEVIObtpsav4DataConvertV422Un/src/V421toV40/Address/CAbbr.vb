@@ -37,9 +37,9 @@ Namespace V421toV40.Address
             Dim sourceIdx As Integer = 0
 
             With destList
-                ' The scan runs only when intStartIndex is below Count - 1. Starting at the last
-                ' row or beyond leaves destList untouched and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' The scan runs only when intStartIndex is at most Count - 1. Starting beyond
+                ' the last row leaves destList untouched and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     'Find Edit Part
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
