@@ -46,7 +46,7 @@ Public Class CAbbr
 
         ' 起点indexより後ろでアプリケーションで追加、修正されたデータを検索
         With destList
-            If (intStartIndex < (.Count - 1)) Then
+            If (intStartIndex <= (.Count - 1)) Then
                 For targetIndex = intStartIndex To .Count - 1
                     Select Case .Item(targetIndex).EditFlag
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -80,6 +80,9 @@ Public Class CAbbr
                                 ' The slot's item is not Nothing, so ConvertItem fills that
                                 ' existing object in place and its position in destList is
                                 ' unchanged. Its EditFlag is replaced by the mapped source flag.
+                                If (i >= intEditCount) Then
+                                    Exit For
+                                End If
                                 ConvertItem(tempEditApp, destList.Item(intEditApp(i)))
                                 i += 1
                         End Select
