@@ -47,7 +47,7 @@ Public Class CUser
         intResultItemCount = 0
         With destList
             'Check if StartIndex exist
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 'GetRegistedItemList
                 For intLoop = intStartIndex To (.Count - 1)
                     ' Only destination slots flagged Edit or New, from intStartIndex onward, are
@@ -76,6 +76,7 @@ Public Class CUser
                                  CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is overwritten in place, so the
                                 ' collection keeps its references to it.
+                                If intResultItemCount >= intEditItemCount Then Exit For
                                 ConvertItem(item, .Item(intItemIndex(intResultItemCount)))
                                 intResultItemCount += 1
                             Case Else
