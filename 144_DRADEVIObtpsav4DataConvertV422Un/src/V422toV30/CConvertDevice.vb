@@ -46,8 +46,8 @@ Namespace V422toV30
                 End If
                 Return DD
             Catch ex As Exception
+                Throw
             End Try
-            Return DD
         End Function
 
     End Class
