@@ -43,10 +43,10 @@ Namespace V422toV42.UserAuth
             Dim counter As Integer : counter = 0
 
             With destList
-                ' The block runs only when at least two dest entries lie at or after the start
+                ' The block runs only when at least one dest entry lies at or after the start
                 ' index. For example, with Count 5, a start of 3 scans entries 3 and 4, while a
-                ' start of 4 scans nothing and returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' start of 5 scans nothing and returns 0.
+                If (intStartIndex <= .Count - 1) Then
 
                     ' コピー先で変更対象となるインデックス配列を取得する
                     For sourceIndex = intStartIndex To .Count - 1
