@@ -87,7 +87,7 @@ Namespace V42toV421.Address
             With destList
 
                 ' リスト数よりindexが小さい場合
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' 終了場所までループ
                     For i As Integer = intStartIndex To .Count - 1
@@ -126,7 +126,7 @@ Namespace V42toV421.Address
                                 Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' SendModeが有効の場合は、データ変更する。
-                                    If IsEnableSendMode(wItem) = True Then
+                                    If IsEnableSendMode(wItem) = True AndAlso intCount < intTargetItem Then
                                         ' The destination entry already exists, so ConvertItem
                                         ' fills that object in place and the returned reference is
                                         ' not needed. intCount only advances after a write, so an
