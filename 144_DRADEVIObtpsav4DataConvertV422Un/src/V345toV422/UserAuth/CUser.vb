@@ -46,13 +46,14 @@ Namespace V345toV422.UserAuth
                     If intModifiedItemCount > 0 Then
                         ' Qualifying source items are paired in order with the recorded
                         ' destination slots: the first qualifying source item goes to the first
-                        ' recorded index, and so on. There must not be more qualifying source
-                        ' items than recorded slots, or the index lookup throws.
+                        ' recorded index, and so on. Qualifying source items beyond the recorded
+                        ' slots are not written.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intCount >= intModifiedItemCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intModifiedItemIndex(intCount)))
                                     intCount += 1
                             End Select
