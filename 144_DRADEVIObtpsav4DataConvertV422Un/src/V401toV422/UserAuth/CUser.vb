@@ -75,9 +75,8 @@ Namespace V401toV422.UserAuth
                     If intCount > 0 Then
                         Dim source As DataObjectV401.Device.UserAuth.CUserInfo
 
-                        ' Live source items fill the free slots in source order. There must be at
-                        ' least as many free slots as Unchanged, Updated or Added source items, or
-                        ' intArray(intEdit) throws IndexOutOfRangeException.
+                        ' Live source items fill the free slots in source order. Items beyond the
+                        ' free slots are not written.
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -85,6 +84,7 @@ Namespace V401toV422.UserAuth
                                    , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing dest item is passed in, so it is updated in
                                     ' place and keeps its position in destList.
+                                    If intEdit >= intCount Then Exit For
                                     ConvertItem(source, .Item(intArray(intEdit)))
                                     intEdit = intEdit + 1
                                 Case Else
