@@ -54,13 +54,13 @@ Namespace V40toV422.UserAuth
 
                     If intDest > 0 Then
                         ' Each source user flagged Added, Add or Deleted takes the next collected
-                        ' slot in source order, so there must be at least as many slots as such
-                        ' users.
+                        ' slot in source order. Users beyond the collected slots are not written.
                         For Each sourceUserInfo As V40.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceUserInfo.EditFlag
                                 Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot object is updated in place, so its reference in
                                     ' destList is kept.
+                                    If index >= intDest Then Exit For
                                     ConvertItem(sourceUserInfo, .Item(indexes(index)))
                                     index += 1
                             End Select
