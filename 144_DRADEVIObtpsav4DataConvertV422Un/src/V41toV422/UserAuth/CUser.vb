@@ -90,10 +90,9 @@ Namespace V41toV422.UserAuth
                                  DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '移動処理実行
+                                If intMovedCount >= intIndex Then Exit For
                                 ConvertItem(source, .Item(aryDestIndex(intMovedCount)))
-                                ' intMovedCount is also the position in aryDestIndex, so there
-                                ' must be at least as many collected slots as qualifying source
-                                ' items.
+                                ' intMovedCount is also the position in aryDestIndex.
                                 intMovedCount += 1
                             Case Else
                                 'Do Nothing
