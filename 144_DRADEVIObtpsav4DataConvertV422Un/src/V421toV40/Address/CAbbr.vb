@@ -55,8 +55,7 @@ Namespace V421toV40.Address
                     ' (MobilePhone) and NONE (fax) then fill rows 1 and 2, the MobilePhone row is
                     ' skipped without using a slot, and 2 is returned.
                     If destIdxCnt > 0 Then
-                        ' Source rows that qualify must not outnumber the slots. One extra row
-                        ' would index past destIdxList and raise IndexOutOfRangeException.
+                        ' Qualifying source rows beyond the slots are not written.
                         For Each sourceItem As DataObjectV421.Device.Address.CAbbr In sourceList
                             ' Only source rows flagged NONE, Original or Delete are moved. Rows
                             ' with any other flag are skipped without using a slot.
@@ -68,6 +67,7 @@ Namespace V421toV40.Address
                                         ' The dest row is overwritten in place, EditFlag included,
                                         ' so its Modify or AddTo marker is replaced by the
                                         ' converted source flag.
+                                        If sourceIdx >= destIdxCnt Then Exit For
                                         ConvertItem(sourceItem, .Item(destIdxList(sourceIdx)))
                                         sourceIdx += 1
                                     End If
