@@ -92,8 +92,9 @@ Namespace V422toV42.UserAuth
                             End Select
 
                             ' The n-th qualifying source item overwrites the dest entry at
-                            ' targetIndexes(n). This requires no more qualifying source items than
-                            ' collected targets.
+                            ' targetIndexes(n). Qualifying source items beyond the collected targets
+                            ' are not written.
+                            If destIndex >= counter Then Exit For
                             ConvertItem(sourceItem, .Item(targetIndexes(destIndex)))
                             destIndex += 1
 
