@@ -52,7 +52,7 @@ Public Class CUser
 
 		With destList
 			'更新データの抽出 Destのみ
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex < .Count Then
 
 				For i = intStartIndex To .Count - 1
 
@@ -80,8 +80,9 @@ Public Class CUser
 							Case V30Common.CEnumDefine.EEditFlag.Appended, V30Common.CEnumDefine.EEditFlag.Deleted, V30Common.CEnumDefine.EEditFlag.Modified
 								' Source entries flagged Add, Delete or Update are paired in order
 								' with the collected dest indexes, so the n-th such source entry
-								' overwrites the n-th Add/Update dest entry. More such source
-								' entries than collected indexes raises IndexOutOfRangeException.
+								' overwrites the n-th Add/Update dest entry. Source entries
+								' beyond the collected indexes are not written.
+								If Count >= updateCount Then Exit For
 								ConvertItem(sourceItem, .Item(ary_updateIndexOfDest(Count)))
 								Count += 1
 						End Select
