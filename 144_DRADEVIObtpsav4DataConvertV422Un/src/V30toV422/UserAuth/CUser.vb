@@ -34,7 +34,7 @@ Namespace V30toV422.UserAuth
             Dim intProcessCount As Integer = 0
 
             With destList
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex < .Count) Then
 
                     '編集できない項目を飛ばして処理する
                     For i = intStartIndex To .Count - 1
@@ -62,9 +62,10 @@ Namespace V30toV422.UserAuth
                             Select Case objSourceObj.EditFlag
                                 ' Only entries flagged NoProcess, Add or Update are moved. The
                                 ' n-th moved entry overwrites the n-th free slot, and skipped
-                                ' entries use up no slot.
+                                ' entries use up no slot. Entries beyond the free slots are not moved.
                                 Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '移行処理を行う
+                                    If intProcessCount >= intEditableIndexCount Then Exit For
                                     ConvertItem(objSourceObj, .Item(intEditableIndex(intProcessCount)))
                                     intProcessCount += 1
                                 Case Else
