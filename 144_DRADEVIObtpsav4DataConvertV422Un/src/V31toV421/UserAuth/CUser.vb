@@ -43,9 +43,9 @@ Public Class CUser
         Dim intIndex As Integer = 0
         Dim intLoop As Integer
         With destList
-            ' With 5 entries, a start index of 3 scans slots 3 and 4, while a start index of 4 or
+            ' With 5 entries, a start index of 3 scans slots 3 and 4, while a start index of 5 or
             ' more fills nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For intLoop = intStartIndex To .Count - 1
                     ' Only slots marked as added or updated are collected as targets. Other slots
                     ' from the start index on are left untouched.
@@ -63,9 +63,9 @@ Public Class CUser
                         Select Case oSourceUInfo.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by order: the n-th source item in state None, Add or
-                                ' Update fills the n-th marked destination slot. There must be no
-                                ' more such source items than marked slots, or arrIndex is read
-                                ' past its end.
+                                ' Update fills the n-th marked destination slot. Source items beyond
+                                ' the marked slots are not written.
+                                If intIndex >= intLength Then Exit For
                                 ConvertItem(oSourceUInfo, .Item(arrIndex(intIndex)))
                                 intIndex += 1
                         End Select
