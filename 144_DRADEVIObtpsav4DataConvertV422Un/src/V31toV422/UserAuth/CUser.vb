@@ -45,10 +45,10 @@ Namespace V31toV422.UserAuth
             Dim targetCount As Integer = 0
             Dim i As Integer = 0
 
-            ' The merge runs only when intStartIndex is below the last index of destList.
+            ' The merge runs only when intStartIndex is at most the last index of destList.
             ' Otherwise nothing is written and 0 is returned. For example, with 5 entries a start
-            ' of 3 merges and a start of 4 does not.
-            If intStartIndex < destList.Count - 1 Then
+            ' of 4 merges and a start of 5 does not.
+            If intStartIndex < destList.Count Then
                 ' First pass: record, in ascending order, the dest positions flagged EDITED or
                 ' NEW. For example, flags NO_EDIT, EDITED, NO_EDIT, NEW at positions 2 to 5 give
                 ' indices = {3, 5} and targetCount = 2.
@@ -69,13 +69,13 @@ Namespace V31toV422.UserAuth
                     ' Second pass: source users flagged EDITED, NEW or DELETED are written into
                     ' the recorded slots strictly by position, the first into indices(0) and the
                     ' next into indices(1). Users with other flags are skipped and take no slot.
-                    ' If there are more flagged source users than targetCount, indices(i) runs
-                    ' past the end and throws IndexOutOfRangeException.
+                    ' Flagged source users beyond targetCount are not written.
                     For Each user As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                         Select Case user.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETED
                                 ' ConvertItem fills the existing dest object in place, so the
                                 ' return value is not needed here.
+                                If i >= targetCount Then Exit For
                                 ConvertItem(user, destList(indices(i)))
                                 i = i + 1
                             Case Else
