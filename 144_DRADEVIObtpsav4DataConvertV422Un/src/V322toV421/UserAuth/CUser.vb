@@ -52,9 +52,9 @@ Namespace V322toV421.UserAuth
             Dim lngMoveCnt As Integer = 0
 
             With destList
-                ' The scan runs only when intStartIndex is below the last index, so a start index
-                ' on the last slot or beyond moves nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' The scan runs only when intStartIndex is at most the last index, so a start index
+                ' beyond the last slot moves nothing and returns 0.
+                If intStartIndex < .Count Then
                     '追加・更新場所を配列に保持
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -69,7 +69,8 @@ Namespace V322toV421.UserAuth
                     '実行
                     If lngWorkCnt > 0 Then
                         ' Each source item flagged None, Add or Edit takes the next recorded slot
-                        ' in order; items with any other flag are skipped and use no slot.
+                        ' in order; items with any other flag are skipped and use no slot, and
+                        ' items beyond the recorded slots are not written.
                         ' Example: slots 3..6 flagged Add, None, Edit, Add give slots 3, 5 and 6,
                         ' so the first three qualifying sources fill them and 3 is returned.
                         For Each source As DataObjectV322.Device.UserAuth.CUserInfo In sourceList
@@ -79,6 +80,7 @@ Namespace V322toV421.UserAuth
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The converted values are written into the existing slot
                                     ' object, so the return value is not needed here.
+                                    If lngMoveCnt >= lngWorkCnt Then Exit For
                                     Call CUser.ConvertItem(source, .Item(lngWorkIndex(lngMoveCnt)))
                                     lngMoveCnt += 1
                             End Select
