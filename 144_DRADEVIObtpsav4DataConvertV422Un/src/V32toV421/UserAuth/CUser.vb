@@ -48,9 +48,9 @@ Namespace V32toV421.UserAuth
             Dim arrChange() As Integer = Nothing
             Dim intChangeLen As Integer = 0
             Dim intIdx As Integer = 0
-            ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing
+            ' Runs only when intStartIndex is at most the last index of destList. Otherwise nothing
             ' is converted and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Collects the positions of destination items flagged Add or Replace, from
                 ' intStartIndex on. For example, indexes 2 Add, 3 unflagged and 4 Replace give
                 ' arrChange {2, 4}.
@@ -75,14 +75,15 @@ Namespace V32toV421.UserAuth
 
                 ' Source items flagged Add, Delete or Replace are written in order onto the
                 ' collected positions. In the example above, the first goes to destList(2) and the
-                ' second to destList(4). The number of such source items is expected not to exceed
-                ' intChangeLen.
+                ' second to destList(4). Source items beyond the intChangeLen positions are not
+                ' written.
                 Dim sourceObj As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo
                 For Each sourceObj In sourceList
                     Select Case sourceObj.EditFlag
                         Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                            If intIdx >= intChangeLen Then Exit For
                             Call ConvertItem(sourceObj, destList(arrChange(intIdx)))
                             intIdx += 1
                     End Select
