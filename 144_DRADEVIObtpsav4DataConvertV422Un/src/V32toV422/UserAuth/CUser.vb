@@ -41,9 +41,9 @@ Namespace V32toV422.UserAuth
             With destList
                 Dim num As Integer = 0
 
-                ' When intStartIndex is the last index or past it, nothing is changed and 0 is
+                ' When intStartIndex is past the last index, nothing is changed and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects the indexes of entries flagged New_Renamed or Modify. For example,
                     ' with Count 5, start 1 and flags on items 2 and 4, the result is {2, 4}.
                     For i = intStartIndex To .Count - 1
@@ -62,10 +62,11 @@ Namespace V32toV422.UserAuth
                     If upDateindex > 0 Then
                         ' The nth source entry flagged None, Update or Delete is written into the
                         ' entry at the nth collected index. Other source entries are skipped and
-                        ' do not use up an index.
+                        ' do not use up an index, and entries beyond the collected indexes are not written.
                         For Each source As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted
+                                    If num >= upDateindex Then Exit For
                                     ConvertItem(source, destList.Item(upDateFlag(num)))
 
                                     num = num + 1
