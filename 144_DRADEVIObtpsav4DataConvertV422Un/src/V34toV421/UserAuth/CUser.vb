@@ -31,9 +31,8 @@ Namespace V34toV421.UserAuth
             Dim intInsertCnt As Integer = 0
 
             With destList
-                ' The test is strictly less than, so a start index on the last entry or beyond
-                ' leaves the list untouched and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' A start index beyond the last entry leaves the list untouched and returns 0.
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -66,7 +65,9 @@ Namespace V34toV421.UserAuth
                                     ' Each edited source takes the next collected slot in order,
                                     ' so sources and slots are paired by position alone. A source
                                     ' flagged Delete also uses up a slot, although only Add and
-                                    ' Update entries were collected as slots.
+                                    ' Update entries were collected as slots. Sources beyond the
+                                    ' collected slots are not written.
+                                    If intInsertCnt >= intEdit Then Exit For
                                     ConvertItem(source, .Item(intEditTarget(intInsertCnt)))
                                     intInsertCnt += 1
 
