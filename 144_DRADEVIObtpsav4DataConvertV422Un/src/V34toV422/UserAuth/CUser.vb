@@ -40,9 +40,9 @@ Namespace V34toV422.UserAuth
             'Make New IDX
             With destList
                 Dim i As Integer
-                ' Conversion only runs when intStartIndex is below Count - 1. For example, with
-                ' Count 5 and a start of 4 nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Conversion only runs when intStartIndex is below Count. For example, with
+                ' Count 5 and a start of 5 nothing is converted and 0 is returned.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Collects, in list order, the indices of destination items flagged ADD or
                         ' UPDATE. Those are the only slots that get filled.
@@ -60,9 +60,10 @@ Namespace V34toV422.UserAuth
                             ' Source items flagged NO_CHANGE, ADD or UPDATE are paired by position
                             ' with the collected slots: the nth such source item fills the nth ADD
                             ' or UPDATE destination item. REMOVE and TEMP_ source items are
-                            ' skipped and use no slot.
+                            ' skipped and use no slot. Items beyond the collected slots are not written.
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intc >= intDestCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intaDestIndex(intc)))
                                     intc += 1
                             End Select
