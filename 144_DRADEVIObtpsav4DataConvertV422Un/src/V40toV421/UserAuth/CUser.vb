@@ -50,8 +50,8 @@ Public Class CUser
         Dim intSourceCounter As Integer = 0
 
         With destList
-            ' Nothing is updated and 0 is returned unless intStartIndex is below Count - 1.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is updated and 0 is returned unless intStartIndex is below Count.
+            If intStartIndex < .Count Then
 
                 ' Only entries flagged Delete or Update from intStartIndex on are reused as
                 ' targets, and their indices are collected in list order.
@@ -75,11 +75,11 @@ Public Class CUser
                     For Each userData As V40UserAuth.CUserInfo In sourceList
                         Select Case userData.EditFlag
                             ' Source users flagged Delete are skipped and use up no target slot.
-                            ' The number of remaining users must not exceed intCount, because each
-                            ' one takes the next collected index.
+                            ' Users beyond the intCount collected indices are not written.
                             Case V40Enum.EEditFlag.Registered, V40Enum.EEditFlag.Appended, V40Enum.EEditFlag.Modified
                                 ' The return value is discarded, so the target entry changes only
                                 ' through the object passed in.
+                                If intSourceCounter >= intCount Then Exit For
                                 ConvertItem(userData, .Item(intArrayIndex(intSourceCounter)))
                                 intSourceCounter = intSourceCounter + 1
                         End Select
