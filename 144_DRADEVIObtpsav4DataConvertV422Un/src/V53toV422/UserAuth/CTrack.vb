@@ -36,9 +36,9 @@ Public Class CTrack
 		Dim arrEditIndex() As Integer = Nothing
 		Dim refDestList As DestAuth.CTrackInfoCollection = destList
 
-		' Nothing is copied and 0 is returned when intStartIndex is at or past the last index of
+		' Nothing is copied and 0 is returned when intStartIndex is past the last index of
 		' destList.
-		If (intStartIndex < refDestList.Count - 1) Then
+		If (intStartIndex < refDestList.Count) Then
 			For i = intStartIndex To refDestList.Count - 1
 				' Records, in list order, the positions of destination entries flagged Reference
 				' or Delete. These are the only slots that source entries may overwrite.
@@ -57,11 +57,12 @@ Public Class CTrack
 				' reference, delete, update, write敦侂株劓腔杅擂蚚誧
 				For Each objInfo As SrcAuth.CTrackInfo In sourceList
 					' Pairing is by position, not by TrackID: the nth source entry flagged Delete,
-					' Reference or Write overwrites the nth recorded slot. Each such source entry
-					' needs a recorded slot left.
+					' Reference or Write overwrites the nth recorded slot. Source entries beyond
+					' the recorded slots are not written.
 					Select Case objInfo.EditFlag
 						Case SrcCommon.CEnumDefine.EEditFlag.Deleted, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Registered
 							' 盉杅擂蚚誧
+							If intCount >= intEditCount Then Exit For
 							ConvertItem(objInfo, refDestList.Item(arrEditIndex(intCount)))
 							intCount += 1
 						Case Else
