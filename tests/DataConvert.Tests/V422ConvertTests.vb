@@ -2,6 +2,7 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42.Device
 Imports V422 = DRADEVIO.bt.psa.v4.DataObjectV422.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity
 
@@ -50,6 +51,27 @@ Public Class V422ConvertTests
         Dim v40Abbr = V422toV40.CConvertDevice.DataDataToV40(v422Data).Address.AbbrCollection(1)
         Assert.Equal("Office fax", v40Abbr.Name)
         Assert.Equal("None", v40Abbr.FaxConfiguration.FaxCommonMode.CommLine.Line)
+    End Sub
+
+    <Fact>
+    Public Sub UsersMovedToV42FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        Dim v422Users = V20toV422.CConvertDevice.DataDataToV422(V23ConvertTests.NewV20Data()).Authentication.UserCollection
+        For Each u As V422.UserAuth.CUserInfo In v422Users
+            u.EditFlag = V422.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim users As New V42.UserAuth.CUserInfoCollection
+        users.Add(New V42.UserAuth.CUserInfo With {.EditFlag = V42.Common.CEnumDefine.EEditFlag.Modified})
+
+        Assert.Equal(1, V422toV42.UserAuth.CUser.MoveCollection(v422Users, users, 0))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub DataDataToV30PassesAFailedStepOn()
+        Dim v422Data As V422.CDeviceData = V20toV422.CConvertDevice.DataDataToV422(V23ConvertTests.NewV20Data())
+        v422Data.Authentication.AuthSetting = Nothing
+
+        Assert.ThrowsAny(Of Exception)(Function() V422toV30.CConvertDevice.DataDataToV30(v422Data))
     End Sub
 
 End Class
