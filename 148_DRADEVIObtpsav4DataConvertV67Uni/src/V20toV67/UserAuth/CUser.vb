@@ -29,7 +29,22 @@ Namespace V20toV67.UserAuth
             ' the result.
             Dim destList = ConvV30.V23toV30.UserAuth.CUser.CreateCollection(ConvV23.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
 
-            Return ConvV67.V30toV67.UserAuth.CUser.CreateCollection(destList, oAppOption)
+            Dim result = ConvV67.V30toV67.UserAuth.CUser.CreateCollection(destList, oAppOption)
+
+            ' As in ConvertItem, the six V67 flags of each user copy the V20 IsEnableOther value.
+            For i As Integer = 0 To sourceList.Count - 1
+                Dim isEnableOther = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                With result(i).AuthUserSetting.FunctionLimit
+                    .IsEnableAddressManualInput = isEnableOther
+                    .IsEnableScanToUsb = isEnableOther
+                    .IsEnableMobilePrint = isEnableOther
+                    .IsEnableWebBrowser = isEnableOther
+                    .IsEnableUsbRead = isEnableOther
+                    .IsEnableAuthDevice = isEnableOther
+                End With
+            Next
+
+            Return result
 
         End Function
 
