@@ -46,9 +46,9 @@ Namespace V30toV67.UserAuth
             target_count = 0
             Dim count As Integer = 0
             With destList
-                ' Nothing is applied unless intStartIndex is below the last index; for example,
-                ' with 5 entries a start index of 4 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is applied unless intStartIndex is at or below the last index; for example,
+                ' with 5 entries a start index of 5 or more returns 0.
+                If intStartIndex <= .Count - 1 Then
                     ' Only entries flagged Update or Add from intStartIndex onward are collected,
                     ' in list order.
                     For i = intStartIndex To .Count - 1
