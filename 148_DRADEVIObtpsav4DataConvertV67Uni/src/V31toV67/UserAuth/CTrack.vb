@@ -41,9 +41,9 @@ Public Class CTrack
         Dim j As Integer = 0
         Dim sourceData As CTrackInfo
 
-        ' Nothing is converted unless intStartIndex is strictly less than the last index. For
-        ' example, with 5 destination records a start index of 4 returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is converted unless intStartIndex is at most the last index. For
+        ' example, with 5 destination records a start index of 5 returns 0.
+        If intStartIndex <= destList.Count - 1 Then
 
             For i = intStartIndex To destList.Count - 1
 
