@@ -55,9 +55,9 @@ Public Class CTrack
         i = 0
 
         With destList
-            ' When the start index is the last slot or beyond, nothing is scanned or converted and
-            ' 0 is returned, even if that last slot is free.
-            If (intStartIndex < .Count - 1) Then
+            ' When the start index is beyond the last slot, nothing is scanned or converted and
+            ' 0 is returned.
+            If (intStartIndex <= .Count - 1) Then
                 For index = intStartIndex To .Count - 1
                     Select Case destList.Item(index).EditFlag
                         Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -80,6 +80,7 @@ Public Class CTrack
                                 ' The slot object is filled in place, so the return value is not
                                 ' needed. Its TrackSetting is replaced, and its TrackCounter is
                                 ' replaced only when the source has one.
+                                If i >= normalIndex Then Exit For
                                 ConvertItem(item, .Item(vIndex(i)), IsMonochrome)
                                 i += 1
                         End Select
