@@ -35,9 +35,9 @@ Namespace V32toV67.UserAuth
             intCount = 0
             Dim intMoveCount As Integer = 0
             With destList
-                ' Runs only when at least two entries lie at or after intStartIndex. With Count 5
-                ' and intStartIndex 4 nothing is filled and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only when at least one entry lies at or after intStartIndex. With Count 5
+                ' and intStartIndex 5 nothing is filled and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended,
@@ -59,9 +59,9 @@ Namespace V32toV67.UserAuth
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended,
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Each qualifying source item takes the next collected slot in
-                                    ' order. The number of Normal, Add and Update source items
-                                    ' must not exceed the slots found, or the lookup here runs
-                                    ' past intTargetarr.
+                                    ' order. Once every slot found is filled, the remaining
+                                    ' Normal, Add and Update source items are not moved.
+                                    If intMoveCount >= intCount Then Exit For
                                     ConvertItem(objItem, .Item(intTargetarr(intMoveCount)))
                                     intMoveCount += 1
                             End Select
