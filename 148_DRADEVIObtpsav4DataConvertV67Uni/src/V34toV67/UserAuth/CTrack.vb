@@ -37,9 +37,9 @@ Namespace V34toV67.UserAuth
 
             '移し変え先でEditFlagが"Edit","Add"用防御ネット
             targetDestList = destList
-            ' Slots are collected only when the start index is below the last index of the
+            ' Slots are collected only when the start index is not past the last index of the
             ' destination list. Otherwise nothing is converted and 0 is returned.
-            If intStartIndex < targetDestList.Count - 1 Then
+            If intStartIndex <= targetDestList.Count - 1 Then
                 For intCnt = intStartIndex To targetDestList.Count - 1
                     Select Case targetDestList(intCnt).EditFlag
                         ' Only entries already marked Add or Edit are overwritten. Entries with
@@ -63,6 +63,7 @@ Namespace V34toV67.UserAuth
                                 ' The nth source entry flagged Add, Edit or NoEdit is written over
                                 ' the nth Add/Edit slot recorded above. Entries with any other
                                 ' flag are skipped and use no slot.
+                                If intDestCount >= intEditCount Then Exit For
                                 ConvertItem(itemSource, targetDestList(intIndex(intDestCount)))
                                 intDestCount += 1
                             Case Else
