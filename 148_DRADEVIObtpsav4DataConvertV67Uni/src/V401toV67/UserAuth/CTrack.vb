@@ -43,8 +43,8 @@ Namespace V401toV67.UserAuth
             Dim intResultIndex As Integer = 0
 
             With destList
-                ' When intStartIndex is not below Count - 1, nothing is copied and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is not below Count, nothing is copied and 0 is returned.
+                If intStartIndex < .Count Then
 
                     '更新対象データのインデックスを取り出し
                     For intItemIndex = intStartIndex To .Count - 1
