@@ -42,9 +42,9 @@ Public Class CTrack
         Dim copyCount As Integer = 0
 
         With destList
-            ' Slots are scanned only when intStartIndex is below Count - 1. Otherwise nothing is
+            ' Slots are scanned only when intStartIndex is at most Count - 1. Otherwise nothing is
             ' copied and 0 is returned.
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex <= .Count - 1) Then
                 For ixTarget = intStartIndex To .Count - 1
                     Select Case (.Item(ixTarget).EditFlag())
                         Case V67Enum.EEditFlag.Appended, V67Enum.EEditFlag.Appended
