@@ -34,9 +34,9 @@ Namespace V42toV67.UserAuth
             Dim k() As Integer = Nothing
             Dim count As Integer = 0
             Dim count2 As Integer = 0
-            ' When the start index is at or past the last element, nothing is written and 0 is
+            ' When the start index is past the last element, nothing is written and 0 is
             ' returned.
-            If intStartIndex >= List.Count - 1 Then
+            If intStartIndex >= List.Count Then
 
             Else
                 ' Records, in list order, the indices of slots marked Replace or ReplaceReserved.
