@@ -54,9 +54,9 @@ Namespace V511stoV67.UserAuth
             Dim info As CSourceTrackInfo
 
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below the last
-                ' index. With 5 records, a start of 4 or more returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is converted and 0 is returned unless intStartIndex is a valid index.
+                ' With 5 records, a start of 5 or more returns 0.
+                If (intStartIndex < .Count) Then
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
                             Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified
