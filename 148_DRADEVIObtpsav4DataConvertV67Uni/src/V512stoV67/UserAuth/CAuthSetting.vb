@@ -160,13 +160,15 @@ Public Class CAuthSetting
                     ' For print, print-send and copy, colour permission wins over black-and-white.
                     ' Enabled with ColorPrint.IsPrint = True gives "All". Enabled with only
                     ' BwPrint.IsPrint = True gives "BlackOnly". If neither IsPrint flag is True,
-                    ' the "2" value is not assigned and keeps whatever dest already held.
+                    ' the "2" value is "Off".
                     If source.PublicUserSetting.FunctionLimit.IsEnablePrint = True Then
 
                         If source.PublicUserSetting.ColorPrint.IsPrint = True Then
                             .EnablePrint2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -178,6 +180,8 @@ Public Class CAuthSetting
                             .EnablePrintSend2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                             .EnablePrintSend2 = "BlackOnly"
+                        Else
+                            .EnablePrintSend2 = "Off"
                         End If
                     Else
                         .EnablePrintSend2 = "Off"
@@ -202,6 +206,8 @@ Public Class CAuthSetting
                             .EnableCopy2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
