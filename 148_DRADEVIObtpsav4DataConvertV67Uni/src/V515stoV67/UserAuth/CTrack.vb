@@ -41,7 +41,7 @@ Public Class CTrack
 
     With destList
       ' Get the Update/New record index 
-      If intStartIndex < (.Count - 1) Then
+      If intStartIndex < .Count Then
         For intIndex = intStartIndex To .Count - 1
           ' Only records flagged Add or Update are collected as target slots, in ascending index
           ' order.
