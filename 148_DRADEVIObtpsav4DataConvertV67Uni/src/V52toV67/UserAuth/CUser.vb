@@ -44,7 +44,7 @@ Public Class CUser
         Dim intDestIndexListCount As Integer = 0
         Dim intSourceIndex As Integer = 0
 
-        If intStartIndex < (destList.Count - 1) Then
+        If intStartIndex <= (destList.Count - 1) Then
             For i = intStartIndex To (destList.Count - 1)
                 ' The Add and Update cases are empty so that they leave the Select and reach the
                 ' ReDim that records the index. Any other flag skips the entry.
