@@ -34,9 +34,9 @@ Public Class CTrack
         Dim cnt As Integer = 0
 
         With destList
-            ' Nothing is written and 0 is returned unless intStartIndex is below the last index;
-            ' with 5 entries the start must be 3 or less.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned unless intStartIndex is at most the last index;
+            ' with 5 entries the start must be 4 or less.
+            If intStartIndex < destList.Count Then
                 ' 実インデックス取得
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
