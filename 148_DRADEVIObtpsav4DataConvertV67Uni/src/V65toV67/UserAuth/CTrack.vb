@@ -39,9 +39,9 @@ Public Class CTrack
 
         '移行先の項目リストをスキャンし、移行元リストとのインデックス対応表を作成
         With destList
-            ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1. With 5
-            ' entries, a start of 4 or more does nothing.
-            If intStartIndex < (.Count - 1) Then '継続移行で、かつ移行不要の場合は何もしない
+            ' Nothing is moved and 0 is returned unless intStartIndex is at most Count - 1. With 5
+            ' entries, a start of 5 or more does nothing.
+            If intStartIndex <= (.Count - 1) Then '継続移行で、かつ移行不要の場合は何もしない
                 For i = intStartIndex To (.Count - 1)
                     ' Collects, in order, the destList positions flagged Add or Update. These are
                     ' the only entries that receive converted data.
