@@ -36,9 +36,9 @@ Namespace V66toV67.UserAuth
 
             With destList
 
-                ' Nothing is written unless intStartIndex is at least two below destList.Count;
+                ' Nothing is written unless intStartIndex is below destList.Count;
                 ' otherwise the result is 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     '追加・変更データの登録先配列を算出
                     For intCount = intStartIndex To .Count - 1
                         ' Only slots from intStartIndex onward that are flagged ADD or EDIT become
