@@ -50,9 +50,9 @@ Namespace V30toV66.Address
             Dim i As Integer
             Dim intChangeCount As Integer = 0
 
-            ' Runs only when intStartIndex is below the last destination index. Otherwise destList
+            ' Runs only when intStartIndex is at or below the last destination index. Otherwise destList
             ' is left untouched and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
                 '==========================================================
                 ' 編集対象を作成
