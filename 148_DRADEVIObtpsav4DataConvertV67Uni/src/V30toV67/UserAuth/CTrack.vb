@@ -72,11 +72,11 @@ Namespace V30toV67.UserAuth
                         For Each psaItem As DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                             ' Source items flagged Original, Delete or NoCheck are matched to the
                             ' collected destination entries by position. The first such item goes
-                            ' to targets(0), the next to targets(1), and so on. There must be no
-                            ' more of these items than target_count.
+                            ' to targets(0), the next to targets(1), and so on.
                             Select Case psaItem.EditFlag
                                 Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'SVFprivateのデータをIDをキーにして更新
+                                    If count >= target_count Then Exit For
                                     ConvertItem(psaItem, .Item(targets(count)))
                                     count = count + 1
                             End Select
