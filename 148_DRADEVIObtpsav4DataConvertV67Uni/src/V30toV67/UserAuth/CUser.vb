@@ -53,9 +53,7 @@ Namespace V30toV67.UserAuth
 
             'フル検索
             With destList
-                ' Runs only when intStartIndex is below the last index of destList. Otherwise
-                ' nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         'Change, Deleteのみ変換対象
                         Select Case .Item(intIndex).EditFlag
@@ -85,6 +83,7 @@ Namespace V30toV67.UserAuth
                                      DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     'Change, Deleteがある場合
+                                    If intCount >= intArrayIndex Then Exit For
                                     ConvertItem(objItem, .Item(objIndexArray(intCount)), oAppOption)
 
                                     ' The returned count is the number of source items written
