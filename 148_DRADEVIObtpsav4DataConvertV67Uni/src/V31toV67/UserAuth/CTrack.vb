@@ -82,8 +82,8 @@ Public Class CTrack
 
                             ' Source records are matched to flagged destination slots purely by
                             ' order: the j-th NORMAL, INSERT or UPDATE source record overwrites
-                            ' the j-th flagged slot. The number of such source records must not
-                            ' exceed the number of flagged slots.
+                            ' the j-th flagged slot.
+                            If j >= u Then Exit For
                             ConvertItem(sourceData, destList(iUpdateIndex(j)))
                             j = j + 1
 
