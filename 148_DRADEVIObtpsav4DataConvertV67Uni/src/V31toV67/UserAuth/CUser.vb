@@ -49,7 +49,7 @@ Namespace V31toV67.UserAuth
             ''-------------------------------------------------------
             '' 更新対象のデータの情報をArrayに設定
             ''-------------------------------------------------------
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only entries flagged Create or Delete from intStartIndex onward are recorded as
                 ' targets to be overwritten.
                 For i = intStartIndex To destList.Count - 1
@@ -76,6 +76,7 @@ Namespace V31toV67.UserAuth
                     ' position, and so on. Source items with any other flag take no position.
                     If (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended) Or (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered) Or (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                         ''追加・更新・変更なし → 設定値を更新
+                        If intCountDestFor >= intCountArr Then Exit For
                         ConvertItem(item, destList(arrDestIndex(intCountDestFor)), oAppOption)
                         intCountDestFor += 1
                     End If
@@ -83,9 +84,7 @@ Namespace V31toV67.UserAuth
             End If
 
 Exit_MoveCollection:
-            ' Returns how many dest entries were overwritten. It returns 0 when the start index is
-            ' not before the last index of destList, or when no Create or Delete entries were
-            ' found.
+            ' Returns how many dest entries were overwritten.
             Return intCountDestFor
 
         End Function
