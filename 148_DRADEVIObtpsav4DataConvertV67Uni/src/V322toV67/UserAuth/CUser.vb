@@ -32,7 +32,7 @@ Namespace V322toV67.UserAuth
 			With destList
 				' Only destination items from intStartIndex onward whose flag is NONE or NEW
 				' become slots to overwrite; the indexes are kept in order.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For I = intStartIndex To .Count - 1
 						Select Case .Item(I).EditFlag
 							Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -57,6 +57,7 @@ Namespace V322toV67.UserAuth
 								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
 									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+									If J >= K Then Exit For
 									CUser.ConvertItem(o, .Item(intIdx(J)), oAppOption)
 
 									J += 1
