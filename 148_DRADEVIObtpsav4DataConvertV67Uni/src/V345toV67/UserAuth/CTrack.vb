@@ -34,9 +34,7 @@ Public Class CTrack
         Dim objTarget As DataObjectV345.Device.UserAuth.CTrackInfo
 
         Dim objDest As DataObjectV67.Device.UserAuth.CTrackInfoCollection = destList
-        ' Nothing is converted and 0 is returned unless intStartIndex is below the last
-        ' destination index. For example, with 5 entries the start index must be 3 or less.
-        If intStartIndex < objDest.Count - 1 Then
+        If intStartIndex <= objDest.Count - 1 Then
             '追加・削除総数を計算する
             For lngLoop = intStartIndex To objDest.Count - 1
                 ' Records the destination indices flagged Create or Delete, in ascending order.
@@ -64,12 +62,13 @@ Public Class CTrack
                 ' Each source entry flagged Create, Update or Delete takes the next recorded slot
                 ' in order. For example, destination flags None, Create, None, Delete at indices 2
                 ' to 5 give slots 3 and 5. Source flags Create, Memory, Delete then write to 3 and
-                ' 5 and return 2. There must be at least as many slots as such source entries.
+                ' 5 and return 2. Once every slot is filled, the remaining items are not moved.
                 For Each objTarget In sourceList
                     Select Case objTarget.EditFlag
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                             Exit Select
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                            If lngSourceCount >= lngTargetCount Then Exit For
                             CTrack.ConvertItem(objTarget, objDest(arrOperationalList(lngSourceCount)), IsMonochrome)
                             lngSourceCount += 1
                             Exit Select
@@ -78,10 +77,12 @@ Public Class CTrack
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                             Exit Select
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If lngSourceCount >= lngTargetCount Then Exit For
                             CTrack.ConvertItem(objTarget, objDest(arrOperationalList(lngSourceCount)), IsMonochrome)
                             lngSourceCount += 1
                             Exit Select
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            If lngSourceCount >= lngTargetCount Then Exit For
                             CTrack.ConvertItem(objTarget, objDest(arrOperationalList(lngSourceCount)), IsMonochrome)
                             lngSourceCount += 1
                             Exit Select
