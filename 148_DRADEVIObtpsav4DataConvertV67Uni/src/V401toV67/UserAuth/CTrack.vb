@@ -66,14 +66,13 @@ Namespace V401toV67.UserAuth
                     '更新データコピー
                     If intEffectCount > 0 Then
                         ' Only source items flagged Complete, Update or Delete are used, in list
-                        ' order. The nth such item overwrites the destination entry at the nth
-                        ' collected index, so the count of such items must not exceed
-                        ' intEffectCount, or intEffectIndex(intResultIndex) goes out of range.
+                        ' order. Once every slot is filled, the remaining items are not moved.
                         For Each sourceItem As PSA.v4.DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                         DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                         DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intResultIndex >= intEffectCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intEffectIndex(intResultIndex)))
                                     intResultIndex += 1
                             End Select
