@@ -71,10 +71,10 @@ Public Class CTrack
                             '    Flag checking
                             '   -----------------------------------------------------------------
                             Case V40Enum.EEditFlag.Registered, V40Enum.EEditFlag.Modified, V40Enum.EEditFlag.Deleted
-                                ' Each placed source entry fills the next collected Add slot in
-                                ' order, so the number of such entries must not exceed the number
-                                ' of slots found. The converted item is written into the existing
-                                ' slot object, so the return value is not needed.
+                                ' The converted item is written into the existing slot object, so
+                                ' the return value is not needed. Once every slot is filled, the
+                                ' remaining items are not moved.
+                                If copyCount >= indexCounter Then Exit For
                                 ConvertItem(SourceChild, .Item(aryTarget(copyCount)))
                                 copyCount += 1
                         End Select
