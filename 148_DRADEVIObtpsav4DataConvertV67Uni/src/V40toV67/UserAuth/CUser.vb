@@ -47,7 +47,7 @@ Namespace V40toV67.UserAuth
 		Dim intSource As Integer = 0
 				
 		With destList 
-		   If intStartIndex < .Count - 1 Then 
+		   If intStartIndex <= .Count - 1 Then 
 		   
 			  For intDestList = intStartIndex To .Count - 1 
 			  
@@ -69,12 +69,15 @@ Namespace V40toV67.UserAuth
 					' and Add, they go into items 3 and 5 and the function returns 2.
 					Select Case oSource.EditFlag 
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+						   If intSource >= intCount Then Exit For
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
 						   intSource += 1
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+						   If intSource >= intCount Then Exit For
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
 						   intSource += 1
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+						   If intSource >= intCount Then Exit For
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)						   
 						   intSource += 1
 					End Select 
