@@ -64,15 +64,15 @@ Namespace V42toV67.UserAuth
 
 
                     ' Each source user flagged NoSelect, New or Delete fills the next recorded
-                    ' slot in order. There must be no more such users than recorded slots, or
-                    ' k(count2) runs past the end of the array. Users with any other flag are
-                    ' skipped and take no slot.
+                    ' slot in order. Users with any other flag are skipped and take no slot.
+                    ' Once every slot is filled, the remaining items are not moved.
                     For Each user As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                         Select Case user.EditFlag
                             Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is not needed because the slot object itself is
                                 ' overwritten, including its EditFlag and a freshly built
                                 ' AuthUserSetting.
+                                If count2 >= count Then Exit For
                                 ConvertItem(user, List(k(count2)), oAppOption)
                                 count2 += 1
                             Case Else
