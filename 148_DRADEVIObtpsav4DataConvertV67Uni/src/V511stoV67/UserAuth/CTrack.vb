@@ -75,13 +75,13 @@ Namespace V511stoV67.UserAuth
                         For Each info In sourceList
                             Select Case (info.EditFlag)
                                 ' Qualifying source records are paired with matched destination
-                                ' records strictly by position. There must be no more qualifying
-                                ' source records than matched indexes, or the lookup runs past the
-                                ' end of intMatched.
+                                ' records strictly by position. Once every slot is filled, the
+                                ' remaining items are not moved.
                                 Case CDataObjectEnumDefine.EEditFlag.Modified, _
                                      CDataObjectEnumDefine.EEditFlag.Modified, _
                                      CDataObjectEnumDefine.EEditFlag.Modified
 
+                                    If intCounter >= intTarget Then Exit For
                                     ConvertItem(info, .Item(intMatched(intCounter)), IsMonochrome)
                                     intCounter = intCounter + 1
                             End Select
