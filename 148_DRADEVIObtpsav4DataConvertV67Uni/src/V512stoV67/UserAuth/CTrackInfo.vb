@@ -78,12 +78,11 @@ Namespace V512stoV67.UserAuth
             '変更通知があった数分だけ繰り返し
             For Each sourceApp As KMDataObject.Device.UserAuth.CTrackInfo In sourceList
               ' Pairing is by position: the nth source item flagged NO_EDIT, ADD or
-              ' EXECUTE_COUNTER_CLEAR is written into the nth recorded target slot. The number of
-              ' such source items must not exceed the recorded slots. For example, target flags
-              ' from index 2 of [NO_EDIT, ADD, EXECUTE_COUNTER_CLEAR] record slots {2, 4}, so only
-              ' two source items can be placed.
+              ' EXECUTE_COUNTER_CLEAR is written into the nth recorded target slot. Once every
+              ' slot is filled, the remaining items are not moved.
               Select Case sourceApp.EditFlag
                 Case KMDataObject.Device.Common.CEnumDefine.EEditFlag.Registered, KMDataObject.Device.Common.CEnumDefine.EEditFlag.Appended, KMDataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                  If intIndex >= intArrDestMax Then Exit For
                   ConvertItem(sourceApp, .Item(intArrDestPoint(intIndex)), IsMonochrome)
                   intIndex += 1
               End Select
