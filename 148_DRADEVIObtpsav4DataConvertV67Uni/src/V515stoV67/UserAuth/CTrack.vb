@@ -65,6 +65,7 @@ Public Class CTrack
               ' The nth source record flagged Add, Delete or Update overwrites the nth collected
               ' slot. NoChange and Read records are skipped and use no slot.
               Case CommonDefineV515s.CEnumDefine.EEditFlag.Appended, CommonDefineV515s.CEnumDefine.EEditFlag.Deleted, CommonDefineV515s.CEnumDefine.EEditFlag.Modified
+                If intArrayNumber >= intArraysCount Then Exit For
                 ConvertItem(trackSource, .Item(intArraysIndex(intArrayNumber)), IsMonochrome)
                 intArrayNumber += 1
               Case CommonDefineV515s.CEnumDefine.EEditFlag.Registered, CommonDefineV515s.CEnumDefine.EEditFlag.Registered
