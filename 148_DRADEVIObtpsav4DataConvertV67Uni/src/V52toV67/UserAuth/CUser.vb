@@ -70,9 +70,10 @@ Public Class CUser
                            , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered _
                            , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                            ' Qualifying source entries must not outnumber the collected slots, or
-                            ' intDestIndexList is read past its end and throws. ConvertItem fills
-                            ' the existing entry in place, so its return value is not needed.
+                            ' ConvertItem fills the existing entry in place, so its return value
+                            ' is not needed. Once every slot is filled, the remaining items are
+                            ' not moved.
+                            If intSourceIndex >= intDestIndexListCount Then Exit For
                             ConvertItem(source, destList.Item(intDestIndexList(intSourceIndex)), oAppOption, IsMonochrome)
                             intSourceIndex += 1
                     End Select
