@@ -22,8 +22,8 @@ Public Class CTrack
     ''' <summary>
     ''' Overwrites the existing Insert/Update entries of destList, from intStartIndex on, with
     ''' converted source items, and returns how many were written. Entries are paired by position:
-    ''' the nth source item flagged Insert, Update or NON goes into the nth such dest slot. The
-    ''' source must therefore hold no more of those items than slots are found.
+    ''' the nth source item flagged Insert, Update or NON goes into the nth such dest slot. Once
+    ''' every slot is filled, the remaining items are not moved.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DataObjectV53.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV67.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer, ByVal IsMonochrome As Boolean) As Integer
         Dim i As Integer
@@ -67,6 +67,7 @@ Public Class CTrack
                                 ' The existing dest entry is filled in place, so references
                                 ' already held to it see the new values and the return value is
                                 ' not needed.
+                                If cnt >= intArrayCurrentIndex Then Exit For
                                 ConvertItem(TrackItem, .Item(intArrayRealIndex(cnt)), IsMonochrome)
                                 cnt += 1
 
