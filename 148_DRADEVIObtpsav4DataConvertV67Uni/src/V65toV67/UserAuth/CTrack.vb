@@ -57,12 +57,12 @@ Public Class CTrack
                     '移行元の項目リストをスキャン
                     For Each sourceItem As V65.Device.UserAuth.CTrackInfo In sourceList
                         ' Items are paired by position only: the k-th source item with flag None,
-                        ' Unregistered or Update fills the k-th collected destList entry. The
-                        ' number of such source items must not exceed targetCount, or
-                        ' targetIndex(count) goes out of range.
+                        ' Unregistered or Update fills the k-th collected destList entry. Once
+                        ' every slot is filled, the remaining items are not moved.
                         Select Case sourceItem.EditFlag
                             Case V65.Device.Common.CEnumDefine.EEditFlag.Registered, V65.Device.Common.CEnumDefine.EEditFlag.NotRegistered, V65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'コンバート
+                                If count >= targetCount Then Exit For
                                 ConvertItem(sourceItem, destList.Item(targetIndex(count)), IsMonochrome)
                                 'カウントアップ
                                 count += 1
