@@ -57,8 +57,8 @@ Namespace V66toV67.UserAuth
                     Next
 
                     ' Each source item flagged NONE, ADD or EDIT takes the next target slot, and
-                    ' other flags are skipped. Having more such items than target slots raises
-                    ' IndexOutOfRangeException.
+                    ' other flags are skipped. Once every slot is filled, the remaining items
+                    ' are not moved.
                     If intAddDataCount > 0 Then
                         'ソースデータから削除データを除いてコピー
                         For Each objSourceData As DataObjectV66.Device.UserAuth.CUserInfo In sourceList
@@ -70,6 +70,7 @@ Namespace V66toV67.UserAuth
                                     ' place. Example: target slots 1 and 3 and source flags NONE,
                                     ' (other), EDIT put item 0 in slot 1 and item 2 in slot 3, and
                                     ' 2 is returned.
+                                    If intWorkCount >= intAddDataCount Then Exit For
                                     ConvertItem(objSourceData, .Item(arrAddIndex(intWorkCount)), oAppOption, IsMonochrome)
                                     intWorkCount += 1
                             End Select
