@@ -25,9 +25,7 @@ Namespace V67toV63.Address
                                              ByRef destList As DataObjectV63.Device.Address.CAbbrCollection, _
                                              ByVal intStartIndex As Integer _
                                               ) As Integer
-            ' Returns how many slots were filled; 0 when intStartIndex is past the end of destList
-            ' or no slot from there on is Regist or Overwrite, and then destList is left
-            ' unchanged.
+            ' Once every slot is filled, the remaining items are not moved.
             Dim intIndex As Integer
             Dim intTotalAbbrCount As Integer
             Dim aryDestOrignalAbbrList As Integer() = Nothing
@@ -64,6 +62,7 @@ Namespace V67toV63.Address
                                         If IsEnableSendMode(sourceListItem) = True _
                                         Then
                                             ' 指定された位置にデータを入れていく
+                                            If intAbbrCount >= intTotalAbbrCount Then Exit For
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
                                             intAbbrCount += 1
                                         End If
