@@ -47,9 +47,7 @@ Public Class CAbbr
 		Dim updateIndex As Integer = 0
 
 		'更新データ数をリストに抜き出す
-		If intStartIndex < destList.Count - 1 Then
-			' Nothing is scanned unless intStartIndex is below destList.Count - 1; in every other
-			' case the function returns 0 and destList is left unchanged.
+		If intStartIndex <= destList.Count - 1 Then
 			For index As Integer = intStartIndex To destList.Count - 1
 
 				Select Case destList.Item(index).EditFlag
@@ -72,10 +70,10 @@ Public Class CAbbr
 							' The same send mode filter as CreateCollection applies, so a skipped
 							' source does not use up a slot.
 							If IsEnableSendMode(source) Then
-								' The array holds exactly updateIndex entries, so eligible sources
-								' must not outnumber the collected slots. Continuing the example,
-								' two eligible sources go to slots 6 and 8 and the function
-								' returns 2.
+								' Continuing the example, two eligible sources go to slots 6 and 8
+								' and the function returns 2. Once every slot is filled, the
+								' remaining items are not moved.
+								If increment >= updateIndex Then Exit For
 								ConvertItem(source, destList(updateIndexList(increment)))
 								increment += 1
 							End If
