@@ -79,8 +79,8 @@ Namespace V30toV66.Address
                 '==========================================================
                 If intChangeMemory > 0 Then
                     ' Pairing is by order: the nth source item that passes both checks overwrites
-                    ' the nth collected target. The number of such source items must not exceed
-                    ' intChangeMemory, or intChangeList is indexed past its end.
+                    ' the nth collected target. Once every slot is filled, the remaining items
+                    ' are not moved.
                     For Each item As V3.DataObjectV30.Device.Address.CAbbr In sourceList
                         Select Case item.EditFlag
                             ' Source items with any other edit flag are skipped and use up no
@@ -91,6 +91,7 @@ Namespace V30toV66.Address
                                 If IsEnableSendMode(item) = True Then
                                     ' dest is not Nothing here, so ConvertItem fills the existing
                                     ' entry instead of creating one.
+                                    If intChangeCount >= intChangeMemory Then Exit For
                                     ConvertItem(item, destList(intChangeList(intChangeCount)))
                                     intChangeCount = intChangeCount + 1
                                 End If
