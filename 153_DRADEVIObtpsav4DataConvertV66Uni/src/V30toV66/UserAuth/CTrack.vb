@@ -37,7 +37,7 @@ Public Class CTrack
         Dim i As Integer
         With destList
             '※UI上、UI移行対象は並べ替え処理が無いため作成順で比較する。
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 'UI移行対象をindex配列に格納する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -57,6 +57,7 @@ Public Class CTrack
                             ' flagged ADD, UPDATE or STATUS_CHANGE overwrites the n-th destination
                             ' entry flagged ADD or UPDATE.
                             Case v3_Device.Common.CEnumDefine.EEditFlag.Appended, v3_Device.Common.CEnumDefine.EEditFlag.Modified, v3_Device.Common.CEnumDefine.EEditFlag.Modified
+                                If sourceIndex >= cnt Then Exit For
                                 ConvertItem(v3, .Item(arrIndex(sourceIndex)))
                                 sourceIndex += 1
                         End Select
