@@ -53,7 +53,7 @@ Namespace V30toV66.UserAuth
 
             Dim intLoop As Integer
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in index order, the dest positions from intStartIndex onward whose
                 ' flag is Added or Changed. These positions are the targets the source items are
                 ' written into.
@@ -83,6 +83,7 @@ Namespace V30toV66.UserAuth
                     For Each sourceItem As bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intArrayIndex >= intArrayCount Then Exit For
                                 ConvertItem(sourceItem, destList(arrayAddChange(intArrayIndex)), oAppOption)
                                 intArrayIndex += 1
                             ' Undefined source items use no target slot, so later items still line
@@ -90,9 +91,11 @@ Namespace V30toV66.UserAuth
                             Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                                 Continue For
                             Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intArrayIndex >= intArrayCount Then Exit For
                                 ConvertItem(sourceItem, destList(arrayAddChange(intArrayIndex)), oAppOption)
                                 intArrayIndex += 1
                             Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intArrayIndex >= intArrayCount Then Exit For
                                 ConvertItem(sourceItem, destList(arrayAddChange(intArrayIndex)), oAppOption)
                                 intArrayIndex += 1
                         End Select
