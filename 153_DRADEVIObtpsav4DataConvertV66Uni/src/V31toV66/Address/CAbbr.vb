@@ -34,7 +34,7 @@ Public Class CAbbr
         Dim EditFlagIndexList() As Integer = Nothing
         Dim intListIndex As Integer = 0
         Dim intCount As Integer = 0
-        If intStartIndex < (destList.Count - 1) Then
+        If intStartIndex <= (destList.Count - 1) Then
             ' First pass: collects, in ascending order, the indices from intStartIndex onward
             ' whose edit flag is one of the two modify types. Only these entries may be
             ' overwritten.
@@ -61,6 +61,7 @@ Public Class CAbbr
                             ' Entries with an excluded send mode take no slot either, so later
                             ' entries move up to fill the slots.
                             If IsEnableSendMode(source) Then
+                                If intCount >= intListIndex Then Exit For
                                 CAbbr.ConvertItem(source, destList(EditFlagIndexList(intCount)))
                                 intCount += 1
                             End If
