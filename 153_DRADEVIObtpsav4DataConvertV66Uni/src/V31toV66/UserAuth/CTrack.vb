@@ -55,9 +55,6 @@ Namespace V31toV66.UserAuth
 
             ' Edit Convert, Edit Object ------------------------------------------------------------
             With destList
-                ' Runs only when intStartIndex is below .Count - 1, so at least two destination
-                ' entries must lie at or after intStartIndex. Otherwise nothing is touched and 0
-                ' is returned.
                 If CInt(intStartIndex) < CInt(.Count - 1) Then
                     ' case change or add or change, add
                     ' Check EditFlag which is added or changed. If so, get index.
@@ -82,14 +79,14 @@ Namespace V31toV66.UserAuth
                     If intCount > 0 Then
                         ' Source and destination are paired by position. The n-th source entry
                         ' flagged Existed, Changed or Added overwrites the n-th collected
-                        ' destination slot. The source must not hold more such entries than slots
-                        ' were found, or copySortArray is indexed past its end and throws. Source
-                        ' entries with other flags consume no slot.
+                        ' destination slot. Source entries with other flags consume no slot. Once
+                        ' every slot is filled, the remaining items are not moved.
                         For Each csort In sourceList
                             Select Case csort.EditFlag
                                 Case EEditFlagV3.Registered, EEditFlagV3.Modified, EEditFlagV3.Appended
                                     ' Passing an existing item makes ConvertItem overwrite it in
                                     ' place, so the entry keeps its position in destList.
+                                    If intSortCount >= intCount Then Exit For
                                     ConvertItem(csort, .Item(copySortArray(intSortCount)))
                                     intSortCount += 1
                             End Select
