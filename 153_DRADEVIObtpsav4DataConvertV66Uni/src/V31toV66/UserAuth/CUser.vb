@@ -43,7 +43,7 @@ Namespace V31toV66.UserAuth
 
             'ユニーク項目のためソースコレクション内は1件固定
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only entries flagged Update or Add become targets; their indices are
                     ' collected in ascending order from intStartIndex.
                     For i = intStartIndex To .Count - 1
@@ -74,6 +74,7 @@ Namespace V31toV66.UserAuth
                                      DV31.Common.CEnumDefine.EEditFlag.Modified, _
                                      DV31.Common.CEnumDefine.EEditFlag.Registered
                                     '変換
+                                    If intUpdateIdx >= intUpdateCount Then Exit For
                                     ConvertItem(oItem, .Item(aryDestIdx(intUpdateIdx)), oAppOption)
                                     intUpdateIdx += 1
                                 Case Else
