@@ -46,9 +46,7 @@ Namespace V322toV66.Address
             Dim srcItem As DataObjectV322.Device.Address.CAbbr
 
             With destList
-                ' Nothing is collected unless intStartIndex is below the last index (Count - 1).
-                ' Otherwise the method returns 0 without touching destList.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     ' Records, in index order, the destination slots flagged eAddChg or eDelete.
                     ' Only these slots may be overwritten.
                     For i = intStartIndex To .Count - 1
@@ -70,13 +68,13 @@ Namespace V322toV66.Address
                                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    ' Each accepted source entry takes the next free slot. The
-                                    ' accepted entries must not outnumber l, or cnvList(intRet)
-                                    ' indexes past the end of the array and throws.
+                                    ' Each accepted source entry takes the next free slot. Once
+                                    ' every slot is filled, the remaining items are not moved.
                                     If (IsEnableSendMode(srcItem) = True) Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place. This also replaces the slot's EditFlag with
                                         ' the mapped source flag.
+                                        If intRet >= l Then Exit For
                                         ConvertItem(srcItem, .Item(cnvList(intRet)))
                                         intRet += 1
                                     End If
