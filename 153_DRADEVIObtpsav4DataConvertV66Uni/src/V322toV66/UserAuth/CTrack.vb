@@ -48,7 +48,7 @@ Namespace V322toV66.UserAuth
 			Dim EditItemsCount As Integer = 0
 			Dim ProcessCount As Integer = 0
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						' Only Modify and NoEdit_Modify entries at or after intStartIndex are
 						' collected as targets. Their indexes are stored in list order.
@@ -72,8 +72,9 @@ Namespace V322toV66.UserAuth
 								Case v322Common.CEnumDefine.EEditFlag.Appended, v322Common.CEnumDefine.EEditFlag.Registered, v322Common.CEnumDefine.EEditFlag.Modified
 									' The n-th Add, Initialize_State or Modify source item is
 									' written into the n-th edited destination slot, matched by
-									' order and not by TrackID. More such source items than edited
-									' slots raises IndexOutOfRangeException.
+									' order and not by TrackID. Once every slot is filled, the
+									' remaining items are not moved.
+									If ProcessCount >= EditItemsCount Then Exit For
 									ConvertItem(Item, .Item(EditIndexes(ProcessCount)), IsMonochrome)
 									ProcessCount = ProcessCount + 1
 							End Select
