@@ -72,10 +72,8 @@ Namespace V322toV66.UserAuth
             '置き換え対象項目のリストを作成
             '****************************************************
             With destList
-                ' When the start index is at or past the last index of the destination list,
-                ' nothing is collected or converted and 0 is returned. A one-item list started at
-                ' 0 falls in this branch too.
-                If intStartIndex >= .Count - 1 Then
+                ' A one-item list started at 0 falls in this branch too.
+                If intStartIndex > .Count - 1 Then
 
                 Else
                     For intCount = intStartIndex To .Count - 1
@@ -105,9 +103,9 @@ Namespace V322toV66.UserAuth
                             Select Case sourceItem.EditFlag
                                 Case V322.Device.Common.CEnumDefine.EEditFlag.Registered, V322.Device.Common.CEnumDefine.EEditFlag.Appended, V322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairing is by position: the n-th qualifying source item
-                                    ' overwrites the n-th collected Edit/Delete slot. The number
-                                    ' of qualifying source items must not exceed the number of
-                                    ' slots collected.
+                                    ' overwrites the n-th collected Edit/Delete slot. Once every
+                                    ' slot is filled, the remaining items are not moved.
+                                    If intUpdateCount >= intWorkCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intUpdateTagetIndex(intUpdateCount)), oAppOption)
                                     intUpdateCount = intUpdateCount + 1
                                 Case Else
