@@ -39,9 +39,7 @@ Namespace V32toV53.UserAuth
             Dim intListCount As Integer = 0
 
             With destList
-                ' The scan runs only while the start index is below the last index of destList;
-                ' otherwise nothing is converted and 0 is returned.
-                If intStartIndex < (destList.Count - 1) Then
+                If intStartIndex <= (destList.Count - 1) Then
                     '===========================================================================
                     ' Create a orginal index array for result list
                     ' Get the index in destList where EditFlag = insert/updated for update the value from targetList later
@@ -62,12 +60,7 @@ Namespace V32toV53.UserAuth
                     ' Convert the value from targetList to destList
                     '===========================================================================
                     If intOrgListCount > 0 Then
-                        ' Qualifying source items are paired with the collected destination
-                        ' positions by order, not by any key, so there must be no more qualifying
-                        ' source items than collected positions. Example: from the start index the
-                        ' destination flags are Inserted, Deleted, Updated, so orgIndex holds
-                        ' start and start+2; the first qualifying source item is written at start
-                        ' and the second at start+2.
+                        ' Once every slot is filled, the remaining items are not moved.
                         For Each mItem As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case mItem.EditFlag
                                 ' Source items with any other flag are skipped and do not use up a
@@ -79,6 +72,7 @@ Namespace V32toV53.UserAuth
                                     '===========================================================================
                                     ' Convert the related values
                                     '===========================================================================
+                                    If intListCount >= intOrgListCount Then Exit For
                                     CTrack.ConvertItem(mItem, destList.Item(orgIndex(intListCount)))
 
                                     intListCount += 1
