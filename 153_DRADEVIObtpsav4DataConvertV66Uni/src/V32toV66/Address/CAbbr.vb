@@ -42,8 +42,7 @@ Public Class CAbbr
         ' pass the filters are written, in order, into the add/update slots found from
         ' intStartIndex onward.
         With destList
-            ' Nothing is written, and zero is returned, unless intStartIndex is below Count - 1.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intIdx = intStartIndex To .Count - 1
                     ' Only entries already flagged as add or update count as slots. Their
                     ' positions are gathered first so the source can be poured into them in order.
@@ -60,9 +59,8 @@ Public Class CAbbr
                 ' With no add/update slots there is nowhere to write, so the source is not read at
                 ' all.
                 If intCount > 0 Then
-                    ' Each qualifying source entry takes the next slot. The slots must be at least
-                    ' as many as the qualifying entries, or Target(cntSetted) is read past its end
-                    ' and throws IndexOutOfRangeException.
+                    ' Each qualifying source entry takes the next slot. Once every slot is filled,
+                    ' the remaining items are not moved.
                     For Each sourceItem As DataObjectV32.Device.Address.CAbbr In sourceList
                         ' Source entries with any flag other than normal, add or update use no
                         ' slot.
@@ -73,6 +71,7 @@ Public Class CAbbr
                                 If IsEnableSendMode(sourceItem) = True Then
                                     ' The slot entry is not Nothing, so ConvertItem fills that
                                     ' existing entry in place rather than creating one.
+                                    If cntSetted >= intCount Then Exit For
                                     ConvertItem(sourceItem, .Item(Target(cntSetted)))
                                     cntSetted += 1
                                 End If
