@@ -37,9 +37,7 @@ Namespace V32toV66.UserAuth
             intDestIndex = 0
 
             With destList
-                ' When intStartIndex is the last index of destList or beyond it, nothing is
-                ' scanned and 0 is returned.
-                If (intStartIndex < .Count() - 1) Then
+                If (intStartIndex <= .Count() - 1) Then
                     ' Collects, in list order, the indexes of destination entries flagged Add or
                     ' Edit. Only these slots are written to below.
                     For I = intStartIndex To .Count() - 1
@@ -56,13 +54,14 @@ Namespace V32toV66.UserAuth
                         For Each sourceItem As DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Each source item flagged np, Add or Edit takes the next
-                                ' collected slot in order. The number of such items must not
-                                ' exceed intDestCount, or tmpIndex is indexed past its end.
+                                ' collected slot in order. Once every slot is filled, the
+                                ' remaining items are not moved.
                                 Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed here: dest is a class
                                     ' instance, so the existing entry is changed in place.
+                                    If intDestIndex >= intDestCount Then Exit For
                                     ConvertItem(sourceItem, .Item(tmpIndex(intDestIndex)))
                                     intDestIndex += 1
                                 Case Else
