@@ -55,7 +55,7 @@ Public Class CUser
         With destList
 
             ' 先頭から今回の取得範囲(RES_NORES)に達するまでの項目を対象とする
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Only destination items flagged Add or Clear from intStartIndex onward are
                 ' collected as slots to receive converted source items; other flags are skipped.
                 For intCounter As Integer = intStartIndex To .Count - 1
@@ -75,9 +75,6 @@ Public Class CUser
             ' When no slots were collected, no source item is converted and the function returns
             ' 0, even if the source has items flagged Inherit, Edit or Delete.
             If intNoresCount > 0 Then
-                ' Pairing is by order: the nth source item flagged Inherit, Edit or Delete is
-                ' written into the nth collected slot, so the number of such source items must not
-                ' exceed intNoresCount.
                 For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                     If item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
                        item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
@@ -85,6 +82,7 @@ Public Class CUser
 
                         ' The existing destination item is filled in place, so the return value of
                         ' ConvertItem is not needed here.
+                        If intResponseIndex >= intNoresCount Then Exit For
                         ConvertItem(item, .Item(intNoresIndex(intResponseIndex)), oAppOption)
                         intResponseIndex += 1
                     End If
