@@ -59,9 +59,7 @@ Namespace V345toV66.Address
             Dim sourceObj As SrcAdrsV345.CAbbr
 
             With destList
-                ' Nothing is collected unless intStartIndex is below the last index. Otherwise
-                ' destList is left as it is and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case DefEnumV66.CEnumDefine.EEditFlag.Appended, DefEnumV66.CEnumDefine.EEditFlag.Modified
@@ -91,6 +89,7 @@ Namespace V345toV66.Address
                                     End If
                                     ' dest is not Nothing here, so ConvertItem writes into the
                                     ' existing slot item rather than creating one.
+                                    If j >= intNum Then Exit For
                                     ConvertItem(sourceObj, .Item(intIndex(j)))
                                     j += 1
                                 Case Else
