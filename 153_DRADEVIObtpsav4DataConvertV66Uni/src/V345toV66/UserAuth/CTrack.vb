@@ -40,8 +40,7 @@ Namespace V345toV66.UserAuth
             Dim k As Integer = 0
             '新規・更新対象のインデックスを取得
             With destList
-                ' Nothing is copied, and 0 is returned, unless intStartIndex is below .Count - 1.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Collects the positions of destination entries flagged Add or Updated, in
                     ' list order; they are the slots that source items fill.
                     For i = intStartIndex To .Count - 1
@@ -69,6 +68,7 @@ Namespace V345toV66.UserAuth
                                     , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified _
                                     , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '新規・更新
+                                    If k >= j Then Exit For
                                     ConvertItem(CType(Item, DataObjectV345.Device.UserAuth.CTrackInfo), .Item(lngKeyIndex(k)), IsMonochrome)
                                     ' k counts the conversions done, so the result is the number
                                     ' of source items written, not the number of slots found.
