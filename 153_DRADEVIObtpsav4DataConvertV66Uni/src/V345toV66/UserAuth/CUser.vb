@@ -51,7 +51,7 @@ Namespace V345toV66.UserAuth
             Dim intConvCnt As Integer = 0
 
             ' 削除されずに残るidxのabbrevList内での、対応するsrc側idxの配列
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only target entries from intStartIndex onward whose flag is Add or Recover
                 ' become slots, and their indexes are kept in ascending order. When intStartIndex
                 ' is Count - 1 or more, no slot is collected and 0 is returned.
@@ -78,14 +78,14 @@ Namespace V345toV66.UserAuth
                         ' The nth source item flagged Add, Edit or Recover is written into the nth
                         ' collected slot. Items with any other flag are skipped and take no slot.
                         ' Source and target must therefore list the same users in the same order.
-                        ' If more source items qualify than there are slots, aryIndex(intConvCnt)
-                        ' throws.
+                        ' Once every slot is filled, the remaining items are not moved.
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended,
                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified,
                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' The slot is passed as dest, so the existing target object is updated
                             ' rather than replaced.
+                            If intConvCnt >= intLen Then Exit For
                             ConvertItem(abbrevSource, destList(aryIndex(intConvCnt)), oAppOption)
                             intConvCnt += 1
                     End Select
