@@ -44,10 +44,7 @@ Namespace V34toV66.Address
             Dim targetIndex As Integer = 0
             Dim moveCount As Integer = 0
 
-            ' Work is done only when intStartIndex is below the last index of destList. For
-            ' example, with 5 entries a start of 3 runs, but a start of 4 returns 0 without
-            ' touching anything.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the positions from intStartIndex on whose entries
                 ' are flagged AddData or ChangeData. Only these slots are overwritten.
                 For i = intStartIndex To destList.Count - 1
@@ -73,6 +70,7 @@ Namespace V34toV66.Address
                                     ' Because the slot is not Nothing, ConvertItem fills that
                                     ' existing object in place. The entry keeps its position and
                                     ' also takes the source's converted EditFlag.
+                                    If moveCount >= targetIndex Then Exit For
                                     ConvertItem(source, destList.Item(targetList(moveCount)))
                                     moveCount += 1
                                 End If
