@@ -31,7 +31,7 @@ Namespace V34toV66.UserAuth
       With destList
         ' Only destination entries from intStartIndex onward that are flagged Add or Edited become
         ' targets. Their positions are collected in order.
-        If (intStartIndex < .Count - 1) Then
+        If (intStartIndex <= .Count - 1) Then
           For i = intStartIndex To .Count - 1
             Select Case (.Item(i).EditFlag)
               Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -51,6 +51,7 @@ Namespace V34toV66.UserAuth
                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                  If j >= countNewItem Then Exit For
                   index = CInt(targetList(j))
                   ConvertItem(item, .Item(index))
                   j += 1
