@@ -39,9 +39,7 @@ Namespace V34toV66.UserAuth
             ' Find an item that change the roll
             intCount = 0
             With destList
-                ' Scanning runs only when intStartIndex is below Count - 1, so a start index on
-                ' the last item or beyond returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -70,9 +68,9 @@ Namespace V34toV66.UserAuth
 
                             With destList
                                 ' The nth flagged source item overwrites the nth destination slot
-                                ' collected above, in list order. If more source items are flagged
-                                ' than slots were collected, intIndex is read past its end and an
-                                ' IndexOutOfRangeException is thrown.
+                                ' collected above, in list order. Once every slot is filled, the
+                                ' remaining items are not moved.
+                                If intCount2 >= intCount Then Exit For
                                 ConvertItem(source, .Item(intIndex(intCount2)), oAppOption)
                             End With
 
