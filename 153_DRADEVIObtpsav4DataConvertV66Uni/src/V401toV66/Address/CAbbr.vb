@@ -49,7 +49,7 @@ Namespace V401toV66.Address
             Dim DestItem As BTv4.DataObjectV66.Device.Address.CAbbr
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'ｲﾝﾃﾞｯｸｽが足りなければ調べてない
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -80,6 +80,7 @@ Namespace V401toV66.Address
                                         ' The destination item is not Nothing here, since its
                                         ' EditFlag was just read, so ConvertItem overwrites that
                                         ' object in place instead of creating a new one.
+                                        If intEnableIndex >= intIndex Then Exit For
                                         ConvertItem(OriginalItem, destList(arryEditList(intEnableIndex)))
                                         intEnableIndex += 1
                                     End If
