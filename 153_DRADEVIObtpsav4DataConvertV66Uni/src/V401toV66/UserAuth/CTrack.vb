@@ -15,7 +15,7 @@ Namespace V401toV66.UserAuth
 		''' <summary>
 		''' Writes converted source items into existing destination entries flagged add or edit,
 		''' from intStartIndex onward, and returns how many were written. Returns 0 when
-		''' intStartIndex is not below Count - 1 or no such entry exists.
+		''' intStartIndex is past the last index or no such entry exists.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As DataObjectV401.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV66.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
 			Dim i As Integer
@@ -24,7 +24,7 @@ Namespace V401toV66.UserAuth
 			Dim intCnt As Integer = 0
 
 			With destList
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case destList(i).EditFlag
 							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -48,6 +48,7 @@ Namespace V401toV66.UserAuth
 									 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 									' The existing destination object is overwritten in place, so
 									' the collection keeps its order and count.
+									If intCnt >= intInsertCnt Then Exit For
 									CTrack.ConvertItem(item, .Item(intInsertList(intCnt)))
 									intCnt += 1
 								Case Else
