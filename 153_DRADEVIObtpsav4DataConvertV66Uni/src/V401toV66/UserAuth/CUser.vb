@@ -46,7 +46,7 @@ Public Class CUser
         Dim s As Integer = 0
 
         ' Only slots from intStartIndex onward are considered.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     ' Only slots flagged Nop or Touch are collected as reusable. Slots with any
@@ -68,6 +68,7 @@ Public Class CUser
                             ' Users fill the reusable slots in order. For example, with reusable
                             ' slots at 3 and 7, the first moved user goes to 3 and the second to
                             ' 7.
+                            If s >= c Then Exit For
                             ConvertItem(source, destList(r(s)), oAppOption)
                             s += 1
                     End Select
