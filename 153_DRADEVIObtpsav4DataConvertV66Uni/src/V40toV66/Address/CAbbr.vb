@@ -35,9 +35,7 @@ Public Class CAbbr
         Dim intCount As Integer = 0
 
         With destList
-            ' Nothing is scanned unless intStartIndex is below the last index. For example, with 5
-            ' entries a start of 3 scans indices 3 and 4, while a start of 4 scans nothing.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 'DeltaData.New追加対応時に、全Addressを0から調査するため、全て調査する必要がない
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -55,13 +53,14 @@ Public Class CAbbr
                         Select Case source.EditFlag
                             ' Only sources in state Unchanged, Created or Reset are carried over.
                             ' Other states, and entries with a hidden send mode, are skipped and
-                            ' use no slot. Each written source takes the next free slot, so
-                            ' qualifying sources must not outnumber the free slots found.
+                            ' use no slot. Once every slot is filled, the remaining items are not
+                            ' moved.
                             Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
                                     ' The slot entry is passed as dest, so ConvertItem writes into
                                     ' it rather than adding an entry. The returned reference is
                                     ' not needed here.
+                                    If intCount >= intListCount Then Exit For
                                     ConvertItem(source, .Item(list(intCount)))
                                     intCount += 1
                                 End If
