@@ -36,9 +36,7 @@ Namespace V40toV66.UserAuth
             intOffset = 0
 
             With destList
-                ' A start index at the last item or beyond returns 0 and leaves destList
-                ' untouched, so at least two items must lie from the start index on.
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex > .Count - 1 Then
                     Return intOffset
                 End If
 
@@ -68,13 +66,14 @@ Namespace V40toV66.UserAuth
                 For Each iSrc As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                     ' Source items with None, Delete or Move are written, in order, over the
                     ' collected positions: the nth such item overwrites the item at the nth Modify
-                    ' or Add position. The source must not hold more of these than positions were
-                    ' collected, or the index runs past the array.
+                    ' or Add position. Once every slot is filled, the remaining items are not
+                    ' moved.
                     Select Case iSrc.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                             DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                            If intOffset >= intCount Then Exit For
                             ConvertItem(iSrc, .Item(intIndex(intOffset)))
                             intOffset += 1
                     End Select
