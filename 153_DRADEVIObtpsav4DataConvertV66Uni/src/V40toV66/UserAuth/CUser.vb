@@ -54,7 +54,7 @@ Namespace V40toV66.UserAuth
             Dim j As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -77,9 +77,9 @@ Namespace V40toV66.UserAuth
                                     ' Source entries flagged Add, Modify or NoData are paired in
                                     ' order with the collected slots: the first such entry
                                     ' overwrites the first Modify/Reference slot, the second the
-                                    ' next, and so on. Other source entries use no slot. There
-                                    ' must be no more qualifying source entries than slots, or the
-                                    ' index lookup throws.
+                                    ' next, and so on. Other source entries use no slot. Once
+                                    ' every slot is filled, the remaining items are not moved.
+                                    If j >= intCount Then Exit For
                                     ConvertItem(item, .Item(intDestIndexList(j)), oAppOption)
                                     j += 1
                             End Select
