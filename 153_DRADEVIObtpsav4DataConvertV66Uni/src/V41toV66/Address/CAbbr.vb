@@ -45,11 +45,9 @@ Namespace V41toV66.Address
             Dim intMoveIndex As Integer = 0 ' 区分Aが無い場合の返り値設定用
 
             Dim source As DataObjectV41.Device.Address.CAbbr
-            ' Nothing is moved unless intStartIndex is before the last row; when it is the last
-            ' row or beyond, 0 is returned.
             With destList
                 ' 現在のデータリストから、指定行以降の処理
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' 指定行以降で、変更/追加されている行番号を取得
                     For i = intStartIndex To .Count - 1
                         ' The empty Edit and Add cases fall out of the Select and record the row;
@@ -86,6 +84,7 @@ Namespace V41toV66.Address
                                         ' Overwrites an existing dest row in place rather than
                                         ' adding one. The row's Edit or Add flag is replaced by
                                         ' the mapped flag of the source entry.
+                                        If intMoveIndex >= j Then Exit For
                                         ConvertItem(source, .Item(intEditFlag(intMoveIndex)))
                                         intMoveIndex = intMoveIndex + 1
                                     End If
