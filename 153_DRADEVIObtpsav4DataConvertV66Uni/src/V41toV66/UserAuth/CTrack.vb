@@ -34,9 +34,7 @@ Public Class CTrack
         Dim intChangeCount As Integer = 0
 
         With destList
-            ' Returns 0 unless at least two destination items lie at or after intStartIndex; a
-            ' start index equal to the last index also returns 0.
-            If intStartIndex >= .Count - 1 Then
+            If intStartIndex > .Count - 1 Then
                 '指定されたインデックスがコレクションの数以上だったらエラー
                 Return 0
             End If
@@ -59,8 +57,9 @@ Public Class CTrack
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Each source item that is Added, None or Deleted overwrites the next
                             ' collected slot, in collection order; source items flagged Modified
-                            ' use no slot. There must be at least as many collected slots as such
-                            ' source items.
+                            ' use no slot. Once every slot is filled, the remaining items are not
+                            ' moved.
+                            If intRetryCnt >= intChangeCount Then Exit For
                             ConvertItem(vCtl, .Item(arrChangeCtl(intRetryCnt)))
                             intRetryCnt += 1
                     End Select
