@@ -31,9 +31,7 @@ Namespace V41toV66.UserAuth
             Dim intAddCount As Integer = 0
             Dim intIndex As Integer = 0
             With destList
-                ' Nothing is filled unless intStartIndex is below .Count - 1. With 10 items, a
-                ' start of 9 returns 0 even if slot 9 is free.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -54,11 +52,11 @@ Namespace V41toV66.UserAuth
                         For Each item In sourceList
                             Select Case item.EditFlag
                                 ' Only Add, None and Type items are moved, and each uses the next
-                                ' collected slot. If more such items exist than free slots,
-                                ' intIndexArray(intIndex) raises IndexOutOfRangeException after
-                                ' the earlier slots have already been overwritten.
+                                ' collected slot. Once every slot is filled, the remaining items
+                                ' are not moved.
                                 Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'データなし（追加・削除・処理なし）
+                                    If intIndex >= intAddCount Then Exit For
                                     CUser.ConvertItem(item, .Item(intIndexArray(intIndex)), oAppOption)
                                     intIndex += 1
                                 Case Else
