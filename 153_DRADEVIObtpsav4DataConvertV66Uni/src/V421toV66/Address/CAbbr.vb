@@ -43,8 +43,7 @@ Namespace V421toV66.Address
 			Dim cnt As Integer = 0
 
 			With destList
-				' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Collects, in order, the indexes of destination entries flagged MODIFY or
 					' DELETE from intStartIndex on. These are the only slots that may be reused.
 					For i = intStartIndex To .Count - 1
@@ -65,8 +64,8 @@ Namespace V421toV66.Address
 					' When no slot qualified, the source is not read at all.
 					If intCountOutput > 0 Then
 						' Each source entry flagged ADD, NEW or MODIFY, with a send mode allowed
-						' by IsEnableSendMode, takes the next collected slot. There must be no
-						' more such entries than collected slots.
+						' by IsEnableSendMode, takes the next collected slot. Once every slot is
+						' filled, the remaining items are not moved.
 						For Each item As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr In sourceList
 							Select Case item.EditFlag
 								Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -76,6 +75,7 @@ Namespace V421toV66.Address
 										' The destination entry is not Nothing here, so
 										' ConvertItem fills it in place and the entry keeps its
 										' position. The return value is not needed.
+										If cnt >= intCountOutput Then Exit For
 										ConvertItem(item, .Item(intArray(cnt)))
 										cnt += 1
 									End If
