@@ -32,7 +32,7 @@ Public Class CTrack
             ''----------------------------------------------------------
             '' 更新か、新規のデータが存在すれば更新インデックス配列に保存
             ''----------------------------------------------------------
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' This is reached only when intStartIndex < destList.Count - 1. Otherwise nothing
                 ' is written and 0 is returned.
                 For intIndex = intStartIndex To .Count - 1
@@ -63,6 +63,7 @@ Public Class CTrack
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The slot object is overwritten in place, so other references to
                                 ' it see the new values.
+                                If intMoveCount >= intEditIndex Then Exit For
                                 ConvertItem(source:=item, dest:=.Item(arr(intMoveCount)), IsMonochrome:=IsMonochrome)
                                 intMoveCount = intMoveCount + 1
                         End Select
