@@ -49,9 +49,7 @@ Public Class CUser
         Dim setCount As Integer = 0
 
         With destList
-            ' Slots are looked for only from intStartIndex onward, and only when that index is
-            ' below the last index.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For iLoop = intStartIndex To .Count - 1
                     ' Only slots flagged CreateDelete or Sync are refilled; their indexes are
                     ' collected in ascending order.
@@ -76,6 +74,7 @@ Public Class CUser
 
                                 ' Converts into the existing destination object in place, so its
                                 ' fields are overwritten rather than the slot being replaced.
+                                If setCount >= iFound Then Exit For
                                 ConvertItem(userInfo, destList(aryIndex(setCount)), oAppOption)
                                 setCount += 1
                         End Select
