@@ -45,9 +45,8 @@ Namespace V422toV66.Address
 			Dim intConvIndex As Integer = 0
 
 			With destList
-				' The test is strict. When intStartIndex is Count - 1 or higher, no slot is
-				' searched and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				' The test is strict.
+				If intStartIndex <= .Count - 1 Then
 					' Only slots flagged Add or Modify become targets, in index order. For
 					' example, with Count 5, intStartIndex 1 and flags Add, None, Modify, Add at 1
 					' to 4, target holds {1, 3, 4}.
@@ -74,6 +73,7 @@ Namespace V422toV66.Address
 										' The slot takes its EditFlag from the source. Fields that
 										' ConvertItem does not assign keep the slot's earlier
 										' values.
+										If intConvIndex >= cnt Then Exit For
 										ConvertItem(source, .Item(target(intConvIndex)))
 										intConvIndex += 1
 									End If
