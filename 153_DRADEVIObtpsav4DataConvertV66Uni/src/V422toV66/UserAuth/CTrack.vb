@@ -38,9 +38,7 @@ Namespace V422toV66.UserAuth
             aryIndexEnumCount = 0
 
             With destList
-                ' Nothing is merged and 0 is returned unless intStartIndex is below the last
-                ' index. With 5 records, a start of 4 or more does nothing.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Only records flagged DeleteOriginal or Modify become target slots. Their
                     ' indexes are kept in ascending order.
                     For intLoop = intStartIndex To (.Count - 1) Step 1
@@ -68,6 +66,7 @@ Namespace V422toV66.UserAuth
                                 Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If aryIndexEnumCount >= aryIndexCount Then Exit For
                                     ConvertItem(sourceItem, .Item(aryIndex(aryIndexEnumCount)), IsMonochrome)
                                     aryIndexEnumCount = aryIndexEnumCount + 1
                             End Select
