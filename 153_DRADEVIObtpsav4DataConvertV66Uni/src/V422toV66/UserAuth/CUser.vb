@@ -40,7 +40,7 @@ Namespace V422toV66.UserAuth
 
             With destList
                 '---Up To Total Count
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     'Index From AppMng To DeviceMng
                     For intIndex = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or Modify from intStartIndex onward
@@ -63,6 +63,7 @@ Namespace V422toV66.UserAuth
                                     ' written into the nth collected destination slot, in order.
                                     ' Entries with any other flag are skipped and use no slot, so
                                     ' the pairing shifts past them.
+                                    If intMoveCount >= intCount Then Exit For
                                     ConvertItem(oSource, .Item(aryIndex(intMoveCount)), oAppOption)
                                     intMoveCount += 1
                             End Select
