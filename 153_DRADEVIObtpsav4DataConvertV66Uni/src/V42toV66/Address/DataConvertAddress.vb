@@ -31,9 +31,8 @@ Namespace V42toV66.Address
         ''' Reuses existing destination entries rather than adding new ones. The nth qualifying
         ''' source entry overwrites the nth entry flagged Edit or Add at or after intStartIndex. A
         ''' qualifying entry has flag Normal, Edit or Add and a send mode IsEnableSendMode accepts.
-        ''' Returns how many entries were overwritten. There must be at least as many qualifying
-        ''' source entries as such slots would need, or the slot lookup throws
-        ''' IndexOutOfRangeException.
+        ''' Returns how many entries were overwritten. Once every slot is filled, the remaining
+        ''' entries are not moved.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV42.Device.Address.CAbbrCollection, _
                                               ByRef destList As DataObjectV66.Device.Address.CAbbrCollection, _
@@ -43,9 +42,7 @@ Namespace V42toV66.Address
             Dim iEditCount As Integer = 0
             Dim iMoveCount As Integer = 0
             With destList
-                ' When intStartIndex is not below the last index, nothing is scanned and 0 is
-                ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -71,6 +68,7 @@ Namespace V42toV66.Address
                                         ' dest is not Nothing here, so ConvertItem writes into the
                                         ' existing entry instead of creating one. That includes
                                         ' replacing its EditFlag and its ReferLicence.
+                                        If iMoveCount >= iEditCount Then Exit For
                                         ConvertItem(iItem, .Item(iArrEditIndex(iMoveCount)))
                                         iMoveCount += 1
                                     End If
