@@ -39,9 +39,7 @@ Namespace V42toV66.UserAuth
             Dim idxDetail As Integer = 0
 
             With destList
-                ' Nothing is moved unless destList holds at least two items at or after
-                ' intStartIndex. Otherwise 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     '基本設定のトラックIDを取得(条件絞込用)
                     For idxDest = intStartIndex To .Count - 1
                         Select Case .Item(idxDest).EditFlag
@@ -64,6 +62,7 @@ Namespace V42toV66.UserAuth
                                     ' source item that is not Delete goes into the n-th Add/Update
                                     ' slot in arrIndex, and Delete items use no slot. More
                                     ' non-Delete source items than countEdit overruns arrIndex.
+                                    If idxDetail >= countEdit Then Exit For
                                     ConvertItem(oPrev, .Item(arrIndex(idxDetail)), IsMonochrome)
                                     idxDetail += 1
                                 Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
