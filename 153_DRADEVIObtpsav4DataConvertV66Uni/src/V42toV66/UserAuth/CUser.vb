@@ -37,9 +37,7 @@ Public Class CUser
         _member = 0
 
         With destList
-            ' Returns 0 without scanning when intStartIndex is at or after the last index. For a
-            ' list of 5 entries, that is any start of 4 or more.
-            If intStartIndex >= .Count - 1 Then
+            If intStartIndex > .Count - 1 Then
                 Return _member
             End If
 
@@ -75,11 +73,10 @@ Public Class CUser
                     Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
                          DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
-                        ' Source items flagged keep, add or update overwrite the mapped slots in
-                        ' order, the first one going to _editMap(0). destList must hold at least
-                        ' as many Delete or Move slots as there are such items; one more item
-                        ' makes _editMap(_member) raise IndexOutOfRangeException. The entry is
-                        ' filled in place, so the return value of ConvertItem is not needed.
+                        ' The entry is filled in place, so the return value of ConvertItem is
+                        ' not needed. Once every slot is filled, the remaining items are not
+                        ' moved.
+                        If _member >= _index Then Exit For
                         ConvertItem(_Item, .Item(_editMap(_member)), oAppOption)
                         _member += 1
                     Case Else
