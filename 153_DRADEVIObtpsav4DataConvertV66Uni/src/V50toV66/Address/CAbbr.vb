@@ -74,7 +74,7 @@ Namespace V50toV66.Address
 
             'Verはコレクション件数以下仮　ではなく　固定 ((FIXED VALUE))
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only items from intStartIndex onward are candidates. Example: with Count 6,
                     ' intStartIndex 2 and flags Current, Add, Update, Delete at 2..5, arrIndex
                     ' becomes {3, 4}.
@@ -94,9 +94,8 @@ Namespace V50toV66.Address
                         intOverwriteIndex += 1
                     Next i
                     ' Pairing is by position: the n-th source item that passes both checks is
-                    ' written into destList(arrIndex(n)). There must be no more such items than
-                    ' collected slots, or arrIndex(n) runs past the end and
-                    ' IndexOutOfRangeException is raised.
+                    ' written into destList(arrIndex(n)). Once every slot is filled, the
+                    ' remaining items are not moved.
                     If intOverwriteIndex > 0 Then
                         '上記の"上書き対象インデックス配列[arrIndex]"と"移行元コレクション[sourceList]"を対にし、上書きする（移行する）
                         ' 上書き対象であろうと、移行しているということは、移行元コレクションに存在しているハズなので、
@@ -112,6 +111,7 @@ Namespace V50toV66.Address
                                     '移行対象かどうか判定する.　（ - チェックする -）
                                     If IsEnableSendMode(srcItem) = True Then
                                         '変換する
+                                        If n >= intOverwriteIndex Then Exit For
                                         ConvertItem(srcItem, .Item(arrIndex(n)))
                                         n += 1 'コレクションのインデックスではないので、ループ外部でカウントする
                                     End If
