@@ -43,10 +43,7 @@ Namespace V50toV66.UserAuth
             Dim wSourceItem As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo
 
             With destList
-                ' This runs only when intStartIndex is before the last index, so at least two
-                ' entries exist from that position on. Otherwise nothing is touched and 0 is
-                ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Step1:コンバート先のEditFlagが Added か Edited のものが対象。Listに格納
                     For i = intStartIndex To .Count - 1
                         ' Only Added and Modify entries become slots. Entries with any other flag
@@ -75,6 +72,7 @@ Namespace V50toV66.UserAuth
                                     ' Modify fills the n-th slot collected in Step1, in list
                                     ' order. The entry is overwritten in place, so the return
                                     ' value of ConvertItem is not needed.
+                                    If convCount >= intCount Then Exit For
                                     ConvertItem(wSourceItem, .Item(retListIndex(convCount)), IsMonochrome)
                                     convCount = convCount + 1
                                 Case Else
