@@ -46,7 +46,7 @@ Namespace V50toV66.UserAuth
 			Dim intSourceIndex As Integer = 0
 			With destList
 				'StartIndexが先頭の要素数より前であること(StartIndexから要素が追加されている)
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					'StartIndexより後ろで変更（追加・更新）されているものをカウントし添え字を格納
 					For intIndex = intStartIndex To .Count - 1
 						' Only dest entries flagged insert or update from intStartIndex onward are
@@ -78,6 +78,7 @@ Namespace V50toV66.UserAuth
 									v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									'旧コレクション内の全てのﾌﾟﾛﾊﾟﾃｨをｺﾋﾟｰ
+									If intSourceIndex >= intCount Then Exit For
 									ConvertItem(sourceItem, .Item(intMovePointList(intSourceIndex)), oAppOption, IsMonochrome)
 									intSourceIndex += 1
 
