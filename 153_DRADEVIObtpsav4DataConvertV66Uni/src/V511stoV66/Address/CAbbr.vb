@@ -88,6 +88,7 @@ Public Class CAbbr
 							If IsEnableSendMode(srcCommunicationItem) Then
 								' dest is not Nothing here, so ConvertItem fills the existing
 								' entry field by field instead of creating a new one.
+								If updateCnt >= arrIndexCnt Then Exit For
 								ConvertItem(srcCommunicationItem, destList(arrIndex(updateCnt)))
 								updateCnt += 1
 							End If
