@@ -43,9 +43,7 @@ Public Class CTrack
 
         With destList
 
-            ' When intStartIndex is the last index or beyond, no slots are collected and the
-            ' method returns 0 without converting anything.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 '対象要素のインデックス取得
                 For i = intStartIndex To .Count - 1
@@ -73,6 +71,7 @@ Public Class CTrack
                                  DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is overwritten in place, so the
                                 ' collection keeps its item references.
+                                If innerMovedIndex >= editCount Then Exit For
                                 CTrack.ConvertItem(itemList, .Item(arrayDestEditIndex(innerMovedIndex)), IsMonochrome)
                                 innerMovedIndex += 1
                         End Select
