@@ -56,7 +56,7 @@ Public Class CUser
             '----------------------------------------------------------------------
             ' 挿入先の行番号を取得
             '----------------------------------------------------------------------
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex <= .Count - 1) Then
                 ' Only rows flagged Add or Modify from intStartIndex onward become target slots,
                 ' in list order; other rows are kept as they are.
                 For i = intStartIndex To .Count - 1
@@ -76,9 +76,8 @@ Public Class CUser
                 ' 挿入先が取得できたら設定を行う。
                 '----------------------------------------------------------------------
                 If sourceIndex > 0 Then
-                    ' Source items fill the slots in order. There must be no more NoChange, Modify
-                    ' or Add source items than slots collected, since destIndex indexes
-                    ' toMoveIndexes directly.
+                    ' Source items fill the slots in order. Once every slot is filled, the
+                    ' remaining items are not moved.
                     For Each source As v4.DataObjectV511s.Device.UserAuth.CUserInfo In sourceList
                         ' Source items with any other edit flag take no slot and are not counted.
                         Select Case source.EditFlag
@@ -87,6 +86,7 @@ Public Class CUser
                                  v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ConvertItem writes into the existing destination object, so the
                                 ' return value is not needed here.
+                                If destIndex >= sourceIndex Then Exit For
                                 ConvertItem(source, .Item(toMoveIndexes(destIndex)), oAppOption)
                                 destIndex += 1
                         End Select
