@@ -58,9 +58,7 @@ Namespace V512stoV66.Address
             ' dataIdx counts the destination slots filled so far and is also the return value.
             Dim dataIdx As Integer = 0
             With destList
-                ' When intStartIndex is at or past the last index of destList, nothing is scanned
-                ' or written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only destination entries flagged Add or Update become write slots, and their
                     ' indexes are kept in ascending order in arrOpCount.
                     For i = intStartIndex To .Count - 1
@@ -94,6 +92,7 @@ Namespace V512stoV66.Address
                                         ' Because the slot already holds an object, ConvertItem
                                         ' writes into that object in place. Fields that
                                         ' ConvertItem does not set keep their earlier values.
+                                        If dataIdx >= dblCount Then Exit For
                                         ConvertItem(source, .Item(arrOpCount(dataIdx)))
                                         dataIdx = dataIdx + 1
                                     End If
