@@ -53,7 +53,7 @@ Namespace V512stoV66.UserAuth
 
 			With destList
 				'‹َگù’è‚جˆت’u‚ًŒںچُ
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For intCnt = intStartIndex To .Count - 1
 						If _
 						.Item(intCnt).EditFlag = DestCommon.CEnumDefine.EEditFlag.Appended _
@@ -73,6 +73,7 @@ Namespace V512stoV66.UserAuth
 						For Each srcItem In sourceList
 							Select Case srcItem.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
+									If intMoveCnt >= intKeyCnt Then Exit For
 									ConvertItem(srcItem, .Item(intKey(intMoveCnt)), IsMonochrome)
 									intMoveCnt += 1
 							End Select
