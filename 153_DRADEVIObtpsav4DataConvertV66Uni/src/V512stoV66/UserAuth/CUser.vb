@@ -29,9 +29,7 @@ Namespace V512stoV66.UserAuth
             Dim flagCount As Integer = 0
             Dim moveCount As Integer = 0
 
-            ' Nothing is moved unless intStartIndex is below the last index of destList, and then
-            ' only onto existing destination slots; no record is ever appended here.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the positions from intStartIndex onward whose
                 ' records are flagged Update or Insert; only these slots may be overwritten.
                 For index = intStartIndex To destList.Count - 1
@@ -57,6 +55,7 @@ Namespace V512stoV66.UserAuth
                     For Each item As DeviceV512s.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
                             Case DeviceV512s.Common.CEnumDefine.EEditFlag.Registered, DeviceV512s.Common.CEnumDefine.EEditFlag.Appended, DeviceV512s.Common.CEnumDefine.EEditFlag.Modified
+                                If moveCount >= flagCount Then Exit For
                                 ConvertItem(item, destList(editFlagIndexList(moveCount)), oAppOption)
                                 moveCount = moveCount + 1
                             Case Else
