@@ -44,7 +44,7 @@ Namespace V515stoV66.Address
             Dim intIndex As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Group ABBR, Program ABBR指定NO.以降であれば、
                     ' 追加操作・上書き操作があるか確認します
                     For j = intStartIndex To .Count - 1
@@ -71,11 +71,11 @@ Namespace V515stoV66.Address
                                      CommonV515s.CEnumDefine.EEditFlag.Modified
                                     ' An entry with a disallowed send mode does not use up a slot.
                                     If IsEnableSendMode(itemSource) Then
-                                        ' There must be no more qualifying source entries than
-                                        ' collected slots. One more would read past the end of
-                                        ' arrIndex and throw IndexOutOfRangeException. The target
-                                        ' is not Nothing, so ConvertItem fills it in place, and
-                                        ' fields it does not copy keep their current values.
+                                        ' The target is not Nothing, so ConvertItem fills it in
+                                        ' place, and fields it does not copy keep their current
+                                        ' values. Once every slot is filled, the remaining items
+                                        ' are not moved.
+                                        If intIndex >= intIndexArrayNums Then Exit For
                                         ConvertItem(itemSource, .Item(arrIndex(intIndex)))
                                         intIndex = intIndex + 1
                                     End If
