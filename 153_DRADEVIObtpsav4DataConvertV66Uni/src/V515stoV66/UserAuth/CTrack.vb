@@ -29,8 +29,7 @@ Public Class CTrack
         intCounter = 0
         Dim srcItem As DataObjectV515s.Device.UserAuth.CTrackInfo
         With destList
-            ' Work is only done when intStartIndex is below .Count - 1.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
                         Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
@@ -55,6 +54,7 @@ Public Class CTrack
                                  DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is dropped because the slot's existing object
                                 ' is filled in place.
+                                If intCounter >= intCount Then Exit For
                                 ConvertItem(srcItem, .Item(arrIndex(intCounter)), IsMonochrome)
                                 intCounter += 1
                             Case Else
