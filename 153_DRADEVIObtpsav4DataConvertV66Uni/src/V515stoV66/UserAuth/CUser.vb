@@ -36,10 +36,7 @@ Namespace V515stoV66.UserAuth
 
             With destList
 
-                ' The block runs only when intStartIndex is at least two below the end: with Count
-                ' = 5, start values 0 to 3 pass, while 4 or more leave destList untouched and 0 is
-                ' returned.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
 
                     ' Collects, in order, the positions of destination items flagged Add or
                     ' Replace; these are the slots that edited source items are written into.
@@ -56,11 +53,12 @@ Namespace V515stoV66.UserAuth
 
                         ' The j-th source item flagged Add, Delete or Replace is converted into
                         ' the j-th collected destination item, so both lists must list the edited
-                        ' users in the same order. There must be no more such source items than
-                        ' collected positions, or aryIndex(j) runs past its end.
+                        ' users in the same order. Once every slot is filled, the remaining items
+                        ' are not moved.
                         For Each sourceInfo As DataObjectV515s.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceInfo.EditFlag
                                 Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If j >= intCounter Then Exit For
                                     ConvertItem(sourceInfo, .Item(aryIndex(j)), oAppOption)
                                     j += 1
                             End Select
