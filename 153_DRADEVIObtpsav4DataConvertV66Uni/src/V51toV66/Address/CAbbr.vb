@@ -43,9 +43,7 @@ Namespace V51toV66.Address
 
             Dim aryIndex() As Integer = Nothing
             Dim intNewIndex As Integer = 0
-            ' Nothing is done unless intStartIndex is below destList.Count - 1. For example, with
-            ' 10 entries a start of 9 or more returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
                         Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.modified
@@ -68,6 +66,7 @@ Namespace V51toV66.Address
                                 If IsEnableSendMode(item) = True Then
                                     ' The existing dest entry is passed in, so ConvertItem updates
                                     ' it in place instead of creating a new one.
+                                    If intCounter >= intNewIndex Then Exit For
                                     ConvertItem(item, destList(aryIndex(intCounter)))
                                     intCounter += 1
                                 End If
