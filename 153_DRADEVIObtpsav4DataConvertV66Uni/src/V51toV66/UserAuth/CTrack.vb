@@ -48,10 +48,10 @@ Public Class CTrack
         With destList
 
             '非削除項目の移し先リストのインデックスをリストにする
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in ascending order, the destination positions from intStartIndex on
                 ' whose edit flag is DISPLAY_CHANGED or NON_DISPLAY_CHANGED. Only these slots are
-                ' overwritten. The loop runs only when intStartIndex is below the last index.
+                ' overwritten.
                 For index As Integer = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
                         Case DestCommon.CEnumDefine.EEditFlag.Modified, DestCommon.CEnumDefine.EEditFlag.Modified
@@ -74,6 +74,7 @@ Public Class CTrack
                             Case SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Appended
                                 ' The destination item is updated in place, so the return value is
                                 ' not needed.
+                                If convertCount >= count Then Exit For
                                 ConvertItem(inInfo, .Item(indexes(convertCount)), IsMonochrome)
                                 convertCount += 1
                         End Select
@@ -83,7 +84,6 @@ Public Class CTrack
             End If
 
         End With
-        ' Zero when no slot was found or intStartIndex is not below the last index.
         Return convertCount
     End Function
 
