@@ -42,9 +42,8 @@ Namespace V51toV66.UserAuth
             Dim intTargetCount As Integer = 0
             Dim objItem As Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.CUserInfo
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1. The return value is
-                ' then 0.
-                If intStartIndex < .Count - 1 Then
+                ' The return value is then 0.
+                If intStartIndex <= .Count - 1 Then
                     ' This collects, in order, the indexes of destination items flagged Update or
                     ' Delete. Only these slots can be overwritten.
                     For i = intStartIndex To .Count - 1
@@ -68,6 +67,7 @@ Namespace V51toV66.UserAuth
                                 Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intTargetCount >= intPos Then Exit For
                                     ConvertItem(objItem, .Item(intTargetListIndex(intTargetCount)), oAppOption, IsMonochrome)
                                     intTargetCount += 1
                             End Select
