@@ -49,10 +49,8 @@ Namespace V521toV66.Address
             Dim listOneData As DataObjectV521.Device.Address.CAbbr
 
             With destList
-                ' Overwrites existing destination entries in place instead of appending. The scan
-                ' runs only when intStartIndex is below Count - 1; otherwise nothing is written
-                ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Overwrites existing destination entries in place instead of appending.
+                If intStartIndex <= .Count - 1 Then
                     '変更すべき場所の検索
                     For i = intStartIndex To .Count - 1 Step 1
                         ' The empty Add and Edit branches fall through to record the index, and
@@ -83,6 +81,7 @@ Namespace V521toV66.Address
                                         ' slot, in order. Because that target is not Nothing,
                                         ' ConvertItem fills the existing entry rather than
                                         ' creating one.
+                                        If count >= index Then Exit For
                                         ConvertItem(listOneData, .Item(intChangeIndex(count)))
                                         count = count + 1
                                     End If
