@@ -31,9 +31,7 @@ Public Class CTrack
         Dim target() As Integer = Nothing
         Dim cnt As Integer = 0
         With destList
-            ' Nothing is refilled and 0 is returned unless intStartIndex is below Count - 1, so a
-            ' start at the last slot or beyond leaves destList unchanged.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' Only slots whose EditFlag is 2 or 4 count as free; their indexes are
                     ' collected in ascending order into target.
@@ -56,6 +54,7 @@ Public Class CTrack
                             Case 0, 1, 3
                                 ' The returned item is not used, because ConvertItem fills the
                                 ' existing slot object in place.
+                                If cnt >= n Then Exit For
                                 ConvertItem(basesrc, .Item(target(cnt)), IsMonochrome)
                                 cnt = cnt + 1
                         End Select
