@@ -42,7 +42,7 @@ Namespace V521toV66.UserAuth
 			Dim intIndexCount As Integer = 0
 			Dim intCount As Integer = 0
 
-			If (intStartIndex < destList.Count - 1) Then
+			If (intStartIndex <= destList.Count - 1) Then
 				'<-- 1.変換元の先頭から数えて、変換先に対応する項目が"M"、"D"の添字を抽出
 				For i = intStartIndex To destList.Count - 1
 
@@ -71,6 +71,7 @@ Namespace V521toV66.UserAuth
 								' Records pair by position: the n-th qualifying source record
 								' overwrites the n-th collected slot. So both lists must keep the
 								' same relative order.
+								If intCount >= intIndexCount Then Exit For
 								ConvertItem(Item, destList.Item(intIndex(intCount)), oAppOption, IsMonochrome)
 								intCount = intCount + 1
 
