@@ -63,9 +63,7 @@ Public Class CAbbr
 
         '編集されたデータ（リストに追加、削除）のオブジェクトリストを開始位置から作る
         With destList
-            ' Slots are scanned only when intStartIndex is at least one below the last index. When
-            ' it is the last index or past the end, nothing is rewritten and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intOneMoreTempIndex = intStartIndex To .Count - 1
                     ' Only slots flagged New_ or Delete may be overwritten, and arrEditedList
                     ' keeps their indices in ascending order. Example: start 2 with flags None,
@@ -96,10 +94,10 @@ Public Class CAbbr
                                 V52.Device.Common.CEnumDefine.EEditFlag.Modified,
                                 V52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(cItem) = True Then
-                                    ' The n-th qualifying source entry goes into the n-th
-                                    ' collected slot, so the qualifying entries must not outnumber
-                                    ' intEditedCount. The slot's EditFlag is replaced by the one
-                                    ' mapped from the source entry.
+                                    ' The slot's EditFlag is replaced by the one mapped from the
+                                    ' source entry. Once every slot is filled, the remaining items
+                                    ' are not moved.
+                                    If intRewriteCount >= intEditedCount Then Exit For
                                     ConvertItem(cItem, .Item(arrEditedList(intRewriteCount)))
                                     intRewriteCount += 1
                                 End If
