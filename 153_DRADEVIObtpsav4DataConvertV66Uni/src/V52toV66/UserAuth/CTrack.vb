@@ -28,9 +28,7 @@ Namespace V52toV66.UserAuth
 			intListCount = 0
 			intSourceCounter = 0
 			With destList
-				' Runs only when intStartIndex is below the last index. With Count 5, start 3
-				' scans indices 3 and 4, while start 4 copies nothing and returns 0.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -46,6 +44,7 @@ Namespace V52toV66.UserAuth
 								' Only unedited, void or read-only source items are copied, each
 								' onto the next collected Add or Modify entry in list order.
 								Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+									If intSourceCounter >= intListCount Then Exit For
 									Call ConvertItem(si, .Item(intList(intSourceCounter)), IsMonochrome)
 									intSourceCounter += 1
 							End Select
