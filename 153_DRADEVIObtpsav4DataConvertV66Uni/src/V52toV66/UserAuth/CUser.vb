@@ -52,9 +52,7 @@ Public Class CUser
 
         Dim sourceItem As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo
         With destList
-            ' Work happens only when at least two entries lie at or after intStartIndex. Otherwise
-            ' 0 is returned and destList is left untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 '-- 更新対象のインデックス一覧取得
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -68,8 +66,7 @@ Public Class CUser
 
                 '-- データコピー
                 If intModCount > 0 Then
-                    ' There must be no more qualifying source entries than collected slots, or
-                    ' intModIndexList(intCount) goes past its last element and throws.
+                    ' Once every slot is filled, the remaining items are not moved.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -78,6 +75,7 @@ Public Class CUser
 
                                 ' The return value is not needed, because the existing entry is
                                 ' passed in and ConvertItem fills that object in place.
+                                If intCount >= intModCount Then Exit For
                                 ConvertItem(sourceItem, _
                                     .Item(intModIndexList(intCount)), oAppOption, IsMonochrome)
 
