@@ -61,7 +61,7 @@ Namespace V53toV66.Address
             With destList
                 ' Free slots are searched only from intStartIndex onward. A slot counts as free
                 ' when its flag is Add or AbbrNoChange.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '============================================================
                     'V53側に上書き可能なデータがあるかを調査する
                     For destIndex = intStartIndex To (.Count - 1)
@@ -115,6 +115,7 @@ Namespace V53toV66.Address
                                     '既存データは存在するが、EditFlagは「None」になってしまう
                                     '但し配列の添字には戻り値から取得される値を引き継ぐ必要がある
                                     ' -> 引き継がないと既存データの上書き処理に失敗する
+                                    If counter >= sourceIndexList.Length Then Exit For
                                     ConvertItem(sourceItem, .Item(sourceIndexList(counter)))
                                     counter += 1
                                 End If
