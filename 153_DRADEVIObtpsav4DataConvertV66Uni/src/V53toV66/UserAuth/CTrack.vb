@@ -36,9 +36,7 @@ Namespace V53toV66.UserAuth
             Dim intSourceCount As Integer = 0
 
             With destList
-                ' Slots are collected only when intStartIndex is below the last index. Otherwise
-                ' AddIndexList stays empty and nothing is converted.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -62,8 +60,9 @@ Namespace V53toV66.UserAuth
                              DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The n-th source flagged Edit, Add or Copy is written into the n-th
                             ' collected slot, in ascending index order. Other source flags are
-                            ' skipped and use no slot. There must be no more qualifying sources
-                            ' than slots, or AddIndexList is indexed past its end and throws.
+                            ' skipped and use no slot. Once every slot is filled, the remaining
+                            ' items are not moved.
+                            If intSourceCount >= intAddIndexCount Then Exit For
                             ConvertItem(Source, destList.Item(AddIndexList(intSourceCount)), IsMonochrome)
                             intSourceCount += 1
                     End Select
