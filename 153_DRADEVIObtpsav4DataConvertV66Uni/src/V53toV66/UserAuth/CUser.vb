@@ -45,9 +45,7 @@ Namespace V53toV66.UserAuth
 
             '新規の追加分をキャッシュ
             With destList
-                ' Runs only when at least two destination entries lie at or after intStartIndex;
-                ' otherwise nothing is filled and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For Index = intStartIndex To .Count - 1
                         ' 編集種類をチェック
@@ -82,9 +80,10 @@ Namespace V53toV66.UserAuth
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Source items flagged AS_IS, DELETE or UPDATE fill the
                                     ' pending entries in order, so the nth such item goes to the
-                                    ' nth ADD or INSERT entry; other source flags are skipped. The
-                                    ' number of such source items must not exceed the pending
-                                    ' count, or the index array is read past its end.
+                                    ' nth ADD or INSERT entry; other source flags are skipped.
+                                    ' Once every slot is filled, the remaining items are not
+                                    ' moved.
+                                    If intNewStartIndex >= intNewItemCount Then Exit For
                                     ConvertItem(sourceitem, .Item(intNewItemIndexArray(intNewStartIndex)), oAppOption, IsMonochrome)
                                     intNewStartIndex += 1
 
