@@ -23,8 +23,7 @@ Namespace V54toV66.Address
 
         ''' <summary>
         ''' Writes qualifying source entries into existing destList slots instead of adding new
-        ''' entries, and returns how many slots were written. Nothing is written and 0 is returned
-        ''' unless intStartIndex is below the last index of destList. Example: intStartIndex is 2
+        ''' entries, and returns how many slots were written. Example: intStartIndex is 2
         ''' and slots 2 to 5 are flagged Added, Original, Deleted, Added. The targets are then 2, 4
         ''' and 5, two qualifying source entries fill slots 2 and 4, and 2 is returned.
         ''' </summary>
@@ -45,7 +44,7 @@ Namespace V54toV66.Address
             '最大3回（FAX,SMB,IP-Faxすべて同時にない）の走査で処理可能
             '処理の都合上アドレス帳件数分の配列を確保
             '----------------------------------------------------------
-            If (intStartIndex < (destList.Count - 1)) Then
+            If (intStartIndex <= (destList.Count - 1)) Then
 
                 'デフォルト値がセットされた場所を検索
                 For i = intStartIndex To destList.Count - 1
@@ -72,9 +71,8 @@ Namespace V54toV66.Address
                         'FaxAddressNoが空文字、ディレクトリのアドレス帳はコピーしない
                         Select Case item.EditFlag
                             ' A source entry needs one of these flags and a sendable mode to take
-                            ' a slot. The qualifying entries must not outnumber the slots
-                            ' collected above. Otherwise the next lookup runs past the end of the
-                            ' array and throws IndexOutOfRangeException.
+                            ' a slot. Once every slot is filled, the remaining items are not
+                            ' moved.
                             Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -82,6 +80,7 @@ Namespace V54toV66.Address
                                     ' The slot already holds an object, so ConvertItem writes its
                                     ' fields in place. The slot's flag is replaced by the source
                                     ' entry's mapped flag.
+                                    If destCount >= intSetDefaultCount Then Exit For
                                     ConvertItem(item, destList(defaultTargetArray(destCount)))
                                     destCount = destCount + 1
                                 End If
