@@ -54,9 +54,7 @@ Public Class CTrack
         Dim intResult As Integer = 0
         Dim srcInfo As DataObjectV54.Device.UserAuth.CTrackInfo
         With destList
-            ' Runs only when intStartIndex is below Count - 1; otherwise nothing is touched and 0
-            ' is returned. With Count = 5, a start of 3 proceeds, but a start of 4 returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in order, the positions of entries flagged Edited or Added from
                 ' intStartIndex on. For flags at 2..5 of Edited, None, Added, Edited, the
                 ' positions are 2, 4 and 5.
@@ -88,6 +86,7 @@ Public Class CTrack
                                 ' reference is not needed. Its TrackSetting is always replaced by
                                 ' a new object, and its TrackCounter is replaced whenever the
                                 ' source has one.
+                                If intResult >= intCount Then Exit For
                                 ConvertItem(srcInfo, .Item(intIndexes(intResult)), IsMonochrome)
                                 intResult += 1
                             Case Else
