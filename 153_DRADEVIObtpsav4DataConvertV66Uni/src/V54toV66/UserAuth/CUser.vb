@@ -47,9 +47,8 @@ Public Class CUser
 
         'EditFlagがAddもしくはModifyのものだけに絞り込む
         With destList
-            ' Both the slot scan and the copy run only under this bound. Otherwise nothing is
-            ' written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Both the slot scan and the copy run only under this bound.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -72,6 +71,7 @@ Public Class CUser
                             Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If totalIndex >= intCount Then Exit For
                                 ConvertItem(item, destList.Item(destIndex(totalIndex)), oAppOption, IsMonochrome)
                                 totalIndex += 1
                             Case Else
