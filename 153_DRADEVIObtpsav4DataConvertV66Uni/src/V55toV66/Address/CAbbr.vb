@@ -45,9 +45,7 @@ Namespace V55toV66.Address
             Dim intCount As Integer = 0
             Dim intMoveCount As Integer = 0
 
-            ' Nothing is done unless intStartIndex is below the last index of destList. For
-            ' example, with 5 slots the start index must be 3 or less.
-            If intStartIndex < CType(destList, CollectionBase).Count - 1 Then
+            If intStartIndex <= CType(destList, CollectionBase).Count - 1 Then
                 For i = intStartIndex To CType(destList, CollectionBase).Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -73,9 +71,8 @@ Namespace V55toV66.Address
                                 , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 If IsEnableSendMode(source) Then
-                                    ' The number of qualifying source entries must not exceed the
-                                    ' free slots found. One entry more indexes past the end of
-                                    ' intNo and throws.
+                                    ' Once every slot is filled, the remaining items are not moved.
+                                    If intMoveCount >= intCount Then Exit For
                                     intIndex = intNo(intMoveCount)
                                     ' dest is not Nothing here, so the object already in the slot
                                     ' is filled in place. Properties that ConvertItem does not
