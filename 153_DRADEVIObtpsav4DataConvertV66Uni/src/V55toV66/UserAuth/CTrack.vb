@@ -45,10 +45,7 @@ Namespace V55toV66.UserAuth
             Dim intProcCount As Integer = 0
 
             With destList
-                ' Nothing is converted unless at least two destination items lie from
-                ' intStartIndex onward; otherwise the method returns 0 and destList is left
-                ' unchanged.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     '変換元に変化のあった要素が何番目かを記録する配列を作成する
 
                     '-------------------------------------
@@ -62,9 +59,7 @@ Namespace V55toV66.UserAuth
                     '要素が2つなら、データは2つ(UBound=1)
 
                     For intCnt = intStartIndex To .Count - 1
-                        ' Only Add and Update entries are recorded, in ascending index order. For
-                        ' example, a start index of 2 with Add at index 3 and Update at index 5
-                        ' gives intArrayMap = {3, 5}.
+                        ' Only Add and Update entries are recorded, in ascending index order.
                         Select Case .Item(intCnt).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -90,9 +85,8 @@ Namespace V55toV66.UserAuth
                         For Each sourceItem As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                             ' Source items flagged None, Add or Update are paired with the
                             ' recorded destination indices in order: the nth such item fills the
-                            ' destination at intArrayMap(n). Their number must not exceed
-                            ' intArrayCount, because a further item would index past the end of
-                            ' intArrayMap.
+                            ' destination at intArrayMap(n). Once every slot is filled, the
+                            ' remaining items are not moved.
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -100,6 +94,7 @@ Namespace V55toV66.UserAuth
 
                                     ' The existing destination object is overwritten in place, so
                                     ' the return value is not needed here.
+                                    If intProcCount >= intArrayCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intArrayMap(intProcCount)), IsMonochrome)
 
                                     intProcCount += 1
