@@ -31,7 +31,7 @@ Public Class CUser
         intPos = 0
 
         With destList
-            If intStartIndex >= .Count - 1 Then
+            If intStartIndex > .Count - 1 Then
                 Return intPos
             End If
             For intIndex = intStartIndex To .Count - 1
@@ -63,6 +63,7 @@ Public Class CUser
                 ' Overwrites the destination entry in place. Example: flags from intStartIndex are
                 ' Update, NoEdit, Add, Delete, so slots 1 and 3 qualify. Source flags Add, Delete,
                 ' Update send source 0 to slot 1 and source 2 to slot 3, and 2 is returned.
+                If intPos >= intCount Then Exit For
                 ConvertItem(User, .Item(intAccount(intPos)), oAppOption, IsMonochrome)
                 intPos += 1
             Next
