@@ -35,7 +35,7 @@ Namespace V60toV66.Address
             'SourceListから移動すべきアイテムを選ぶ
             With destList
                 ' v2.30 Indexが伝わっていない時のエラーを回避
-                If intStartIndex >= .Count - 1 Then Return 0
+                If intStartIndex > .Count - 1 Then Return 0
                 ' Collects the indexes of reusable slots. arrIndex stays Nothing when none are
                 ' found, which is why the copy loop is guarded by intArrIndex.
                 For i = intStartIndex To .Count - 1
@@ -62,9 +62,9 @@ Namespace V60toV66.Address
                                     ' The n-th accepted source entry goes into the n-th collected
                                     ' slot. With slots {4, 7, 9}, the first accepted entry fills
                                     ' item 4. Passing the existing item makes ConvertItem write
-                                    ' into that object, so its return value is not needed. If more
-                                    ' source entries qualify than there are slots,
-                                    ' arrIndex(intRet) throws IndexOutOfRangeException.
+                                    ' into that object, so its return value is not needed. Once
+                                    ' every slot is filled, the remaining items are not moved.
+                                    If intRet >= intArrIndex Then Exit For
                                     ConvertItem(source, .Item(arrIndex(intRet)))
                                     intRet += 1
                                 End If
