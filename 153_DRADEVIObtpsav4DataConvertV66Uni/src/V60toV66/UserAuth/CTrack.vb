@@ -49,10 +49,7 @@ Namespace V60toV66.UserAuth
 
             ' destList Adding the last item
             With destList
-                ' Nothing is collected when intStartIndex is the last index or beyond. For
-                ' example, with Count = 5 a start of 4 or more leaves destList untouched and
-                ' returns 0.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' 1, collect the positions of the edited items
                     For index = intStartIndex To (.Count - 1)
                         'collect only modified, deleted datum 
@@ -80,10 +77,9 @@ Namespace V60toV66.UserAuth
                             ' other flags are skipped and use no slot.
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' The i-th qualifying source item overwrites the i-th
-                                    ' collected slot in place. arr has cnt entries, so sourceList
-                                    ' must not hold more qualifying items than there are collected
-                                    ' slots.
+                                    ' Once every slot is filled, the remaining items are not
+                                    ' moved.
+                                    If i >= cnt Then Exit For
                                     ConvertItem(item, .Item(arr(i)), IsMonochrome)
                                     i += 1
                             End Select
