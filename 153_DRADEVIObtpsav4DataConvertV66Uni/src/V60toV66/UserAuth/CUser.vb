@@ -37,7 +37,7 @@ Public Class CUser
         Dim intConvCnt As Integer = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Only slots from intStartIndex onward whose EditFlag is Delete or Send become
                 ' targets, collected in ascending index order.
                 For intLoopCnt = intStartIndex To .Count - 1
@@ -65,6 +65,7 @@ Public Class CUser
                                  v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' An existing dest is overwritten in place, so the item keeps its
                                 ' position in destList.
+                                If intConvCnt >= intIdxCnt Then Exit For
                                 ConvertItem(sourceItem, .Item(intIdxList(intConvCnt)), oAppOption, IsMonochrome)
                                 intConvCnt += 1
                             Case Else
