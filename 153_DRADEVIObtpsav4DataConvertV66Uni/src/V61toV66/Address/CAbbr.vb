@@ -47,10 +47,7 @@ Namespace V61toV66.Address
             Dim retCount As Integer = 0
 
             With destList
-                ' When intStartIndex is not below .Count - 1, nothing is scanned and 0 is
-                ' returned. Example: with 5 entries and intStartIndex 2, indexes 2 to 4 are
-                ' scanned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case destList.Item(i).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -77,12 +74,12 @@ Namespace V61toV66.Address
                                      DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' retCount only advances for converted sources, so a source
-                                    ' with a skipped send mode does not use up a slot. Sources
-                                    ' that pass both checks must not outnumber the recorded slots,
-                                    ' since each one reads intEditIndex(retCount).
+                                    ' with a skipped send mode does not use up a slot. Once every
+                                    ' slot is filled, the remaining items are not moved.
                                     If IsEnableSendMode(source) Then                'モードが有効な場合
                                         ' Fields that ConvertItem writes are overwritten; the
                                         ' slot's other fields keep their current values.
+                                        If retCount >= count Then Exit For
                                         CAbbr.ConvertItem( _
                                             source, _
                                             destList.Item(intEditIndex(retCount)) _
