@@ -52,7 +52,7 @@ Namespace V61toV66.UserAuth
             'コピー先の調査
             With destList
                 ' Scanning starts at intStartIndex, so slots before it are never overwritten.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For i = intStartIndex To .Count - 1
                         Select Case CType(.Item(i), DataObjectV66.Device.UserAuth.CTrackInfo).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -78,6 +78,7 @@ Namespace V61toV66.UserAuth
                                     ' ConvertItem is not needed. Sources fill the collected slots
                                     ' in order: first eligible source to mArrIndex(0), next to
                                     ' mArrIndex(1), and so on.
+                                    If mSeekSource >= mSeekIndex Then Exit For
                                     ConvertItem(s, .Item(mArrIndex(mSeekSource)), IsMonochrome)
                                     mSeekSource = mSeekSource + 1
                             End Select
