@@ -35,8 +35,7 @@ Namespace V61toV66.UserAuth
             Dim k As Integer = 0
 
             With destList
-                ' Returns 0 without converting when intStartIndex is the last index or beyond it.
-                If intStartIndex >= .Count - 1 Then
+                If intStartIndex > .Count - 1 Then
                     Return k
                 End If
 
@@ -62,9 +61,9 @@ Namespace V61toV66.UserAuth
                         Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' There must be no more eligible source users than collected slots.
-                            ' Otherwise idxArr(k) throws IndexOutOfRangeException. The return
-                            ' value is ignored because dest is filled in place.
+                            ' The return value is ignored because dest is filled in place. Once
+                            ' every slot is filled, the remaining items are not moved.
+                            If k >= j Then Exit For
                             ConvertItem(targetObj, .Item(idxArr(k)), oAppOption, IsMonochrome)
                             k = k + 1
                     End Select
