@@ -40,9 +40,7 @@ Namespace V62toV66.Address
 
             'Check record for each Length in the source address, Those are update/delete record
             With destList
-                ' The scan runs only while intStartIndex is below Count - 1. Example: Count 5 and
-                ' intStartIndex 4 give no scan, so index stays 0 and nothing is overwritten.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     For i As Integer = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
@@ -69,14 +67,13 @@ Namespace V62toV66.Address
                                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                ' Qualifying source entries must not outnumber the collected
-                                ' slots; one more indexes past updatedRecord and throws
-                                ' IndexOutOfRangeException. Slots left over keep their old
-                                ' content.
+                                ' Slots left over keep their old content. Once every slot is
+                                ' filled, the remaining items are not moved.
                                 If (IsEnableSendMode(source) = True) Then
                                     ' The slot is overwritten in place, including its EditFlag,
                                     ' which then follows the source flag instead of keeping Update
                                     ' or Delete.
+                                    If retCount >= index Then Exit For
                                     ConvertItem(source, .Item(updatedRecord(retCount)))
                                     retCount = retCount + 1
                                 End If
