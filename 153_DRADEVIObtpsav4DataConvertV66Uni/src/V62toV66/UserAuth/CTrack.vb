@@ -41,9 +41,7 @@ Namespace V62toV66.UserAuth
             Dim i As Integer = 0
 
             With destList
-                ' Nothing is overwritten, and 0 is returned, unless intStartIndex is below .Count
-                ' - 1.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Records the positions of destination items flagged New or Update. Those are
                     ' the only slots the source items are copied into.
                     For destIndex = intStartIndex To .Count - 1
@@ -68,6 +66,7 @@ Namespace V62toV66.UserAuth
                                      KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The i-th qualifying source item goes into the i-th recorded
                                     ' slot, so both lists are paired purely by order.
+                                    If i >= projListCount Then Exit For
                                     ConvertItem(projItem, .Item(projList(i)), IsMonochrome)
                                     i += 1
                             End Select
