@@ -47,9 +47,7 @@ Namespace V62toV66.UserAuth
 			Dim intTotalUpdateCount As Integer = 0
 
 			With destList
-				' When intStartIndex is at or past the last destination index, nothing is moved
-				' and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 
 					Dim idx As Integer = intStartIndex
 
@@ -80,6 +78,7 @@ Namespace V62toV66.UserAuth
 									' overwrites the nth collected destination slot, so both lists
 									' are paired purely by order. Source items with any other flag
 									' are skipped and use up no slot.
+									If intTotalUpdateCount >= intCount Then Exit For
 									ConvertItem(tmpSource, .Item(indexAry(intTotalUpdateCount)), oAppOption, IsMonochrome)
 									intTotalUpdateCount += 1
 
