@@ -53,9 +53,7 @@ Namespace V63toV66.Address
             Dim aryBT10630 As Integer() = Nothing
             Dim intIndex As Integer = 0
 
-            ' Work happens only when intStartIndex is below the last index. For example, with
-            ' Count 5, intStartIndex 3 runs but intStartIndex 4 returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Records, in ascending order, the indexes of destination slots flagged eAdd or
                 ' eUpdate. Other slots are never written.
                 For intCnt As Integer = intStartIndex To destList.Count - 1
@@ -87,9 +85,9 @@ Namespace V63toV66.Address
                         End Select
 
                         If IsEnableSendMode(cAbbr) = True Then
-                            ' The slot object is overwritten in place. There must be at least as
-                            ' many collected slots as eligible source entries, or the index runs
-                            ' past the end of aryBT10630.
+                            ' The slot object is overwritten in place. Once every slot is
+                            ' filled, the remaining items are not moved.
+                            If intBT10630Counter >= intIndex Then Exit For
                             ConvertItem(cAbbr, _
                                         destList(aryBT10630(intBT10630Counter)))
                             intBT10630Counter = intBT10630Counter + 1
