@@ -42,9 +42,7 @@ Public Class CTrack
         intInsertLength = 0
         Dim intSrcIndex As Integer = 0
         With destList
-            ' Slots are gathered only when the start index is below the last index of the
-            ' destination list; otherwise nothing is copied and zero is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     ' Only destination entries flagged Delete or Unknown become slots for source
                     ' data; every other flag is skipped.
@@ -74,6 +72,7 @@ Public Class CTrack
                                 ' The n-th qualifying source entry overwrites, in place, the
                                 ' destination entry at the n-th collected slot, so the destination
                                 ' list keeps its count.
+                                If intSrcIndex >= intInsertLength Then Exit For
                                 ConvertItem(src_item, .Item(intIndexes(intSrcIndex)), IsMonochrome)
                                 intSrcIndex += 1
                         End Select
