@@ -57,7 +57,7 @@ Namespace V63toV66.UserAuth
             With destList
 
                 '  SourceListで編集したDestList内の項目を検索
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Only Change or Delete entries become targets; Add entries already in
                     ' destList are never overwritten.
                     For i = intStartIndex To (.Count - 1)
@@ -72,9 +72,9 @@ Namespace V63toV66.UserAuth
                         For Each sourceItem In sourceList                      '  変更のみ
                             Select Case sourceItem.EditFlag
                                 Case v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' Pairing is by order: the n-th edited source item overwrites
-                                    ' the n-th flagged destination item, so there must be no more
-                                    ' edited source items than indices collected in intArry.
+                                    ' Once every slot is filled, the remaining items are not
+                                    ' moved.
+                                    If intDestListIndex >= intCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intArry(intDestListIndex)), oAppOption, IsMonochrome)
                                     intDestListIndex += 1
                             End Select
