@@ -44,7 +44,7 @@ Namespace V64toV66.Address
 
             With destList
                 ' コレクション要素数以上は対象外
-                If intStartIndex >= (.Count - 1) Then Exit Function
+                If intStartIndex > (.Count - 1) Then Exit Function
 
                 ' 変更がある要素インデックスを控える
                 For intCnt = intStartIndex To (.Count - 1)
@@ -68,8 +68,7 @@ Namespace V64toV66.Address
                 If max > 0 Then
                     ' Source items flagged Add, Delete or None that also pass the send-mode check
                     ' fill the recorded positions in order, and source items flagged Modify are
-                    ' passed over. There must be no more such items than max, or
-                    ' pickupIndexes(insert) runs past the end of the array.
+                    ' passed over. Once every slot is filled, the remaining items are not moved.
                     For Each Element In sourceList
                         Select Case Element.EditFlag
                             Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -77,6 +76,7 @@ Namespace V64toV66.Address
                                     ' The element passed here is not Nothing, so ConvertItem
                                     ' writes into the existing destList element instead of
                                     ' creating a new one.
+                                    If insert >= max Then Exit For
                                     ConvertItem(Element, .Item(pickupIndexes(insert)))
                                     insert += 1
                                 End If
