@@ -30,8 +30,7 @@ Public Class CTrack
         Dim intLoopCount As Integer = 0
 
         With destList
-            ' Nothing is written and 0 is returned unless intStartIndex is below Count - 1.
-            If Not (intStartIndex < .Count - 1) Then Return intLoopCount
+            If Not (intStartIndex <= .Count - 1) Then Return intLoopCount
 
             ' Collects the positions of the writable destination slots in ascending order.
             For i = intStartIndex To .Count - 1
@@ -46,13 +45,13 @@ Public Class CTrack
             ' With no writable slot there is nothing to overwrite, so 0 is returned.
             If Not intCount > 0 Then Return intLoopCount
 
-            ' The source must not have more add, sync or edit items than there are collected
-            ' slots, or indexing intIndexList throws IndexOutOfRangeException.
+            ' Once every slot is filled, the remaining items are not moved.
             For Each scrItem As DataObjectV64.Device.UserAuth.CTrackInfo In sourceList
                 Select Case scrItem.EditFlag
                     Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The existing destination item is updated in place, so the return value
                         ' of ConvertItem is not needed here.
+                        If intLoopCount >= intCount Then Exit For
                         ConvertItem(scrItem, .Item(intIndexList(intLoopCount)), IsMonochrome)
                         intLoopCount += 1
                 End Select
