@@ -44,10 +44,7 @@ Namespace V64toV66.UserAuth
             ' 2006/08/31 Substitute 
 
             With destList
-                ' Slots are searched only when the start index is below the last index. For
-                ' example, with 5 destination items the start must be 3 or less; otherwise nothing
-                ' is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Get Ageeava70 items location which need to convert(search for next location)
                     For iStartIndex = intStartIndex To .Count - 1
                         Select Case .Item(iStartIndex).EditFlag
@@ -82,6 +79,7 @@ Namespace V64toV66.UserAuth
                                     ' the return value is not needed. For example, with slots 2
                                     ' and 4 and source flags Add, other, Edit, the first item
                                     ' fills slot 2 and the third fills slot 4.
+                                    If iIndex_v64 >= iIndex_v66 Then Exit For
                                     ConvertItem(oInfoSource, .Item(intIndex(iIndex_v64)), oAppOption, IsMonochrome)
                                     iIndex_v64 = iIndex_v64 + 1
 
