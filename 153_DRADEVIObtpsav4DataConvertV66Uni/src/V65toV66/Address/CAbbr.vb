@@ -57,17 +57,14 @@ Namespace V65toV66.Address
             intDestIndex = 0
 
             With destList
-                ' Nothing is moved, and 0 is returned, unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case CType(.Item(intIndex), DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one for each target, so iDestIndex holds
-                                ' target positions in ascending order. For example, flags Normal,
-                                ' Add, Normal, Change at positions 0 to 3 with a start of 0 give
-                                ' {1, 3}.
+                                ' target positions in ascending order.
                                 ReDim Preserve iDestIndex(intCount)
                                 iDestIndex(intCount) = intIndex
                                 intCount = intCount + 1
@@ -77,8 +74,8 @@ Namespace V65toV66.Address
                     If intCount > 0 Then
                         ' Source entries are paired with targets in order. The n-th source entry
                         ' that has a Normal, Add or Change flag and a supported send mode goes to
-                        ' the n-th recorded position. Each such entry uses one position, so there
-                        ' must be at least as many recorded positions as such source entries.
+                        ' the n-th recorded position. Once every slot is filled, the remaining
+                        ' items are not moved.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -87,6 +84,7 @@ Namespace V65toV66.Address
                                     If IsEnableSendMode(sourceItem) = True Then
                                         ' The existing destination entry is updated in place, so
                                         ' the returned object is not needed here.
+                                        If intDestIndex >= intCount Then Exit For
                                         ConvertItem(sourceItem, .Item(iDestIndex(intDestIndex)))
                                         intDestIndex += 1
                                     End If
