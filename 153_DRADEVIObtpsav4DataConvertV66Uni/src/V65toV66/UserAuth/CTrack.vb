@@ -21,10 +21,7 @@ Namespace V65toV66.UserAuth
 
             Dim srcItem As DataObjectV65.Device.UserAuth.CTrackInfo
             With destList
-                ' Scanning runs only while intStartIndex is before the last index. With Count = 5,
-                ' a start of 3 scans indexes 3 and 4, but a start of 4 scans nothing and the
-                ' function returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -53,6 +50,7 @@ Namespace V65toV66.UserAuth
                                   DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted item is written into the existing destination
                                     ' object, so the return value is not needed here.
+                                    If iIndex >= k Then Exit For
                                     ConvertItem(srcItem, .Item(corresdestIndexes(iIndex)), IsMonochrome)
                                     iIndex = iIndex + 1
                             End Select
