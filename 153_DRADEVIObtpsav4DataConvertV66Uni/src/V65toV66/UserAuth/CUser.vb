@@ -58,7 +58,7 @@ Namespace V65toV66.UserAuth
 
             With destList
                 '開始位置があるか判断（２から）
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     '新規or更新があるか調べる
                     For intDestCount = intStartIndex To .Count - 1
@@ -85,8 +85,9 @@ Namespace V65toV66.UserAuth
                                     ' The n-th source item flagged NOCHANGE, UPDATE or ADDUPDATE
                                     ' is written into the n-th ADD or UPDATE item found from
                                     ' intStartIndex on. Source items with any other flag take no
-                                    ' slot. If more source items qualify than slots were found,
-                                    ' intIndex(i2) runs past the array and throws.
+                                    ' slot. Once every slot is filled, the remaining items are
+                                    ' not moved.
+                                    If i2 >= intCount Then Exit For
                                     ConvertItem(oUserInfo, .Item(intIndex(i2)), oAppOption, IsMonochrome)
                                     i2 += 1
                             End Select
