@@ -35,9 +35,7 @@ Public Class CAbbr
 
 
         With destList
-            ' Runs only when intStartIndex is below the last index of destList. Otherwise destList
-            ' is untouched and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
 
                     ' Only items flagged New or Edit, from intStartIndex onward, count as reusable
@@ -60,10 +58,9 @@ Public Class CAbbr
                             Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(sourceitem) Then
                                     ' Each qualifying source item fills the next slot in order.
-                                    ' Qualifying items must not outnumber the slots, because one
-                                    ' more reads past arrMoveIndex and throws. Example: with slots
-                                    ' at indices 3 and 5, the first qualifying source item goes to
-                                    ' index 3 and the second to index 5.
+                                    ' Once every slot is filled, the remaining items are not
+                                    ' moved.
+                                    If intCounter >= intIndex Then Exit For
                                     ConvertItem(sourceitem, .Item(arrMoveIndex(intCounter)))
 
                                     intCounter += 1
