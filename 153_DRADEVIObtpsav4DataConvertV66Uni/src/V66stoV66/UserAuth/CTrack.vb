@@ -45,9 +45,7 @@ Namespace V66stoV66.UserAuth
             Dim intCopyItems() As Integer = Nothing
 
             With destList
-                ' The scan runs only when intStartIndex is below Count - 1; with 5 items and a
-                ' start index of 4, nothing is moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIdx = intStartIndex To .Count - 1
                         ' Only records flagged Modify or Delete are kept as slots to overwrite;
                         ' the empty Case bodies fall through to the step that records the index,
@@ -76,6 +74,7 @@ Namespace V66stoV66.UserAuth
                                     ' The existing object in destList is passed as dest, so it is
                                     ' changed in place and its EditFlag becomes the converted
                                     ' source flag.
+                                    If intMoveCount >= intCopyCount Then Exit For
                                     CTrack.ConvertItem(srcList, .Item(intCopyItems(intMoveCount)), IsMonochrome)
                                     intMoveCount += 1
                                 Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted                '削除
