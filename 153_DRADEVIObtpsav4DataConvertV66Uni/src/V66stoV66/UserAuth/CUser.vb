@@ -53,7 +53,7 @@ Namespace V66stoV66.UserAuth
             Dim destIndex As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' First pass: from intStartIndex onward, record in order the indexes of
                     ' destination rows flagged 追加 or 変更. Only these rows can be overwritten. The
                     ' array grows by one slot for each match.
@@ -80,6 +80,7 @@ Namespace V66stoV66.UserAuth
                                     ' ConvertItem writes into the existing destination object, so
                                     ' that row's EditFlag and AuthUserSetting are replaced from
                                     ' the source.
+                                    If destIndex >= srcIndexCount Then Exit For
                                     CUser.ConvertItem(sourceItem, .Item(srcIndex(destIndex)), oAppOption, IsMonochrome)
                                     destIndex += 1
                             End Select
