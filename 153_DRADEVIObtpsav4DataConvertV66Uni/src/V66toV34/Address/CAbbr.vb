@@ -51,9 +51,7 @@ Namespace V66toV34.Address
             Cnt = 0
             sourceArrayCnt = 0
             With destList
-                ' The scan runs only when intStartIndex is below Count - 1. Otherwise no slot is
-                ' examined and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Delete and None drop out of the Select and record the index. Every other
                         ' flag skips the slot, so slots holding pending edits are left untouched.
@@ -77,13 +75,13 @@ Namespace V66toV34.Address
                                 Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' There must be at least as many free slots as qualifying
-                                    ' sources. Once sourceArrayCnt reaches Cnt,
-                                    ' indexArray(sourceArrayCnt) throws IndexOutOfRangeException.
+                                    ' Once every slot is filled, the remaining items are not
+                                    ' moved.
                                     If CAbbr.IsEnableSendMode(source) Then
                                         ' The slot object is filled in place. Members ConvertItem
                                         ' never assigns, such as SendResultInfo, keep whatever the
                                         ' slot held before.
+                                        If sourceArrayCnt >= Cnt Then Exit For
                                         CAbbr.ConvertItem(source, .Item(indexArray(sourceArrayCnt)))
                                         sourceArrayCnt += 1
                                     End If
