@@ -36,9 +36,7 @@ Namespace V66toV345.Address
             Dim intCount As Integer = 0
 
             With destList
-                ' When intStartIndex is at or past the last index, nothing is written and 0 is
-                ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' Only slots flagged Update or PassThrough can be reused. Their indices are
                     ' collected in order, so the first qualifying source entry goes into the
@@ -58,9 +56,8 @@ Namespace V66toV345.Address
                     Next
 
                     If intCount > 0 Then
-                        ' Only source entries flagged Unknown, Add or Delete are moved. Each one
-                        ' consumes the next collected slot, so there must be at least as many
-                        ' slots as such entries.
+                        ' Only source entries flagged Unknown, Add or Delete are moved. Once
+                        ' every slot is filled, the remaining items are not moved.
                         For Each aAbbr As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr In sourceList
                             Select Case aAbbr.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
@@ -73,6 +70,7 @@ Namespace V66toV345.Address
                                         ' The existing V345 object is passed in, so ConvertItem
                                         ' fills it in place. Fields that ConvertItem does not set
                                         ' keep the values they already had in that slot.
+                                        If k >= intCount Then Exit For
                                         ConvertItem(aAbbr, .Item(l(k))) '2012/02/23 bugfix No.20709 5.3 向き変更
                                         k += 1
                                     End If
