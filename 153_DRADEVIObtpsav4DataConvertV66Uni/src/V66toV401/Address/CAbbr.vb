@@ -40,11 +40,9 @@ Namespace V66toV401.Address
             Dim addList() As Integer
             moveCount = 0
             Dim intCount As Integer = 0
-            ' Nothing is done unless intStartIndex is less than Count - 1. For example, Count 5
-            ' with start 4 returns 0.
             With destList
                 '適用チェック
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '削除以外をカウント
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -58,8 +56,6 @@ Namespace V66toV401.Address
                                 moveCount = moveCount + 1
                         End Select
                     Next
-                    ' With no ADD or UPDATE entry, addList stays Nothing, and this check keeps the
-                    ' loop below from indexing it.
                     If moveCount > 0 Then
                         For Each source As OLD.Device.Address.CAbbr In sourceList
                             ' A source entry with any other flag is not written and does not use
@@ -70,11 +66,11 @@ Namespace V66toV401.Address
                                 , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(source) = True Then
-                                        ' The qualifying source entries must not outnumber
-                                        ' moveCount, or addList(intCount) throws
-                                        ' IndexOutOfRangeException. If there are fewer, the
-                                        ' remaining slots keep their old content. ConvertItem also
-                                        ' replaces the slot's EditFlag.
+                                        ' If there are fewer, the remaining slots keep their old
+                                        ' content. ConvertItem also replaces the slot's EditFlag.
+                                        ' Once every slot is filled, the remaining items are not
+                                        ' moved.
+                                        If intCount >= moveCount Then Exit For
                                         ConvertItem(source, .Item(addList(intCount)))
                                         intCount = intCount + 1
                                     End If
