@@ -54,10 +54,7 @@ Namespace V66toV421.UserAuth
             ' destは基本的に編集済みであるため、間引かれた状態なので
             ' 更新先インデックスを作成しておく。
             With destList
-                ' Runs only when intStartIndex is below Count - 1. For example, with Count 5, a
-                ' start of 0 to 3 is processed, while a start of 4 or more returns 0 without
-                ' converting anything.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -83,6 +80,7 @@ Namespace V66toV421.UserAuth
                                 Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered _
                                         , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 前項にも記載があれ百ように、addはUpdとして扱われる
+                                    If intConvertedCount >= intDestCount Then Exit For
                                     ConvertItem(oUserInfo, .Item(intDestIndex(intConvertedCount)), oAppOption)
                                     ' Counts only source entries written into dest, so deleted
                                     ' source entries are not included in the returned total.
