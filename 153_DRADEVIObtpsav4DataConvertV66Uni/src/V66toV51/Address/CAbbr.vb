@@ -52,10 +52,7 @@ Namespace V66toV51.Address
 
             'インデックス番号でチェックを行う
             'その後、配列数作成
-            If intStartIndex < destList.Count - 1 Then
-                ' Nothing is changed and 0 is returned unless intStartIndex is below
-                ' destList.Count - 1. A start at the last index or beyond leaves the list
-                ' untouched.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -76,10 +73,11 @@ Namespace V66toV51.Address
                         Select Case sourceItem.EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(sourceItem) = True Then
-                                    ' There must be no more qualifying source items than collected
-                                    ' slots, since each one takes the next slot index. ConvertItem
-                                    ' rewrites the slot's fields and its EditFlag from the source
-                                    ' item, so the slot's Edited or Add flag is replaced.
+                                    ' ConvertItem rewrites the slot's fields and its EditFlag from
+                                    ' the source item, so the slot's Edited or Add flag is
+                                    ' replaced. Once every slot is filled, the remaining items are
+                                    ' not moved.
+                                    If intMoveCount >= intConvertCount Then Exit For
                                     ConvertItem(sourceItem, destList(intConvertIndexList(intMoveCount)))
                                     ' Counts only the items actually written, and this count is
                                     ' the value returned.
