@@ -49,7 +49,7 @@ Public Class CAbbr
         With destList
             '更新情報をV53に適用する
             'Webで0-445まで追加済
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 For i As Integer = intStartIndex To .Count - 1
                     ' ADD and UPDATE have empty branches so they fall out of the Select and record
@@ -83,6 +83,7 @@ Public Class CAbbr
                                 ' This is the same filter as CreateCollection, so the excluded
                                 ' send modes never take a destination slot here either.
                                 If IsEnableSendMode(sourceItem) Then
+                                    If intIndex >= countExtraction Then Exit For
                                     CAbbr.ConvertItem(sourceItem, .Item(IndexV53(intIndex))) '1.ノード内情報をV53へコピーする
                                     intIndex += 1
                                 End If
