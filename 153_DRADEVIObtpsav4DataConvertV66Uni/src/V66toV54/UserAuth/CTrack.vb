@@ -26,13 +26,10 @@ Public Class CTrack
 
 
         With destList
-            ' The scan runs only when intStartIndex is below the last index. With Count 3, a start
-            ' of 0 or 1 scans, but a start of 2 returns 0 and nothing is written.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' This records the positions of destination items flagged eInsert or eNew,
-                    ' from intStartIndex onward. For example, with a start of 2 and those flags at
-                    ' 2 and 4, IndexAry becomes {2, 4}.
+                    ' from intStartIndex onward.
                     Select Case .Item(i).EditFlag
                         Case EEditFlag.Appended, EEditFlag.Appended
                             ReDim Preserve IndexAry(DestIndex)
@@ -43,13 +40,14 @@ Public Class CTrack
 
                 If DestIndex > 0 Then
                     ' Source items flagged eDelete, eUpdate or eNew are paired by order with the
-                    ' recorded positions. The number of such items must not exceed DestIndex, or
-                    ' IndexAry(intnum) is out of range.
+                    ' recorded positions. Once every slot is filled, the remaining items are not
+                    ' moved.
                     For Each item As DataObjectV66.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The return value is discarded because ConvertItem writes into
                                 ' the existing destination object in place.
+                                If intnum >= DestIndex Then Exit For
                                 CTrack.ConvertItem(item, .Item(IndexAry(intnum)), oAppOption, IsMonochrome)
                                 intnum = intnum + 1
                         End Select
