@@ -74,11 +74,11 @@ Namespace V66toV60.Address
                                     , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                                    ' Precondition: eligible sources must not outnumber the
-                                    ' collected slots, because intIndex indexes ary directly with
-                                    ' no bound check.
+                                    ' Once every slot is filled, the remaining items are not
+                                    ' moved.
                                     If IsEnableSendMode(src) Then
                                         '変化が発生する順序で更新対象を設定（ElementTypeによる順序変化は考慮しない）
+                                        If intIndex >= intNum Then Exit For
                                         ConvertItem(src, .Item(ary(intIndex)))
                                         intIndex += 1
                                     End If
@@ -89,8 +89,7 @@ Namespace V66toV60.Address
                 End If
             End With
 
-            ' Counts sources written, not slots scanned. The result is 0 when intStartIndex is
-            ' past the end of destList.
+            ' Counts sources written, not slots scanned.
             Return intIndex
         End Function
 
