@@ -39,7 +39,7 @@ Namespace V66toV60.UserAuth
 
         ' Only slots from intStartIndex onward are looked at, so entries before it are never
         ' touched by this call.
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For intIndexTo = intStartIndex To .Count - 1
             ' Only target entries flagged Insert or Update are collected as slots to overwrite;
             ' all others are skipped.
@@ -66,6 +66,7 @@ Namespace V66toV60.UserAuth
                 ' Source entries flagged Delete, None or Update are written over the collected
                 ' target entries, in order; Insert entries are left out and use no slot.
                 Case V66.Device.Common.CEnumDefine.EEditFlag.Deleted, V66.Device.Common.CEnumDefine.EEditFlag.Registered, V66.Device.Common.CEnumDefine.EEditFlag.Modified
+                  If intDestCount >= intSourceCount Then Exit For
                   ConvertItem(oSource, .Item(intIndex(intDestCount)), oAppOption, IsMonochrome)
                   intDestCount += 1
                 Case Else
