@@ -33,7 +33,7 @@ Namespace V66toV60.UserAuth
             Dim source As DataObjectV66.Device.UserAuth.CUserInfo
 
             With destList
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -54,8 +54,9 @@ Namespace V66toV60.UserAuth
                                  DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairs rows by order: the i-th source row flagged Add, Refer
                                     ' or Update is written into the i-th destination row flagged
-                                    ' Add or Update. If the source has more such rows than
-                                    ' addItemCount, listAddItemNo(i) goes out of range and throws.
+                                    ' Add or Update. Once every slot is filled, the remaining
+                                    ' items are not moved.
+                                    If i >= addItemCount Then Exit For
                                     ConvertItem(source, .Item(listAddItemNo(i)), oAppOption)
                                     i += 1
                             End Select
