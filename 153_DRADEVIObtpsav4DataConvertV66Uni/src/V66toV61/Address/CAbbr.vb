@@ -43,7 +43,7 @@ Public Class CAbbr
 
         DestList1 = destList
 
-        If intStartIndex >= DestList1.Count - 1 Then
+        If intStartIndex > DestList1.Count - 1 Then
             Return intCount
         End If
 
@@ -77,9 +77,9 @@ Public Class CAbbr
                         DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                     If IsEnableSendMode(Source1) Then
                         ' The slot object is filled in place, so fields ConvertItem does not set
-                        ' keep their previous values. Each eligible source takes the next free
-                        ' slot, so callers must not pass more eligible items than there are free
-                        ' slots, or aryIndex is read past its end.
+                        ' keep their previous values. Once every slot is filled, the remaining
+                        ' items are not moved.
+                        If intDestIndex >= intCount Then Exit For
                         ConvertItem(Source1, DestList1.Item(aryIndex(intDestIndex)))
                         intDestIndex += 1
                     End If
