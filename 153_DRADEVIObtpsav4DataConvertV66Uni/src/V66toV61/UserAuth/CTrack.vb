@@ -35,10 +35,7 @@ Namespace V66toV61.UserAuth
             Dim intRecordCount As Integer = 0
             Dim intUpdateCount As Integer = 0
 
-            ' The copy only runs when intStartIndex is below the last index of destList. With 5
-            ' records, the start index must be 3 or less, and otherwise 0 is returned with nothing
-            ' changed.
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 ' Records the positions of records from intStartIndex onward whose EditFlag is Add
                 ' or Update. These positions are the only slots that get overwritten.
                 For intIndex As Integer = intStartIndex To destList.Count - 1
@@ -70,6 +67,7 @@ Namespace V66toV61.UserAuth
                                , V66.Device.Common.CEnumDefine.EEditFlag.Appended _
                                , V66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                                If intUpdateCount >= intRecordCount Then Exit For
                                 intUpdateCount += 1
                                 ConvertItem(refSource, destList(arrUpdateIndex(intUpdateCount - 1)), oAppOption, IsMonochrome)
                         End Select
