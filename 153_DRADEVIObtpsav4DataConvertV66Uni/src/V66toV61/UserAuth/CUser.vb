@@ -49,9 +49,7 @@ Namespace V66toV61.UserAuth
             cntDest = 0
             Dim cnt As Integer = 0
 
-            ' Runs only when intStartIndex is below the last index. With 5 entries, a start of 3
-            ' scans entries 3 and 4, while a start of 4 or more converts nothing and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 'EditFlagがNormal,Modifyのものを転送
                 For i = intStartIndex To destList.Count - 1
                     ' Only Normal and Modify entries become overwrite slots. Entries with other
@@ -72,13 +70,14 @@ Namespace V66toV61.UserAuth
 
                 If cntDest > 0 Then
                     ' Sources are paired with slots by position: the nth source flagged Del,
-                    ' Insert or Modify overwrites the entry at adds(n). If such sources outnumber
-                    ' the slots, adds(cnt) is out of range and throws.
+                    ' Insert or Modify overwrites the entry at adds(n). Once every slot is
+                    ' filled, the remaining items are not moved.
                     For Each source As KMDataV66.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case KMDataV66.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  KMDataV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  KMDataV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If cnt >= cntDest Then Exit For
                                 ConvertItem(source, destList(adds(cnt)), oAppOption)
                                 cnt += 1
                         End Select
