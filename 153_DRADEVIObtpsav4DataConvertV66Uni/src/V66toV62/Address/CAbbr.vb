@@ -40,9 +40,7 @@ Namespace V66toV62.Address
             Dim intSelectCount As Integer = 0
             Dim intIndex As Integer = 0
             With destList
-                ' Runs only when intStartIndex is below the last index. With Count 5, a start of 3
-                ' scans slots 3 and 4, while a start of 4 does nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         If .Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended _
                           OrElse .Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
@@ -54,9 +52,6 @@ Namespace V66toV62.Address
                         End If
                     Next
                     If intSelectCount > 0 Then
-                        ' Each qualifying source takes the next slot in order, so there must be at
-                        ' least as many slots as qualifying sources. Example: with slots {2, 4},
-                        ' two qualifying sources fill items 2 and 4 and the function returns 2.
                         For Each source As DataObjectV66.Device.Address.CAbbr In sourceList
                             If source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
                             OrElse source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted _
@@ -65,6 +60,7 @@ Namespace V66toV62.Address
                                     ' This slot's EditFlag was read above, so it is not Nothing,
                                     ' and ConvertItem overwrites that existing object instead of
                                     ' creating one.
+                                    If intIndex >= intSelectCount Then Exit For
                                     ConvertItem(source, .Item(intSelectAddBookArr(intIndex)))
                                     intIndex += 1
                                 End If
