@@ -49,7 +49,7 @@ Namespace V66toV62.UserAuth
             Dim i As Integer = 0, intDestIndex As Integer = 0, iSourceCount As Integer = 0
             Dim arrayDest() As Integer = Nothing
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case V62Common.CEnumDefine.EEditFlag.Modified, V62Common.CEnumDefine.EEditFlag.Modified
@@ -68,12 +68,12 @@ Namespace V66toV62.UserAuth
                         For Each infoSource As V66Auth.CTrackInfo In sourceList
                             Select Case infoSource.EditFlag
                                 ' Only these three source flags are taken; items with any other
-                                ' flag are skipped and use no slot. The number of taken items must
-                                ' not exceed iSourceCount, or arrayDest is indexed past its end
-                                ' and throws IndexOutOfRangeException.
+                                ' flag are skipped and use no slot. Once every slot is filled, the
+                                ' remaining items are not moved.
                                 Case V66Common.CEnumDefine.EEditFlag.Registered, V66Common.CEnumDefine.EEditFlag.Modified, V66Common.CEnumDefine.EEditFlag.Modified
                                     ' Passing the existing item updates it in place, so the entry
                                     ' in destList changes without being replaced.
+                                    If intDestIndex >= iSourceCount Then Exit For
                                     ConvertItem(infoSource, .Item(arrayDest(intDestIndex)), oAppOption, IsMonochrome)
                                     intDestIndex += 1
                                 Case Else
