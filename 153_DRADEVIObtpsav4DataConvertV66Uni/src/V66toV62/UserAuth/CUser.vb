@@ -28,9 +28,7 @@ Namespace V66toV62.UserAuth
 
             'Create altered Array
             With destList
-                ' Nothing is converted unless at least two destination entries lie at or after
-                ' intStartIndex; otherwise the method returns 0 and destList is untouched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         ' Collect, in order, the indices of destination entries flagged Add or
                         ' Modify; only these receive converted data.
@@ -45,11 +43,12 @@ Namespace V66toV62.UserAuth
                     If intEditListCnt > 0 Then
                         ' Pairing is by position: the n-th source item flagged None, Add or Modify
                         ' is written into the n-th collected destination entry. Source items with
-                        ' any other flag are skipped and use up no slot. The collected list must
-                        ' hold at least as many entries as there are qualifying source items.
+                        ' any other flag are skipped and use up no slot. Once every slot is
+                        ' filled, the remaining items are not moved.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intSourceCnt >= intEditListCnt Then Exit For
                                     ConvertItem(sourceItem, .Item(intEditList(intSourceCnt)), oAppOption)
                                     intSourceCnt += 1
                             End Select
