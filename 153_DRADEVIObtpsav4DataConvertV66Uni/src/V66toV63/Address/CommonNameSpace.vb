@@ -41,9 +41,7 @@ Namespace V66toV63.Address
 			Dim intAddressNoListIndex As Integer = 0
 			'Index list of editFlag is 'B'(2) or 'D'(4) in Unity63. (index of destList)
 			With destList
-				' Free slots are only searched for when intStartIndex is below Count - 1.
-				' Otherwise nothing is moved and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For intIndex = intStartIndex To .Count - 1
 						' B and D have empty branches, so they fall through and their index is
 						' recorded. Every other flag skips the slot.
@@ -74,6 +72,7 @@ Namespace V66toV63.Address
 										' Writes into the existing destList item in place rather
 										' than adding a new one. Slots are filled in the order the
 										' free indexes were found.
+										If intAddressNoListIndex >= intAvailableNum Then Exit For
 										ConvertItem(abbrItem, .Item(intAddressNoList(intAddressNoListIndex)))
 										intAddressNoListIndex += 1
 									End If
