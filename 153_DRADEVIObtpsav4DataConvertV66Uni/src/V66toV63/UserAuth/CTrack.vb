@@ -46,10 +46,7 @@ Namespace V66toV63.UserAuth
 			Dim intCompareCount As Integer = 0
 			Dim intResultCount As Integer = 0
 
-			' Nothing is updated and 0 is returned unless intStartIndex is before the last index
-			' of destList. For example, with 5 entries a start index of 4 or more skips the whole
-			' update.
-			If intStartIndex < (destList.Count - 1) Then
+			If intStartIndex <= (destList.Count - 1) Then
 				' Collect, in order, the positions of destList entries from intStartIndex on that
 				' are flagged Add or Update. These are the only entries the source can overwrite.
 				For i = intStartIndex To destList.Count - 1
@@ -75,6 +72,7 @@ Namespace V66toV63.UserAuth
 							  , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The existing destList entry is overwritten in place, so it keeps
 								' its position in the list.
+								If intResultCount >= intCompareCount Then Exit For
 								Call ConvertItem(tmpSource, destList(arrMasterCompare(intResultCount)), oAppOption, IsMonochrome)
 								intResultCount = intResultCount + 1
 						End Select
