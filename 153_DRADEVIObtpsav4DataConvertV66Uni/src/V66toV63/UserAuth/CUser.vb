@@ -58,7 +58,7 @@ Public Class CUser
         Dim intLength As Integer = 0
 
         ' 変換元変換先の件数に差があったら退避させる
-        If (intStartIndex < (destList.Count - 1)) Then
+        If (intStartIndex <= (destList.Count - 1)) Then
 
             ' Index配列にAdd・Edit対象のIndexを格納する
             For i = intStartIndex To destList.Count - 1
@@ -90,8 +90,9 @@ Public Class CUser
                          DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
                          DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted           ' V65で追加
                         ' The nth source flagged Add, Edit or Delete is written into the nth saved
-                        ' index, so pairing is by order alone. There must be no more such sources
-                        ' than saved indexes, or pOLDIndexes(intCount) goes out of range.
+                        ' index, so pairing is by order alone. Once every slot is filled, the
+                        ' remaining items are not moved.
+                        If intCount >= intLength Then Exit For
                         ConvertItem(source, destList(pOLDIndexes(intCount)), oAppOption)
                         intCount += 1
                 End Select
