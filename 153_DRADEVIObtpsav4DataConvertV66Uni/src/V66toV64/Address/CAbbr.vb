@@ -44,9 +44,7 @@ Namespace V66toV64.Address
 			intCount = 0
 			intReturnCount = 0
 
-			' Nothing is moved and 0 is returned unless intStartIndex is below the last index of
-			' destList. A start at the last slot, or an empty destList, leaves destList unchanged.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				' Collect, in ascending order, the indexes of dest slots from intStartIndex onward
 				' whose flag is New or OnLine. These are the slots that receive source items.
 				For sourceIndex = intStartIndex To destList.Count - 1
@@ -71,14 +69,14 @@ Namespace V66toV64.Address
 						' Source items flagged None, OffLine or Delete with an accepted send mode
 						' fill the collected slots in order: the first goes to indexArrayNo(0),
 						' the next to indexArrayNo(1), and so on. Source items flagged New or
-						' OnLine are not copied. The number of qualifying items must not exceed
-						' the number of collected slots, otherwise indexArrayNo is read past its
-						' end.
+						' OnLine are not copied. Once every slot is filled, the remaining items
+						' are not moved.
 						Select Case sItem.EditFlag
 							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 								If IsEnableSendMode(sItem) Then
 									' The slot already holds an object, so ConvertItem overwrites
 									' it in place rather than creating a new one.
+									If intReturnCount >= intCount Then Exit For
 									ConvertItem(sItem, destList.Item(indexArrayNo(intReturnCount)))
 									intReturnCount = intReturnCount + 1
 								End If
