@@ -41,9 +41,7 @@ Namespace V66toV64.UserAuth
             Dim idx As Integer = 0
 
             With destList
-                ' Nothing is filled and 0 is returned unless intStartIndex is below .Count - 1.
-                ' For example, with 5 target entries, a start index of 4 does no work.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only target entries flagged Add or Update, from intStartIndex onward,
                         ' are collected as slots to fill. All other flags are skipped.
@@ -74,6 +72,7 @@ Namespace V66toV64.UserAuth
                                      DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
                                      DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                                    If idx >= cnt Then Exit For
                                     ConvertItem(item, destList.Item(ary(idx)), oAppOption, IsMonochrome)
                                     idx += 1
                                 Case Else
