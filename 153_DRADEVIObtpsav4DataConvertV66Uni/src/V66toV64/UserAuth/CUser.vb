@@ -41,7 +41,7 @@ Namespace V66toV64.UserAuth
             With destList
                 '開始インデックス以降に更新(EditFlag=Update)データが存在すれば、
                 '更新データのみコレクションを更新して戻す
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     ' Collects, in ascending order, the indices of destination items flagged
                     ' Modify or Delete. Only these slots can be overwritten.
                     For i = intStartIndex To (.Count - 1) Step 1
@@ -57,9 +57,7 @@ Namespace V66toV64.UserAuth
                     If intCount > 0 Then
                         ' Source items are matched to the collected slots by position, not by key:
                         ' the n-th source item flagged None, Modify or Others overwrites the n-th
-                        ' slot. There must be no more such source items than collected slots.
-                        ' Example: slots {1, 3, 4} and source flags None, Modify, Others overwrite
-                        ' items 1, 3 and 4, and the call returns 3.
+                        ' slot. Once every slot is filled, the remaining items are not moved.
                         For Each sourceItem In sourceList
                             ' Source items with any other flag are skipped and use up no slot.
                             Select Case sourceItem.EditFlag
@@ -69,6 +67,7 @@ Namespace V66toV64.UserAuth
                                     ' The existing destination object is changed in place,
                                     ' including its EditFlag, so the collection itself is not
                                     ' rebuilt.
+                                    If intStartIndexList >= intCount Then Exit For
                                     ConvertItem(sourceItem, .Item(UpdateList(intStartIndexList)), oAppOption)
                                     intStartIndexList = intStartIndexList + 1
                             End Select
