@@ -47,9 +47,7 @@ Namespace V66toV65.Address
             Dim destCnt As Integer = 0
 
             With destList
-                ' When intStartIndex is not below Count - 1, no slot is collected and nothing is
-                ' overwritten.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' żʬ򤹤
                         Select Case .Item(i).EditFlag
@@ -84,9 +82,7 @@ Namespace V66toV65.Address
                                 ' A source with an unsupported send mode uses up no slot, so the
                                 ' next eligible source takes it.
                                 If IsEnableSendMode(sourceData) = True Then
-                                    ' dest is not Nothing here, so ConvertItem fills the existing
-                                    ' entry instead of creating one. destCnt must stay below
-                                    ' count, because destIndices holds only count entries.
+                                    If destCnt >= count Then Exit For
                                     ConvertItem(sourceData, .Item(destIndices(destCnt)))
                                     destCnt += 1
                                 End If
