@@ -37,9 +37,7 @@ Namespace V66toV65.UserAuth
             Dim trackInfoItem As DataObjectV66.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Only runs when intStartIndex is at least two below .Count; a start at the last
-                ' index or beyond leaves destList untouched and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For cnt = intStartIndex To .Count - 1
                         ' Records the indices of Add and Modify rows from intStartIndex onward, in
                         ' list order. For example, with start 2 and flags Add, NoEdit, Modify at
@@ -62,6 +60,7 @@ Namespace V66toV65.UserAuth
                                 Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    If hitCnt >= updCnt Then Exit For
                                     Call ConvertItem(trackInfoItem, destList.Item(updNo(hitCnt)), oAppOption, IsMonochrome)
                                     hitCnt = hitCnt + 1
                             End Select
