@@ -47,10 +47,10 @@ Namespace V66toV65.UserAuth
 
             With destList
 
-                ' The scan runs only when intStartIndex is below the last index. It collects, in
-                ' ascending order, the positions of existing entries flagged Modify or Delete;
-                ' those are the only slots that converted items are written into.
-                If intStartIndex < .Count - 1 Then
+                ' It collects, in ascending order, the positions of existing entries flagged
+                ' Modify or Delete; those are the only slots that converted items are written
+                ' into.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case CommonV65.CEnumDefine.EEditFlag.Modified _
@@ -72,12 +72,10 @@ Namespace V66toV65.UserAuth
                             , CommonV66.CEnumDefine.EEditFlag.Appended _
                             , CommonV66.CEnumDefine.EEditFlag.Deleted
 
-                                ' Each matching source item takes the next collected slot in
-                                ' order, so the source must hold no more None, Create or Delete
-                                ' items than slots were collected. Example: dest flags [None,
-                                ' Modify, Delete], start 0, gives slots 1 and 2. Source flags
-                                ' [Create, Modify, None] fill slot 1 from the first item and slot
-                                ' 2 from the third, and the function returns 2.
+                                ' Source flags [Create, Modify, None] fill slot 1 from the first
+                                ' item and slot 2 from the third, and the function returns 2.
+                                ' Once every slot is filled, the remaining items are not moved.
+                                If intDestArrayIndex >= intDestLastIndex Then Exit For
                                 ConvertItem(sourceItem, .Item(intEditIndex(intDestArrayIndex)), oAppOption)
                                 intDestArrayIndex += 1
 
