@@ -21,7 +21,19 @@ Namespace V20toV50.UserAuth
             Dim _D3 As DataObjectV30.Device.UserAuth.CUserInfoCollection
             _D3 = DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection( _
                 DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
-            Return DataConvertV67.UnityToUnity.V30toV50.UserAuth.CUser.CreateCollection(_D3, oAppOption)
+            Dim result As DataObjectV50.Device.UserAuth.CUserInfoCollection = DataConvertV67.UnityToUnity.V30toV50.UserAuth.CUser.CreateCollection(_D3, oAppOption)
+            ' As in ConvertItem, the six flags of each user copy the V20 IsEnableOther value.
+            For i As Integer = 0 To sourceList.Count - 1
+                With result(i).AuthUserSetting.FunctionLimit
+                    .IsEnableAddressManualInput = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableScanToUsb = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableMobilePrint = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableWebBrowser = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableUsbRead = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableAuthDevice = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                End With
+            Next
+            Return result
         End Function
         '項目コレクション用(移し変え)
         Public Shared Function MoveCollection(ByVal sourceList As DataObject.Device.UserAuth.CUserInfoCollection, ByRef destList As DataObjectV50.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As Plugin.InterfaceDefine.AppOption.CAppOption) As Integer
