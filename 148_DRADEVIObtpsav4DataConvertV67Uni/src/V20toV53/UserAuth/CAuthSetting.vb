@@ -194,6 +194,17 @@ Namespace V20toV53.UserAuth
             converted = DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection( _
                        DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList))
             dobj = DataConvertV67.UnityToUnity.V30toV53.UserAuth.CUser.CreateCollection(converted, oAppOption)
+            ' As in ConvertItem, the six flags of each user copy the V20 IsEnableOther value.
+            For i As Integer = 0 To sourceList.Count - 1
+                With dobj(i).AuthUserSetting.FunctionLimit
+                    .IsEnableAddressManualInput = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableScanToUsb = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableMobilePrint = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableWebBrowser = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableUsbRead = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableAuthDevice = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                End With
+            Next
 
             Return dobj
 
