@@ -15,9 +15,21 @@ Namespace V20toV50.UserAuth
                                                 , ByVal oAppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption _
                                                 ) As CUserInfoCollection
 
-            Return DataConvertV66.UnityToUnity.V30toV50.UserAuth.CUser.CreateCollection( _
+            Dim result As CUserInfoCollection = DataConvertV66.UnityToUnity.V30toV50.UserAuth.CUser.CreateCollection( _
                     DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection( _
                     DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList)), oAppOption)
+            ' As in ConvertItem, the six flags of each user copy the V20 IsEnableOther value.
+            For i As Integer = 0 To sourceList.Count - 1
+                With result(i).AuthUserSetting.FunctionLimit
+                    .IsEnableAddressManualInput = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableScanToUsb = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableMobilePrint = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableWebBrowser = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableUsbRead = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableAuthDevice = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                End With
+            Next
+            Return result
 
         End Function
 
