@@ -142,9 +142,21 @@ Namespace V20toV66.UserAuth
                                                 ByVal oAppOption As CAppOption) As v4.DataObjectV66.Device.UserAuth.CUserInfoCollection
             ' oAppOption reaches only the V30toV66 stage. The V20toV23 and V23toV30 stages convert
             ' the list without it.
-            Return DataConvertV66.UnityToUnity.V30toV66.UserAuth.CUser.CreateCollection( _
+            Dim result As v4.DataObjectV66.Device.UserAuth.CUserInfoCollection = DataConvertV66.UnityToUnity.V30toV66.UserAuth.CUser.CreateCollection( _
                    v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.CreateCollection( _
                    v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.CreateCollection(sourceList)), oAppOption)
+            ' As in ConvertItem, the six flags of each user copy the V20 IsEnableOther value.
+            For i As Integer = 0 To sourceList.Count - 1
+                With result(i).AuthUserSetting.FunctionLimit
+                    .IsEnableAddressManualInput = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableScanToUsb = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableMobilePrint = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableWebBrowser = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableUsbRead = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                    .IsEnableAuthDevice = sourceList(i).AuthUserSetting.FunctionLimit.IsEnableOther
+                End With
+            Next
+            Return result
         End Function
 
         ''' <summary>ソースコレクションの一部をディスティネーション・コレクションへ</summary>
