@@ -38,4 +38,28 @@ Public Class V67ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub V34TracksMovedToV67FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        Dim v34Tracks = V34ConvertTests.NewV34Data().Authentication.TrackCollection
+        v34Tracks.Add(V34ConvertTests.NewV34Data().Authentication.TrackCollection(0))
+        For Each t As V34.UserAuth.CTrackInfo In v34Tracks
+            t.EditFlag = V34.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim tracks As New V67.UserAuth.CTrackInfoCollection
+        tracks.Add(New V67.UserAuth.CTrackInfo With {.EditFlag = V67.Common.CEnumDefine.EEditFlag.Modified})
+
+        Assert.Equal(1, V34toV67.UserAuth.CTrack.MoveCollection(v34Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub V20UsersListedUpToV67TakeTheirOtherRightInTheNewerFunctionLimits()
+        Dim users = V23ConvertTests.NewV20Data().Authentication.UserCollection
+        users(1).AuthUserSetting.FunctionLimit.IsEnableOther = True
+
+        Dim limit = V20toV67.UserAuth.CUser.CreateCollection(users, New CAppOption)(1).AuthUserSetting.FunctionLimit
+        Assert.True(limit.IsEnableAddressManualInput)
+        Assert.True(limit.IsEnableScanToUsb)
+    End Sub
+
 End Class
