@@ -313,6 +313,7 @@ Public Class CProgramKey
         ' defaults too.
         myJobCommonConfiguration.SetDefault()
         myScanConfiguration.SetDefault()
+        myPrintConfiguration.SetDefault()
         mySendConfiguration.SetDefault()
         myFaxConfiguration.SetDefault()
     End Sub
