@@ -105,9 +105,9 @@ Namespace AdminSetting
         '等価比較メソッド
         Public Function Equals(ByVal objInfo As CDeviceDetailInfo) As Boolean
 
-            ' objInfo must not be Nothing, and each member on this side must be non-Nothing
-            ' because its own Equals is called on it. Comparison stops at the first member that
-            ' differs.
+            ' objInfo must not be Nothing, and each member on this side other than Sensor must be
+            ' non-Nothing because its own Equals is called on it. Comparison stops at the first member
+            ' that differs.
             With objInfo
                 If Not DeviceGeneralInfo.Equals(.DeviceGeneralInfo) Then
                     Return False
