@@ -923,9 +923,9 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Property IsSupportCopy() As Boolean
             Get
-                ' CBool needs a string VB can convert, such as "True", "False" or a number like
-                ' "1". Anything else throws InvalidCastException.
-                Return CBool(Me.myCopy)
+                ' An empty string gives False. Otherwise CBool needs a string VB can convert, such
+                ' as "True", "False" or a number like "1". Anything else throws InvalidCastException.
+                Return Me.myCopy <> "" AndAlso CBool(Me.myCopy)
             End Get
             Set(ByVal Value As Boolean)
                 ' The Boolean is stored as "True" or "False", which CBool reads back unchanged.
@@ -936,7 +936,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Property IsSupportPrint() As Boolean
             Get
-                Return CBool(Me.myPrint)
+                Return Me.myPrint <> "" AndAlso CBool(Me.myPrint)
             End Get
             Set(ByVal Value As Boolean)
                 Me.myPrint = Value
@@ -946,7 +946,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Property IsSupportScan() As Boolean
             Get
-                Return CBool(Me.myScan)
+                Return Me.myScan <> "" AndAlso CBool(Me.myScan)
             End Get
             Set(ByVal Value As Boolean)
                 Me.myScan = Value
@@ -956,7 +956,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Property IsSupportFax() As Boolean
             Get
-                Return CBool(Me.myFax)
+                Return Me.myFax <> "" AndAlso CBool(Me.myFax)
             End Get
             Set(ByVal Value As Boolean)
                 Me.myFax = Value
@@ -966,7 +966,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(Me.myFax2)
+                Return Me.myFax2 <> "" AndAlso CBool(Me.myFax2)
             End Get
             Set(ByVal Value As Boolean)
                 Me.myFax2 = Value
