@@ -1148,9 +1148,8 @@ Namespace AdminSetting.Network
         ''' <summary>
         ''' Reports True when either the ReadWrite user or the ReadOnly user has an auth or privacy
         ''' password enabled. ReadWrite is checked first, and the method returns on the first hit.
-        ''' The list must hold a user of each of these two access types. GetItemByAccessType returns
-        ''' Nothing when a type is absent, and reading a flag from Nothing throws
-        ''' NullReferenceException.
+        ''' An access type with no user in the list is skipped. GetItemByAccessType returns Nothing
+        ''' in that case, and that user counts as having no password set.
         ''' </summary>
         Public Function IsSetPassword() As Boolean
             'UserList
@@ -1159,12 +1158,12 @@ Namespace AdminSetting.Network
             o = Me.GetItemByAccessType("ReadWrite")
             ' Or evaluates both operands, so both flags are always read, even when the first is
             ' True.
-            If o.IsEnableAuthPassword = True Or o.IsEnablePrivacyPassword = True Then
+            If Not o Is Nothing AndAlso (o.IsEnableAuthPassword = True Or o.IsEnablePrivacyPassword = True) Then
                 Return True
             End If
             '1  Roユーザ AuthによるSetting
             o = Me.GetItemByAccessType("ReadOnly")
-            If o.IsEnableAuthPassword = True Or o.IsEnablePrivacyPassword = True Then
+            If Not o Is Nothing AndAlso (o.IsEnableAuthPassword = True Or o.IsEnablePrivacyPassword = True) Then
                 Return True
             End If
             Return False
