@@ -396,6 +396,7 @@ Namespace AdminSetting.Permanent
                 If Not InspectLog.Equals(.InspectLog) Then Return False
 
                 If Not HoldBoxJob.Equals(.HoldBoxJob) Then Return False
+                If Not SslCertificate.Equals(.SslCertificate) Then Return False
             End With
 
             Return True
