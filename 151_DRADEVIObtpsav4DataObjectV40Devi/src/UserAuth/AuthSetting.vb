@@ -456,22 +456,22 @@ Namespace UserAuth
                 Return True
             End If
 
-            ' Past the exact match, only this object's AuthType is screened, so swapping the
-            ' arguments can change the result. Device with AccountPassword against MiddleServer
-            ' with AccountPassword gives True, but the reverse gives False.
+            ' Past the exact match, this object's AuthType is screened here and the target's
+            ' AuthType is screened below, so a "None" or "MiddleServer" on either side gives False.
             If Me.AuthMode.AuthType.Equals("None") _
                 Or Me.AuthMode.AuthType.Equals("MiddleServer") Then
                 Return False
             End If
 
             ' Any authenticated mode with tracking matches a target with tracking whose AuthType
-            ' is not "None". For example, Device with AccountPassword matches Server with
-            ' OnWithUserAuthentication.
+            ' is not "None" or "MiddleServer". For example, Device with AccountPassword matches
+            ' Server with OnWithUserAuthentication.
             If Me.TrackMode.TrackType.Equals("AccountPassword") _
                 OrElse Me.TrackMode.TrackType.Equals("OnWithUserAuthentication") _
                 Then
 
-                If target.AuthMode.AuthType.Equals("None") Then
+                If target.AuthMode.AuthType.Equals("None") _
+                    Or target.AuthMode.AuthType.Equals("MiddleServer") Then
                     Return False
                 End If
 
