@@ -725,7 +725,7 @@ Namespace UserAuth
             Buf.Append(Me.TrackSetting.ColorPrint.Print + ControlChars.Tab)
             Buf.Append(Me.TrackSetting.ColorPrint.Limit + ControlChars.Tab)
 
-            Buf.Append(Me.TrackSetting.ColorSend.Send + ControlChars.Tab)
+            Buf.Append(Me.TrackSetting.ColorSend.Send)
 
             Return Buf.ToString
         End Function
