@@ -386,7 +386,7 @@ Namespace UserAuth
             work.Append(ensb.ToString)
             work.Append(vbTab)
 
-            work.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb & vbTab)
+            work.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb)
             Return work.ToString()
         End Function
 
