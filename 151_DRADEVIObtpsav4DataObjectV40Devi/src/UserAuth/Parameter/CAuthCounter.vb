@@ -166,10 +166,10 @@ Namespace UserAuth.Parameter
         ''' </summary>
         Public Sub SetDefault()
 
-            ' After this call UserType is empty rather than the "User" a new instance starts with,
-            ' so a reset instance compares unequal to a new one.
+            ' After this call UserType is the "User" a new instance starts with,
+            ' so a reset instance compares equal to a new one.
             myAuthNo = ""
-            myUserType = ""
+            myUserType = "User"
             myTotalCounterList = New CTypeCounterCollection
             myCopyCounterList = New CTypeCounterCollection
             myPrintCounterList = New CTypeCounterCollection
