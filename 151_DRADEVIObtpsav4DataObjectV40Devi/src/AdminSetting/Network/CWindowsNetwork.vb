@@ -213,6 +213,9 @@ Namespace AdminSetting.Network
                 If (Not (Me.DirectHosting.Equals(.DirectHosting))) Then
                     Return False
                 End If
+                If (Not (Me.myEnable.Equals(.myEnable))) Then
+                    Return False
+                End If
             End With
 
             Return True
