@@ -391,8 +391,8 @@ Namespace UserAuth
         Public Function GetPackageDataRecord() As String
             Dim ret As New StringBuilder
 
-            ' Field order must match m_PackageDataName exactly. Both have 31 fields. This record
-            ' ends with a tab after the last field, but the header does not.
+            ' Field order must match m_PackageDataName exactly. Both have 31 fields, and neither
+            ' ends with a tab.
             ret.Append(Me.AuthUserSetting.AuthNo & Constants.vbTab)
             ret.Append(Me.AuthUserSetting.UserType & Constants.vbTab)
             ret.Append(Me.AuthUserSetting.Address & Constants.vbTab)
@@ -462,7 +462,7 @@ Namespace UserAuth
             ret.Append(Constants.vbTab)
 
             'USB へのスキャン
-            ret.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb & Constants.vbTab)
+            ret.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb)
 
             Return ret.ToString
         End Function
