@@ -344,7 +344,7 @@ Namespace UserAuth
             buff.Append(buff_grp.ToString())
             buff.Append(vbTab)
 
-            buff.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb & vbTab)
+            buff.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb)
             Return buff.ToString()
         End Function
 
