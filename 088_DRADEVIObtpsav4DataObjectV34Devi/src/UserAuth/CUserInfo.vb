@@ -446,7 +446,7 @@ Namespace UserAuth
             record.Append(number1.ToString)
             record.Append(ControlChars.Tab)
 
-            record.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb & ControlChars.Tab)
+            record.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb)
             Return record.ToString
         End Function
 
