@@ -324,8 +324,8 @@ Public Class CUserInfo
 
         Dim sbTmp As New StringBuilder
 
-        ' Each value is followed by a tab and appended in header order. Adding, dropping or moving
-        ' a line shifts every later column.
+        ' Each value but the last is followed by a tab and appended in header order. Adding,
+        ' dropping or moving a line shifts every later column.
         sbTmp.Append((Me.AuthUserSetting.AuthNo) & vbTab)
         sbTmp.Append((Me.AuthUserSetting.UserType) & vbTab)
         sbTmp.Append((Me.AuthUserSetting.Address) & vbTab)
@@ -377,7 +377,7 @@ Public Class CUserInfo
         End If
         sbTmp.Append(sbEnableTmp.ToString)
         sbTmp.Append(vbTab)
-        sbTmp.Append((Me.AuthUserSetting.FunctionLimit.EnableScanToUsb) & vbTab)
+        sbTmp.Append(Me.AuthUserSetting.FunctionLimit.EnableScanToUsb)
 
         Return sbTmp.ToString()
     End Function
