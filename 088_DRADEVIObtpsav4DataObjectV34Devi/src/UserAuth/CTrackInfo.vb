@@ -337,7 +337,7 @@ Namespace UserAuth
             returnString.Append(TrackSetting.ColorPrint.Print & vbTab)
             returnString.Append(TrackSetting.ColorPrint.Limit & vbTab)
             'Color Send
-            returnString.Append(TrackSetting.ColorSend.Send & vbTab)
+            returnString.Append(TrackSetting.ColorSend.Send)
 
             Return returnString.ToString
 
