@@ -75,4 +75,29 @@ Public Class SdkLibV40Tests
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
     End Sub
 
+    <Fact>
+    Public Sub PackageRecordsHaveAColumnForEachHeaderName()
+        Dim user As New CUserInfo
+        user.AuthUserSetting.UserName = "alice"
+        Dim header As String() = CUserInfo.GetPackageHeader().Split(ControlChars.Tab)
+        Dim record As String() = user.GetPackageDataRecord().Split(ControlChars.Tab)
+        Assert.Equal(header.Length, record.Length)
+        Assert.Equal("alice", record(Array.IndexOf(header, "UserName")))
+
+        Dim track As New CTrackInfo
+        track.TrackSetting.ColorSend.Send = "True"
+        header = CTrackInfo.GetPackageHeader().Split(ControlChars.Tab)
+        record = track.GetPackageDataRecord().Split(ControlChars.Tab)
+        Assert.Equal(header.Length, record.Length)
+        Assert.Equal("True", record(Array.IndexOf(header, "ColorSend")))
+    End Sub
+
+    <Fact>
+    Public Sub SupportFlagsOfANewDeviceReadFalse()
+        Dim support As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.AdminSetting.DetailInfo.CSupportFunction
+        Assert.False(support.IsSupportScan)
+        Assert.False(support.IsSupportFax)
+        Assert.False(support.IsSupportFax2nd)
+    End Sub
+
 End Class
