@@ -267,8 +267,8 @@ Namespace AdminSetting.DetailInfo
         Public Property IsSupportCopy() As Boolean
             Get
                 ' CBool accepts only Boolean or numeric text such as "True", "False" or "1". An
-                ' empty string, "On" or "Off" raises InvalidCastException.
-                Return CBool(myCopy)
+                ' empty string reads as False; "On" or "Off" raises InvalidCastException.
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal Value As Boolean)
                 ' CStr writes "True" or "False", not the "On"/"Off" used by the other views.
@@ -286,7 +286,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' Same CBool rules as IsSupportCopy; on a new object this throws until Print is
                 ' set.
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal Value As Boolean)
                 myPrint = CStr(Value)
@@ -301,7 +301,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal Value As Boolean)
                 myScan = CStr(Value)
@@ -317,7 +317,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal Value As Boolean)
                 myFax = CStr(Value)
@@ -332,7 +332,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal Value As Boolean)
                 myFax2 = CStr(Value)
