@@ -126,13 +126,12 @@ Namespace AdminSetting.DetailInfo
         ''' <summary>
         ''' This property is left out of the XML so the flag is written only once, through CopyInfo.
         ''' CBool accepts "True" or "False" in any case, and also numbers: "0" gives False and "2"
-        ''' gives True. The default "" throws InvalidCastException, so set the flag before reading
-        ''' it.
+        ''' gives True. The default "" reads as False.
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsSupportCopy() As Boolean
             Get
-                Return CBool(myCopy)
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal value As Boolean)
                 ' CStr writes "True" or "False", so after IsSupportCopy = True the CopyInfo text
@@ -148,7 +147,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal value As Boolean)
                 myPrint = CStr(value)
@@ -161,7 +160,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal value As Boolean)
                 myScan = CStr(value)
@@ -174,7 +173,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal value As Boolean)
                 myFax = CStr(value)
@@ -187,7 +186,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal value As Boolean)
                 myFax2 = CStr(value)
