@@ -1174,10 +1174,10 @@ Namespace AdminSetting.DetailInfo
         Public Property IsSupportCopy() As Boolean
             Get
                 ' CBool accepts "True" or "False" in any letter case, and numeric text where
-                ' non-zero means True. String.Empty, Nothing or other text raises
-                ' InvalidCastException. Copy, Print, Scan, Fax and Fax2 start as String.Empty, so
-                ' their getters throw until a value has been stored.
-                Return CBool(myCopy)
+                ' non-zero means True. Other text raises InvalidCastException. Copy, Print, Scan,
+                ' Fax and Fax2 start as String.Empty, which their getters read as False until a
+                ' value has been stored.
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal value As Boolean)
                 ' CStr writes "True" or "False", which is what the XML then carries for this
@@ -1188,7 +1188,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal value As Boolean)
                 myPrint = CStr(value)
@@ -1197,7 +1197,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal value As Boolean)
                 myScan = CStr(value)
@@ -1206,7 +1206,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal value As Boolean)
                 myFax = CStr(value)
@@ -1215,7 +1215,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal value As Boolean)
                 myFax2 = CStr(value)
