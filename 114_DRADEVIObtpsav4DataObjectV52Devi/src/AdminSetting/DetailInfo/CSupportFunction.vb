@@ -148,9 +148,8 @@ Namespace AdminSetting.DetailInfo
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub New()
-            ' The four main functions start empty, and CBool("") raises InvalidCastException.
-            ' IsSupportCopy and its siblings must not be read until the value is set or
-            ' deserialized.
+            ' The four main functions start empty, which IsSupportCopy and its siblings read as
+            ' False until the value is set or deserialized.
             Me.myCopy = ""
             Me.myPrint = ""
             Me.myScan = ""
@@ -219,7 +218,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' CBool accepts "True"/"False" in any case and numeric text, where zero is False;
                 ' any other text throws.
-                Return CBool(Me.myCopy)
+                Return Me.myCopy <> "" AndAlso CBool(Me.myCopy)
             End Get
             Set(ByVal value As Boolean)
                 ' CStr of a Boolean gives "True" or "False", so this setter round-trips with the
@@ -237,7 +236,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(Me.myPrint)
+                Return Me.myPrint <> "" AndAlso CBool(Me.myPrint)
             End Get
             Set(ByVal value As Boolean)
                 Me.myPrint = CStr(value)
@@ -253,7 +252,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(Me.myScan)
+                Return Me.myScan <> "" AndAlso CBool(Me.myScan)
             End Get
             Set(ByVal value As Boolean)
                 Me.myScan = CStr(value)
@@ -269,7 +268,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(Me.myFax)
+                Return Me.myFax <> "" AndAlso CBool(Me.myFax)
             End Get
             Set(ByVal value As Boolean)
                 Me.myFax = CStr(value)
