@@ -1496,9 +1496,9 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' CBool on a string accepts "True" or "False" in any letter case, or text that
                 ' parses as a number, where zero gives False and any other number True. Any other
-                ' text, the empty string included, raises InvalidCastException. The constructor
-                ' leaves myCopy as "", so a value must be stored before this getter is read.
-                Return CBool(Me.myCopy)
+                ' text raises InvalidCastException. The constructor leaves myCopy as "", which
+                ' this getter reads as False until a value is stored.
+                Return Me.myCopy <> "" AndAlso CBool(Me.myCopy)
             End Get
             Set(ByVal value As Boolean)
                 ' CStr of a Boolean writes "True" or "False", which CBool reads back unchanged.
@@ -1519,7 +1519,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' Same rule as IsSupportCopy. myPrint must hold text that CBool accepts, and the
                 ' empty constructor default is not such text.
-                Return CBool(Me.myPrint)
+                Return Me.myPrint <> "" AndAlso CBool(Me.myPrint)
             End Get
             Set(ByVal value As Boolean)
                 Me.myPrint = CStr(value)
@@ -1538,7 +1538,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' Same rule as IsSupportCopy. myScan must hold text that CBool accepts before this
                 ' is read.
-                Return CBool(Me.myScan)
+                Return Me.myScan <> "" AndAlso CBool(Me.myScan)
             End Get
             Set(ByVal value As Boolean)
                 Me.myScan = CStr(value)
@@ -1557,7 +1557,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' Same rule as IsSupportCopy. myFax must hold text that CBool accepts before this
                 ' is read.
-                Return CBool(Me.myFax)
+                Return Me.myFax <> "" AndAlso CBool(Me.myFax)
             End Get
             Set(ByVal value As Boolean)
                 Me.myFax = CStr(value)
@@ -1576,7 +1576,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' Same rule as IsSupportCopy. myFax2 must hold text that CBool accepts before this
                 ' is read.
-                Return CBool(Me.myFax2)
+                Return Me.myFax2 <> "" AndAlso CBool(Me.myFax2)
             End Get
             Set(ByVal value As Boolean)
                 Me.myFax2 = CStr(value)
