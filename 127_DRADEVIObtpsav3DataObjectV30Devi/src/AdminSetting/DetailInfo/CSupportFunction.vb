@@ -213,7 +213,7 @@ Namespace AdminSetting.DetailInfo
             Get
                 ' CBool accepts "True" or "False" in any letter case, or a numeric string where
                 ' zero is False and anything else is True. Other text throws InvalidCastException.
-                Dim ret As Boolean = CBool(myCopy)
+                Dim ret As Boolean = myCopy <> "" AndAlso CBool(myCopy)
                 Return ret
             End Get
             Set(ByVal Value As Boolean)
@@ -228,7 +228,7 @@ Namespace AdminSetting.DetailInfo
         ''' <returns> プリント機能情報対応時：True/非対応時：False</returns>
         <XmlIgnore()> Public Property IsSupportPrint() As Boolean
             Get
-                Dim ret As Boolean = CBool(myPrint)
+                Dim ret As Boolean = myPrint <> "" AndAlso CBool(myPrint)
                 Return ret
             End Get
             Set(ByVal Value As Boolean)
@@ -241,7 +241,7 @@ Namespace AdminSetting.DetailInfo
         ''' <returns> スキャン機能情報対応時：True/非対応時：False</returns>
         <XmlIgnore()> Public Property IsSupportScan() As Boolean
             Get
-                Dim ret As Boolean = CBool(myScan)
+                Dim ret As Boolean = myScan <> "" AndAlso CBool(myScan)
                 Return ret
             End Get
             Set(ByVal Value As Boolean)
@@ -255,7 +255,7 @@ Namespace AdminSetting.DetailInfo
         ''' <remarks> </remarks>
         <XmlIgnore()> Public Property IsSupportFax() As Boolean
             Get
-                Dim ret As Boolean = CBool(myFax)
+                Dim ret As Boolean = myFax <> "" AndAlso CBool(myFax)
                 Return ret
             End Get
             Set(ByVal Value As Boolean)
@@ -268,7 +268,7 @@ Namespace AdminSetting.DetailInfo
         ''' <returns>2ndファクス機能情報対応時：True/非対応時：False</returns>
         <XmlIgnore()> Public Property IsSupportFax2nd() As Boolean
             Get
-                Dim ret As Boolean = CBool(myFax2)
+                Dim ret As Boolean = myFax2 <> "" AndAlso CBool(myFax2)
                 Return ret
             End Get
             Set(ByVal Value As Boolean)
