@@ -197,13 +197,13 @@ Namespace AdminSetting.DetailInfo
 
         ''' <summary>
         ''' XmlIgnore keeps this Boolean view out of the XML, so each flag is written once, in its
-        ''' string form. CBool needs the stored text to be True, False or numeric. For the default
-        ''' empty string it throws InvalidCastException.
+        ''' string form. CBool needs the stored text to be True, False or numeric. The default
+        ''' empty string reads as False.
         ''' </summary>
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportCopy() As Boolean
             Get
-                Return CBool(myCopy)
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal value As Boolean)
                 ' Implicit Boolean-to-String conversion stores "True" or "False", which CBool
@@ -215,7 +215,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal value As Boolean)
                 myPrint = value
@@ -225,7 +225,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal value As Boolean)
                 myScan = value
@@ -235,7 +235,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal value As Boolean)
                 myFax = value
@@ -245,7 +245,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal value As Boolean)
                 myFax2 = value
