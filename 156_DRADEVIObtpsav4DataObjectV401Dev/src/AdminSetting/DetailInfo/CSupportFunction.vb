@@ -240,10 +240,10 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportCopy() As Boolean
             Get
-                ' CBool("") throws InvalidCastException, so this reader, and those for Print,
-                ' Scan, Fax and Fax2, need a value set first. CBool accepts "True"/"False" in any
-                ' case and numeric text: "0" gives False and "1" gives True. "On" throws.
-                Return CBool(myCopy)
+                ' An empty value reads as False, here and in the readers for Print, Scan, Fax and
+                ' Fax2. CBool accepts "True"/"False" in any case and numeric text: "0" gives False
+                ' and "1" gives True. "On" throws.
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal Value As Boolean)
                 ' CStr(True) stores "True", which CBool reads back unchanged.
@@ -259,7 +259,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal Value As Boolean)
                 myPrint = CStr(Value)
@@ -274,7 +274,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal Value As Boolean)
                 myScan = CStr(Value)
@@ -289,7 +289,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal Value As Boolean)
                 myFax = CStr(Value)
@@ -304,7 +304,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal Value As Boolean)
                 myFax2 = CStr(Value)
