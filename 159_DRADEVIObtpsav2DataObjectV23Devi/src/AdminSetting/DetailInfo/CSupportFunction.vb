@@ -9,9 +9,8 @@ Namespace AdminSetting.DetailInfo
     Public Class CSupportFunction
         ''' <summary>
         ''' Copy, Print, Scan, Fax and Fax2 start empty, while SipAdapter and Ifax start as
-        ''' CStr(False), which is "False". CBool of an empty string throws InvalidCastException. On
-        ''' a new object, the first five IsSupport properties therefore throw until a value is set,
-        ''' while the last two return False.
+        ''' CStr(False), which is "False". On a new object, the first five IsSupport properties read
+        ''' the empty value as False, and the last two return False too.
         ''' </summary>
         Private myCopy As String = ""
         Private myPrint As String = ""
@@ -151,7 +150,7 @@ Namespace AdminSetting.DetailInfo
                 ' CBool accepts "True" or "False" in any letter case, and also numeric text: "0"
                 ' gives False and "1" gives True. Any other text, including an empty string,
                 ' throws InvalidCastException.
-                Return CBool(myCopy)
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal Value As Boolean)
                 ' CStr(True) stores "True" and CStr(False) stores "False", so a value set here
@@ -166,7 +165,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal Value As Boolean)
                 myPrint = CStr(Value)
@@ -179,7 +178,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal Value As Boolean)
                 myScan = CStr(Value)
@@ -192,7 +191,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal Value As Boolean)
                 myFax = CStr(Value)
@@ -205,7 +204,7 @@ Namespace AdminSetting.DetailInfo
         <XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal Value As Boolean)
                 myFax2 = CStr(Value)
