@@ -281,14 +281,14 @@ Namespace AdminSetting.DetailInfo
 #Region " 公開プロパティ定義 "
 
         ''' <summary>
-        ''' CBool parses only "True"/"False" in any case, or numeric text such as "0" or "1". Any
-        ''' other text, including "On" or an empty string, throws InvalidCastException. The setter
-        ''' writes CStr, so True is stored as "True".
+        ''' CBool parses only "True"/"False" in any case, or numeric text such as "0" or "1". An
+        ''' empty string reads as False; other text, including "On", throws InvalidCastException.
+        ''' The setter writes CStr, so True is stored as "True".
         ''' </summary>
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportCopy() As Boolean
             Get
-                Return CBool(myCopy)
+                Return myCopy <> "" AndAlso CBool(myCopy)
             End Get
             Set(ByVal value As Boolean)
                 myCopy = CStr(value)
@@ -298,7 +298,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportPrint() As Boolean
             Get
-                Return CBool(myPrint)
+                Return myPrint <> "" AndAlso CBool(myPrint)
             End Get
             Set(ByVal value As Boolean)
                 myPrint = CStr(value)
@@ -308,7 +308,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportScan() As Boolean
             Get
-                Return CBool(myScan)
+                Return myScan <> "" AndAlso CBool(myScan)
             End Get
             Set(ByVal value As Boolean)
                 myScan = CStr(value)
@@ -318,7 +318,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportFax() As Boolean
             Get
-                Return CBool(myFax)
+                Return myFax <> "" AndAlso CBool(myFax)
             End Get
             Set(ByVal value As Boolean)
                 myFax = CStr(value)
@@ -328,7 +328,7 @@ Namespace AdminSetting.DetailInfo
         <Xml.Serialization.XmlIgnore()> _
         Public Property IsSupportFax2nd() As Boolean
             Get
-                Return CBool(myFax2)
+                Return myFax2 <> "" AndAlso CBool(myFax2)
             End Get
             Set(ByVal value As Boolean)
                 myFax2 = CStr(value)
