@@ -925,7 +925,7 @@ Public Class CSupportFunction
             ' the data, so a view cannot overwrite its field during reading. CBool accepts "True"
             ' or "False" in any case, or numeric text where zero is False. The empty default,
             ' Nothing, "On" and "Off" all throw InvalidCastException.
-            Return CBool(myCopy)
+            Return myCopy <> "" AndAlso CBool(myCopy)
         End Get
         Set(ByVal value As Boolean)
             ' CStr of a Boolean writes "True" or "False", which CBool reads back.
@@ -946,7 +946,7 @@ Public Class CSupportFunction
     Public Property IsSupportPrint() As Boolean
         Get
             ' Same CBool rule as IsSupportCopy; the empty default throws until a value is set.
-            Return CBool(myPrint)
+            Return myPrint <> "" AndAlso CBool(myPrint)
         End Get
         Set(ByVal value As Boolean)
             myPrint = CStr(value)
@@ -966,7 +966,7 @@ Public Class CSupportFunction
     Public Property IsSupportScan() As Boolean
         Get
             ' Same CBool rule as IsSupportCopy.
-            Return CBool(myScan)
+            Return myScan <> "" AndAlso CBool(myScan)
         End Get
         Set(ByVal value As Boolean)
             myScan = CStr(value)
@@ -986,7 +986,7 @@ Public Class CSupportFunction
     Public Property IsSupportFax() As Boolean
         Get
             ' Same CBool rule. A Fax value of "On" throws, unlike Fax3 and Fax4, which use On/Off.
-            Return CBool(myFax)
+            Return myFax <> "" AndAlso CBool(myFax)
         End Get
         Set(ByVal value As Boolean)
             myFax = CStr(value)
@@ -1006,7 +1006,7 @@ Public Class CSupportFunction
     Public Property IsSupportFax2nd() As Boolean
         Get
             ' Same CBool rule as IsSupportFax.
-            Return CBool(myFax2)
+            Return myFax2 <> "" AndAlso CBool(myFax2)
         End Get
         Set(ByVal value As Boolean)
             myFax2 = CStr(value)
