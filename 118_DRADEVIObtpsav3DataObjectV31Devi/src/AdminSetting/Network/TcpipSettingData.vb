@@ -536,21 +536,20 @@ Namespace AdminSetting.Network
 
             Dim aSnmpUser As CSnmpUser
 
-            ' Expects one user with AccessType "ReadWrite" and one with "ReadOnly". If either is
-            ' missing, GetItemByAccessType gives Nothing and the property read throws
-            ' NullReferenceException.
+            ' Checks the user with AccessType "ReadWrite" and the one with "ReadOnly". If either is
+            ' missing, GetItemByAccessType gives Nothing and that user counts as having no password.
             aSnmpUser = GetItemByAccessType("ReadWrite")
             ' Or evaluates both operands. Either password flag being on is enough to return True.
-            If aSnmpUser.IsEnableAuthPassword = True Or _
-             aSnmpUser.IsEnablePrivacyPassword = True Then
+            If Not aSnmpUser Is Nothing AndAlso (aSnmpUser.IsEnableAuthPassword = True Or _
+             aSnmpUser.IsEnablePrivacyPassword = True) Then
                 Return True
             End If
 
             ' The ReadOnly user is checked only when the ReadWrite user has neither password flag
             ' set.
             aSnmpUser = GetItemByAccessType("ReadOnly")
-            If aSnmpUser.IsEnableAuthPassword = True Or _
-             aSnmpUser.IsEnablePrivacyPassword = True Then
+            If Not aSnmpUser Is Nothing AndAlso (aSnmpUser.IsEnableAuthPassword = True Or _
+             aSnmpUser.IsEnablePrivacyPassword = True) Then
                 Return True
             End If
 
