@@ -67,6 +67,7 @@ Namespace V42tov51.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is passed in, so ConvertItem
                                     ' updates it in place and it keeps its position.
+                                    If intSourceCount >= intDestCout Then Exit For
                                     ConvertItem(value, destList.Item(intDestIndex(intSourceCount)), oAppOption)
                                     intSourceCount = intSourceCount + 1
                             End Select
