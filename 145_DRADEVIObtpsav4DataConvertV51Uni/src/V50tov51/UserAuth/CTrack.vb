@@ -35,9 +35,9 @@ Namespace V50tov51.UserAuth
             Dim intCount2 As Integer = 0
 
             With destList
-                ' Nothing is scanned unless intStartIndex is below Count - 1, so a start at the
-                ' last index, or beyond it, returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is scanned unless intStartIndex is below Count, so a start beyond the
+                ' last index returns 0.
+                If intStartIndex < .Count Then
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
