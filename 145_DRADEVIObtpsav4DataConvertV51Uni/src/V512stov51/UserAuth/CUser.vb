@@ -37,7 +37,7 @@ Namespace V512stov51.UserAuth
          Dim intEditCount As Integer = 0
          With destList
             ' Edit 完了ﾘｽﾄ以外を抽出し、顧客変更リストを作成
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                ' Scans from intStartIndex to the last index. With 5 items and a start of 2,
                ' indexes 2, 3 and 4 are checked.
                For intIndex As Integer = intStartIndex To .Count - 1
