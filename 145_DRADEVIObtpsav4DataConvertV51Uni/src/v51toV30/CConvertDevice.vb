@@ -64,7 +64,7 @@ Namespace v51toV30
                     'ユーザー選択がONの場合はデータを設定前にフィルタリング処理を実施
                     Dim _AuthSetting As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting = Nothing
                     ' _AppOption is read here and passed to the user conversion. If it is Nothing,
-                    ' the exception is caught below and Authentication stays half built.
+                    ' the exception is passed on to the caller.
                     Dim _filterFlg As Boolean = _AppOption.BulkFunctionConvertUserSelect
 
                     '認証設定を生成
@@ -87,9 +87,9 @@ Namespace v51toV30
                 Return destMid30
 
             Catch ex As System.Exception
-                ' On any exception the partly filled object is returned. Parts converted before
-                ' the failure stay, later ones are missing, and the caller is not told.
-                Return destMid30
+                ' On any exception the partly filled object is not returned; the exception
+                ' is passed on to the caller.
+                Throw
             End Try
 
         End Function
