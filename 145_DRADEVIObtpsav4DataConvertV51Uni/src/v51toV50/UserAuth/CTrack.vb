@@ -54,9 +54,9 @@ Namespace v51toV50.UserAuth
             Dim intCopyCount As Integer = 0
 
             With destList
-                ' Only runs when at least two entries lie from intStartIndex to the end of
+                ' Only runs when at least one entry lies from intStartIndex to the end of
                 ' destList; otherwise nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects the indexes of destination entries whose edit flag is 2 or 4; these
                     ' are the slots that will be overwritten in place.
                     For i = intStartIndex To .Count - 1
