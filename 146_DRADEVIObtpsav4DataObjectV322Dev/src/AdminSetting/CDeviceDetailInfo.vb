@@ -83,8 +83,8 @@ Public Class CDeviceDetailInfo
 
 #Region "Copy"
     ''' <summary>
-    ''' DeviceGeneralInfo, LoadingOption, ControllerInfList and SupportFunction each go through
-    ''' their own Copy method.
+    ''' DeviceGeneralInfo, LoadingOption, ControllerInfList, SupportFunction and ExtensionFunction
+    ''' each go through their own Copy method.
     ''' </summary>
     Public Function Copy() As CDeviceDetailInfo
         Dim objNew As New CDeviceDetailInfo
@@ -94,7 +94,7 @@ Public Class CDeviceDetailInfo
             .ControllerInfList = ControllerInfList.Copy
             .SupportFunction = SupportFunction.Copy
             If Sensor IsNot Nothing Then .Sensor = Sensor.Copy
-            .ExtensionFunction = ExtensionFunction
+            .ExtensionFunction = ExtensionFunction.Copy
         End With
 
         Return objNew
