@@ -332,7 +332,7 @@ Namespace UserAuth
             record.Append(TrackSetting.ColorPrint.LimitOn & vbTab)
             record.Append(TrackSetting.ColorPrint.Print & vbTab)
             record.Append(TrackSetting.ColorPrint.Limit & vbTab)
-            record.Append(TrackSetting.ColorSend.Send & vbTab)
+            record.Append(TrackSetting.ColorSend.Send)
 
             GetPackageDataRecord = record.ToString
         End Function
