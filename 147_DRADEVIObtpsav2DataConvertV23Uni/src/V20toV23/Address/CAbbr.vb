@@ -64,9 +64,9 @@ Namespace V20toV23.Address
 
 
             With objV23AbbrCollection
-                ' Nothing is written and 0 is returned when intStartIndex is at or beyond the last
-                ' index. With Count = 5, only start indexes 0 to 3 get past this test.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned when intStartIndex is beyond the last
+                ' index. With Count = 5, only start indexes 0 to 4 get past this test.
+                If intStartIndex <= .Count - 1 Then
 
                     ' Records, in list order, the positions of V2.3 entries flagged Modify or Add
                     ' at or after intStartIndex. These are the only slots that will be
@@ -89,11 +89,11 @@ Namespace V20toV23.Address
                                     ' Uses the same filter as CreateCollection, so dropped entries
                                     ' take no slot and the pairing stays consistent with the
                                     ' created collection.
-                                    If IsEnableSendMode(objAbbr) Then
+                                    If IsEnableSendMode(objAbbr) AndAlso intTmp < intCount Then
                                         ' Pairing is by position: the n-th qualifying V2.0 entry
                                         ' overwrites the n-th recorded slot. If more V2.0 entries
-                                        ' qualify than slots were recorded, arrIndex is read past
-                                        ' its end and throws.
+                                        ' qualify than slots were recorded, the extra entries are
+                                        ' not written.
                                         ConvertItem(objAbbr, .Item(arrIndex(intTmp)))
                                         intTmp = intTmp + 1
                                     End If
