@@ -61,12 +61,11 @@ Namespace V20toV23.UserAuth
             ' intMoveCount > 0.
             Dim intAddedDst() As Integer = Nothing
 
-            ' The scan only runs when intStartIndex is below Count - 1. For example, with 5
-            ' entries a start of 3 scans indexes 3 and 4, while a start of 4 scans nothing and the
-            ' method returns 0.
+            ' The scan only runs when intStartIndex is at most Count - 1. For example, with 5
+            ' entries a start of 3 scans indexes 3 and 4, while a start of 4 scans index 4 only.
             With objV23UserCollection
                 ''開始位置がリスト内にあり、リストの空きがある場合
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ''V20で変更されたデータについて、V23データの空きを捜す
                     For i = intStartIndex To .Count - 1
                         ' Entries flagged DEL count as free slots as well as ADD ones, and their
@@ -92,8 +91,8 @@ Namespace V20toV23.UserAuth
                     If intMoveCount > 0 Then
                         ' Qualifying V20 users fill the saved slots in order, the first one into
                         ' intAddedDst(0). If more V20 users are ADD, DEL or
-                        ' CONTROLLED_DATA_SYNCHRO than slots were found, intAddedDst is indexed
-                        ' past its end and an IndexOutOfRangeException is thrown.
+                        ' CONTROLLED_DATA_SYNCHRO than slots were found, the ones left over once
+                        ' every slot is filled are not moved.
                         For Each objV20User As KMToUnity.Device.UserAuth.CUserInfo In objV20UserCollection
                             Select Case objV20User.EditFlag
                                 ' ConvertItem writes into the existing V23 slot object in place,
@@ -104,6 +103,7 @@ Namespace V20toV23.UserAuth
                                     ''追加もしくは制御データ同期データである場合
 
                                     ''データ移動
+                                    If intDstCount >= intMoveCount Then Exit For
                                     ConvertItem(objV20User, .Item(intAddedDst(intDstCount)))
 
                                     ''移動した件数分インクリメント
