@@ -63,9 +63,9 @@ Namespace V23toV20.Address
             With objV20AbbrCollection
 
                 ' RangeCheck
-                If intStartIndex >= (.Count - 1) Then
-                    ' Nothing is overwritten and 0 is returned when the collection has fewer than
-                    ' two items or the start index is at or past the last item.
+                If intStartIndex > (.Count - 1) Then
+                    ' Nothing is overwritten and 0 is returned when the start index is past the
+                    ' last item.
                     Return 0
                 End If
 
@@ -99,7 +99,7 @@ Namespace V23toV20.Address
                                  DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' ネットワークに対応する送信モードか確認
-                                If IsEnableSendMode(objV23Abbr) = True Then
+                                If IsEnableSendMode(objV23Abbr) = True AndAlso intObjectCounter < intAlterCount Then
                                     ' The existing V20 item is updated in place. Any field that
                                     ' ConvertItem does not set keeps its earlier value.
                                     ConvertItem(objV23Abbr, .Item(intAlteredIndex(intObjectCounter)))
