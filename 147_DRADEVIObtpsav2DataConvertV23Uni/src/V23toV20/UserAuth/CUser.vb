@@ -41,9 +41,8 @@ Public Class CUser
 
         Dim intNum As Integer = 0
         With objV20UserCollection
-            ' Returns 0 and leaves the target untouched unless intStartIndex is below Count - 1,
-            ' so a start index on the last record converts nothing.
-            If intStartIndex < .Count - 1 Then
+            ' Returns 0 and leaves the target untouched unless intStartIndex is at most Count - 1.
+            If intStartIndex <= .Count - 1 Then
                 For intLoopCounter1 = intStartIndex To .Count - 1
                     Select Case .Item(intLoopCounter1).EditFlag
                         Case DataObject.Device.Common.CEnumDefine.EEditFlag.Modified, DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -63,9 +62,8 @@ Public Class CUser
                     For Each objV23User As DataObjectV23.Device.UserAuth.CUserInfo In objV23UserCollection
                         Select Case objV23User.EditFlag
                             Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' More qualifying source users than collected slots makes
-                                ' intTmp(intNum) throw IndexOutOfRangeException partway through,
-                                ' after the earlier slots are already overwritten.
+                                ' Qualifying source users beyond the collected slots are not moved.
+                                If intNum >= intCount Then Exit For
                                 ConvertItem(objV23User, .Item(intTmp(intNum)))
                                 intNum = intNum + 1
                             Case Else
