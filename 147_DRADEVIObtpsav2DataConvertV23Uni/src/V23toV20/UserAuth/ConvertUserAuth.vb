@@ -210,12 +210,12 @@ Namespace V23toV20.UserAuth
             Dim intDestinationIndex As Integer = 0
 
             Dim objV23Track As DataObjectV23.Device.UserAuth.CTrackInfo
-            ' A start index qualifies only if it is strictly below the last index. With Count 5,
-            ' start 3 scans 3 and 4. Start 4, or any start on an empty collection, moves nothing
-            ' and returns 0.
+            ' A start index qualifies if it is not beyond the last index. With Count 5,
+            ' start 3 scans 3 and 4, and start 4 scans 4 only. Any start on an empty collection
+            ' moves nothing and returns 0.
             With (objV20TrackCollection)
                 'コピー指定Indexがコレクションの数を超えていない場合
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
 
                     'コピー先のIndex情報を配列に格納
                     For sngIndex = intStartIndex To .Count - 1
