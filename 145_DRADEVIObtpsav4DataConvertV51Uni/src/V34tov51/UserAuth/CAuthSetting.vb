@@ -188,6 +188,8 @@ Public Class CAuthSetting
                             .EnablePrint2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -197,6 +199,8 @@ Public Class CAuthSetting
                             .EnablePrintSend2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnablePrintSend2 = "BlackOnly"
+                        Else
+                            .EnablePrintSend2 = "Off"
                         End If
                     Else
                         .EnablePrintSend2 = "Off"
@@ -217,6 +221,8 @@ Public Class CAuthSetting
                             .EnableCopy2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
