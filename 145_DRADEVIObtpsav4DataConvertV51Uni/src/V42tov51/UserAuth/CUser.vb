@@ -40,8 +40,8 @@ Namespace V42tov51.UserAuth
             intDestCout = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at most the last index of destList.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Delete and Unchange fall out of the Select and are recorded as free
                         ' slots. Every other flag skips the slot.
