@@ -55,9 +55,9 @@ Namespace V50tov51.Address
             Dim _aCAbbr As DataObjectV50.Device.Address.CAbbr
 
             With destList
-                ' Nothing is scanned unless intStartIndex is below the last index, Count - 1;
+                ' Nothing is scanned unless intStartIndex is at most the last index, Count - 1;
                 ' otherwise the result is 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' A slot counts as free when its EditFlag is Delete or NotSet. Example: Count
                     ' 10, intStartIndex 3 and free slots at 5 and 8 give intTargetIndex = {5, 8}.
                     For intIndex = intStartIndex To .Count - 1
@@ -84,7 +84,7 @@ Namespace V50tov51.Address
                                     ' Entries with an unsupported send mode are skipped without
                                     ' using a slot, so slots fill in source order. With {5, 8},
                                     ' the first two eligible entries go to 5 and then 8.
-                                    If IsEnableSendMode(_aCAbbr) Then
+                                    If IsEnableSendMode(_aCAbbr) AndAlso intMoveCount < intCount Then
                                         ConvertItem(_aCAbbr, .Item(intTargetIndex(intMoveCount)))
                                         intMoveCount += 1
                                     End If
