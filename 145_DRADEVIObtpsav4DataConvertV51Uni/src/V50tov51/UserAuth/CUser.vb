@@ -54,9 +54,8 @@ Public Class CUser
         Dim listIndex As Integer
         Dim sourceItem As DataObjectV50.Device.UserAuth.CUserInfo
 
-        ' Returns 0 without scanning when the start index is at or after the last entry, so a lone
-        ' last entry is never a target.
-        If intStartIndex >= destList.Count - 1 Then
+        ' Returns 0 without scanning when the start index is past the last entry.
+        If intStartIndex > destList.Count - 1 Then
             Return targetListCount
         End If
         ' Collects, in list order, the indexes of target entries flagged Modify or Erase; only
@@ -89,6 +88,7 @@ Public Class CUser
 
                     ' The converted values are written into the existing destination object, so
                     ' the return value is not needed here.
+                    If listIndex >= targetListCount Then Exit For
                     ConvertItem(sourceItem, destList(targetListIndex(listIndex)), oAppOption)
 
                     listIndex += 1
