@@ -29,9 +29,9 @@ Namespace v51toV30.UserAuth
             Dim intNo As Integer = 0
             Dim aryListIndexNotNewFlag() As Integer = Nothing
             With destList
-                ' Nothing is scanned when intStartIndex is the last index or beyond it. In that
+                ' Nothing is scanned when intStartIndex is beyond the last index. In that
                 ' case the method returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in ascending order, the indices of destination entries flagged
                     ' ADDED or MODIFIED from intStartIndex onward. The array grows by one for each
                     ' match.
@@ -54,6 +54,7 @@ Namespace v51toV30.UserAuth
                                     v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination entry is refilled rather than
                                     ' replaced.
+                                    If intNo >= intAddCount Then Exit For
                                     ConvertItem(sourceItem, .Item(aryListIndexNotNewFlag(intNo)))
                                     intNo += 1
                             End Select
