@@ -50,9 +50,9 @@ Namespace v51toV31.Address
             Dim count As Integer = 0
 
             With destList
-                ' When intStartIndex is not below .Count - 1, nothing is scanned and 0 is
-                ' returned. Example: with Count 5 and start 4, the result is 0.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is beyond .Count - 1, nothing is scanned and 0 is
+                ' returned. Example: with Count 5 and start 5, the result is 0.
+                If intStartIndex <= .Count - 1 Then
                     Dim i As Integer
 
                     For i = intStartIndex To .Count - 1
@@ -73,11 +73,10 @@ Namespace v51toV31.Address
                                 ' eCreate entries qualify as well, so new v5.0 entries take an
                                 ' existing slot instead of being added.
                                 Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(source) Then  'v5.0 Send mode check.
-                                        ' Qualifying sources must not outnumber the slots, or
-                                        ' arrIndex(MoveCount) throws IndexOutOfRangeException.
+                                    If IsEnableSendMode(source) AndAlso MoveCount < count Then  'v5.0 Send mode check.
+                                        ' Qualifying sources beyond the slots are not written.
                                         ' Example: with slots at 2 and 4, a third qualifying
-                                        ' source throws.
+                                        ' source is skipped.
                                         ConvertItem(source, .Item(arrIndex(MoveCount)))
                                         MoveCount += 1
                                     End If
