@@ -36,7 +36,7 @@ Namespace v51toV34.Address
       Dim j As Integer = 0
       With destList
         ' 後方（更新データ）のIndexを取得
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           ' Only positions are collected here. For example, flags Add, other, Change at items 5, 6
           ' and 7 give intTargetIdx = {5, 7}.
           For i = intStartIndex To .Count - 1
@@ -61,9 +61,8 @@ Namespace v51toV34.Address
                    EnracDevice.Common.CEnumDefine.EEditFlag.Registered
                   ' This is the same send-mode filter as CreateCollection, so a skipped source
                   ' does not use up a slot.
-                  If IsEnableSendMode(source) = True Then
-                    ' There must be no more qualifying sources than collected slots. One more
-                    ' would index past intTargetIdx and throw.
+                  If IsEnableSendMode(source) = True AndAlso j < intTargetCnt Then
+                    ' Qualifying sources beyond the collected slots are not written.
                     ConvertItem(source, .Item(intTargetIdx(j)))
                     j += 1
                   End If
