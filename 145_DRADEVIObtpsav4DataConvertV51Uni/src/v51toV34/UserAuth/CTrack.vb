@@ -54,9 +54,9 @@ Public Class CTrack
         Dim index As Integer=0
 
         With destList
-            ' Slots are collected only while intStartIndex is below the last index. Otherwise
+            ' Slots are collected only while intStartIndex is at most the last index. Otherwise
             ' nothing is overwritten and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
                         Case V34DA.Device.Common.CEnumDefine.EEditFlag.Deleted	' 削除
@@ -79,10 +79,10 @@ Public Class CTrack
                                 V51DA.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                 V51DA.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                ' There must be no more such source items than iCheckbox, or
-                                ' removeIndex(i) raises IndexOutOfRangeException. The slot is
-                                ' overwritten in place, so its EditFlag is replaced by the one
+                                ' Such source items beyond iCheckbox slots are not moved. The slot
+                                ' is overwritten in place, so its EditFlag is replaced by the one
                                 ' derived from the source.
+                                If i >= iCheckbox Then Exit For
                                 CTrack.ConvertItem(objInfo, destList.Item(removeIndex(i)))
                                 i = i + 1
                                 ' コピー済みデータをスキップさせる
