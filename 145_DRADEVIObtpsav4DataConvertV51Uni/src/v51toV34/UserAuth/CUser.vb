@@ -40,8 +40,8 @@ Public Class CUser
 		Dim intIndex As Integer = 0
 		Dim intMoveCount As Integer = 0
 		With destList
-			' When intStartIndex is not less than Count - 1, nothing is moved and 0 is returned.
-			If intStartIndex < .Count - 1 Then
+			' When intStartIndex is beyond Count - 1, nothing is moved and 0 is returned.
+			If intStartIndex <= .Count - 1 Then
 				' 移動先で、更新/新規追加の項目を検索
 				For intDestIndex As Integer = intStartIndex To .Count - 1
 					Select Case .Item(intDestIndex).EditFlag
@@ -59,13 +59,14 @@ Public Class CUser
 					For Each sourceItem As DataObjectV51.Device.UserAuth.CUserInfo In sourceList
 						' Source entries flagged NEW are skipped. The others fill the collected
 						' slots in order, so with slots at 2 and 5 the first matching source entry
-						' overwrites item 2 and the second overwrites item 5. The number of
-						' matching source entries must not exceed the number of slots.
+						' overwrites item 2 and the second overwrites item 5. Matching source
+						' entries beyond the slots are not moved.
 						Select Case sourceItem.EditFlag
 							Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' 転送
+								If intMoveCount >= intIndex Then Exit For
 								ConvertItem(sourceItem, .Item(intDestIndexList(intMoveCount)), oAppOption)
 								intMoveCount += 1
 						End Select
