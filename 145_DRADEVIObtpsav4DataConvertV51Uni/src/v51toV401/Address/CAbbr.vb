@@ -60,9 +60,9 @@ Namespace v51toV401.Address
             Dim iSourceIndex As Integer = 0
 
             With destList
-                ' When intStartIndex is Count - 1 or larger, nothing is collected and 0 is
+                ' When intStartIndex is larger than Count - 1, nothing is collected and 0 is
                 ' returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     'destlist（コレクションデータ）に対する差分のインデックスを求める
                     'UserData内にあるデータのリストを作って置く
                     For i = intStartIndex To (.Count - 1)
@@ -94,7 +94,7 @@ Namespace v51toV401.Address
                                     ' the first goes to intDestIndex(0), the second to
                                     ' intDestIndex(1), and so on. Entries rejected here do not use
                                     ' up a slot.
-                                    If (IsEnableSendMode(sourceItem)) Then
+                                    If (IsEnableSendMode(sourceItem)) AndAlso iSourceIndex < iDestIndex Then
 
                                         ''V401:eFAX_IP_PHONE・・・Fax、VoIP Fax・・・・FaxIPFaxModeへ
                                         ''V401:eIFAX・・・ ・・・IFaxModeへ
