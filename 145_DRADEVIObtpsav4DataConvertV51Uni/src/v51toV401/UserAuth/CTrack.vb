@@ -34,9 +34,8 @@ Namespace v51toV401.UserAuth
             Dim index As Integer = 0
             Dim index2 As Integer = 0
             With destList
-                ' Nothing is replaced when intStartIndex is at or past the last index, so a start
-                ' on the final entry also returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is replaced when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     ' Collects, in order, the indexes of destination entries flagged Added or
                     ' Updated; these are the only slots that may be overwritten.
                     For count = intStartIndex To .Count - 1 Step +1
@@ -50,14 +49,14 @@ Namespace v51toV401.UserAuth
                     Next count
                     If index > 0 Then
                         ' The n-th source entry flagged None, Added or Updated overwrites the n-th
-                        ' collected slot. Source entries with any other flag consume no slot. The
-                        ' number of such source entries must not exceed the number of collected
-                        ' slots.
+                        ' collected slot. Source entries with any other flag consume no slot. Such
+                        ' source entries beyond the collected slots are not moved.
                         For Each sourceData As V51DataObj.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceData.EditFlag
                                 Case V51DataObj.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      V51DataObj.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      V51DataObj.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If index2 >= index Then Exit For
                                     ConvertItem(sourceData, .Item(destIndexList(index2)))
                                     index2 += 1
                             End Select
