@@ -46,9 +46,9 @@ Namespace v51toV401.UserAuth
             dataCount = 0
 
             Dim counter As Integer = 0
-            ' Slots are only searched when intStartIndex is before the last destination index.
+            ' Slots are only searched when intStartIndex is at most the last destination index.
             ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     ' This collects, in ascending order, the indexes of Deleted or Invalid entries
                     ' from intStartIndex onward. These are the only slots that may be written
@@ -73,6 +73,7 @@ Namespace v51toV401.UserAuth
                                 Case BizDeviceV51.Common.CEnumDefine.EEditFlag.Appended, _
                                     BizDeviceV51.Common.CEnumDefine.EEditFlag.Registered, _
                                 BizDeviceV51.Common.CEnumDefine.EEditFlag.Modified
+                                    If counter >= dataCount Then Exit For
                                     ConvertItem(orgItem, destList.Item(delIndex(counter)), oAppOption)
                                     counter += 1
                             End Select
