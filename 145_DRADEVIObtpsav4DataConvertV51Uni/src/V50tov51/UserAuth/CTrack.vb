@@ -64,8 +64,8 @@ Namespace V50tov51.UserAuth
                             End Select
 
                             ' The nth qualifying source item always goes to the nth collected
-                            ' slot. There must not be more qualifying source items than slots, or
-                            ' the intArrayNumber lookup goes out of range.
+                            ' slot. Qualifying source items beyond the slots are not moved.
+                            If intCount2 >= intCount Then Exit For
                             ConvertItem(srcItem, .Item(intArrayNumber(intCount2)))
                             intCount2 += 1
                         Next
