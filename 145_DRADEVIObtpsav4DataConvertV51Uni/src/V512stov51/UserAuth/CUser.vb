@@ -53,8 +53,7 @@ Namespace V512stov51.UserAuth
 
                ' 顧客変更リストから編集を行う
                If intListCount > 0 Then
-                  ' There must be no more edited source items than collected slots. An extra one
-                  ' indexes past arrListEditData and throws.
+                  ' Edited source items beyond the collected slots are not moved.
                   For Each dataItem As DataObjectV512s.Device.UserAuth.CUserInfo In sourceList
                      Select Case dataItem.EditFlag
                         Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -62,6 +61,7 @@ Namespace V512stov51.UserAuth
                         DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                            ' The destination item is filled in place, so the returned reference is
                            ' not needed here.
+                           If intEditCount >= intListCount Then Exit For
                            ConvertItem(dataItem, .Item(arrListEditData(intEditCount)))
                            intEditCount += 1
                      End Select
