@@ -72,13 +72,14 @@ Namespace v51toV50.UserAuth
 
                     If intActionCount > 0 Then
                         ' Each source entry flagged 0, 1 or 3 takes the next collected slot in
-                        ' order, so the source must not hold more such entries than slots were
-                        ' found. For example, destList of 5, start 1, flags 2,0,4,4 at indexes 1
+                        ' order; such entries beyond the slots found are not moved. For example,
+                        ' destList of 5, start 1, flags 2,0,4,4 at indexes 1
                         ' to 4 give slots 1, 3, 4; source flags 1,2,3 write source entries 0 and 2
                         ' into destination 1 and 3 and return 2.
                         For Each srcItem As SrcUserAuth.CTrackInfo In sourceList
                             Select Case srcItem.EditFlag
                                 Case CType(0, SrcEnum.EEditFlag), CType(1, SrcEnum.EEditFlag), CType(3, SrcEnum.EEditFlag)
+                                    If intCopyCount >= intActionCount Then Exit For
                                     ConvertItem(srcItem, .Item(arrIndex(intCopyCount)), oAppOption)
                                     intCopyCount += 1
 
