@@ -48,8 +48,8 @@ Public Class CTrack
                 Next
 
                 If intCount > 0 Then
-                    ' Relies on there being no more flagged V20 records than entries in
-                    ' intCollect, because each one takes the next collected index.
+                    ' Each flagged V20 record takes the next collected index; those beyond
+                    ' intCollect are not merged.
                     For Each objV20Track As DataObjectV2.Device.UserAuth.CTrackInfo In objV20TrackCollection
                         Select Case objV20Track.EditFlag
                             Case DataObjectV2.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -58,6 +58,7 @@ Public Class CTrack
 
                                 ' Converts into the existing V23 object, so the item keeps its
                                 ' place in the collection.
+                                If intFormCount >= intCount Then Exit For
                                 Call ConvertItem(objV20Track, .Item(intCollect(intFormCount)))
                                 intFormCount += 1
                         End Select
