@@ -244,9 +244,8 @@ Namespace V23toV20.UserAuth
                         ' Second pass: each V23 track flagged BLANK, Use or Delete fills the next
                         ' collected slot in order. Other flags are skipped and use no slot.
                         ' Continuing the example, V23 flags Use, Create, Delete fill slots 1 and
-                        ' 2, and 2 is returned. Eligible source tracks must not outnumber the
-                        ' collected slots, because arrCopyBufferIndex holds only intCopyIndex
-                        ' entries.
+                        ' 2, and 2 is returned. Eligible source tracks beyond the collected slots
+                        ' are not moved.
                         For Each objV23Track In objV23TrackCollection
                             Select Case objV23Track.EditFlag
                                 'D1.2.V23の編集フラグが”0：Blank” ”1：Entry Use” または
@@ -259,6 +258,7 @@ Namespace V23toV20.UserAuth
                                     ' becomes the source flag, so the slot no longer reads Modify
                                     ' or Lock. Its TrackCounter is kept when the source track has
                                     ' none.
+                                    If intDestinationIndex >= intCopyIndex Then Exit For
                                     ConvertItem _
                                         (objV23Track, objV20TrackCollection(arrCopyBufferIndex(intDestinationIndex)))
 
