@@ -87,8 +87,9 @@ Namespace AdminSetting
         'コピーメソッド
         Public Function Copy() As CDeviceDetailInfo
 
-            ' DeviceGeneralInfo, LoadingOption, ControllerInfList and SupportFunction are copied
-            ' through their own Copy methods. Writing Me. or leaving it out means the same here.
+            ' DeviceGeneralInfo, LoadingOption, ControllerInfList, SupportFunction and
+            ' ExtensionFunction are copied through their own Copy methods. Writing Me. or leaving
+            ' it out means the same here.
             Dim objNew As New CDeviceDetailInfo()
             With objNew
                 .DeviceGeneralInfo = Me.DeviceGeneralInfo.Copy()
@@ -96,7 +97,7 @@ Namespace AdminSetting
                 .ControllerInfList = ControllerInfList.Copy()
                 .SupportFunction = SupportFunction.Copy()
                 If Sensor IsNot Nothing Then .Sensor = Sensor.Copy()
-                .ExtensionFunction = ExtensionFunction
+                .ExtensionFunction = ExtensionFunction.Copy()
             End With
             Return objNew
 
