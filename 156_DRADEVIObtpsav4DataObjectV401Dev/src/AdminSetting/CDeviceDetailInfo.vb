@@ -106,7 +106,7 @@ Public Class CDeviceDetailInfo
             .ControllerInfList = Me.ControllerInfList.Copy()
             .SupportFunction = Me.SupportFunction.Copy()
             If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy()
-            .ExtensionFunction = Me.ExtensionFunction
+            .ExtensionFunction = Me.ExtensionFunction.Copy()
         End With
         Return objCopy
     End Function
