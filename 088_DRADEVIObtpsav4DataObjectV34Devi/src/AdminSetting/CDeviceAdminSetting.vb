@@ -112,7 +112,7 @@ Namespace AdminSetting
                 .ControllerInfList = Me.ControllerInfList.Copy
                 .SupportFunction = Me.SupportFunction.Copy
                 If Me.Sensor IsNot Nothing Then .Sensor = Me.Sensor.Copy
-                .ExtensionFunction = Me.ExtensionFunction
+                .ExtensionFunction = Me.ExtensionFunction.Copy
             End With
 
             Return copyClass
