@@ -84,4 +84,13 @@ Public Class V23ConvertTests
         Assert.Equal({"Sales", "Office fax", "Scans"}, (From a As V20.Address.CAbbr In back Select a.Name).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub MoveCollectionIntoV23FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One V2.3 slot, the start on it: the first of the two added V2.0 users fills it.
+        Dim users As New V23.UserAuth.CUserInfoCollection
+        users.Add(New V23.UserAuth.CUserInfo With {.EditFlag = V23.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V20toV23.UserAuth.CUser.MoveCollection(NewV20Data().Authentication.UserCollection, users, 0))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
 End Class

@@ -70,4 +70,18 @@ Public Class V51ConvertTests
         Assert.True(allowed.IsEnablePrint)
     End Sub
 
+    <Fact>
+    Public Sub MoveCollectionIntoV30FillsAStartOnTheLastSlotAndAFailedStepDownIsPassedOn()
+        ' One V3.0 slot, the start on it: the first of the two added V5.1 users fills it.
+        Dim v51Data As V51.CDeviceData = NewV51Data()
+        Dim users As New V30.UserAuth.CUserInfoCollection
+        users.Add(New V30.UserAuth.CUserInfo With {.EditFlag = V30.Common.CEnumDefine.EEditFlag.Deleted})
+        Assert.Equal(1, v51toV30.UserAuth.CUser.MoveCollection(v51Data.Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+
+        ' Authentication without its auth setting: the V3.0 data is not returned as if converted.
+        v51Data.Authentication.AuthSetting = Nothing
+        Assert.ThrowsAny(Of Exception)(Function() v51toV30.CConvertDevice.DataDataToV30(v51Data, New CAppOption))
+    End Sub
+
 End Class
