@@ -254,14 +254,14 @@ Namespace SdkLibV53.ComSequence
                 System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             ' Failures above this Try return straight away. The Finally cleanup (unlock, logout,
             ' log footer, logger close) therefore runs only once this point is reached.
             Try
+
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
 
                 ' Taken inside the Try so the Finally always calls ExitDeviceLock, also when
                 ' taking the lock failed. ChangeBoxTypeToPublic sends m_LockKey with each request.
