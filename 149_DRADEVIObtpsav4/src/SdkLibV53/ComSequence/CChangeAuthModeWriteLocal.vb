@@ -118,6 +118,8 @@ Namespace SdkLibV53.ComSequence
 
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             '処理対象の装置をコピーする
