@@ -243,12 +243,16 @@ Namespace SdkLibV53.ComSequence
 
             If Not Connect(m_DeviceManagementInfo) Then
                 LastError = ESDKLIBERROR.CONNECT
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             RaiseEvent NextProgress(30)
             'ログインシーケンス
             If Not Login() Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False
             End If
             ' A nonzero wait pauses that many milliseconds. The same wait follows unlock and
@@ -257,14 +261,13 @@ Namespace SdkLibV53.ComSequence
                 Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-            ' Only exits from inside this Try reach the Finally. Failures in connect, login or
-            ' support-function retrieval return without unlocking, logging out, writing the footer
-            ' or closing the log.
+            ' Only exits from inside this Try reach the Finally. Failures in connect or login
+            ' return without unlocking or logging out; they only write the footer and close the log.
             Try
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
 
                 '５ デバイスをロックします。
                 If Not EnterDeviceLock() Then
