@@ -19,7 +19,8 @@ Public Class CConvertUtil
         target.AccessLimitOn = source.AccessLimitOn
 
         ' The permission entries are rebuilt in the backup types, one new object per entry.
-        target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
+        Dim permissionList As DRADEVIO.bt.psa.v4.BackupV53.MfpData.DeviceManagement.CAccessPermissionCollection = convertAccessPermessionList(source.AccessPermissionList)
+        If permissionList IsNot Nothing Then target.AccessPermissionList = permissionList.Copy()
 
         '変換元にはAdminIDがないためコピーソースに含まれない
         target.AdminInfo.Password = source.AdminInfo.Password
