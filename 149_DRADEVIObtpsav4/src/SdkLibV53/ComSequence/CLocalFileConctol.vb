@@ -421,6 +421,10 @@ Public Class CLocalFileConctol
     Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As DataObjectV53.CDevice
         Dim loadCon As BackupV53.CCommonBackupContainer = BackupV53.CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
 
+        If loadCon Is Nothing Then
+            Return Nothing
+        End If
+
         ' The first MFP entry of the loaded container is returned directly, without calling Copy.
         Return loadCon.MfpDataList(0).IntegratedMfpData.Device
 
