@@ -227,7 +227,6 @@ Namespace SdkLibV53.Logger
             Else
                 resourceCode = sRootNamespace & "." & target.Name
             End If
-            resourceCode = sRootNamespace & "." & target.Name
             Dim resource As String = CResourceUtility.GetResource(resourceCode)
             Return resource
         End Function
