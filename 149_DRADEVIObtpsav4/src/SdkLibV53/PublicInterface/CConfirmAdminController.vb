@@ -46,10 +46,11 @@ Namespace SdkLibV53.PublicInterface
         ''' <remarks></remarks>
         Public Sub Execute()
 
-            Dim _Progress As New FCommonProgress
-            _Progress.ComExecutable = Me.m_ComExecutable
-            Application.DoEvents()
-            _Progress.ShowDialog()
+            Using _Progress As New FCommonProgress
+                _Progress.ComExecutable = Me.m_ComExecutable
+                Application.DoEvents()
+                _Progress.ShowDialog()
+            End Using
         End Sub
 
         ''' <summary>
