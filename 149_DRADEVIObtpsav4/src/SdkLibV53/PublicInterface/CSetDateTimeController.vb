@@ -51,10 +51,11 @@ Namespace SdkLibV53.PublicInterface
         ''' <remarks></remarks>
         Public Sub Execute()
 
-            Dim _Progress As New FCommonProgress
-            _Progress.ComExecutable = Me.m_ComExecutable
-            Application.DoEvents()
-            _Progress.ShowDialog(m_ParentForm)
+            Using _Progress As New FCommonProgress
+                _Progress.ComExecutable = Me.m_ComExecutable
+                Application.DoEvents()
+                _Progress.ShowDialog(m_ParentForm)
+            End Using
 
         End Sub
 
