@@ -119,23 +119,24 @@ Namespace SdkLibV53.ComSequence
             'ログイン
             If Not Me.Login() Then
                 LastError = ESDKLIBERROR.LOGIN
+                myLogger.LogFooter(CResourceUtility.GetResourceMessage("Common.Complete.Error"))
+                myLogger.Close()
                 Return False    '処理中断
             End If
             If AFTER_LOGIN_WAIT <> 0 Then
                 System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
-            '各種デバイス情報取得SetSupportFunction
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False    '処理中断
-            End If
 
             'デバイスロック
             Try
+                '各種デバイス情報取得SetSupportFunction
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False    '処理中断
+                End If
 
-                ' Failures before this point return outside the Try, so the Finally (unlock,
-                ' logout, log footer, restore info) does not run for connect, login or
-                ' support-function errors.
+                ' Failures before this Try return outside it, so the Finally (unlock, logout,
+                ' log footer, restore info) does not run for connect or login errors.
                 If Not (Me.EnterDeviceLock) Then
                     LastError = ESDKLIBERROR.DEVICE_LOCK
                     Return False
@@ -617,9 +618,9 @@ Namespace SdkLibV53.ComSequence
                         If (userIndexTable.Contains(boxInfo.ServerName)) Then
                             '取得したUserIndexを元に処理
                             ServerIndex = Convert.ToInt16(userIndexTable.Item(boxInfo.ServerName))
-                            boxChangeOwnerReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, boxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), boxInfo.BoxID)
+                            boxChangeOwnerReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), boxInfo.BoxID)
                         Else
-                            boxChangeOwnerReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, boxInfo.CreateInf.UserName, "", boxInfo.BoxID)
+                            boxChangeOwnerReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), "", boxInfo.BoxID)
                         End If
 
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", boxChangeOwnerReq)
