@@ -195,10 +195,10 @@ Namespace SdkLibV53.ComSequence
                         ''インデックスにサーバがない場合でもデフォルトでユーザ名だけで委託変更する。
                         If BoxServerHash.Contains(oUserBoxList(i).ServerName) Then
                             serverIndex = Convert.ToInt16(BoxServerHash(oUserBoxList(i).ServerName))
-                            xMlReQ = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList(i).CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString()), oUserBoxList(i).BoxID)
+                            xMlReQ = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList(i).CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString()), oUserBoxList(i).BoxID)
 
                         Else
-                            xMlReQ = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList(i).CreateInf.UserName, "", oUserBoxList(i).BoxID)
+                            xMlReQ = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList(i).CreateInf.UserName), "", oUserBoxList(i).BoxID)
                         End If
                         myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_In", xMlReQ)
 
