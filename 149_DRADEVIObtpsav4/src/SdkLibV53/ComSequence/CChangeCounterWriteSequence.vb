@@ -642,11 +642,11 @@ Namespace SdkLibV53.ComSequence
                         If oServerIndexHashTable.Contains(oUserBoxList(i).ServerName) Then
                             ServerIndexes = Convert.ToInt16(oServerIndexHashTable(oUserBoxList(i).ServerName))
                             sreq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _
-                                                                                                                oUserBoxList(i).CreateInf.UserName, _
+                                                                                                                System.Security.SecurityElement.Escape(oUserBoxList(i).CreateInf.UserName), _
                                                                                                                 String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndexes.ToString), _
                                                                                                                 oUserBoxList(i).BoxID)
                         Else
-                            sreq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList(i).CreateInf.UserName, "", oUserBoxList(i).BoxID)
+                            sreq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList(i).CreateInf.UserName), "", oUserBoxList(i).BoxID)
                         End If
 
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", sreq)
