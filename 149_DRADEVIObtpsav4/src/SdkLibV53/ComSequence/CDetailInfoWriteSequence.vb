@@ -831,7 +831,7 @@ Public Class CDetailInfoWriteSequence
                 If Not Me.WritePublicUser Then
                     '	（#6）SetPublicUser
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
-
+                    Return False
                 End If
             End If
 
@@ -1868,13 +1868,15 @@ WRITE_PROGRAM_PAGE_NAME:
 
                 ' 書き込み時間がタイムアウトだと判断した場合、処理を終了
                 If Me.m_CountDownValue <= 0 Then
+                    Me.m_PackageWriteResult = False
                     Exit For
                 End If
 
                 System.Threading.Thread.Sleep(3000)
             Next
 
-            ' The result is whatever the callbacks accumulated into m_PackageWriteResult.
+            ' The result is whatever the callbacks accumulated into m_PackageWriteResult, or False
+            ' after a timeout.
             WriteAddressDataByPackage = Me.m_PackageWriteResult
 
         Catch ex As Exception
@@ -2103,7 +2105,7 @@ WRITE_PROGRAM_PAGE_NAME:
                 Else
                     '	（#6）SetPublicUser
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
-
+                    Return False
                 End If
             End If
 
