@@ -33,8 +33,9 @@ Namespace SdkLibV53.ExecutableTask
         Private m_LogFileName As String
 
         ''' <summary>
-        ''' Set only by the Finally block of LoadDeviceInfo, and only when LastError is not
-        ''' NO_ERROR. The authentication checks in Execute report through FaultStatus instead.
+        ''' Set by LoadDeviceInfo: to Other when an exception is caught, and by its Finally block
+        ''' when LastError is not NO_ERROR. The authentication checks in Execute report through
+        ''' FaultStatus instead.
         ''' </summary>
         Private m_ErrorCode As IExecutableTask.EErrorCode
 
@@ -184,6 +185,7 @@ Namespace SdkLibV53.ExecutableTask
                         ' parent form is re-enabled.
                         progressSuspend()
                         If __FCommunicationSetting.ShowDialog(m_Parent) = DialogResult.Cancel Then
+                            __FCommunicationSetting.Dispose()
                             progressResume()
                             LastError = ESDKLIBERROR.USER_CANCEL
                             Return False
@@ -192,6 +194,7 @@ Namespace SdkLibV53.ExecutableTask
                         ' The dialog may return edited management info. It must replace the
                         ' current one before reconnecting, so the new password is used.
                         m_DeviceManagementInfo = __FCommunicationSetting.DeviceManagementInfoData
+                        __FCommunicationSetting.Dispose()
                         If Not (Connect(m_DeviceManagementInfo)) Then
                             LastError = ESDKLIBERROR.CONNECT
                             Return False
@@ -220,6 +223,7 @@ Namespace SdkLibV53.ExecutableTask
                     If resultDialog = Windows.Forms.DialogResult.Yes Then
                         m_DeviceManagementInfo.OpenApiInfo.ConfirmedSsl = True
                     Else
+                        f.Dispose()
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
@@ -237,6 +241,7 @@ Namespace SdkLibV53.ExecutableTask
                     Ffssl.GroupName = m_DeviceManagementInfo.GroupName
                     Ffssl.ModelName = m_DeviceManagementInfo.ModelName
                     Dim resultDialog As DialogResult = Ffssl.ShowDialog(m_Parent)
+                    Ffssl.Dispose()
                     If resultDialog <> Windows.Forms.DialogResult.OK Then
                         progressResume()
                         LastError = ESDKLIBERROR.USER_CANCEL
@@ -354,6 +359,7 @@ Namespace SdkLibV53.ExecutableTask
                 Return True
 
             Catch ex As System.Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.Other
 
             Finally
 
