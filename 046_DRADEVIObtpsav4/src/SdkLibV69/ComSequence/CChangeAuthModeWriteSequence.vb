@@ -639,7 +639,7 @@ Namespace SdkLibV69.ComSequence
                                     & "<BoxInfo>" _
                                     & "<BoxID>{4}</BoxID>" _
                                     & "</BoxInfo>" _
-                                    & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oBoxInfo.BoxID)
+                                    & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oBoxInfo.BoxID)
                         Else
                             SendReq = String.Format("<AppReqChangeUserBoxOwner>" _
                                     & "<OperatorInfo>" _
@@ -654,7 +654,7 @@ Namespace SdkLibV69.ComSequence
                                     & "<BoxInfo>" _
                                     & "<BoxID>{4}</BoxID>" _
                                     & "</BoxInfo>" _
-                                    & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, "", oBoxInfo.BoxID)
+                                    & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), "", oBoxInfo.BoxID)
                         End If
 
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", SendReq)
