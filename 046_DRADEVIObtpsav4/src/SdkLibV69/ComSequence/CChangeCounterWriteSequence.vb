@@ -518,11 +518,11 @@ Public Class CChangeCounterWriteSequence
                     If HashTable.Contains(boxVal.ServerName) Then
                         ServerIndex = Convert.ToInt16(HashTable(boxVal.ServerName))
                         reqParam = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-                                m_AuthKey, m_LockKey, boxVal.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), boxVal.BoxID)
+                                m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(boxVal.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), boxVal.BoxID)
 
                     Else
                         reqParam = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-                                 m_AuthKey, m_LockKey, boxVal.CreateInf.UserName, "", boxVal.BoxID)
+                                 m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(boxVal.CreateInf.UserName), "", boxVal.BoxID)
                     End If
                     myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", reqParam)
                     response = m_Req.Request("AppReqChangeUserBoxOwner", RangeCheckIgnoreType, RangeCheckIgnoreWaitTime, reqParam)
