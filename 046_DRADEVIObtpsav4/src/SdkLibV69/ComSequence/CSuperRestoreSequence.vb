@@ -213,7 +213,7 @@ Namespace SdkLibV69.ComSequence
                             serverIndex = Convert.ToInt16(AIDict(oUserBoxList.Item(iIndex).ServerName))
                             REQ = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                 m_AuthKey, m_LockKey, _
-                                oUserBoxList.Item(iIndex).CreateInf.UserName, _
+                                System.Security.SecurityElement.Escape(oUserBoxList.Item(iIndex).CreateInf.UserName), _
                                 String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString()), _
                                 oUserBoxList.Item(iIndex).BoxID)
                         Else
@@ -222,7 +222,7 @@ Namespace SdkLibV69.ComSequence
                             ' than sending an empty one.
                             REQ = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                 m_AuthKey, m_LockKey, _
-                                oUserBoxList.Item(iIndex).CreateInf.UserName, _
+                                System.Security.SecurityElement.Escape(oUserBoxList.Item(iIndex).CreateInf.UserName), _
                                 "", _
                                 oUserBoxList.Item(iIndex).BoxID)
                         End If
