@@ -686,7 +686,7 @@ Namespace SdkLibV422.ComSequence
                     ' The attribute match is exact and case-sensitive.
                     If boxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                         'リクエストの生成
-                        sRequest = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{3}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, boxInfo.CreateInf.UserName, boxInfo.BoxID)
+                        sRequest = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{3}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), boxInfo.BoxID)
                         Me.myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", sRequest)
                         sResponse = Me.m_Req.Request("AppReqChangeUserBoxOwner", datasize, socket_timeout, sRequest)
                         Me.myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_Out", sResponse)
@@ -754,7 +754,7 @@ Namespace SdkLibV422.ComSequence
                         svidx = Convert.ToInt16(dict(boxInfo.ServerName))
 
                         If boxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
-                            sRequest = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>{3}</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, boxInfo.CreateInf.UserName, svidx.ToString(), boxInfo.BoxID)
+                            sRequest = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>{3}</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), svidx.ToString(), boxInfo.BoxID)
                             Me.myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_Server_In", sRequest)
                             sResponse = Me.m_Req.Request("AppReqChangeUserBoxOwner", datasize, socket_timeout, sRequest)
                             Me.myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_Server_Out", sResponse)
