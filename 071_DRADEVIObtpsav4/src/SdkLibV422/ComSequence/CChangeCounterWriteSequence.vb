@@ -527,7 +527,7 @@ Namespace SdkLibV422.ComSequence
                         Dim sRequest As String = String.Format(request, _
                                                         m_AuthKey, _
                                                         m_LockKey, _
-                                                        oCreateBoxInfo.CreateInf.UserName, _
+                                                        System.Security.SecurityElement.Escape(oCreateBoxInfo.CreateInf.UserName), _
                                                         oCreateBoxInfo.BoxID)
 
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", sRequest)
@@ -611,7 +611,7 @@ Namespace SdkLibV422.ComSequence
                             Dim sRequest As String = String.Format(request, _
                                                             m_AuthKey, _
                                                             m_LockKey, _
-                                                            oCreateBoxInfo.CreateInf.UserName, _
+                                                            System.Security.SecurityElement.Escape(oCreateBoxInfo.CreateInf.UserName), _
                                                             iTargetServerIndex.ToString, _
                                                             oCreateBoxInfo.BoxID)
 
