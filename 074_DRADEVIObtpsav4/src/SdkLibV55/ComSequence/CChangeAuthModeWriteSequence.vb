@@ -642,9 +642,9 @@ Namespace SdkLibV55.ComSequence
                             ' registered server. Otherwise {3} is empty and the element is
                             ' omitted.
                             iServerIndex = Convert.ToInt16(KeyList(_boxinfo.ServerName))
-                            _request = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _boxinfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", iServerIndex.ToString), _boxinfo.BoxID)
+                            _request = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_boxinfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", iServerIndex.ToString), _boxinfo.BoxID)
                         Else
-                            _request = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _boxinfo.CreateInf.UserName, "", _boxinfo.BoxID)
+                            _request = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_boxinfo.CreateInf.UserName), "", _boxinfo.BoxID)
                         End If
 
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", _request)
