@@ -492,7 +492,7 @@ Namespace SdkLibV55.ComSequence
                                 "<LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" &
                                 "<BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>"
 
-                            xmlstring = String.Format(requesttemplate, m_AuthKey, m_LockKey, userbox.CreateInf.UserName,
+                            xmlstring = String.Format(requesttemplate, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(userbox.CreateInf.UserName),
                                                       String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString), userbox.BoxID)
 
                             myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", xmlstring)
@@ -522,7 +522,7 @@ Namespace SdkLibV55.ComSequence
                             "<LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" &
                             "<BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>"
 
-                            xmlstring = String.Format(requesttemplate, m_AuthKey, m_LockKey, userbox.CreateInf.UserName, "", userbox.BoxID)
+                            xmlstring = String.Format(requesttemplate, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(userbox.CreateInf.UserName), "", userbox.BoxID)
 
                             myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", xmlstring)
                             response = m_Req.Request("AppReqChangeUserBoxOwner", index, timeout, xmlstring)
