@@ -278,7 +278,7 @@ Public Class CSuperRestoreSequence
                         "</AppReqChangeUserBoxOwner>", _
                         m_AuthKey, _
                         m_LockKey, _
-                        myBoxInfo.CreateInf.UserName, _
+                        System.Security.SecurityElement.Escape(myBoxInfo.CreateInf.UserName), _
                         String.Format("<ServerIndex>{0}</ServerIndex>", myIndex.ToString), _
                         myBoxInfo.BoxID)
                 Else
@@ -298,7 +298,7 @@ Public Class CSuperRestoreSequence
                         "</AppReqChangeUserBoxOwner>", _
                         m_AuthKey, _
                         m_LockKey, _
-                        myBoxInfo.CreateInf.UserName, _
+                        System.Security.SecurityElement.Escape(myBoxInfo.CreateInf.UserName), _
                         "", _
                         myBoxInfo.BoxID)
                 End If
