@@ -509,7 +509,7 @@ Public Class CChangeAuthModeWriteSequence
                 If oBoxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                     Dim sReq As String
                     Dim sRes As String
-                    sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{3}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, oBoxInfo.BoxID)
+                    sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{3}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), oBoxInfo.BoxID)
 
                     ' Requests go through MaskAuthKey before logging so the auth key is not
                     ' stored. Responses are logged as received.
@@ -563,7 +563,7 @@ Public Class CChangeAuthModeWriteSequence
                     If oBoxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                         Dim sReq As String
                         Dim sRes As String
-                        sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>{3}</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, sServerIndex.ToString, oBoxInfo.BoxID)
+                        sReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>{3}</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), sServerIndex.ToString, oBoxInfo.BoxID)
 
                         Me.myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_Server_In", MaskAuthKey(sReq))
                         sRes = Me.m_Req.Request("AppReqChangeUserBoxOwner", iRes, iTimeOut, sReq)
