@@ -474,7 +474,7 @@ Namespace SdkLibV34.ComSequence
                     _BoxInfo = oUserBoxList(i)
                     If _BoxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                         _MessageStr = ("<AppReqChangeUserBoxOwner>" & "<OperatorInfo>" & "<AuthKey>{0}</AuthKey>" & "</OperatorInfo>" & "<LockKey>{1}</LockKey>" & "<NewOwnerInfo>" & "<UserType>User</UserType>" & "<UserName>{2}</UserName>" & "<ServerIndex>1</ServerIndex>" & "<TrackID>1</TrackID>" & "</NewOwnerInfo>" & "<BoxInfo>" & "<BoxID>{3}</BoxID>" & "</BoxInfo>" & "</AppReqChangeUserBoxOwner>")
-                        _UserIDStr = String.Format(_MessageStr, m_AuthKey, m_LockKey, _BoxInfo.CreateInf.UserName, _BoxInfo.BoxID)
+                        _UserIDStr = String.Format(_MessageStr, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_BoxInfo.CreateInf.UserName), _BoxInfo.BoxID)
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", _UserIDStr)
                         _MessageStr = m_Req.Request("AppReqChangeUserBoxOwner", EPA_USER_ID, RID_RESPONSE, _UserIDStr)
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_Out", _MessageStr)
@@ -529,7 +529,7 @@ Namespace SdkLibV34.ComSequence
                         _ServerIndex = Convert.ToInt16(_ServerNameIndexTable(_BoxInfo.ServerName))
                         If _BoxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                             _MessageStr = ("<AppReqChangeUserBoxOwner>" & "<OperatorInfo>" & "<AuthKey>{0}</AuthKey>" & "</OperatorInfo>" & "<LockKey>{1}</LockKey>" & "<NewOwnerInfo>" & "<UserType>User</UserType>" & "<UserName>{2}</UserName>" & "<ServerIndex>{3}</ServerIndex>" & "<TrackID>1</TrackID>" & "</NewOwnerInfo>" & "<BoxInfo>" & "<BoxID>{4}</BoxID>" & "</BoxInfo>" & "</AppReqChangeUserBoxOwner>")
-                            _UserIDStr = String.Format(_MessageStr, m_AuthKey, m_LockKey, _BoxInfo.CreateInf.UserName, _ServerIndex.ToString, _BoxInfo.BoxID)
+                            _UserIDStr = String.Format(_MessageStr, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_BoxInfo.CreateInf.UserName), _ServerIndex.ToString, _BoxInfo.BoxID)
                             myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_Server_In", _UserIDStr)
                             _MessageStr = m_Req.Request("AppReqChangeUserBoxOwner", EPA_USER_ID, RID_RESPONSE, _UserIDStr)
                             myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_Server_Out", _MessageStr)
