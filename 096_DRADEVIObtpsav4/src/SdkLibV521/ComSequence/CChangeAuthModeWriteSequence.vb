@@ -682,10 +682,10 @@ Namespace SdkLibV521.ComSequence
 						If Indexer.Contains(oBoxInfo.ServerName) Then
 							iServerIndex = Convert.ToInt16(Indexer(oBoxInfo.ServerName))
 							requestData = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-														m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", iServerIndex.ToString), oBoxInfo.BoxID)
+														m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", iServerIndex.ToString), oBoxInfo.BoxID)
 						Else
 							requestData = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
-														m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, "", oBoxInfo.BoxID)
+														m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), "", oBoxInfo.BoxID)
 						End If
 
 						myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", MaskAuthKey(requestData))
