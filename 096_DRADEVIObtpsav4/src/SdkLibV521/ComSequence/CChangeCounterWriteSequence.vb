@@ -442,10 +442,10 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
                     If (myServerMapTable.Contains(_oUserBoxInfo.ServerName)) Then
                         'サーバ認証が存在する場合。
                         myServerMap = Convert.ToInt16(myServerMapTable(_oUserBoxInfo.ServerName))
-                        _strMessage = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _oUserBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", myServerMap.ToString()), _oUserBoxInfo.BoxID)
+                        _strMessage = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_oUserBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", myServerMap.ToString()), _oUserBoxInfo.BoxID)
                     Else
                         '該当するサーバが設定されていない場合は設定を省略する。
-                        _strMessage = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _oUserBoxInfo.CreateInf.UserName, "", _oUserBoxInfo.BoxID)
+                        _strMessage = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_oUserBoxInfo.CreateInf.UserName), "", _oUserBoxInfo.BoxID)
                     End If
                     myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", _strMessage)
                     _resMessage = m_Req.Request("AppReqChangeUserBoxOwner", iIndex, iTimeOut, _strMessage)
