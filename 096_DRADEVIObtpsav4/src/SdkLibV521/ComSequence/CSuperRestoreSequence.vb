@@ -227,11 +227,11 @@ Public Class CSuperRestoreSequence
                     ' the method through the Catch.
                     If serverDictionary.Contains(boxInfo.ServerName) Then
                         ServerIndex = Convert.ToInt16(serverDictionary.Item(boxInfo.ServerName))
-                        strRequestXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, boxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), boxInfo.BoxID)
+                        strRequestXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), boxInfo.BoxID)
                     Else
                         ' Without a known server, the ServerIndex element is left out of
                         ' NewOwnerInfo entirely.
-                        strRequestXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, boxInfo.CreateInf.UserName, "", boxInfo.BoxID)
+                        strRequestXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), "", boxInfo.BoxID)
                     End If
 
                     myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_In", strRequestXml)
