@@ -588,7 +588,7 @@ Namespace SdkLibV54.ComSequence
                                         "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" + _
                                         "<BoxInfo><BoxID>{4}</BoxID></BoxInfo>" + _
                                         "</AppReqChangeUserBoxOwner>"
-                            requestMessage = String.Format(request, m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString()), oBoxInfo.BoxID)
+                            requestMessage = String.Format(request, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString()), oBoxInfo.BoxID)
                         Else
                             request = "<AppReqChangeUserBoxOwner>" + _
                                         "<OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo>" + _
@@ -596,7 +596,7 @@ Namespace SdkLibV54.ComSequence
                                         "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" + _
                                         "<BoxInfo><BoxID>{4}</BoxID></BoxInfo>" + _
                                         "</AppReqChangeUserBoxOwner>"
-                            requestMessage = String.Format(request, m_AuthKey, m_LockKey, oBoxInfo.CreateInf.UserName, "", oBoxInfo.BoxID)
+                            requestMessage = String.Format(request, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), "", oBoxInfo.BoxID)
                         End If
 
                         'Request
