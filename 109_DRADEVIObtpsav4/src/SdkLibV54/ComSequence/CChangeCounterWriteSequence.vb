@@ -583,7 +583,7 @@ Namespace SdkLibV54.ComSequence
                              "<BoxInfo>" & _
                              "<BoxID>{4}</BoxID>" & _
                              "</BoxInfo>" & _
-                             "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oUserBoxInfo.BoxID)
+                             "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oUserBoxInfo.BoxID)
                         Else
                             strRequestXml = String.Format("" & _
                              "<AppReqChangeUserBoxOwner>" & _
@@ -598,7 +598,7 @@ Namespace SdkLibV54.ComSequence
                              "<BoxInfo>" & _
                              "<BoxID>{4}</BoxID>" & _
                              "</BoxInfo>" & _
-                             "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxInfo.CreateInf.UserName, "", oUserBoxInfo.BoxID)
+                             "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName), "", oUserBoxInfo.BoxID)
                         End If
 
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", strRequestXml)
