@@ -239,7 +239,7 @@ Public Class CSuperRestoreSequence
                                         & "<BoxInfo>" _
                                         & "<BoxID>{4}</BoxID>" _
                                         & "</BoxInfo>" _
-                                        & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList(i).CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oUserBoxList(i).BoxID)
+                                        & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList(i).CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), oUserBoxList(i).BoxID)
 
                     Else
 
@@ -258,7 +258,7 @@ Public Class CSuperRestoreSequence
                                                 & "<BoxInfo>" _
                                                 & "<BoxID>{4}</BoxID>" _
                                                 & "</BoxInfo>" _
-                                                & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList(i).CreateInf.UserName, "", oUserBoxList(i).BoxID)
+                                                & "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList(i).CreateInf.UserName), "", oUserBoxList(i).BoxID)
 
                     End If
 
