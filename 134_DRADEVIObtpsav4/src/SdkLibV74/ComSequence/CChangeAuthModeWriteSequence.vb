@@ -907,7 +907,7 @@ Namespace SdkLibV74.ComSequence
                                        "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" & _
                                        "<BoxInfo><BoxID>{4}</BoxID></BoxInfo>" & _
                                        "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _
-                                       oBoxInfo.CreateInf.UserName, ServerName, oBoxInfo.BoxID)
+                                       System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), ServerName, oBoxInfo.BoxID)
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", sReq)
 
                         sRet = m_Req.Request("AppReqChangeUserBoxOwner", iConnectWait, iCommandTimeOut, sReq)
@@ -979,7 +979,7 @@ Namespace SdkLibV74.ComSequence
                                        "<NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo>" & _
                                        "<BoxInfo><BoxID>{4}</BoxID></BoxInfo>" & _
                                        "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, _
-                                       oBoxInfo.CreateInf.UserName, ServerName, oBoxInfo.BoxID)
+                                       System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), ServerName, oBoxInfo.BoxID)
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivateVLAN_In", sReq)
 
                         sRet = m_Req.Request("AppReqChangeUserBoxOwner", iConnectWait, iCommandTimeOut, sReq)
