@@ -454,14 +454,14 @@ Public Class CChangeCounterWriteSequence
                         oBoxWriteReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                                      m_AuthKey, _
                                                      m_LockKey, _
-                                                     oTempBoxInfo.CreateInf.UserName, _
+                                                     System.Security.SecurityElement.Escape(oTempBoxInfo.CreateInf.UserName), _
                                                      String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString), _
                                                      oTempBoxInfo.BoxID)
                     Else
                         oBoxWriteReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                                     m_AuthKey, _
                                                     m_LockKey, _
-                                                    oTempBoxInfo.CreateInf.UserName, _
+                                                    System.Security.SecurityElement.Escape(oTempBoxInfo.CreateInf.UserName), _
                                                     "", _
                                                     oTempBoxInfo.BoxID)
                     End If
