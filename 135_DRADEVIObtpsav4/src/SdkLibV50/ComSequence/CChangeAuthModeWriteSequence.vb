@@ -681,7 +681,7 @@ Public Class CChangeAuthModeWriteSequence
                         "</AppReqChangeUserBoxOwner>", _
                         m_AuthKey, _
                         m_LockKey, _
-                        boxinfo.CreateInf.UserName, _
+                        System.Security.SecurityElement.Escape(boxinfo.CreateInf.UserName), _
                         String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), _
                         boxinfo.BoxID _
                         )
@@ -703,7 +703,7 @@ Public Class CChangeAuthModeWriteSequence
                         "</AppReqChangeUserBoxOwner>", _
                         m_AuthKey, _
                         m_LockKey, _
-                        boxinfo.CreateInf.UserName, _
+                        System.Security.SecurityElement.Escape(boxinfo.CreateInf.UserName), _
                         "", _
                         boxinfo.BoxID _
                         )
