@@ -507,9 +507,9 @@ Namespace SdkLibV50.ComSequence
                             serverIndex = Convert.ToInt16(ht(oUserBoxList.Item(i).ServerName))
                             ' Owners on a known server get a ServerIndex element. Other owners are
                             ' sent without one.
-                            strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList.Item(i).CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString), oUserBoxList.Item(i).BoxID)
+                            strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList.Item(i).CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString), oUserBoxList.Item(i).BoxID)
                         Else
-                            strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, oUserBoxList.Item(i).CreateInf.UserName, "", oUserBoxList.Item(i).BoxID)
+                            strReq = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(oUserBoxList.Item(i).CreateInf.UserName), "", oUserBoxList.Item(i).BoxID)
                         End If
                         '(1)OpenAPI通信要求
                         myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", MaskAuthKey(strReq))
