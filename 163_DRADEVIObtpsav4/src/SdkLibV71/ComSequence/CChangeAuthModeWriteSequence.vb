@@ -870,7 +870,7 @@ Namespace SdkLibV71.ComSequence
                                                      "</AppReqChangeUserBoxOwner>", _
                                                          m_AuthKey, _
                                                          m_LockKey, _
-                                                         oBoxInfo.CreateInf.UserName, _
+                                                         System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                          String.Format("<ServerIndex>{0}</ServerIndex>", usi.ToString), _
                                                          oBoxInfo.BoxID)
                         Else
@@ -889,7 +889,7 @@ Namespace SdkLibV71.ComSequence
                                                "</AppReqChangeUserBoxOwner>", _
                                                    m_AuthKey, _
                                                    m_LockKey, _
-                                                   oBoxInfo.CreateInf.UserName, _
+                                                   System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                    "", _
                                                    oBoxInfo.BoxID)
                         End If
@@ -972,7 +972,7 @@ Namespace SdkLibV71.ComSequence
                                                      "</AppReqChangeUserBoxOwner>", _
                                                          m_AuthKey, _
                                                          m_LockKey, _
-                                                         oBoxInfo.CreateInf.UserName, _
+                                                         System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                          String.Format("<ServerIndex>{0}</ServerIndex>", usi.ToString), _
                                                          oBoxInfo.BoxID)
                         Else
@@ -991,7 +991,7 @@ Namespace SdkLibV71.ComSequence
                                                "</AppReqChangeUserBoxOwner>", _
                                                    m_AuthKey, _
                                                    m_LockKey, _
-                                                   oBoxInfo.CreateInf.UserName, _
+                                                   System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                    "", _
                                                    oBoxInfo.BoxID)
                         End If
