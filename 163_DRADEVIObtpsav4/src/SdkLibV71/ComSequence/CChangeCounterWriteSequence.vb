@@ -487,7 +487,7 @@ Public Class CChangeCounterWriteSequence
                         "</AppReqChangeUserBoxOwner>", _
                         m_AuthKey, _
                         m_LockKey, _
-                        oUserBoxInfo.CreateInf.UserName, _
+                        System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName), _
                         String.Format("<ServerIndex>{0}</ServerIndex>", _
                                       sAuthId.ToString), _
                         oUserBoxInfo.BoxID _
@@ -510,7 +510,7 @@ Public Class CChangeCounterWriteSequence
                         "</AppReqChangeUserBoxOwner>", _
                         m_AuthKey, _
                         m_LockKey, _
-                        oUserBoxInfo.CreateInf.UserName, _
+                        System.Security.SecurityElement.Escape(oUserBoxInfo.CreateInf.UserName), _
                         "", _
                         oUserBoxInfo.BoxID _
                         )
