@@ -470,7 +470,7 @@ Namespace SdkLibV41.ComSequence
                     _boxInfo = oUserBoxList(_index)
                     If _boxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                         Dim _format As String = "<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>1</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{3}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>"
-                        _request = String.Format(_format, m_AuthKey, m_LockKey, _boxInfo.CreateInf.UserName, _boxInfo.BoxID)
+                        _request = String.Format(_format, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_boxInfo.CreateInf.UserName), _boxInfo.BoxID)
                         ' The logged copy replaces the auth key with asterisks; the sent request
                         ' carries m_AuthKey.
                         myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_In", String.Format(_format, "********", m_LockKey, _boxInfo.CreateInf.UserName, _boxInfo.BoxID))
@@ -526,7 +526,7 @@ Namespace SdkLibV41.ComSequence
                         _serverIndex = Convert.ToInt16(_serverIndexTable(_boxInfo.ServerName))
                         If _boxInfo.ComInf.BoxAttribute.Attribute = "Private" Then
                             Dim _format As String = "<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName><ServerIndex>{3}</ServerIndex><TrackID>1</TrackID></NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>"
-                            _request = String.Format(_format, m_AuthKey, m_LockKey, _boxInfo.CreateInf.UserName, _serverIndex.ToString(), _boxInfo.BoxID)
+                            _request = String.Format(_format, m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(_boxInfo.CreateInf.UserName), _serverIndex.ToString(), _boxInfo.BoxID)
                             myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_Server_In", String.Format(_format, "********", m_LockKey, _boxInfo.CreateInf.UserName, _serverIndex.ToString(), _boxInfo.BoxID))
                             _response = m_Req.Request("AppReqChangeUserBoxOwner", _retry, _timeout, _request)
                             myLogger.XmlLog("ChangeAuthModeWriteSequence_ChangeBoxTypeToPrivate_Server_Out", _response)
