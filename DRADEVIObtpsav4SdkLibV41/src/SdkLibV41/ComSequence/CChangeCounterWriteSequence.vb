@@ -462,7 +462,7 @@ Namespace SdkLibV41.ComSequence
                                                  "<BoxInfo>" & _
                                                   "<BoxID>{3}</BoxID>" & _
                                                  "</BoxInfo>" & _
-                                                "</AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, _UserBoxart.CreateInf.UserName, _UserBoxart.BoxID)
+                                                "</AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, System.Security.SecurityElement.Escape(_UserBoxart.CreateInf.UserName), _UserBoxart.BoxID)
 
                         Me.myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", strCmd)
                         strRet = Me.m_Req.Request("AppReqChangeUserBoxOwner", _timeout, _interval, strCmd)
@@ -552,7 +552,7 @@ Namespace SdkLibV41.ComSequence
                                                      "<BoxInfo>" & _
                                                       "<BoxID>{4}</BoxID>" & _
                                                      "</BoxInfo>" & _
-                                                    "</AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, _UserBoxart.CreateInf.UserName, _serverindex.ToString, _UserBoxart.BoxID)
+                                                    "</AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, System.Security.SecurityElement.Escape(_UserBoxart.CreateInf.UserName), _serverindex.ToString, _UserBoxart.BoxID)
 
 
                             Me.myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_Server_In", strCmd)
