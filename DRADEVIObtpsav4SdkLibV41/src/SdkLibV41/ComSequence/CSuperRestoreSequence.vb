@@ -216,7 +216,7 @@ Namespace SdkLibV41.ComSequence
                                            "<BoxID>{3}</BoxID>" & _
                                           "</BoxInfo>" & _
                                           "</AppReqChangeUserBoxOwner>", _
-                                          m_AuthKey, m_LockKey, bx.CreateInf.UserName, bx.BoxID)
+                                          m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(bx.CreateInf.UserName), bx.BoxID)
 
                         myLogger.XmlLog("SuperRestoreSequence_ChangeBoxTypeToPrivate_In", tmpReq)
                         tmpRes = m_Req.Request(tmpReqTyp, tmpReqUsrId, tmpReqTimeOut, tmpReq)
