@@ -582,7 +582,7 @@ Public Class CChangeAuthModeWriteSequence
                                        "<BoxInfo>" &
                                        "<BoxID>{4}</BoxID>" &
                                        "</BoxInfo>" &
-                                       "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, uBox.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", sServerIndex.ToString), uBox.BoxID)
+                                       "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(uBox.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", sServerIndex.ToString), uBox.BoxID)
                     Else
                         sReq = String.Format("<AppReqChangeUserBoxOwner>" &
                                        "<OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo>" &
@@ -595,7 +595,7 @@ Public Class CChangeAuthModeWriteSequence
                                        "<BoxInfo>" &
                                        "<BoxID>{4}</BoxID>" &
                                        "</BoxInfo>" &
-                                       "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, uBox.CreateInf.UserName, String.Empty, uBox.BoxID)
+                                       "</AppReqChangeUserBoxOwner>", m_AuthKey, m_LockKey, System.Security.SecurityElement.Escape(uBox.CreateInf.UserName), String.Empty, uBox.BoxID)
                     End If
                     ' The AuthKey is masked before the request is logged; the response is logged
                     ' as received.
