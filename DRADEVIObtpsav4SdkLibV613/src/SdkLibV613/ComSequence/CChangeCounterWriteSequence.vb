@@ -535,9 +535,9 @@ Namespace SdkLibV613.ComSequence
                         ' element.
                         If ServerIndexLinkHash.Contains(_BoxInfo.ServerName) Then
                             oAuthServerIndex = Convert.ToInt16(ServerIndexLinkHash.Item(_BoxInfo.ServerName))
-                            xInstructionBody = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, _BoxInfo.CreateInf.UserName, String.Format("<ServerIndex>{0}</ServerIndex>", oAuthServerIndex.ToString()), _BoxInfo.BoxID)
+                            xInstructionBody = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, System.Security.SecurityElement.Escape(_BoxInfo.CreateInf.UserName), String.Format("<ServerIndex>{0}</ServerIndex>", oAuthServerIndex.ToString()), _BoxInfo.BoxID)
                         Else
-                            xInstructionBody = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, _BoxInfo.CreateInf.UserName, "", _BoxInfo.BoxID)
+                            xInstructionBody = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", Me.m_AuthKey, Me.m_LockKey, System.Security.SecurityElement.Escape(_BoxInfo.CreateInf.UserName), "", _BoxInfo.BoxID)
                         End If
                         Me.myLogger.XmlLog("ChangeCounterWriteSequence_ChangeBoxTypeToPrivate_In", xInstructionBody)
                         xResponseBody = Me.m_Req.Request("AppReqChangeUserBoxOwner", WaitTime, OpeWaitTime, xInstructionBody)
