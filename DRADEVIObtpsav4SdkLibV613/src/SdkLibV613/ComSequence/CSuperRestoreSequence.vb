@@ -173,14 +173,14 @@ Namespace SdkLibV613.ComSequence
                             request = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                                       m_AuthKey, _
                                                       m_LockKey, _
-                                                      oBoxInfo.CreateInf.UserName, _
+                                                      System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                       String.Format("<ServerIndex>{0}</ServerIndex>", iIndex.ToString), _
                                                       oBoxInfo.BoxID)
                         Else
                             request = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                                       m_AuthKey, _
                                                       m_LockKey, _
-                                                      oBoxInfo.CreateInf.UserName, _
+                                                      System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                       "", _
                                                       oBoxInfo.BoxID)
                         End If
