@@ -581,7 +581,7 @@ Namespace SdkLibV65.ComSequence
                                                         "</BoxInfo>" & _
                                                     "</AppReqChangeUserBoxOwner>", m_AuthKey, _
                                                                                     m_LockKey, _
-                                                                                    oBoxInfo.CreateInf.UserName, _
+                                                                                    System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                                                     String.Format("<ServerIndex>{0}</ServerIndex>", iServerIndex.ToString()), _
                                                                                     oBoxInfo.BoxID)
                         Else
@@ -600,7 +600,7 @@ Namespace SdkLibV65.ComSequence
                                                         "</BoxInfo>" & _
                                                     "</AppReqChangeUserBoxOwner>", m_AuthKey, _
                                                                                     m_LockKey, _
-                                                                                    oBoxInfo.CreateInf.UserName, _
+                                                                                    System.Security.SecurityElement.Escape(oBoxInfo.CreateInf.UserName), _
                                                                                     "", _
                                                                                     oBoxInfo.BoxID)
                         End If
