@@ -207,7 +207,7 @@ Public Class CSuperRestoreSequence
                         Request = String.Format(sReqData,
                                          m_AuthKey,
                                          m_LockKey,
-                                         mboxInfo.CreateInf.UserName, _
+                                         System.Security.SecurityElement.Escape(mboxInfo.CreateInf.UserName), _
                                          String.Format("<ServerIndex>{0}</ServerIndex>", mServerIndex.ToString), _
                                          mboxInfo.BoxID)
                     Else
@@ -229,7 +229,7 @@ Public Class CSuperRestoreSequence
                         Request = String.Format(sReqData,
                                          m_AuthKey,
                                          m_LockKey,
-                                         mboxInfo.CreateInf.UserName, _
+                                         System.Security.SecurityElement.Escape(mboxInfo.CreateInf.UserName), _
                                          "", _
                                          mboxInfo.BoxID)
                     End If
