@@ -575,14 +575,14 @@ Namespace SdkLibV67.ComSequence
                             requestXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                                        m_AuthKey, _
                                                        m_LockKey, _
-                                                       boxInfo.CreateInf.UserName, _
+                                                       System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), _
                                                        String.Format("<ServerIndex>{0}</ServerIndex>", serverIndex.ToString()), _
                                                        boxInfo.BoxID)
                         Else
                             requestXml = String.Format("<AppReqChangeUserBoxOwner><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><NewOwnerInfo><UserType>User</UserType><UserName>{2}</UserName>{3}</NewOwnerInfo><BoxInfo><BoxID>{4}</BoxID></BoxInfo></AppReqChangeUserBoxOwner>", _
                                                        m_AuthKey, _
                                                        m_LockKey, _
-                                                       boxInfo.CreateInf.UserName, _
+                                                       System.Security.SecurityElement.Escape(boxInfo.CreateInf.UserName), _
                                                        "", _
                                                        boxInfo.BoxID)
                         End If
