@@ -222,7 +222,7 @@ Public Class CSuperRestoreSequence
                                       "</AppReqChangeUserBoxOwner>", _
                                           m_AuthKey, _
                                           m_LockKey, _
-                                          mBoxInfo.CreateInf.UserName, _
+                                          System.Security.SecurityElement.Escape(mBoxInfo.CreateInf.UserName), _
                                           String.Format("<ServerIndex>{0}</ServerIndex>", ServerIndex.ToString), _
                                           mBoxInfo.BoxID)
                     Else
@@ -243,7 +243,7 @@ Public Class CSuperRestoreSequence
                                       "</AppReqChangeUserBoxOwner>", _
                                           m_AuthKey, _
                                           m_LockKey, _
-                                          mBoxInfo.CreateInf.UserName, _
+                                          System.Security.SecurityElement.Escape(mBoxInfo.CreateInf.UserName), _
                                           "", _
                                           mBoxInfo.BoxID)
                     End If
