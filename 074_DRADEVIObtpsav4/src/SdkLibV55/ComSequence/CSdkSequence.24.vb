@@ -157,7 +157,7 @@ Namespace SdkLibV55.ComSequence
                     End Select
                     If (Not authtype.Equals("")) AndAlso (userInfo.UserAuthData.AuthData IsNot Nothing) Then
                         'OK
-                    ElseIf ((userInfo.UserAuthData.AuthData.Length > 0) AndAlso (userInfo.UserAuthData.AuthData2 IsNot Nothing)) OrElse (userInfo.UserAuthData.AuthData2.Length > 0) Then
+                    ElseIf (Not authtype.Equals("")) AndAlso (userInfo.UserAuthData.AuthData2 IsNot Nothing) AndAlso (userInfo.UserAuthData.AuthData2.Length > 0) Then
                         'OK
                     Else
                         Continue For
