@@ -899,7 +899,7 @@ Namespace SdkLibV54.ComSequence
         'アプリグループ所属情報を取得する
         Public Function GetOpenapiAppGroupAffiliation() As Boolean
 
-            Dim myFunctionName As String = "GetOpenapiAppSetting_Group"
+            Dim myFunctionName As String = "GetOpenapiAppGroupAffiliation"
             Dim requestItem As String = String.Format("<AppReqGetOpenapiAppGroupAffiliation>" & _
                                                       "<OperatorInfo>" & _
                                                       "<AuthKey>{0}</AuthKey>" & _
