@@ -265,15 +265,14 @@ Namespace SdkLibV422.ComSequence
                 System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
             End If
 
-            ''機能情報を取得する
-            If Not GetDeviceInfo_SupportFunction() Then
-                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             ' Any exception inside this Try is swallowed by the empty Catch, so the function then
             ' returns False. The Finally still releases the lock, logs out and closes the log.
             Try
+                ''機能情報を取得する
+                If Not GetDeviceInfo_SupportFunction() Then
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
 
                 ' The lock is taken inside the Try, so ExitDeviceLock in the Finally runs on every
                 ' exit, including when taking the lock failed.
