@@ -96,7 +96,7 @@ Public Class CChangeAuthModeWriteSequence
         RaiseEvent NextProgress(20)
         Me.myLogger.LogHeader(DRADEVIO.bt.psa.v4.SdkLibV34.Logger.CResourceUtility.GetResourceMessage("Common.Function.ChangeAuthMode"))
 
-        ' These three checks return before the Try, so the Finally cleanup (unlock, logout, logger
+        ' These two checks return before the Try, so the Finally cleanup (unlock, logout, logger
         ' footer) does not run for them.
         If Connect(m_DeviceManagementInfo) = False Then
             LastError = ESDKLIBERROR.CONNECT
@@ -114,12 +114,11 @@ Public Class CChangeAuthModeWriteSequence
             Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
         End If
 
-        If GetDeviceInfo_SupportFunction() = False Then
-            LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-            Return False
-        End If
-
         Try
+            If GetDeviceInfo_SupportFunction() = False Then
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Return False
+            End If
             If EnterDeviceLock() = False Then
                 LastError = ESDKLIBERROR.DEVICE_LOCK
                 Return False
