@@ -129,12 +129,11 @@ Public Class CChangeAuthModeWriteSequence
             Thread.Sleep(AFTER_LOGIN_WAIT)
         End If
 
-        If GetDeviceInfo_SupportFunction() = False Then
-            LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
-            Return False
-        End If
-
         Try
+            If GetDeviceInfo_SupportFunction() = False Then
+                LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Return False
+            End If
             'デバイスロック
             If EnterDeviceLock() = False Then
                 LastError = CSdkSequence.ESDKLIBERROR.DEVICE_LOCK
