@@ -134,16 +134,15 @@ Namespace SdkLibV50.ComSequence
                 Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            '' 機器情報取得（機種特定のため）
-            If Not Me.GetDeviceInfo_SupportFunction Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return Nothing
-            End If
-
             ' Every return inside this block passes through Finally. That block releases the lock,
             ' logs out, writes the footer and closes the log. It also calls ExitDeviceLock when
             ' EnterDeviceLock failed.
             Try
+                '' 機器情報取得（機種特定のため）
+                If Not Me.GetDeviceInfo_SupportFunction Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return Nothing
+                End If
 
                 'デバイスロック処理
                 If Not Me.EnterDeviceLock() Then
