@@ -240,15 +240,15 @@ Namespace SdkLibV41.ComSequence
 			ElseIf Me.AFTER_LOGIN_WAIT <> 0 Then
 				Thread.Sleep(Me.AFTER_LOGIN_WAIT)
 			End If
-			If Not GetDeviceInfo_SupportFunction() Then
-				Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-				Return False
-			End If
 			Try
+				If Not GetDeviceInfo_SupportFunction() Then
+					Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+					Return False
+				End If
 
 				' Once inside this Try, every return passes through Finally, which releases the
-				' lock, logs out and closes the log. Failures in connect, login or
-				' support-function reads return before the Try and skip all of that.
+				' lock, logs out and closes the log. Failures in connect or login return before the
+				' Try and skip all of that.
 				If Not EnterDeviceLock() Then
 					Me.LastError = ESDKLIBERROR.DEVICE_LOCK
 					Return False
