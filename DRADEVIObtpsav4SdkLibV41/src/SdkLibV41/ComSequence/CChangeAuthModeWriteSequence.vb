@@ -104,12 +104,12 @@ Namespace SdkLibV41.ComSequence
             If AFTER_LOGIN_WAIT <> 0 Then
                 Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
 
             Try
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
                 If Not EnterDeviceLock() Then
                     LastError = CSdkSequence.ESDKLIBERROR.DEVICE_LOCK
                     Return False
