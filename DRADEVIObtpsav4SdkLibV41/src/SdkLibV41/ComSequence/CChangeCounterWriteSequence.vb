@@ -101,13 +101,12 @@ Namespace SdkLibV41.ComSequence
                 System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
             End If
 
-            'SupportFunction取得
-            If Me.GetDeviceInfo_SupportFunction() = False Then
-                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             Try
+                'SupportFunction取得
+                If Me.GetDeviceInfo_SupportFunction() = False Then
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
                 If Me.EnterDeviceLock() = False Then
                     Me.LastError = ESDKLIBERROR.DEVICE_LOCK
                     Return False
