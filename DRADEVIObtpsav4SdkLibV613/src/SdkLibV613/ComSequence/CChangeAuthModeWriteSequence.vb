@@ -99,15 +99,14 @@ Public Class CChangeAuthModeWriteSequence
             Thread.Sleep(AFTER_LOGIN_WAIT)
         End If
 
-        If Not GetDeviceInfo_SupportFunction() Then
-            LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-            Return False
-        End If
-
-        ' Failures above (connect, login, support functions) return before this Try, so they skip
+        ' Failures above (connect, login) return before this Try, so they skip
         ' the Finally block: no unlock, status read, logout or log footer. An exception inside the
         ' Try is caught, the function returns False, and the Finally block still runs.
         Try
+            If Not GetDeviceInfo_SupportFunction() Then
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Return False
+            End If
             'ログ-データ容量確認(残容量があるか)
             If Not Me.EnterDeviceLock() Then
                 LastError = ESDKLIBERROR.DEVICE_LOCK
