@@ -139,13 +139,13 @@ Namespace SdkLibV613.ComSequence
             If Me.AFTER_LOGIN_WAIT <> 0 Then
                 System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
             End If
-            '機能情報取得
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
 
             Try
+                '機能情報取得
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
                 '認証-機能制限改変データ書込み
 
                 'デバイスロック
