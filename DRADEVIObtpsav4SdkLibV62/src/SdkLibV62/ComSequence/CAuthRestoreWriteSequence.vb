@@ -280,7 +280,7 @@ Namespace SdkLibV62.ComSequence
 
             RaiseEvent NextProgress(20)
             myLogger.LogHeader(CResourceUtility.GetResourceMessage("Common.Function.AuthRestore"))
-            ' Failures up to the device lock return before the Try. The unlock, logout and log
+            ' Connect and login failures return before the Try. The unlock, logout and log
             ' footer in the Finally are not reached for them.
             If Not Me.Connect(m_DeviceManagementInfo) Then
                 Me.LastError = ESDKLIBERROR.CONNECT
@@ -298,11 +298,11 @@ Namespace SdkLibV62.ComSequence
                 System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
             Try
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
                 'デバイスロックをかける
                 If Not EnterDeviceLock() Then
                     LastError = ESDKLIBERROR.DEVICE_LOCK
