@@ -105,13 +105,12 @@ Namespace SdkLibV62.ComSequence
 				System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
 			End If
 
-			If Not Me.GetDeviceInfo_SupportFunction Then
-				Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-				Return False
-			End If
-
 
 			Try
+				If Not Me.GetDeviceInfo_SupportFunction Then
+					Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+					Return False
+				End If
 
 				If Not Me.EnterDeviceLock Then
 					Me.LastError = ESDKLIBERROR.DEVICE_LOCK
