@@ -272,7 +272,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
         Me.myLogger.LogHeader(Logger.CResourceUtility.GetResourceMessage("Common.Function.AuthRestore"))
 
-        ' Connect, login and the support-function read return before the Try, so the Finally with
+        ' Connect and login return before the Try, so the Finally with
         ' unlock, logout and log footer does not run for them.
         If Me.Connect(Me.m_DeviceManagementInfo) = False Then
             Me.LastError = ESDKLIBERROR.CONNECT
@@ -289,12 +289,11 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
         If AFTER_LOGIN_WAIT <> 0 Then System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
 
-        If Me.GetDeviceInfo_SupportFunction = False Then
-            Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-            Return False
-        End If
-
         Try
+            If Me.GetDeviceInfo_SupportFunction = False Then
+                Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                Return False
+            End If
 
             ' The lock is taken inside the Try, so every later return passes through the Finally
             ' that releases it. ExitDeviceLock is called there even when taking the lock failed.
