@@ -98,12 +98,11 @@ Namespace SdkLibV65.ComSequence
                 System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             Try
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
 
                 If Not (EnterDeviceLock()) Then
                     LastError = ESDKLIBERROR.DEVICE_LOCK
