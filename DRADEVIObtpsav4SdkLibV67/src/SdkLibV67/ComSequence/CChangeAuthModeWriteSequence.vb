@@ -99,12 +99,11 @@ Namespace SdkLibV67.ComSequence
                 System.Threading.Thread.Sleep(AFTER_LOGIN_WAIT)
             End If
 
-            If Not GetDeviceInfo_SupportFunction() Then
-                LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
-                Return False
-            End If
-
             Try
+                If Not GetDeviceInfo_SupportFunction() Then
+                    LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
+                    Return False
+                End If
                 If Not EnterDeviceLock() Then
                     LastError = CSdkSequence.ESDKLIBERROR.DEVICE_LOCK
                     Return False
