@@ -511,8 +511,8 @@ Namespace SdkLibV54.ComSequence
                 For i = 0 To m_targetDevice.DeviceDataB02.Address.AbbrCollection.Count - 1
                     abbr = m_targetDevice.DeviceDataB02.Address.AbbrCollection.Item(i)
                     If abbr.SendConfiguration.AddressInfo.IsSmimeExist Then
-                        ' An exception for one entry is swallowed here, so the loop moves to the
-                        ' next entry. Only a non-Ack response aborts the whole method.
+                        ' An exception for one entry or a non-Ack response aborts the whole
+                        ' method.
                         Try
                             ' The random suffix gives each request its own attachment file. The
                             ' file is deleted before the request and again in Finally, so it never
@@ -543,6 +543,8 @@ Namespace SdkLibV54.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("Get_SMIME", False)
+                            Return False
                         Finally
                             ' Runs on the early Return False as well, so a rejected entry's
                             ' attachment file is removed too.
@@ -552,8 +554,7 @@ Namespace SdkLibV54.ComSequence
                         End Try
                     End If
                 Next
-                ' Success is logged once after the loop, even if some entries hit exceptions that
-                ' were swallowed above.
+                ' Success is logged once after the loop, when every entry has been read.
                 log("Get_SMIME", True)
                 abbr = Nothing
                 Return True
@@ -611,8 +612,7 @@ Namespace SdkLibV54.ComSequence
                             myLogger.log(filename, "GetAbbrPhoto_AttachmentFile", "")
                             If Utility.CMessageUtility.IsAck(responseText, m_MessageNamespace) Then
                                 ' Success is logged before the photo is applied. An exception from
-                                ' SetAbbrPhoto is swallowed by the inner Catch, so the log does
-                                ' not show it.
+                                ' SetAbbrPhoto is logged as a failure by the inner Catch.
                                 log("GetAbbrPhoto", True, DRADEVIO.bt.psa.v4.SdkLibV54.Logger.CResourceUtility.GetResourceMessage("Photo"))
                                 Utility.CMessageUtility.SetAbbrPhoto(responseText, m_MessageNamespace, filename, abbr)
                             Else
@@ -623,6 +623,8 @@ Namespace SdkLibV54.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetAbbrPhoto", False, DRADEVIO.bt.psa.v4.SdkLibV54.Logger.CResourceUtility.GetResourceMessage("Photo"))
+                            Return False
                         Finally
                             If System.IO.File.Exists(filename) Then
                                 System.IO.File.Delete(filename)
@@ -696,6 +698,8 @@ Namespace SdkLibV54.ComSequence
                             End If
 
                         Catch ex As Exception
+                            log("GetProgramKeySmime", False, programKey.KeyNo)
+                            Return False
                         Finally
                             If System.IO.File.Exists(filename) Then
                                 System.IO.File.Delete(filename)
