@@ -508,6 +508,7 @@ Namespace SdkLibV54.ComSequence
                             End If
                         Catch ex As Exception
                             log("GetUserAuthData", False)
+                            Return False
                         Finally
                             ' Finally also runs on the early Return False after a non-ACK, so the
                             ' temp file holding the user's auth data is removed on every path, not
@@ -595,6 +596,7 @@ Namespace SdkLibV54.ComSequence
                             End If
                         Catch ex As Exception
                             log("GetUserAuthData", False)
+                            Return False
                         Finally
                             ' This also runs on the early Return False, so the temp file never
                             ' outlives the call.
