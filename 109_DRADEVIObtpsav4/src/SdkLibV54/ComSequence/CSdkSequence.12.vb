@@ -52,6 +52,7 @@ Partial Public MustInherit Class CSdkSequence
         Dim _SMime As CSMimeSetting = Nothing
         Dim strMessage As String = CResourceUtility.GetResourceMessage("SetSMimeMsg")
         Dim maxCount As String = "/" + SMimeList.Count.ToString
+        Dim filePath As String = Nothing
         Try
 
             Dim fileId As Integer = 0
@@ -59,7 +60,6 @@ Partial Public MustInherit Class CSdkSequence
             Dim Timeout As Integer = 1000
             Dim processedCount As Integer = 0
 
-            Dim filePath As String
             Dim strMsg As String
             Dim msg As String
             Dim reqMsg As String
@@ -144,8 +144,12 @@ Partial Public MustInherit Class CSdkSequence
 
         Finally
             ' This runs on every exit path, including the early False return and the exception
-            ' path.
+            ' path, so the temp file of a request that threw is removed too.
             _SMime = Nothing
+            Try
+                If File.Exists(filePath) Then File.Delete(filePath)
+            Catch ex As Exception
+            End Try
         End Try
     End Function
 
@@ -275,6 +279,7 @@ Partial Public MustInherit Class CSdkSequence
         If isSupportSetSmimeForProramKey() = False Then Return True
 
         Dim fileId As Integer = 0
+        Dim filePath As String = Nothing
         Try
             Dim accumulated As Boolean = False
             Dim certsize As Integer
@@ -282,7 +287,6 @@ Partial Public MustInherit Class CSdkSequence
             Dim processedCount As Integer = 0
 
             Dim data As String
-            Dim filePath As String
             Dim strMsg As String
             Dim reqMsg As String
             Dim Response As String
@@ -362,6 +366,10 @@ Partial Public MustInherit Class CSdkSequence
         Finally
             ' return fileId as maximum of processed index, even Exception occured
             executedCount = fileId
+            Try
+                If File.Exists(filePath) Then File.Delete(filePath)
+            Catch ex As Exception
+            End Try
         End Try
 
     End Function
