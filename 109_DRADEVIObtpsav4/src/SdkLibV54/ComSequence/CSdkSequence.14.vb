@@ -232,6 +232,7 @@ Namespace SdkLibV54.ComSequence
                 ' The attachment name is logged here, before Finally deletes the file.
                 myLogger.log(attId, "WriteTrackByPackage_AttachmentFile", "")
                 If CMessageUtility.IsAck(Response, m_MessageNamespace) Then
+                    trackSettingTotalCount = targetTransactions.Count
                     log("SetPackageData", True, GetMessageResource("TrackSetting"))
                 Else
                     m_Fault = CMessageUtility.GetFault(Response, m_MessageNamespace)
@@ -248,7 +249,10 @@ Namespace SdkLibV54.ComSequence
                 ' The temporary attachment is removed on every exit path, including failure and
                 ' exception.
                 If (IO.File.Exists(attId)) Then
-                    IO.File.Delete(attId)
+                    Try
+                        IO.File.Delete(attId)
+                    Catch ex As Exception
+                    End Try
                 End If
             End Try
         End Function
@@ -632,6 +636,7 @@ Namespace SdkLibV54.ComSequence
                 myLogger.log(attId, "WriteAbbrByPackage_AttachmentFile", "")
 
                 If CMessageUtility.IsAck(Response, m_MessageNamespace) Then
+                    abbrTotalCount = targetTransactions.Count
                     log("SetPackageData", True, GetMessageResource("Abbr"))
                 Else
                     m_Fault = CMessageUtility.GetFault(Response, m_MessageNamespace)
