@@ -62,8 +62,8 @@ Namespace SdkLibV54.ComSequence
             '※ユーザーガイド上AppleTalk/NetWareは「ネットワーク」→「ネットワークの設定」で設定可.
             If (GetNetworkSetting_AppleTalk() = False) Then
                 ' A False here covers two cases that this log entry does not tell apart. A device
-                ' fault leaves m_Fault set, while an exception inside the step leaves m_Fault
-                ' untouched.
+                ' fault leaves m_Fault set, while an exception inside the step sets no new fault
+                ' in m_Fault.
                 log("GetNetworkSetting", False)
                 ' Returning here leaves m_Response holding the failing step's reply, unless that
                 ' step threw before its reply arrived.
@@ -234,8 +234,10 @@ Namespace SdkLibV54.ComSequence
                 End If
             Catch ex As Exception
                 ' Any exception ends here, whether from the request, the ack check or the parse
-                ' into NetworkSetting. ex is not logged and m_Fault is not set, so the caller sees
-                ' only False.
+                ' into NetworkSetting. ex is logged and m_Fault is cleared, so the caller does not
+                ' read an earlier fault.
+                myLogger.XmlLog("GetNetworkSetting_AppleTalk_Error", ex.ToString())
+                m_Fault = Nothing
                 Return (False)
             End Try
             Return (True)
