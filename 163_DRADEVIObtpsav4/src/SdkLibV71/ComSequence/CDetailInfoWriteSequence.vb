@@ -3468,6 +3468,7 @@ Namespace SdkLibV71.ComSequence
                     RaiseProgressEvent(m_ProgressValue)
                     Me.m_CountDownValue -= 1
                     If m_CountDownValue <= 0 Then
+                        m_PackageWriteResult = False
                         Exit For
                     End If
                     Threading.Thread.Sleep(3000)
