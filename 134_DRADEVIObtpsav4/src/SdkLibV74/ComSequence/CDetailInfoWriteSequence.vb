@@ -3452,6 +3452,7 @@ Namespace SdkLibV74.ComSequence
 						RaiseProgressEvent(m_ProgressValue)
 						m_CountDownValue -= 1
 						If m_CountDownValue <= 0 Then
+							m_PackageWriteResult = False
 							Exit For
 						End If
 
