@@ -412,6 +412,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
             ' success too.
             Return True
         Catch ex As Exception
+            m_ErrorCode = IExecutableTask.EErrorCode.OTHER
         Finally
             ' ボックスdb管理は廃止したため不要となった
             Try
