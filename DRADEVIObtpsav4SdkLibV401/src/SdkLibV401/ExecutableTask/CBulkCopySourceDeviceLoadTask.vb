@@ -338,6 +338,7 @@ Namespace SdkLibV401.ExecutableTask
                 Return True
 
             Catch ex As Exception
+                Me.m_ErrorCode = IExecutableTask.EErrorCode.E006
             Finally
                 Try
                     'Progress Rate:10percent
