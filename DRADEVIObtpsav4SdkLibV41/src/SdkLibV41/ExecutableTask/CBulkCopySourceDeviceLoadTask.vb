@@ -398,6 +398,7 @@ Namespace SdkLibV41.ExecutableTask
 
 
             Catch ex As Exception
+                m_ErrorCode = IExecutableTask.EErrorCode.FatalError
 
             Finally
                 Try
