@@ -488,6 +488,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
             ' leaves it False.
             loadResult = True
         Catch ex As Exception
+            m_ErrorCode = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IExecutableTask.EErrorCode.Unknown
 
         Finally
             ' The inner Try keeps cleanup failures from escaping. Progress 100, Logout and closing
