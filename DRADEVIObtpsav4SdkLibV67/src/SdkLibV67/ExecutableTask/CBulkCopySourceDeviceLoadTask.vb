@@ -346,6 +346,7 @@ Namespace SdkLibV67.ExecutableTask
                 Return True
 
             Catch ex As Exception
+                Me.m_ErrorCode = IExecutableTask.EErrorCode.FAIL_OTHER
             Finally
                 ' Runs on every exit, including connect, login and cancel failures, so Logout is
                 ' always attempted. It waits before and after Logout when AFTER_LOGIN_WAIT is
