@@ -59,6 +59,7 @@ Namespace SdkLibV41.PublicInterface
         ' With no owner argument, Windows Forms takes the currently active window as owner. The
         ' call blocks until the dialog closes.
         myComForm.ShowDialog()
+        myComForm.Dispose()
     End Sub
 
     Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
