@@ -73,6 +73,7 @@ Namespace SdkLibV41.PublicInterface
             ' A Nothing parent is passed through, and ShowDialog then uses the active window as
             ' owner, the same as the parameterless call.
             myComForm.ShowDialog(CType(m_ParentForm, IWin32Window))
+            myComForm.Dispose()
 
         End Sub
 
