@@ -75,6 +75,7 @@ Namespace SdkLibV41.PublicInterface
             Application.DoEvents()
             ' A Nothing parent makes ShowDialog use the active window as owner.
             myComForm.ShowDialog(CType(m_ParentForm, IWin32Window))
+            myComForm.Dispose()
 
         End Sub
 
