@@ -41,6 +41,7 @@ Namespace SdkLibV65.PublicInterface
 
             ' No owner is passed, so the dialog is not tied to a parent form.
             pro.ShowDialog()
+            pro.Dispose()
         End Sub
 
 #Region "戻り値関連"
