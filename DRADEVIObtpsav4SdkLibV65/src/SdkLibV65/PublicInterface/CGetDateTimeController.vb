@@ -45,6 +45,7 @@ Namespace SdkLibV65.PublicInterface
             System.Windows.Forms.Application.DoEvents()
             ' A Nothing parent shows the dialog without an explicit owner.
             pro.ShowDialog(m_ParentForm)
+            pro.Dispose()
         End Sub
 
 #Region "戻り値関連"
