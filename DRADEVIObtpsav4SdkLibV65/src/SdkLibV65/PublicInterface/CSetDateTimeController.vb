@@ -46,6 +46,7 @@ Namespace SdkLibV65.PublicInterface
 
             System.Windows.Forms.Application.DoEvents()
             pro.ShowDialog(m_ParentForm)
+            pro.Dispose()
         End Sub
 
 #Region "戻り値関連"
