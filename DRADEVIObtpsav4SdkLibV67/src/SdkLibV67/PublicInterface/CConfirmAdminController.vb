@@ -41,6 +41,7 @@ Public Class CConfirmAdminController
         ' Shown without an owner, unlike the other controllers. This call blocks until the dialog
         ' closes.
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
         Get
