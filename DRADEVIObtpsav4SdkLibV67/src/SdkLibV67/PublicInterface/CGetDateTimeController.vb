@@ -32,6 +32,7 @@ Public Class CGetDateTimeController
 		' Owned by the given parent form. Blocks until the dialog closes; read the properties
 		' afterwards.
 		frm.ShowDialog(m_ParentForm)
+		frm.Dispose()
 	End Sub
 	Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
 		Get
