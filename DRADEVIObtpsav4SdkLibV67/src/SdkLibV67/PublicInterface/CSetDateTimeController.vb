@@ -34,6 +34,7 @@ Public Class CSetDateTimeController
 		Application.DoEvents()
 		' Blocks until the dialog closes; read the results afterwards.
 		frm.ShowDialog(m_ParentForm)
+		frm.Dispose()
 	End Sub
     Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
         Get
