@@ -65,7 +65,7 @@ Namespace Utility
             ' A missing or locked file is swallowed here; AuthData and the type field then keep
             ' their previous values.
             Try
-                fs = New FileStream(fileName, FileMode.Open)
+                fs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
                 ' The buffer size is fixed by the card type. The Read result is not checked, so a
                 ' shorter file leaves the tail of the buffer as zeros. Example: Biometrics gives
                 ' indexes 0 To 375.
