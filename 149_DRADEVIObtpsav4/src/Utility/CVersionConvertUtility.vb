@@ -16,8 +16,8 @@ Namespace Utility
         ''' <remarks></remarks>
         <CLSCompliant(False)>
         Public Shared Sub UpdateAbbr(ByVal target As DataObjectV53.Device.Address.CAbbr, ByVal oapVersion As ExVersion)
-            ' Exceptions are caught and discarded. A Nothing sub-object stops the update part-way
-            ' and leaves target partly cleared, with no error for the caller.
+            ' Exceptions are passed on to the caller. A Nothing sub-object stops the update
+            ' part-way and may leave target partly cleared.
             Try
                 Dim temp As DataObjectV53.Device.Address.CAbbr
                 ' The snapshot must be taken before the clearing below, because every restored
@@ -36,10 +36,12 @@ Namespace Utility
                 target.SendConfiguration.AddressInfo.SipFaxMode = Nothing
                 target.SendConfiguration.AddressInfo.SmbMode = Nothing
                 target.EnableCommunicationSetting = temp.EnableCommunicationSetting
-                target.FaxConfiguration.FaxCommonMode = Nothing
-                target.FaxConfiguration.FaxSendMode = Nothing
-                target.FaxConfiguration.IfaxMode = Nothing
-                target.FaxConfiguration.NetworkFaxMode = Nothing
+                If target.FaxConfiguration IsNot Nothing Then
+                    target.FaxConfiguration.FaxCommonMode = Nothing
+                    target.FaxConfiguration.FaxSendMode = Nothing
+                    target.FaxConfiguration.IfaxMode = Nothing
+                    target.FaxConfiguration.NetworkFaxMode = Nothing
+                End If
                 target.SendConfiguration.NotificationMode = Nothing
                 target.SendConfiguration.EmailInfo = Nothing
 
@@ -95,6 +97,7 @@ Namespace Utility
                     End If
                 End If
             Catch ex As Exception
+                Throw
             Finally
             End Try
         End Sub
@@ -262,14 +265,15 @@ Namespace Utility
                 ' This reads temp because target's FaxCommonMode is Nothing for every mode that
                 ' did not restore it. The match is exact, so "True" or "TRUE" does not turn
                 ' communication on.
-                If "true".Equals(temp.FaxConfiguration.FaxCommonMode.FaxCapability) Then
+                If temp.FaxConfiguration IsNot Nothing AndAlso temp.FaxConfiguration.FaxCommonMode IsNot Nothing AndAlso
+                   "true".Equals(temp.FaxConfiguration.FaxCommonMode.FaxCapability) Then
                     target.IsEnableCommunicationSetting = True
                 End If
 
                 If target.IsEnableCommunicationSetting = True Then
                     ' Notification and email info survive only when communication is enabled,
                     ' including when FaxCapability turned it on above.
-                    target.SendConfiguration.NotificationMode = temp.SendConfiguration.NotificationMode.Copy
+                    If temp.SendConfiguration.NotificationMode IsNot Nothing Then target.SendConfiguration.NotificationMode = temp.SendConfiguration.NotificationMode.Copy
                     target.SendConfiguration.EmailInfo = temp.SendConfiguration.EmailInfo.Copy
                 End If
 
