@@ -188,10 +188,11 @@ Namespace Utility
                         ExternalCertificateInfo.ValidEnd.Second = "0"
                     End If
 
+                    Return True
                 End If
             Catch ex As Exception
             End Try
-
+            Return False
         End Function
         ''' <summary>
         ''' Converts a certificate time from the device's zone to this PC's zone. The device offset
@@ -237,13 +238,13 @@ Namespace Utility
                         ' A device zone East of GMT is subtracted to get back to GMT. Example:
                         ' Hour "9" and Minute "00" give "-9.00", which is -9 hours.
                         Totalhour = String.Format("-{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, IsHalf_infoSetting)
-                        dtTime = dtTime.AddHours(CDbl(Totalhour))
-                        dtTime = dtTime.AddHours(CDbl(strgmt.Replace(":", ".")))
+                        dtTime = dtTime.AddHours(Double.Parse(Totalhour, System.Globalization.CultureInfo.InvariantCulture))
+                        dtTime = dtTime.AddHours(Double.Parse(strgmt.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
 
                     ElseIf DateTimeSetting.ComDateTime.TimeZone2.GmtDirection.ToUpper() = "WEST" Then
                         Totalhour = String.Format("{0}.{1}", DateTimeSetting.ComDateTime.TimeZone2.Hour, IsHalf_infoSetting)
-                        dtTime = dtTime.AddHours(CDbl(Totalhour))
-                        dtTime = dtTime.AddHours(CDbl(strgmt.Replace(":", ".")))
+                        dtTime = dtTime.AddHours(Double.Parse(Totalhour, System.Globalization.CultureInfo.InvariantCulture))
+                        dtTime = dtTime.AddHours(Double.Parse(strgmt.Replace(":", "."), System.Globalization.CultureInfo.InvariantCulture))
                     Else
                         ' A direction other than East or West leaves the date unconverted and
                         ' still counts as success.
