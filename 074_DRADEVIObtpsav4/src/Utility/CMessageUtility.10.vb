@@ -226,7 +226,7 @@ Namespace Utility
 
             Try
                 'ファイルを読む
-                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 If sz = &H7FFFFFFF Then sz = CInt(fs.Length)
                 ' Gives exactly sz bytes. A shorter file leaves the tail as zero bytes, since the
                 ' read count is not checked. An sz of 0 gives an empty array and so an empty
