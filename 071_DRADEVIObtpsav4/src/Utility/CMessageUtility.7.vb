@@ -605,9 +605,8 @@ Namespace Utility
 
             Try
                 ' FileMode.Open throws when the file does not exist, and the Catch leaves AuthData
-                ' unchanged. This constructor also asks for write access, so a read-only file
-                ' fails to open.
-                fs = New FileStream(fileName, FileMode.Open)
+                ' unchanged.
+                fs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
 
                 ' With authDataSize 0 this is an empty array, and the data becomes the conversion
                 ' of zero bytes.
