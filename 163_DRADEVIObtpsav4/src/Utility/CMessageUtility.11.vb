@@ -71,10 +71,9 @@ Namespace Utility
             End Select
 
             Try
-                ' FileMode.Open needs an existing file. With no FileAccess given, the file is
-                ' opened for read and write, so a read-only file also fails here. Any failure is
-                ' caught and leaves AuthData and the type fields unchanged.
-                fs = New FileStream(fileName, FileMode.Open)
+                ' FileMode.Open needs an existing file. Any failure is caught and leaves AuthData
+                ' and the type fields unchanged.
+                fs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
                 If dataLength = Integer.MaxValue Then
                     dataLength = CInt(Math.Min(fs.Length, dataLength))
                 End If
