@@ -79,7 +79,7 @@ Namespace Utility
             Try
                 ' FileMode.Open fails when the file does not exist. The Catch then leaves AuthData
                 ' and the per-type fields unchanged.
-                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 ' A type not listed leaves datasize at 0, so this buffer is empty and nothing is
                 ' read. Felica, for example, gives an 8-byte buffer.
                 ReDim authDataBuf(datasize - 1)
