@@ -270,7 +270,7 @@ Namespace Utility
                 ' A missing file throws here and is swallowed. Only the header fields read from
                 ' the XML will have changed. The method returns 0 on every path, and results come
                 ' back only through userInfo.
-                ifs = New FileStream(fileName, FileMode.Open)
+                ifs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
                 ' The upper bound is size - 1, so the buffer holds exactly the size in bytes. A
                 ' size of 0 gives an empty array.
                 ReDim tmpBinaryData(nBioDataByteSize - 1)
