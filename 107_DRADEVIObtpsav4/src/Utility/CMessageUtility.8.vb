@@ -233,9 +233,8 @@ Namespace Utility
             End Select
 
             Try
-                ' This constructor opens the file with read and write access, so the file must be
-                ' writable. A failure to open leaves AuthData unchanged.
-                fsb = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                ' A failure to open leaves AuthData unchanged.
+                fsb = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 Dim tempb64 As Byte()
                 ReDim tempb64(lenToRead - 1)
                 ' Only the first lenToRead bytes of the file are used. If the file is shorter, the
