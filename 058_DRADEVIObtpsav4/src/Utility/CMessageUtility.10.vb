@@ -270,7 +270,7 @@ Namespace Utility
                 ' A missing file throws here and is swallowed. Only the header fields read from
                 ' the XML will have changed. The method returns 0 on every path, and results come
                 ' back only through userInfo.
-                ifs = New FileStream(fileName, FileMode.Open)
+                ifs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
                 If userInfo.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Multiple Then
                     nBioDataByteSize = CInt(ifs.Length)
                 End If
