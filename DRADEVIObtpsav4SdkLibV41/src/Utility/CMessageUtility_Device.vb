@@ -665,7 +665,7 @@ Namespace Utility
             Try
                 ' A missing file or any read error is caught, and AuthData keeps its previous
                 ' value.
-                fs = New FileStream(fileName, FileMode.Open)
+                fs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
 
                 ' The buffer is always iLength bytes. Bytes the file does not supply stay zero, so
                 ' a short file gives zero-padded data.
