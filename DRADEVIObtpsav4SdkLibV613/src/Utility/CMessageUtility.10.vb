@@ -236,7 +236,7 @@ Partial Public Class CMessageUtility
         Try
             ' FileMode.Open throws when the file is absent. The Catch swallows that, and AuthData
             ' keeps its previous value.
-            fs = New System.IO.FileStream(fileName, IO.FileMode.Open)
+            fs = New System.IO.FileStream(fileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
             If dataSize = Integer.MaxValue Then
                 ' fs.Length is a Long, so the whole-file read for multiple card types is capped at
                 ' Integer.MaxValue bytes.
