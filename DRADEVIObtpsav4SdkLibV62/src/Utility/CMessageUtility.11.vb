@@ -277,7 +277,7 @@ Namespace Utility
             Try
 
                 '暗号化した文字列をファイルから読み込む
-                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 If userInfo.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Multiple Then intLength = CInt(fs.Length)
                 Dim cipherBin() As Byte = New Byte(intLength - 1) {}
                 ' The buffer starts zero-filled, and bytes that Read does not fill stay zero. For
