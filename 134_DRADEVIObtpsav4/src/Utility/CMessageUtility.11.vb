@@ -73,7 +73,7 @@ Partial Public Class CMessageUtility
 
         Try
             'Open file
-            Fstrm = New FileStream(fileName, FileMode.Open)
+            Fstrm = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
             If userInfo.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.ExtraCardType Then
                 DataSize = CInt(Math.Min(Fstrm.Length, DataSize))
             End If
