@@ -309,7 +309,7 @@ Namespace Utility
 
 
             Try
-                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
 
                 ' New Byte(n - 1) gives exactly n bytes. For Felica this is 8 elements, indexes 0
                 ' to 7.
