@@ -69,7 +69,7 @@ Namespace Utility
             End Select
 
             Try
-                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
                 ' The buffer is always exactly SET_SIZE bytes. If the file is shorter, the unread
                 ' tail stays zero, so a 3-byte file with MIFARE (size 4) yields 3 file bytes
                 ' followed by one zero byte.
