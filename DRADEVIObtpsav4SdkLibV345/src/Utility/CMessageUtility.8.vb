@@ -262,7 +262,7 @@ Partial Public Class CMessageUtility
         Try
             ' FileMode.Open requires the file to exist. If it is missing or unreadable, the Catch
             ' swallows the error and AuthData keeps its previous value.
-            fs = New System.IO.FileStream(fileName, IO.FileMode.Open)
+            fs = New System.IO.FileStream(fileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
 
             Dim data(size - 1) As Byte
             ' At most size bytes are read. A shorter file leaves the remaining bytes zero, so the
