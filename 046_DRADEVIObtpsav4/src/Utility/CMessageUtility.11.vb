@@ -254,7 +254,7 @@ Partial Public Class CMessageUtility
 
         Try
 
-            stream = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+            stream = New System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
             ' With nAuthSize 0 this gives an empty array and the read takes nothing.
             ReDim scratchData(nAuthSize - 1)
 
