@@ -369,7 +369,7 @@ Namespace Utility
 
                 ' FileMode.Open needs the file to exist. If it is missing, the exception is caught
                 ' and AuthData and the per-type fields are left unchanged.
-                fs = New FileStream(fileName, FileMode.Open)
+                fs = New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read)
 
                 Dim abyData(AuthDateSize - 1) As Byte
 
