@@ -117,9 +117,8 @@ Namespace RTUAFileLib.Controller
                     Exit Sub
                 End If
 
-                ' This extension test is case sensitive, so only ".bin" is decrypted and ".BIN" is
-                ' read as plain text.
-                If (System.IO.Path.GetExtension(filePath)).Equals(".bin") Then
+                ' This extension test ignores case, so ".bin" and ".BIN" are both decrypted.
+                If (System.IO.Path.GetExtension(filePath)).Equals(".bin", System.StringComparison.OrdinalIgnoreCase) Then
                     Dim inputCryptoKeyDialog As New FInputCryptoKey
                     ' Cancelling the password dialog ends the import before the file is read.
                     If inputCryptoKeyDialog.ShowDialog <> DialogResult.OK Then
