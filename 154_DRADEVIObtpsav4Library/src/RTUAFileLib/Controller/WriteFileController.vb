@@ -44,8 +44,8 @@ Namespace RTUAFileLib.Controller
 
             ' The dialog is shown at most once, for the first user with BioData or BioData2, and
             ' that single number is passed for all users.
-            Dim bioDialog As FBioGroupNumber = New FBioGroupNumber
             Dim bioGroupNo As String = ""
+            Using bioDialog As FBioGroupNumber = New FBioGroupNumber
             For i As Integer = 0 To Me.m_RegisteredDatasArray.Count - 1
                 Dim ht As Hashtable = Nothing
                 ht = Me.m_RegisteredDatasArray(i)
@@ -63,13 +63,14 @@ Namespace RTUAFileLib.Controller
                 End If
                 ht = Nothing
             Next
+            End Using
 
             ' Users are appended before tracks into one builder, and this order is the order in
             ' the output.
             DataConverter.ColUserToStrText(Me.m_RegisteredDatasArray, rtuaTxtString, bioGroupNo)
             DataConverter.ColTrackToStrText(Me.m_RegisteredDatasArray, rtuaTxtString)
 
-            Dim setCryptoKey As FSetCryptoKey = New FSetCryptoKey
+            Using setCryptoKey As FSetCryptoKey = New FSetCryptoKey
 
             '暗号化ByteColumn
             Dim byteColumn() As Byte = System.Text.Encoding.UTF8.GetBytes(rtuaTxtString.ToString())
@@ -95,6 +96,7 @@ Namespace RTUAFileLib.Controller
                 FileWriter.TextWrite(filePath, rtuaTxtString.ToString())
                 MessageBox.Show(resourceMessage, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            End Using
         End Sub
 
         ''' <summary>
@@ -114,8 +116,8 @@ Namespace RTUAFileLib.Controller
 
             Dim rtuaTxtString As New Text.StringBuilder
 
-            Dim bioDialog As FBioGroupNumber = New FBioGroupNumber
             Dim bioGroupNo As String = ""
+            Using bioDialog As FBioGroupNumber = New FBioGroupNumber
             Dim n As Integer = 0
 
             For i As Integer = 0 To Me.m_RegisteredDatasArray.Count - 1
@@ -135,11 +137,12 @@ Namespace RTUAFileLib.Controller
                 End If
                 ht = Nothing
             Next
+            End Using
 
             DataConverter.ColUserToStrText(Me.m_RegisteredDatasArray, rtuaTxtString, bioGroupNo)
             DataConverter.ColTrackToStrText(Me.m_RegisteredDatasArray, rtuaTxtString)
 
-            Dim setCryptoKey As FSetCryptoKey = New FSetCryptoKey
+            Using setCryptoKey As FSetCryptoKey = New FSetCryptoKey
 
             '暗号化ByteColumn
             Dim byteColumn() As Byte = System.Text.Encoding.UTF8.GetBytes(rtuaTxtString.ToString())
@@ -163,6 +166,7 @@ Namespace RTUAFileLib.Controller
                 FileWriter.TextWrite(filePath, rtuaTxtString.ToString())
                 MessageBox.Show(resourceMessage, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            End Using
         End Sub
 
 
