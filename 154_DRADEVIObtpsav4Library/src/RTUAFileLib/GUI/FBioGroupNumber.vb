@@ -53,10 +53,10 @@ Public Class FBioGroupNumber
 			MessageBox.Show(ResourceUtility.GetResource("DRADEVIO_bt_psa_v4_Library_RTUAFileLib_GUI_Message_ErrorInput"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 			Me.DialogResult = DialogResult.None
         Else
-            Dim lngWork As Integer
+            Dim lngWork As Double
             ' Conversion happens only after the IsNumeric check, so empty text never reaches this
             ' line.
-            lngWork = CType(txtBioGroupNumber.Text, Integer)
+            lngWork = Math.Round(CType(txtBioGroupNumber.Text, Double))
             ' Both bounds are inclusive. With the defaults, 1 and 9999 are accepted and 0 and
             ' 10000 are rejected.
             If lngWork < _minValue Then
@@ -68,6 +68,7 @@ Public Class FBioGroupNumber
                 MessageBox.Show(ResourceUtility.GetResource("DRADEVIO_bt_psa_v4_Library_RTUAFileLib_GUI_Message_ErrorInput"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.DialogResult = DialogResult.None
             Else
+                Me.m_BioGroupNumber = CType(lngWork, Integer).ToString()
                 Me.DialogResult = DialogResult.OK
             End If
         End If
