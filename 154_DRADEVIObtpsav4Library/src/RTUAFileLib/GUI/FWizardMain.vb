@@ -201,7 +201,7 @@ Namespace RTUAFileLib.GUI
             Me.HelpProvider1.HelpNamespace = RTUAFileLibConst.HELP_FOLDER
             'CX^XXeվX
             Dim usWiz As UserControl = New System.Windows.Forms.UserControl
-            Dim sRecord As SelectRecordPanel = New SelectRecordPanel
+            Dim sRecord As SelectRecordPanel = CType(Me.m_PanelList(Me.m_CurrentPage), SelectRecordPanel)
             usWiz = sRecord
             pnlClient_No.Controls.Add(usWiz)
             'ŏ̉ʂ́ߖ͓sɂ
