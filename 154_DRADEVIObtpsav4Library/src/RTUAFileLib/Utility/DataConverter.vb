@@ -30,7 +30,7 @@ Namespace RTUAFileLib.Utility
             Do
                 ' Only the first column is tested, and the marker may appear anywhere in that
                 ' cell, not just at its start.
-                If getStrAryItem(CSVdataArray(0, i)).IndexOf(RTUAFileLibConst.TRIGGER_USERAUTH) <> -1 Then
+                If getStrAryItem(CSVdataArray(0, i)).IndexOf(RTUAFileLibConst.TRIGGER_USERAUTH) <> -1 AndAlso i < UBound(CSVdataArray, 2) Then
                     ' ToUserList returns the index of its last consumed row, or the row just
                     ' before the next "#" line, so the i += 1 below lands on the next unread row.
                     i = ToUserList(CSVdataArray, userList, i + 1)
