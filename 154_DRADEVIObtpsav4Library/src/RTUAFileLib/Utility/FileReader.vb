@@ -22,7 +22,7 @@ Namespace RTUAFileLib.Utility
         Public Shared Function ReadBinFile(ByVal filePath As String) As Byte()
             Dim binData As Byte()
             ' バイナリファイルの読み込み
-            Using fs As New FileStream(filePath, FileMode.Open)
+            Using fs As New FileStream(filePath, FileMode.Open, FileAccess.Read)
                 Using br As New BinaryReader(fs)
                     binData = br.ReadBytes(CInt(fs.Length))
                     ' Jumping out of the Using blocks still disposes the reader and the stream.
