@@ -41,4 +41,21 @@ Public Class RtuaFileTests
         End Using
         Assert.Null(refused.GetResultArray)
     End Sub
+
+    <Fact>
+    Public Sub UpperCaseBinFileIsDecryptedOnRead()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "Libraries.Tests.upper.BIN")
+        System.IO.File.Delete(file)
+        Using New DialogDriver(file, "rtua-key")
+            Call New WriteFileController(New List(Of Hashtable) From {User("alice", "0123456789ABCDEF")}).Execute()
+        End Using
+        Assert.DoesNotContain("alice", System.IO.File.ReadAllText(file))
+
+        Dim reader As New ReadFileController({{"alice", ""}}, 8, "Felica")
+        Using driver As New DialogDriver(file, "rtua-key")
+            reader.Execute()
+            Assert.Contains("FInputCryptoKey", driver.Dialogs)
+        End Using
+        Assert.Equal("0123456789ABCDEF", reader.GetResultArray(1, 0))
+    End Sub
 End Class
