@@ -55,7 +55,7 @@ Namespace V31toV66.UserAuth
 
             ' Edit Convert, Edit Object ------------------------------------------------------------
             With destList
-                If CInt(intStartIndex) < CInt(.Count - 1) Then
+                If CInt(intStartIndex) <= CInt(.Count - 1) Then
                     ' case change or add or change, add
                     ' Check EditFlag which is added or changed. If so, get index.
                     For i = intStartIndex To .Count - 1
