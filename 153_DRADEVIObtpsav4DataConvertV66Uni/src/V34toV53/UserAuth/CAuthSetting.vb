@@ -196,6 +196,8 @@ Namespace V34toV53.UserAuth
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             .EnablePrint2 = "Off"
@@ -205,6 +207,8 @@ Namespace V34toV53.UserAuth
                                 .EnablePrintSend2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         Else
                             .EnablePrintSend2 = "Off"
@@ -226,6 +230,8 @@ Namespace V34toV53.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
