@@ -178,7 +178,7 @@ Namespace V34toV66.UserAuth
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
                         ' For Print, PrintSend and Copy, enabled with color gives "All", and
                         ' enabled with black-and-white only gives "BlackOnly". Enabled with
-                        ' neither leaves the field as dest already held it.
+                        ' neither gives "Off".
                         If source.PublicUserSetting.FunctionLimit.IsEnablePrint = True Then
                             ' These checks read the source's ColorPrint and BwPrint IsPrint flags,
                             ' not the dest values assigned further down, so moving the blocks
@@ -187,6 +187,8 @@ Namespace V34toV66.UserAuth
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             .EnablePrint2 = "Off"
@@ -197,6 +199,8 @@ Namespace V34toV66.UserAuth
                                 .EnablePrintSend2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         Else
                             .EnablePrintSend2 = "Off"
@@ -219,6 +223,8 @@ Namespace V34toV66.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
