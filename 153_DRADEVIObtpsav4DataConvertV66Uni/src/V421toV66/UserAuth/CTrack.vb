@@ -33,7 +33,7 @@ Public Class CTrack
             '' 更新か、新規のデータが存在すれば更新インデックス配列に保存
             ''----------------------------------------------------------
             If intStartIndex <= .Count - 1 Then
-                ' This is reached only when intStartIndex < destList.Count - 1. Otherwise nothing
+                ' This is reached only when intStartIndex <= destList.Count - 1. Otherwise nothing
                 ' is written and 0 is returned.
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
