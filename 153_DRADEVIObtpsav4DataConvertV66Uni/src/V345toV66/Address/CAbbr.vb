@@ -99,7 +99,7 @@ Namespace V345toV66.Address
                     End If
                 End If
             End With
-            ' j is the number of slots filled, which equals the number of eligible source entries.
+            ' j is the number of slots filled, the lesser of the eligible source entries and the slots.
             Return j
 
         End Function
