@@ -42,4 +42,15 @@ Public Class V66ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub V31TracksMovedToV66FillAStartOnTheLastSlot()
+        Dim v31Tracks = DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V30toV31.CConvertDevice.DataDataToV31(V31ConvertTests.NewV30Data()).Authentication.TrackCollection
+        v31Tracks(0).EditFlag = V31.Common.CEnumDefine.EEditFlag.Registered
+        Dim tracks As New V66.UserAuth.CTrackInfoCollection
+        tracks.Add(New V66.UserAuth.CTrackInfo With {.EditFlag = V66.Common.CEnumDefine.EEditFlag.Appended})
+
+        Assert.Equal(1, V31toV66.UserAuth.CTrack.MoveCollection(v31Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+    End Sub
+
 End Class
