@@ -526,6 +526,7 @@ Namespace AdminSetting.Network
                 .PrintFunction = Me.PrintFunction.Copy
                 .Wins = Me.Wins.Copy
                 .DirectHosting = Me.DirectHosting
+                .myEnable = Me.myEnable
             End With
             Copy = objNew
         End Function
@@ -545,6 +546,7 @@ Namespace AdminSetting.Network
                 If Not (Me.PrintFunction.Equals(.PrintFunction)) Then Return False
                 If Not (Me.Wins.Equals(.Wins)) Then Return False
                 If Not (Me.DirectHosting.Equals(.DirectHosting)) Then Return False
+                If Not (Me.myEnable.Equals(.myEnable)) Then Return False
             End With
             Return True
 
