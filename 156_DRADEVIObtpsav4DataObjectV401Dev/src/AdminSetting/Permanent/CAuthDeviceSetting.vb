@@ -228,19 +228,19 @@ Namespace AdminSetting.Permanent
                     Return AuthDataTypeEnum.Felica
                 ElseIf Me.IsMifare = True Then
                     Return AuthDataTypeEnum.Mifare
-                ElseIf Me.CardAuthSetting.IsHid = True Then
+                ElseIf Me.IsHid = True Then
                     Return AuthDataTypeEnum.Hid
-                ElseIf Me.CardAuthSetting.IsMifarePid = True Then
+                ElseIf Me.IsMifarePid = True Then
                     Return AuthDataTypeEnum.MifarePid
-                ElseIf Me.CardAuthSetting.IsLegicPid = True Then
+                ElseIf Me.IsLegicPid = True Then
                     Return AuthDataTypeEnum.LegicPid
 
                     'add start -------------------------------------------------------------------------- 2011/10/06
-                ElseIf Me.CardAuthSetting.IsSsfc = True Then
+                ElseIf Me.IsSsfc = True Then
                     Return AuthDataTypeEnum.Ssfc
-                ElseIf Me.CardAuthSetting.IsFcfGeneral = True Then
+                ElseIf Me.IsFcfGeneral = True Then
                     Return AuthDataTypeEnum.FcfGeneral
-                ElseIf Me.CardAuthSetting.IsFcfCampus = True Then
+                ElseIf Me.IsFcfCampus = True Then
                     Return AuthDataTypeEnum.FcfCampus
                     'add end ---------------------------------------------------------------------------- 2011/10/06
 
