@@ -462,9 +462,9 @@ Public Class CAuthSetting
         If Not Me.AuthMode.AuthType.Equals("None") And Not Me.AuthMode.AuthType.Equals("MiddleServer") Then
             ' Otherwise any authenticated mode with either tracking flavour matches another such
             ' mode, so Device+AccountPassword against Server+OnWithUserAuthentication gives True.
-            ' Only this side excludes MiddleServer; the target is checked against None only.
+            ' Both sides exclude None and MiddleServer.
             If Me.TrackMode.TrackType.Equals("AccountPassword") OrElse Me.TrackMode.TrackType.Equals("OnWithUserAuthentication") Then
-                If Not target.AuthMode.AuthType.Equals("None") Then
+                If Not target.AuthMode.AuthType.Equals("None") AndAlso Not target.AuthMode.AuthType.Equals("MiddleServer") Then
                     If target.TrackMode.TrackType.Equals("AccountPassword") OrElse target.TrackMode.TrackType.Equals("OnWithUserAuthentication") Then
                         Return True
                     End If
