@@ -510,6 +510,7 @@ Namespace UserAuth
             ' AuthData is hex text with two characters per byte, so "0011223344556677" gives 8,
             ' the length Felica needs.
             Dim hexLen As Integer = Convert.ToInt32(Me.UserAuthData.AuthData.Length / 2)
+            If Me.UserAuthData.AuthData.Length Mod 2 <> 0 Then hexLen = -1
 
             Select Case deviceAuthType
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
