@@ -160,7 +160,7 @@ Namespace UserAuth.Parameter
         ''' </summary>
         Public Sub SetDefault()
             myAuthNo = ""
-            myUserType = ""
+            myUserType = "User"
             myTotalCounterList = New CTypeCounterCollection()
             myCopyCounterList = New CTypeCounterCollection()
             myPrintCounterList = New CTypeCounterCollection()
