@@ -118,9 +118,8 @@ Namespace AdminSetting.DetailInfo
         ''' <returns>value to get</returns>
         Public Property SipAdapter() As String
             Get
-                ' SipAdapter and Ifax start as CStr(False), that is "False". Their IsSupport
-                ' readers therefore work on a new object, unlike those for Copy, Print, Scan, Fax
-                ' and Fax2, which start as "".
+                ' SipAdapter and Ifax start as CStr(False), that is "False", while Copy, Print,
+                ' Scan, Fax and Fax2 start as "", which their IsSupport readers treat as False.
                 Return mySipAdapter
             End Get
             Set(ByVal Value As String)
