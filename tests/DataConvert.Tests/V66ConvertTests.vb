@@ -53,4 +53,18 @@ Public Class V66ConvertTests
         Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub TracksKeepTheirOwnFileUploadAndDownloadRightsFromV66s()
+        ' Upload off and download on: each right lands on its own V6.6 flag.
+        Dim opt As New CAppOption
+        Dim v74Data = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
+        Dim v66sData = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V74toV66s.CConvertDevice.DataDatatoV66s(v74Data, opt, False)
+        v66sData.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileUpload = False
+        v66sData.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.IsEnableFileDownload = True
+
+        Dim limit = V66stoV66.CConvertDevice.DataDatatoV66(v66sData, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit
+        Assert.False(limit.IsEnableFileUpload)
+        Assert.True(limit.IsEnableFileDownload)
+    End Sub
+
 End Class
