@@ -209,15 +209,15 @@ Namespace V66toV421.UserAuth
 
                             ' Derives print permission from the print, print-send and copy
                             ' strings, checked in this order. Any "All" enables both. Otherwise,
-                            ' any "BlackOnly" also enables both. Otherwise color stays enabled and
+                            ' any "BlackOnly" enables black-and-white only. Otherwise color stays enabled and
                             ' black-and-white is disabled. For example, Print "Off", PrintSend
-                            ' "Off" and Copy "BlackOnly" gives both True, while all three "Off"
+                            ' "Off" and Copy "BlackOnly" gives black-and-white True and color False, while all three "Off"
                             ' gives color True and black-and-white False.
                             If (.EnablePrint2 = "All") OrElse (.EnablePrintSend2 = "All") OrElse (.EnableCopy2 = "All") Then
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ElseIf (.EnablePrint2 = "BlackOnly") OrElse (.EnablePrintSend2 = "BlackOnly") OrElse (.EnableCopy2 = "BlackOnly") Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
