@@ -206,7 +206,7 @@ Namespace V66toV422.UserAuth
                                 .EnablePrintSend2 = "BlackOnly" OrElse
                                 .EnableCopy2 = "BlackOnly" Then
 
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
 
                             Else
