@@ -191,15 +191,14 @@ Namespace V66toV53.UserAuth
                     ' 　○ (パブリックユーザー)機能制限
                     With .FunctionLimit
                         ' For print, scan, print-send, copy and fax-send, the public user's limits
-                        ' are taken from AuthMode.ServerSetting.FunctionLimit, not from
-                        ' PublicUserSetting.FunctionLimit. The remaining flags come from
-                        ' PublicUserSetting. Changing either source changes what the public user
-                        ' may do.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        ' are taken from PublicUserSetting.FunctionLimit. The remaining flags also
+                        ' come from PublicUserSetting. Changing that source changes what the public
+                        ' user may do.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
