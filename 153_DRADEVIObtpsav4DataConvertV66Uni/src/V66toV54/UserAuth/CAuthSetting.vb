@@ -170,14 +170,11 @@ Namespace V66toV54.UserAuth
                         .IsSend = source.PublicUserSetting.ColorSend.IsSend
                     End With
                     With .FunctionLimit
-                        ' These five Enable values come from the source's
-                        ' ServerSetting.FunctionLimit, not from PublicUserSetting, and are copied
-                        ' without mapping.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         ' From here on, the values come from the source's
                         ' PublicUserSetting.FunctionLimit.
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
