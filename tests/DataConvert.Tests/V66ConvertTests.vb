@@ -2,6 +2,7 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421.Device
 Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports V55 = DRADEVIO.bt.psa.v4.DataObjectV55.Device
 Imports V65 = DRADEVIO.bt.psa.v4.DataObjectV65.Device
@@ -65,6 +66,25 @@ Public Class V66ConvertTests
         Dim limit = V66stoV66.CConvertDevice.DataDatatoV66(v66sData, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit
         Assert.False(limit.IsEnableFileUpload)
         Assert.True(limit.IsEnableFileDownload)
+    End Sub
+
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnLimitsDownFromV66()
+        Dim opt As New CAppOption
+        Dim v66Data As V66.CDeviceData = V20toV66.CConvertDevice.DataDatatoV66(V23ConvertTests.NewV20Data(), opt, False)
+        With v66Data.Authentication.AuthSetting
+            .AuthMode.ServerSetting.FunctionLimit.EnableCopy = "All"
+            .PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+            .PublicUserSetting.FunctionLimit.EnablePrint2 = "BlackOnly"
+            .PublicUserSetting.FunctionLimit.EnablePrintSend2 = "Off"
+            .PublicUserSetting.FunctionLimit.EnableCopy2 = "Off"
+        End With
+
+        Dim v65Data As V65.CDeviceData = V66toV65.CConvertDevice.DataDatatoV65(v66Data, opt, False)
+        Assert.Equal("Off", v65Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Dim v421Data As V421.CDeviceData = V66toV421.CConvertDevice.DataDataToV421(v66Data, opt)
+        Assert.False(v421Data.Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+        Assert.True(v421Data.Authentication.AuthSetting.PublicUserSetting.BwPrint.IsPrint)
     End Sub
 
 End Class
