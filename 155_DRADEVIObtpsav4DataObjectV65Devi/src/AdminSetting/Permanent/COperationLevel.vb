@@ -214,7 +214,7 @@ Namespace AdminSetting.Permanent
                 ' change what they serialize.
                 If Not Me.IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
                 If Not Me.IsOverlayLock.Equals(.IsOverlayLock) Then Return False
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If Not AddressLockTextEquals(Me.AddressLock, .AddressLock) Then Return False
                 If Not Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
                 If Not Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) Then Return False
                 ' These checks compare raw text, ordinal and case-sensitive, so "on" differs from
@@ -229,6 +229,15 @@ Namespace AdminSetting.Permanent
                 If Not Me.ProgramFunctionByUser.Equals(.ProgramFunctionByUser) Then Return False
             End With
             Return True
+        End Function
+
+        ''' <summary>
+        ''' Compares address lock text, treating empty as "False" and ignoring case.
+        ''' </summary>
+        Private Shared Function AddressLockTextEquals(ByVal a As String, ByVal b As String) As Boolean
+            If String.IsNullOrEmpty(a) Then a = CType(False, String)
+            If String.IsNullOrEmpty(b) Then b = CType(False, String)
+            Return String.Equals(a, b, StringComparison.OrdinalIgnoreCase)
         End Function
 
         ''' <summary>
