@@ -846,10 +846,11 @@ Namespace AdminSetting.Permanent
                 Return False
             End If
 
-            ' The seven lock fields are compared through their Is* views, not as raw text, so ""
-            ' and "False" compare equal. Those getters write "False" into empty fields of both
-            ' objects, so a call to Equals can change what either object later serializes. Only
-            ' fields reached before the first mismatch are touched.
+            ' The lock fields other than AddressLock are compared through their Is* views, not as
+            ' raw text, so "" and "False" compare equal. AddressLock goes through AddressLockText,
+            ' since its declared values are not Boolean text. Those getters write "False" into
+            ' empty fields of both objects, so a call to Equals can change what either object later
+            ' serializes. Only fields reached before the first mismatch are touched.
             If Not (Me.IsMagnificationLock.Equals(obj.IsMagnificationLock)) Then
                 Return False
             End If
@@ -858,7 +859,7 @@ Namespace AdminSetting.Permanent
                 Return False
             End If
 
-            If Not (Me.IsAddressLock.Equals(obj.IsAddressLock)) Then
+            If Not (AddressLockText(Me.AddressLock).Equals(AddressLockText(obj.AddressLock))) Then
                 Return False
             End If
 
@@ -908,6 +909,18 @@ Namespace AdminSetting.Permanent
 
             obj = Nothing
             Return True
+        End Function
+
+        ''' <summary>AddressLock text for comparison: empty reads as "False", Boolean text is normalized.</summary>
+        Private Shared Function AddressLockText(ByVal value As String) As String
+            If String.IsNullOrEmpty(value) Then
+                Return CType(False, String)
+            End If
+            Dim flag As Boolean
+            If Boolean.TryParse(value, flag) Then
+                Return CType(flag, String)
+            End If
+            Return value
         End Function
 
         '==== Method to convert for On/Off ====
@@ -988,8 +1001,7 @@ Namespace AdminSetting.Permanent
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsAddressLock() As Boolean
             Get
-                ' The same Boolean-text rule applies to AddressLock whenever this view is read,
-                ' and Equals always reads it when comparison gets this far.
+                ' The same Boolean-text rule applies to AddressLock whenever this view is read.
                 If myAddressLock = CType(Nothing, String) OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CType(False, String)
                 End If
