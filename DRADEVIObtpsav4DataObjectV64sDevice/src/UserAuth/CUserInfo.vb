@@ -139,6 +139,7 @@ Namespace UserAuth
         Public Sub SetDefault()
             myAuthUserSetting.SetDefault()
             myAuthCounter.SetDefault()
+            myUserAuthData = New Parameter.CUserAuthData()
             ' After this, IsEntry, IsEdited and IsError all return False.
             myEditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
             myExecuteCounterClear = CStr(False)
