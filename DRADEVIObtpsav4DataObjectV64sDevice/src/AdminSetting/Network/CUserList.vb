@@ -89,9 +89,8 @@ Namespace AdminSetting.Network
                     Return i
                 End If
             Next
-            ' Also returned when nothing matches, so this result is the same as a match at index
-            ' 0.
-            Return 0
+            ' Returned when nothing matches, so it cannot be confused with a match at any index.
+            Return -1
         End Function
 #End Region
 #Region "IsSetPassword"
