@@ -235,6 +235,7 @@ Namespace Common
             Others3
             Others4
             Others5
+            Others6
         End Enum
 
         Public Enum SendModeType

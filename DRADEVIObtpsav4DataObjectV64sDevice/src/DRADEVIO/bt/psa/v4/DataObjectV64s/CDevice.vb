@@ -426,6 +426,7 @@ Public Class CDevice
         ElseIf sMarketArea = "Others5" Then
             rmarket = Common.CEnumDefine.MarketAreaType2.Others5
         ElseIf sMarketArea = "Others6" Then
+            rmarket = Common.CEnumDefine.MarketAreaType2.Others6
         End If
 
         Return rmarket
