@@ -1,6 +1,7 @@
 Imports PluginDefine = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Permanent
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.SdkLibV65.ComSequence
@@ -72,6 +73,16 @@ Public Class SdkLibV65Tests
 
         Dim names As IEnumerable(Of String) = Load(dmi).Device.DeviceDataB02.Address.AbbrCollection.Cast(Of CAbbr).Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name)
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
+    End Sub
+
+    <Fact>
+    Public Sub OperationLevelsCompareByTheirAddressLockLevel()
+        ' The device reports the address lock as one of COperationLevel's own levels.
+        Dim level As New COperationLevel With {.AddressLock = COperationLevel.AddressLock_FixedAdmin}
+        Dim other As COperationLevel = level.Copy()
+        Assert.True(level.Equals(other))
+        other.AddressLock = COperationLevel.AddressLock_Allow
+        Assert.False(level.Equals(other))
     End Sub
 
 End Class

@@ -120,4 +120,14 @@ Public Class SdkLibV64Tests
         Assert.Equal({"", "Plain"}, {list(0).PaperType, list(1).PaperType})
     End Sub
 
+    <Fact>
+    Public Sub OperationLevelsCompareByTheirAddressLockLevel()
+        ' The device reports the address lock as one of COperationLevel's own levels.
+        Dim level As New Device.AdminSetting.Permanent.COperationLevel With {.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_PriorityUser}
+        Dim other As Device.AdminSetting.Permanent.COperationLevel = level.Copy()
+        Assert.True(level.Equals(other))
+        other.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(level.Equals(other))
+    End Sub
+
 End Class
