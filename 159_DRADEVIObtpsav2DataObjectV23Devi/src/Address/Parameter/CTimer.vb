@@ -72,6 +72,9 @@ Public Class CTimer
     <System.Xml.Serialization.XmlIgnore()> _
     Public Property IsEnable() As Boolean
         Get
+            If String.IsNullOrEmpty(myEnable) Then
+                Return False
+            End If
             Return myEnable
         End Get
         Set(ByVal value As Boolean)
