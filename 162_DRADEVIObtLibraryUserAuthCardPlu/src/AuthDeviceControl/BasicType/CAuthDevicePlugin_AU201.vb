@@ -315,10 +315,15 @@ Public Class CAuthDevicePlugin_AU201
             readForm.Tag = prmHash
 
             '実行！！
-            Dim Result As DialogResult = readForm.ShowDialog(parent)
+            Dim Result As DialogResult
+            Try
+                Result = readForm.ShowDialog(parent)
 
-            '実行結果の取得
-            prmHash = CType(readForm.Tag, Hashtable)
+                '実行結果の取得
+                prmHash = CType(readForm.Tag, Hashtable)
+            Finally
+                readForm.Dispose()
+            End Try
             Dim Status As String = DirectCast(prmHash("StatusString"), String)
 
             ReadResult = ReadResultEnum.None
@@ -690,16 +695,17 @@ Public Class CAuthDevicePlugin_AU201
 
         ' Opened read-only under HKLM. A missing key yields "", and callers then build paths from
         ' the bare file name.
-        Dim akey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
+        Using akey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
 
-        If akey Is Nothing Then
-            Return ""
-        End If
+            If akey Is Nothing Then
+                Return ""
+            End If
 
-        ' A missing value gives Nothing, which Convert.ToString turns into "".
-        Dim sPath As String = Convert.ToString(akey.GetValue(REG_KEY_NAME))
+            ' A missing value gives Nothing, which Convert.ToString turns into "".
+            Dim sPath As String = Convert.ToString(akey.GetValue(REG_KEY_NAME))
 
-        Return sPath
+            Return sPath
+        End Using
 
 	End Function
 
