@@ -151,10 +151,15 @@ Public Class CAuthDevicePlugin_AU201H
             End Try
 
             '実行！！
-            Dim Result As DialogResult = readForm.ShowDialog(parent)
+            Dim Result As DialogResult
+            Try
+                Result = readForm.ShowDialog(parent)
 
-            '実行結果の取得
-            prmHash = CType(readForm.Tag, Hashtable)
+                '実行結果の取得
+                prmHash = CType(readForm.Tag, Hashtable)
+            Finally
+                readForm.Dispose()
+            End Try
             ' The form must leave a Hashtable in Tag. Otherwise prmHash is Nothing, these reads
             ' throw, and the result is UnexpectedError.
             Dim Status As String = DirectCast(prmHash("StatusString"), String)
@@ -249,7 +254,12 @@ Public Class CAuthDevicePlugin_AU201H
         End If
 
         ' A missing value gives Nothing, which Convert.ToString turns into "".
-        Dim sPath As String = Convert.ToString(akey.GetValue(REG_KEY_NAME))
+        Dim sPath As String
+        Try
+            sPath = Convert.ToString(akey.GetValue(REG_KEY_NAME))
+        Finally
+            akey.Close()
+        End Try
 
         Return sPath
 
