@@ -98,6 +98,7 @@ Namespace AuthDeviceControl.BasicType
                 readForm.Tag = parameterHash
                 Dim result As DialogResult = readForm.ShowDialog(parent)
                 parameterHash = CType(readForm.Tag, Hashtable)
+                readForm.Dispose()
                 Dim StatusString As String = CStr(parameterHash("StatusString"))
 
                 Me.ReadResult = ReadResultEnum.None
@@ -159,13 +160,14 @@ Namespace AuthDeviceControl.BasicType
             Return Convert.ToString(source)
         End Function
         Private Shared Function getInstallBasePath(ByVal RegPath As String) As String
-            Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
-            If (regKey Is Nothing) Then
-                ' A missing key gives an empty base path.
-                Return ""
-            End If
-            Dim path As String = Convert.ToString(regKey.GetValue(REG_KEY_NAME))
-            Return path
+            Using regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
+                If (regKey Is Nothing) Then
+                    ' A missing key gives an empty base path.
+                    Return ""
+                End If
+                Dim path As String = Convert.ToString(regKey.GetValue(REG_KEY_NAME))
+                Return path
+            End Using
         End Function
         Private Sub setCardParameter(ByVal parameterHash As Hashtable, ByVal ReadCardTypeList As List(Of CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer)
             Dim MaxLen As Integer = 16
