@@ -137,6 +137,7 @@ Namespace AuthDeviceControl.BasicType
         Public Overrides Function GetCardID(ByVal parent As System.Windows.Forms.Form, ByVal ReadCardTypeList As List(Of CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer) As Boolean
             Dim assembly As Assembly = Nothing
             Dim parameterHash As Hashtable = New Hashtable
+            Dim readForm As Form = Nothing
 
             Try
                 If (Not IsInstalled(Me.m_RegPath)) Then
@@ -168,7 +169,6 @@ Namespace AuthDeviceControl.BasicType
                 End Try
 
 
-                Dim readForm As Form
                 Try
                     ' An unknown class name makes GetType return Nothing. The FullName access then
                     ' throws, which is reported as CreatePluginInstanceError.
@@ -214,6 +214,9 @@ Namespace AuthDeviceControl.BasicType
                 Return False
             Finally
                 assembly = Nothing
+                If (readForm IsNot Nothing) Then
+                    readForm.Dispose()
+                End If
             End Try
             Return True
         End Function
@@ -246,12 +249,13 @@ Namespace AuthDeviceControl.BasicType
         End Function
 
         Private Shared Function getInstallBasePath(ByVal RegPath As String) As String
-            Dim regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
-            If (regKey Is Nothing) Then
-                Return ""
-            End If
-            Dim path As String = Convert.ToString(regKey.GetValue(REG_KEY_NAME))
-            Return path
+            Using regKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
+                If (regKey Is Nothing) Then
+                    Return ""
+                End If
+                Dim path As String = Convert.ToString(regKey.GetValue(REG_KEY_NAME))
+                Return path
+            End Using
         End Function
 
         Private Sub setCardParameter(ByVal parameterHash As Hashtable, ByVal CardTypeList As List(Of CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer)
@@ -292,10 +296,12 @@ Namespace AuthDeviceControl.BasicType
                         parameterHash.Item(LODABLE_PRMLIST_MifareKey2) = decodeConfigString(1)
                         parameterHash.Item(LODABLE_PRMLIST_BlockNo) = Convert.ToInt16(decodeConfigString(2))
                         parameterHash.Item(LODABLE_PRMLIST_KeyNo) = Convert.ToInt16(decodeConfigString(3))
-                        parameterHash.Item(LODABLE_PRMLIST_IdFormat) = Convert.ToInt16(decodeConfigString(4))
-                        parameterHash.Item(LODABLE_PRMLIST_Mifare_E_Offset) = Convert.ToInt16(decodeConfigString(5))
-                        parameterHash.Item(LODABLE_PRMLIST_Mifare_E_Length) = Convert.ToInt16(decodeConfigString(6))
-                        parameterHash.Item(LODABLE_PRMLIST_IdExtensionFlag) = True
+                        If (decodeConfigString.Length >= 7) Then
+                            parameterHash.Item(LODABLE_PRMLIST_IdFormat) = Convert.ToInt16(decodeConfigString(4))
+                            parameterHash.Item(LODABLE_PRMLIST_Mifare_E_Offset) = Convert.ToInt16(decodeConfigString(5))
+                            parameterHash.Item(LODABLE_PRMLIST_Mifare_E_Length) = Convert.ToInt16(decodeConfigString(6))
+                            parameterHash.Item(LODABLE_PRMLIST_IdExtensionFlag) = True
+                        End If
                     End If
                 Catch ex As Exception
                 End Try
@@ -306,7 +312,7 @@ Namespace AuthDeviceControl.BasicType
                     ' example, "1,2,26,1,24" gives flag True and IdFormat 2, then the three bit
                     ' values in order.
                     Dim decodeConfigString As String() = Config.Split(","c)
-                    If (decodeConfigString.Length >= 4) Then
+                    If (decodeConfigString.Length >= 5) Then
                         parameterHash.Item(LODABLE_PRMLIST_IdExtensionFlag) = ConvertTo_IDExtensionFlag(decodeConfigString(0))
                         parameterHash.Item(LODABLE_PRMLIST_IdFormat) = Convert.ToInt16(decodeConfigString(1))
                         parameterHash.Item(LODABLE_PRMLIST_PacsLengthBit) = Convert.ToInt16(decodeConfigString(2))
@@ -320,7 +326,7 @@ Namespace AuthDeviceControl.BasicType
                 Try
                     ' Uses the same five-field layout as HidiClassE.
                     Dim decodeConfigString As String() = Config.Split(","c)
-                    If (decodeConfigString.Length >= 4) Then
+                    If (decodeConfigString.Length >= 5) Then
                         parameterHash.Item(LODABLE_PRMLIST_IdExtensionFlag) = ConvertTo_IDExtensionFlag(decodeConfigString(0))
                         parameterHash.Item(LODABLE_PRMLIST_IdFormat) = Convert.ToInt16(decodeConfigString(1))
                         parameterHash.Item(LODABLE_PRMLIST_PacsLengthBit) = Convert.ToInt16(decodeConfigString(2))
@@ -370,8 +376,8 @@ Namespace AuthDeviceControl.BasicType
         End Function
 
         ''' <summary>
-        ''' A type with no Case, ExtraCardType_143 included, falls out of the Select and returns the
-        ''' Integer default of 0.
+        ''' ExtraCardType_143 shares the Multiple limit. A type with no Case falls out of the Select
+        ''' and returns the Integer default of 0.
         ''' </summary>
         Private Function getMaxLength(ByVal oCardtype As CCardTypeInfo.ECardType) As Integer
             Select Case oCardtype
@@ -381,7 +387,7 @@ Namespace AuthDeviceControl.BasicType
                     Return 16
                 Case CCardTypeInfo.ECardType.Felica
                     Return 16
-                Case CCardTypeInfo.ECardType.Multiple
+                Case CCardTypeInfo.ECardType.Multiple, CCardTypeInfo.ECardType.ExtraCardType_143
                     ' Integer.MaxValue places no length limit on the read.
                     Return Integer.MaxValue
                 Case CCardTypeInfo.ECardType.Hid
