@@ -85,12 +85,13 @@ Namespace AuthDeviceControl.BasicType
         Private Shared Function getInstallBasePath(ByVal RefPath As String) As String
             ' The key is opened read-only under HKEY_LOCAL_MACHINE. A missing value becomes ""
             ' through Convert.ToString.
-            Dim BaseKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RefPath, False)
-            If BaseKey Is Nothing Then
-                Return ""
-            End If
-            Dim Value As String = Convert.ToString(BaseKey.GetValue(REG_KEY_NAME))
-            Return Value
+            Using BaseKey As RegistryKey = Registry.LocalMachine.OpenSubKey(RefPath, False)
+                If BaseKey Is Nothing Then
+                    Return ""
+                End If
+                Dim Value As String = Convert.ToString(BaseKey.GetValue(REG_KEY_NAME))
+                Return Value
+            End Using
         End Function
 
         ''' <summary>
@@ -192,11 +193,16 @@ Namespace AuthDeviceControl.BasicType
                 oReadForm.Tag = ParameterHash
 
                 '読み取り開始
-                Dim result As DialogResult = oReadForm.ShowDialog(parent)
+                Dim result As DialogResult
+                Try
+                    result = oReadForm.ShowDialog(parent)
 
-                ' The form returns its results in Tag, so Tag is read back after the dialog
-                ' closes.
-                ParameterHash = CType(oReadForm.Tag, Hashtable)
+                    ' The form returns its results in Tag, so Tag is read back after the dialog
+                    ' closes.
+                    ParameterHash = CType(oReadForm.Tag, Hashtable)
+                Finally
+                    oReadForm.Dispose()
+                End Try
                 Dim strStatusString As String = CType(ParameterHash("StatusString"), String)
                 ' Reset before the branch. Success is set only after the ID is converted, so a
                 ' failing conversion ends in the catch as UnexpectedError.
