@@ -108,6 +108,8 @@ Namespace AuthDeviceControl.BasicType
             Catch ex As Exception
                 Me.ReadResult = ReadResultEnum.UnexpectedError
                 Return False
+            Finally
+                frmInput.Dispose()
             End Try
 
         End Function
