@@ -240,6 +240,7 @@ Namespace AuthDeviceControl
                     End If
                 End If
             Next
+            regKey.Close()
 
             Return result
         End Function
