@@ -116,6 +116,7 @@ Namespace AuthDeviceControl.ExtraType
                 Dim dr As DialogResult = readform.ShowDialog(parent)
 
                 prmlist = DirectCast(readform.Tag, Hashtable)
+                readform.Dispose()
 
                 Dim StatusString As String = DirectCast(prmlist("StatusString"), String)
 
