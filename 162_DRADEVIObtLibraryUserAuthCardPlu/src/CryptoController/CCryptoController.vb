@@ -226,6 +226,8 @@ Namespace CryptoController
 
             For index = 0 To cardcount - 1
 
+                Dim recordStart As Long = ConfigMemory.Position
+
                 '7. “Format code”
                 wTemp = ReadByte(ConfigMemory)
 
@@ -356,10 +358,15 @@ Namespace CryptoController
 
                 If isConfigfileConvert Then
                     Exit For
+                Else
+                    Dim recordEnd As Long = ConfigMemory.Position
+                    ConfigMemory.Seek(recordStart, SeekOrigin.Begin)
+                    CopyBinary(ConfigMemory, DestStream, CInt(recordEnd - recordStart))
                 End If
             Next
 
             If isConfigfileConvert Then
+                CopyBinary(ConfigMemory, DestStream, CInt(ConfigMemory.Length - ConfigMemory.Position))
                 System.Array.Resize(bConfig, Convert.ToInt32(DestStream.Length))
                 DestStream.Seek(0, SeekOrigin.Begin)
                 DestStream.Read(bConfig, 0, Convert.ToInt32(DestStream.Length))
