@@ -39,7 +39,7 @@ Namespace V30toV64.UserAuth
             Dim tmp() As Integer = Nothing
             intCount = 0
             Dim j As Integer = 0
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only entries from intStartIndex onward are considered. Entries flagged AddOnly
                 ' or AddUpdate are the slots that may be overwritten; all other entries are left
                 ' untouched.
@@ -64,6 +64,7 @@ Namespace V30toV64.UserAuth
                                 ' destination slot, pairing them purely by order. With marked
                                 ' slots tmp = {2, 4, 5}, the first three qualifying sources go to
                                 ' indices 2, 4 and 5.
+                                If j >= intCount Then Exit For
                                 CTrack.ConvertItem(source, destList(tmp(j)))
                                 j += 1
                             Case Else
