@@ -29,9 +29,9 @@ Public Class CTrack
         Dim cnt As Integer = 0
 
         With destList
-            ' Runs only when intStartIndex is below the last index, so a start at the final entry
-            ' or beyond changes nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Runs only when intStartIndex is at or below the last index, so a start beyond the
+            ' final entry changes nothing and returns 0.
+            If intStartIndex <= .Count - 1 Then
 
                 '編集の必要なデータの位置を退避する
                 For i = intStartIndex To .Count - 1
