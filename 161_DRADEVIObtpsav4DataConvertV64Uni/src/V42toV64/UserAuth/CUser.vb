@@ -42,7 +42,7 @@ Public Class CUser
         With destList
 
             ' 一覧再設定時以降に変更された項目を抽出
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Addされたユーザー数をカウント
                 For loopCount = intStartIndex To .Count - 1
 
