@@ -56,9 +56,9 @@ Public Class CUser
         Dim editcount As Integer = 0
         Dim destindex As Integer = 0
 
-        ' When intStartIndex is at or past the last destination index, destList is left untouched
+        ' When intStartIndex is past the last destination index, destList is left untouched
         ' and 0 is returned.
-        If intStartIndex >= destList.Count - 1 Then
+        If intStartIndex >= destList.Count Then
             '' Nothing to do
         Else
             ' Collects, in order, the destination indexes from intStartIndex onward whose EditFlag
