@@ -26,8 +26,8 @@ Public Class CUser
         Dim moveCount As Integer = 0
         Dim sourceItem As DataObjectV63.Device.UserAuth.CUserInfo
         With destList
-            ' When intStartIndex is at or past the last index, nothing is moved and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' When intStartIndex is past the last index, nothing is moved and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' The empty Delete and Empty branches leave the Select and reach the ReDim
                     ' below. Every other flag skips the slot.
