@@ -203,7 +203,7 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" _
                                 OrElse .EnableCopy2 = "BlackOnly" Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
