@@ -52,11 +52,12 @@ Public Class CTrack
                     For Each item As DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             ' Each source item marked NORMAL, INSERT or UPDATE fills the next
-                            ' recorded slot in turn. There must be no more such items than
-                            ' recorded slots, or arriIndex(intIndex) is read past its end.
+                            ' recorded slot in turn. Once every recorded slot is filled, the
+                            ' remaining items are not written.
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Converts in place over the existing entry, so that entry's
                                 ' object is kept and its fields are overwritten.
+                                If intIndex >= cnt Then Exit For
                                 ConvertItem(item, .Item(arriIndex(intIndex)))
                                 intIndex = intIndex + 1
                             Case Else
