@@ -41,8 +41,8 @@ Namespace V34toV64.UserAuth
             Dim intIndex As Integer = 0
             With destList
 
-                ' Nothing is moved unless intStartIndex lies before the last index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved when intStartIndex lies past the last index of destList.
+                If intStartIndex <= .Count - 1 Then
                     For intWork = intStartIndex To .Count - 1 Step 1
                         Select Case (.Item(intWork).EditFlag)
                             Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError _
@@ -61,7 +61,9 @@ Namespace V34toV64.UserAuth
                                     , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted values are written into the existing slot
-                                    ' object, so the return value is not needed here.
+                                    ' object, so the return value is not needed here. Once every
+                                    ' slot is filled, the remaining items are not written.
+                                    If intIndex >= intAddCount Then Exit For
                                     ConvertItem(Item, .Item(aryAdd(intIndex)), oAppOption)
                                     intIndex = intIndex + 1
                             End Select
