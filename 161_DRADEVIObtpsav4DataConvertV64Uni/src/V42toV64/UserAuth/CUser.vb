@@ -75,7 +75,9 @@ Public Class CUser
                         Select Case tmpuserinfo.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified           'HDD保護（Password範囲不正に対する対策）
                                 ' The existing destination object is filled in place, so the entry
-                                ' keeps its position and identity in destList.
+                                ' keeps its position and identity in destList. Once every slot is
+                                ' filled, the remaining source entries are not written.
+                                If destCount >= destList_AddupdateCount Then Exit For
                                 ConvertItem(tmpuserinfo, .Item(destList_AddupdateIndexList(destCount)), oAppOption)
                                 ' 追加、上書きされた項目数をカウント
                                 destCount += 1
