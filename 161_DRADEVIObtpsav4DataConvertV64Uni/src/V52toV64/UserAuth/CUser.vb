@@ -83,14 +83,15 @@ Public Class CUser
             If editcount > 0 Then
                 ' Source entries flagged Add, Disable or Update are written in order into the
                 ' collected slots: the first into editflagAddList(0), the second into
-                ' editflagAddList(1), and so on. If more source entries qualify than slots were
-                ' collected, the index runs past the array and an exception is thrown.
+                ' editflagAddList(1), and so on. Once every collected slot is written, the
+                ' remaining source entries are not.
                 For Each sourceSetting As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                     Select Case sourceSetting.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended,
                              DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered,
                              DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                            If destindex >= editcount Then Exit For
                             ConvertItem(sourceSetting, destList(editflagAddList(destindex)), oAppOption, IsMonochrome)
                             destindex += 1
                     End Select
