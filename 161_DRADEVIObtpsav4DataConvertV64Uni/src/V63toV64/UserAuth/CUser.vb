@@ -47,10 +47,10 @@ Public Class CUser
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' Each movable source item takes the next free slot, so there must
-                                ' be at least as many free slots as movable items. Otherwise
-                                ' indexList is read past its end. The slot object is overwritten
-                                ' in place.
+                                ' Each movable source item takes the next free slot. Once every
+                                ' free slot is used, the remaining items are not moved. The slot
+                                ' object is overwritten in place.
+                                If moveCount >= indexCount Then Exit For
                                 ConvertItem(sourceItem, .Item(indexList(moveCount)), oAppOption, IsMonochrome)
                                 moveCount += 1
                         End Select
