@@ -54,9 +54,9 @@ Namespace V63toV64.Address
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Nothing is scanned unless intStartIndex is below the last index. An empty
-                ' destList, or a start at or past the last index, returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is scanned unless intStartIndex is at most the last index. An empty
+                ' destList, or a start past the last index, returns 0.
+                If intStartIndex <= .Count - 1 Then
                     '空きの短縮番号を取得する
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
@@ -85,7 +85,9 @@ Namespace V63toV64.Address
                                         ' in place. The entry therefore keeps that slot's position
                                         ' in destList, but its AbbrNo is overwritten with the
                                         ' source AbbrNo, and members ConvertItem does not assign
-                                        ' keep the slot's earlier values.
+                                        ' keep the slot's earlier values. Once every free slot is
+                                        ' used, the remaining entries are not moved.
+                                        If intMoveCount >= intCount Then Exit For
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
                                         intMoveCount += 1
                                     End If
