@@ -50,9 +50,9 @@ Namespace V31toV64.Address
             Dim intMax As Integer = 0
             Dim intCount As Integer = 0
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below the last
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is at most the last
             ' destination index.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '一旦新しい項目のインデックステーブルを作成する
                 For intNowIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only Add and Delete entries become slots. Edit and UnChanged entries in the
@@ -84,7 +84,9 @@ Namespace V31toV64.Address
                                 ' the return value is 2.
                                 If IsEnableSendMode(item) = True Then
                                     ' The existing destination object is overwritten in place. Its
-                                    ' EditFlag becomes the mapped flag of the source entry.
+                                    ' EditFlag becomes the mapped flag of the source entry. Once
+                                    ' every slot is used, the remaining entries are not moved.
+                                    If intCount >= intMax Then Exit For
                                     ConvertItem(item, destList(intDest(intCount)))
                                     intCount += 1
                                 End If
