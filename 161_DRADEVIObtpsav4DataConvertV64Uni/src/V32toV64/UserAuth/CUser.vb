@@ -47,8 +47,8 @@ Namespace V32toV64.UserAuth
 
             'タスクリストへの書き込み
             With destList
-                '最後のレコードになったら処理を抜ける
-                If intStartIndex < .Count - 1 Then
+                '開始位置が最後のレコードを超えたら処理を抜ける
+                If intStartIndex <= .Count - 1 Then
 
                     'u00 新規、属性変更（新規）の行を抽出
                     For i = intStartIndex To .Count - 1
@@ -78,7 +78,9 @@ Namespace V32toV64.UserAuth
                                     ' with the marked destination positions, so the nth such
                                     ' source record fills the nth collected index. The source and
                                     ' destination must therefore list their new records in the
-                                    ' same order.
+                                    ' same order. Once every collected index is filled, the
+                                    ' remaining source records are not written.
+                                    If CountSet >= CountNew Then Exit For
                                     ConvertItem(sourceItem, .Item(ArrPointNew(CountSet)), oAppOption)
                                     CountSet += 1
                                 Case Else
