@@ -42,7 +42,7 @@ Namespace V345toV64.Address
             Dim lngIndex As Integer = 0
             Dim lngCount As Integer = 0
             Dim intDestData() As Integer = Nothing
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the indexes from intStartIndex onward whose
                 ' EditFlag is Add or Update. Only these slots may be reused.
                 For i As Integer = intStartIndex To destList.Count - 1
@@ -62,7 +62,7 @@ Namespace V345toV64.Address
                     ' Source items are matched to slots by position. For example, with destination
                     ' flags Add, None, Update, Add at indexes 2 to 5 and intStartIndex 2, the
                     ' slots are {2, 4, 5}. The first three qualifying source items then overwrite
-                    ' entries 2, 4 and 5 in that order.
+                    ' entries 2, 4 and 5 in that order, and any further ones are not written.
                     For Each item As DataObjectV345.Device.Address.CAbbr In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -73,6 +73,7 @@ Namespace V345toV64.Address
                                 If IsEnableSendMode(item) Then
                                     ' The destination entry is not Nothing here, so ConvertItem
                                     ' updates it in place and keeps any fields it does not assign.
+                                    If lngCount >= lngIndex Then Exit For
                                     ConvertItem(item, destList.Item(intDestData(lngCount)))
                                     lngCount += 1
                                 End If
