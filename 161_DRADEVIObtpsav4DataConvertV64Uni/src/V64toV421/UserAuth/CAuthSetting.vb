@@ -222,8 +222,8 @@ Namespace V64toV421.UserAuth
                         ElseIf (.EnablePrint2 = "BlackOnly") OrElse
                             (.EnablePrintSend2 = "BlackOnly") OrElse
                             (.EnableCopy2 = "BlackOnly") Then
-                            '印刷、送信、コピーのどれかがモノクロのみならパブリックユーザはカラー、モノクロ印刷を有効にする
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            '印刷、送信、コピーのどれかがモノクロのみならパブリックユーザはモノクロ印刷のみを有効にする
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
