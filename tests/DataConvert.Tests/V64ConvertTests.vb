@@ -36,4 +36,30 @@ Public Class V64ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub MoveCollectionUpToV64FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: two qualifying V3.0 tracks, the first fills it.
+        Dim v30Tracks = V20toV30.CConvertDevice.DataDataToV30(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        v30Tracks(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Registered
+        v30Tracks.Add(New V30.UserAuth.CTrackInfo With {.EditFlag = V30.Common.CEnumDefine.EEditFlag.Registered})
+        Dim tracks As New V64.UserAuth.CTrackInfoCollection
+        tracks.Add(New V64.UserAuth.CTrackInfo With {.EditFlag = V64.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V30toV64.UserAuth.CTrack.MoveCollection(v30Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub BlackOnlyPublicUserPrintsNoColourDownToV322()
+        Dim opt As New CAppOption
+        Dim v64Data As V64.CDeviceData = V20toV64.CConvertDevice.DataDatatoV64(V23ConvertTests.NewV20Data(), opt, False)
+        With v64Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+            .EnablePrint2 = "BlackOnly"
+            .EnablePrintSend2 = "Off"
+            .EnableCopy2 = "Off"
+        End With
+        Dim publicUser = V64toV322.CConvertDevice.DataDataToV322(v64Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(publicUser.ColorPrint.IsPrint)
+        Assert.True(publicUser.BwPrint.IsPrint)
+    End Sub
+
 End Class
