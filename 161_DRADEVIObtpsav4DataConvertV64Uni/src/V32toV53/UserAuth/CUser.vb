@@ -23,9 +23,9 @@ Namespace V32toV53.UserAuth
 
 #Region "更新・挿入"
             With destList
-                ' Only runs when the start index is before the last destination entry. If it is
-                ' the last index or beyond, nothing is updated and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                ' Only runs when the start index is at most the last destination entry. If it is
+                ' beyond the last index, nothing is updated and 0 is returned.
+                If (intStartIndex <= .Count - 1) Then
                     ' Collects, in order, the positions of destination entries flagged Modify or
                     ' ModifyInNotExist. Entries flagged exist are left untouched.
                     For i = intStartIndex To .Count - 1
@@ -50,9 +50,11 @@ Namespace V32toV53.UserAuth
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Converts into the existing destination object, so the list
                                     ' entry is updated in place.
+                                    If Count >= IndexCount Then Exit For
                                     ConvertItem(item, .Item(Index(Count)), oAppOption)
                                     Count += 1
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    If Count >= IndexCount Then Exit For
                                     ConvertItem(item, .Item(Index(Count)), oAppOption)
                                     Count += 1
                             End Select
