@@ -63,7 +63,7 @@ Namespace Data.Info.Parameter
         ''' </history>
         ''' -----------------------------------------------------------------------------
         Public Function Clone() As Object Implements ICloneable.Clone
-            Return New CStartupFolderSetting
+            Return Me.MemberwiseClone()
         End Function
     End Class
 End Namespace
