@@ -246,6 +246,11 @@ Friend Class CheckUtl
             Return False
         End If
 
+        '未入力の場合は正常終了
+        If strCheckValue = "" Then
+            Return True
+        End If
+
         '範囲チェック
         If (CInt(strCheckValue) < intMinValue Or CInt(strCheckValue) > intMaxValue) Then
             enmErrorCode = FFixed.EChkErrorCode.RANGE
