@@ -44,6 +44,7 @@ Namespace Utility
             Dim intFrom As Integer
             Dim intTo As Integer
             'end
+            Dim intPos As Integer
 
             Try
                 'ファイルから取得した場合は以下の処理を実施
@@ -139,6 +140,7 @@ Namespace Utility
                         strFieldDatas = strLines(intFrom).Split(chrDelimiter)
                     End If
 
+                    intPos = 0
                     For intTo = 0 To strFieldDatas.Length - 1
                         strWork = strFieldDatas(intTo)
 
@@ -153,7 +155,7 @@ Namespace Utility
                                 If intCheck = 0 Then
                                     strRes(intX1, intY1) = strWork.Trim(chrQuotationMark)
                                 Else
-                                    strJoinValue = strJoinValue & strWork
+                                    strJoinValue = strJoinValue & strLines(intFrom).Chars(intPos - 1) & strWork
                                 End If
                             ElseIf intCheck = 0 AndAlso strWork.LastIndexOf(chrQuotationMark) = strWork.Length - 1 AndAlso _
                                 strWork.LastIndexOf(chrQuotationMark) > -1 Then
@@ -165,14 +167,14 @@ Namespace Utility
                                 If intCheck = -1 Then
                                     strJoinValue = strWork.Trim(chrQuotationMark)
                                 Else
-                                    strRes(intX1, intY1) = strJoinValue & strWork.Trim(chrQuotationMark)
+                                    strRes(intX1, intY1) = strJoinValue & strLines(intFrom).Chars(intPos - 1) & strWork.Trim(chrQuotationMark)
                                 End If
                             End If
                         Else
                             If intCheck = 0 Then
                                 strRes(intX1, intY1) = strWork
                             Else
-                                strJoinValue = strJoinValue & strWork
+                                strJoinValue = strJoinValue & strLines(intFrom).Chars(intPos - 1) & strWork
                             End If
                         End If
 
@@ -186,7 +188,9 @@ Namespace Utility
                         If intTo = strFieldDatas.Length - 1 AndAlso intCheck = -1 Then
                             strRes(intX1, intY1) = strJoinValue
                             intCheck = 0
+                            intX1 += 1
                         End If
+                        intPos += strWork.Length + 1
                     Next intTo
 
                     'パース後データの初期化
@@ -445,6 +449,10 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
+                If Not (fs Is Nothing) Then fs.Close()
+                If File.Exists(strTempFile) Then
+                    File.Delete(strTempFile)
+                End If
                 Return blnRet
             Finally
                 If Not (fs Is Nothing) Then
@@ -703,7 +711,7 @@ Namespace Utility
                 ElseIf sByt1 = &H8ES AndAlso (&HA1S <= sByt2 AndAlso sByt2 <= &HDFS) Then
                     cEuc += 2
                     intAscCnt += 1
-                ElseIf intByteLen - 2 > intAscCnt AndAlso sByt1 = &H8ES AndAlso (&HA1S <= sByt2 AndAlso sByt2 <= &HFES) AndAlso _
+                ElseIf intByteLen - 2 > intAscCnt AndAlso sByt1 = &H8FS AndAlso (&HA1S <= sByt2 AndAlso sByt2 <= &HFES) AndAlso _
                         (&HA1S <= byts(intAscCnt + 2) AndAlso byts(intAscCnt + 2) <= &HFES) Then
                     '2002/4/25
                     '３バイト文字を考慮
