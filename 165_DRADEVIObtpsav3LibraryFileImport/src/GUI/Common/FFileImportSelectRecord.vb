@@ -958,7 +958,7 @@ Friend Class FFileImportSelectRecord
                         '選択行と選択行、選択行と重複行の重複チェックを行う
                         If Me.mySelectAndKeys(0, j) = SELECTED_TEXT_SELECT Or Me.mySelectAndKeys(0, j) = SELECTED_TEXT_DUP_ME Then
                             'キー項目（名前）またはカード情報が重複する場合
-                            If Me.mySelectAndKeys(1, i) = Me.mySelectAndKeys(1, j) OrElse Me.mySelectAndKeys(Me.myCardIdColumn, i) = Me.mySelectAndKeys(Me.myCardIdColumn, j) Then
+                            If Me.mySelectAndKeys(1, i) = Me.mySelectAndKeys(1, j) OrElse (Not String.IsNullOrEmpty(Me.mySelectAndKeys(Me.myCardIdColumn, i)) AndAlso Me.mySelectAndKeys(Me.myCardIdColumn, i) = Me.mySelectAndKeys(Me.myCardIdColumn, j)) Then
                                 Me.mySelectAndKeys(0, i) = SELECTED_TEXT_DUP_ME
                                 Me.mySelectAndKeys(0, j) = SELECTED_TEXT_DUP_ME
                                 lstData.Items(i).Text = SELECTED_TEXT_DUP_ME
@@ -1354,7 +1354,7 @@ Friend Class FFileImportSelectRecord
                                                     ht.Add(EAbbrKey.IPFaxT38ConnectionMode, Me.lstData.Items(i).SubItems(j + 1).Text)
                                             End Select
                                         Next
-                                        If Not blnAddData Then
+                                        If Not blnAddData And Not blnAddSerchKey Then
                                             ht.Add(EAbbrKey.SerchKey, CommonUtl.GetSearchKey(Me.Handle, "", Me.myFileImportData.Request.CommonSetting.IsJapan))
                                         End If
                                         ' 更新フラグの設定を追加
