@@ -267,7 +267,8 @@ Namespace GUI.CsvText
             Dim myFileter As CItemSetting() = Nothing
 
             ' For address books, the data check covers only the destination fields present in
-            ' lstItems. For other imports, only the first field is checked.
+            ' lstItems. For user imports with server authentication, the auth server field is
+            ' checked. For other imports, only the first field is checked.
             If Me.myFileImportData.Request.ImportItem = Fixed.EImportItem.ABBR Then
                 Dim cnt As Integer = -1
                 For i As Integer = 0 To Me.lstItems.Items.Count - 1
@@ -303,6 +304,13 @@ Namespace GUI.CsvText
             Else
                 ReDim myFileter(0)
                 myFileter(0) = CType(Me.lstItems.Items(0).Tag, CItemSetting)
+                If Me.myFileImportData.Request.ImportItem = Fixed.EImportItem.USER AndAlso Me.myFileImportData.Request.UserRequestItems.AuthTypeServer Then
+                    For i As Integer = 0 To Me.lstItems.Items.Count - 1
+                        If CType(Me.lstItems.Items(i).Tag, CItemSetting).Items = FFixed.EItems.USER_AUTHSERVER Then
+                            myFileter(0) = CType(Me.lstItems.Items(i).Tag, CItemSetting)
+                        End If
+                    Next
+                End If
 
             End If
 
