@@ -161,6 +161,11 @@ Namespace Utility
                 Return False
             End If
 
+            '必須でない場合、設定されていなければチェック終了
+            If (strCheckValue = "") Then
+                Return True
+            End If
+
             '値の範囲チェック
             If (CInt(strCheckValue) < intMinValue Or CInt(strCheckValue) > intMaxValue) Then
                 enmErrorCode = Constant.FFixed.EChkErrorCode.RANGE
