@@ -150,8 +150,8 @@ Namespace Utility
                                     strTemp(intNowColumnCount, intNowRowCount) = strData2.Trim(chrQuotationMark)
                                 Else
                                     ' Inside an open field, a piece that starts and ends with a
-                                    ' quote mark is appended as is, marks included.
-                                    str5 = str5 & strData2
+                                    ' quote mark is appended after its delimiter, marks included.
+                                    str5 = str5 & getDelimiterBefore(str1(intLoop1), str3, intLoop2) & strData2
                                 End If
                             ElseIf intFlagster = 0 AndAlso _
                                    strData2.LastIndexOf(chrQuotationMark) = (strData2.Length - 1) AndAlso strData2.LastIndexOf(chrQuotationMark) > -1 Then
@@ -164,12 +164,12 @@ Namespace Utility
                                 ' Here the piece either starts with a quote mark without ending
                                 ' with one, or ends with one while a field is open; either way the
                                 ' state flips. Example: "a opens and sets str5 to a, then b"
-                                ' writes str5 followed by b into the current column and returns
+                                ' writes str5, the delimiter and b into the current column and returns
                                 ' the flag to 0.
                                 If intFlagster = -1 Then
                                     str5 = strData2.Trim(chrQuotationMark)
                                 Else
-                                    strTemp(intNowColumnCount, intNowRowCount) = str5 & strData2.Trim(chrQuotationMark)
+                                    strTemp(intNowColumnCount, intNowRowCount) = str5 & getDelimiterBefore(str1(intLoop1), str3, intLoop2) & strData2.Trim(chrQuotationMark)
                                 End If
                             End If
                         Else
@@ -178,7 +178,7 @@ Namespace Utility
                             Else
                                 ' While a field is open, unquoted pieces are appended to str5 and
                                 ' the column stays put.
-                                str5 = str5 & strData2
+                                str5 = str5 & getDelimiterBefore(str1(intLoop1), str3, intLoop2) & strData2
                             End If
                         End If
                         ' The column advances only outside a quoted field, so all pieces of one
@@ -193,6 +193,7 @@ Namespace Utility
                                 intFlagster = -1 Then
                             strTemp(intNowColumnCount, intNowRowCount) = str5
                             intFlagster = 0
+                            intNowColumnCount = intNowColumnCount + 1
                         End If
                     Next
 
@@ -241,6 +242,21 @@ Namespace Utility
                 strDataArray = Nothing
                 Return False
             End Try
+
+        End Function
+
+        ''' <summary>
+        ''' Returns the delimiter character that precedes piece intIndex of strLine.
+        ''' </summary>
+        Private Shared Function getDelimiterBefore(ByVal strLine As String _
+                , ByVal strPieces() As String _
+                , ByVal intIndex As Integer) As String
+
+            Dim intPos As Integer = -1
+            For intLoop As Integer = 0 To intIndex - 1
+                intPos += strPieces(intLoop).Length + 1
+            Next
+            Return strLine.Substring(intPos, 1)
 
         End Function
 
@@ -461,6 +477,10 @@ Namespace Utility
                 End If
 
             Catch ex As Exception
+                If Not buffer Is Nothing Then buffer.Close()
+                If IO.File.Exists(strTempFile) Then
+                    IO.File.Delete(strTempFile)
+                End If
                 Return blnRet
             Finally
                 If Not buffer Is Nothing Then
@@ -701,13 +721,12 @@ Namespace Utility
                     ' EUC-JP,JIS X 0208の2バイト目は0xA1-0xFE、半角カナの2バイト目は0xA1-0xDF
                     cntEUCJP += 2
                     i += 1
-                ElseIf length - 2 > i AndAlso byt1 = &H8E AndAlso &HA1 <= byt2 AndAlso byt2 <= &HFE AndAlso &HA1 <= byts(i + 2) AndAlso byts(i + 2) <= &HFE Then
+                ElseIf length - 2 > i AndAlso byt1 = &H8F AndAlso &HA1 <= byt2 AndAlso byt2 <= &HFE AndAlso &HA1 <= byts(i + 2) AndAlso byts(i + 2) <= &HFE Then
                     ' 3バイトコードの解析
                     ' コードセットが3バイトコードで予約されているのは「0xA0-0xFF」
                     ' JISX0212(EUC-JP)用のコードセット(1バイト目:0x8F 2,3バイト目は0xA1-0xFE)
                     cntEUCJP += 3
-                    ' This branch sees only lead 0x8E with a second byte from 0xE0 to 0xFE, since
-                    ' the branch above takes 0xA1 to 0xDF.
+                    ' This branch sees only lead 0x8F, which the branch above never takes.
                     i += 2
                 End If
             Next
