@@ -34,8 +34,11 @@ Namespace Utility
                         ' Encoding.Default applies only to files without one. The file is read
                         ' twice: whole into Data, then line by line into LineData.
                         Dim objRead As System.IO.StreamReader = New System.IO.StreamReader(.Name, System.Text.Encoding.Default)
-                        .Data = objRead.ReadToEnd
-                        objRead.Close()
+                        Try
+                            .Data = objRead.ReadToEnd
+                        Finally
+                            objRead.Close()
+                        End Try
                         objRead = Nothing
 
                         If (.Name = "") Then
@@ -44,19 +47,22 @@ Namespace Utility
 
                         Dim objLineRead As System.IO.StreamReader = New System.IO.StreamReader(.Name, System.Text.Encoding.Default)
 
-                        .LineData = Nothing
+                        Try
+                            .LineData = Nothing
 
-                        ' LineData grows by one element per line and stays Nothing for an empty
-                        ' file.
-                        While (objLineRead.Peek() >= 0)
-                            If .LineData Is Nothing Then
-                                ReDim .LineData(0)
-                            Else
-                                ReDim Preserve .LineData(.LineData.GetUpperBound(0) + 1)
-                            End If
-                            .LineData(.LineData.GetUpperBound(0)) = objLineRead.ReadLine()
-                        End While
-                        objLineRead.Close()
+                            ' LineData grows by one element per line and stays Nothing for an empty
+                            ' file.
+                            While (objLineRead.Peek() >= 0)
+                                If .LineData Is Nothing Then
+                                    ReDim .LineData(0)
+                                Else
+                                    ReDim Preserve .LineData(.LineData.GetUpperBound(0) + 1)
+                                End If
+                                .LineData(.LineData.GetUpperBound(0)) = objLineRead.ReadLine()
+                            End While
+                        Finally
+                            objLineRead.Close()
+                        End Try
                     End With
 
                     Return True
