@@ -177,10 +177,10 @@ Public Class CFileImportController
         With Me
             Dim objForm As Form = CType(.myFileImportData.Forms(.myFileImportData.Forms.Count - 1), Form)
             Dim objFFileImportSelectRecord As FFileImportSelectRecord = Nothing
-            ' The cast needs the third form to be FFileImportSelectRecord. That is the case for
-            ' CSV/TEXT without the file selector, and for LDIF or structured text with it.
+            ' The cast applies only when the third form is FFileImportSelectRecord. That is the
+            ' case for CSV/TEXT without the file selector, and for LDIF or structured text with it.
             ' CardType is handed over before ShowDialog.
-            If .myFileImportData.Forms.Count = 3 And Me.myRequest.CardType <> ECardType.Other Then
+            If .myFileImportData.Forms.Count = 3 AndAlso TypeOf objForm Is FFileImportSelectRecord And Me.myRequest.CardType <> ECardType.Other Then
                 objFFileImportSelectRecord = CType(objForm, FFileImportSelectRecord)
                 objFFileImportSelectRecord.CardType = Me.myRequest.CardType
             End If
@@ -192,7 +192,7 @@ Public Class CFileImportController
                     objForm.StartPosition = FormStartPosition.Manual
                     objForm.Location = .AppSetting.Point
                 End If
-                If .Forms.Count = 3 And Me.myRequest.CardType <> ECardType.Other Then
+                If Not objFFileImportSelectRecord Is Nothing Then
                     Select Case objFFileImportSelectRecord.ShowDialog()
                         Case DialogResult.Cancel
                             ' 中止(キャンセルボタン)
