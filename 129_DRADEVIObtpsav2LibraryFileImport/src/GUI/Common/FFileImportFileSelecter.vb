@@ -285,10 +285,12 @@ Friend Class FFileImportFileSelecter
             End Select
         End With
 
-        For i As Integer = 0 To UBound(SendModeList)
-            ' Initial check state comes from the saved setting stored in htSendMode.
-            Me.clbSendMode.Items.Add(SendModeList(i), CBool(htSendMode(SendModeList(i))))
-        Next
+        If Not SendModeList Is Nothing Then
+            For i As Integer = 0 To UBound(SendModeList)
+                ' Initial check state comes from the saved setting stored in htSendMode.
+                Me.clbSendMode.Items.Add(SendModeList(i), CBool(htSendMode(SendModeList(i))))
+            Next
+        End If
 
         ' Attached only after the items are filled, so loading the saved check states does not
         ' pass through this handler.
