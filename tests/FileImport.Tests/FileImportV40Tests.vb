@@ -44,6 +44,25 @@ Public Class FileImportV40Tests
     End Sub
 
     <Fact>
+    Public Sub CsvUsers_ImportThroughTheFileSelecterUnderListSelection()
+        ' List selection opens the file selecter page, which offers users no send mode. With a
+        ' card type set, the third page is the item page, not the record page.
+        Dim r As V2.Data.CRequest = FileImportV30Tests.CsvUsersRequest("fileimport-v40-list")
+        r.ImportLimitSetting.Limit = V2.Constant.Fixed.ELimit.LIST_SELECT
+        r.ImportLimitSetting.ListStartRowCount = 2
+        Dim request As New V40.Data.CRequest
+        request.SetV3DataObject(r)
+        request.CardType = ECardType.Mifare
+        Dim result As V40.Data.CResult
+        Using driver As New WizardDriver(True)
+            result = New V40.CFileImportController().Execute(request)
+            Assert.Contains("FFileImportFileSelecter", driver.Dialogs)
+        End Using
+        Assert.Equal(EStatus.OK, result.Status)
+        Assert.Equal(2, result.DeviceData.UserCollection.Count)
+    End Sub
+
+    <Fact>
     Public Sub StructuredText_UsersImportWhenOnlyALaterRecordHasAName()
         ' Records end at a line with the delimiter, code 12; the first has no name.
         Dim text As String = "InternetAddress: anon@example.com" & vbCrLf & ChrW(12) & vbCrLf & "FirstName: bob" & vbCrLf & "InternetAddress: bob@example.com" & vbCrLf
