@@ -7,8 +7,8 @@ Imports V30 = DRADEVIO.bt.psa.v3.Library.FileImportLibV30
 Public Class FileImportV30Tests
 
     ''' <summary>A v2 request for users from a CSV with a header and two records, written out as the CSV reader reads the file again.</summary>
-    Friend Shared Function CsvUsersRequest(ByVal name As String) As V2.Data.CRequest
-        Dim text As String = "name,password,mail,track" & vbCrLf & "alice,pw1,alice@example.com,T1" & vbCrLf & "bob,pw2,bob@example.com,T2" & vbCrLf
+    Friend Shared Function CsvUsersRequest(ByVal name As String, Optional ByVal text As String = Nothing) As V2.Data.CRequest
+        If text Is Nothing Then text = "name,password,mail,track" & vbCrLf & "alice,pw1,alice@example.com,T1" & vbCrLf & "bob,pw2,bob@example.com,T2" & vbCrLf
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), name & ".csv")
         IO.File.WriteAllText(path, text)
         Dim v2Request As New V2.Data.CRequest

@@ -63,6 +63,21 @@ Public Class FileImportV40Tests
     End Sub
 
     <Fact>
+    Public Sub CsvUsers_WithBlankCardIdsAreNoDuplicatesOfEachOther()
+        ' Card IDs are the fourth field, which both users leave blank.
+        Dim r As V2.Data.CRequest = FileImportV30Tests.CsvUsersRequest("fileimport-v40-cards", "name,password,mail,card" & vbCrLf & "alice,pw1,alice@example.com," & vbCrLf & "bob,pw2,bob@example.com," & vbCrLf)
+        Dim request As New V40.Data.CRequest
+        request.SetV3DataObject(r)
+        request.IsImportCardId = True
+        Dim result As V40.Data.CResult
+        Using driver As New WizardDriver(True)
+            result = New V40.CFileImportController().Execute(request)
+        End Using
+        Assert.Equal(EStatus.OK, result.Status)
+        Assert.Equal(2, result.DeviceData.UserCollection.Count)
+    End Sub
+
+    <Fact>
     Public Sub StructuredText_UsersImportWhenOnlyALaterRecordHasAName()
         ' Records end at a line with the delimiter, code 12; the first has no name.
         Dim text As String = "InternetAddress: anon@example.com" & vbCrLf & ChrW(12) & vbCrLf & "FirstName: bob" & vbCrLf & "InternetAddress: bob@example.com" & vbCrLf
