@@ -277,7 +277,7 @@ Public Class CGsMiOpPh10Plugin
         Dim loadConfig_ As CLoadConfig
         Dim loadConfig_Ppc As CLoadConfig
         Dim loadConfig_device As CLoadConfig
-        ' flgChanged is set in the Device and Ppc branches and decides whether the
+        ' flgChanged is set in the Device, Ppc, Authenticate and Admin branches and decides whether the
         ' notification at the end is raised.
         Dim flgChanged As Boolean = False
         ' Now is read once, so every function stamped in this call gets the same timestamp.
@@ -312,6 +312,7 @@ Public Class CGsMiOpPh10Plugin
             OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                 'ローカルファイル管理か、「全て」を選択時は、最終アクセス日を更新
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Authenticate).LastAccessDate = lastAccessDate
+                flgChanged = True
             End If
         End If
 
@@ -321,6 +322,7 @@ Public Class CGsMiOpPh10Plugin
             If loadConfig_.LoadOption = CEnumDefine.ELoadOption.All OrElse _
                objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Admin).LastAccessDate = lastAccessDate
+                flgChanged = True
             End If
         End If
 
