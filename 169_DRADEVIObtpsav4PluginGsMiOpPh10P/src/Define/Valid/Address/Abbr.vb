@@ -123,7 +123,7 @@ Namespace Define.Valid.Address
                                     End If
                                     ' The definition's Password.Necessary flag is overridden for
                                     ' this one check only. The original value is saved here so it
-                                    ' can be written back once the password check passes.
+                                    ' can be written back after the password check, pass or fail.
                                     Dim blnNecessary As Boolean
                                     blnNecessary = objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password.Necessary
                                     ' An anonymous FTP login does not need a password. Any other
@@ -141,6 +141,7 @@ Namespace Define.Valid.Address
                                     ' Anonymous, not on the definition's stored value.
                                     If chkDefineItem(.Password, objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password) = False Then
                                         Validater.ErrorItem_ABBR = Constant.Fixed.ABBR.SendConfiguration_AddressInfo_FtpServerMode_Password
+                                        objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password.Necessary = blnNecessary
                                         Return False
                                     End If
                                     ' This puts back the flag saved above, so the Proxy and
