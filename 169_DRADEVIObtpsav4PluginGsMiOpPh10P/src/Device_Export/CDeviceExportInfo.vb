@@ -386,7 +386,7 @@ Namespace Device_Export
 
                                 Next
                             Else
-                                Dim intLength = Math.Min(lst(i).UserLevel.Length, myParameterInfo.FDeviceView.p_intLEVEL_MAX - 1)
+                                Dim intLength = Math.Min(lst(i).UserLevel.Length - 1, myParameterInfo.FDeviceView.p_intLEVEL_MAX - 1)
                                 For j As Integer = 0 To intLength
                                     objMatrix(i * 2, j) = lst(i).UserLevel(j)
                                 Next
@@ -435,7 +435,7 @@ Namespace Device_Export
                                 Next
                             ElseIf i = 7 Then
                             Else
-                                Dim intLength = Math.Min(lst(i).UserLevel.Length, myParameterInfo.FDeviceView.p_intLEVEL_MAX - 1)
+                                Dim intLength = Math.Min(lst(i).UserLevel.Length - 1, myParameterInfo.FDeviceView.p_intLEVEL_MAX - 1)
                                 For j As Integer = 0 To intLength
                                     objMatrix(i * 2, j) = lst(i).UserLevel(j)
                                 Next
