@@ -484,9 +484,9 @@ Namespace GUI
             ' Only "LeftBind" and "RightBind" give a name. Other values return an empty string.
             Select Case strBind
                 Case "LeftBind"
-                    Return myPageCopyBindNameRight
-                Case "RightBind"
                     Return myPageCopyBindNameLeft
+                Case "RightBind"
+                    Return myPageCopyBindNameRight
             End Select
 
             Return ""
