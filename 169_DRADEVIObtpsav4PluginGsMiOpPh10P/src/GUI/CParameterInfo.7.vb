@@ -490,10 +490,13 @@ Namespace GUI
 
             intFuncIndex = TreeItem_PrefixSetting
 
-            ' The four checks stop at the first hit, in this order. A prefix edit is reported as
-            ' Edited before the suffix collection is looked at, so a suffix error only shows when
-            ' the prefixes have neither an error nor an edit.
+            ' The four checks stop at the first hit, in this order. An error in either collection
+            ' takes precedence over an edit in either collection.
             If Utility.CPrefixSuffix.IsPrefixError(objPrefixSettingCollection) Then
+                'エラー情報がある場合
+                SetNodeText(NodeType.OnError, intFuncIndex)
+                myIsErrorNode(intFuncIndex) = True
+            ElseIf Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 'エラー情報がある場合
                 SetNodeText(NodeType.OnError, intFuncIndex)
                 myIsErrorNode(intFuncIndex) = True
@@ -501,10 +504,6 @@ Namespace GUI
                 '編集情報がある場合
                 SetNodeText(NodeType.Edited, intFuncIndex)
                 myIsEditedNode(intFuncIndex) = True
-            ElseIf Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
-                'エラー情報がある場合
-                SetNodeText(NodeType.OnError, intFuncIndex)
-                myIsErrorNode(intFuncIndex) = True
             ElseIf Utility.CPrefixSuffix.IsSuffixEdited(objSuffixSettingCollection) Then
                 '編集情報がある場合
                 SetNodeText(NodeType.Edited, intFuncIndex)
@@ -555,7 +554,7 @@ Namespace GUI
             With objFunctionNode
                 Select Case enmNodeType
                     Case NodeType.Normal    '正常
-                        objFont = New System.Drawing.Font(.NodeFont.Name, .NodeFont.Size, Drawing.FontStyle.Regular)
+                        If Not (.NodeFont Is Nothing) Then objFont = New System.Drawing.Font(.NodeFont.Name, .NodeFont.Size, Drawing.FontStyle.Regular)
 
                     Case NodeType.Edited   '修正あり
                         strBuf.Append("(")
@@ -567,14 +566,14 @@ Namespace GUI
                         ' label with the control's font, so without this extra width the bold or
                         ' bold-italic label can be cut off.
                         strBuf.Append(Space(Len(strBuf.ToString)))
-                        objFont = New System.Drawing.Font(.NodeFont.Name, .NodeFont.Size, Drawing.FontStyle.Bold)
+                        If Not (.NodeFont Is Nothing) Then objFont = New System.Drawing.Font(.NodeFont.Name, .NodeFont.Size, Drawing.FontStyle.Bold)
 
                     Case NodeType.OnError   '不整合
                         strBuf.Append("(")
                         strBuf.Append(myErrorResource)
                         strBuf.Append(")")
                         strBuf.Append(Space(Len(strBuf.ToString)))
-                        objFont = New System.Drawing.Font(.NodeFont.Name, .NodeFont.Size, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
+                        If Not (.NodeFont Is Nothing) Then objFont = New System.Drawing.Font(.NodeFont.Name, .NodeFont.Size, Drawing.FontStyle.Bold Or Drawing.FontStyle.Italic)
                 End Select
 
                 ' The font is replaced only when the node already has its own NodeFont. A node
