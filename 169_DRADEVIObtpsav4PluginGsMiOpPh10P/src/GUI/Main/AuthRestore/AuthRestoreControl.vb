@@ -47,7 +47,7 @@ Public Class AuthRestoreControl
     Public Function Execute() As Boolean
 
 		' ウィザードフォームを生成する
-		Dim formWizard As New AuthRestoreWizard(m_HelpFolderPath)
+		Using formWizard As New AuthRestoreWizard(m_HelpFolderPath)
 		formWizard.AuthRestoreSetting = m_AuthRestoreSetting
 		formWizard.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
 
@@ -55,6 +55,7 @@ Public Class AuthRestoreControl
 		If formWizard.ShowDialog(System.Windows.Forms.Form.ActiveForm) = System.Windows.Forms.DialogResult.Cancel Then
 			Return False
 		End If
+		End Using
 
 		Return True
 	End Function
