@@ -468,14 +468,14 @@ Namespace GUI.Main
                                     .mnuFileImportFromHidICCardFile.Enabled OrElse _
                                     .mnuFileImportFromOldDeviceFile.Enabled OrElse _
                                     .mnuFileImportRtua.Enabled)
-                ' mnuFileImportFromFileAll and mnuFileExportAll are left out of both parent flags.
-                ' On the address root, group and program nodes only FileAll is on, so the Import
-                ' parent stays disabled there. Export All alone never enables the Export parent
-                ' either.
+                ' mnuFileImportFromFileAll is left out of the Import parent flag. On the address root,
+                ' group and program nodes only FileAll is on, so the Import parent stays disabled
+                ' there. Export All alone enables the Export parent.
                 blnExportEnabled = (.mnuFileExportTrack.Enabled Or _
                                     .mnuFileExportUser.Enabled Or _
                                     .mnuFileExportAddress.Enabled Or _
-                                    .mnuFileExportRtua.Enabled)
+                                    .mnuFileExportRtua.Enabled Or _
+                                    .mnuFileExportAll.Enabled)
             End With
         End Sub
 
