@@ -173,7 +173,7 @@ Namespace GUI.Main.Controls
                         For Each localAddress In fileObjectV2345.DeviceDataB02.Address.AbbrCollection
 
                             localValue = New Hashtable()
-                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, localAddress.SendConfiguration.AddressInfo.SendMode)
+                            localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, ToAbbrSendModeV40(localAddress.SendConfiguration.AddressInfo.SendMode))
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrNo, localAddress.AbbrNo)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.AbbrName, localAddress.Name)
                             localValue.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.EmailToInfo, localAddress.SendConfiguration.AddressInfo.EmailMode.ToInfo)
@@ -474,6 +474,35 @@ Namespace GUI.Main.Controls
 
 #End Region
 
+        End Function
+
+        ''' <summary>
+        ''' Maps send mode text to the V40 send mode in the same way as the first fallback. Any
+        ''' text not listed becomes ESendMode.None.
+        ''' </summary>
+        Private Function ToAbbrSendModeV40(ByVal sendMode As String) As PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode
+            Select Case sendMode.ToUpper
+                Case "EMAIL"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Email
+                Case "FAX"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Fax
+                Case "IFAX"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Ifax
+                Case "SMB"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Smb
+                Case "FTP"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Ftp
+                Case "IPADDRESSFAX"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.IPAddressFax
+                Case "SIPFAX"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.SipFax
+                Case "BOX"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Box
+                Case "WEBDAV"
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.WebDav
+                Case Else
+                    Return PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.None
+            End Select
         End Function
 
     End Class
