@@ -486,7 +486,7 @@ Namespace GUI.Main.Controls
                         If boolHasWeekly Then
                             ' The dialog appears only when the device's fax type is SIP fax and at
                             ' least one Fax entry was read.
-                            Dim frmOptionSetting As New FFaxOptionSetting(Me.myParameterInfo)
+                            Using frmOptionSetting As New FFaxOptionSetting(Me.myParameterInfo)
                             If frmOptionSetting.ShowDialog(myParentForm) = Windows.Forms.DialogResult.OK Then
                                 Dim intSendModeSelected As CEnumDefine.SendModeType = frmOptionSetting.SendMode
                                 Dim intDeviceTypeSelected As CEnumDefine.TargetModelType = frmOptionSetting.DeviceType
@@ -503,6 +503,7 @@ Namespace GUI.Main.Controls
                                 ' never called. Nothing is added, and the cancel key is returned.
                                 Exit Select
                             End If
+                            End Using
 
                         End If
                     End If
