@@ -493,6 +493,7 @@ Namespace GUI.Main.Controls
                 cMsg.ShowMsgWithProduct("Message_CompleteCreateTabTextFile", MessageBoxButtons.OK)
 
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, objParameterInfo.MessageBoxTitle)
 
             Finally
                 dataItem = Nothing
