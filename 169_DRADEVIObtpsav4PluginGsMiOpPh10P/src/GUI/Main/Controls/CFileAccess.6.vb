@@ -237,6 +237,7 @@ Partial Public Class CFileAccess
             objMessageBox.ShowMsgWithProduct("Message_CompleteCreateTabTextFile", MessageBoxButtons.OK)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, objParameterInfo.MessageBoxTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             objSB = Nothing
