@@ -53,7 +53,7 @@ Namespace GUI.Main.Controls
             blnOutputFlg = False
 
             ' Any exception here, including one from the dialog or the file write, ends the method
-            ' through the empty Catch without showing a message.
+            ' through the Catch after showing the error text.
             Try
                 'ヘッダーの設定.
                 strTemp = ""
@@ -267,8 +267,9 @@ Namespace GUI.Main.Controls
                 ' depend on the machine's regional settings.
                 objMsgBox.ShowMsgWithProduct("Message_CompleteCreateTabTextFile", MessageBoxButtons.OK)
             Catch ex As Exception
-                ' The error is dropped here. Finally still runs, and the completion message is not
+                ' The error text is shown here. Finally still runs, and the completion message is not
                 ' shown.
+                MessageBox.Show(ex.Message, objParameterInfo.MessageBoxTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             Finally
                 ' Runs on every exit path, including the early Exit Sub calls inside the Try.
