@@ -60,6 +60,11 @@ Public Class SuperRestoreProgressPanel
 
     Private m_Started As Boolean = False
 
+    ''' <summary>
+    ''' Set to 1 by the first timer callback that goes on to raise OnNextEvent.
+    ''' </summary>
+    Private m_NextRaised As Integer = 0
+
     Private culture As System.Globalization.CultureInfo '動作環境のカルチャ情報
 
 #End Region
@@ -244,10 +249,14 @@ Public Class SuperRestoreProgressPanel
         If myThread Is Nothing OrElse _
            (Not myThread.IsAlive AndAlso myTaskEnd) Then
             'スレッドが終了していない場合、すぐに次の画面に移行しない
+            ' Callbacks already running or queued also reach this branch, so only the first one
+            ' goes on.
+            If Threading.Interlocked.Exchange(m_NextRaised, 1) <> 0 Then
+                Return
+            End If
             Try
                 If m_ProgressTimer IsNot Nothing Then
-                    ' The timer is stopped first so later ticks cannot enter this branch again and
-                    ' raise OnNextEvent a second time.
+                    ' The timer is stopped first so no further ticks are started.
                     Me.m_ProgressTimer.Change(-1, -1)
                     Me.m_ProgressTimer.Dispose()
                 End If
@@ -277,6 +286,9 @@ Public Class SuperRestoreProgressPanel
 
             '進捗表示を行う場合
             If myTaskEnd Then
+                If Threading.Interlocked.Exchange(m_NextRaised, 1) <> 0 Then
+                    Return
+                End If
 
                 Try
                     If m_ProgressTimer IsNot Nothing Then
