@@ -679,11 +679,10 @@ Public Class MfpProgramKeySetting
     Private Sub btnEdit_AcsD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit_AcsD.Click
         Dim frmSingleEdit As FSingleEdit
 
-        frmSingleEdit = New FSingleEdit(m_ParameterInfo, Me.m_DeviceInfo)
-
         Dim intEditIndex As Integer = Me.SelectedObjectIndex(0)
         Dim enuEditFlag As CEnumDefine.EEditFlag
         If Me.lstProgramKey.SelectedItems.Count = 1 Then
+            frmSingleEdit = New FSingleEdit(m_ParameterInfo, Me.m_DeviceInfo)
             Dim intFlag As Integer = 0
             ' An unregistered slot needs a send mode first. Cancelling FSelectMode sets intFlag to
             ' -1, which skips the editor entirely. intFlag 0 means an existing key edited from a
