@@ -220,14 +220,16 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive2nd
                     'CFAX-010 Singapore OEM
                     If objDevice IsNot Nothing Then
-                        ' Hong Kong caps the ring count at 3 and Singapore at 2. Any other area,
-                        ' or a Nothing device, leaves Max as the item already has it. This code
-                        ' never restores a Max set by an earlier call.
+                        ' Hong Kong caps the ring count at 3 and Singapore at 2. Any other area
+                        ' sets Max back to 15; a Nothing device leaves Max as the item already
+                        ' has it.
                         Select Case objDevice.WhatIsMyFaxMarketArea
                             Case DataObjectV345.Device.Common.CEnumDefine.FaxMarketAreaType.HongKong
                                 objSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                             Case DataObjectV345.Device.Common.CEnumDefine.FaxMarketAreaType.Singapore
                                 objSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
 
                     End If
