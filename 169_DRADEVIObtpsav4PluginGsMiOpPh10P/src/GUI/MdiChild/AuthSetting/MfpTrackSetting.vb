@@ -354,7 +354,7 @@ Public Class MfpTrackSetting
                     '-------------データ追加 END
 
                     '-------------カウンタ情報
-                    intListIndex = GetDataCount()
+                    GetDataCount()
                     '-------------カウンタ情報 END
 
                     '-------------ListViewの表示（変更したのみ）
@@ -363,8 +363,9 @@ Public Class MfpTrackSetting
 
                     '-------------行選択
                     ClearSelectedRow()
-                    ' GetDataCount returns the entry count, and the row at that count minus one is
-                    ' selected as the added track.
+                    ' The added track was appended to the collection, so it is the last row of the
+                    ' redrawn list.
+                    intListIndex = lstTrack.Items.Count
                     lstTrack.Items(intListIndex - 1).Selected = True
                     '-------------行選択 END
 
@@ -448,6 +449,8 @@ Public Class MfpTrackSetting
 
             End If
         End With
+        frmEdit.Dispose()
+        frmEdit = Nothing
     End Sub
 
     ''' <summary>
