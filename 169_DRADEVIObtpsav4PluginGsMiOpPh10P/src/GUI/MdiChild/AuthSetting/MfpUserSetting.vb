@@ -283,6 +283,7 @@ Public Class MfpUserSetting
                 End If
             End With
         Catch ex As Exception
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             objForm.Dispose()
             objForm = Nothing
@@ -335,7 +336,7 @@ Public Class MfpUserSetting
                     intIndex = GetDataCount()
                     DispListView()
                     ClearSelectedRow()
-                    lstUser.Items(intIndex - 1).Selected = True
+                    lstUser.Items(lstUser.Items.Count - 1).Selected = True
 
                     SetButtonsEnabled()
 
@@ -412,6 +413,7 @@ Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        objForm.Dispose()
     End Sub
     Private Sub SetList(ByVal objEdit As CUserInfo,
                         ByVal objEditState As CUserEditState)
@@ -1307,7 +1309,7 @@ Public Class MfpUserSetting
 
 
             'データの貼り付け
-            intListIndex = intIndex + 1
+            If intIndex >= 0 Then intListIndex = intIndex + 1
         Next
 
         '貼り付け終了後、リストを再構成する
@@ -1403,7 +1405,10 @@ Public Class MfpUserSetting
         frm.SetHelpProvider(m_ParameterInfo.HelpFolderPath)
 
         '非標準使用時
-        If frm.IsInstalled = False Then Exit Sub
+        If frm.IsInstalled = False Then
+            frm.Dispose()
+            Exit Sub
+        End If
 
         'カード種類の設定を行う---------FICCardSerialReadフォームデフォルトの状態(FELICA(Standard))
         Select Case m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
@@ -1444,9 +1449,9 @@ Public Class MfpUserSetting
                 '変更前の値を取得しておく
                 PnlUserInfo = Me.GetOriginalInfo(Me.GetObjectIndex(itemList))
                 '認証データの設定
-                pCardID = userInfoList.Item(userNamelist.IndexOf(userInfo.AuthUserSetting.UserName))
+                pCardID = userInfoList.Item(itemList.Index)
                 '前の値との比較
-                If PnlUserInfo Is Nothing OrElse pCardID.Equals(PnlUserInfo.UserAuthData.AuthData) = False Then
+                If PnlUserInfo Is Nothing OrElse pCardID.Equals(userInfo.UserAuthData.AuthData) = False Then
 
                     userInfo.UserAuthData.AuthData = pCardID
                     '認証デバイス設定
@@ -1470,6 +1475,7 @@ Public Class MfpUserSetting
             'TreeView更新
             m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
         End If
+        frm.Dispose()
 
     End Sub
 
