@@ -469,9 +469,13 @@ Namespace GUI.Setting.Address.ProgramKey
                 dlg = New FFaxNoInputTwice(number, Me.myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
                 ' Only Cancel on the confirmation stops the close. Any other result falls through
                 ' to OK.
-                If dlg.ShowDialog() = DialogResult.Cancel Then
-                    Return
-                End If
+                Try
+                    If dlg.ShowDialog() = DialogResult.Cancel Then
+                        Return
+                    End If
+                Finally
+                    dlg.Dispose()
+                End Try
             End If
 
             ' Setting DialogResult on a modal form closes it and hands this result to the caller.
