@@ -231,7 +231,7 @@ WEBDAV:
         End Sub
 
         Private Sub btnBrowse_AcsD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse_AcsD.Click
-            Dim frmSelectDl As New FSelectList(Me.ParentForm, myParameterInfo, myDeviceInfo, myAbbrList, _
+            Using frmSelectDl As New FSelectList(Me.ParentForm, myParameterInfo, myDeviceInfo, myAbbrList, _
                                 "TreeItem_AddressSetting", _
                                 FSelectList.DataType.SelectDial)
             With frmSelectDl
@@ -246,6 +246,7 @@ WEBDAV:
                     Me.DispData()
                 End If
             End With
+            End Using
         End Sub
 
     End Class
