@@ -202,6 +202,9 @@ Public Class UCtlSizeSetting
         ' DataChanged; later changes do.
         Dim intMicroMeterUnit As Integer
 
+        ' イベント削除処理
+        RemoveHandlerProcess()
+
         ' 単位換算
         If IsNumeric(strMilli) Then
             ' Text that is not numeric, or that fails to convert, is loaded as 0.
