@@ -63,6 +63,7 @@ Public Class UCtlListSelect
 
         With Me.cmbData
             .BeginUpdate()
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = objCmbItemCollection
             .DisplayMember = "DisplayMember"
