@@ -1116,8 +1116,10 @@ Public Shared Function ExportToFile(ByVal _Device As CDevice, ByVal _DeviceManag
     saveDevice.ModelName = _DeviceManagementInfo.ModelName
 
     saveDevice.FWVersion = _DeviceManagementInfo.FWVersion
-    ' This changes the caller's CDeviceManagementInfo object, which is shared by reference. The
-    ' container header is built from "2", while the device keeps the version copied just above.
+    ' The caller's CDeviceManagementInfo object is shared by reference, so its version is put back
+    ' once the container is built. The container header is built from "2", while the device keeps
+    ' the version copied just above.
+    Dim callerFWVersion As String = _DeviceManagementInfo.FWVersion
     _DeviceManagementInfo.FWVersion = "2"
 
 
@@ -1127,9 +1129,13 @@ Public Shared Function ExportToFile(ByVal _Device As CDevice, ByVal _DeviceManag
     '保存処理
     Dim contains As CCommonBackupContainer
 
-    contains = CBackupDataFactory.CreateBackupContainer(
-                                                        CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo),
-                                                        saveDevice)
+    Try
+        contains = CBackupDataFactory.CreateBackupContainer(
+                                                            CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo),
+                                                            saveDevice)
+    Finally
+        _DeviceManagementInfo.FWVersion = callerFWVersion
+    End Try
 
     Dim bRet As Boolean
 
