@@ -184,6 +184,11 @@ Namespace MainControl
                     End If
                 End If
             Catch ex As Exception
+                m_LoadResult = False
+                If m_Reload = False Then
+                    Dim Message As New Library.CMessageBox(m_GsMiOpPh10Plugin.MessageBoxTitle)
+                    Message.ShowErrorMsg("Message_LoadError", "")
+                End If
             Finally
                 ' The controller is released and a collection is forced in every case, including
                 ' after an exception.
