@@ -66,6 +66,7 @@ Namespace Utility
                                 strErrorResource = "Error_SMime_File"
                             End If
                         Finally
+                            cert.Reset()
                             cert = Nothing
                         End Try
                     End If
