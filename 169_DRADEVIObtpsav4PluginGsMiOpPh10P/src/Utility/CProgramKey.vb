@@ -361,12 +361,13 @@ Namespace Utility
             Dim blnResult As Boolean = False
             Try
                 ' This stops at the first Abbr key with a matching number, compared as integers.
-                ' Any exception during the scan is caught, such as an AbbrNo that cannot be
-                ' converted to Integer, and the result then stays False.
+                ' Keys whose AbbrNo is not numeric are skipped. Any other exception during the
+                ' scan is caught, and the result then stays False.
                 If IsNumeric(strAbbrNo) Then
                     For Each objProgramKey As DataObjectV345.Device.Address.CProgramKey In objProgramKeyCollection
                         With objProgramKey
                             If .WhatIsMySendMode = DataObjectV345.Device.Common.CEnumDefine.SendModeType.Abbr AndAlso _
+                            IsNumeric(.SendConfiguration.AddressInfo.AbbrNo) AndAlso _
                             CType(.SendConfiguration.AddressInfo.AbbrNo, Integer) = CType(strAbbrNo, Integer) Then
                                 blnResult = True
                                 Exit For
@@ -432,12 +433,14 @@ Namespace Utility
 
             Dim blnResult As Boolean = False
             Try
-                ' This works like IsFoundLinkAbbrData, but for GroupAbbr keys. The first match
-                ' gives True, and any exception during the scan gives False.
+                ' This works like IsFoundLinkAbbrData, but for GroupAbbr keys. Keys whose
+                ' GroupAbbrNo is not numeric are skipped. The first match gives True, and any
+                ' other exception during the scan gives False.
                 If IsNumeric(strGroupAbbrNo) Then
                     For Each objProgramKey As DataObjectV345.Device.Address.CProgramKey In objProgramKeyCollection
                         With objProgramKey
                             If .WhatIsMySendMode = DataObjectV345.Device.Common.CEnumDefine.SendModeType.GroupAbbr AndAlso _
+                            IsNumeric(.SendConfiguration.AddressInfo.GroupAbbrNo) AndAlso _
                             CType(.SendConfiguration.AddressInfo.GroupAbbrNo, Integer) = CType(strGroupAbbrNo, Integer) Then
                                 blnResult = True
                                 Exit For
