@@ -332,18 +332,18 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                         If Not objDevice Is Nothing Then
                             Select Case objDevice.WhatIsMyFaxMarketArea
                                 Case CEnumDefine.FaxMarketAreaType.Japan
-                                    ' Max is set as a string, and only for the areas listed. Japan
-                                    ' gets "3" and Korea gets "2". For any other market area Max
-                                    ' is left exactly as it was before this call.
+                                    ' Max is set as a string. Japan gets "3", Korea gets "2" and
+                                    ' any other market area "15".
                                     .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                                 Case CEnumDefine.FaxMarketAreaType.Korea
                                     .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                                Case Else
+                                    .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                             End Select
                         End If
                         Return .CircuitParameter.NumberOfReceive
                     Case CConst.TypeAdminSetting.ctlNumberOfRedial
-                        ' As with the receive count, a missing device or an unlisted market area
-                        ' leaves Max untouched.
+                        ' A missing device or an unlisted market area leaves Max untouched.
                         If Not objDevice Is Nothing Then
                             Select Case objDevice.WhatIsMyFaxMarketArea
                                 ' The areas split into two groups. One group gets a redial maximum
