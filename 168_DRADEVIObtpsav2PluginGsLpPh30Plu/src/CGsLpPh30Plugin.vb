@@ -147,8 +147,8 @@ Public Class CGsLpPh30Plugin
         ' The date is applied first and the time zone after, and both must be in place before
         ' Execute sends the setting.
         v23Controller.DateTimeSetting.Update(_DateTime)
-        v23Controller.DateTimeSetting.ComDateTime.TimeZone2.Enable = Boolean.TrueString
         v23Controller.DateTimeSetting.ComDateTime.TimeZone2 = DataObjectV23.Device.Common.CCommonTimeAccessValue.CreateTimeZone2(_TimeZone)
+        v23Controller.DateTimeSetting.ComDateTime.TimeZone2.Enable = Boolean.TrueString
         v23Controller.Execute()
 
         ' The outcome depends only on LoadResult after Execute. False means the setting did
