@@ -404,7 +404,10 @@ Public Class CPelmeDor
         Dim mytable = Me.GetTargetDeviceColorEnable()
         ' The table is reread from the XML on every call. An exact key match is tried first, and
         ' patterns are consulted only when the id is not itself a key. If the XML could not be
-        ' read, the table is Nothing and this line throws.
+        ' read, the table is Nothing and the result is False.
+        If mytable Is Nothing Then
+            Return False
+        End If
         If mytable.ContainsKey(strSysobjectID) = False Then
             Dim condString As String = ""
             Dim matchValue As Boolean = False
