@@ -57,7 +57,7 @@ Namespace Define.Valid.DeviceInfoDetail
                                     ErrorArrayPoint = nLoop
                                     Call setErrorItem(Constant.Fixed.IPP.OperationList_Operation_Index)
                                 End If
-                                If Not chkDefineItem(.Type, objDefObject.OperationList.Operation.Enable) Then
+                                If Not chkDefineItem(.Type, objDefObject.OperationList.Operation.Type) Then
                                     ErrorArrayPoint = nLoop
                                     Call setErrorItem(Constant.Fixed.IPP.OperationList_Operation_Type)
                                 End If
