@@ -79,7 +79,7 @@ Namespace Define.Valid.UserAuth
                                 Return False
                             End If
                             '"*"で始まる文字列の場合はエラー
-                            If .NtlmDomain.Substring(0, 1) = "*" Then
+                            If .NtlmDomain.StartsWith("*") Then
                                 ' This runs only after NtlmDomain has passed its definition check.
                                 ' It sets ErrorStatus to FormatPattern to mark the leading "*" as
                                 ' a pattern failure.
