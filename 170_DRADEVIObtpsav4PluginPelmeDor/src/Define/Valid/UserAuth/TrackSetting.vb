@@ -83,6 +83,7 @@ Namespace Define.Valid.UserAuth
 
                     ' In name mode the password is checked with its defined Necessary flag left as
                     ' it is.
+                    bln = objDefObject.TrackPassword.Necessary
                     If Not chkDefineItem(.TrackPassword, objDefObject.TrackPassword) Then
                         objDefObject.TrackPassword.Necessary = bln
                         Validater.ErrorItem_TRACK_SETTING = Constant.Fixed.TRACK_SETTING.TrackPassword
