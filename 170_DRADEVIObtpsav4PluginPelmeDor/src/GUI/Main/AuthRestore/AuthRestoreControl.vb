@@ -76,6 +76,7 @@ Namespace GUI.Main.AuthRestore
 
             ' UI実行＆終了待機
             Dim result As DialogResult = AuthRestoreUI.ShowDialog(Form.ActiveForm)
+            AuthRestoreUI.Dispose()
 
             ' Only Cancel counts as failure. Every other DialogResult, including None or Abort,
             ' returns True.
