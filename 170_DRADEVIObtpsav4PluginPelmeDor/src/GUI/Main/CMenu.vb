@@ -349,6 +349,7 @@ Public Class CMenu
 
             'Enabled制御値の格納
             blnImportEnabled = .mnuFileImportFromFile.Enabled Or _
+                               .mnuFileImportFromFileAll.Enabled Or _
                                .mnuFileImportFromLDAP.Enabled Or _
                                .mnuFileImportFromDevice.Enabled Or _
                                .mnuFileImportFromICCardFile.Enabled Or _
@@ -357,10 +358,11 @@ Public Class CMenu
                                .mnuFileImportFromOldDeviceFile.Enabled Or _
                                .mnuFileImportRtua.Enabled
 
-            ' mnuFileExportAll is not part of this OR, and mnuFileImportFromFileAll is not part of
-            ' the import OR above. So the parent Import and Export items follow only the
-            ' per-function sub-items.
+            ' mnuFileExportAll is part of this OR, and mnuFileImportFromFileAll is part of the
+            ' import OR above. So the parent Import and Export items follow the bulk sub-items as
+            ' well as the per-function sub-items.
             blnExportEnabled = .mnuFileExportTrack.Enabled Or _
+                               .mnuFileExportAll.Enabled Or _
                                .mnuFileExportUser.Enabled Or _
                                .mnuFileExportAddress.Enabled Or _
                                .mnuFileExportRtua.Enabled
@@ -576,7 +578,7 @@ Public Class CMenu
             End If
             ' When the only enabled card type is "ExtraCardType_117", the item is enabled without
             ' looking at the auth plugins. Otherwise at least one plugin must be listed.
-            If objDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.EnableCardTypeList.Count = 1 And "ExtraCardType_117".Equals(objDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.EnableCardTypeList(0).CardType) Then
+            If objDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.EnableCardTypeList.Count = 1 AndAlso "ExtraCardType_117".Equals(objDeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.EnableCardTypeList(0).CardType) Then
                 Return True
             End If
             If objAuthDeviceController.AuthPluginList().Count <= 0 Then
