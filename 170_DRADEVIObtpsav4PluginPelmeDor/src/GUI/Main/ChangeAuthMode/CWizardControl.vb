@@ -62,14 +62,15 @@ Namespace GUI.Main.ChangeAuthMode
         Public Function Execute() As Boolean
 
             ' Dialogに設定内容を渡してInit
-            Dim dlg As New FWizardMain(m_HelpFolderPath)
-            dlg.WizardSetting = m_WizardSetting
-            dlg.StartPosition = FormStartPosition.CenterParent
+            Using dlg As New FWizardMain(m_HelpFolderPath)
+                dlg.WizardSetting = m_WizardSetting
+                dlg.StartPosition = FormStartPosition.CenterParent
 
-            ' Only Cancel counts as abandoned; any other DialogResult returns True.
-            If (dlg.ShowDialog(m_ParentForm) = DialogResult.Cancel) Then
-                Return False
-            End If
+                ' Only Cancel counts as abandoned; any other DialogResult returns True.
+                If (dlg.ShowDialog(m_ParentForm) = DialogResult.Cancel) Then
+                    Return False
+                End If
+            End Using
 
             Return True
 
