@@ -295,6 +295,15 @@ Public Class Plugin170Tests
     End Sub
 
     <Fact>
+    Public Sub ExportMenuReachesTheBulkExportOnTheAddressRoot()
+        ' The address root offers only Export > All, so Export itself must be on.
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressRootType, "MfpAddressInfo")
+        Dim fileMenu As ToolStripMenuItem = view.MainMenuStrip.Items.OfType(Of ToolStripMenuItem).First()
+        Assert.True(Assert.Single(fileMenu.DropDownItems.OfType(Of ToolStripMenuItem), Function(i) i.Name = "MenuItem_0_4").Enabled)
+    End Sub
+
+    <Fact>
     Public Sub AuthSettingsOfABackupFileAreRestoredToTheDeviceThroughTheWizard()
         Dim plugin As CPelmeDor = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
