@@ -81,7 +81,7 @@ Namespace Define.Valid.UserAuth
                                 Return False
                             Else
                                 '要素NtlmDomainに対するチェック
-                                If .NtlmDomain.Substring(0, 1) = "*" Then
+                                If .NtlmDomain.StartsWith("*") Then
                                     ' A domain that passes the definition check is still rejected
                                     ' when it starts with "*". That case is reported as a format
                                     ' error through ErrorStatus, unlike the plain definition
