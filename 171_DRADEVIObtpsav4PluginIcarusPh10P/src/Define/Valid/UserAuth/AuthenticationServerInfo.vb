@@ -73,7 +73,7 @@ Namespace Define.Valid.UserAuth
                             ' ★本来はPH10.cgiのValidの関数で書かれていたのだが、実行されないので、本関数内に実行処理を移動した
                             ' バリデート開始
                             '  *で始まっているか？
-                            If .NtlmDomain.Substring(0, 1) = "*" Then
+                            If .NtlmDomain.StartsWith("*") Then
                                 ' エラー設定
                                 ErrorStatus = Fixed.ERR_STATUS.FormatPattern
                                 ' Format failures set ErrorStatus here, as well as the item, so
