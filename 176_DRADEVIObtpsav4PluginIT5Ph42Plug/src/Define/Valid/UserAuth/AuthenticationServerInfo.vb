@@ -86,7 +86,7 @@ Namespace Define.Valid.UserAuth
                             ' first character is "*" is rejected as a format error, and
                             ' ErrorStatus is set here because this rule is not part of
                             ' chkDefineItem.
-                            If .NtlmDomain.Substring(0, 1) = "*" Then
+                            If .NtlmDomain.StartsWith("*") Then
                                 ErrorStatus = ERR_STATUS.FormatPattern
                                 ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.NtlmInfo_NtlmDomain
                                 Return False
