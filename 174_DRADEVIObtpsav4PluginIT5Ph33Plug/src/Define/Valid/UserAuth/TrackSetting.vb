@@ -73,6 +73,7 @@ Bad_Japanese_Reserve:
 
                     ' Here the password is checked with the definition's own Necessary flag, so it
                     ' may be optional in name mode.
+                    BOOLDefineNecessary = objDefObject.TrackPassword.Necessary
                     If chkDefineItem(.TrackPassword, objDefObject.TrackPassword) = False Then
                         objDefObject.TrackPassword.Necessary = BOOLDefineNecessary
                         Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
