@@ -80,9 +80,9 @@ Namespace GUI
 
             Select Case strBind
                 Case "LeftBind"
-                    Return myPageCopyBindNameRight
-                Case "RightBind"
                     Return myPageCopyBindNameLeft
+                Case "RightBind"
+                    Return myPageCopyBindNameRight
                 Case Else
                     Return ""
             End Select
