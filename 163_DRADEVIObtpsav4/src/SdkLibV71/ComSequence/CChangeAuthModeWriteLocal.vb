@@ -234,7 +234,8 @@ Public Class CChangeAuthModeWriteLocal
             m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection.Clear()
             Return True
         Catch ex As Exception
-            '' Nothing
+            Me.LastError = CSdkSequence.ESDKLIBERROR.SET_AUTHSETTING
+            Return False
         Finally
             '' Nothing
         End Try
@@ -296,7 +297,8 @@ Public Class CChangeAuthModeWriteLocal
             m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection.Clear()
             Return True
         Catch ex As Exception
-            '' Nothing
+            Me.LastError = CSdkSequence.ESDKLIBERROR.SET_AUTHSETTING
+            Return False
         Finally
             '' Nothing
         End Try
