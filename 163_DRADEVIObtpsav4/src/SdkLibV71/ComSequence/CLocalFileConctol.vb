@@ -414,9 +414,13 @@ Namespace SdkLibV71.ComSequence
         End Function
 
         Public Shared Function ImportLocalFile(ByVal _FileName As String, ByVal cryptoKey As String) As DataObjectV71.CDevice
-            ' Expects a file that loads and holds at least one MFP entry. There is no Nothing
-            ' check on the way to the device.
-            Return CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey).MfpDataList(0).IntegratedMfpData.Device
+            ' A failed load returns Nothing. A loaded file is expected to hold at least one MFP
+            ' entry.
+            Dim bkcon As CCommonBackupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_FileName, cryptoKey)
+            If bkcon Is Nothing Then
+                Return Nothing
+            End If
+            Return bkcon.MfpDataList(0).IntegratedMfpData.Device
         End Function
     End Class
 End Namespace
