@@ -374,6 +374,12 @@ Namespace SdkLibV71.ComSequence
             Catch ex As Exception
                 Dim msg As String = ex.Message
 
+                Try
+                    If attachFileName IsNot Nothing AndAlso System.IO.File.Exists(attachFileName) Then
+                        System.IO.File.Delete(attachFileName)
+                    End If
+                Catch
+                End Try
                 log("WriteAbbrSmime", False, "Exception")
                 Return False
             Finally
