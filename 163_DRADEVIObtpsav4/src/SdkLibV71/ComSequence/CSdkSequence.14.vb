@@ -518,9 +518,8 @@ Namespace SdkLibV71.ComSequence
                         myLogger.XmlLog("WriteGroupAbbrForUpdate_Out", message)
                         m_Response = message
 
-                        ' A rejected entry is logged and the loop carries on. The method still
-                        ' returns True when some entries failed, so per-entry results are only
-                        ' visible in the log.
+                        ' A rejected entry is logged and the loop carries on. The method returns
+                        ' False when any entry failed, and per-entry results are in the log.
                         If CMessageUtility.IsAck(message, m_MessageNamespace) Then
                             iOkCnt = iOkCnt + 1
                             log("RegistGroupAbbr", True, targetAddress.Name)
@@ -546,7 +545,7 @@ Namespace SdkLibV71.ComSequence
 
                 ' Reaching this line means every Add entry was attempted, not that every one
                 ' succeeded.
-                Return True
+                Return (iOkCnt = iCnt)
 
             Catch e As Exception
 
