@@ -240,7 +240,7 @@ Namespace SdkLibV71.ComSequence
             Dim _Request As String
 
             'NULLの場合何もしない
-            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.SystemPermanentSetting Is Nothing Then
+            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel Is Nothing Then
                 Return True
             End If
 
