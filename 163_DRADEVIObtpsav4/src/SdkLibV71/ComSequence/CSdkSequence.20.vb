@@ -473,7 +473,7 @@ Namespace SdkLibV71.ComSequence
                     m_Fault = CMessageUtility.GetFault(recvXml, m_MessageNamespace)
                     GetOpenApiError()
                     log("GetAuditLogStatus", False)
-                    lastError = ESDKLIBERROR.GET_COUNTER_SIZE
+                    lastError = ESDKLIBERROR.GET_OPTION
                     Return False
                 End If
             Catch ex As Exception
