@@ -302,7 +302,7 @@ Partial Public MustInherit Class CSdkSequence
     End Function
 
     ''' <summary>
-    ''' Same paging as the other card reads, but the card type comes from getCardType2. The "Felica"
+    ''' Same paging as the other card reads, but the card type comes from getCardType2VLAN. The "Felica"
     ''' initial value is always overwritten before use.
     ''' </summary>
     Public Function GetPackageUserAuthDataForCardType2VLAN() As Boolean
@@ -330,9 +330,9 @@ Partial Public MustInherit Class CSdkSequence
 
         Try
             'Cardユーザの取得
-            If 1 = 1 AndAlso isSupportAuthDeviceCard() Then
+            If 1 = 1 AndAlso isSupportAuthDeviceCardVLAN() Then
                 strAuth = "CardAuth"
-                str_card_type = getCardType2()
+                str_card_type = getCardType2VLAN()
             Else
                 Return True
             End If
@@ -672,6 +672,8 @@ Partial Public MustInherit Class CSdkSequence
                         Exit For
                     End If
                 Else
+                    m_Fault = bt.psa.v4.Utility.CMessageUtility.GetFault(strResponse, m_MessageNamespace)
+                    GetOpenApiError()
                     Return False
                 End If
             Next
