@@ -186,7 +186,7 @@ Namespace SdkLibV71.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
-
+                            Return False
                         Finally
 
                             If System.IO.File.Exists(filename) Then
@@ -214,7 +214,7 @@ Namespace SdkLibV71.ComSequence
         ''' </summary>
         Public Function GetProgramKeySmimeVLAN() As Boolean
 
-            If isSupportAbbrVLAN() = False Then
+            If isSupportProgramKeyVLAN() = False Then
                 Return True
             End If
             If isSupportGetSmimeForProramKey() = False Then
@@ -265,7 +265,7 @@ Namespace SdkLibV71.ComSequence
                                 Return False
                             End If
                         Catch ex As Exception
-
+                            Return False
                         Finally
                             If System.IO.File.Exists(filename) Then
                                 System.IO.File.Delete(filename)
