@@ -165,6 +165,8 @@ Namespace SdkLibV71.ComSequence
             If (m_targetDevice Is Nothing) Then
                 '失敗
                 m_ExecuteResult = False
+                RaiseEvent TakEnd()
+                Exit Sub
             End If
 
             ' 認証カウンターの復旧処理
@@ -240,6 +242,7 @@ Namespace SdkLibV71.ComSequence
 
                 ' 復旧元旧BackupData退避
                 m_BeforeDeviceDataVLAN = m_targetDevice.DeviceDataB02VLAN.Copy()
+                m_BeforeDeviceData = m_targetDevice.DeviceDataB02.Copy()
                 ' 復旧元旧BackupData最新データコピー（基本止め込み）
                 m_AfterDeviceDataVLAN = m_targetDevice.DeviceDataVLAN.Copy()
 
@@ -426,12 +429,14 @@ Namespace SdkLibV71.ComSequence
             '接続
             If Connect(m_DeviceManagementInfo) = False Then
                 LastError = ESDKLIBERROR.CONNECT
+                MyLogger.Close()
                 Return False
             End If
             RaiseEvent NextProgress(30)
             'ログイン
             If Login() = False Then
                 LastError = ESDKLIBERROR.LOGIN
+                MyLogger.Close()
                 Return False
             End If
             'ログイン後のログ
@@ -889,12 +894,14 @@ Namespace SdkLibV71.ComSequence
             '接続
             If Connect(m_DeviceManagementInfo) = False Then
                 LastError = ESDKLIBERROR.CONNECT
+                MyLogger.Close()
                 Return False
             End If
             RaiseEvent NextProgress(30)
             'ログイン
             If Login() = False Then
                 LastError = ESDKLIBERROR.LOGIN
+                MyLogger.Close()
                 Return False
             End If
             'ログイン後のログ
