@@ -151,6 +151,7 @@ Namespace SdkLibV71.ComSequence
                     Dim oMessageBox As New Gui.Utility.CMessageBox
                     progressResume()
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                     Dim oMessageBox As New Gui.Utility.CMessageBox
