@@ -53,6 +53,8 @@ Public Class CChangeCounterWriteSequence
 
         If m_targetDevice Is Nothing Then
             m_ExecuteResult = False
+            RaiseEvent TakEnd()
+            Return
         End If
 
         'チェック済みの結果デバイスを生成
