@@ -105,8 +105,8 @@ Namespace SdkLibV71.ComSequence
         Public Sub Execute() Implements IComExecutable.Execute
             ' Execute runs the whole job: the write through WriteDeviceInfo, folding write
             ' failures into B02, building m_ResultDevice and saving the cache. TaskEnd is raised
-            ' in Finally on every path, including exceptions absorbed by the empty Catch. Callers
-            ' read ExecuteResult to learn the outcome.
+            ' in Finally on every path, including exceptions absorbed by the Catch, which sets
+            ' ExecuteResult to False. Callers read ExecuteResult to learn the outcome.
             Try
 
 
@@ -220,6 +220,7 @@ Namespace SdkLibV71.ComSequence
                     CLocalFileConctol.SaveToCacheFile(m_targetDevice, Me.m_DataFolder, m_DeviceManagementInfo, m_CryptoKey)
                 End If
             Catch ex As Exception
+                m_ExecuteResult = False
             Finally
                 RaiseEvent TaskEnd()
             End Try
@@ -312,8 +313,9 @@ Namespace SdkLibV71.ComSequence
                 ' NearFull continues only if the user answers Yes.
                 If _auditLogStatus = EAuditLogStatus.FULL Then
                     Dim oMessageBox As New CMessageBox
-                    progressResume()
+                    progressSuspend()
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                    progressResume()
 
                     Return False
                 ElseIf _auditLogStatus = EAuditLogStatus.NearFull Then
@@ -521,8 +523,8 @@ Namespace SdkLibV71.ComSequence
         Private Sub checkDeviceLockRequire()
             ' Decides m_DeviceLockRequire for this run and stops at the first reason found.
             ' Loading DeviceAdmin always needs the lock. So do authentication changes, VLAN
-            ' authentication changes, registered entries that use public boxes, and scan setting
-            ' changes.
+            ' authentication changes, registered entries that use public boxes, TSI or fax setting
+            ' changes, and scan setting changes.
             m_DeviceLockRequire = False
             'ADMIN情報修正対応
             If DeviceManagementInfo.IsLoadFunction(InterfaceDefine.CEnumDefine.EFunction.DeviceAdmin) = True Then
@@ -640,6 +642,11 @@ Namespace SdkLibV71.ComSequence
                     Return
                 End If
                 If CAddressDataUtility.CheckPublicBoxListForDeviceLock(CAddressDataUtility.CreateRegistProgramKeyList(m_targetDevice, False)) = True Then
+                    m_DeviceLockRequire = True
+                    Return
+                End If
+                ' TSI and fax settings are written only on the locked address path.
+                If isModifiedTsiSetting() OrElse isModifiedFaxSetting() Then
                     m_DeviceLockRequire = True
                     Return
                 End If
