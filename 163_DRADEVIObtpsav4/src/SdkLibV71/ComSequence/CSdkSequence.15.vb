@@ -131,7 +131,7 @@ Namespace SdkLibV71.ComSequence
                         End If
                     End If
                 Next
-                Return True
+                Return (successfulCount = executedCount)
             Catch ex As Exception
                 Return False
             Finally
