@@ -438,6 +438,7 @@ Namespace SdkLibV71.ComSequence
                 Else
                     ' Here the fault is stored and logged as a failed result.
                     Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
+                    GetOpenApiError()
                     log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                     Return False
                 End If
@@ -445,6 +446,7 @@ Namespace SdkLibV71.ComSequence
                 Return True
             Catch ex As Exception
 
+                log("DeletePackageData", False, GetMessageResource("ProgramKey"))
                 Return False
             Finally
                 ' Runs on every exit path, including the early return and any exception, so
