@@ -494,6 +494,12 @@ Namespace SdkLibV71.ComSequence
                 Dim msg As String = ex.Message
 
                 log("WriteAbbrPhoto", False, "Exception")
+                Try
+                    If System.IO.File.Exists(attachFileName) Then
+                        System.IO.File.Delete(attachFileName)
+                    End If
+                Catch
+                End Try
                 Return False
             End Try
         End Function
@@ -594,6 +600,12 @@ Namespace SdkLibV71.ComSequence
             Catch ex As Exception
 
                 log("WriteProgramKeySmime", False, "Exception")
+                Try
+                    If System.IO.File.Exists(attachFileName) Then
+                        System.IO.File.Delete(attachFileName)
+                    End If
+                Catch
+                End Try
                 Return False
             Finally
                 ' Reports the number of certificates accepted, however the method ends.
