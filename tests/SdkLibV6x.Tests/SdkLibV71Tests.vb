@@ -135,4 +135,14 @@ Public Class SdkLibV71Tests
         Assert.True(setting.IsTrackMode)
     End Sub
 
+    <Fact>
+    Public Sub ImportWithAnotherKeyGivesNoDevice()
+        Dim info As CDeviceManagementInfo = m_Device.DeviceInfo("12345678")
+        Dim file As String = Path.Combine(m_Device.Folder, "export.bin")
+        Assert.True(CLocalFileConctol.ExportToFile(Load(info).Device, info, file, "key"))
+
+        Assert.NotNull(CLocalFileConctol.ImportLocalFile(file, "key"))
+        Assert.Null(CLocalFileConctol.ImportLocalFile(file, "other"))
+    End Sub
+
 End Class
