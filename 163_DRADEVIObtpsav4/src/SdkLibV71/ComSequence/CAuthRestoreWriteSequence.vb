@@ -476,6 +476,7 @@ Namespace SdkLibV71.ComSequence
                         RaiseEvent PauseProgress(True)
                         CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                         RaiseEvent PauseProgress(False)
+                        LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     ElseIf _LogStatus = EAuditLogStatus.NearFull Then
                         Dim Msg As CMessageBox = New CMessageBox
@@ -937,6 +938,7 @@ Namespace SdkLibV71.ComSequence
                         RaiseEvent PauseProgress(True)
                         CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                         RaiseEvent PauseProgress(False)
+                        LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     ElseIf _LogStatus = EAuditLogStatus.NearFull Then
                         Dim Msg As CMessageBox = New CMessageBox
