@@ -316,7 +316,7 @@ Namespace SdkLibV71.ComSequence
                     progressSuspend()
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                     progressResume()
-
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf _auditLogStatus = EAuditLogStatus.NearFull Then
                     Dim oMessageBox As New CMessageBox
