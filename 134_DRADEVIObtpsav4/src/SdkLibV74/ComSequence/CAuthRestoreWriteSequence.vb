@@ -175,6 +175,7 @@ Namespace SdkLibV74.ComSequence
                 MyBase.m_LastError = ESDKLIBERROR.NO_ERROR
                 '復元元書き込み前のデバイス情報を退避
                 MyBase.m_BeforeDeviceDataVLAN = Me.m_targetDevice.DeviceDataB02VLAN.Copy
+                MyBase.m_BeforeDeviceData = Me.m_targetDevice.DeviceDataB02.Copy
 
                 '復元元書き込み後のデバイス情報を退避
                 MyBase.m_AfterDeviceDataVLAN = Me.m_targetDevice.DeviceDataVLAN.Copy
