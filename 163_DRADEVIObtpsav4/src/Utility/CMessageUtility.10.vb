@@ -428,6 +428,7 @@ Partial Public Class CMessageUtility
         ' no packing. It stays 0 for auth methods other than BiometricAuth and CardAuth, and for
         ' card types not listed below.
         Dim bytedat As Int32
+        Dim packlen As Int32
         Try
             'AuthMethod毎に読みの指定
             Select Case _AuthMethod
@@ -494,14 +495,15 @@ Partial Public Class CMessageUtility
                     stradata = Convert.FromBase64String(authdata)
                     ' With bytedat 0, the Base64 text is stored as received.
                     If bytedat <> 0 Then
-                        ReDim auth(bytedat - 1)
-                        ReDim Preserve auth(bytedat - 1)
+                        packlen = If(bytedat = Int32.MaxValue, stradata.Length, bytedat)
+                        ReDim auth(packlen - 1)
+                        ReDim Preserve auth(packlen - 1)
                         ' Only the final ReDim Preserve shapes the result: auth takes the decoded
-                        ' array and is then cut or zero-padded to bytedat bytes. Example: for
+                        ' array and is then cut or zero-padded to packlen bytes. Example: for
                         ' Mifare (4), 6 decoded bytes keep the first 4, and 2 decoded bytes gain
                         ' two zero bytes.
                         auth = stradata
-                        ReDim Preserve auth(bytedat - 1)
+                        ReDim Preserve auth(packlen - 1)
 
                         If "ExtraCardType_117".Equals(_CardType) Then
                             authdata = byteArrayToString(auth)
@@ -515,18 +517,19 @@ Partial Public Class CMessageUtility
                     authdata2 = DOMdat.SelectSingleNode("//AuthData2/text()").Value
                     stradata = Convert.FromBase64String(authdata2)
                     If bytedat <> 0 Then
+                        packlen = If(bytedat = Int32.MaxValue, stradata.Length, bytedat)
 
-                        ReDim auth(bytedat - 1)
+                        ReDim auth(packlen - 1)
 
-                        ReDim Preserve auth(bytedat - 1)
+                        ReDim Preserve auth(packlen - 1)
 
                         auth = stradata
 
-                        ReDim Preserve auth(bytedat - 1)
+                        ReDim Preserve auth(packlen - 1)
                         If "ExtraCardType_117".Equals(_CardType) Then
-                            authdata2 = byteArrayToString(stradata)
+                            authdata2 = byteArrayToString(auth)
                         Else
-                            authdata2 = byteArrayToHexString(stradata)
+                            authdata2 = byteArrayToHexString(auth)
                         End If
                     End If
                 End If
