@@ -12,8 +12,7 @@ Partial Public Class CMessageUtility
     Public Shared Function GetAuthSettingMessage(ByVal AuthSetting As CAuthSetting, ByVal MessageNamespace As String, ByVal CanNoAuthPrintFilter As Boolean) As String
 
         Dim stringWriter = New System.IO.StringWriter
-        ' All pruning below targets this copy. The later EnableMobilePrint line is the one
-        ' statement that writes to AuthSetting itself.
+        ' All pruning below targets this copy. AuthSetting itself is not written to.
         Dim xmlAuthSetting As CAuthSetting = AuthSetting.Copy()
         Try
 
@@ -228,7 +227,7 @@ Partial Public Class CMessageUtility
 
             ' I770-2410
             ' IM202[Print] ファンクション制限がない時にモバイルプリントを表示してはいけない。
-            AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableMobilePrint = Nothing
+            xmlAuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableMobilePrint = Nothing
 
             ' I900-2113: PWA ver4 ListをArraySize 化(認証設定)
             Dim xmlStr As String = appendArraySizeTag(delTag(appendArraySizeTag(appendArraySizeTag(appendArraySizeTag(appendArraySizeTag(appendArraySizeTag(appendArraySizeTag(appendArraySizeTag(CXmlSerializeUtility.GetSerializedXml(xmlAuthSetting, GetType(CAuthSetting), MessageNamespace), "ActiveDirectoryDomainInfo"), "AuthenticationServerInfo"), "ServerGroupInfo"), "IccServerGroupInfo"), "IccServerGroupServerInfo"), "SimpleServerGroupInfo"), "SimpleServerGroupServerInfo"), "PublicUserSetting").Replace("<AuthenticationServerInfoList />", "").Replace("<ActiveDirectoryDomain />", "").Replace("<ActiveDirectoryDomainInfoList />", "").Replace("<AuthenticationWithPassword />", "").Replace("<EnablePrint />", "").Replace("EnablePrint2", "Print").Replace("<EnableScan />", "").Replace("EnableScan2", "Scan").Replace("<EnablePrintSend />", "").Replace("EnablePrintSend2", "PrintSend").Replace("<EnableCopy />", "").Replace("EnableCopy2", "Copy").Replace("<EnableFaxSend />", "").Replace("EnableFaxSend2", "Fax").Replace("<Server1UserName />", "").Replace("<Server2UserName />", "").Replace("EnableBox", "Box").Replace("EnableScanToUsb", "ScanToUsb").Replace("EnableAddressManualInput", "AddressManualInput").Replace("EnableWebBrowser", "WebBrowser").Replace("EnableMobilePrint", "MobilePrint").Replace("EnableUsbRead", "UsbRead").Replace("EnableFileUpload", "FileUpload").Replace("EnableFileDownload", "FileDownload").Replace("<LdapUser />", "").Replace("<ExtServerAllocation />", "").Replace("<AuthCasheFunction />", "").Replace("<CounterManagement />", "").Replace("<CounterLimit />", "").Replace("<OverWriteUserInfo />", "").Replace("<Index xmlns=""CommonMode"">", "<Index>").Replace("<StartAddress xmlns=""CommonMode"">", "<StartAddress>").Replace("<EndAddress xmlns=""CommonMode"">", "<EndAddress>"), "AddressRange")
@@ -255,41 +254,40 @@ Partial Public Class CMessageUtility
     ''' <summary>
     ''' Converts each function-limit value for the server: "All" becomes "true", "Off" becomes
     ''' "false", anything else is left as it is, and the older EnableX field is cleared. A Nothing
-    ''' value makes Equals throw and the error is swallowed, so that field and every one after it
-    ''' (in the order Copy, Scan, PrintSend, FaxSend, Print) stay unconverted.
+    ''' value is left as it is and the remaining fields are still converted.
     ''' </summary>
     Private Shared Sub GetConvertToServerFunctionSetting(ByVal serverSetting As CServerSetting)
         If serverSetting IsNot Nothing AndAlso serverSetting.FunctionLimit IsNot Nothing Then
             Try
                 With serverSetting.FunctionLimit
                     .EnableCopy = Nothing
-                    If .EnableCopy2.Equals("All") Then
+                    If "All".Equals(.EnableCopy2) Then
                         .EnableCopy2 = "true"
-                    ElseIf .EnableCopy2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnableCopy2) Then
                         .EnableCopy2 = "false"
                     End If
                     .EnableScan = Nothing
-                    If .EnableScan2.Equals("All") Then
+                    If "All".Equals(.EnableScan2) Then
                         .EnableScan2 = "true"
-                    ElseIf .EnableScan2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnableScan2) Then
                         .EnableScan2 = "false"
                     End If
                     .EnablePrintSend = Nothing
-                    If .EnablePrintSend2.Equals("All") Then
+                    If "All".Equals(.EnablePrintSend2) Then
                         .EnablePrintSend2 = "true"
-                    ElseIf .EnablePrintSend2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnablePrintSend2) Then
                         .EnablePrintSend2 = "false"
                     End If
                     .EnableFaxSend = Nothing
-                    If .EnableFaxSend2.Equals("All") Then
+                    If "All".Equals(.EnableFaxSend2) Then
                         .EnableFaxSend2 = "true"
-                    ElseIf .EnableFaxSend2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnableFaxSend2) Then
                         .EnableFaxSend2 = "false"
                     End If
                     .EnablePrint = Nothing
-                    If .EnablePrint2.Equals("All") Then
+                    If "All".Equals(.EnablePrint2) Then
                         .EnablePrint2 = "true"
-                    ElseIf .EnablePrint2.Equals("Off") Then
+                    ElseIf "Off".Equals(.EnablePrint2) Then
                         .EnablePrint2 = "false"
                     End If
                 End With
