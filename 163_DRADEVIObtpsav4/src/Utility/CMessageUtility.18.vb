@@ -237,7 +237,7 @@ Namespace Utility
                 If AuthUserSettingCopy.BiometricAuthData IsNot Nothing Then
                     AuthUserSettingCopy.BiometricAuthData = Nothing
                 End If
-                AuthUserSetting.FunctionLimit.EnableMobilePrint = Nothing   ' -- モバイル印刷ジョブのカラー印刷 --
+                AuthUserSettingCopy.FunctionLimit.EnableMobilePrint = Nothing   ' -- モバイル印刷ジョブのカラー印刷 --
 
                 ' The serialized text reflects every Nothing set above, so any new clearing step
                 ' must come before this call.
