@@ -198,7 +198,7 @@ Partial Public Class CMessageUtility
 				ExternalCertificateInfo.ValidEnd.Second = "0"
 			End If
 
-
+			Return True
 		Catch ex As Exception
 			' nop
 		End Try
@@ -242,6 +242,10 @@ Partial Public Class CMessageUtility
 				minuteString = DateTimeSetting.ComDateTime.TimeZone2.Minute
 				If minuteString = "30" Then
 					minuteString = "5"
+				ElseIf minuteString = "45" Then
+					minuteString = "75"
+				ElseIf minuteString = "15" Then
+					minuteString = "25"
 				End If
 
 				' East subtracts the device offset to reach GMT, and then the local offset is
