@@ -91,6 +91,7 @@ Namespace Utility
 
                 ' エンドマークの書き込み
                 writer.WriteLine("@End")
+                writer.Flush()
 
                 Return True
 
