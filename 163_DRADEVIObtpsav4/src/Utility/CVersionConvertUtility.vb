@@ -25,8 +25,7 @@ Namespace Utility
         ''' <remarks></remarks>
         <CLSCompliant(False)> _
         Public Shared Sub UpdateAbbr(ByVal target As DataObjectV71.Device.Address.CAbbr, ByVal oapVersion As ExVersion)
-            ' Any exception is swallowed. Steps already applied stay applied, and the caller gets
-            ' no signal.
+            ' Any exception is passed on to the caller. Steps already applied stay applied.
             Try
                 ' The copy must be taken before the clearing below, because every restore in the
                 ' Select reads from oldAbbr and not from target.
@@ -101,6 +100,7 @@ Namespace Utility
                     target.FaxConfiguration.FaxCommonMode.NumberOfOriginal = Nothing
                 End If
             Catch ex As Exception
+                Throw
             End Try
         End Sub
 
@@ -172,8 +172,8 @@ Namespace Utility
         ''' <remarks></remarks>
         <CLSCompliant(False)> _
         Public Shared Sub UpdateProgramKey(ByVal target As CProgramKey, ByVal faxAbbrList As StringCollection, ByVal faxGroupList As StringCollection, ByVal oapVersion As ExVersion, ByVal bSameDeviceSameOption As Boolean)
-            ' Any exception is swallowed. Steps already applied stay applied, including cleared
-            ' configurations.
+            ' Any exception is passed on to the caller. Steps already applied stay applied,
+            ' including cleared configurations.
             Try
                 ' Taken before any clearing, because all later restores read from old.
                 Dim old As CProgramKey = target.Copy
@@ -404,7 +404,7 @@ Namespace Utility
                     End If
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
         End Sub
 
