@@ -86,9 +86,8 @@ Partial Public Class CMessageUtility
 
         value.Append("<OverTime>")
         value.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower()))
-        ' The password goes out as stored. Unlike the fields wrapped in ToSafeHtml elsewhere in
-        ' this class, it does not pass through ToSafeHtml.
-        value.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+        ' The password passes through ToSafeHtml, like the other text fields in this class.
+        value.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(WeeklyTimer.OverTime.Password)))
         value.Append("</OverTime>")
 
         value.Append("<LearningSetting>")
