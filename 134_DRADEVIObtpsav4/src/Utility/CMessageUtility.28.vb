@@ -132,6 +132,7 @@ Namespace Utility
                 Next
                 ''---- OAPデータ部終端をファイルに出力  ------------------------------
                 sw.WriteLine("@End")
+                sw.Flush()
 
                 Return True
             Catch ex As Exception
