@@ -85,7 +85,8 @@ Namespace Utility
                             iLenth = 16
 
                         ElseIf ("Multiple".Equals(_CardType)) Then
-                            iLenth = Integer.MaxValue
+                            ' With 0 the decoded bytes keep their own length.
+                            iLenth = 0
 
 
                         ElseIf ("Android".Equals(_CardType)) Then
