@@ -69,7 +69,8 @@ Namespace Utility
                 ElseIf ("FelicaPrivate".Equals(_CardType)) Then
                     nBioDataByteSize = 16
                 ElseIf ("Multiple".Equals(_CardType)) Then
-                    nBioDataByteSize = Integer.MaxValue
+                    ' With 0 the decoded bytes keep their own length.
+                    nBioDataByteSize = 0
                 ElseIf ("Android".Equals(_CardType)) Then
                     nBioDataByteSize = 16
                 Else
