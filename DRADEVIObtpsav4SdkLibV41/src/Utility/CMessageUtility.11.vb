@@ -523,7 +523,7 @@ Partial Public Class CMessageUtility
         sendingString.Append("</LunchTime>")
         sendingString.Append("<OverTime>")
         sendingString.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower))
-        sendingString.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+        sendingString.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(WeeklyTimer.OverTime.Password)))
         sendingString.Append("</OverTime>")
         sendingString.Append("</WeeklyTimer>")
 
