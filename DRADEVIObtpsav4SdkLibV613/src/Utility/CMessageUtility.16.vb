@@ -80,7 +80,7 @@ Namespace Utility
 
             sendText.Append("<OverTime>")
             sendText.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower))
-            sendText.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+            sendText.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(WeeklyTimer.OverTime.Password)))
             sendText.Append("</OverTime>")
 
             sendText.Append("<LearningSetting>")
