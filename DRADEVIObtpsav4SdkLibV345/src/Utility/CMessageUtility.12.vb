@@ -453,8 +453,7 @@ Partial Public Class CMessageUtility
         builder.Append("</LunchTime>")
         builder.Append("<OverTime>")
         builder.Append(String.Format("<Enable>{0}</Enable>", WeeklyTimer.OverTime.Enable.ToLower()))
-        ' Password is inserted without escaping, so it must already be valid element text.
-        builder.Append(String.Format("<Password>{0}</Password>", WeeklyTimer.OverTime.Password))
+        builder.Append(String.Format("<Password>{0}</Password>", ToSafeHtml(WeeklyTimer.OverTime.Password)))
         builder.Append("</OverTime>")
         builder.Append("</WeeklyTimer>")
         Return builder.ToString()
