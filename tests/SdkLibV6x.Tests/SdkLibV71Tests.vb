@@ -126,6 +126,20 @@ Public Class SdkLibV71Tests
     End Sub
 
     <Fact>
+    Public Sub MultipleCardAuthDataIsStoredAtItsOwnLength()
+        Dim users As New Device.UserAuth.CUserInfoCollection
+        users.Add(New Device.UserAuth.CUserInfo)
+        users(0).AuthUserSetting.AuthNo = "1"
+        Dim args() As Object = {"CardAuth", "Multiple", "<AppResGetUserAuth><AuthUserData><AuthNo>1</AuthNo><AuthData>AQID</AuthData></AuthUserData></AppResGetUserAuth>", "urn:m", users, ""}
+        ' Through the SdkLib's reply reader (Utility.CMessageUtility, a name that every SdkLib holds).
+        ' Sized to Integer.MaxValue bytes, the data never came back.
+        Dim reading As Threading.Tasks.Task(Of Object) = Threading.Tasks.Task.Run(Function() GetType(CLoadController).Assembly.GetType("DRADEVIO.bt.psa.v4.Utility.CMessageUtility").GetMethod("SetUserPackageAuthDataList").Invoke(Nothing, args))
+        Assert.True(reading.Wait(TimeSpan.FromSeconds(30)))
+        Assert.Equal(1, CInt(reading.Result))
+        Assert.Equal("010203", users(0).UserAuthData.AuthData)
+    End Sub
+
+    <Fact>
     Public Sub DeviceAndExtensionServerAuthWithAccountTrackingIsATrackMode()
         Dim setting As New Device.UserAuth.CAuthSetting
         setting.AuthMode.AuthType = "DeviceAndExtServer"
