@@ -111,29 +111,7 @@ Namespace GUI.Main.Controls
 
                         For Each globalAddress In fileObjectV2345.DeviceDataB02.Address.AbbrCollection
                             value = New Hashtable()
-                            ' ToUpper makes the send mode text match regardless of case. Any text
-                            ' not listed becomes ESendMode.None.
-                            If globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "EMAIL" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Email)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "FAX" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Fax)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "IFAX" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Ifax)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "SMB" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Smb)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "FTP" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Ftp)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "IPADDRESSFAX" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.IPAddressFax)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "SIPFAX" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.SipFax)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "BOX" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.Box)
-                            ElseIf globalAddress.SendConfiguration.AddressInfo.SendMode.ToUpper = "WEBDAV" Then
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.WebDav)
-                            Else
-                                value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode.None)
-                            End If
+                            value.Add(PsaV3.Library.FileImportLibV40.Constant.Fixed.EAbbrKey.SendMode, ToAbbrSendModeV40(globalAddress.SendConfiguration.AddressInfo.SendMode))
                             ' Every key is added exactly once per entry. Hashtable.Add throws
                             ' ArgumentException on a duplicate key, so adding a field twice breaks
                             ' the load.
@@ -477,8 +455,8 @@ Namespace GUI.Main.Controls
         End Function
 
         ''' <summary>
-        ''' Maps send mode text to the V40 send mode in the same way as the first fallback. Any
-        ''' text not listed becomes ESendMode.None.
+        ''' Maps send mode text to the V40 send mode, in any case (ToUpper). Any text not listed
+        ''' becomes ESendMode.None.
         ''' </summary>
         Private Function ToAbbrSendModeV40(ByVal sendMode As String) As PsaV3.Library.FileImportLibV40.Constant.Fixed.ESendMode
             Select Case sendMode.ToUpper
