@@ -247,21 +247,17 @@ Public Class CAuthDevicePlugin_AU201H
     ''' <remarks></remarks>
     Private Shared Function getInstallBasePath(ByVal RegPath As String) As String
 
-        Dim akey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
+        Using akey As RegistryKey = Registry.LocalMachine.OpenSubKey(RegPath, False)
 
-        If akey Is Nothing Then
-            Return ""
-        End If
+            If akey Is Nothing Then
+                Return ""
+            End If
 
-        ' A missing value gives Nothing, which Convert.ToString turns into "".
-        Dim sPath As String
-        Try
-            sPath = Convert.ToString(akey.GetValue(REG_KEY_NAME))
-        Finally
-            akey.Close()
-        End Try
+            ' A missing value gives Nothing, which Convert.ToString turns into "".
+            Dim sPath As String = Convert.ToString(akey.GetValue(REG_KEY_NAME))
 
-        Return sPath
+            Return sPath
+        End Using
 
     End Function
 End Class
