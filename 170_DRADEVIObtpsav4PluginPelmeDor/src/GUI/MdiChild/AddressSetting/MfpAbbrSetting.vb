@@ -1048,7 +1048,7 @@ Public Class MfpAbbrSetting
                         Util.CProgramKey.RemoveAbbrData(Me.m_DeviceInfo.DeviceData.Address.ProgramKeyCollection, .AbbrNo)
 
                         ''Fax転送
-                        If forwardAbbrExits AndAlso (.AbbrNo = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) Then
+                        If forwardAbbrExits AndAlso IsNumeric(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) AndAlso (Convert.ToInt32(.AbbrNo) = Convert.ToInt32(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo)) Then
                             m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo = ""
                             m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.Condition = "None"
                         End If
@@ -1451,9 +1451,9 @@ Public Class MfpAbbrSetting
                 Return myEmptyCount
             End If
 
-            ' Counts non-entry slots from the first selected row's position to the end of
+            ' Counts non-entry slots from the first selected row's entry to the end of
             ' AbbrCollection.
-            intSelectRow = .SelectedIndices(0)
+            intSelectRow = GetObjectIndex(.Items(.SelectedIndices(0)))
             intEmptyCount = 0
 
             With Me.m_DeviceInfo.DeviceData.Address
@@ -1613,7 +1613,12 @@ Public Class MfpAbbrSetting
 
                     '表示更新
                     DispListViewItem(lstDial.SelectedItems(0))
-                    DispListViewItem(lstDial.Items(CInt(strNewAbbrNO) - 1))
+                    For Each objNewItem As ListViewItem In lstDial.Items
+                        If CInt(objNewItem.Tag) = CInt(strNewAbbrNO) - 1 Then
+                            DispListViewItem(objNewItem)
+                            Exit For
+                        End If
+                    Next
 
                     'ボタン制御
                     SetButtonsEnabled()
@@ -1888,7 +1893,7 @@ Public Class MfpAbbrSetting
                 Return myEmptyCount
             End If
 
-            intSelectRow = .SelectedIndices(0)
+            intSelectRow = GetObjectIndex(.Items(.SelectedIndices(0)))
             intEmptyCount = 0
 
             With Me.m_DeviceInfo.DeviceData.Address
