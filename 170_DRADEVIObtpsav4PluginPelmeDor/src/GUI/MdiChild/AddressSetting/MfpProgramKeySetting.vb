@@ -993,6 +993,8 @@ Namespace GUI.MdiChild.AddressSetting
                 '選択の数によって処理を分岐する
             ElseIf (lstProgramKey.SelectedItems.Count > 1) Then
 
+                oProgramKeySetting.Dispose()
+
                 '選択データ参照
                 strUseRefer = Me.GetRefer()
 
