@@ -487,10 +487,9 @@ Public Class MfpTextSetting
         'リストビュー選択実際のCurrent位置を退避
         Dim intSelectIndex As Integer = lstTitle.SelectedIndices.Item(0)
 
-        ' Reads the number from the second visible column. The leading zero is dropped: "03 "
-        ' becomes "3". This button is only enabled for a non-default row, so the text ends in a
-        ' space, not "*".
-        m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo = CInt(lstTitle.SelectedItems.Item(0).SubItems(1).Text).ToString
+        ' Reads the number from the selected body. Any leading zero is dropped: "03"
+        ' becomes "3". This button is only enabled for a non-default row.
+        m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo = CInt(Me.SelectedObject(0).ContentNo).ToString
 
         DispListView()
 
