@@ -564,8 +564,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                     Return objDeviceFaxSetting.CircuitParameter.RingPattern
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive
                     ' With no device given, Max is left as the define item already holds it. Only
-                    ' oseaTC_I (Max 3) and northAmerica (Max 2) change it. Any other region keeps
-                    ' the Max the item already had.
+                    ' oseaTC_I (Max 3) and northAmerica (Max 2) lower it. Any other region gets
+                    ' the default Max of 15.
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.oseaTC_I
@@ -575,6 +575,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                 objDeviceFaxSetting.CircuitParameter.NumberOfReceive.Max = "3"
                             Case DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.northAmerica
                                 objDeviceFaxSetting.CircuitParameter.NumberOfReceive.Max = "2"
+                            Case Else
+                                objDeviceFaxSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return objDeviceFaxSetting.CircuitParameter.NumberOfReceive
@@ -583,7 +585,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                 Case CConst.TypeAdminSetting.ctlNumberOfRedial
                     ' As with the receive count, a missing device leaves Max unchanged.
                     ' northAmerica, barsilLatinAmerica and oseaTC_I get Max 2. eastAsia, gulf,
-                    ' russia and northAsia get Max 1. Other regions keep the existing Max.
+                    ' russia and northAsia get Max 1. Other regions get the default Max of 7.
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea
                             Case DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.northAmerica, _
@@ -595,6 +597,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                  DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.russia, _
                                  DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.northAsia
                                 objDeviceFaxSetting.CircuitParameter.NumberOfReDial.Max = "1"
+                            Case Else
+                                objDeviceFaxSetting.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                         End Select
                     End If
                     Return objDeviceFaxSetting.CircuitParameter.NumberOfReDial
