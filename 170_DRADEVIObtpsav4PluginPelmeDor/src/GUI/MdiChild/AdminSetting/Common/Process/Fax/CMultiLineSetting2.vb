@@ -283,15 +283,17 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                     Return objMultiLinesSetting.CircuitParameter.DialType
 
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive2nd
-                    ' Only Hongkong (max 3) and China (max 2) lower the receive-count limit. No
-                    ' branch restores a Max, so every other region gets whatever Max the define
-                    ' item already holds. A call without a device does too.
+                    ' Only Hongkong (max 3) and China (max 2) lower the receive-count limit. Every
+                    ' other region gets a Max of 15. A call without a device keeps whatever Max
+                    ' the define item already holds.
                     If Not objDevice Is Nothing Then
                         Dim faxArea As FaxMarketAreaType = objDevice.WhatIsMyFaxMarketArea()
                         If FaxMarketAreaType.Hongkong = faxArea Then
                             objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                         ElseIf FaxMarketAreaType.China = faxArea Then
                             objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                        Else
+                            objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End If
                     End If
                     Return objMultiLinesSetting.CircuitParameter.NumberOfReceive
