@@ -318,14 +318,16 @@ Public Class CMultiLineSetting3
                 Return objMultiLinesSetting.CircuitParameter.RingPattern
             Case CConst.TypeAdminSetting.ctlNumberOfReceive3rd
                 ' The ring-count cap applies only when a device is passed in. Canada lowers Max to
-                ' 3 and ItalyBrazilSpain to 2. Other areas, or a call without a device, keep the
-                ' Max the definition already has.
+                ' 3 and ItalyBrazilSpain to 2. Other areas get 15, and a call without a device
+                ' keeps the Max the definition already has.
                 If objDevice IsNot Nothing Then
                     Dim enmFaxMarketAreaType As FaxMarketAreaType = objDevice.WhatIsMyFaxMarketArea
                     If enmFaxMarketAreaType = FaxMarketAreaType.Canada Then
                         objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                     ElseIf enmFaxMarketAreaType = FaxMarketAreaType.ItalyBrazilSpain Then
                         objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                    Else
+                        objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                     End If
                 End If
                 Return objMultiLinesSetting.CircuitParameter.NumberOfReceive
