@@ -22,8 +22,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
         '----------------------------------------------------<Const>
         Private Const DEF_NUMBEROFRECIVE_15 As String = "15"
         ''' <summary>
-        ''' Only the 3 and 2 limits are used, for the Korea and China caps on the ring count in
-        ''' GetDefineItem.
+        ''' Ring-count caps applied in GetDefineItem: 3 for Korea, 2 for China and 15 for other
+        ''' areas.
         ''' </summary>
         Private Const DEF_NUMBEROFRECIVE_3 As String = "3"
         Private Const DEF_NUMBEROFRECIVE_2 As String = "2"
@@ -366,13 +366,14 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                     ' The market-area caps are applied only when a device is passed. Without one,
                     ' the define item's own Max is used.
                     If Not objDevice Is Nothing Then
-                        ' Korea caps the ring count at 3 and China at 2. Other areas leave Max as
-                        ' the define item has it.
+                        ' Korea caps the ring count at 3 and China at 2. Other areas use 15.
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.KOR
                                 objPermanentFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                             Case DataObjectV62.Device.Common.CEnumDefine.FaxMarketAreaType.CHN
                                 objPermanentFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objPermanentFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
 
