@@ -399,6 +399,7 @@ Public Class MfpWeeklyTimerSetting
             ' notification for the whole template.
             Call myControl.DataChengedProcess(CConst.TypeAdminSetting.ctlWeeklyTimerEnable, Me.m_ParameterInfo, Me.m_DeviceInfo)
         End If
+        objTemplateView.Dispose()
     End Sub
 
     ''' <summary>
@@ -457,6 +458,7 @@ Public Class MfpWeeklyTimerSetting
 
             End If
         End If
+        objFTemplateName.Dispose()
     End Sub
 
     Private Function IsTemplateMaxLimitReached() As Boolean
