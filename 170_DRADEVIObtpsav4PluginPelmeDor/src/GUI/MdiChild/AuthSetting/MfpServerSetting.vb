@@ -625,7 +625,7 @@ Public Class MfpServerSetting
         ' that the matching list view row can be redrawn.
         For Each objServerInfo As CAuthenticationServerInfo In m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList
             With objServerInfo
-                If .IsEntry() Then
+                If .IsEntry() AndAlso (Not myAlternateServerNumber.Equals(.Index) OrElse GetServerCount() < 2) Then
                     If Not myAlternateServerNumber.Equals(.Index) Then
                         m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.DefaultServer = .Index
                         myDefaultNumber = .Index
@@ -808,7 +808,7 @@ Public Class MfpServerSetting
                                 End If
                             End If
 
-                            If intLoop <> intNewAlternativeServer And intLoop <> intOriginalAlternativeServer Then
+                            If intLoop <> intNewAlternativeServer And intLoop <> intOriginalAlternativeServer And intLoop <> intNewDefaultServer And intLoop <> intOriginalDefaultServer Then
                                 If objServerSetting.AuthenticationServerInfoList(intLoop).Equals( _
                                     objOriginalServerSetting.AuthenticationServerInfoList(intLoop)) Then
                                     .EditFlag = CEnumDefine.EEditFlag.Registered
@@ -852,6 +852,7 @@ Public Class MfpServerSetting
                             ' which picks the edit form by this type.
                             GetObject(intSelectedIndex).ServerType = .AuthServerType
                         Else
+                            .Dispose()
                             Exit Sub
                         End If
                     End With
