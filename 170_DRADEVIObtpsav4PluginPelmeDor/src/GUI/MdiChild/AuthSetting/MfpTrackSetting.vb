@@ -437,6 +437,7 @@ Public Class MfpTrackSetting
                 lstTrack.Focus()
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -746,9 +747,11 @@ Public Class MfpTrackSetting
                     Else
                         BoxOption = "Public"
                     End If
+                    objFDialogBoxDelete.Dispose()
 
                 ' Cancelling the box dialog aborts the delete before anything is changed.
                 Case Else
+                    objFDialogBoxDelete.Dispose()
                     Exit Sub
             End Select
         Else
@@ -1639,7 +1642,8 @@ Public Class MfpTrackSetting
                         ' Users with no AuthNo keep their current edit flag. AuthNo must be
                         ' numeric for the CInt lookup.
                         If .AuthUserSetting.AuthNo.Equals("") = False Then
-                            objCUserInfo = Me.m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy()
+                            objCUserInfo = Me.m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo))
+                            If objCUserInfo IsNot Nothing Then objCUserInfo = objCUserInfo.Copy()
                             ' Only Registered and Modified are re-derived from the baseline user.
                             ' A Registered user becomes Modified if clearing the track made it
                             ' differ, and a Modified user returns to Registered if it now matches
