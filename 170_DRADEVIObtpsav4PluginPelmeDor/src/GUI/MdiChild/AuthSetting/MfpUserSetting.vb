@@ -326,9 +326,9 @@ Partial Public Class MfpUserSetting
                     .EditUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
-                    ' The entry count after adding is used as the 1-based row of the new user. For
-                    ' example, a count of 8 selects row 7.
-                    intAddItemIndex = GetDataCount()
+                    ' The collection count after adding is used as the 1-based row of the new user,
+                    ' since rows follow collection order. For example, a count of 8 selects row 7.
+                    intAddItemIndex = m_DeviceInfo.DeviceData.Authentication.UserCollection.Count
                     DispListView()
                     ClearSelectedRow()
                     Me.lstUser.Items(intAddItemIndex - 1).Selected = True
@@ -398,6 +398,8 @@ Partial Public Class MfpUserSetting
                 'end updata device list count
             End If
         End With
+        frmEdit.Dispose()
+        frmEdit = Nothing
     End Sub
 #End Region
 
@@ -1436,6 +1438,7 @@ Partial Public Class MfpUserSetting
 
         ' 利用可能なドライバがインストールされていない場合
         If frmICCardSerialRead.IsInstalled = False Then
+            frmICCardSerialRead.Dispose()
             Exit Sub
         End If
 
@@ -1501,6 +1504,7 @@ Partial Public Class MfpUserSetting
             'updata device list count
             m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
         End If
+        frmICCardSerialRead.Dispose()
     End Sub
 
     Private Function CountOwnerBox(ByVal sUserName As String) As Integer
