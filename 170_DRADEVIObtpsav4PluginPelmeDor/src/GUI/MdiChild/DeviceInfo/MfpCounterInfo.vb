@@ -463,127 +463,128 @@ Public Class MfpCounterInfo
     '更新履歴       :2010.12.13 初版作成
     '*****************************************************************************
     Private Function SetPaperType(ByVal sPaperType As String) As String
-        ' CustomPaperN, for N from 1 to 20, returns the name of tray N-1. For example,
+        ' CustomPaperN, for N from 1 to 20, returns the name of tray N-1, or the default
+        ' CustomPaperN label when that name is empty. For example,
         ' "CustomPaper3" returns TrayList(2).Name, so TrayList must hold at least N entries for
         ' any CustomPaperN that occurs. Any other value is looked up as
         ' "Message_Counter_PaperType." followed by the value.
         Select Case sPaperType
             Case "CustomPaper1"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper1", "", "")
                 End If
             Case "CustomPaper2"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper2", "", "")
                 End If
             Case "CustomPaper3"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper3", "", "")
                 End If
             Case "CustomPaper4"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper4", "", "")
                 End If
             Case "CustomPaper5"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper5", "", "")
                 End If
             Case "CustomPaper6"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper6", "", "")
                 End If
             Case "CustomPaper7"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper7", "", "")
                 End If
             Case "CustomPaper8"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper8", "", "")
                 End If
             Case "CustomPaper9"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper9", "", "")
                 End If
             Case "CustomPaper10"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper10", "", "")
                 End If
             Case "CustomPaper11"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper11", "", "")
                 End If
             Case "CustomPaper12"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper12", "", "")
                 End If
             Case "CustomPaper13"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper13", "", "")
                 End If
             Case "CustomPaper14"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper14", "", "")
                 End If
             Case "CustomPaper15"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper15", "", "")
                 End If
             Case "CustomPaper16"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper16", "", "")
                 End If
             Case "CustomPaper17"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper17", "", "")
                 End If
             Case "CustomPaper18"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper18", "", "")
                 End If
             Case "CustomPaper19"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper19", "", "")
                 End If
             Case "CustomPaper20"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Not String.IsNullOrEmpty(m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name) Then
                     Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name
                 Else
                     Return CResource.GetResource("Message_Counter_PaperType_CustomPaper20", "", "")
