@@ -46,6 +46,7 @@ Namespace MainControl
                 SipFaxType = .SelectSipFaxType
 
             End With
+            FormSetup.Dispose()
 
             ' All twelve card flags start True. Ten of them are set False again in the
             ' loading-option reset further down, and only the AuthDataType Select re-enables some.
@@ -101,6 +102,7 @@ Namespace MainControl
                     strBlockNo = .BlockNo
 
                 End With
+                PIDInfoForm.Dispose()
 
             End If
             'card type legic_pid
@@ -118,6 +120,7 @@ Namespace MainControl
                     strPidLength = .PidLength
 
                 End With
+                PIDInfoForm.Dispose()
 
             End If
 
@@ -135,6 +138,7 @@ Namespace MainControl
                     strIdLength = .IdLength
 
                 End With
+                HIDiClassInfoForm.Dispose()
 
             End If
 
@@ -323,7 +327,7 @@ Namespace MainControl
                     'Open file dialog.
                     If (.ShowDialog = DialogResult.OK) Then
                         ' Any exception from the key form, including one raised while setting
-                        ' FilePath, is caught and dropped. strConfigFile then stays empty and
+                        ' FilePath, is caught and its message shown. strConfigFile then stays empty and
                         ' device creation carries on, the same as when either dialog is cancelled.
                         Try
                             'Set input key file path to setup form.
@@ -338,10 +342,13 @@ Namespace MainControl
                             End If
 
                         Catch exp As Exception
+                            MessageBox.Show(exp.Message)
                         End Try
                     End If
 
                 End With
+                InputKeyForm.Dispose()
+                ofd.Dispose()
 
             End If
             'End Select CardTypeFelicaPrivate or CardTypeExtraCardType_XXX
@@ -3235,6 +3242,12 @@ Namespace MainControl
                             .CardAuthSetting.EnableCardTypeList.Add(enablecardtype)
 
                     End Select
+
+                    ' strConfigFile is set only by the file and key dialogs, so this stores it for
+                    ' the numbered ExtraCardType choices as well as FelicaPrivate.
+                    If strConfigFile <> "" Then
+                        .CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate.LoadableDriverData = strConfigFile
+                    End If
                 End With
 
             End With
