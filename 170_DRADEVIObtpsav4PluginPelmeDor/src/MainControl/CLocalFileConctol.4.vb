@@ -265,9 +265,10 @@ Namespace MainControl
             ' block must stay ahead of the renumbering loop.
             If userDic.Count > 0 OrElse publicUserDic.Count > 0 Then
                 For Each boxInfo As Device.Box.CBoxInfo In _Device.DeviceData.DeviceBox.UserBoxList
-                    ' Box names are compared with the AuthNo keys. This matches boxes named after
-                    ' the auth number, as auto-created boxes are when _BoxNameToUserName is False.
-                    If userDic.ContainsKey(boxInfo.ComInf.BoxName) Then
+                    ' Box names are compared with the user names when _BoxNameToUserName is True,
+                    ' and with the AuthNo keys otherwise, as auto-created boxes are named.
+                    If (_BoxNameToUserName AndAlso userDic.ContainsValue(boxInfo.ComInf.BoxName)) _
+                        OrElse (Not _BoxNameToUserName AndAlso userDic.ContainsKey(boxInfo.ComInf.BoxName)) Then
                         ' Public boxes are kept even if their name matches a deleted user.
                         If boxInfo.ComInf.BoxAttribute.Attribute <> "Public" Then
                             deleteBoxDic(boxInfo.BoxID) = boxInfo
@@ -283,7 +284,8 @@ Namespace MainControl
                 '公共ユーザーに対応するBOXを公開に変更する、この時のBOX属性は公開である
                 For i As Integer = 0 To _Device.DeviceData.DeviceBox.UserBoxList.Count - 1
                     Dim box As Device.Box.CBoxInfo = _Device.DeviceData.DeviceBox.UserBoxList.Item(i)
-                    If publicUserDic.ContainsKey(box.ComInf.BoxName) Then
+                    If (_BoxNameToUserName AndAlso publicUserDic.ContainsValue(box.ComInf.BoxName)) _
+                        OrElse (Not _BoxNameToUserName AndAlso publicUserDic.ContainsKey(box.ComInf.BoxName)) Then
                         If box.ComInf.BoxAttribute.Attribute <> "Public" Then
                             ' The converted box keeps only its name and BoxID. Its other settings
                             ' are not copied.
