@@ -28,14 +28,15 @@ Namespace MainControl
             LocalDevice.MacAddress = _DeviceManagementInfo.MacAddress
             LocalDevice.ModelName = _DeviceManagementInfo.ModelName
             LocalDevice.FWVersion = _DeviceManagementInfo.FWVersion
-            ' FWVersion goes with the device copy. The caller's management info is left with an
-            ' empty FWVersion after this call.
+            ' FWVersion goes with the device copy. The container's management info carries an
+            ' empty FWVersion; the caller's gets its own back once the container is built.
             _DeviceManagementInfo.FWVersion = ""
 
             ' The backup container is built without DeviceData and DeviceDataB01.
             LocalDevice.DeviceData = Nothing
             LocalDevice.DeviceDataB01 = Nothing
             Dim BackupData As CCommonBackupContainer = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), LocalDevice)
+            _DeviceManagementInfo.FWVersion = LocalDevice.FWVersion
             Dim bRet As Boolean = CBackupDataFactory.SaveWithCryptoTo(BackupData, _FileName, cryptoKey)
 
             Return bRet
@@ -77,22 +78,24 @@ Namespace MainControl
         Public Shared Function WriteToCacheFile(deviceManagementInfo As CDeviceManagementInfo,
                                                 device As CDevice, cacheFileName As String, cryptoKey As String) As Boolean
             ' DeviceData and DeviceDataB01 must both be non-Nothing here. They are snapshotted
-            ' because the cache container is built from the live device. An exception from the
-            ' factory or the save skips the restore below.
+            ' because the cache container is built from the live device. The restore below also
+            ' runs when the factory or the save throws.
             Dim data = device.DeviceData.Copy()
             Dim data02 = device.DeviceDataB01.Copy()
 
             Dim bRet As Boolean
-            Dim backupData As CCommonBackupContainer = CBackupDataFactory.CreateCacheContainer(CConvertUtil.ConvertDeviceManagementInfo(deviceManagementInfo), device)
-            If backupData Is Nothing Then
-                bRet = False
-            Else
-                bRet = CBackupDataFactory.SaveWithCryptoTo(backupData, cacheFileName, cryptoKey)
-            End If
-
-            ' The snapshots are restored on both the failure and the success path.
-            device.DeviceData = data.Copy()
-            device.DeviceDataB01 = data02.Copy()
+            Try
+                Dim backupData As CCommonBackupContainer = CBackupDataFactory.CreateCacheContainer(CConvertUtil.ConvertDeviceManagementInfo(deviceManagementInfo), device)
+                If backupData Is Nothing Then
+                    bRet = False
+                Else
+                    bRet = CBackupDataFactory.SaveWithCryptoTo(backupData, cacheFileName, cryptoKey)
+                End If
+            Finally
+                ' The snapshots are restored on both the failure and the success path.
+                device.DeviceData = data.Copy()
+                device.DeviceDataB01 = data02.Copy()
+            End Try
             Return bRet
         End Function
 #End Region
