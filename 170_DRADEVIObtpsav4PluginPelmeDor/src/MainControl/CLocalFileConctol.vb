@@ -25,7 +25,7 @@ Namespace MainControl
                 retFlag = CBackupDataFactory.SaveWithCryptoTo(_backupContainer, saveFileName, saveCryptoKey)
             Else
                 _backupContainer = CBackupDataFactory.LoadFromFileWithCrypto(loadFilename, loadCryptoKey)
-                If _backupContainer Is Nothing Then
+                If _backupContainer Is Nothing OrElse _backupContainer.MfpDataList Is Nothing OrElse _backupContainer.MfpDataList.Count = 0 OrElse _backupContainer.MfpDataList(0) Is Nothing OrElse _backupContainer.MfpDataList(0).IntegratedMfpData Is Nothing Then
                     Return False
                 End If
                 ' Every re-saved backup has its key mode forced to "None", whatever it was before.
@@ -94,7 +94,7 @@ Namespace MainControl
 
             ' Plain concatenation, so the folder path must already end with a separator.
             _backupContainer = CBackupDataFactory.LoadFromFileWithCrypto(_DataFolderPath & _DeviceManagementInfo.LocalFileName, cryptoKey)
-            If _backupContainer Is Nothing Then
+            If _backupContainer Is Nothing OrElse _backupContainer.MfpDataList Is Nothing OrElse _backupContainer.MfpDataList.Count = 0 OrElse _backupContainer.MfpDataList(0) Is Nothing OrElse _backupContainer.MfpDataList(0).IntegratedMfpData Is Nothing Then
                 Return Nothing
             End If
 
