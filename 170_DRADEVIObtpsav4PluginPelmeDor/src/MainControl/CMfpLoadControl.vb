@@ -224,16 +224,17 @@ Namespace MainControl
         Private Function chkwsdl() As Boolean
             Dim wsdlfilename As Reflection.MemberInfo()
             Dim chktype As Type = GetType(Define.Schema.Constant.Parameter.SDKWSDLFileName)
-            wsdlfilename = chktype.GetMembers(Reflection.BindingFlags.Public)
+            wsdlfilename = chktype.GetMembers(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
             Dim filelist As String() = IO.Directory.GetFiles((m_DataFolderPath + "Define\PelmeDor\WSDL"))
-            Dim hit As Integer = 0
+            filelist = Array.ConvertAll(filelist, Function(p As String) IO.Path.GetFileNameWithoutExtension(p))
+            Dim hit As Integer = -1
             For Each wf As Reflection.MemberInfo In wsdlfilename
                 hit = Array.IndexOf(filelist, wf.Name)
                 If hit < 0 Then
                     Exit For
                 End If
             Next
-            If hit > 0 Then
+            If hit >= 0 Then
                 Return True
             End If
             Return False
