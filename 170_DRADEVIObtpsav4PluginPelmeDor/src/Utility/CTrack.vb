@@ -589,7 +589,7 @@ Namespace Utility
 
             ' A password of Nothing always fails.
             If _Password Is Nothing Then Return False
-            If _Password.Length < iLen Then Return False
+            If _Password.Length < iLen OrElse _Password.Length = 0 Then Return False
             Dim c = _Password.Chars(0)
             ' A password made of one repeated character fails, whatever its length. Example with
             ' minimum "4": "abc" fails on length, "1111" fails as repeated, and "1112" passes.
