@@ -52,7 +52,9 @@ Namespace GUI.Main.AuthRestore
                 .CryptoKey = _CryptoKey                     ' 暗号キー
                 .MessageBoxTitle = _MessageBoxTitle         ' メッセージボックスタイトル
                 .DeviceConflict = _DeviceConflict           ' データ競合発生時の処理選択（管理台帳が更新済みの場合にtrue）
-                .EnableAuthDevice = _CanUseAuthDevice       ' 認証デバイス要素の利用可否
+                ' A card or biometric setting of the backup that the device does not support
+                ' (DeviceConflict) is not restored: the device keeps its own.
+                .EnableAuthDevice = _CanUseAuthDevice AndAlso Not _DeviceConflict       ' 認証デバイス要素の利用可否
             End With
 
         End Sub
