@@ -406,10 +406,9 @@ Partial Public Class MfpTitleSetting
 
         ' Change default subject no
         With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
-            ' Expects subitem 1 to hold the padded number from GetItemData, e.g. "03 " -> 3 ->
-            ' "3". This button is disabled while the selection is already the default, so the text
-            ' carries a space, not "*".
-            .SubjectNo = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString()
+            ' Reads the number from the selected title, e.g. "03" -> 3 -> "3". This button is
+            ' disabled while the selection is already the default.
+            .SubjectNo = CInt(Me.SelectedObject(0).SubjectNo).ToString()
         End With
 
         DispListView()
