@@ -946,7 +946,7 @@ Namespace Utility
             End If
             ' The password must be at least the minimum length. For example, with a minimum of
             ' "8", "abc1234" is rejected.
-            If _Password.Length < iMinPasswordLength Then
+            If _Password.Length < iMinPasswordLength OrElse _Password.Length = 0 Then
                 Return False
             End If
 
