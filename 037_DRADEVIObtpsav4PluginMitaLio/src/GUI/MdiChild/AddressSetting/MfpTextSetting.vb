@@ -523,11 +523,9 @@ Public Class MfpTextSetting
 
         '当該選択を保存
         With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
-            ' Reads sub-item 1, which is the first visible column after the status column, so the
-            ' number column must be shown first. The text is padded with a trailing mark ("03 "
-            ' gives 3, stored as "3"). This button is enabled only for rows that are not the
-            ' default, so the mark here is the space, not "*".
-            .ContentNo = CInt(lstTitle.SelectedItems.Item(0).SubItems(1).Text).ToString()
+            ' Reads the number from the selected body ("03" gives 3, stored as "3"). This button
+            ' is enabled only for rows that are not the default.
+            .ContentNo = CInt(Me.SelectedObject(0).ContentNo).ToString()
         End With
         '一覧表示の更新	
         DispListView()
