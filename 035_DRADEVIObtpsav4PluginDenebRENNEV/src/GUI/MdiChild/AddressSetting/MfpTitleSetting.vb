@@ -321,10 +321,10 @@ Partial Public Class MfpTitleSetting
 
         ' Assumes exactly one selected row, since the button is enabled only in that case.
         i = lstTitle.SelectedIndices(0)
-        ' Reads the ID text from sub-item 1. The button is enabled only for a non-default row, so
-        ' the text ends in a space: "03 " gives 3, which is stored as "3" with no padding.
+        ' Reads the number from the selected title. The button is enabled only for a non-default
+        ' row: "03" gives 3, which is stored as "3" with no padding.
         m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo = _
-            CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+            CInt(Me.SelectedObject(0).SubjectNo).ToString
         DispListView() ' 並び順を変更されないようにするためにDispListViewItemは行わない
         lstTitle.SelectedItems.Clear()
         ' DispListView clears the list and selects row 0, so the row that was chosen before is
