@@ -923,7 +923,7 @@ Public Class MfpAbbrSetting
                     ' This comparison, the program key removal above and RemoveTsiAbbr below all
                     ' read tmpabbr.AbbrNo after SetDefault(False), so they depend on that reset
                     ' keeping the number.
-                    If tmpabbr.AbbrNo = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo Then
+                    If IsNumeric(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) AndAlso CInt(tmpabbr.AbbrNo) = CInt(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) Then
                         m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo = ""
                         m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.Condition = "None"
                     End If
@@ -1336,7 +1336,12 @@ Public Class MfpAbbrSetting
                 Me.m_ParameterInfo.UpdateListViewByDeleteSpeedDial()
                 GetDataCount()
                 DispListViewItem(lstDial.SelectedItems(0))
-                DispListViewItem(lstDial.Items(CInt(ney) - 1))
+                For Each objNewItem As ListViewItem In lstDial.Items
+                    If CInt(objNewItem.Tag) = CInt(ney) - 1 Then
+                        DispListViewItem(objNewItem)
+                        Exit For
+                    End If
+                Next
                 SetButtonsEnabled()
                 lstDial.Focus()
                 Me.m_ParameterInfo.UpdateTree(Me.m_DeviceInfo, False, False, False)
