@@ -216,6 +216,25 @@ Public Class Plugin170Tests
         Assert.Equal({"Sales", "Service desk"}, Registered(reopened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
+    <Fact>
+    Public Sub DeletingTheFaxForwardingTargetGivenWithLeadingZerosEndsTheForwarding()
+        Dim view As FDeviceView = Open(NewPlugin())
+        With view.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding
+            .Condition = "Always"
+            .Kind = "Abbr"
+            .TargetNo = "003"
+        End With
+        Dim abbrView As Form = ShowFunction(view, CPelmeDorTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstDial")
+        list.SelectedItems.Clear()
+        list.Items(2).Selected = True
+        Answering(Sub() Find(Of Button)(abbrView, "btnDelete_Acs").PerformClick())
+
+        Assert.Equal({"Sales", "Support"}, Registered(view.TargetDevice.DeviceData.Address.AbbrCollection))
+        Assert.Equal("", view.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo)
+        Assert.Equal("None", view.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.Condition)
+    End Sub
+
     ''' <summary>Clicks a menu item of the window (its name is the tail of its text's resource key).</summary>
     Private Shared Sub ClickMenu(ByVal view As FDeviceView, ByVal name As String)
         Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
@@ -230,7 +249,10 @@ Public Class Plugin170Tests
         Dim plugin As CPelmeDor = NewPlugin()
         Dim view As FDeviceView = Open(plugin)
         Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        plugin.TargetDeviceManagementInfo.FWVersion = "1.00"
         Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+        ' The window's device keeps its firmware version.
+        Assert.Equal("1.00", plugin.TargetDeviceManagementInfo.FWVersion)
 
         Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_DataFolder, "saved.dat"), CryptoKey))
         ' A device of another model (another plug-in's file) refuses it.
