@@ -383,9 +383,9 @@ Public Class MfpUserSettingVLAN
                     .EditUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditUserInfo.IsDisplayValue = True
                     Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection.Add(.EditUserInfo)
-                    ' GetDataCount returns the new entry count. The new user is taken to be the
-                    ' last row, at count - 1.
-                    idx = GetDataCount()
+                    ' The collection count after adding gives the new user's row, the last one
+                    ' (count - 1), since rows follow collection order.
+                    idx = Me.m_DeviceInfo.DeviceDataVLAN.Authentication.UserCollection.Count
                     Me.DispListView()
                     ' Clearing first leaves only the new user selected.
                     Me.ClearSelectedRow()
@@ -456,6 +456,7 @@ Public Class MfpUserSettingVLAN
                 Me.m_ParameterInfo.UpdateTree(Me.m_DeviceInfo, False, False, False)
             End If
         End With
+        objEdit.Dispose()
     End Sub
 
     Private Sub SetList(ByVal objEdit As DataObjectV71.Device.UserAuth.CUserInfo, ByVal objEditState As CUserEditState)
@@ -1726,6 +1727,7 @@ Public Class MfpUserSettingVLAN
         Dim fIsCardSerialRead As New bt.Library.UserAuth.GUI.FICCardSerialRead()
         fIsCardSerialRead.SetHelpProvider(m_ParameterInfo.HelpFolderPath)
         If Not fIsCardSerialRead.IsInstalled Then
+            fIsCardSerialRead.Dispose()
             Return
         End If
         Dim NoList As New System.Collections.Specialized.StringCollection
@@ -1753,7 +1755,9 @@ Public Class MfpUserSettingVLAN
         fIsCardSerialRead.PrivateCardSetting = m_DeviceInfo.DeviceDataB02VLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate.LoadableDriverData
 
 
-        If fIsCardSerialRead.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return
+        Dim dlgResult As Windows.Forms.DialogResult = fIsCardSerialRead.ShowDialog(Me)
+        fIsCardSerialRead.Dispose()
+        If dlgResult <> Windows.Forms.DialogResult.OK Then Return
 
         Dim OldInfo As DataObjectV71.Device.UserAuth.CUserInfo
         Dim NewCardID As String, NewCardType As String
