@@ -957,7 +957,7 @@ Public Class MfpAbbrSettingVLAN
                     Call DenebRENNEVOPh10Plugin.Utility.CProgramKey.RemoveAbbrData(m_DeviceInfo.DeviceDataVLAN.Address.ProgramKeyCollection, Abbr.AbbrNo)
 
                     If bDelForwarding Then
-                        If (Abbr.AbbrNo = Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) Then
+                        If IsNumeric(Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo) AndAlso (CInt(Abbr.AbbrNo) = CInt(Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo)) Then
                             Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.TargetNo = ""
                             Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Fax.Forwarding.Condition = "None"
                         End If
