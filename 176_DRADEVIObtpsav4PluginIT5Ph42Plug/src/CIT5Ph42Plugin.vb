@@ -340,6 +340,9 @@ Public Class CIT5Ph42Plugin
         ' hash is Nothing whenever the XML fails to load or parse. The file is read again on every
         ' call.
         Dim hash As Hashtable = GetTargetDeviceColorEnable()
+        If hash Is Nothing Then
+            Return False
+        End If
         ' An exact key match is tried first, so a literal entry takes precedence over any pattern
         ' that would also match.
         If Not hash.ContainsKey(strSysobjectID) Then
