@@ -110,10 +110,11 @@ Namespace GUI
 						If myAbstractMfpView(i) IsNot Nothing Then
 							enmEditFlag(i) = CType(myAbstractMfpView(i), MfpBoxSetting).ReviewSubItem
 						Else
-							' Here the three USB comparisons run whatever the error list returned.
-							' A difference replaces that flag with eChanged, and equal values
-							' leave it as the error list set it.
+							' The three USB comparisons run only when the error list reports
+							' eNothing. A difference sets eChanged, and equal values leave
+							' eNothing.
 							enmEditFlag(i) = myAdminErrorList.GetEditFlag(eBoxSetting)
+							If enmEditFlag(i) = EEditFlag.eNothing Then
 							'Box設定
 							'実機構造体
 							With objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
@@ -131,6 +132,7 @@ Namespace GUI
 								End If
 
 							End With
+							End If
 						End If
 					Case CIT5Ph42PluginTypes.FunctionTreeNodeType.AdminFaxRootType
 
