@@ -414,8 +414,8 @@ Namespace GUI
         ''' <returns>true or false</returns>
         ''' <remarks></remarks>
         Private Function IsExtensionServerSettingEdited() As Boolean
-            ' The extension server roll-up reads only TreeItem_JobExecution, not the flag of
-            ' TreeItem_ExtensionServer_Setting itself.
+            ' The edited check of the extension server roll-up reads only TreeItem_JobExecution,
+            ' not the flag of TreeItem_ExtensionServer_Setting itself.
             Return myIsEditedNode(TreeItem_JobExecution)
         End Function
 
@@ -426,7 +426,7 @@ Namespace GUI
         ''' <returns>true or false</returns>
         ''' <remarks></remarks>
         Private Function IsExtensionServerSettingError() As Boolean
-            Return myIsErrorNode(TreeItem_JobExecution)
+            Return myIsErrorNode(TreeItem_JobExecution) OrElse myIsErrorNode(TreeItem_ExtensionServer_Setting)
         End Function
 
 #End Region
