@@ -252,7 +252,7 @@ Namespace GUI
             If (CPrefixSuffix.IsPrefixError(objPrefixSettingCollection)) Then
                 SetNodeText(NodeType.OnError, intFunctionItem)
                 myIsErrorNode(intFunctionItem) = True
-            ElseIf CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) Then
+            ElseIf CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) AndAlso Not CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 SetNodeText(NodeType.Edited, intFunctionItem)
                 myIsEditedNode(intFunctionItem) = True
             Else
