@@ -349,6 +349,7 @@ Public Class AuthRestoreControl
         restoreWizard.CanIpfilterNow = Me.m_CanIpfilterNow
 
         DialogResult = restoreWizard.ShowDialog(Form.ActiveForm)
+        restoreWizard.Dispose()
 
         ' Only Cancel counts as cancelled. Any other dialog result, including one not set by the
         ' wizard, returns True.
