@@ -206,7 +206,7 @@ Namespace GUI.Main.AuthRestore
                 ' This reuses a key from the AuthModeSimple family rather than an AuthType_ key. A
                 ' rename of that resource must keep both uses in step.
                 Case "DeviceAndExtServer"
-                    Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndExtServer", "", "")
+                    Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer", "", "")
 
                 Case Else
                     Return ""
