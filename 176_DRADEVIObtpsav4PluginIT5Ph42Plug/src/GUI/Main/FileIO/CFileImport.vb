@@ -222,6 +222,7 @@ Public Class CFileImport
         bAuthType = False
         bDeviceConflict = False
         bOptionConflict = False
+        CanUseAuthDevice = True
         Dim openFileDialog1 As New OpenFileDialog()
         openFileDialog1.DefaultExt = Utility.CConst.MFP_FILE_EXT
         openFileDialog1.Filter = Utility.CConst.MFP_FILE_FILTER
