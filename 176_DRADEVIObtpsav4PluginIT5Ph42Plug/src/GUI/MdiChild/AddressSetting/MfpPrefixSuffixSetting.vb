@@ -575,8 +575,10 @@ Public Class MfpPrefixSuffixSetting
                 Me.SuffixData(intIndex) = ""
 
                 '既定値の解除
-                m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
-                myDefaultPrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
+                If intIndex = Me.ConvertPrefSufSettNoToInt() Then
+                    m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
+                    myDefaultPrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
+                End If
 
                 ' Redraws only this row, since the rest of the list is unchanged.
                 DispListViewItem(.SelectedItems(intRow))
