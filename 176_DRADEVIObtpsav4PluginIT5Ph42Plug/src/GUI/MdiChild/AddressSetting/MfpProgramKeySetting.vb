@@ -860,6 +860,8 @@ Public Class MfpProgramKeySetting
                 Call Me.SetButtonsEnabled()
 
             Finally
+                frmSingleEdit.Dispose()
+                frmSingleEdit = Nothing
                 fSelectRefer.Dispose()
                 fSelectRefer = Nothing
             End Try
