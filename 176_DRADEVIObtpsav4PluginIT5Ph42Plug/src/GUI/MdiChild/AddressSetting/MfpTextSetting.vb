@@ -487,7 +487,7 @@ Partial Public Class MfpTextSetting : Inherits AbstractMfpView
         ' The row position is saved because DispListView clears and rebuilds every item, which
         ' drops the selection.
         Dim celIndex As Integer = Me.lstTitle.SelectedIndices(0)
-        MyBase.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo = CInt(Me.lstTitle.SelectedItems(0).SubItems(1).Text).ToString()
+        MyBase.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo = CInt(Me.SelectedObject(0).ContentNo).ToString()
         Me.DispListView()
         ' DispListView has already selected the first row, so that selection is cleared before the
         ' saved row is reselected.
