@@ -346,10 +346,10 @@ Public Class MfpTitleSetting
     Private Sub btnDefaultSetting_Acs_Click(ByVal pobjSender As System.Object, ByVal pobjEvents As System.EventArgs) Handles btnDefaultSetting_Acs.Click
         Dim strIndex As Integer = lstTitle.SelectedIndices.Item(0)
 
-        ' This relies on sub-item 1 being the number column, text like "03 ". CInt drops the
-        ' padding and trailing space, so "03 " becomes 3 and is stored as "3". A row already
+        ' The number is taken from the selected subject's SubjectNo. CInt drops any leading
+        ' zeros, so "03" becomes 3 and is stored as "3". A row already
         ' marked "*" never gets here, because the button is disabled for the current default.
-        m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo = CInt(lstTitle.SelectedItems.Item(0).SubItems.Item(1).Text).ToString
+        m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo = CInt(SelectedObject(0).SubjectNo).ToString
 
         DispListView()
 
