@@ -611,6 +611,7 @@ Public Class MfpProgramKeySettingVLAN
             Me.m_ParameterInfo.UpdateTree(Me.m_DeviceInfo, False, False, False)
 
         ElseIf lstProgramKey.SelectedItems.Count > 1 Then
+            fSingleEdit.Dispose()
             ' GetRefer gives the access type shared by all selected keys, or "" when they differ.
             ' It is used to preset the dialog.
             Dim strTargetRefer As String = GetRefer()
@@ -675,6 +676,7 @@ Public Class MfpProgramKeySettingVLAN
 
             Me.m_ParameterInfo.UpdateTree(Me.m_DeviceInfo, False, False, False)
         Else
+            fSingleEdit.Dispose()
             Return
         End If
     End Sub
@@ -711,7 +713,7 @@ Public Class MfpProgramKeySettingVLAN
         Dim intIndex As Integer
         Dim strPossibleLevel As String = ""
 
-        If strTargetRefer Is "" Then
+        If strTargetRefer = "" Then
             Return strPossibleLevel
         End If
 
