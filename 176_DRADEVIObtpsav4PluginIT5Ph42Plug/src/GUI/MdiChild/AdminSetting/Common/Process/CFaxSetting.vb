@@ -544,7 +544,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                             ' UnitedKingdom_ExceptIreland is capped at 2 and China at 3, and the
                             ' cap is written onto the Max of the definition item returned below.
                             ' No area check is made when objDevice is Nothing, and other areas get
-                            ' no Max written here.
+                            ' the default Max of 15.
                             Select Case objDevice.WhatIsMyFaxMarketArea
                                 Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.FaxMarketAreaType.UnitedKingdom_ExceptIreland  '<-- F324-800_ver4.2
                                     ' DEF_NUMBEROFREDIAL_2 is used here only for its value "2".
@@ -553,6 +553,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                     .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFREDIAL_2    '<-- F324-800_ver4.2
                                 Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.FaxMarketAreaType.China   '<-- F326-1056
                                     .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3  '<-- F326-1056
+                                Case Else
+                                    .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                             End Select
                         End If
                         'C10069_対応 End
@@ -573,6 +575,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                     .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_2
                                 Case DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.FaxMarketAreaType.Denmark, DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.FaxMarketAreaType.Sweden, DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.FaxMarketAreaType.Finland, DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.FaxMarketAreaType.Norway
                                     .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
+                                Case Else
+                                    .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                             End Select
                         End If
                         'C10069_対応 End
