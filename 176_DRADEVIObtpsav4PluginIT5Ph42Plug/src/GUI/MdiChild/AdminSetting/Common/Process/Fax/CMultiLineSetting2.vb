@@ -457,17 +457,16 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
 					If Not objDevice Is Nothing Then
 						Select Case objDevice.WhatIsMyFaxMarketArea()
 							Case Device.Common.CEnumDefine.FaxMarketAreaType.China   '中国
-								' Only the China and China_R09 areas get a fixed maximum for the
-								' receive count: 2 and 3. Every other area, and every call made
-								' without a device, keeps the maximum the define table already
-								' holds.
+								' The China and China_R09 areas get a maximum of 2 and 3 for the
+								' receive count, every other area 15. A call made without a
+								' device keeps the maximum the define table already holds.
 								objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
 
 							Case Device.Common.CEnumDefine.FaxMarketAreaType.China_R09   '中国
 								objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
 
 							Case Else
-								' NOP
+								objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
 
 						End Select
 					End If
