@@ -253,14 +253,15 @@ Public Class CMultiLineSetting3
             Case CConst.TypeAdminSetting.ctlRingPattern3rd
                 ret = defLine2.CircuitParameter.RingPattern
             Case CConst.TypeAdminSetting.ctlNumberOfReceive3rd
-                ' Max is only changed for Hong Kong (2) and Taiwan (3); other regions keep the Max
-                ' the definition already holds.
+                ' Max is 2 for Hong Kong, 3 for Taiwan and 15 for other regions.
                 If objDevice IsNot Nothing Then
                     Select Case objDevice.WhatIsMyFaxMarketArea()
                         Case CEnumDefine.FaxMarketAreaType.Hongkong
                             defLine2.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
                         Case CEnumDefine.FaxMarketAreaType.Taiwan
                             defLine2.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
+                        Case Else
+                            defLine2.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                     End Select
                 End If
                 ret = defLine2.CircuitParameter.NumberOfReceive
