@@ -302,7 +302,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Network
                 )
 
                 .ctlSmimeSignature.InitControl( _
-                    GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable), _
+                    GetDefineItem(CConst.TypeAdminSetting.ctlSmimeSignature), _
                     CAdmin.GetSmimeSignatureItemList(), _
                     .ToolTip1, _
                     objParameterInfo, _
@@ -321,7 +321,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Network
                 ' Encryption choices also depend on the device model, so this must run after
                 ' objDevice is known.
                 .ctlSmimeEncryption.InitControl( _
-                    GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable), _
+                    GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEncryption), _
                     CAdmin.GetSmimeEncryptionItemList(objDevice), _
                     .ToolTip1, _
                     objParameterInfo, _
