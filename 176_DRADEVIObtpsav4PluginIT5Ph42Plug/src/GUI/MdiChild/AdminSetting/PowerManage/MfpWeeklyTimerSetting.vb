@@ -452,7 +452,7 @@ Public Class MfpWeeklyTimerSetting
 
     Private Sub btnSelectTemplate_AcsD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSelectTemplate_AcsD.Click
         ' If the dialog is not closed with OK, nothing is changed.
-        Dim myFSelectTemplate As New Template.FWeeklyTimerList(m_ParameterInfo, m_DeviceInfo)
+        Using myFSelectTemplate As New Template.FWeeklyTimerList(m_ParameterInfo, m_DeviceInfo)
         If myFSelectTemplate.ShowDialog = DialogResult.OK Then
             ' Applying a template always turns the weekly timer on. It replaces the day list,
             ' lunch time and out-of-hours settings in the device data. OffPowerMode and
@@ -480,6 +480,7 @@ Public Class MfpWeeklyTimerSetting
             SetControlEnable(m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.WeeklyTimer.IsEnable)
             Call myControl.DataChengedProcess(CConst.TypeAdminSetting.ctlWeeklyTimerEnable, m_ParameterInfo, m_DeviceInfo)
         End If
+        End Using
     End Sub
 #End Region
 
@@ -528,7 +529,7 @@ Public Class MfpWeeklyTimerSetting
         End If
 
         ' テンプレートの追加可否を確認する
-        Dim myFSet As New Template.FNameSetting(m_ParameterInfo, m_DeviceInfo)
+        Using myFSet As New Template.FNameSetting(m_ParameterInfo, m_DeviceInfo)
         If myFSet.ShowDialog = DialogResult.OK Then
 
             'テンプレート情報の追加
@@ -551,6 +552,7 @@ Public Class MfpWeeklyTimerSetting
                 .Save()
             End With
         End If
+        End Using
     End Sub
 
 #End Region
