@@ -626,10 +626,9 @@ Partial Public Class MfpServerGroupInfo
         Dim objGroupSetting As CServerGroupSetting = m_DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting
 
 
-        ' This assumes the first visible column after the status column shows the number, e.g. "03
-        ' ". CInt reads "03 " as 3, and ToString gives "3". This button is enabled only for a row
-        ' that is not the default, so the trailing mark is a space, not "*".
-        objGroupSetting.DefaultServerGroup = CInt(lstServerGroupInfo.SelectedItems(0).SubItems(1).Text).ToString
+        ' The number is read from the selected row's group Index, whatever the column layout.
+        ' CInt reads "03" as 3, and ToString gives "3".
+        objGroupSetting.DefaultServerGroup = CInt(SelectedObject(0).Index).ToString
 
         ' DefaultServerModifyFlag is True only when the new default differs from the original one.
         If objGroupSetting.DefaultServerGroup.Equals(orginSetting.DefaultServerGroup) Then
