@@ -280,11 +280,12 @@ Namespace GUI.MdiChild.AuthSetting
                         .EditTrackInfo.EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                         .EditTrackInfo.IsDisplayValue = True
                         m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
-                        intLine = GetDataCount()
+                        GetDataCount()
                         DispListView()
                         ClearSelectedRow()
-                        ' The new department is expected on row entryCount - 1; for example, 5
-                        ' entries select row 4.
+                        ' The new department was appended to the collection, so it sits on the
+                        ' last row.
+                        intLine = lstTrack.Items.Count
                         lstTrack.Items(intLine - 1).Selected = True
                         SetButtonsEnabled()
                         m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
@@ -342,6 +343,7 @@ Namespace GUI.MdiChild.AuthSetting
                     m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
                 End If
             End With
+            frmEdit.Dispose()
             frmEdit = Nothing
         End Sub
 
