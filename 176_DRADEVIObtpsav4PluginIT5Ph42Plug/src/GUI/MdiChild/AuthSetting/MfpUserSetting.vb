@@ -321,6 +321,7 @@ Partial Public Class MfpUserSetting
                 End If
             End With
         Catch ex As System.Exception
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             objItemSetting.Dispose()
             objItemSetting = Nothing
@@ -387,9 +388,9 @@ Partial Public Class MfpUserSetting
                     intLastIndex = GetDataCount()
                     DispListView()
                     Call ClearSelectedRow()
-                    ' Selects the row at entry count minus one, which is the appended user when
-                    ' every row is an entry.
-                    lstUser.Items(intLastIndex - 1).Selected = True
+                    ' Selects the last row, which is the appended user because rows follow
+                    ' collection order.
+                    lstUser.Items(lstUser.Items.Count - 1).Selected = True
                     Call SetButtonsEnabled()
 
                     Call m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
@@ -465,6 +466,7 @@ Partial Public Class MfpUserSetting
             End If
 
         End With
+        objEdit.Dispose()
         objEdit = Nothing
 
     End Sub
@@ -911,8 +913,10 @@ Partial Public Class MfpUserSetting
                 Else 'ボックスを個人ボックスから公開ボックスへ する
                     boxOperationOption = "Public"
                 End If
+                DeleteDialog.Dispose()
             Else
                 ' Cancel leaves everything untouched. Nothing has been changed before this point.
+                DeleteDialog.Dispose()
                 Exit Sub
             End If
         Else
@@ -1728,13 +1732,13 @@ Partial Public Class MfpUserSetting
                     ' match.
                     strCardID = CardIDList.Item(SourceUserList.IndexOf(objUserInfo.AuthUserSetting.UserName))
                     strCardType = CardTypeList.Item(SourceUserList.IndexOf(objUserInfo.AuthUserSetting.UserName))
-                    ' Only users whose card ID differs from the original are changed, and the
-                    ' device's authentication method is stored with the new ID.
-                    If Not strCardID.Equals(OriginalUserInfo.UserAuthData.AuthData) Then
+                    ' Only users whose card ID differs from the original, or who have no original,
+                    ' are changed, and the device's authentication method is stored with the new ID.
+                    If OriginalUserInfo Is Nothing OrElse Not strCardID.Equals(OriginalUserInfo.UserAuthData.AuthData) Then
                         objUserInfo.UserAuthData.AuthData = strCardID
                         objUserInfo.UserAuthData.CardType = strCardType
                         objUserInfo.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
-                        If Not GetOriginalInfo(GetObjectIndex(objItem)).Equals(objUserInfo) Then
+                        If OriginalUserInfo IsNot Nothing AndAlso Not OriginalUserInfo.Equals(objUserInfo) Then
                             objUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                         End If
                         GetObject(GetObjectIndex(objItem)) = objUserInfo
@@ -1745,6 +1749,7 @@ Partial Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
             End If
         End If
+        objICCardSerialRead.Dispose()
     End Sub
     ' *	機能： 制作物数を返す
     Private Function CountOwnerBox(ByVal sUserName As String) As Integer
