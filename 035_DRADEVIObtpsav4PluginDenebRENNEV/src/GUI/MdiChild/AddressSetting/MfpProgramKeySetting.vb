@@ -1141,6 +1141,7 @@ Namespace GUI.MdiChild.AddressSetting
                     End If
                     SetButtonsEnabled()
                 Finally
+                    frmSingleEdit.Dispose()
                     myFrmMulti.Dispose()
                 End Try
 
@@ -1191,7 +1192,7 @@ Namespace GUI.MdiChild.AddressSetting
             Dim strRectPossibleLevel As String = ""
 
             ' 対象リファレンスがない場合、空を返す
-            If strTargetRefer Is "" Then
+            If strTargetRefer = "" Then
                 Return strRectPossibleLevel
             End If
 
