@@ -762,6 +762,7 @@ Public Class MfpProgramKeySettingVLAN
 
             Finally
                 'OK、キャンセル共に処理
+                objFSingleEdit.Dispose()
                 objFSelectReferMulti.Dispose()
                 objFSelectReferMulti = Nothing
 
@@ -819,7 +820,7 @@ Public Class MfpProgramKeySettingVLAN
         Dim strReferPossibleLevel As String = ""
         Dim i As Integer = 0
 
-        If strTargetRefer Is "" Then
+        If strTargetRefer = "" Then
             Return strReferPossibleLevel
         End If
 
