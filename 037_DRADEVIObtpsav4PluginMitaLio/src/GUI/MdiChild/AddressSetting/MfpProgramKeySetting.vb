@@ -841,6 +841,7 @@ Namespace GUI.MdiChild.AddressSetting
 
 					' The multi-select dialog is disposed in Finally, so it is released even if
 					' applying the refer settings throws.
+					objProgramKeySingle.Dispose()
 					objSelectRefer.Dispose()
 					objSelectRefer = Nothing
 				End Try
@@ -888,7 +889,7 @@ Namespace GUI.MdiChild.AddressSetting
 			Dim intIndexTarget As Integer
 			Dim programKey As DataObjectV401.Device.Address.CProgramKey
 			refer = ""
-			If (strTargetRefer Is "") Then
+			If (strTargetRefer = "") Then
 				Return refer
 			End If
 			intIndexTarget = 0
