@@ -852,7 +852,7 @@ Public Class MfpProgramKeySetting
         Dim objProgramKey As CProgramKey
         Dim strLevel As String = ""
 
-        If strTargetRefer Is "" Then
+        If strTargetRefer = "" Then
             Return strLevel
         End If
 
