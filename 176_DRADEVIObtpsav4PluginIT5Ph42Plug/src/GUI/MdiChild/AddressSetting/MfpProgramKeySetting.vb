@@ -898,7 +898,7 @@ Public Class MfpProgramKeySetting
     Private Function GetReferPossibleLevel(ByVal strTargetRefer As String) As String
         Dim strReferPossibleLevel As String = ""
         Dim i As Integer = 0
-        If strTargetRefer Is "" Then
+        If strTargetRefer = "" Then
             Return strReferPossibleLevel
         End If
 
