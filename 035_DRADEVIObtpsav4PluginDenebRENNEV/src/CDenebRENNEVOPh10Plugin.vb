@@ -496,6 +496,9 @@ Public Class CDenebRENNEVOPh10Plugin
     Public Function IsMyDeviceColorType(ByVal strSysobjectID As String) As Boolean
 
         Dim ht As Hashtable = GetTargetDeviceColorEnable()
+        If ht Is Nothing Then
+            Return False
+        End If
         ' Exact keys are tried first. Otherwise each key is used as a regular expression anchored
         ' with ^ and $, so XML Ids may be patterns. A "." in a plain Id also matches any single
         ' character.
