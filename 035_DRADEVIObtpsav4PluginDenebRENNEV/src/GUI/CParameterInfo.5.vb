@@ -90,9 +90,9 @@ Namespace GUI
 
             Select strBind
                 Case "LeftBind"
-                    strMessage = myPageCopyBindNameRight
-                Case "RightBind"
                     strMessage = myPageCopyBindNameLeft
+                Case "RightBind"
+                    strMessage = myPageCopyBindNameRight
                 Case Else
                     strMessage = ""
             End Select
