@@ -471,9 +471,9 @@ CMitaLioTypes.FunctionTreeNodeType.AuthProhibitionSetting '認証設定（機能
             ' gives an empty string.
             Select Case strBind
                 Case "LeftBind"
-                    Return myPageCopyBindNameRight
-                Case "RightBind"
                     Return myPageCopyBindNameLeft
+                Case "RightBind"
+                    Return myPageCopyBindNameRight
             End Select
             Return ""
         End Function
