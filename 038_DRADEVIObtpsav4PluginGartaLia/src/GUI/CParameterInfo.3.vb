@@ -454,9 +454,9 @@ Namespace GUI
         Function GetPageCopyBindName(ByVal strBind As String) As String
             Select strBind
                 Case "LeftBind"
-                    Return myPageCopyBindNameRight
-                Case "RightBind"
                     Return myPageCopyBindNameLeft
+                Case "RightBind"
+                    Return myPageCopyBindNameRight
                 Case Else
                     Return ""
             End Select
