@@ -354,8 +354,8 @@ Namespace GUI
             Dim intIdx As Integer
             intIdx = TreeItem_PrefixSetting
 
-            ' The prefix state decides first. A prefix error or edit returns at once, so the
-            ' suffix list is only examined when the prefix list is neither in error nor edited.
+            ' The prefix state decides first. A prefix error returns at once, and so does a prefix
+            ' edit unless the suffix list is in error; otherwise the suffix list is examined.
             ' Both lists share the single node at TreeItem_PrefixSetting.
             If Utility.CPrefixSuffix.IsPrefixError(objPrefixSettingCollection) = True Then
                 ' Prefix Setting(Bad) 
@@ -367,7 +367,7 @@ Namespace GUI
                 Me.myIsErrorNode(intIdx) = True
                 Return
 
-            ElseIf (Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) = True) Then
+            ElseIf (Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) = True) AndAlso Not Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 ' Prefix Setting(Edited) 
 
                 ' Node의 Textを書き換える.
