@@ -587,8 +587,8 @@ Namespace GUI
 
         ''' <summary>
         ''' Prefix and suffix share one node, index 13. The tests run in a fixed order: prefix
-        ''' error, prefix edited, suffix error, suffix edited. An edited prefix therefore marks the
-        ''' node Edited and skips the suffix error test.
+        ''' error, prefix edited, suffix error, suffix edited. An edited prefix marks the node Edited
+        ''' only when the suffix list holds no error.
         ''' </summary>
         Private Sub CheckPrefixSuffixUpdate(ByVal objPrefixSettingCollection As DataObjectV401.Device.AdminSetting.Permanent.Parameter.CPrefixSettingCollection, _
                                     ByVal objSuffixSettingCollection As DataObjectV401.Device.AdminSetting.Permanent.Parameter.CSuffixSettingCollection)
@@ -597,7 +597,7 @@ Namespace GUI
             If (Utility.CPrefixSuffix.IsPrefixError(objPrefixSettingCollection)) Then
                 SetNodeText(NodeType.OnError, intSubTreeItem)
                 myIsErrorNode(intSubTreeItem) = True
-            ElseIf (Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection)) Then
+            ElseIf (Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection)) AndAlso Not Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 SetNodeText(NodeType.Edited, intSubTreeItem)
                 myIsEditedNode(intSubTreeItem) = True
             ElseIf (Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection)) Then
