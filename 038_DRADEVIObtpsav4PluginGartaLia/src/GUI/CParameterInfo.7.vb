@@ -461,7 +461,7 @@ Namespace GUI
                 ' Set node icon Invalid
                 SetNodeText(NodeType.OnError, nodeId)
                 myIsErrorNode(nodeId) = True
-            ElseIf Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) Then
+            ElseIf Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) AndAlso Not Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 ' Set node icon Edited.
                 SetNodeText(NodeType.Edited, nodeId)
                 myIsEditedNode(nodeId) = True
