@@ -110,8 +110,8 @@ Partial Public Class CParameterInfo
 
             ' 認証設定のどこか一つにエラーが存在する場合はエラーとする。
             If IsExtensionServerSettingError() Then
-                ' This overwrites the text that CheckExtensionServerUpdate wrote, and it uses only
-                ' the JobExecution flags. Setting flag 89 here is what carries a JobExecution
+                ' This overwrites the text that CheckExtensionServerUpdate wrote; its edited check
+                ' uses only the JobExecution flags. Setting flag 89 here is what carries a JobExecution
                 ' error or edit up into IsAuthSettingError, so this block must run before the node
                 ' 4 aggregate.
                 SetNodeText(NodeType.OnError, TreeItem_ExtensionServer_Setting)
@@ -343,7 +343,7 @@ Partial Public Class CParameterInfo
 
     '配下のノードに一つでもエラーノードが存在すればエラーと判断する
     Private Function IsExtensionServerSettingError() As Boolean
-        Return myIsErrorNode(TreeItem_JobExecution)
+        Return myIsErrorNode(TreeItem_JobExecution) OrElse myIsErrorNode(TreeItem_ExtensionServer_Setting)
     End Function
 #End Region
 
