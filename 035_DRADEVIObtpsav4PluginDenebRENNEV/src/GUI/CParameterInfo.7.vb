@@ -132,6 +132,7 @@ Namespace GUI
                             Continue For
                         Else
                             enmEditFlag(i) = Me.myAdminErrorList.GetEditFlag(enmValue)
+                            If (enmEditFlag(i) <> DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.BLANK) Then Continue For
 
 
 
