@@ -122,11 +122,10 @@ Namespace GUI
                             '---Mfv view not created---'
                             enmEditFlag(intCount) = Me.myAdminErrorList.GetEditFlag(Me.FunctionValueArray(intCount))
 
-                            ' The box page is the one page whose comparison does not wait for a
-                            ' Check_In flag. Whatever flag the stored list returns, a difference
-                            ' in any of the three USB settings replaces it with Changed. When all
-                            ' three are equal, the stored flag stays as it is, even if that flag
-                            ' is not Check_In.
+                            ' As on the other pages, the comparison runs only for a Check_In
+                            ' flag. A difference in any of the three USB settings then gives
+                            ' Changed.
+                            If (enmEditFlag(intCount) = CEnumDefine.EEditFlag.Check_In) Then
                             Dim objUSBList As DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminSetting.Permanent.Parameter.CUsbList
                             objUSBList = objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
 
@@ -141,6 +140,7 @@ Namespace GUI
                             End If
 
                             objUSBList = Nothing
+                            End If
                         End If
                     Case CGartaLiaTypes.FunctionTreeNodeType.AdminFaxRootType
                         If (Me.myAbstractMfpView(intCount) IsNot Nothing) Then
