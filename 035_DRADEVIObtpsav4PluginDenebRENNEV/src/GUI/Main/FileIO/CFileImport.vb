@@ -28,10 +28,8 @@ Namespace GUI.Main.FileIO
         Public bAuthType As Boolean = False ' AuthTypeをチェックするフラグ
 
         ''' <summary>
-        ''' CanUseAuthDevice starts True, and this class only ever sets it to False.
-        ''' ExecuteImportAuthSetting does not reset it with the other flags, so once either device
-        ''' reports "None", the card and biometric checks stay skipped for later calls on the same
-        ''' instance.
+        ''' CanUseAuthDevice is reset to True with the other flags by ExecuteImportAuthSetting, which
+        ''' sets it to False when either device reports "None".
         ''' </summary>
         Public CanUseAuthDevice As Boolean = True
 
@@ -252,11 +250,11 @@ Namespace GUI.Main.FileIO
             '====================================================================
             UserCancel = False
             ' Reset at the start so flags from an earlier call are not read as this call's result.
-            ' CanUseAuthDevice is not among them.
             OnSecurity = False
             bAuthType = False
             bDeviceConflict = False
             bOptionConflict = False
+            CanUseAuthDevice = True
 
 
             'ダイアログを表示する。
