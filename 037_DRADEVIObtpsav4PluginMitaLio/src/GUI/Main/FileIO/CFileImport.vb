@@ -154,6 +154,7 @@ Namespace GUI.Main.FileIO
             OnSecurity = False
             bDeviceConflict = False
             bOptionConflict = False
+            CanUseAuthDevice = True
             Dim dlgFileOpen As New OpenFileDialog
             Dim retbool As DialogResult
 
