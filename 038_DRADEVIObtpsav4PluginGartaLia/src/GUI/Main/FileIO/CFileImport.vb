@@ -153,6 +153,7 @@ Namespace GUI.Main.FileIO
             OnSecurity = False
             bDeviceConflict = False
             bOptionConflict = False
+            CanUseAuthDevice = True
 
             Dim openFDialog As New OpenFileDialog
             openFDialog.DefaultExt = GartaLia.Utility.CConst.MFP_FILE_EXT
