@@ -95,7 +95,7 @@ Partial Class MfpPrefixSuffixSetting
 		'
 		'EditContextMenu
 		'
-		Me.EditContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ctmEdit, Me.ctmLine1, Me.ctmDelete, Me.ctmLine1, Me.ctmDefaultSetting, Me.ctmLine1, Me.ctmRemoveDefaultSetting})
+		Me.EditContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ctmEdit, Me.ctmLine1, Me.ctmDelete, New System.Windows.Forms.MenuItem("-"), Me.ctmDefaultSetting, New System.Windows.Forms.MenuItem("-"), Me.ctmRemoveDefaultSetting})
 		'
 		'ctmEdit
 		'
@@ -114,12 +114,12 @@ Partial Class MfpPrefixSuffixSetting
 		'
 		'ctmDefaultSetting
 		'
-		Me.ctmDefaultSetting.Index = 3
+		Me.ctmDefaultSetting.Index = 4
 		Me.ctmDefaultSetting.Text = "既定に設定"
 		'
 		'ctmRemoveDefaultSetting
 		'
-		Me.ctmRemoveDefaultSetting.Index = 4
+		Me.ctmRemoveDefaultSetting.Index = 6
 		Me.ctmRemoveDefaultSetting.Text = "既定を解除"
 		'
 		'lblPrifixSuffix
