@@ -457,10 +457,12 @@ Public Class MfpPrefixSuffixSetting
 				SuffixData(intTagIndex) = ""
 
 				'デフォルトのNo削除
-				Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
-				' The default is cleared on any deletion, even when the deleted entry was not the
-				' default. The cache is cleared along with the device value so the "*" goes away.
-				Me.myDefaultPrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
+				If intTagIndex = Me.ConvertPrefSufSettNoToInt() Then
+					Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
+					' The default is cleared only when the deleted entry was the default. The cache
+					' is cleared along with the device value so the "*" goes away.
+					Me.myDefaultPrefixSuffixDefaultNo = ConvertIntToPrefSufSettNo(-1)
+				End If
 
 				' Items are updated in place, not removed, so the SelectedItems positions stay
 				' valid during the loop.
