@@ -620,11 +620,10 @@ Namespace GUI.MdiChild.AuthSetting
             Dim objServerSettingOriginal As DataObjectV71.Device.UserAuth.Parameter.CServerGroupSetting = m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting
             Dim objServerSetting As DataObjectV71.Device.UserAuth.Parameter.CServerGroupSetting = m_DeviceInfo.DeviceData.Authentication.AuthSetting.ServerGroupSetting
 
-            ' This reads the second row cell, which holds the index text only while the index is
-            ' the first visible sub column. The button is enabled only for a non-default row, so
-            ' the text ends in a space, not "*". CInt drops the padding, and ToString gives the
-            ' unpadded form, for example "03 " becomes "3".
-            objServerSetting.DefaultServerGroup = CInt(lstServerGroupInfo.SelectedItems.Item(0).SubItems.Item(1).Text).ToString()
+            ' The number is read from the selected row's group Index, whatever the column layout.
+            ' CInt drops any leading zeros, and ToString gives the unpadded form, for example
+            ' "03" becomes "3".
+            objServerSetting.DefaultServerGroup = CInt(SelectedObject(0).Index).ToString()
 
             'Default ServerGroup No. Modify Flagの設定
             If objServerSetting.DefaultServerGroup.Equals(objServerSettingOriginal.DefaultServerGroup) Then
