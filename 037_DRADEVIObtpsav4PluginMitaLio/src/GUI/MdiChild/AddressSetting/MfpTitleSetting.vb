@@ -536,11 +536,9 @@ Partial Public Class MfpTitleSetting
         Dim lngBeforeDefaultItemNo As Integer = CInt(lstTitle.SelectedIndices.Item(0))
 
         With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
-            ' This relies on sub item 1 being the number column, which holds while it is the first
-            ' visible column after status. The default button is disabled for the current default,
-            ' so the text ends in a space, not "*". For example, "03 " becomes 3 and is stored as
-            ' "3".
-            .SubjectNo = CInt(Me.lstTitle.SelectedItems(0).SubItems.Item(1).Text).ToString()
+            ' The number is taken from the selected subject's SubjectNo, whatever the column
+            ' layout. For example, "03" becomes 3 and is stored as "3".
+            .SubjectNo = CInt(Me.SelectedObject(0).SubjectNo).ToString()
         End With
 
         'デフォルト設定ボタンを実行後、処理前の選択していたアイテム番号にListViewの選択する番号をセットする。
