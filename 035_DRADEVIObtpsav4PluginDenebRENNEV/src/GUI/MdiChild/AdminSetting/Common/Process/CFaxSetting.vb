@@ -597,8 +597,8 @@ Public Class CFaxSetting
                 ' a device is passed in. A call without one returns the item with whatever Max it
                 ' already holds.
                 If (objDevice IsNot Nothing) Then
-                    ' Only Asia and TruncatedEurope lower Max here, to 2 and 3. Every other area
-                    ' leaves Max untouched, and Min is never changed. An area that needs its own
+                    ' Asia and TruncatedEurope lower Max here, to 2 and 3; every other area gets
+                    ' the default Max of 15. Min is never changed. An area that needs its own
                     ' receive-count limit must get a case here.
                     Select Case objDevice.WhatIsMyFaxMarketArea()
 
@@ -606,6 +606,8 @@ Public Class CFaxSetting
                             objDefine.CircuitParameter.NumberOfReceive.Max = "2"
                         Case DataObjectV71.Device.Common.CEnumDefine.FaxMarketAreaType.TruncatedEurope   ' 普及版欧州Fax
                             objDefine.CircuitParameter.NumberOfReceive.Max = "3"
+                        Case Else
+                            objDefine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
 
                     End Select
                 End If
@@ -620,7 +622,7 @@ Public Class CFaxSetting
                 If (objDevice IsNot Nothing) Then
                     ' EuropeFax1, Asia and TruncatedEurope allow at most 2 redials. Australia,
                     ' RussiaMiddleEast, Singapour and MacroInternational allow at most 1. Areas
-                    ' not listed keep the item's existing Max, and Min is left as it is.
+                    ' not listed get the default Max of 7, and Min is left as it is.
                     Select Case objDevice.WhatIsMyFaxMarketArea()
 
                         Case DataObjectV71.Device.Common.CEnumDefine.FaxMarketAreaType.EuropeFax1, _
@@ -636,6 +638,8 @@ Public Class CFaxSetting
 
                         Case DataObjectV71.Device.Common.CEnumDefine.FaxMarketAreaType.MacroInternational
                             objDefine.CircuitParameter.NumberOfReDial.Max = "1"
+                        Case Else
+                            objDefine.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
 
                     End Select
                 End If
