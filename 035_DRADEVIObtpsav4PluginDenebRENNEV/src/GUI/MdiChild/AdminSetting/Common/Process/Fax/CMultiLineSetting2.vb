@@ -259,15 +259,16 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                 Case CConst.TypeAdminSetting.ctlDialType2nd
                     strReturn = objMultiLinesSetting.CircuitParameter.DialType
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive2nd
-                    ' The maximum is narrowed only when a device is given. US_Canada gets 2 and
-                    ' Brasil_Jalnevo gets 3, and every other area keeps the maximum the validator
-                    ' definition already holds.
+                    ' The maximum is set only when a device is given. US_Canada gets 2,
+                    ' Brasil_Jalnevo gets 3, and every other area 15.
                     If (objDevice Is Nothing = False) Then
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case AdminData.CEnumDefine.FaxMarketAreaType.US_Canada
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
                             Case AdminData.CEnumDefine.FaxMarketAreaType.Brasil_Jalnevo
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
+                            Case Else
+                                objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     strReturn = objMultiLinesSetting.CircuitParameter.NumberOfReceive
