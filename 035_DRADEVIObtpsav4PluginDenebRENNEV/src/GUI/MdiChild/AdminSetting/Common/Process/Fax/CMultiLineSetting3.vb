@@ -332,12 +332,14 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea
                             Case CEnumDefine.FaxMarketAreaType.CHINA
-                                ' Only China (max 2) and Taiwan (max 3) overwrite the upper bound
-                                ' of this define item. Other areas, and calls without a device,
+                                ' China (max 2) and Taiwan (max 3) overwrite the upper bound of
+                                ' this define item, other areas set 15. Calls without a device
                                 ' keep whatever Max it already holds.
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
                             Case CEnumDefine.FaxMarketAreaType.TAIWAN
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
+                            Case Else
+                                objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     GetDefineItem = objMultiLinesSetting.CircuitParameter.NumberOfReceive
