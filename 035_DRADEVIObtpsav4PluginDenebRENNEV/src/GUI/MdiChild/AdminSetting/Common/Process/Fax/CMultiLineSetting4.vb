@@ -329,15 +329,17 @@ Public Class CMultiLineSetting4
                 objResult = data.CircuitParameter.RingPattern
 
             Case CConst.TypeAdminSetting.ctlNumberOfReceive4th
-                    ' Max is overwritten on the define item itself. A Nothing device, or any
-                    ' market other than German or JP business, leaves Max as the item already
-                    ' holds it.
+                    ' Max is overwritten on the define item itself: 2 for German, 3 for JP
+                    ' business and 15 for any other market. A Nothing device leaves Max as the
+                    ' item already holds it.
                     If Not objDevice Is Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea
                             Case CEnumDefine.FaxMarketAreaType.FOR_GERMAN
                                 data.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
                             Case CEnumDefine.FaxMarketAreaType.FOR_JPBUSINESS
                                 data.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
+                            Case Else
+                                data.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     objResult = data.CircuitParameter.NumberOfReceive
