@@ -371,9 +371,9 @@ Public Class CFaxSetting
             Case CConst.TypeAdminSetting.ctlReceiveType
                 Return objDefine.CircuitParameter.ReceiveType
             Case CConst.TypeAdminSetting.ctlNumberOfReceive
-                ' With no device, or with a region not listed, the Max already on the definition
-                ' is returned unchanged. For example, an MA_ME device gets a receive limit of "3"
-                ' and an MA_CL device gets "2".
+                ' With no device the Max already on the definition is returned unchanged. For
+                ' example, an MA_ME device gets a receive limit of "3", an MA_CL device "2" and
+                ' a region not listed "15".
                 If objDevice IsNot Nothing Then
                     Select Case objDevice.WhatIsMyFaxMarketArea
                         Case CEnumDefine.FaxMarketAreaType.MA_ME
@@ -381,6 +381,7 @@ Public Class CFaxSetting
                         Case CEnumDefine.FaxMarketAreaType.MA_CL
                             objDefine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
                         Case Else
+                            objDefine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                     End Select
                 End If
                 Return objDefine.CircuitParameter.NumberOfReceive
@@ -388,8 +389,8 @@ Public Class CFaxSetting
                 If objDevice IsNot Nothing Then
                     Select Case objDevice.WhatIsMyFaxMarketArea
                         ' Example: MA_NA, MA_CL and MA_ME allow up to "2" redials, and MA_GE,
-                        ' MA_FI, MA_AU and MA_KA allow up to "1". Other regions keep the existing
-                        ' Max.
+                        ' MA_FI, MA_AU and MA_KA allow up to "1". Other regions get the default
+                        ' of "7".
                         Case CEnumDefine.FaxMarketAreaType.MA_NA, CEnumDefine.FaxMarketAreaType.MA_CL, CEnumDefine.FaxMarketAreaType.MA_ME
                             objDefine.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_2
 
@@ -399,6 +400,7 @@ Public Class CFaxSetting
                             objDefine.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
 
                         Case Else
+                            objDefine.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                     End Select
                 End If
                 Return objDefine.CircuitParameter.NumberOfReDial
