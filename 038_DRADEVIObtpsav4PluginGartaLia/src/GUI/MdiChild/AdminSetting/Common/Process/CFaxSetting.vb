@@ -570,14 +570,16 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                     Return objFax.CircuitParameter.ReceiveType
 
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive
-                    ' Only Taiwan (Max 3) and Korea (Max 2) change the receive count limit. For
-                    ' every other area, Max stays whatever the define item already holds.
+                    ' Taiwan (Max 3) and Korea (Max 2) lower the receive count limit; every
+                    ' other area gets the default Max of 15.
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea
                             Case FaxMarketAreaType.outTaiwan '30
                                 objFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                             Case FaxMarketAreaType.outKorea '7
                                 objFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return objFax.CircuitParameter.NumberOfReceive
@@ -594,13 +596,15 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                  FaxMarketAreaType.outKorea, _
                                  FaxMarketAreaType.outTaiwan
                                 objFax.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_2
-                            ' These areas allow at most 1 redial. Areas not listed keep the Max
-                            ' already on the define item.
+                            ' These areas allow at most 1 redial. Areas not listed get the default
+                            ' Max of 7.
                             Case FaxMarketAreaType.outChina, _
                                  FaxMarketAreaType.sales23A, _
                                  FaxMarketAreaType.sales27E, _
                                  FaxMarketAreaType.outNewZealand
                                 objFax.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
+                            Case Else
+                                objFax.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                         End Select
                     End If
                     Return objFax.CircuitParameter.NumberOfReDial
