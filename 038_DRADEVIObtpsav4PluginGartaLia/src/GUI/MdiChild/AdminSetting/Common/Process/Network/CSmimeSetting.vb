@@ -204,8 +204,8 @@ Public Class CSmimeSetting
         objMfpSmimeSetting.ctlSmimeCondition.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeCondition), objParameterInfo.EnabledMessage, objParameterInfo.DisabledMessage, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
         ' The enable switch takes no define item, only the on and off texts.
         objMfpSmimeSetting.ctlSmimeEnable.InitControl(objParameterInfo.OnMessage, objParameterInfo.OffMessage, objMfpSmimeSetting.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
-        objMfpSmimeSetting.ctlSmimeSignature.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable), CAdmin.GetSmimeSignatureItemList(), objMfpSmimeSetting.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
-        objMfpSmimeSetting.ctlSmimeEncryption.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable), CAdmin.GetSmimeEncryptionItemList(objDevice), objMfpSmimeSetting.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
+        objMfpSmimeSetting.ctlSmimeSignature.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeSignature), CAdmin.GetSmimeSignatureItemList(), objMfpSmimeSetting.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
+        objMfpSmimeSetting.ctlSmimeEncryption.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEncryption), CAdmin.GetSmimeEncryptionItemList(objDevice), objMfpSmimeSetting.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
         ' The untrusted-mail, automatic-obtain and print-information switches all share the manage
         ' on and off texts.
         objMfpSmimeSetting.ctlSmimeUntrustedMail.InitControl(objParameterInfo.ManageOnMessage, objParameterInfo.ManageOffMessage, objMfpSmimeSetting.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
