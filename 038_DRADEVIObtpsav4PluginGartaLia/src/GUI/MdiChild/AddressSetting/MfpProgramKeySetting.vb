@@ -988,6 +988,7 @@ Public Class MfpProgramKeySetting
                 SetButtonsEnabled()
 
             Finally
+                fSingleEdit.Dispose()
                 fSelectReferMulti.Dispose()
                 fSelectReferMulti = Nothing
             End Try
