@@ -618,6 +618,27 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub PrefixAndSuffixDeletedOnTheirPageLeaveTheDefaultOfAnotherSlot()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType, "MfpPrefixSuffixSetting")
+        Dim list As ListView = Find(Of ListView)(page, "lstData")
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(page, "btnEdit_AcsD").PerformClick(),
+                  Sub(dialog) Find(Of TextBox)(dialog, "txtPrefix").Text = "9")
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        Find(Of Button)(page, "btnDefaultSetting_Acs").PerformClick()
+        Assert.Equal("No1", view.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSuffixDefaultNo)
+
+        list.SelectedItems.Clear()
+        list.Items(1).Selected = True
+        Answering(Sub() Find(Of Button)(page, "btnDelete_Acs").PerformClick())
+        Assert.Equal("", view.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(1).Prefix)
+        Assert.Equal("No1", view.TargetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSuffixDefaultNo)
+    End Sub
+
+    <Fact>
     Public Sub PageNameEditedOnItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AddressPageName, "MfpPageNameSetting")
