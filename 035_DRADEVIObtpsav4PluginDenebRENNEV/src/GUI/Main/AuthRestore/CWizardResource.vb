@@ -177,9 +177,7 @@ Namespace GUI.Main.AuthRestore
                 Case "DeviceAndServer"
                     Return Library.CResource.GetResource("AuthType_DeviceAndServer")
                 Case "DeviceAndExtServer"
-                    ' This maps to the text key for the UserAuthAndExtServer mode, not
-                    ' AuthModeSimple_DeviceAndExtServer.
-                    Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndExtServer")
+                    Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer")
                 Case Else
                     Return ""
             End Select
