@@ -310,6 +310,7 @@ Partial Public Class CParameterInfo
 
         Catch ex As Exception
         Finally
+            spPictureBox.Dispose()
             spPictureBox = Nothing
         End Try
 
@@ -406,9 +407,9 @@ Partial Public Class CParameterInfo
 
         Select Case strBind
             Case "LeftBind"
-                Return Me.myPageCopyBindNameRight
-            Case "RightBind"
                 Return Me.myPageCopyBindNameLeft
+            Case "RightBind"
+                Return Me.myPageCopyBindNameRight
             Case Else
                 Return ""
         End Select
