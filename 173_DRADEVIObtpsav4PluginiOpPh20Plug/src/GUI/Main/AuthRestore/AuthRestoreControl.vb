@@ -63,7 +63,8 @@ Public Class AuthRestoreControl
     Public Function Execute() As Boolean
         ' Each call creates a new wizard but reuses the same setting object, so a second call
         ' starts from whatever the first one left.
-        With New AuthRestoreWizard(m_HelpFolderPath)
+        Using wizard As New AuthRestoreWizard(m_HelpFolderPath)
+        With wizard
             .AuthRestoreSetting = m_AuthRestoreSetting
             .StartPosition = FormStartPosition.CenterParent
             ' Only Cancel returns False. A restore that ends in failure still returns True. The
@@ -72,6 +73,7 @@ Public Class AuthRestoreControl
                 Return False
             End If
         End With
+        End Using
         Return True
     End Function
 
