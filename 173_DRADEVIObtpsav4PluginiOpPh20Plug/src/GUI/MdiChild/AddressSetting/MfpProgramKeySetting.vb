@@ -821,6 +821,7 @@ Public Class MfpProgramKeySetting
 
             Finally
                 frmSelectReferMulti.Dispose()
+                frmSingleEdit.Dispose()
             End Try
             Me.lstProgramKey.Focus()
 
