@@ -397,21 +397,23 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                     Return objDefine.CircuitParameter.ReceiveType
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive
                     ' Example: a device in the Canada area gets a maximum of "3" and one in Saudi
-                    ' Arabia "2". Other areas keep the define's maximum.
+                    ' Arabia "2". Other areas get "15".
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case CEnumDefine.FaxMarketAreaType.Canada
                                 objDefine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                             Case CEnumDefine.FaxMarketAreaType.SaudiArabia
                                 objDefine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objDefine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return objDefine.CircuitParameter.NumberOfReceive
 
                 Case CConst.TypeAdminSetting.ctlNumberOfRedial
                     ' Canada, Saudi Arabia and North European devices get at most "2" redials.
-                    ' Kirgizstan, Middle European, Sweden and Switzerland get "1". Other areas are
-                    ' unchanged.
+                    ' Kirgizstan, Middle European, Sweden and Switzerland get "1". Other areas get
+                    ' "7".
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case CEnumDefine.FaxMarketAreaType.Canada, _
@@ -423,6 +425,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                  CEnumDefine.FaxMarketAreaType.Sweden, _
                                  CEnumDefine.FaxMarketAreaType.Switzerland
                                 objDefine.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
+                            Case Else
+                                objDefine.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                         End Select
                     End If
                     Return objDefine.CircuitParameter.NumberOfReDial
