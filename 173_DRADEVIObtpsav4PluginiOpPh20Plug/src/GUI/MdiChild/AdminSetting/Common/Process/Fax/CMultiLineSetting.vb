@@ -217,8 +217,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive2nd
                     ' Fax市場ごとの制御値を変更する
                     If objDevice IsNot Nothing Then
-                        ' Only the UK and USA/Canada change the limit, and any other market keeps
-                        ' the existing Max. For example, on a UK device the limit becomes 3, so a
+                        ' Only the UK and USA/Canada lower the limit, and any other market gets
+                        ' a Max of 15. For example, on a UK device the limit becomes 3, so a
                         ' ring count of 4 is above the Max given to the control; on a USA/Canada
                         ' device 3 already is.
                         Select Case objDevice.WhatIsMyFaxMarketArea
@@ -230,6 +230,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                                 ' USA,CANADAの場合、2を設定
                             Case DataObjectV34.Device.Common.CEnumDefine.FaxMarketAreaType.USA_CANADA
                                 objFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objFax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return objFax.CircuitParameter.NumberOfReceive
