@@ -201,9 +201,9 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Network
             ctlObj.ctlSmimeCondition.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeCondition), objParameterInfo.EnabledMessage,
                 objParameterInfo.DisabledMessage, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             ctlObj.ctlSmimeEnable.InitControl(objParameterInfo.OnMessage, objParameterInfo.OffMessage, ctlObj.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
-            ctlObj.ctlSmimeSignature.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable),
+            ctlObj.ctlSmimeSignature.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeSignature),
                                                                  CAdmin.GetSmimeSignatureItemList(), ctlObj.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
-            ctlObj.ctlSmimeEncryption.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable),
+            ctlObj.ctlSmimeEncryption.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEncryption),
                                                                CAdmin.GetSmimeEncryptionItemList(), ctlObj.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             ctlObj.ctlSmimeUntrustedMail.InitControl(objParameterInfo.ManageOnMessage, objParameterInfo.ManageOffMessage, ctlObj.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             ctlObj.ctlSmimeAutomaticObtain.InitControl(objParameterInfo.ManageOnMessage, objParameterInfo.ManageOffMessage, ctlObj.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
