@@ -321,10 +321,10 @@ Public Class MfpTrackSetting
                     .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditTrackInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
-                    ' GetDataCount returns the entry count, and that row minus one is selected;
-                    ' for example, 3 entries select row 2.
-                    intListItemIndex = GetDataCount()
+                    ' The appended track is always the last row, so the row count minus one is
+                    ' selected.
                     DispListView()
+                    intListItemIndex = lstTrack.Items.Count
                     ' DispListView selected row 0; that selection is cleared so only the new row
                     ' ends up selected.
                     ClearSelectedRow()
@@ -400,6 +400,7 @@ Public Class MfpTrackSetting
             End If
 
         End With
+        objEditDialog.Dispose()
 
     End Sub
 
@@ -1159,6 +1160,7 @@ Public Class MfpTrackSetting
                     '空欄あり
 
                     intObjectIndex = intSearchIndex
+                    intEntryCount += 1
                     ' An overwritten slot keeps its own TrackID; only the settings come from the
                     ' clipboard.
                     strID = .Item(intObjectIndex).TrackSetting.TrackID
@@ -1192,8 +1194,10 @@ Public Class MfpTrackSetting
 
 
             ' After an overwrite, the next search starts on the following row. After an append,
-            ' intSearchIndex is -1, so the next search starts from row 0.
-            intTargetCount = intSearchIndex + 1
+            ' the start is kept, since no empty row remains from there on.
+            If intSearchIndex >= 0 Then
+                intTargetCount = intSearchIndex + 1
+            End If
 
         Next
 
