@@ -562,6 +562,7 @@ Namespace GUI.MdiChild.AuthSetting
                 End Select
 
             End With
+            objEditForm.Dispose()
             objEditForm = Nothing
         End Sub
 
@@ -1725,6 +1726,7 @@ Namespace GUI.MdiChild.AuthSetting
             'ICカードライブラリのインストールチェック
             If objCardSerial.IsInstalled = False Then
                 ' The method returns silently when the card library is not installed.
+                objCardSerial.Dispose()
                 Exit Sub
             End If
 
@@ -1766,19 +1768,18 @@ Namespace GUI.MdiChild.AuthSetting
                     objUser = GetObject(GetObjectIndex(lvi))
                     objUserB02 = GetOriginalInfo(GetObjectIndex(lvi))
 
-                    ' Card data is matched back by user name. With duplicate names, IndexOf
-                    ' returns the first match, so every user with that name gets the first one's
-                    ' card data.
-                    strCardData = DataList(NameList.IndexOf(objUser.AuthUserSetting.UserName))
+                    ' Card data is matched back by row position, the same order in which the
+                    ' lists were filled.
+                    strCardData = DataList(lvi.Index)
                     ' Only users whose card data differs from the device original are touched. The
                     ' auth method and card type are then taken from the device settings.
-                    If strCardData.Equals(objUserB02.UserAuthData.AuthData) = False Then
+                    If objUserB02 Is Nothing OrElse strCardData.Equals(objUserB02.UserAuthData.AuthData) = False Then
                         objUser.UserAuthData.AuthData = strCardData
 
                         objUser.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
                         objUser.UserAuthData.CardType = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
 
-                        If GetOriginalInfo(GetObjectIndex(lvi)).Equals(objUser) = False Then
+                        If objUserB02 IsNot Nothing AndAlso objUserB02.Equals(objUser) = False Then
                             objUser.EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
 
@@ -1789,6 +1790,7 @@ Namespace GUI.MdiChild.AuthSetting
                 Call SetButtonsEnabled()
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
+            objCardSerial.Dispose()
         End Sub
 
     End Class
