@@ -167,7 +167,8 @@ Partial Public Class MfpDeviceInfo
     Public Sub Refrash()
 
         ' The lists are emptied first so the reload does not stack new rows under the old ones.
-        ' The status heading's time is set only once, in myInit, and is not updated here.
+        ' The status heading's time is set in myInit and updated here on each reload.
+        Me.grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), Date.Now.ToString)
         Me.lstDeviceBasicInfo.Items.Clear()
         Me.lstLastAccess.Items.Clear()
         Me.lstDeviceStatus.Items.Clear()
