@@ -454,12 +454,13 @@ Public Class FSingleEdit
             Else
                 faxNo = myEditProgramKey.SendConfiguration.AddressInfo.FaxMode.PhoneNumber
             End If
-            Dim frm As New UserControl.FFaxNoInputTwice(faxNo, myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
-            ' Cancelling the second entry keeps this dialog open with its edits. Any other result
-            ' goes on to close it with OK.
-            If frm.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
-            End If
+            Using frm As New UserControl.FFaxNoInputTwice(faxNo, myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
+                ' Cancelling the second entry keeps this dialog open with its edits. Any other result
+                ' goes on to close it with OK.
+                If frm.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
+                    Exit Sub
+                End If
+            End Using
         End If
 
         ' btnOK has no DialogResult in the designer, so the form closes with OK only here, after
