@@ -233,7 +233,7 @@ Public Class UCtlSelectDial
     End Sub
 
     Private Sub btnBrowse_AcsD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse_AcsD.Click
-        Dim destinationSearchForm As FSelectList = New FSelectList(Me.ParentForm, _
+        Using destinationSearchForm As FSelectList = New FSelectList(Me.ParentForm, _
                                                              myParameterInfo, _
                                                              myDeviceInfo, _
                                                              myAbbrList, _
@@ -249,6 +249,7 @@ Public Class UCtlSelectDial
                 DispData()
             End If
         End With
+        End Using
     End Sub
 
 #End Region
