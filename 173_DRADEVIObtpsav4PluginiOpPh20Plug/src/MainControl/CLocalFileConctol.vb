@@ -115,6 +115,7 @@ Namespace MainControl
             authType = LocalFileSettingMs2Box.SelectDeviceAuthMethodType
             secuLevel = LocalFileSettingMs2Box.SelectSecurityLevelType
             fax = LocalFileSettingMs2Box.SelectSipFaxType
+            LocalFileSettingMs2Box.Dispose()
             LocalFileSettingMs2Box = Nothing
 
             '' 対応No.52
@@ -135,6 +136,7 @@ Namespace MainControl
                     mifareKey2 = .MifareKey2
                     keyNo = .KeyNo
                     blockNo = .BlockNo
+                    .Dispose()
                 End With
             End If
 
@@ -145,6 +147,7 @@ Namespace MainControl
                     .ShowDialog()
                     idStamp = .IdStamp
                     pidLength = .PidLength
+                    .Dispose()
                 End With
             End If
 
@@ -1277,6 +1280,7 @@ Namespace MainControl
             deviceCopy.FWVersion = _DeviceManagementInfo.FWVersion
 
             ''DJ_Version 
+            Dim fwVersionOrigin As String = _DeviceManagementInfo.FWVersion
             _DeviceManagementInfo.FWVersion = "2"
 
             ' Only DeviceDataB02 goes into the exported file. The caller must make sure B02 holds
@@ -1285,6 +1289,7 @@ Namespace MainControl
             deviceCopy.DeviceDataB01 = Nothing
             Dim container As BackupV34.CCommonBackupContainer
             container = BackupV34.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), deviceCopy)
+            _DeviceManagementInfo.FWVersion = fwVersionOrigin
             Dim path As String = _FileName
             ' The caller's _Device is not written. The file is built from the copy with DeviceData
             ' and DeviceDataB01 cleared.
