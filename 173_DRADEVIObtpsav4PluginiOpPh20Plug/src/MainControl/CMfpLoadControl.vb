@@ -178,8 +178,8 @@ Public Class CMfpLoadControl
   End Function
 
   ''' <summary>
-  ''' Any exception here is caught and dropped, leaving m_LoadResult, m_Device and the error fields
-  ''' as they were.
+  ''' Any exception here is caught, m_LoadResult is set to False and, unless reloading, the general
+  ''' load error message is shown. m_Device and the error fields stay as they were.
   ''' </summary>
   Private Sub loadMfpInfo()
     Dim lc As CLoadController = Nothing
@@ -221,6 +221,11 @@ Public Class CMfpLoadControl
       End If
 
     Catch ex As Exception
+      m_LoadResult = False
+      If Not m_Reload Then
+        Dim msg As New CMessageBox(m_iOpPh20Plugin.MessageBoxTitle)
+        msg.ShowErrorMsg("Message_LoadError", "")
+      End If
 
     Finally
       lc = Nothing
