@@ -69,6 +69,7 @@ Namespace Utility
                                 strErrorResource = "Error_SMime_File"
                             End If
                         Finally
+                            objCert.Reset()
                             objCert = Nothing
                         End Try
                     End If
