@@ -732,6 +732,7 @@ Namespace Utility
                             OrElse objClipUserInfo.UserAuthData.DeviceAuthMethod <> "CardAuth") _
                             OrElse .CardAuthSetting.CardType <> objClipUserInfo.UserAuthData.CardType) Then
 
+                            objNewUserInfo.UserAuthData = New DataObjectV34.Device.UserAuth.Parameter.CUserAuthData
                             objNewUserInfo.UserAuthData.AuthData = ""
                             objNewUserInfo.UserAuthData.CardType = ""
                             objNewUserInfo.UserAuthData.AuthDataSize = "0"
