@@ -316,6 +316,7 @@ Public Class CiOpPh20Plugin
         If addressConfig.DoLoad Then
             If addressConfig.LoadOption = ELoadOption.PasswordOrNothing OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressBook).LastAccessDate = ThisTime
+                b_changed = True
             End If
         End If
 
@@ -324,6 +325,7 @@ Public Class CiOpPh20Plugin
         If abbrConfig.DoLoad Then
             If abbrConfig.LoadOption = ELoadOption.PasswordOrNothing OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.UserAuthentication).LastAccessDate = ThisTime
+                b_changed = True
             End If
         End If
 
