@@ -468,15 +468,14 @@ Namespace GUI.MdiChild.AuthSetting
                             .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                             .EditUserInfo.IsDisplayValue = True
                             m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
-                            intObjectIndex = GetDataCount()
                             '一覧再作成
                             DispListView()
+                            intObjectIndex = lstUser.Items.Count
                             'ユーザーグループの選択を外して、配列の一番最後を選択する
                             ClearSelectedRow()
                             ' DispListView has just selected row 0, so the selection is cleared
-                            ' first and only the new row ends up selected. This relies on the
-                            ' entry count from GetDataCount equalling the row count, so the last
-                            ' row is the one just added.
+                            ' first and only the new row ends up selected: the last row, the one
+                            ' just added.
                             lstUser.Items(intObjectIndex - 1).Selected = True
                             Call SetButtonsEnabled()
                             m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
@@ -1571,6 +1570,7 @@ Namespace GUI.MdiChild.AuthSetting
                         End If
                     Else
                         intReturnListIndex = intNewObjectIndex
+                        intEntryCount += 1
                         '上書きする場合はAuthNoを残す。
                         strAuthNo = .Item(intReturnListIndex).AuthUserSetting.AuthNo
 
@@ -1601,9 +1601,11 @@ Namespace GUI.MdiChild.AuthSetting
                     End If
 
                 End With
-                ' After an append, intNewObjectIndex is -1, so the next search starts again at row
-                ' 0. After an overwrite of row 4, the next search starts at row 5.
-                intNewListIndex = intNewObjectIndex + 1
+                ' After an overwrite of row 4, the next search starts at row 5. After an append the
+                ' start is kept, since no empty row remains from there on.
+                If intNewObjectIndex >= 0 Then
+                    intNewListIndex = intNewObjectIndex + 1
+                End If
             Next
 
             '一覧再作成
