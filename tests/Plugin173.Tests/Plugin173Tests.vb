@@ -474,4 +474,13 @@ Public Class Plugin173Tests
                      opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
+    <Fact>
+    Public Sub ExportLeavesTheDevicesManagementInfoAsItWas()
+        Dim plugin As CiOpPh20Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        Dim version As String = view.TargetDeviceManagementInfo.FWVersion
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, view.TargetDeviceManagementInfo, Path.Combine(m_Folder, "exported.dat"), CryptoKey))
+        Assert.Equal(version, view.TargetDeviceManagementInfo.FWVersion)
+    End Sub
+
 End Class
