@@ -191,7 +191,7 @@ Public Class CIT5Ph33Plugin
         v20Device.DeviceDataB02 = v4.DataConvertV67.UnityToUnity.V30toV20.CConvertDevice.DataDataToV20(v30Device.DeviceDataB02)
 
         '全バージョンデータ配列作成
-        Dim allDevices(33) As v2.DataObject.IDevice
+        Dim allDevices(32) As v2.DataObject.IDevice
         allDevices(0) = device
         allDevices(1) = v66sDevice
         allDevices(2) = v66Device
