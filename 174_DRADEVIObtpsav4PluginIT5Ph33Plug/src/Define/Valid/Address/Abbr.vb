@@ -126,6 +126,7 @@ Namespace Define.Valid.Address
                                     ' one loaded from the definition.
                                     If Not chkDefineItem(.Password, objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password) Then
                                         Validater.ErrorItem_ABBR = Constant.Fixed.ABBR.SendConfiguration_AddressInfo_FtpServerMode_Password
+                                        objDefObject.SendConfiguration.AddressInfo.FtpServerMode.Password.Necessary = BKNecessary
                                         Return False
                                     End If
                                     ' The definition's original Necessary value is put back. Later
