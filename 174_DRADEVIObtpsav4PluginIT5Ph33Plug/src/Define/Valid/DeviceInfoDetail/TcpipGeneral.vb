@@ -55,12 +55,12 @@ Namespace Define.Valid.DeviceInfoDetail
                     ' an empty list and a Nothing list are judged the same.
                     If .AutoConfigList Is Nothing Then
                         If chkDefineItem("0", objDefObject.Address.AutoConfigList.ArraySize) = False Then
-                            setErrorItem(TCPIP_GENERAL.Dns_DnsSearchDomainList_ArraySize)
+                            setErrorItem(TCPIP_GENERAL.Address_AutoConfigList_ArraySize)
                         End If
                     Else
                         nCount = .AutoConfigList.Count
                         If chkDefineItem(nCount.ToString(), objDefObject.Address.AutoConfigList.ArraySize) = False Then
-                            setErrorItem(TCPIP_GENERAL.Dns_DnsSearchDomainList_ArraySize)
+                            setErrorItem(TCPIP_GENERAL.Address_AutoConfigList_ArraySize)
                         Else
 
                             ' Items are checked only when the count passed, so a count error hides
