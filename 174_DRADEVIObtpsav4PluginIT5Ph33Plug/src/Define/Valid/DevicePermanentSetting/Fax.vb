@@ -627,12 +627,12 @@ Namespace Define.Valid.DevicePermanentSetting
                         End If
 
                         'Number display
-                        If chkDefineItem(.NumberDisplay, objDefObject.MultiLinesSetting.FunctionInfo.NumberDisplay) = False Then
+                        If chkDefineItem(.NumberDisplay3, objDefObject.MultiLinesSetting.FunctionInfo.NumberDisplay) = False Then
                             setErrorItem(Constant.Fixed.FAX.MultiLinesSetting_Function_NumberDisplay3)
                         End If
 
                         'Number display
-                        If chkDefineItem(.NumberDisplay, objDefObject.MultiLinesSetting.FunctionInfo.NumberDisplay) = False Then
+                        If chkDefineItem(.NumberDisplay4, objDefObject.MultiLinesSetting.FunctionInfo.NumberDisplay) = False Then
                             setErrorItem(Constant.Fixed.FAX.MultiLinesSetting_Function_NumberDisplay4)
                         End If
 
