@@ -1821,7 +1821,7 @@ Namespace Define
             setSchemaToObjects(myDefRegApp)
 
             '定義値をファイルから取得
-            setFileToObjects(myDefScan, "Scan", "Scan.txt")
+            setFileToObjects(myDefRegApp, "Scan", "Scan.txt")
 
         End Sub
         ''' <summary>
