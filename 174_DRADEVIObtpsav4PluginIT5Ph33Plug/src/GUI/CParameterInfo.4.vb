@@ -291,6 +291,9 @@ Partial Public Class CParameterInfo
             IconImageLst = New ImageList
             IconImageLst.ImageSize = New Size(48, 48)
         End If
+        ' With the handle created, Add copies each image into the list, so the loaded image can be
+        ' released after it is added.
+        Dim listHandle As IntPtr = IconImageLst.Handle
         ' The Catch is empty, so a file that fails to load ends the loop quietly. Icons added
         ' before it stay in IconImageLst, and the later numbers are not tried.
         Try
@@ -314,11 +317,15 @@ Partial Public Class CParameterInfo
                     ' position. A missing file leaves a gap, so if ID3.png is absent the image
                     ' keyed "4" sits at index 2. Look icons up by key.
                     IconImageLst.Images.Add(count.ToString, pictImage.Image)
+                    Dim loadedImage As Image = pictImage.Image
+                    pictImage.Image = Nothing
+                    loadedImage.Dispose()
                 End If
             Next
         Catch ex As Exception
         Finally
             ' This runs whether or not a load threw. Images already added stay in IconImageLst.
+            pictImage.Dispose()
             pictImage = Nothing
         End Try
 
