@@ -99,9 +99,9 @@ Namespace GUI
         Public Function GetPageCopyBindName(ByVal strBind As String) As String
             Select Case strBind
                 Case "LeftBind"
-                    Return myPageCopyBindNameRight
-                Case "RightBind"
                     Return myPageCopyBindNameLeft
+                Case "RightBind"
+                    Return myPageCopyBindNameRight
                 Case Else
                     Return ""
             End Select
