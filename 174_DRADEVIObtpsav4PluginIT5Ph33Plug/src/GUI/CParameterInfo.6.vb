@@ -268,18 +268,21 @@ Namespace GUI
                         ByVal objListColumnCollection As MainControl.CListView.CListColumnCollection) As Integer
             Dim intFind As Integer
             Dim i As Integer
+            Dim intVisible As Integer
 
             intFind = -1
-            ' Hidden entries are skipped for matching but still counted in i. The result is the
-            ' index within the whole collection, not the position among visible columns. The first
+            intVisible = 0
+            ' Hidden entries are skipped for matching and are not counted. The result is the
+            ' position among visible columns. The first
             ' visible match wins. The result is -1 for an empty collection or when no visible
             ' entry matches.
             For i = 0 To objListColumnCollection.Count - 1
                 If objListColumnCollection(i).ColumnVisible Then
                     If objListColumnCollection(i).ItemNo = iPos Then
-                        intFind = i
+                        intFind = intVisible
                         Exit For
                     End If
+                    intVisible += 1
                 End If
             Next
             Return intFind
