@@ -90,17 +90,18 @@ Namespace GUI
                             enmEditFlag(viewIndex) = CType(myAbstractMfpView(viewIndex), MdiChild.AdminSetting.MfpBoxSetting).ReviewSubItem()
                         Else
                             enmEditFlag(viewIndex) = myAdminErrorList.GetEditFlag(FunctionValueArray(viewIndex))
-                            ' These comparisons run whatever flag the error list returned. So a
-                            ' difference gives Delete here even when that flag was not Modify,
-                            ' unlike the nodes that check for Modify first.
-                            With objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
-                                If Not .ScanToUsb.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.ScanToUsb) _
-                                Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                                If Not .UsbPrint.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbPrint) _
-                                Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                                If Not .UsbToBox.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbToBox) _
-                                Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                            End With
+                            ' As on the other nodes, these comparisons run only when the error
+                            ' list returns Modify.
+                            If enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify Then
+                                With objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
+                                    If Not .ScanToUsb.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.ScanToUsb) _
+                                    Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    If Not .UsbPrint.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbPrint) _
+                                    Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    If Not .UsbToBox.Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Box.UsbList.UsbToBox) _
+                                    Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                                End With
+                            End If
                         End If
 
                     ' Fax root page: the ElseIf chain stops at the first differing field, in the
@@ -1013,7 +1014,7 @@ Namespace GUI
                         End If
 
                     ' Registered application list page: only the first entry of OpenapiAppList is
-                    ' compared. It is read with no Count check, so both lists must hold at least
+                    ' compared, and only when both the current and the stored list hold at least
                     ' one entry.
                     Case CIT5Ph33PluginTypes.FunctionTreeNodeType.RegApp_List
                         If Not myAbstractMfpView(viewIndex) Is Nothing Then
@@ -1021,10 +1022,13 @@ Namespace GUI
                         Else
                             enmEditFlag(viewIndex) = myAdminErrorList.GetEditFlag(FunctionValueArray(viewIndex))
                             If enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify Then
-                                With objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Item(0)
-                                    If Not .Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Item(0)) _
-                                    Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                                End With
+                                If objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count > 0 _
+                                AndAlso objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Count > 0 Then
+                                    With objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Item(0)
+                                        If Not .Equals(objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppList.Item(0)) _
+                                        Then enmEditFlag(viewIndex) = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    End With
+                                End If
                             End If
                         End If
 
