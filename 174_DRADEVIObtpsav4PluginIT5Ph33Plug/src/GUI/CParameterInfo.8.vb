@@ -19,49 +19,57 @@ Partial Public Class CParameterInfo
         Next
     End Function
 
+    Private Sub RunTreeCheck(ByVal check As System.Action)
+        Try
+            check()
+        Catch ex As Exception
+            System.Diagnostics.Trace.WriteLine(ex.ToString())
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Every child check must run before the parent blocks below, because the parents read only the
     ''' stored flags. For example, node 89's text depends on flag 96, which is set by
     ''' CheckJobExecutionUpdate.
     ''' </summary>
     Private Sub UpdateAuthTree(objDevice As CDevice)
-        ' Any exception, including a missing sub-object of objDevice, ends the pass without
-        ' notice. Nodes after the failing check keep their previous text.
+        ' An exception in one check, including a missing sub-object of objDevice, is traced and
+        ' leaves only that check's node with its previous text.
         Try
-            Call CheckAuthSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckTrackUpdate(objDevice.DeviceData.Authentication.TrackCollection)
-            Call CheckUserUpdate(objDevice.DeviceData.Authentication.UserCollection)
-            Call CheckExtensionServerUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckJobExecutionUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckCardInformationWriteSetting(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckAlternateServerUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckLdapIcAlternateServerUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckPrintEasyAlternateServerUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckStrengthenAuthUpdate(objDevice.DeviceData.Authentication.AuthSetting)
+            Call RunTreeCheck(Sub() CheckAuthSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckTrackUpdate(objDevice.DeviceData.Authentication.TrackCollection))
+            Call RunTreeCheck(Sub() CheckUserUpdate(objDevice.DeviceData.Authentication.UserCollection))
+            Call RunTreeCheck(Sub() CheckExtensionServerUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckJobExecutionUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckCardInformationWriteSetting(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckAlternateServerUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckLdapIcAlternateServerUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckPrintEasyAlternateServerUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckStrengthenAuthUpdate(objDevice.DeviceData.Authentication.AuthSetting))
             ' This takes the ServerSetting under AuthMode, while the next call takes the whole
             ' AuthSetting. Node 49 and node 72 are set from different objects.
-            Call CheckAuthServerSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting)
-            Call CheckAuthServerDetailSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckProhibitionSettingUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.OperationLevel)
-            Call CheckBoxInfoUpdate(objDevice.DeviceData.DeviceBox.UserBoxList)
+            Call RunTreeCheck(Sub() CheckAuthServerSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting))
+            Call RunTreeCheck(Sub() CheckAuthServerDetailSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckProhibitionSettingUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.OperationLevel))
+            Call RunTreeCheck(Sub() CheckBoxInfoUpdate(objDevice.DeviceData.DeviceBox.UserBoxList))
 
             ' Without the view, or when a node is not shown, nodes 70 and 71 get no detail check.
             ' Their flags can then come only from earlier passes, but the blocks at 87 and 97
             ' still set their text.
             If myFDeviceView IsNot Nothing Then
                 If myFDeviceView.ExistsAuthLdapSetingNode Then
-                    Call CheckAuthLdapServerSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting.AuthDataSearch)
+                    Call RunTreeCheck(Sub() CheckAuthLdapServerSettingUpdate(objDevice.DeviceData.Authentication.AuthSetting.AuthDataSearch))
                 End If
 
                 If myFDeviceView.ExsitPrintEasySettingNode Then
-                    Call CheckPrintEasyAuthenticationUpdate(objDevice.DeviceData.Authentication.AuthSetting.PrintEasyAuthentication)
+                    Call RunTreeCheck(Sub() CheckPrintEasyAuthenticationUpdate(objDevice.DeviceData.Authentication.AuthSetting.PrintEasyAuthentication))
                 End If
             End If
 
             ' The flags for nodes 90 and 91 are set here. None of the parent checks below reads
             ' them.
-            Call CheckAuthExServerSettingUpdateDetail(objDevice.DeviceData.Authentication.AuthSetting)
-            Call CheckAuthExServerSettingUpdateDownLimit(objDevice.DeviceData.Authentication.AuthSetting)
+            Call RunTreeCheck(Sub() CheckAuthExServerSettingUpdateDetail(objDevice.DeviceData.Authentication.AuthSetting))
+            Call RunTreeCheck(Sub() CheckAuthExServerSettingUpdateDownLimit(objDevice.DeviceData.Authentication.AuthSetting))
 
             ' Node 89's text is decided only by flag 96. It replaces the text
             ' CheckExtensionServerUpdate wrote, but flag 89 set there stays and still counts in
@@ -321,8 +329,8 @@ Partial Public Class CParameterInfo
     End Sub
 
     ''' <summary>
-    ''' Calls methods on the sub-object directly, so a missing StrengthenAuthSetting throws. The Try
-    ''' in UpdateAuthTree then skips every check after this one.
+    ''' Calls methods on the sub-object directly, so a missing StrengthenAuthSetting throws.
+    ''' UpdateAuthTree then traces it and goes on with the next check.
     ''' </summary>
     Private Sub CheckStrengthenAuthUpdate(objAuthSetting As Device.UserAuth.CAuthSetting)
         Dim intNode As Integer = CParameterInfo.TreeItem_StrengthenAuthSetting
@@ -615,20 +623,21 @@ Partial Public Class CParameterInfo
 
     ''' <summary>
     ''' All child checks must come before the parent block at 575, which reads only the stored
-    ''' flags. Like the authentication pass, an exception silently skips the remaining checks.
+    ''' flags. Like the authentication pass, an exception in one check is traced and the remaining
+    ''' checks still run.
     ''' </summary>
     Private Sub UpdateAddressTree(objDevice As CDevice)
 
         Try
-            Call CheckAbbrUpdate(objDevice.DeviceData.Address.AbbrCollection)
-            Call CheckGroupAbbrUpdate(objDevice.DeviceData.Address.GroupAbbrCollection)
-            Call CheckProgramKeyUpdate(objDevice.DeviceData.Address.ProgramKeyCollection)
-            Call CheckPageNameUpdate(objDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList)
+            Call RunTreeCheck(Sub() CheckAbbrUpdate(objDevice.DeviceData.Address.AbbrCollection))
+            Call RunTreeCheck(Sub() CheckGroupAbbrUpdate(objDevice.DeviceData.Address.GroupAbbrCollection))
+            Call RunTreeCheck(Sub() CheckProgramKeyUpdate(objDevice.DeviceData.Address.ProgramKeyCollection))
+            Call RunTreeCheck(Sub() CheckPageNameUpdate(objDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList))
             ' Subject and content checks receive both DeviceData and DeviceDataB02 settings. Both
-            ' must exist, or this call throws and the parent node 7 is left as it was.
-            Call CheckSubjectUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList, objDevice.DeviceData.DeviceAdminSetting.PermanentSetting, objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting)
-            Call CheckContentUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList, objDevice.DeviceData.DeviceAdminSetting.PermanentSetting, objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting)
-            Call CheckPrefixSuffixUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList, objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList)
+            ' must exist, or these calls throw and leave their own nodes as they were.
+            Call RunTreeCheck(Sub() CheckSubjectUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList, objDevice.DeviceData.DeviceAdminSetting.PermanentSetting, objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting))
+            Call RunTreeCheck(Sub() CheckContentUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ContentSettingList, objDevice.DeviceData.DeviceAdminSetting.PermanentSetting, objDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting))
+            Call RunTreeCheck(Sub() CheckPrefixSuffixUpdate(objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList, objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList))
 
             ' Node 7 is the address parent, and its text is set only here.
             If Me.IsAddressSettingError() Then
