@@ -72,7 +72,7 @@ Public Class AuthRestoreControl
     ''' </summary>
     Public Function Execute() As Boolean
         ' Wizard.
-        Dim AuthRestoreWizard As New AuthRestoreWizard(m_HelpFolderPath)
+        Using AuthRestoreWizard As New AuthRestoreWizard(m_HelpFolderPath)
         ' All wizard inputs are set before ShowDialog, which blocks until the wizard closes.
         AuthRestoreWizard.IsVendorKM = m_IsVendorKM
         AuthRestoreWizard.AuthRestoreSetting = m_AuthRestoreSetting
@@ -86,6 +86,7 @@ Public Class AuthRestoreControl
         Else
             Return True
         End If
+        End Using
 
     End Function
 
