@@ -207,7 +207,7 @@ Public Class CWizardResource
     End Function
 
     ''' <summary>
-    ''' "DeviceAndExtServer" uses the AuthModeSimple_UserAuthAndExtServer key, not an AuthType_ key,
+    ''' "DeviceAndExtServer" uses the AuthModeSimple_DeviceAndExtServer key, not an AuthType_ key,
     ''' so its wording matches the auth-mode display.
     ''' </summary>
     Public Shared Function GetAuthType(ByVal strAuthType As String) As String
@@ -219,7 +219,7 @@ Public Class CWizardResource
             Case "DeviceAndServer"
                 Return Library.CResource.GetResource("AuthType_DeviceAndServer", "", "")
             Case "DeviceAndExtServer"
-                Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndExtServer", "", "")
+                Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer", "", "")
             Case Else
                 Return ""
         End Select
