@@ -61,7 +61,7 @@ Public Class CWizardControl
 
         ' A new form is built on each call, but it gets the same settings object, so a second
         ' Execute starts from the state the first one left.
-        Dim m_panelWizard As FWizardMain = New FWizardMain(m_HelpFolderPath)
+        Using m_panelWizard As FWizardMain = New FWizardMain(m_HelpFolderPath)
 
         m_panelWizard.WizardSetting = m_WizardSetting
         ' 位置を中央に
@@ -73,6 +73,7 @@ Public Class CWizardControl
             ' Any other result counts as success.
             Return False
         End If
+        End Using
 
         Return True
     End Function
