@@ -27,8 +27,10 @@ Public Class FFaxOptionSetting
             Return mySendMode
         End Get
         Set(ByVal value As CEnumDefine.SendModeType)
-            ' Only the field changes here; the radio buttons are not refreshed after construction.
+            ' The radio buttons are refreshed to match the new value.
             mySendMode = value
+            updateDisplay()
+            updateEnableDisable()
         End Set
     End Property
 
@@ -42,6 +44,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal value As CEnumDefine.TargetModelType)
             myDeviceType = value
+            updateDisplay()
+            updateEnableDisable()
         End Set
     End Property
 
