@@ -23,6 +23,8 @@ Partial Class MfpPrefixSuffixSetting
     Friend WithEvents EditContextMenu As System.Windows.Forms.ContextMenu
     Friend WithEvents ctmEdit As System.Windows.Forms.MenuItem
     Friend WithEvents ctmLine1 As System.Windows.Forms.MenuItem
+    Friend WithEvents ctmLine2 As System.Windows.Forms.MenuItem
+    Friend WithEvents ctmLine3 As System.Windows.Forms.MenuItem
     Friend WithEvents ctmDelete As System.Windows.Forms.MenuItem
     Friend WithEvents btnDelete_Acs As System.Windows.Forms.Button
     Friend WithEvents imgState As System.Windows.Forms.ImageList
@@ -44,6 +46,8 @@ Partial Class MfpPrefixSuffixSetting
         Me.EditContextMenu = New System.Windows.Forms.ContextMenu()
         Me.ctmEdit = New System.Windows.Forms.MenuItem()
         Me.ctmLine1 = New System.Windows.Forms.MenuItem()
+        Me.ctmLine2 = New System.Windows.Forms.MenuItem()
+        Me.ctmLine3 = New System.Windows.Forms.MenuItem()
         Me.ctmDelete = New System.Windows.Forms.MenuItem()
         Me.lblPrifixSuffix = New System.Windows.Forms.Label()
         Me.pnlRight = New System.Windows.Forms.Panel()
@@ -94,7 +98,7 @@ Partial Class MfpPrefixSuffixSetting
         '
         'EditContextMenu
         '
-        Me.EditContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ctmEdit, Me.ctmLine1, Me.ctmDelete, Me.ctmLine1, Me.ctmDefaultSetting, Me.ctmLine1, Me.ctmRemoveDefaultSetting})
+        Me.EditContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ctmEdit, Me.ctmLine1, Me.ctmDelete, Me.ctmLine2, Me.ctmDefaultSetting, Me.ctmLine3, Me.ctmRemoveDefaultSetting})
         '
         'ctmEdit
         '
@@ -111,14 +115,24 @@ Partial Class MfpPrefixSuffixSetting
         Me.ctmDelete.Index = 2
         Me.ctmDelete.Text = "削除"
         '
+        'ctmLine2
+        '
+        Me.ctmLine2.Index = 3
+        Me.ctmLine2.Text = "-"
+        '
         'ctmDefaultSetting
         '
-        Me.ctmDefaultSetting.Index = 3
+        Me.ctmDefaultSetting.Index = 4
         Me.ctmDefaultSetting.Text = "既定に設定"
+        '
+        'ctmLine3
+        '
+        Me.ctmLine3.Index = 5
+        Me.ctmLine3.Text = "-"
         '
         'ctmRemoveDefaultSetting
         '
-        Me.ctmRemoveDefaultSetting.Index = 4
+        Me.ctmRemoveDefaultSetting.Index = 6
         Me.ctmRemoveDefaultSetting.Text = "既定を解除"
         '
         'lblPrifixSuffix
