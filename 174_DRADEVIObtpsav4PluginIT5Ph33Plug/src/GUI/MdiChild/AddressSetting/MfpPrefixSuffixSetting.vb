@@ -384,6 +384,9 @@ Public Class MfpPrefixSuffixSetting
                 'DefaultNo = -1
                 Me.DispListViewItem(Me.lstData.SelectedItems(lstIdx))
             Next
+            For Each lviRow As ListViewItem In Me.lstData.Items
+                Me.DispListViewItem(lviRow)
+            Next
             SetButtonsEnabled()
             lstData.Focus()
             ' Called after every change so the tree reflects the new edit state.
