@@ -768,7 +768,7 @@ Public Class MfpProgramKeySetting
         Dim strReferPossibleLevel As String
 
         strReferPossibleLevel = ""
-        If strTargetRefer Is "" Then Return strReferPossibleLevel
+        If strTargetRefer = "" Then Return strReferPossibleLevel
 
         i = 0
         objProgramKey = SelectedObject(i)
