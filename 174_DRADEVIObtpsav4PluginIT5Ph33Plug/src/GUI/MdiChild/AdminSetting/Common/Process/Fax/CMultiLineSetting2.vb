@@ -342,10 +342,12 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                         Select Case objDevice.WhatIsMyFaxMarketArea
                             Case DataObjectV67.Device.Common.CEnumDefine.FaxMarketAreaType.USA
                                 ' USA caps the number of receives at 3 and Brazil at 2. Other
-                                ' regions leave Max as the returned definition already holds it.
+                                ' regions get the default maximum of 15.
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = "3"
                             Case DataObjectV67.Device.Common.CEnumDefine.FaxMarketAreaType.Brazil
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = "2"
+                            Case Else
+                                objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return objMultiLinesSetting.CircuitParameter.NumberOfReceive
