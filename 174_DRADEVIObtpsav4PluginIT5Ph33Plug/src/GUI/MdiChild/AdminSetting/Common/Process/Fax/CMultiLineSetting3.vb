@@ -317,9 +317,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive3rd
                     '2.0L 
                     If Not objDevice Is Nothing Then
-                        ' Only Hong Kong (Max 3) and UK (Max 2) change the receive-count limit
-                        ' here. Other areas, or a call with no device, return the item with
-                        ' whatever Max it already holds.
+                        ' Hong Kong gets Max 3, UK Max 2 and other areas Max 15. A call with no
+                        ' device returns the item with whatever Max it already holds.
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case DataObjectV67.Device.Common.CEnumDefine.FaxMarketAreaType.HongKong
                                 ' Max is written on the definition object itself before it is
@@ -327,6 +326,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                             Case DataObjectV67.Device.Common.CEnumDefine.FaxMarketAreaType.UK
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     ' The Hong Kong and UK limits apply only when a device is passed, as
