@@ -221,11 +221,11 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Network
             ' The on/off switches use plain On/Off texts, while the untrusted-mail, auto-obtain
             ' and print-information switches below use the Manage on/off texts.
             frm.ctlSmimeEnable.InitControl(objParameterInfo.OnMessage, objParameterInfo.OffMessage, frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
-            frm.ctlSmimeSignature.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable), CAdmin.GetSmimeSignatureItemList(), frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
+            frm.ctlSmimeSignature.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeSignature), CAdmin.GetSmimeSignatureItemList(), frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             ' The signature-method and encryption choice lists are built per device, so the items
             ' offered depend on objDevice.
             frm.ctlSmimeSignatureMethod.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeSignatureMethod), CAdmin.GetSmimeSignatureMethodItemList(objDevice), frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
-            frm.ctlSmimeEncryption.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEnable), CAdmin.GetSmimeEncryptionItemList(objDevice), frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
+            frm.ctlSmimeEncryption.InitControl(GetDefineItem(CConst.TypeAdminSetting.ctlSmimeEncryption), CAdmin.GetSmimeEncryptionItemList(objDevice), frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             frm.ctlSmimeUntrustedMail.InitControl(objParameterInfo.ManageOnMessage, objParameterInfo.ManageOffMessage, frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             frm.ctlSmimeAutomaticObtain.InitControl(objParameterInfo.ManageOnMessage, objParameterInfo.ManageOffMessage, frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
             frm.ctlSmimePrintInfomation.InitControl(objParameterInfo.ManageOnMessage, objParameterInfo.ManageOffMessage, frm.ToolTip1, objParameterInfo, CConst.DoDispValueOnSpread.Yes)
