@@ -85,8 +85,8 @@ Namespace GUI.MdiChild.AdminSetting
                     ' Called directly so the detail control is loaded from the first row; the
                     ' handler does not use sender or e.
                     lstSetting_SelectedIndexChanged(Nothing, New EventArgs())
-                    .EndUpdateListView()
                 End If
+                .EndUpdateListView()
             End With
         End Sub
 
@@ -110,7 +110,9 @@ Namespace GUI.MdiChild.AdminSetting
             'リストビューの初期化
             Me.InitForm()
 
-            Me.myControl.ReviewSubItem_Group(Me.myAppListData(Me.mySelectIndex).AppId, m_DeviceInfo.DeviceData.DeviceAdminSetting)
+            If Me.lstSetting.Items.Count > Me.mySelectIndex Then
+                Me.myControl.ReviewSubItem_Group(Me.lstSetting.Items(Me.mySelectIndex).SubItems(1).Text, m_DeviceInfo.DeviceData.DeviceAdminSetting)
+            End If
 
             'ハンドラ処理追加
             Call Me.AddHandlerProcess()
@@ -284,7 +286,7 @@ Namespace GUI.MdiChild.AdminSetting
                 Dim myGroupItemList As ArrayList = Utility.CAdmin.GetAppGroupItemList(True, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppGroupList)
                 ' The selection is read before the items are replaced, then restored by value, so
                 ' refreshing the group list keeps the user's choice.
-                Dim _strIndex As String = Me.ctlAppSetting.cmbAppGroup.SelectedValue.ToString
+                Dim _strIndex As String = If(Me.ctlAppSetting.cmbAppGroup.SelectedValue Is Nothing, Nothing, Me.ctlAppSetting.cmbAppGroup.SelectedValue.ToString)
                 ' ユーザー選択設定時も再設定する必要がある
                 Me.ctlAppSetting.cmbReview = True
                 CFormUtility.SetComboBoxItem(Me.ctlAppSetting.cmbAppGroup, _
