@@ -66,6 +66,8 @@ Public Class UCtlEmpowermentAuthority
         ' Equals on the two CCheckBox values picks the layout. When both are true, the real values
         ' are shown and the edit switch is hidden. Otherwise the switch is shown unchecked and the
         ' boxes stay disabled until it is checked. And evaluates both operands.
+        myOriginalAdminCheck = _CheckData.IsAdmin
+        myOriginalBoxAdminCheck = _CheckData.IsBoxAdmin
         If _CheckedAdminState.Equals And _CheckedBoxAdminState.Equals Then
             Me.Enabled = _Enabled
             chkEdit_Acs.Visible = False
@@ -123,7 +125,7 @@ Public Class UCtlEmpowermentAuthority
                 .Enabled = False
             End With
         Else
-            ' Me.Enabled is not set on this path and keeps its previous value.
+            Me.Enabled = _Enabled
             chkEdit_Acs.Visible = True
             chkEdit_Acs.Checked = False
 
