@@ -594,7 +594,8 @@ Public Class MfpCounterInfo
     End Sub
     ''' <summary>
     ''' Returns the text for the paper-type cell of a per-size row. CustomPaper1 to CustomPaper20
-    ''' show the name of the matching input tray. Any other code is looked up under
+    ''' show the name of the matching input tray, or their own label when the device reports no
+    ''' such tray. Any other code is looked up under
     ''' Message_Counter_PaperType followed by the code.
     ''' </summary>
     Private Function SetPaperType(ByVal sPaperType As String) As String
@@ -604,7 +605,7 @@ Public Class MfpCounterInfo
             Case "CustomPaper1"
                 ' Each CustomPaperN maps to TrayList index N - 1, so CustomPaper1 shows the name
                 ' at index 0 and CustomPaper20 the name at index 19.
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 0 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name
                 Else
@@ -612,7 +613,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper2"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 1 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name
                 Else
@@ -620,7 +621,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper3"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 2 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name
                 Else
@@ -628,7 +629,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper4"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 3 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name
                 Else
@@ -636,7 +637,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper5"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 4 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name
                 Else
@@ -644,7 +645,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper6"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 5 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name
                 Else
@@ -652,7 +653,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper7"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 6 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name
                 Else
@@ -660,7 +661,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper8"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 7 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name
                 Else
@@ -668,7 +669,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper9"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 8 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name
                 Else
@@ -676,7 +677,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper10"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 9 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name
                 Else
@@ -684,7 +685,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper11"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 10 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name
                 Else
@@ -692,7 +693,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper12"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 11 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name
                 Else
@@ -700,7 +701,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper13"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 12 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name
                 Else
@@ -708,7 +709,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper14"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 13 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name
                 Else
@@ -716,7 +717,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper15"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 14 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name
                 Else
@@ -724,7 +725,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper16"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 15 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name
                 Else
@@ -732,7 +733,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper17"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 16 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name
                 Else
@@ -740,7 +741,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper18"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 17 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name
                 Else
@@ -748,7 +749,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper19"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 18 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name
                 Else
@@ -756,7 +757,7 @@ Public Class MfpCounterInfo
                 End If
 
             Case "CustomPaper20"
-                If sPaperType IsNot Nothing OrElse sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 19 Then
 
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name
                 Else
