@@ -350,7 +350,7 @@ Namespace GUI.Setting.Address.UserControl
             '---------------------------------------------------------------------
 
             ' 短縮選択画面の生成
-            Dim frmDialog = New FSelectList(ParentForm _
+            Using frmDialog = New FSelectList(ParentForm _
                                                 , myParameterInfo _
                                                 , myDeviceInfo _
                                                 , myAbbrList _
@@ -378,6 +378,7 @@ Namespace GUI.Setting.Address.UserControl
                     DispData()
                 End If
             End With
+            End Using
 
         End Sub
 #End Region
