@@ -65,6 +65,8 @@ Public Class UCtlSizeSetting
         Dim intMaxMicroMeter As Integer
         Dim intMinMicroMeter As Integer
 
+        Call RemoveHandlerProcess()
+
         '* コントロールに値を設定
         Select Case myUnitType
             Case UnitType.Milli
@@ -86,7 +88,7 @@ Public Class UCtlSizeSetting
         End Select
 
         ' Handlers are attached only after the value is written, so loading a value does not raise
-        ' DataChanged. Each call adds another set of handlers.
+        ' DataChanged. Handlers from an earlier call are removed first, so only one set stays attached.
         Call AddHandlerProcess()
 
     End Sub
@@ -447,7 +449,7 @@ Public Class UCtlSizeSetting
         ' Min is rounded up to 3 decimals unless already exact, so the inch minimum never falls
         ' below the millimetre minimum. For example, 0.025 mm is about 0.00098 inch, which becomes
         ' 0.001.
-        If Fix(dblInchMin * dblPlus / dblPlus) = dblInchMin Then '切り捨てた値と比較
+        If Fix(dblInchMin * dblPlus) / dblPlus = dblInchMin Then '切り捨てた値と比較
             dblMinInch = CDec(dblInchMin)
         Else
             dblMinInch = CDec(Fix(dblInchMin * dblPlus + 1) / dblPlus) '切り上げ
