@@ -72,6 +72,9 @@ Public Class UCtlCheckList
     '*   Public Procedure
     '***************************************************************************
     Public Sub BeginUpdate()
+        RemoveHandler Me.clbList.ItemCheck, AddressOf clbList_ItemCheck
+        myItemIndex.Clear()
+        myItemState.Clear()
         With Me.clbList
             .BeginUpdate()
             .Items.Clear()
