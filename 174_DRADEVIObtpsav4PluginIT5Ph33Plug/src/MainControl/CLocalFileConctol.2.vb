@@ -34,6 +34,7 @@ Namespace MainControl
             Dim authMethod As FLocalFileSettingMs2.DeviceAuthMethodType = LocalFileSetting.SelectDeviceAuthMethodType
             Dim secType As FLocalFileSettingMs2.SecurityLevelType = LocalFileSetting.SelectSecurityLevelType
             Dim select_sip_fax_type As FLocalFileSettingMs2.SipFaxType = LocalFileSetting.SelectSipFaxType
+            LocalFileSetting.Dispose()
             LocalFileSetting = Nothing
 
             ' Every card type is switched on here first. The LoadingOption block further down
@@ -86,6 +87,7 @@ Namespace MainControl
                     strKeyNo = .KeyNo
                     strBlockNo = .BlockNo
                 End With
+                SetPID.Dispose()
                 SetPID = Nothing
             End If
 
@@ -98,6 +100,7 @@ Namespace MainControl
                     strLegicIdStamp = .IdStamp
                     strLegicPidLength = .PidLength
                 End With
+                SetPID.Dispose()
                 SetPID = Nothing
             End If
 
@@ -109,6 +112,7 @@ Namespace MainControl
                     .ShowDialog()
                     strHidIClassIdLength = .IdLength
                 End With
+                Setting.Dispose()
                 Setting = Nothing
             End If
 
@@ -310,6 +314,8 @@ Namespace MainControl
                             End Try
                         End If
                     End With
+                    frmInputKey.Dispose()
+                    openFileDialog.Dispose()
 
             End Select
 
