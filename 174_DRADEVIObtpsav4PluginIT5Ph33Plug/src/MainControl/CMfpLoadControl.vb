@@ -220,9 +220,14 @@ Namespace MainControl
 
                 End If
             Catch ex As Exception
+                Me.m_LoadResult = False
+                If Me.m_Reload = False Then
+                    Dim errbox As New CMessageBox(m_IT5Ph33Plugin.MessageBoxTitle)
+                    errbox.ShowErrorMsg("Message_LoadError", "")
+                End If
             Finally
                 ' Drops the controller and forces a collection whether the load succeeded, failed
-                ' or threw. Exceptions are swallowed here.
+                ' or threw. Exceptions mark the load as failed.
                 loadCtrl = Nothing
                 GC.Collect()
             End Try
@@ -253,10 +258,13 @@ Namespace MainControl
         Private Function chkwsdl() As Boolean
 
             Dim ty As System.Type = GetType(Define.Schema.Constant.Parameter.SDKWSDLFileName)
-            Dim myMembers() As System.Reflection.MemberInfo = ty.GetMembers(System.Reflection.BindingFlags.Public)
+            Dim myMembers() As System.Reflection.MemberInfo = ty.GetMembers(System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Static)
 
             Dim fileArr() As String
             fileArr = System.IO.Directory.GetFiles(Me.m_DataFolderPath & "Define\IT5Ph33Plugin\WSDL")
+            For i As Integer = 0 To fileArr.Length - 1
+                fileArr(i) = System.IO.Path.GetFileNameWithoutExtension(fileArr(i))
+            Next
             Dim fndex As Integer = 0
 
             For Each memberinfo As System.Reflection.MemberInfo In myMembers
@@ -266,7 +274,7 @@ Namespace MainControl
                 End If
             Next
 
-            If (fndex > 0) Then
+            If (fndex >= 0) Then
                 Return True
             End If
 
