@@ -83,6 +83,7 @@ Public Class CAbbr
                             strErrorResource = "Error_SMime_File"
                         End If
                     Finally
+                        objCert.Reset()
                         objCert = Nothing
                     End Try
                 End If
