@@ -487,7 +487,7 @@ Public Class CTrack
         ' If the minimum length cannot be parsed, TryParse leaves 0, so no minimum length is
         ' enforced.
         Integer.TryParse(sMinPasswordLength, iMinPasswordLength)
-        If _Password Is Nothing Then
+        If String.IsNullOrEmpty(_Password) Then
             Return False
         End If
 
