@@ -576,8 +576,8 @@ Public Class CTrack
         Integer.TryParse(sMinPasswordLength, iPasswordLength)
 
         'パスワードがNothing
-        If _Password Is Nothing Then
-            ' Nothing is rejected before the length is read.
+        If String.IsNullOrEmpty(_Password) Then
+            ' Nothing and an empty password are rejected before the length is read.
             Return False
         End If
         'パスワードの長さが不足している
