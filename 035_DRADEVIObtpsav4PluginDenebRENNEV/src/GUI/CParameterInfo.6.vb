@@ -637,15 +637,16 @@ Namespace GUI
         Private Function GetColumn(ByVal iPos As Integer, ByVal objListColumnCollection As CListView.CListColumnCollection) As Integer
             Dim intIndex As Integer
             Dim intFind As Integer = -1
+            Dim intVisible As Integer = 0
             For intIndex = 0 To objListColumnCollection.Count - 1
-                ' Hidden definitions never match. The result is the position in the whole
-                ' definition collection, hidden entries included, not the ListView column
-                ' position. The first match wins.
+                ' Hidden definitions never match and are not counted. The result is the
+                ' ListView column position among the visible definitions. The first match wins.
                 If objListColumnCollection.Item(intIndex).ColumnVisible = True Then
                     If objListColumnCollection.Item(intIndex).ItemNo = iPos Then
-                        intFind = intIndex
+                        intFind = intVisible
                         Exit For
                     End If
+                    intVisible += 1
                 End If
             Next
             Return intFind
