@@ -894,15 +894,16 @@ Namespace GUI
 
         Private Function GetColumn(ByVal iPos As Integer, ByVal objListColumnCollection As MainControl.CListView.CListColumnCollection) As Integer
             Dim intFind As Integer = -1
-            ' The result is the index within the whole collection, not the position among visible
-            ' columns. Hidden entries are never matched, and -1 means no visible entry has this
-            ' ItemNo.
+            Dim intVisible As Integer = 0
+            ' The result is the position among visible columns. Hidden entries are never matched
+            ' nor counted, and -1 means no visible entry has this ItemNo.
             For intCount As Integer = 0 To objListColumnCollection.Count - 1
                 If objListColumnCollection(intCount).ColumnVisible Then
                     If objListColumnCollection(intCount).ItemNo = iPos Then
-                        intFind = intCount
+                        intFind = intVisible
                         Exit For
                     End If
+                    intVisible += 1
                 End If
             Next
 
