@@ -881,14 +881,16 @@ Namespace GUI
              ByVal objListColumnCollection As MainControl.CListView.CListColumnCollection) As Integer
             Dim i As Integer
             Dim RC As Integer = -1
+            Dim intVisible As Integer = 0
 
             With objListColumnCollection
                 For i = 0 To .Count - 1
                     If .Item(i).ColumnVisible = True Then
                         If .Item(i).ItemNo = iPos Then
-                            RC = i
+                            RC = intVisible
                             Exit For
                         End If
+                        intVisible += 1
                     End If
                 Next
             End With
