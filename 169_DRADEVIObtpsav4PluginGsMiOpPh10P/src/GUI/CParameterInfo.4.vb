@@ -758,18 +758,19 @@ Namespace GUI
         Private Function GetColumn(ByVal iPos As Integer, _
                         ByVal objListColumnCollection As CListView.CListColumnCollection) As Integer
 
-            ' Returns the collection index of the first visible column whose ItemNo equals iPos,
-            ' not its visible position. Returns -1 when no visible column matches, including when
-            ' only a hidden one does.
+            ' Returns the visible position of the first visible column whose ItemNo equals iPos.
+            ' Returns -1 when no visible column matches, including when only a hidden one does.
             Dim iColumn As Integer = -1
+            Dim iVisible As Integer = 0
 
             For intCnt As Integer = 0 To objListColumnCollection.Count - 1
                 With objListColumnCollection.Item(intCnt)
                     If .ColumnVisible Then
                         If .ItemNo = iPos Then
-                            iColumn = intCnt
+                            iColumn = iVisible
                             Exit For
                         End If
+                        iVisible += 1
                     End If
                 End With
             Next
