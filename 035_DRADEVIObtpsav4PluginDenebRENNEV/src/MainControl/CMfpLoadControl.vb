@@ -300,6 +300,12 @@ Public Class CMfpLoadControl
                 End If
             End If
         Catch ex As Exception
+            ' A sequence that throws counts as a failed load.
+            m_LoadResult = False
+            If Not m_Reload Then
+                Dim messageBox As New CMessageBox(m_DenebRENNEVOPh10Plugin.MessageBoxTitle)
+                messageBox.ShowErrorMsg(m_Parent, "Message_LoadError", "")
+            End If
         Finally
             ' The reference to the sequence is dropped before a collection is forced, so the
             ' object can be reclaimed.
@@ -324,9 +330,12 @@ Public Class CMfpLoadControl
     'Add 2015.01.28 BT-6321 (MODIFY START)
     Private Function chkwsdl() As Boolean
 
-        Dim ArrayList As System.Reflection.MemberInfo() = GetType(Define.Schema.Constant.Parameter.SDKWSDLFileName).GetMembers(System.Reflection.BindingFlags.Public)
+        Dim ArrayList As System.Reflection.MemberInfo() = GetType(Define.Schema.Constant.Parameter.SDKWSDLFileName).GetMembers(System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Static)
 
         Dim Wsdlfiles As String() = System.IO.Directory.GetFiles(m_DataFolderPath & "Define\DenebRENNEVOPh10Plugin\WSDL")
+        For j As Integer = 0 To Wsdlfiles.Length - 1
+            Wsdlfiles(j) = System.IO.Path.GetFileNameWithoutExtension(Wsdlfiles(j))
+        Next
         Dim i As Integer = 0
         For Each n As Reflection.MemberInfo In ArrayList
 
@@ -335,7 +344,7 @@ Public Class CMfpLoadControl
                 Exit For
             End If
         Next
-        If i > 0 Then
+        If i >= 0 Then
             Return True
         End If
         Return False
