@@ -161,7 +161,7 @@ Public Class CMitaLio
         '変換先データ生成
         dv23.DeviceDataB02 = DataConvertV401.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(dv30.DeviceDataB02)
 
-        Dim retArray As DataObject.IDevice() = New DataObject.IDevice(8) {}
+        Dim retArray As DataObject.IDevice() = New DataObject.IDevice(7) {}
 
         ' Callers read the formats by position: 0 is the V401 source, 1 is V34, 2 is V322, 3
         ' is V40, 4 is V31, 5 is V30, 6 is V23 and 7 is V20.
