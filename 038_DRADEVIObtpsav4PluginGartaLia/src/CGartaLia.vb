@@ -176,7 +176,7 @@ Public Class CGartaLia
         Dim V23Data As bt.psa.v2.DataObjectV23.CDevice = DataConvertV42.UnityToUnity.V30toV23.CConvertDevice.DeviceToV23(V30Data)
         V23Data.DeviceDataB02 = DataConvertV42.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(V30Data.DeviceDataB02)
 
-        Dim rtn(11) As bt.psa.v2.DataObject.IDevice
+        Dim rtn(10) As bt.psa.v2.DataObject.IDevice
 
         ' Slots 0 to 10 run from V42 to V20; V40 sits after V322 rather than in version order.
         rtn(0) = data
