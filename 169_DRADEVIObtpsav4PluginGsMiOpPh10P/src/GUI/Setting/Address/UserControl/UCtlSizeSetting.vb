@@ -607,7 +607,7 @@ Public Class UCtlSizeSetting
         dblMaxInch = CType(Fix(dblTmpMaxData * dblIchiBai) / dblIchiBai, System.Decimal)
 
         ' 最小値から小数点第3位を切上
-        If Fix(dblTmpMinData * dblIchiBai / dblIchiBai) = dblTmpMinData Then
+        If Fix(dblTmpMinData * dblIchiBai) / dblIchiBai = dblTmpMinData Then
             ' 整数の場合は、整数で設定
             dblMinInch = CType(dblTmpMinData, System.Decimal)
         Else
