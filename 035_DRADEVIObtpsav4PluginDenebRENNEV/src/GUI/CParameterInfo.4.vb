@@ -304,6 +304,9 @@ Namespace GUI
                 ' to 256 pixels per side and scales each added image to this size.
                 IconImageLst.ImageSize = New Size(TreeItem_TimeCompensation, TreeItem_TimeCompensation)
             End If
+            ' With the handle created, Add copies each image into the list, so the loaded image can
+            ' be released after it is added.
+            Dim listHandle As IntPtr = IconImageLst.Handle
 
             ' Any exception ends the loop at the file that raised it. Icons added before it stay
             ' in the list, later numbers are not loaded, and the caller sees no error.
@@ -325,10 +328,14 @@ Namespace GUI
                         ' The key is the file's number as text, so ID5.png is stored under key
                         ' "5". Lookups have to use the same text form of the number.
                         IconImageLst.Images.Add(i.ToString, picImage.Image)
+                        Dim loadedImage As Image = picImage.Image
+                        picImage.Image = Nothing
+                        loadedImage.Dispose()
                     End If
                 Next
             Catch ex As Exception
             Finally
+                picImage.Dispose()
                 picImage = Nothing
             End Try
 
