@@ -382,6 +382,9 @@ Namespace GUI
                 ' are stretched to 32 by 32.
                 IconImageLst.ImageSize = New Size(32, 32)
             End If
+            ' With the handle created, Add copies each image into the list, so the loaded image can
+            ' be released after it is added.
+            Dim listHandle As IntPtr = IconImageLst.Handle
 
             ' One exception ends the whole loop. Icons already added stay in the list, and every
             ' later index gets no icon. The error is swallowed, so an unreadable file shows up
@@ -405,13 +408,17 @@ Namespace GUI
                         ' line is always the file just read.
                         picIcon.Load(strIconPath)
                         IconImageLst.Images.Add(intCnt4Icon.ToString, picIcon.Image)
+                        Dim loadedImage As Image = picIcon.Image
+                        picIcon.Image = Nothing
+                        loadedImage.Dispose()
                     End If
 
                 Next
             Catch ex As Exception
                 'ファイル取得エラーは無視する
             Finally
-                ' The reference is dropped whether the loop finished or stopped on an exception.
+                ' The box is released whether the loop finished or stopped on an exception.
+                picIcon.Dispose()
                 picIcon = Nothing
             End Try
 
