@@ -73,13 +73,14 @@ Public Class CWizardControl
         Dim ret As DialogResult
         ' A new form is built on each call, but m_WizardSetting is the same object every time, so
         ' a second Execute starts from whatever the first run left in it.
-        Dim ChangeAuthMode As New FWizardMain(m_HelpFolderPath)
+        Using ChangeAuthMode As New FWizardMain(m_HelpFolderPath)
 
         '設定セットクラスをマスターページへセット
         ChangeAuthMode.WizardSetting = m_WizardSetting
         ChangeAuthMode.StartPosition = FormStartPosition.CenterParent
         'ダイアログ表示
         ret = ChangeAuthMode.ShowDialog(m_ParentForm)
+        End Using
         ' Only Cancel gives False; OK, Abort, None or any other result gives True. Closing the
         ' dialog with its close box also returns Cancel.
         If ret = DialogResult.Cancel Then
