@@ -245,6 +245,24 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
+    Public Sub LocalFileConvertsToEveryOlderFormatWithNoEmptySlot()
+        ' As the host's all-format backup calls it, with the program's options (none saved yet): each
+        ' slot holds a device, none is left empty.
+        Dim plugin As CIT5Ph33Plugin = NewPlugin()
+        plugin.AppOptionInfo = PluginDefine.AppOption.CAppOption.CreateInstance(Path.Combine(m_Folder, "AppOption.xml"))
+        Dim view As FDeviceView = Open(plugin)
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+
+        Assert.All(plugin.ConvertToAllDataFormat(exported, CryptoKey), Sub(device) Assert.NotNull(device))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyTrackPasswordFailsThePasswordRuleWithoutAMinimumLength()
+        Assert.False(Utility.CTrack.PasswordAgreementOk("", "0"))
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CIT5Ph33Plugin = NewPlugin()
         Dim confirmed As Boolean = True
