@@ -482,9 +482,9 @@ Public Class CIcarusPh10Plugin
         If objComInfo.DoLoad = True Then
             If (objComInfo.LoadOption = v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.ManagedFromSameFWVersion) OrElse
                 objDeviceManagementInfo.IsLocalFileManagement = True Then
-                ' This branch does not set bIsChangeInfo. A stamp on the communication entry
-                ' alone does not raise the notification below.
+                ' A stamp on the communication entry also raises the notification below.
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.CommunicationInfo).LastAccessDate = objNow
+                bIsChangeInfo = True
             End If
         End If
 
@@ -493,9 +493,9 @@ Public Class CIcarusPh10Plugin
         If objSV.DoLoad = True Then
             If (objSV.LoadOption = v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.ManagedFromSameFWVersion) OrElse
                 objDeviceManagementInfo.IsLocalFileManagement = True Then
-                ' This branch also leaves bIsChangeInfo unchanged, so only the network or card
-                ' stamps trigger the notification.
+                ' A stamp on the service entry also triggers the notification.
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.ServiceInfo).LastAccessDate = objNow
+                bIsChangeInfo = True
             End If
         End If
 
