@@ -41,12 +41,12 @@ Namespace Define.Objects.Auth.Parameter.TrackSetting
         ''' <summary>コピー</summary>
         ''' <returns>本クラスのValueオブジェクト</returns>
         Public Function Copy() As CTrackBoxLimit
-            ' Copy shares the two CDefineItem instances with this object instead of calling their
-            ' Copy, so a rule changed through the copy also changes here.
+            ' Copy calls Copy on each of the two CDefineItem instances, so a rule changed through
+            ' the copy does not change here.
             Dim objTrackBoxLimit As New CTrackBoxLimit
             With objTrackBoxLimit
-                .LimitOn = Me.LimitOn
-                .Limit = Me.Limit
+                .LimitOn = If(Me.LimitOn Is Nothing, Nothing, Me.LimitOn.Copy())
+                .Limit = If(Me.Limit Is Nothing, Nothing, Me.Limit.Copy())
             End With
             Return objTrackBoxLimit
         End Function
