@@ -51,13 +51,13 @@ Namespace Define.Objects.Auth.Parameter.TrackSetting
         ''' <summary>コピー</summary>
         ''' <returns>本クラスのValueオブジェクト</returns>
         Public Function Copy() As CTrackBwSend
-            ' Copy shares the three CDefineItem instances with this object instead of calling
-            ' their Copy, so a rule changed through the copy also changes here.
+            ' Copy calls Copy on each of the three CDefineItem instances, so a rule changed
+            ' through the copy does not change here.
             Dim objTrackBwSend As New CTrackBwSend
             With objTrackBwSend
-                .Send = Me.Send
-                .LimitOn = Me.LimitOn
-                .Limit = Me.Limit
+                .Send = If(Me.Send IsNot Nothing, Me.Send.Copy(), Nothing)
+                .LimitOn = If(Me.LimitOn IsNot Nothing, Me.LimitOn.Copy(), Nothing)
+                .Limit = If(Me.Limit IsNot Nothing, Me.Limit.Copy(), Nothing)
             End With
             Return objTrackBwSend
         End Function
