@@ -52,13 +52,13 @@ Namespace Define.Objects.Auth.Parameter.TrackSetting
         ''' <summary>コピー</summary>
         ''' <returns>本クラスのValueオブジェクト</returns>
         Public Function Copy() As CTrackColorSend
-            ' Copy shares the three CDefineItem instances with this object instead of calling
-            ' their Copy, so a rule changed through the copy also changes here.
+            ' Copy calls Copy on each of the three CDefineItem instances, so a rule changed
+            ' through the copy does not change here.
             Dim objTrackColorSend As New CTrackColorSend
             With objTrackColorSend
-                .Send = Me.Send
-                .LimitOn = Me.LimitOn
-                .Limit = Me.Limit
+                .Send = If(Me.Send Is Nothing, Nothing, Me.Send.Copy())
+                .LimitOn = If(Me.LimitOn Is Nothing, Nothing, Me.LimitOn.Copy())
+                .Limit = If(Me.Limit Is Nothing, Nothing, Me.Limit.Copy())
             End With
             Return objTrackColorSend
         End Function
