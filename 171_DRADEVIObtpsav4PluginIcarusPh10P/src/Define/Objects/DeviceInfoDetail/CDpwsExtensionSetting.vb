@@ -45,9 +45,9 @@ Namespace Define.Objects.DeviceInfoDetail
         Public Function Copy() As CDpwsExtensionSetting
             Dim objInfo As New CDpwsExtensionSetting
             With objInfo
-                ' Enable is shared with this object, while ProxySettingList goes through its own
-                ' Copy, so rule changes on the copy's Enable show here too.
-                .Enable = Me.Enable()
+                ' Enable and ProxySettingList each go through their own Copy, so changes on the
+                ' copy do not show here.
+                .Enable = Me.Enable.Copy()
                 .ProxySettingList = Me.ProxySettingList.Copy()
             End With
             Return objInfo
