@@ -125,6 +125,7 @@ Namespace Define.Valid.DeviceInfoDetail
 
                                         If checkFlg = True Then
                                             'チェック追加：　開始IPアドレスが終了IPアドレス以上の値を設定している
+                                            Try
                                             For j As Integer = 0 To StartAddress.Length - 1
 
                                                 If (CInt(StartAddress(j)) < CInt(strEndAddress(j))) Then
@@ -142,6 +143,9 @@ Namespace Define.Valid.DeviceInfoDetail
                                                 If (j = StartAddress.Length - 1) Then chkResult = True
 
                                             Next
+                                            Catch ex As OverflowException
+                                                chkResult = False
+                                            End Try
 
                                             ' An end address below the start address is recorded
                                             ' against the end address of entry ii.
@@ -229,6 +233,7 @@ Namespace Define.Valid.DeviceInfoDetail
 
                                         If checkFlg = True Then
 
+                                            Try
                                             For j As Integer = 0 To StartAddress.Length - 1
 
                                                 If (CInt(StartAddress(j)) < CInt(strEndAddress(j))) Then
@@ -244,6 +249,9 @@ Namespace Define.Valid.DeviceInfoDetail
                                                 If (j = StartAddress.Length - 1) Then chkResult = True
 
                                             Next
+                                            Catch ex As OverflowException
+                                                chkResult = False
+                                            End Try
 
                                             If chkResult = False Then
                                                 Validater.ErrorArrayPoint = ii
