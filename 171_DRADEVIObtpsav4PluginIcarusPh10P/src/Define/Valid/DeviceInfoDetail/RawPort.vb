@@ -56,7 +56,7 @@ Namespace Define.Valid.DeviceInfoDetail
                                 End If
                                 If Not (chkDefineItem(.Enable, objDefObject.PortInfoList.PortInfo.Enable)) Then
                                     Validater.ErrorArrayPoint = ii
-                                    setErrorItem(Fixed.ROW_PORT.PortInfoList_PortInfo_Index)
+                                    setErrorItem(Fixed.ROW_PORT.PortInfoList_PortInfo_Enable)
                                 End If
                                 If Not (chkDefineItem(.PortNo, objDefObject.PortInfoList.PortInfo.PortNo)) Then
                                     Validater.ErrorArrayPoint = ii
