@@ -375,7 +375,7 @@ Namespace GUI
                 ' midpoint always stays within l..r, so every pass narrows the range and the loop
                 ' ends.
                 m = CInt((r + l) / 2)      '数列の中央をとる
-                result = String.Compare(key, mySysOidTblIsMinerva(m))
+                result = ics.Compare(key, mySysOidTblIsMinerva(m))
 
                 If result = 0 Then       ' 中央の要素に等しい場合，
                     Return m             ' その要素の位置を返す
