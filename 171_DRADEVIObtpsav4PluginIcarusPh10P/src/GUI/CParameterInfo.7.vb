@@ -134,10 +134,11 @@ Partial Public Class CParameterInfo
                     Else
 
 
-                        ' Unlike most nodes here, the three comparisons below run whatever flag
-                        ' the error list returned. Any USB difference replaces that flag with
-                        ' UPDATED, even when the stored result was not MANDATORY_OK.
+                        ' Like most nodes here, the three comparisons below run only when the
+                        ' error list returned MANDATORY_OK. Any USB difference then replaces that
+                        ' flag with UPDATED.
                         enmEditFlag(intIndex) = myAdminErrorList.GetEditFlag(elem)
+                        If enmEditFlag(intIndex) = EEditFlag.MANDATORY_OK Then
 
 
                         Dim objUsbList As CUsbList = objDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Box.UsbList
@@ -152,6 +153,7 @@ Partial Public Class CParameterInfo
                             enmEditFlag(intIndex) = EEditFlag.UPDATED
                         End If
                         objUsbList = Nothing
+                        End If
 
                     End If
 
