@@ -247,6 +247,7 @@ Namespace GUI
         ''' <summary>エラー有無（拡張サーバー設定）</summary>
         Private Function IsExtensionServerSettingError() As Boolean
             If myIsErrorNode(TreeItem_JobExecution) = True Then Return True
+            If myIsErrorNode(TreeItem_ExtensionServer_Setting) = True Then Return True
             Return False
         End Function
         ''' <summary>エラー・変更有無確認（認証設定）</summary>
