@@ -259,15 +259,15 @@ Namespace GUI
             Dim intFunctionItem As Integer = TreeItem_PrefixSetting
 
             ' The checks run in a fixed order: prefix error, prefix edit, suffix error, suffix
-            ' edit. When the prefix is edited and the suffix is in error, the node shows Edited
-            ' and the error flag is not set.
+            ' edit. When the prefix is edited and the suffix is in error, the node shows the
+            ' error and the error flag is set.
             If Utility.CPrefixSuffix.IsPrefixError(objPrefixSettingCollection) Then 'PrefixƒGƒ‰پ[‚˜‚è
                 'پuƒGƒ‰پ[پvژ¦’l‚ïژو“¾
                 'ڈُ‘ش“ٌ’l•\ژ¦("کA—لگو‚ج•ٌچگ‚ئپu“ث—LگF‚قگF•mگF)
                 SetNodeText(NodeType.OnError, intFunctionItem)
                 'ƒGƒ‰پ[ƒtƒ‰ƒO
                 Me.myIsErrorNode(intFunctionItem) = True
-            ElseIf Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) Then
+            ElseIf Utility.CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) AndAlso Not Utility.CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 'پuہXگVپvژ¦’l‚ïژو“¾
                 'ڈُ‘ش“ٌ’l•\ژ¦("کA—لگو‚ج•ٌچگ‚ئپu“ث—LگF‚قگF•ب‚µ)
                 SetNodeText(NodeType.Edited, intFunctionItem)
@@ -316,10 +316,9 @@ Namespace GUI
                 Select Case enmNodeType
 
                     Case NodeType.Normal
-                        ' NodeFont must already be set on the node, because its name and size are
-                        ' read here before the Nothing check further down. Each state builds a new
-                        ' Font from them.
-                        theNodeFont = New System.Drawing.Font(theTreeNode.NodeFont.Name, theTreeNode.NodeFont.Size, FontStyle.Regular)
+                        ' A node without NodeFont keeps its font. Otherwise each state builds a
+                        ' new Font from its name and size.
+                        If Not (theTreeNode.NodeFont Is Nothing) Then theNodeFont = New System.Drawing.Font(theTreeNode.NodeFont.Name, theTreeNode.NodeFont.Size, FontStyle.Regular)
 
                     Case NodeType.Edited
                         strSb.Append("(")
@@ -330,7 +329,7 @@ Namespace GUI
                         ' all. This widens the node so the bold font set below is not clipped by
                         ' the tree view.
                         strSb.Append(Space(Len(strSb.ToString)))
-                        theNodeFont = New System.Drawing.Font(theTreeNode.NodeFont.Name, theTreeNode.NodeFont.Size, FontStyle.Bold)
+                        If Not (theTreeNode.NodeFont Is Nothing) Then theNodeFont = New System.Drawing.Font(theTreeNode.NodeFont.Name, theTreeNode.NodeFont.Size, FontStyle.Bold)
 
                     Case NodeType.OnError
                         strSb.Append("(")
@@ -339,7 +338,7 @@ Namespace GUI
                         ' Same doubling as the Edited case. The extra width leaves room for the
                         ' bold italic font, which is wider than the tree view's own font.
                         strSb.Append(Space(Len(strSb.ToString)))
-                        theNodeFont = New System.Drawing.Font(theTreeNode.NodeFont.Name, theTreeNode.NodeFont.Size, FontStyle.Bold Or FontStyle.Italic)
+                        If Not (theTreeNode.NodeFont Is Nothing) Then theNodeFont = New System.Drawing.Font(theTreeNode.NodeFont.Name, theTreeNode.NodeFont.Size, FontStyle.Bold Or FontStyle.Italic)
 
                 End Select
 
