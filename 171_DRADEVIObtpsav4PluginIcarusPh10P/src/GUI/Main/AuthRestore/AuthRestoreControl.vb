@@ -110,7 +110,7 @@ Public Class AuthRestoreControl
     ''' 機器復旧ウィザードの実行
     ''' </summary>
     Public Function Execute() As Boolean
-        Dim authForm As New Main.AuthRestore.AuthRestoreWizard(m_HelpFolderPath)
+        Using authForm As New Main.AuthRestore.AuthRestoreWizard(m_HelpFolderPath)
         authForm.IsVendorKM = Me.m_IsVendorKM
         ' The wizard works on this same setting object. After Execute returns, the Result
         ' properties show what the wizard left in it.
@@ -123,6 +123,7 @@ Public Class AuthRestoreControl
         Else
             Return True
         End If
+        End Using
     End Function
 
 #End Region
