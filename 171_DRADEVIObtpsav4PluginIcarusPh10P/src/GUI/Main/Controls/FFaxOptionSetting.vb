@@ -28,9 +28,10 @@ Public Class FFaxOptionSetting
             SendMode = mySendMode
         End Get
         Set(ByVal Value As SendModeType)
-            ' Only stores the value; the radio buttons are set from these fields in the
-            ' constructor alone.
+            ' Stores the value and shows it on the radio buttons.
             mySendMode = Value
+            Me.updateDisplay()
+            Me.updateEnableDisable()
         End Set
     End Property
 
@@ -46,6 +47,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As TargetModelType)
             myDeviceType = Value
+            Me.updateDisplay()
+            Me.updateEnableDisable()
         End Set
     End Property
 
