@@ -39,6 +39,7 @@ Namespace GUI.Main.FileIO
             openFileDialog.Filter = CConst.MFP_FILE_FILTER
 
             If openFileDialog.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+                openFileDialog.Dispose()
                 Me.UserCancel = True
                 Return False
             End If
@@ -50,9 +51,11 @@ Namespace GUI.Main.FileIO
 
 
             sourceFileName = openFileDialog.FileName
+            openFileDialog.Dispose()
             Dim InputKeyForm As FInputCryptoKey = New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore)
             InputKeyForm.EnableConfirm = False
             If InputKeyForm.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+                InputKeyForm.Dispose()
                 Me.UserCancel = True
                 ' Nothing in a Boolean function returns False. UserCancel is what separates a
                 ' cancel from a failed import.
@@ -60,6 +63,7 @@ Namespace GUI.Main.FileIO
             End If
 
             cryptoKey = InputKeyForm.Key
+            InputKeyForm.Dispose()
 
             ' A Nothing result is handled like a device mismatch: the import is refused.
             LocalfileDevice = CLocalFileConctol.ImportLocalFile(sourceFileName, cryptoKey)
@@ -162,6 +166,7 @@ Namespace GUI.Main.FileIO
             OpenFileDialog.DefaultExt = CConst.MFP_FILE_EXT
             OpenFileDialog.Filter = CConst.MFP_FILE_FILTER
             If OpenFileDialog.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+                OpenFileDialog.Dispose()
                 Me.UserCancel = True
                 Return False
             End If
@@ -173,13 +178,16 @@ Namespace GUI.Main.FileIO
 
 
             sourceFileName = OpenFileDialog.FileName
+            OpenFileDialog.Dispose()
             Dim InputKeyForm As FInputCryptoKey = New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
             InputKeyForm.EnableConfirm = False
             If InputKeyForm.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+                InputKeyForm.Dispose()
                 Me.UserCancel = True
                 Return Nothing
             End If
             cryptoKey = InputKeyForm.Key
+            InputKeyForm.Dispose()
 
             importData = CLocalFileConctol.ImportLocalFile(sourceFileName, cryptoKey)
             isImport = True
