@@ -911,7 +911,7 @@ Namespace GUI.MdiChild.AddressSetting
             Dim strReferPossibleLevel As String = ""
             Dim i As Integer = 0
             Dim objGroupAbbr As CGroupAbbr
-            If strTargetRefer Is "" Then
+            If strTargetRefer = "" Then
                 Return strReferPossibleLevel
             End If
             objGroupAbbr = SelectedObject(i)
