@@ -553,14 +553,16 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                     Case CConst.TypeAdminSetting.ctlNumberOfReceive
                         ' Free setting for fax market area
                         If objDevice IsNot Nothing Then
-                            ' Only Spain, capped at 3, and Yugoslavia, capped at 2, change the
-                            ' upper bound. Any other area, or a call without a device, returns the
-                            ' item with Max as it already stands.
+                            ' Only Spain, capped at 3, and Yugoslavia, capped at 2, lower the
+                            ' upper bound, and any other area gets 15. A call without a device
+                            ' returns the item with Max as it already stands.
                             Select Case objDevice.WhatIsMyFaxMarketArea
                                 Case CEnumDefine.FaxMarketAreaType.Spain   ' Spain
                                     .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                                 Case CEnumDefine.FaxMarketAreaType.Yugoslavia
                                     .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                                Case Else
+                                    .CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                             End Select
                         End If
                         Return .CircuitParameter.NumberOfReceive
@@ -572,7 +574,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                         If objDevice IsNot Nothing Then
                             ' Redial caps by area: Canada, Yugoslavia and Spain allow at most 2,
                             ' and Ireland, NewZealand, Netherlands and Australia at most 1. Other
-                            ' areas, and calls without a device, keep whatever Max the item
+                            ' areas get 7, and calls without a device keep whatever Max the item
                             ' already holds.
                             Select Case objDevice.WhatIsMyFaxMarketArea
                                 Case CEnumDefine.FaxMarketAreaType.Canada, _
@@ -584,6 +586,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                      CEnumDefine.FaxMarketAreaType.Netherlands, _
                                      CEnumDefine.FaxMarketAreaType.Australia
                                     .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
+                                Case Else
+                                    .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                             End Select
                         End If
                         Return .CircuitParameter.NumberOfReDial
