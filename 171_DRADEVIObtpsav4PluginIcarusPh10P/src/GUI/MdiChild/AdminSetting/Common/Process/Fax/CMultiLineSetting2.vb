@@ -314,14 +314,16 @@ Public Class CMultiLineSetting2
             Case CConst.TypeAdminSetting.ctlDialType2nd
                 Return objFaxMultiLineSetting.CircuitParameter.DialType
             Case CConst.TypeAdminSetting.ctlNumberOfReceive2nd
-                ' Only USA (Max 3) and Canada (Max 2) change the ring-count Max here. Other areas,
-                ' and calls without a device, leave Max untouched.
+                ' USA (Max 3) and Canada (Max 2) lower the ring-count Max here. Other areas set Max
+                ' to 15, and calls without a device leave Max untouched.
                 If Not objDevice Is Nothing Then
                     Select Case objDevice.WhatIsMyFaxMarketArea()
                         Case DataObjectV65.Device.Common.CEnumDefine.FaxMarketAreaType.USA
                             objFaxMultiLineSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                         Case DataObjectV65.Device.Common.CEnumDefine.FaxMarketAreaType.Canada
                             objFaxMultiLineSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                        Case Else
+                            objFaxMultiLineSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                     End Select
                 End If
                 Return objFaxMultiLineSetting.CircuitParameter.NumberOfReceive
