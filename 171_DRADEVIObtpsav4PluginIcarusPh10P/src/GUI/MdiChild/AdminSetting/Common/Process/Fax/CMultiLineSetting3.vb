@@ -301,7 +301,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
 
 					If objDevice IsNot Nothing Then
 						' Only Type5 and European lower the upper bound, to 3 and 2 rings. Every
-						' other region, and a call made without a device, returns the Max the
+						' other region gets 15 rings; a call made without a device returns the Max the
 						' definition already holds. Max is written onto the returned definition
 						' object itself, not onto a copy made here.
 						Select Case objDevice.WhatIsMyFaxMarketArea()
@@ -311,6 +311,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
 							Case CEnumDefine.FaxMarketAreaType.European
 								'European
 								objLine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+							Case Else
+								objLine.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
 						End Select
 					End If
 					Return objLine.CircuitParameter.NumberOfReceive
