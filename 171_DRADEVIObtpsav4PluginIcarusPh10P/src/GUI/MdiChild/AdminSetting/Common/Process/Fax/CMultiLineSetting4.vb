@@ -318,7 +318,7 @@ Public Class CMultiLineSetting4
             Case CConst.TypeAdminSetting.ctlNumberOfReceive4th
                 ' The market maximum is applied only when objDevice is given, and InitControl
                 ' passes it for the receive count. Brazil caps at 3 and Germany at 2. Other
-                ' markets leave Max as the item already has it.
+                ' markets use 15.
                 If objDevice IsNot Nothing Then
                     'FAX市場毎に最大値を変更
                     Dim enmMarket As CEnumDefine.FaxMarketAreaType = objDevice.WhatIsMyFaxMarketArea
@@ -327,6 +327,8 @@ Public Class CMultiLineSetting4
                             objMS4.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                         Case CEnumDefine.FaxMarketAreaType.COUNTRY_TYPE_KM_GERMANY
                             objMS4.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                        Case Else
+                            objMS4.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                     End Select
                 End If
                 Return objMS4.CircuitParameter.NumberOfReceive
