@@ -627,7 +627,8 @@ Public Class MfpServerSetting
     End Sub
 
     ''' <summary>
-    ''' The first entry in list order becomes the default, and the loop always stops there. If that
+    ''' The first entry in list order becomes the default, and the loop stops there unless that entry
+    ''' is the alternate and two or more entries exist, in which case the next entry is taken. If that
     ''' entry is the alternate and fewer than two entries exist, the alternate moves to "2" and this
     ''' entry becomes the default. If the list has no entry at all, the default falls back to "1".
     ''' </summary>
@@ -648,6 +649,9 @@ Public Class MfpServerSetting
                             m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AlternativeServerSetting.Detail.AlternativeServerSelect = "2"
                             m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.DefaultServer = .Index
                             myDefaultNumber = .Index
+                        Else
+                            intRawIndex = intRawIndex + 1
+                            Continue For
                         End If
                     End If
                     DispListViewItem(lstTitle.Items(intRawIndex))
@@ -794,7 +798,7 @@ Public Class MfpServerSetting
                                 serverInfor.EditFlag = EEditFlag.Registered
                             End If
                         End If
-                        If Not (index = newAlternativeServerNumber) And Not (index = originalDefaultAlternateServerNumber) Then
+                        If Not (index = newAlternativeServerNumber) And Not (index = originalDefaultAlternateServerNumber) And Not (index = newDefaultServerNumber) And Not (index = originalDefaultServeNumber) Then
                             If objServerSetting.AuthenticationServerInfoList.Item(index).Equals(objOriginalServerSetting.AuthenticationServerInfoList.Item(index)) Then
                                 serverInfor.EditFlag = EEditFlag.Registered
                             End If
@@ -827,7 +831,10 @@ Public Class MfpServerSetting
                     frmSub.AuthServerType = "ActiveDirectory"           'サーバータイプ
 
                     Result = frmSub.ShowDialog
-                    If Result <> Windows.Forms.DialogResult.OK Then Exit Sub
+                    If Result <> Windows.Forms.DialogResult.OK Then
+                        frmSub.Dispose()
+                        Exit Sub
+                    End If
 
                     Me.GetObject(intObjectIndex).ServerType = frmSub.AuthServerType
 
