@@ -346,9 +346,9 @@ Public Class MfpTrackSetting
                     .EditTrackInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
 
-                    ' The new row is found from the refreshed entry count. With 4 entries after
-                    ' the add, row 3 is selected.
-                    newIndex = GetDataCount()
+                    ' The new row is the last one, found from the collection count. With 4 entries
+                    ' after the add, row 3 is selected.
+                    newIndex = m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count
 
                     DispListView()
 
@@ -414,6 +414,7 @@ Public Class MfpTrackSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
             End If
         End With
+        myForm.Dispose()
     End Sub
 
     Private Sub SetList(ByVal objEdit As v4.DataObjectV65.Device.UserAuth.CTrackInfo, ByVal objEditState As CTrackEditState)
@@ -1534,7 +1535,8 @@ Public Class MfpTrackSetting
                 Try
                     If Not mUser.AuthUserSetting.AuthNo.Equals("") Then
                         'バグ5282：ユーザーのアドレスに1バイト文字を入るフリーズの問題
-                        userInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(Integer.Parse(mUser.AuthUserSetting.AuthNo)).Copy
+                        userInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(Integer.Parse(mUser.AuthUserSetting.AuthNo))
+                        If userInfo IsNot Nothing Then userInfo = userInfo.Copy
                         ' Only Normal and Update flags are switched, depending on whether the user
                         ' now equals the device copy found by AuthNo. Other flags stay as they
                         ' are.
