@@ -602,6 +602,9 @@ Namespace GUI.MdiChild.AuthSetting
 
             End With
 
+            objEdit.Dispose()
+            objEdit = Nothing
+
         End Sub
 
         Private Sub SetList(ByVal objEdit As CUserInfo, ByVal objEditState As GUI.Setting.Authentication.Parameter.CUserEditState)
@@ -2147,8 +2150,8 @@ Namespace GUI.MdiChild.AuthSetting
                     objUserInfo = GetObject(GetObjectIndex(itm))
                     objOriginalInfo = GetOriginalInfo(GetObjectIndex(itm))
                     'ICカードIDを対象データに設定
-                    strCardID = stcCardIDList.Item(stcUserNameList.IndexOf(objUserInfo.AuthUserSetting.UserName))
-                    strCardType = stcCardTypeList.Item(stcUserNameList.IndexOf(objUserInfo.AuthUserSetting.UserName))
+                    strCardID = stcCardIDList.Item(itm.Index)
+                    strCardType = stcCardTypeList.Item(itm.Index)
 
                     ' A card value is applied to a new user, or to an existing user whose card ID
                     ' differs from the original record.
