@@ -56,6 +56,9 @@ Public Class UCtlEmpowermentAuthority
                       ByVal _Enabled As Boolean, _
                       ByVal m_device As DataObjectV65.CDevice)
 
+        myOriginalAdminCheck = _CheckData.IsAdmin
+        myOriginalBoxAdminCheck = _CheckData.IsBoxAdmin
+
         If _CheckedAdminState.Equals And _CheckedBoxAdminState.Equals Then
             '両方チェック有
             Me.Enabled = _Enabled
