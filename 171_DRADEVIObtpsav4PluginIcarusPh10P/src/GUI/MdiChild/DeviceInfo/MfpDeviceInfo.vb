@@ -40,7 +40,7 @@ Partial Public Class MfpDeviceInfo
         CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceBasicInfoColumn, lstDeviceBasicInfo)
         CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceLastAccessInfoColumn, lstLastAccess)
         CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceStatusInfoColumn, lstDeviceStatus)
-        ' The time is stamped only here, at construction, and Refrash does not update it.
+        ' The time is stamped here at construction, and Refrash stamps it again.
         grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString())
 
     End Sub
@@ -136,6 +136,7 @@ Partial Public Class MfpDeviceInfo
         ' All three lists are cleared, so only what updateDisplay writes next is shown.
         lstLastAccess.Items.Clear()
         lstDeviceStatus.Items.Clear()
+        grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString())
 
         updateDisplay()
 
