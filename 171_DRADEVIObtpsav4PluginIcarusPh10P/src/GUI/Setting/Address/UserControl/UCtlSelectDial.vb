@@ -264,8 +264,9 @@ Partial Public Class UCtlSelectDial
 	  Handles btnBrowse_AcsD.Click
 
 		'一覧選択画面を起動
-		With New FSelectList(Me.ParentForm, myParameterInfo, myDeviceInfo, myAbbrList, _
+		Using wkSelectList As New FSelectList(Me.ParentForm, myParameterInfo, myDeviceInfo, myAbbrList, _
 									  "TreeItem_AddressSetting", FSelectList.DataType.SelectDial)
+		With wkSelectList
 
 			' 現在選択されている行の番号を設定する
 			.SelectedID = mySelectAbbrNo
@@ -282,6 +283,7 @@ Partial Public Class UCtlSelectDial
 			End If
 
 		End With
+		End Using
 
 	End Sub
 
