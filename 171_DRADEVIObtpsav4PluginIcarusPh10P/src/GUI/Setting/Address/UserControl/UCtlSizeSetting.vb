@@ -64,6 +64,8 @@ Public Class UCtlSizeSetting
 
     Public Sub SetData(ByVal strMilli As String)
 
+        RemoveHandlerProcess()
+
         '文字列をミリメートルの中央μに変換
         Dim intMicroMeter As Integer
         If IsNumeric(strMilli) Then
@@ -105,8 +107,8 @@ Public Class UCtlSizeSetting
             Case Else
         End Select
 
-        ' Handlers are attached only after the values above are written, so the first SetData call
-        ' raises no DataChanged.
+        ' Handlers are detached before and attached only after the values above are written, so
+        ' SetData raises no DataChanged.
         AddHandlerProcess()
 
     End Sub
