@@ -51,6 +51,9 @@ Public Class UCtlCheckList
             .EndUpdate()
         End With
 
+        myItemIndex.Clear()
+        myItemState.Clear()
+
     End Sub
 
     ''' <summary>
