@@ -31,6 +31,7 @@ Namespace MainControl
             Dim LSecurityLevelType As GUI.Main.FLocalFileSettingMs2.SecurityLevelType = objFLocalFileSettingMs2.SelectSecurityLevelType
             ' Used only by the fax Select near the end of the method.
             Dim LSipFaxType As GUI.Main.FLocalFileSettingMs2.SipFaxType = objFLocalFileSettingMs2.SelectSipFaxType
+            objFLocalFileSettingMs2.Dispose()
 
             'EnableCardTypeの設定
             Dim paramEnableCardType As DataObjectV65.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType = returnValue.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType
@@ -211,6 +212,8 @@ Namespace MainControl
                             End Try
                         End If
                     End With
+                    objFInputCryptoKey.Dispose()
+                    FelicaPrivateOpenFileDialog.Dispose()
                 ' Every other method skips the file step, including NoSetting and the _116_Indala
                 ' and _117_Text variants.
                 Case Else
