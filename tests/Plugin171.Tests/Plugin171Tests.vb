@@ -217,6 +217,28 @@ Public Class Plugin171Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, Registered(opened.TargetDevice.DeviceData.Address.AbbrCollection))
     End Sub
 
+    <Fact>
+    Public Sub UserFollowsItsTrackWhenAnEarlierTrackIsDeletedAndTheLocalFileWritten()
+        RestartDevice(Sub(data)
+                          data.SelectSingleNode("//AuthSetting/TrackMode/*[local-name()='TrackType']").InnerText = "AccountPassword"
+                          data.SelectSingleNode("/Device/Items").AppendChild(data.CreateElement("TrackCounter"))
+                      End Sub)
+        Dim plugin As CIcarusPh10Plugin = NewPlugin()
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(Open(plugin).TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+        Assert.True(plugin.SaveLocalFile(exported, CryptoKey, Path.Combine(m_Folder, "saved.dat"), CryptoKey))
+        ' Office (1) is deleted on the tracks page; bob's Lab (2) becomes track 1, and bob goes with it.
+        Dim view As FDeviceView = Open(NewPlugin("saved.dat", everyFunction:=True))
+        Dim trackView As Form = ShowFunction(view, CIcarusPh10PluginTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Find(Of ListView)(trackView, "lstTrack").Items(0).Selected = True
+        Answering(Sub() Find(Of Button)(trackView, "btnDelete_Acs").PerformClick())
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim auth As DRADEVIO.bt.psa.v4.DataObjectV65.Device.CAuthentication = Open(NewPlugin("saved.dat")).TargetDevice.DeviceData.Authentication
+        Assert.Equal({"1 Lab"}, auth.TrackCollection.Cast(Of CTrackInfo).Select(Function(t) t.TrackSetting.TrackID & " " & t.TrackSetting.TrackName))
+        Assert.Equal("1", auth.UserCollection.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "bob").AuthUserSetting.TrackID)
+    End Sub
+
     ''' <summary>Answers the backup import's file dialog with the file and its key prompt with the key.</summary>
     Private Shared Sub ChooseBackup(ByVal dialog As Form, ByVal fileName As String, ByVal key As String)
         Dim owner As Reflection.FieldInfo = dialog.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

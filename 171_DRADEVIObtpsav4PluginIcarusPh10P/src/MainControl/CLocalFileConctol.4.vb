@@ -441,11 +441,24 @@ Partial Public Class CLocalFileConctol
             _Device.DeviceData.Authentication.TrackCollection(trackIndex) = track
         Next
 
+        Dim trackIdMap As New Dictionary(Of String, String)
         For trackIndex As Integer = 0 To _Device.DeviceData.Authentication.TrackCollection.Count - 1
             ' Track IDs are renumbered 1..N in list order after removals, e.g. the two tracks left
             ' at positions 0 and 1 get "1" and "2".
+            Dim oldTrackId As String = _Device.DeviceData.Authentication.TrackCollection(trackIndex).TrackSetting.TrackID
+            If oldTrackId IsNot Nothing AndAlso oldTrackId.Length > 0 AndAlso Not trackIdMap.ContainsKey(oldTrackId) Then
+                trackIdMap.Add(oldTrackId, (trackIndex + 1).ToString)
+            End If
             _Device.DeviceData.Authentication.TrackCollection(trackIndex).TrackSetting.TrackID = (trackIndex + 1).ToString
             _Device.DeviceData.Authentication.TrackCollection(trackIndex).TrackCounter.TrackID = (trackIndex + 1).ToString
+        Next
+
+        ' Users follow their track to its new ID.
+        For userIndex As Integer = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
+            Dim userTrackId As String = _Device.DeviceData.Authentication.UserCollection.Item(userIndex).AuthUserSetting.TrackID
+            If userTrackId IsNot Nothing AndAlso trackIdMap.ContainsKey(userTrackId) Then
+                _Device.DeviceData.Authentication.UserCollection.Item(userIndex).AuthUserSetting.TrackID = trackIdMap(userTrackId)
+            End If
         Next
 
         'OLD_DATA v65
