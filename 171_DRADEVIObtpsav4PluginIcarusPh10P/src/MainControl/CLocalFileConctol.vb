@@ -28,7 +28,7 @@ Partial Public Class CLocalFileConctol
 
             FileContainer = CBackupDataFactory.LoadFromFileWithCrypto(loadFilename, loadCryptoKey)
 
-            If FileContainer Is Nothing Then
+            If FileContainer Is Nothing OrElse FileContainer.MfpDataList Is Nothing OrElse FileContainer.MfpDataList.Count = 0 Then
                 Return False
             End If
 
