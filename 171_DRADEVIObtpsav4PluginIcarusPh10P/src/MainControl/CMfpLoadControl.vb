@@ -282,7 +282,7 @@ Namespace MainControl
 
             Dim tmp As Type = GetType(IcarusPh10Plugin.Define.Schema.Constant.Parameter.SDKWSDLFileName)
 
-            Dim fields() As System.Reflection.MemberInfo = tmp.GetMembers(Reflection.BindingFlags.Public)
+            Dim fields() As System.Reflection.MemberInfo = tmp.GetMembers(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
 
             Dim fiArray As String()
             fiArray = System.IO.Directory.GetFiles(Me.m_DataFolderPath & "Define\IcarusPh10Plugin\WSDL")
@@ -290,13 +290,13 @@ Namespace MainControl
             Dim index As Integer = 0
 
             For Each fld As System.Reflection.MemberInfo In fields
-                index = Array.IndexOf(fiArray, fld.Name)
+                index = Array.IndexOf(Array.ConvertAll(fiArray, Function(f As String) System.IO.Path.GetFileNameWithoutExtension(f)), fld.Name)
                 If index < 0 Then
                     Exit For
                 End If
             Next
 
-            If index > 0 Then
+            If index >= 0 Then
                 Return True
             End If
 
