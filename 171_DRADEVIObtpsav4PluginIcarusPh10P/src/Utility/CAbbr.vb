@@ -221,6 +221,10 @@ Namespace Utility
 
                             intEntryCount = intEntryCount + 1
 
+                        Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
+
+                            intErrorCount = intErrorCount + 1
+
                     End Select
                 End With
             Next
