@@ -358,9 +358,9 @@ Public Class CTrack
 				intMAX = intMaxEntry - intAssign     'Then 登録できるトラック上限数
 			End If
 
-			' This deduction runs after every branch above, including those that set 0. For
+			' This deduction applies unless tracking is off. For
 			' example, MaxEntry 1000 − AssignedAuthUser 200 − ExtServerAllocation 100 = 700.
-			If .AuthMode.AuthType.Equals("DeviceAndExtServer") Then
+			If .AuthMode.AuthType.Equals("DeviceAndExtServer") AndAlso .TrackMode.TrackType <> "None" Then
 				'AuthType == DeviceAndExtServer
 				intMAX = intMAX - CInt(.AuthMode.ExtServerAllocation)
 			End If
@@ -574,6 +574,9 @@ Public Class CTrack
 
 		'パスワード制限を満たさない文字列
 		'(先頭の文字と同じ文字だけで構成された文字列)
+		If _Password.Length = 0 Then
+			Return True
+		End If
 		Dim chrFirst As Char = _Password.Chars(0)
 		' A password made only of its first character repeated is rejected. For example, "aaaa"
 		' fails but "aaab" passes. Any other mix of characters passes this rule.
