@@ -821,6 +821,9 @@ Namespace Utility
             If _Password.Length < intMinPasswordLength Then
                 Return False
             End If
+            If _Password.Length = 0 Then
+                Return True
+            End If
             Dim pattern As Char = _Password(0)
             If _Password.Equals(New String(pattern, _Password.Length)) Then
                 Return False
