@@ -65,6 +65,7 @@ Public Class AuthRestoreControl
         ' The owner is whichever form is active at call time. If no form is active, the dialog
         ' opens without an owner.
         Dim dgRet As DialogResult = frmWizard.ShowDialog(Form.ActiveForm)
+        frmWizard.Dispose()
 
         ' Only Cancel returns False. Any other DialogResult returns True.
         If dgRet = Windows.Forms.DialogResult.Cancel Then
