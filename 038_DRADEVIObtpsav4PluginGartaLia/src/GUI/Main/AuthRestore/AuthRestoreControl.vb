@@ -88,6 +88,7 @@ Public Class AuthRestoreControl
         ' The owner is whichever form is active at call time, and CenterParent places the wizard
         ' over it.
         Dim ret As DialogResult = SettingWizard.ShowDialog(Form.ActiveForm)
+        SettingWizard.Dispose()
         ' Only Cancel gives False. Any other DialogResult, such as OK, Abort or None, gives True.
         If ret = Windows.Forms.DialogResult.Cancel Then
             Return False
