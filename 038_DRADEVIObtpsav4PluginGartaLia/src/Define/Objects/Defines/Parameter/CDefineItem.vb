@@ -266,9 +266,9 @@ Namespace Define.Objects.Defines.Parameter
                     Dim objReferSimpleType As XmlSchemaSimpleType = objSchemaSimpleTypeRestriction.BaseType
                     If Not (objReferSimpleType Is Nothing) Then
                         ' Only one inline base level is read, and only its length and pattern
-                        ' facets; its range and enumeration facets are not merged. Because it runs
-                        ' after the element's own facets, a base length limit overwrites the one
-                        ' set above, while base patterns are added to the element's own.
+                        ' facets; its range and enumeration facets are not merged. A base length
+                        ' limit applies only where the element's own facets set none, while base
+                        ' patterns are added to the element's own.
                         Dim objReferSchemaSimpleTypeRestriction As XmlSchemaSimpleTypeRestriction = _
                             DirectCast(objReferSimpleType.Content, XmlSchemaSimpleTypeRestriction)
                         If Not (objReferSchemaSimpleTypeRestriction Is Nothing) Then
@@ -279,11 +279,11 @@ Namespace Define.Objects.Defines.Parameter
                                 If classType = "XmlSchemaMinLengthFacet" Then
                                     Dim objFacet As XmlSchemaMinLengthFacet = DirectCast(oReferFacets(cnt), XmlSchemaMinLengthFacet)
                                     '下限文字数
-                                    If objFacet.Value <> "" Then Me.MinLength = objFacet.Value
+                                    If objFacet.Value <> "" AndAlso Me.MinLength = "" Then Me.MinLength = objFacet.Value
                                 ElseIf classType = "XmlSchemaMaxLengthFacet" Then
                                     Dim objFacet As XmlSchemaMaxLengthFacet = DirectCast(oReferFacets(cnt), XmlSchemaMaxLengthFacet)
                                     '上限文字数
-                                    If objFacet.Value <> "" Then Me.MaxLength = objFacet.Value
+                                    If objFacet.Value <> "" AndAlso Me.MaxLength = "" Then Me.MaxLength = objFacet.Value
                                 ElseIf classType = "XmlSchemaPatternFacet" Then
                                     Dim objFacet As XmlSchemaPatternFacet = DirectCast(oReferFacets(cnt), XmlSchemaPatternFacet)
                                     If objFacet.Value <> "" Then Me.FormatPattern.Add(objFacet.Value)
