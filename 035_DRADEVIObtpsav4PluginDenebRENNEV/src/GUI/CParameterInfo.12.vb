@@ -286,7 +286,7 @@ Partial Public Class CParameterInfo
             ' "/" yields a Double and CInt rounds half to even. For example, (0+3)/2 = 1.5 becomes
             ' 2 and (0+1)/2 = 0.5 becomes 0. mid therefore always stays between bottom and top.
             mid = CInt((top + bottom) / 2)
-            value = String.Compare(key, mySysOidTblIsMinerva(mid))
+            value = comparer.Compare(key, mySysOidTblIsMinerva(mid))
             '---------------------------------------------------------------------------
             '　検索対象が見つかった場合
             '---------------------------------------------------------------------------
@@ -369,7 +369,7 @@ Partial Public Class CParameterInfo
 
         While bottom <= top
             mid = CInt((top + bottom) / 2)
-            value = String.Compare(key, mySysOidTblIsSolrovikS(mid))
+            value = comparer.Compare(key, mySysOidTblIsSolrovikS(mid))
             '---------------------------------------------------------------------------
             '　検索対象が見つかった場合
             '---------------------------------------------------------------------------
