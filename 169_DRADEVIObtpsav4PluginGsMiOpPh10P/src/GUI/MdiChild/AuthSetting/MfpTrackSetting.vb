@@ -1573,9 +1573,9 @@ Public Class MfpTrackSetting
                         .AuthUserSetting.TrackID = ""
                         .AuthUserSetting.TrackName = ""
 
-                        ' There is no Catch, so a failed lookup or a non-numeric AuthNo still
-                        ' reaches the caller. Finally only drops the reference. Users without an
-                        ' AuthNo keep their flag.
+                        ' There is no Catch, so a non-numeric AuthNo still reaches the caller.
+                        ' Finally only drops the reference. Users without an AuthNo keep their
+                        ' flag.
                         Try
                             If Not .AuthUserSetting.AuthNo.Equals("") Then
 
@@ -1583,7 +1583,8 @@ Public Class MfpTrackSetting
                                 ' same AuthNo. Indication becomes Modified if the user now
                                 ' differs, and Modified returns to Indication if it now equals the
                                 ' original.
-                                objOrgUser = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
+                                objOrgUser = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo))
+                                If objOrgUser IsNot Nothing Then objOrgUser = objOrgUser.Copy
 
                                 '編集中の場合
                                 If .EditFlag = psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered Then
