@@ -34,8 +34,7 @@ Public Class MfpDeviceInfo
         CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceBasicInfoColumn, Me.lstDeviceBasicInfo)
         CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceLastAccessInfoColumn, Me.lstLastAccess)
         CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceStatusInfoColumn, Me.lstDeviceStatus)
-        ' The heading gets the time the view was built; it is set only here, so Refrash leaves it
-        ' unchanged.
+        ' The heading gets the time the view was built; Refrash sets it again.
         grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString)
     End Sub
 #End Region
@@ -129,6 +128,7 @@ Public Class MfpDeviceInfo
         lstDeviceBasicInfo.Items.Clear()
         lstLastAccess.Items.Clear()
         lstDeviceStatus.Items.Clear()
+        grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString)
         updateDisplay()
     End Sub
 
