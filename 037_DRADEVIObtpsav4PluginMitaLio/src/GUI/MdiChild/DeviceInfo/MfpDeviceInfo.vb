@@ -144,8 +144,9 @@ Public Class MfpDeviceInfo
         ' All three lists are emptied before updateDisplay runs, so the redraw starts from no
         ' rows.
         lstLastAccess.Items.Clear()
-        ' The time in the status heading was set once in myInit and is not renewed by this method.
         lstDeviceStatus.Items.Clear()
+        grpDeviceStatus.Text = String.Format(Library.CResource.GetResource("Message_DeviceCurrentStatus", "", ""), _
+                                             System.DateTime.Now.ToString)
         '表示
         updateDisplay()
     End Sub
