@@ -160,11 +160,11 @@ Namespace GUI.MdiChild.DeviceInfo
         ''' <remarks></remarks>
         Public Sub Refrash()
             ' All three lists are emptied before refilling, so updateDisplay starts from the same
-            ' empty state it had on Load. The timestamp in the status group caption is set once in
-            ' myInit and is not renewed here.
+            ' empty state it had on Load. The timestamp in the status group caption is renewed.
             Me.lstDeviceBasicInfo.Items.Clear()
             Me.lstLastAccess.Items.Clear()
             Me.lstDeviceStatus.Items.Clear()
+            grpDeviceStatus.Text = String.Format(Library.CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString())
 
             Me.updateDisplay()
         End Sub
