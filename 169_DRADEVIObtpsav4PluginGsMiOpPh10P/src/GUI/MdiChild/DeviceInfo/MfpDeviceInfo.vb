@@ -35,7 +35,7 @@ Namespace GUI.MdiChild.DeviceInfo
 			Utility.CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceBasicInfoColumn, lstDeviceBasicInfo)
 			Utility.CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceLastAccessInfoColumn, lstLastAccess)
 			Utility.CDeviceBasicInfo.ResetListColumns(m_ParameterInfo.DeviceStatusInfoColumn, lstDeviceStatus)
-			' The time in the title is taken once, when the view is built.
+			' The time in the title is taken when the view is built, and again by Refrash.
 			grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString())
 
 		End Sub
@@ -124,6 +124,7 @@ Namespace GUI.MdiChild.DeviceInfo
             lstDeviceBasicInfo.Items.Clear()
 			lstLastAccess.Items.Clear()
 			lstDeviceStatus.Items.Clear()
+			grpDeviceStatus.Text = String.Format(CResource.GetResource("Message_DeviceCurrentStatus", "", ""), DateTime.Now.ToString())
 
             updateDisplay()
 
