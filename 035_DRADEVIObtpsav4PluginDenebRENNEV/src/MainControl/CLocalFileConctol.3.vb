@@ -450,9 +450,22 @@ Namespace MainControl
 
             ' Remaining tracks are renumbered 1 to n in list order, on both the setting and the
             ' counter.
+            Dim trackIdMap As New Dictionary(Of String, String)
             For i As Integer = 0 To _Device.DeviceData.Authentication.TrackCollection.Count - 1
+                Dim oldTrackId As String = _Device.DeviceData.Authentication.TrackCollection(i).TrackSetting.TrackID
+                If oldTrackId IsNot Nothing AndAlso oldTrackId.Length > 0 AndAlso Not trackIdMap.ContainsKey(oldTrackId) Then
+                    trackIdMap.Add(oldTrackId, (i + 1).ToString())
+                End If
                 _Device.DeviceData.Authentication.TrackCollection(i).TrackSetting.TrackID = (i + 1).ToString()
                 _Device.DeviceData.Authentication.TrackCollection(i).TrackCounter.TrackID = (i + 1).ToString()
+            Next
+
+            ' Users follow their track to its new ID.
+            For i As Integer = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
+                Dim userTrackId As String = _Device.DeviceData.Authentication.UserCollection.Item(i).AuthUserSetting.TrackID
+                If userTrackId IsNot Nothing AndAlso trackIdMap.ContainsKey(userTrackId) Then
+                    _Device.DeviceData.Authentication.UserCollection.Item(i).AuthUserSetting.TrackID = trackIdMap(userTrackId)
+                End If
             Next
 
             ' The VLAN data goes through the same steps. Its new boxes are searched for and added
@@ -750,9 +763,22 @@ Namespace MainControl
             Next
 
             ' VLAN tracks are renumbered 1 to n.
+            Dim trackVLANIdMap As New Dictionary(Of String, String)
             For i As Integer = 0 To _Device.DeviceDataVLAN.Authentication.TrackCollection.Count - 1
+                Dim oldTrackId As String = _Device.DeviceDataVLAN.Authentication.TrackCollection(i).TrackSetting.TrackID
+                If oldTrackId IsNot Nothing AndAlso oldTrackId.Length > 0 AndAlso Not trackVLANIdMap.ContainsKey(oldTrackId) Then
+                    trackVLANIdMap.Add(oldTrackId, (i + 1).ToString())
+                End If
                 _Device.DeviceDataVLAN.Authentication.TrackCollection(i).TrackSetting.TrackID = (i + 1).ToString()
                 _Device.DeviceDataVLAN.Authentication.TrackCollection(i).TrackCounter.TrackID = (i + 1).ToString()
+            Next
+
+            ' Users follow their track to its new ID.
+            For i As Integer = 0 To _Device.DeviceDataVLAN.Authentication.UserCollection.Count - 1
+                Dim userTrackId As String = _Device.DeviceDataVLAN.Authentication.UserCollection.Item(i).AuthUserSetting.TrackID
+                If userTrackId IsNot Nothing AndAlso trackVLANIdMap.ContainsKey(userTrackId) Then
+                    _Device.DeviceDataVLAN.Authentication.UserCollection.Item(i).AuthUserSetting.TrackID = trackVLANIdMap(userTrackId)
+                End If
             Next
 
             ' Authentication server lists are normalized for DeviceData only. Flag 2 becomes a
