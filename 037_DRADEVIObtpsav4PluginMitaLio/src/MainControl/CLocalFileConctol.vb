@@ -418,9 +418,22 @@ Namespace MainControl
 
             ' TrackID is renumbered 1..n by position after the removal, in both the setting and
             ' the counter record.
+            Dim trackIdMap As New Dictionary(Of String, String)
             For nCount = 0 To _Device.DeviceData.Authentication.TrackCollection.Count - 1
+                Dim oldTrackId As String = _Device.DeviceData.Authentication.TrackCollection.Item(nCount).TrackSetting.TrackID
+                If oldTrackId IsNot Nothing AndAlso oldTrackId.Length > 0 AndAlso Not trackIdMap.ContainsKey(oldTrackId) Then
+                    trackIdMap.Add(oldTrackId, (nCount + 1).ToString)
+                End If
                 _Device.DeviceData.Authentication.TrackCollection.Item(nCount).TrackSetting.TrackID = (nCount + 1).ToString
                 _Device.DeviceData.Authentication.TrackCollection.Item(nCount).TrackCounter.TrackID = (nCount + 1).ToString
+            Next nCount
+
+            ' Users follow their track to its new ID.
+            For nCount = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
+                Dim userTrackId As String = _Device.DeviceData.Authentication.UserCollection.Item(nCount).AuthUserSetting.TrackID
+                If userTrackId IsNot Nothing AndAlso trackIdMap.ContainsKey(userTrackId) Then
+                    _Device.DeviceData.Authentication.UserCollection.Item(nCount).AuthUserSetting.TrackID = trackIdMap(userTrackId)
+                End If
             Next nCount
 
             ' Unlike users and tracks, Deleted servers are not removed. Each is replaced by a
