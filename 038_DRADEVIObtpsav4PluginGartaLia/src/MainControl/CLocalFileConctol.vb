@@ -1271,9 +1271,22 @@ Namespace MainControl
 
             ' TrackID is renumbered 1..n only after the deleted entries are gone. Both
             ' TrackSetting and TrackCounter get the same number.
+            Dim trackIdMap As New Dictionary(Of String, String)
             For index = 0 To _Device.DeviceData.Authentication.TrackCollection.Count - 1
+                Dim oldTrackId As String = _Device.DeviceData.Authentication.TrackCollection.Item(index).TrackSetting.TrackID
+                If oldTrackId IsNot Nothing AndAlso oldTrackId.Length > 0 AndAlso Not trackIdMap.ContainsKey(oldTrackId) Then
+                    trackIdMap.Add(oldTrackId, (index + 1).ToString())
+                End If
                 _Device.DeviceData.Authentication.TrackCollection.Item(index).TrackSetting.TrackID = (index + 1).ToString()
                 _Device.DeviceData.Authentication.TrackCollection.Item(index).TrackCounter.TrackID = (index + 1).ToString()
+            Next
+
+            ' Users follow their track to its new ID.
+            For index = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
+                Dim userTrackId As String = _Device.DeviceData.Authentication.UserCollection.Item(index).AuthUserSetting.TrackID
+                If userTrackId IsNot Nothing AndAlso trackIdMap.ContainsKey(userTrackId) Then
+                    _Device.DeviceData.Authentication.UserCollection.Item(index).AuthUserSetting.TrackID = trackIdMap(userTrackId)
+                End If
             Next
 
             '== 認証代行入力をクリア ==========================================================================
