@@ -1037,9 +1037,22 @@ Public Shared Function WriteToLocalFile(ByVal _Device As CDevice, ByVal _DeviceM
         _Device.DeviceData.Authentication.TrackCollection(i) = track
     Next
 
+    Dim trackIdMap As New Dictionary(Of String, String)
     For i As Integer = 0 To _Device.DeviceData.Authentication.TrackCollection.Count - 1
+        Dim oldTrackId As String = _Device.DeviceData.Authentication.TrackCollection(i).TrackSetting.TrackID
+        If oldTrackId IsNot Nothing AndAlso oldTrackId.Length > 0 AndAlso Not trackIdMap.ContainsKey(oldTrackId) Then
+            trackIdMap.Add(oldTrackId, (i + 1).ToString)
+        End If
         _Device.DeviceData.Authentication.TrackCollection(i).TrackSetting.TrackID = (i + 1).ToString
         _Device.DeviceData.Authentication.TrackCollection(i).TrackCounter.TrackID = (i + 1).ToString
+    Next
+
+    ' Users follow their track to its new ID.
+    For i As Integer = 0 To _Device.DeviceData.Authentication.UserCollection.Count - 1
+        Dim userTrackId As String = _Device.DeviceData.Authentication.UserCollection.Item(i).AuthUserSetting.TrackID
+        If userTrackId IsNot Nothing AndAlso trackIdMap.ContainsKey(userTrackId) Then
+            _Device.DeviceData.Authentication.UserCollection.Item(i).AuthUserSetting.TrackID = trackIdMap(userTrackId)
+        End If
     Next
 
 
