@@ -409,9 +409,9 @@ Namespace GUI
             ' Only "LeftBind" and "RightBind" are recognised; anything else returns an empty name.
             Select Case strBind
                 Case "LeftBind"
-                    Return myPageCopyBindNameRight
-                Case "RightBind"
                     Return myPageCopyBindNameLeft
+                Case "RightBind"
+                    Return myPageCopyBindNameRight
             End Select
 
 
