@@ -399,18 +399,17 @@ Namespace GUI
             Dim intIndex As Integer = CiOpPh10PluginTypes.FunctionTreeNodeType.AddressPrefixSuffixType
 
 
-            ' The first match in this order wins: prefix error, prefix edit, suffix error, suffix
-            ' edit. Only one flag is set per call. The suffix list is examined only when the
-            ' prefix list is neither in error nor edited.
+            ' An error in either list wins over any edit; otherwise a prefix edit, then a suffix
+            ' edit, marks the node. Only one flag is set per call.
             If CPrefixSuffix.IsPrefixError(objPrefixSettingCollection) Then
+                Me.SetNodeText(NodeType.OnError, intIndex)
+                Me.myIsErrorNode(intIndex) = True
+            ElseIf CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
                 Me.SetNodeText(NodeType.OnError, intIndex)
                 Me.myIsErrorNode(intIndex) = True
             ElseIf CPrefixSuffix.IsPrefixEdited(objPrefixSettingCollection) Then
                 Me.SetNodeText(NodeType.Edited, intIndex)
                 Me.myIsEditedNode(intIndex) = True
-            ElseIf CPrefixSuffix.IsSuffixError(objSuffixSettingCollection) Then
-                Me.SetNodeText(NodeType.OnError, intIndex)
-                Me.myIsErrorNode(intIndex) = True
             ElseIf CPrefixSuffix.IsSuffixEdited(objSuffixSettingCollection) Then
                 Me.SetNodeText(NodeType.Edited, intIndex)
                 Me.myIsEditedNode(intIndex) = True
