@@ -58,7 +58,9 @@ Namespace  GUI.Main.AuthRestore
             objScan.StartPosition = FormStartPosition.CenterParent
 
             '取消の場合の処理
-            If objScan.ShowDialog(Form.ActiveForm) = Windows.Forms.DialogResult.Cancel Then
+            Dim dlgResult As DialogResult = objScan.ShowDialog(Form.ActiveForm)
+            objScan.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then
                 Return False
             End If
 
