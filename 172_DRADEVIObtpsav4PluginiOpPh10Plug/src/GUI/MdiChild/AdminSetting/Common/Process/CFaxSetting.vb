@@ -509,8 +509,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                     ' 仕向け先に応じて設定値を切り替える
                     If (objDevice IsNot Nothing) Then
                         Dim objFaxMarketAreaType As DataObjectV40.Device.Common.CEnumDefine.FaxMarketAreaType = objDevice.WhatIsMyFaxMarketArea()
-                        ' France gets Max 2 and EU gets Max 3. Any other region keeps the Max the
-                        ' definition object already holds.
+                        ' France gets Max 2 and EU gets Max 3. Any other region gets the default
+                        ' Max of 15.
                         Select Case objFaxMarketAreaType
                             Case DataObjectV40.Device.Common.CEnumDefine.FaxMarketAreaType.France           ' フランス
                                 objDevicePermanentSetting_Fax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
@@ -520,7 +520,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
 
                             Case Else
                                 ' Unknown なら、それ以外なら
-                                ' xmlファイルの指定で良い(xmlを変更する)。
+                                ' 既定の上限値に戻す。
+                                objDevicePermanentSetting_Fax.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
 
                         End Select
                     End If
@@ -533,7 +534,7 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                         Dim objFaxMarketAreaType As DataObjectV40.Device.Common.CEnumDefine.FaxMarketAreaType = objDevice.WhatIsMyFaxMarketArea()
                         ' EU, France and enum value 2 get a redial Max of 2, and enum values 4,
                         ' 14, 18 and 30 get a Max of 1. Any other region, including an unmatched
-                        ' one, keeps the existing Max.
+                        ' one, gets the default Max of 7.
                         Select Case objFaxMarketAreaType
                             ' ヨーロッパ、フランス
                             Case DataObjectV40.Device.Common.CEnumDefine.FaxMarketAreaType.EU, _
@@ -546,6 +547,9 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                  CType(18, DataObjectV40.Device.Common.CEnumDefine.FaxMarketAreaType), _
                                  CType(30, DataObjectV40.Device.Common.CEnumDefine.FaxMarketAreaType)
                                 objDevicePermanentSetting_Fax.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
+
+                            Case Else
+                                objDevicePermanentSetting_Fax.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
 
                         End Select
                     End If
