@@ -273,13 +273,12 @@ Public Class MfpTrackSetting
                         End With
                         ' The entry joins the collection only on OK, already flagged Add.
                         m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
-                        ' The entry count is used as the row number of the new item: with 5
-                        ' entries after the add, Items(4) is selected. Rebuilding selected row 0,
-                        ' which is why the selection is cleared first.
-                        Dim intCount As Integer = Me.GetDataCount()
+                        ' The new item is appended, so it is the last row after the rebuild.
+                        ' Rebuilding selected row 0, which is why the selection is cleared first.
+                        Me.GetDataCount()
                         Me.DispListView()
                         Me.ClearSelectedRow()
-                        Me.lstTrack.Items(intCount - 1).Selected = True
+                        Me.lstTrack.Items(Me.lstTrack.Items.Count - 1).Selected = True
                         Me.SetButtonsEnabled()
                         Me.m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
                     End If
@@ -328,22 +327,23 @@ Public Class MfpTrackSetting
         Dim objOrg As New CTrackInfo
         objOrg.SetDefault()
 
-        Dim Dialog As New FEdit(m_ParameterInfo, m_DeviceInfo, False)
-        With Dialog
-            ' -1 marks the dialog as editing more than one entry.
-            .ListIndex = -1
-            .EditState = objEditState
-            .EditTrackInfo = objEdit
-            .OriginalTrackInfo = objOrg
-            .TrackBoxCount = 0
+        Using Dialog As New FEdit(m_ParameterInfo, m_DeviceInfo, False)
+            With Dialog
+                ' -1 marks the dialog as editing more than one entry.
+                .ListIndex = -1
+                .EditState = objEditState
+                .EditTrackInfo = objEdit
+                .OriginalTrackInfo = objOrg
+                .TrackBoxCount = 0
 
-            If .ShowDialog = DialogResult.OK Then
-                SetList(.EditTrackInfo, objEditState)
-                Me.UpDateListView()
-                lstTrack.Focus()
-                Me.m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
-            End If
-        End With
+                If .ShowDialog = DialogResult.OK Then
+                    SetList(.EditTrackInfo, objEditState)
+                    Me.UpDateListView()
+                    lstTrack.Focus()
+                    Me.m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
+                End If
+            End With
+        End Using
 
     End Sub
 
@@ -1049,7 +1049,7 @@ Public Class MfpTrackSetting
             intSearchedIndex = Me.SearchPasteItemByList(intFirstIndex)
             ' The list is not rebuilt until the loop ends, so searches see only rows that existed
             ' before the paste, and slots already filled now report IsExist and are skipped. After
-            ' an append intSearchedIndex is -1, so the next search starts again at row 0.
+            ' an append intSearchedIndex is -1 and the start is kept, so no earlier row is searched.
             With m_DeviceInfo.DeviceData.Authentication.TrackCollection
                 If intSearchedIndex < 0 Then
                     If intEntryCount >= intPastedCount Then
@@ -1097,7 +1097,7 @@ Public Class MfpTrackSetting
             End With
 
             '捜索対象開始位置を変更
-            intFirstIndex = intSearchedIndex + 1
+            If intSearchedIndex >= 0 Then intFirstIndex = intSearchedIndex + 1
             '置換（UPDATE）／挿入（ADD）を実施
         Next
         Me.DispListView()
