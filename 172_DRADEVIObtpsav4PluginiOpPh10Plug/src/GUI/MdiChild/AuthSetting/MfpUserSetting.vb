@@ -410,10 +410,9 @@ Public Class MfpUserSetting
                     Me.ClearSelectedRow()
 
                     '追加行を選択行にする
-                    intIndex = intTotalEntryData - 1
-                    ' The new user was added at the end of the collection. Its row is derived from
-                    ' the entry count returned above, e.g. 8 entries selects row 7. This holds
-                    ' only while the entry count equals the number of rows.
+                    intIndex = Me.lstUser.Items.Count - 1
+                    ' The new user was added at the end of the collection, so its row is the last
+                    ' row of the list, e.g. 8 rows selects row 7.
                     Me.lstUser.Items.Item(intIndex).Selected = True
 
                     'ボタンの有効／無効を設定
@@ -496,6 +495,7 @@ Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        objEdit.Dispose()
         objEdit = Nothing
 
     End Sub
@@ -1740,6 +1740,7 @@ Public Class MfpUserSetting
 
         ' Nothing is shown when the reader component is not installed.
         If objFICCardSerialRead.IsInstalled = False Then
+            objFICCardSerialRead.Dispose()
             Return
         End If
 
@@ -1779,12 +1780,12 @@ Public Class MfpUserSetting
                     strCardID = objArrayCardIdList(objUserNameList.IndexOf(objUserInfo.AuthUserSetting.UserName))
                     ' Only a card ID that differs from the original is written. The authentication
                     ' method and card type are then taken from the device settings.
-                    If strCardID.Equals(objUserInfoOlg.UserAuthData.AuthData) = False Then
+                    If objUserInfoOlg Is Nothing OrElse strCardID.Equals(objUserInfoOlg.UserAuthData.AuthData) = False Then
                         objUserInfo.UserAuthData.AuthData = strCardID
                         objUserInfo.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
                         objUserInfo.UserAuthData.CardType = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
                         ' The user is flagged Modified only when it now differs from its original.
-                        If (Me.GetOriginalInfo(Me.GetObjectIndex(lvi)).Equals(objUserInfo)) = False Then
+                        If objUserInfoOlg IsNot Nothing AndAlso (objUserInfoOlg.Equals(objUserInfo)) = False Then
                             objUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         End If
                         Me.GetObject(Me.GetObjectIndex(lvi)) = objUserInfo
@@ -1797,6 +1798,7 @@ Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        objFICCardSerialRead.Dispose()
 
     End Sub
 
