@@ -242,7 +242,7 @@ Namespace GUI.Setting.Address.UserControl
         ''' <param name="e"></param>
         ''' <remarks></remarks>
         Private Sub btnBrowse_AcsD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowse_AcsD.Click
-            Dim dlg As FSelectList = New FSelectList(Me.ParentForm, Me.myParameterInfo, Me.myDeviceInfo, Me.myAbbrList, "TreeItem_AddressSetting", FSelectList.DataType.SelectDial)
+            Using dlg As FSelectList = New FSelectList(Me.ParentForm, Me.myParameterInfo, Me.myDeviceInfo, Me.myAbbrList, "TreeItem_AddressSetting", FSelectList.DataType.SelectDial)
             With dlg
                 ' The current number is passed in so the dialog can start from the present choice.
                 .SelectedID = Me.mySelectAbbrNo
@@ -253,6 +253,7 @@ Namespace GUI.Setting.Address.UserControl
                     Me.DispData()
                 End If
             End With
+            End Using
         End Sub
 #End Region
 
