@@ -269,6 +269,7 @@ Public Class UCtlSelectGroup
             End If
 
         End With
+        objDialog.Dispose()
 
     End Sub
 
