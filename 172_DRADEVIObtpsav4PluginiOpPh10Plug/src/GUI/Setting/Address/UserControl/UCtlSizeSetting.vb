@@ -30,6 +30,8 @@ Public Class UCtlSizeSetting
         Dim intBefor As Integer
         Dim intTemp As Integer
 
+        RemoveHandlerProcess()
+
         ' A non-numeric string, or a failed conversion, loads as 0.
         If IsNumeric(strMilli) = True Then
             If CCalc.MilliMeterToCentMicroMeter(CType(strMilli, Double), intVal) = False Then
