@@ -97,6 +97,7 @@ Public Class UCtlListSelect
         With Me.cmbData
             .BeginUpdate()
 
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = objComboBoxListItemCollection
             ' Display and value are both the track name.
