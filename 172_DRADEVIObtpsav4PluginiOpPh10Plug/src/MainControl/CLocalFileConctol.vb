@@ -121,6 +121,7 @@ Public Class CLocalFileConctol
             securityLevelType = .SelectSecurityLevelType
             sipFaxType = .SelectSipFaxType
         End With
+        dialog.Dispose()
 
         With newDevice
             .HostAddress = _DeviceManagementInfo.HostAddress
@@ -1308,6 +1309,7 @@ Public Class CLocalFileConctol
         Dim cc As CCommonBackupContainer = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), copyDeviceData)
         Dim bf As String = _FileName
         Dim bReturn As Boolean = CBackupDataFactory.SaveWithCryptoTo(cc, bf, cryptoKey)
+        cc.Dispose()
 
 
         Return bReturn
