@@ -199,8 +199,8 @@ Partial Public Class CMfpLoadControl
     ''' <summary>Load実行</summary>
     Private Sub loadMfpInfo()
         Dim cLoadController As CLoadController = Nothing
-        ' Every exception is swallowed. Callers see only m_LoadResult, which keeps its earlier
-        ' value if the controller throws before LoadResult is read.
+        ' Every exception is swallowed. Callers see only m_LoadResult, which is set to False
+        ' if the controller throws.
         Try
             'm_Reloadがtrueの時のみRevisionチェックをしない('True')
             Dim bStderrCheck As Boolean = Not m_Reload
@@ -261,6 +261,7 @@ Partial Public Class CMfpLoadControl
                 End If
             End If
         Catch ex As Exception
+            m_LoadResult = False
         Finally
             ' Runs on every exit, including after swallowed exceptions, and forces a full blocking
             ' collection each time.
