@@ -72,6 +72,7 @@ Namespace Utility
                                     strErrorResource = "Error_SMime_File"
                                 End If
                             Finally
+                                myVerCert.Reset()
                                 myVerCert = Nothing
                             End Try
                         End If
