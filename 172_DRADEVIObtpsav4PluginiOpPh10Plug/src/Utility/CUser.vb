@@ -129,7 +129,7 @@ Namespace Utility
             ' nothing is found.
             Dim strIcCardNameArray(objUserCollection.Count - 1) As String
             For i As Integer = 0 To objUserCollection.Count - 1
-                If True = objUserCollection.Item(i).IsDeleted() Then
+                If objUserCollection.Item(i) Is Nothing OrElse True = objUserCollection.Item(i).IsDeleted() Then
                     Continue For
                 ElseIf (intListIndex = i) Then
                     Continue For
@@ -359,7 +359,7 @@ Namespace Utility
                     End If
 
                     ' Deleted entries keep their flag and are never validated.
-                    If .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                    If .Item(i) Is Nothing OrElse .Item(i).EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         Continue For
                     Else
                         ' 入力チェック
