@@ -212,7 +212,8 @@ Namespace Utility
                 ' deleted, is the row being validated, has no user name, or carries a server name
                 ' is left out of the user-name check and of the card-ID check below. Card IDs are
                 ' stored upper-cased so that the later search ignores case.
-                If objUserCollection.Item(nLoop).IsDeleted = False _
+                If objUserCollection.Item(nLoop) IsNot Nothing _
+                    AndAlso objUserCollection.Item(nLoop).IsDeleted = False _
                     AndAlso intListIndex <> nLoop _
                     AndAlso objUserCollection.Item(nLoop).AuthUserSetting.UserName <> "" _
                     AndAlso objUserCollection.Item(nLoop).AuthUserSetting.ServerName.Equals("") = True Then
@@ -503,7 +504,7 @@ Namespace Utility
                     ' DELETE rows still get their limit values normalised above but are neither
                     ' validated nor reclassified. Rows that fail Validator keep the error flag
                     ' Validator set and are not reclassified.
-                    If .Item(intListIndex).EditFlag <> CEnumDefine.EEditFlag.Deleted Then
+                    If .Item(intListIndex) IsNot Nothing AndAlso .Item(intListIndex).EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                         '確定処理（必須チェック）を行う
                         If Validator(.Item(intListIndex), objSecurity, objAuthSetting, intListIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) = True Then
                             ' New versus changed is decided by position. Rows at an index past the
