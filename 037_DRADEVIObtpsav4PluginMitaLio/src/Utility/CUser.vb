@@ -118,7 +118,7 @@ Namespace Utility
                 ' Only live local users (empty ServerName) other than the entry itself go into the
                 ' tables. A server user sharing a name or card with this entry is not a duplicate
                 ' here.
-                If (objUserCollection.Item(indexCount).IsDeleted = False) AndAlso (intListIndex <> indexCount) AndAlso (objUserCollection.Item(indexCount).AuthUserSetting.UserName <> "") AndAlso (objUserCollection.Item(indexCount).AuthUserSetting.ServerName.Equals("")) Then
+                If (objUserCollection.Item(indexCount) IsNot Nothing) AndAlso (objUserCollection.Item(indexCount).IsDeleted = False) AndAlso (intListIndex <> indexCount) AndAlso (objUserCollection.Item(indexCount).AuthUserSetting.UserName <> "") AndAlso (objUserCollection.Item(indexCount).AuthUserSetting.ServerName.Equals("")) Then
                     strCompUserNames(indexCount) = objUserCollection.Item(indexCount).AuthUserSetting.UserName
                     ' Card data is stored upper-cased and searched upper-cased below, so "0a1b"
                     ' and "0A1B" count as the same card.
@@ -378,7 +378,7 @@ Namespace Utility
                         InitLimitValue(.Item(IndexCount).AuthUserSetting)
                     End If
 
-                    If .Item(IndexCount).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
+                    If .Item(IndexCount) IsNot Nothing AndAlso .Item(IndexCount).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
                         blnResult = Validator(.Item(IndexCount) _
                                    , objSecurity _
                                    , objAuthSetting _
