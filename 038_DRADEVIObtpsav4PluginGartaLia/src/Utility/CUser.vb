@@ -184,7 +184,8 @@ Namespace Utility
                 ' 4 ) Condition that item on list is not on Windows server user
                 '       : In windows server, authentication user is managed by Windows server. Windows server is server role.
                 '-----------------------------------------------------------------------
-                If objUserCollection(intIndex).IsDeleted() = False AndAlso _
+                If objUserCollection(intIndex) IsNot Nothing AndAlso _
+                   objUserCollection(intIndex).IsDeleted() = False AndAlso _
                    intListIndex <> intIndex AndAlso _
                    objUserCollection(intIndex).AuthUserSetting.UserName <> "" AndAlso _
                    objUserCollection(intIndex).AuthUserSetting.ServerName.Equals("") Then
@@ -523,7 +524,7 @@ Namespace Utility
                         InitLimitValue(.Item(intIndex).AuthUserSetting)
                     End If
 
-                    If .Item(intIndex).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
+                    If .Item(intIndex) IsNot Nothing AndAlso .Item(intIndex).EditFlag <> Common.CEnumDefine.EEditFlag.Deleted Then
                         If Validator(.Item(intIndex), objSecurity, objAuthSetting, intIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) = True Then
                             If intIndex > objOriginalUserCollection.Count - 1 Then
                                 .Item(intIndex).EditFlag = Common.CEnumDefine.EEditFlag.Appended
