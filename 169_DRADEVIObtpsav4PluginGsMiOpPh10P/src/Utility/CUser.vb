@@ -123,7 +123,8 @@ Namespace Utility
 
 			For i As Integer = 0 To objUserCollection.Count - 1
 				'有効な名前のログインユーザを取得
-				If objUserCollection.Item(i).IsDeleted = False _
+				If objUserCollection.Item(i) IsNot Nothing _
+				AndAlso objUserCollection.Item(i).IsDeleted = False _
 				AndAlso intListIndex <> i _
 				AndAlso objUserCollection.Item(i).AuthUserSetting.UserName <> "" _
 				AndAlso objUserCollection.Item(i).AuthUserSetting.ServerName.Equals("") Then
@@ -381,7 +382,7 @@ Namespace Utility
 					'-----------------------------------------------------------------
 					'バリデートチェック実行 (または、削除済の場合、バリデートチェックせず)
 					'-----------------------------------------------------------------
-					If .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Deleted Then
+					If .Item(intIndex) Is Nothing OrElse .Item(intIndex).EditFlag = CEnumDefine.EEditFlag.Deleted Then
 						'-----------------------------------------------------------------
 						'削除済の場合、バリデートチェック処理せず
 						'-----------------------------------------------------------------
