@@ -237,7 +237,7 @@ Partial Public Class CMfpLoadControl
                 End Select
             End If
         Catch ex As System.Exception
-
+            Me.m_LoadResult = False
         Finally
             _LoadController = Nothing
             GC.Collect()
