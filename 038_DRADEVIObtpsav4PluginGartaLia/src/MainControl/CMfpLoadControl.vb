@@ -224,8 +224,8 @@ Namespace MainControl
         Private Sub loadMfpInfo()
             Dim loadInfoControl As CLoadController
 
-            ' m_LoadResult is not reset first, and any exception is swallowed. A throw before
-            ' LoadResult is read keeps the previous value.
+            ' m_LoadResult is not reset first, and any exception is swallowed; a throw sets it to
+            ' False.
             Try
                 ' Basic and detail writing are both turned off when reloading.
                 Dim WriteBasicFlag As Boolean = Not m_Reload
@@ -282,6 +282,7 @@ Namespace MainControl
 
 
             Catch ex As Exception
+                m_LoadResult = False
             Finally
                 ' This also runs after a swallowed exception, so the forced collection happens on
                 ' every exit.
