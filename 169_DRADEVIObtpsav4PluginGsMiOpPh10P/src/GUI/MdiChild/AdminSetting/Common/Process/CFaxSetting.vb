@@ -343,12 +343,11 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                         End If
                         Return .CircuitParameter.NumberOfReceive
                     Case CConst.TypeAdminSetting.ctlNumberOfRedial
-                        ' A missing device or an unlisted market area leaves Max untouched.
+                        ' A missing device leaves Max untouched; an unlisted market area gets "7".
                         If Not objDevice Is Nothing Then
                             Select Case objDevice.WhatIsMyFaxMarketArea
                                 ' The areas split into two groups. One group gets a redial maximum
-                                ' of "2" and the other gets "1". Adding a new market area means
-                                ' placing it in one of these cases, or it keeps the prior Max.
+                                ' of "2" and the other gets "1". Any other market area gets "7".
                                 Case CEnumDefine.FaxMarketAreaType.UnitedStatesEurope, _
                                         CEnumDefine.FaxMarketAreaType.Korea,
                                         CEnumDefine.FaxMarketAreaType.Japan
@@ -358,6 +357,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process
                                         CEnumDefine.FaxMarketAreaType.SouthAfrica,
                                         CEnumDefine.FaxMarketAreaType.Taiwan
                                     .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
+                                Case Else
+                                    .CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
                             End Select
                         End If
                         Return .CircuitParameter.NumberOfReDial
