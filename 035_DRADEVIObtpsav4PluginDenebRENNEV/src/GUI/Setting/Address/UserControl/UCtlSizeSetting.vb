@@ -64,6 +64,8 @@ Namespace GUI.Setting.Address.UserControl
         ''' <param name="strMilli">数値文字列(mm)</param>
         Public Sub SetData(ByVal strMilli As String)
 
+            RemoveHandlerProcess()
+
             '-----------------------------------------
             ' 4/100mmへの変換
             '-----------------------------------------
