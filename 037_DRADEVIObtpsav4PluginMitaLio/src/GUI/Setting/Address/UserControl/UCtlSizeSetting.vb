@@ -38,6 +38,8 @@ Namespace GUI.Setting.Address.UserControl
         Public Sub SetData(ByVal strMilli As String)
             Dim outMicroMeter As Integer
 
+            RemoveHandlerProcess()
+
             ' IsNumeric and CDbl read the text with the current culture. Text that is not a
             ' number, or that fails to convert, loads as 0.
             If IsNumeric(strMilli) Then
