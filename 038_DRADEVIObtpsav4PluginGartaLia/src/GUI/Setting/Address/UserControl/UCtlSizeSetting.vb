@@ -61,6 +61,8 @@ Public Class UCtlSizeSetting
 
         Dim intMicroMeter As Integer = 0
 
+        Me.RemoveHandlerProcess()
+
         ' When string input, convert to centi-micrometer
         If IsNumeric(strMilli) Then
             ' A failed conversion leaves 0, the same as non-numeric text. Only the Inch branch
