@@ -65,6 +65,7 @@ Public Class UCtlListSelect
             .BeginUpdate()
 
             'プロパティクリア
+            .DataSource = Nothing
             .Items.Clear()
             'ComboBoxにリストを設定
             .DataSource = acsItemList
