@@ -70,6 +70,7 @@ Public Class UCtlListSelect
         Next
         With Me.cmbData
             .BeginUpdate()
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = objTrackInfoCombolist
             .DisplayMember = "DisplayMember"
