@@ -382,12 +382,11 @@ Namespace GUI.MdiChild.AuthSetting
                         .EditUserInfo.IsDisplayValue = True
 
                         m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
-                        ' The entry count after the add picks the row to select. For example, 5
-                        ' entries selects row 4.
+                        ' The new user was appended, so it is the last row after the rebuild.
                         intAdded = GetDataCount()
                         DispListView()
                         ClearSelectedRow()
-                        lstUser.Items(intAdded - 1).Selected = True
+                        lstUser.Items(lstUser.Items.Count - 1).Selected = True
                         SetButtonsEnabled()
                         m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
                     End If
@@ -466,6 +465,7 @@ Namespace GUI.MdiChild.AuthSetting
                     m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
                 End If
             End With
+            objEdit.Dispose()
 
         End Sub
 
