@@ -386,7 +386,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                         ' 選択行を解除
                         ClearSelectedRow()
-                        lstUser.Items(intObjectIndex - 1).Selected = True
+                        lstUser.Items(lstUser.Items.Count - 1).Selected = True
                         ' メニュー、ボタンの有効/無効を切り替える
                         SetButtonsEnabled()
                         m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
@@ -465,6 +465,7 @@ Namespace GUI.MdiChild.AuthSetting
                     m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
                 End If
             End With
+            fUserEdit.Dispose()
         End Sub
 
         '-------------------------------------------------------------------
