@@ -358,7 +358,7 @@ Public Class MfpUserSetting
                         ClearSelectedRow()
 
                         ' データ追加行を選択する
-                        lstUser.Items(intAddCount - 1).Selected = True
+                        lstUser.Items(lstUser.Items.Count - 1).Selected = True
 
                         'ボタンを制御する
                         SetButtonsEnabled()
@@ -439,6 +439,7 @@ Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        dlg.Dispose()
         dlg = Nothing
     End Sub
 
