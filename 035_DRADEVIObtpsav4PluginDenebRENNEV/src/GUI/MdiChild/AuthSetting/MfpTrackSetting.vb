@@ -429,7 +429,7 @@ Namespace GUI.MdiChild.AuthSetting
 						ClearSelectedRow()
 
 						'追加データを選択状態へ
-						lstTrack.Items(intAddIndex - 1).Selected = True
+						lstTrack.Items(lstTrack.Items.Count - 1).Selected = True
 
 						'ボタン状態更新
 						SetButtonsEnabled()
@@ -516,6 +516,7 @@ Namespace GUI.MdiChild.AuthSetting
 				End If
 
 			End With
+			fue.Dispose()
 
 		End Sub
 
@@ -1792,8 +1793,8 @@ Namespace GUI.MdiChild.AuthSetting
 				objCollection = Nothing
 
 				' The next search starts after the row just used. After an append intSearchIndex
-				' is -1, so the next search starts again at row 0.
-				intIndex = intSearchIndex + 1
+				' is -1 and the start is kept, so no earlier row is searched.
+				If intSearchIndex >= 0 Then intIndex = intSearchIndex + 1
 			Next
 
 			'リスト再表示
