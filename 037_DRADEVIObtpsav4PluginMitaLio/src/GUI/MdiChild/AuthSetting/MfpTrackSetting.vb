@@ -433,9 +433,8 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                         ' removed here so that only the new row ends up selected.
                         ClearSelectedRow()
 
-                        ' Selects the row at entry count minus one. For example, with 5 entries,
-                        ' row index 4 is selected.
-                        lstTrack.Items(intListIndex - 1).Selected = True
+                        ' The new track was appended, so it is the last row after the rebuild.
+                        lstTrack.Items(lstTrack.Items.Count - 1).Selected = True
 
                         SetButtonsEnabled()
 
@@ -520,6 +519,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        objFEdit.Dispose()
 
     End Sub
 
@@ -1640,10 +1640,10 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                     .Item(intSetIndex).EditFlag = EEditFlag.OnError
                 End If
             End With
-            ' After an append, intLastDataIndex is -1, so the next search starts again from row 0.
-            ' The search covers only rows already in the list; entries appended during this loop
-            ' have no rows yet.
-            intTopSelectedIndex = intLastDataIndex + 1
+            ' After an append, intLastDataIndex is -1 and the start is kept, so no earlier row is
+            ' searched. The search covers only rows already in the list; entries appended during
+            ' this loop have no rows yet.
+            If intLastDataIndex >= 0 Then intTopSelectedIndex = intLastDataIndex + 1
         Next
         'listの再描画
         DispListView()
