@@ -346,10 +346,8 @@ Namespace GUI.MdiChild.AuthSetting
 
                         Me.DispListView()                          'リストビューに表示
                         Me.ClearSelectedRow()                      '全セルの選択を解除する
-                        ' The row at entry count minus one is selected. This is the new row only
-                        ' while the entry count from DataCount equals the row count. For example,
-                        ' 5 entries after the add selects row 4.
-                        Me.lstTrack.Items(intEntryIndex - 1).Selected = True
+                        ' The new track was appended, so it is the last row after the rebuild.
+                        Me.lstTrack.Items(Me.lstTrack.Items.Count - 1).Selected = True
 
                         Me.SetButtonsEnabled()                     'ボタン使用状況セット
                         m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
@@ -417,6 +415,7 @@ Namespace GUI.MdiChild.AuthSetting
                     m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
                 End If
             End With
+            objEdit.Dispose()
         End Sub
 
         Private Sub SetList(ByVal objEdit As CTrackInfo, ByVal objEditState As CTrackEditState)
@@ -1342,9 +1341,9 @@ Namespace GUI.MdiChild.AuthSetting
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection(intNewDataCount).EditFlag = CEnumDefine.EEditFlag.OnError
 
                 End If
-                ' After an append, intCollectionIndex is -1, so the next search starts again at
-                ' row 0. After a reuse, it continues just past the reused row.
-                intListFirstIndex = intCollectionIndex + 1
+                ' After an append, intCollectionIndex is -1 and the start is kept, so no earlier
+                ' row is searched. After a reuse, it continues just past the reused row.
+                If intCollectionIndex >= 0 Then intListFirstIndex = intCollectionIndex + 1
             Next intPasteIndex
             Me.DispListView()
 
