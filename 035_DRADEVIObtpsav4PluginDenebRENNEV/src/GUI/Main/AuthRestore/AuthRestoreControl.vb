@@ -53,6 +53,7 @@ Namespace GUI.Main.AuthRestore
             ' The owner is whichever form is active when Execute runs, not the stored parent.
             ' CenterParent centers on that owner.
             Dim result As DialogResult = Wizard.ShowDialog(Form.ActiveForm)
+            Wizard.Dispose()
             ' Only Cancel counts as failure. Any other result, such as OK or Abort, returns True.
             If result = DialogResult.Cancel Then
                 Return False
