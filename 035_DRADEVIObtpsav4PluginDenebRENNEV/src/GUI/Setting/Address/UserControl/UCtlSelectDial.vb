@@ -315,6 +315,7 @@ Partial Public Class UCtlSelectDial
             DispData()
         End If
 
+        objSelectDialog.Dispose()
         objSelectDialog = Nothing
 
     End Sub
