@@ -295,6 +295,7 @@ NOT_VIEW:
 
                     Call Me.DispData()
                 End If
+                .Dispose()
             End With
         End Sub
 
