@@ -242,6 +242,7 @@ Namespace GUI.Setting.Address.UserControl
 					DispData()
 				End If
 			End With
+			objForm.Dispose()
 
 		End Sub
 
