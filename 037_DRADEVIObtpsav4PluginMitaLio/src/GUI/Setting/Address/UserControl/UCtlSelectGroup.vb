@@ -217,6 +217,7 @@ Namespace GUI.Setting.Address.UserControl
                     mySelectGroupNo = .SelectedID
                     Call DispData()
                 End If
+                .Dispose()
             End With
         End Sub
 
