@@ -108,6 +108,7 @@ Namespace Utility
                                     strErrorResource = "Error_SMime_File"
                                 End If
                             Finally
+                                objCert2.Reset()
                                 objCert2 = Nothing
                             End Try
                         End If
