@@ -73,6 +73,7 @@ Namespace Utility
                                     strErrorResource = "Error_SMime_File"
                                 End If
                             Finally
+                                x509.Reset()
                                 x509 = Nothing
                             End Try
                         End If
