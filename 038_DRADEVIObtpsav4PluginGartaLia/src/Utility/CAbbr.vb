@@ -65,7 +65,7 @@ Namespace Utility
                     objAbbr.SendConfiguration.AddressInfo
                     If objAddressInfo.SmimeData = "Exist" Then
                         ' The certificate is built outside the Try, so a construction failure
-                        ' propagates out of Validator. Finally only drops the reference.
+                        ' propagates out of Validator. Finally releases the certificate.
                         Dim objCName02 As New System.Security.Cryptography.X509Certificates.X509Certificate(objAddressInfo.SmimeSetting.CertData)
                         Try
                             ' Both sides are parsed with the current culture. Expiry strictly
@@ -75,6 +75,7 @@ Namespace Utility
                                 strErrorResource = "Error_SMime_File"
                             End If
                         Finally
+                            objCName02.Reset()
                             objCName02 = Nothing
                         End Try
                     End If
