@@ -306,9 +306,9 @@ Namespace GUI.Main.AuthRestore
                 Case "DeviceAndServer"
                     Return Library.CResource.GetResource("AuthType_DeviceAndServer")
                 Case "DeviceAndExtServer"
-                    ' This value uses the auth-mode key AuthModeSimple_UserAuthAndExtServer, not
-                    ' an AuthType_ key, so its text changes with that entry.
-                    Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndExtServer")
+                    ' This value uses the auth-mode key AuthModeSimple_DeviceAndExtServer, not an
+                    ' AuthType_ key, so its text changes with that entry.
+                    Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer")
                 Case Else
                     Return ""
             End Select
