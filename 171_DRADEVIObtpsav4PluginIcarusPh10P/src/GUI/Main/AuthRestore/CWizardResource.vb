@@ -293,7 +293,7 @@ Public Class CWizardResource
             Case "DeviceAndServer"
                 Return Library.CResource.GetResource("AuthType_DeviceAndServer", "", "")
             Case "DeviceAndExtServer"
-                Return Library.CResource.GetResource("AuthModeSimple_UserAuthAndExtServer", "", "")
+                Return Library.CResource.GetResource("AuthModeSimple_DeviceAndExtServer", "", "")
             Case Else
                 Return ""
         End Select
