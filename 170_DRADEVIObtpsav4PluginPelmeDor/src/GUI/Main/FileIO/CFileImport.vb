@@ -197,6 +197,7 @@ Namespace GUI.Main.FileIO
             bAuthType = False
             bDeviceConflict = False
             bOptionConflict = False
+            CanUseAuthDevice = True
             Dim result As Boolean
 
             ' CheckData( import file ).
