@@ -161,6 +161,7 @@ Namespace GUI.Main.FileIO
             Me.bAuthType = False
             Me.bDeviceConflict = False
             Me.bOptionConflict = False
+            Me.CanUseAuthDevice = True
             Dim isImport As Boolean
             Dim OpenFileDialog As New OpenFileDialog()
             OpenFileDialog.DefaultExt = CConst.MFP_FILE_EXT
