@@ -152,6 +152,7 @@ Namespace GUI.Main.FileIO
             Me.bAuthType = False
             Me.bDeviceConflict = False
             Me.bOptionConflict = False
+            Me.CanUseAuthDevice = True
 
             Dim OpenFileDlg As New OpenFileDialog()
             OpenFileDlg.DefaultExt = Plugin.IT5Ph33Plugin.Utility.CConst.MFP_FILE_EXT
@@ -258,8 +259,6 @@ Namespace GUI.Main.FileIO
 
                 ' "None" on either side turns off the card and biometric checks below.
                 If _CurrentDeviceImport.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod = "None" Then
-                    ' Unlike the other flags, CanUseAuthDevice is not reset on entry. Once set
-                    ' False, it stays False for this instance across later calls.
                     CanUseAuthDevice = False
                 End If
                 If _CurrentDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod = "None" Then
