@@ -16,7 +16,7 @@ Partial Public Class CLocalFileConctol
         _ExportDevice.FWVersion = _DeviceManagementInfo.FWVersion
         ' The caller's management record is changed too: its firmware version is blanked after
         ' being copied onto the export device, so the container's management info carries an empty
-        ' version.
+        ' version. The caller's gets its own back once the container is built.
         _DeviceManagementInfo.FWVersion = ""
         ' The export holds identity and network fields but none of the four device data sets.
         _ExportDevice.DeviceData = Nothing
@@ -24,6 +24,7 @@ Partial Public Class CLocalFileConctol
         _ExportDevice.DeviceDataVLAN = Nothing
         _ExportDevice.DeviceDataB01VLAN = Nothing
         Dim _CommonBackupContainer As BackupV71.CCommonBackupContainer = BackupV71.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), _ExportDevice)
+        _DeviceManagementInfo.FWVersion = _ExportDevice.FWVersion
         Dim _BackupFileName As String = _FileName
         If BackupV71.CBackupDataFactory.SaveWithCryptoTo(_CommonBackupContainer, _BackupFileName, cryptoKey) = False Then
             Return False
