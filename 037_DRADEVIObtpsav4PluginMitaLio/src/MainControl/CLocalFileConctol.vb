@@ -525,6 +525,7 @@ Namespace MainControl
 
             ' backup ファイルオブジェクトを生成
             Dim collectionBase As v4.BackupV401.CCommonBackupContainer = v4.BackupV401.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), targetDevice)
+            _DeviceManagementInfo.FWVersion = targetDevice.FWVersion
 
             ' ファイルパス
             Dim localFilePath As String = _FileName
