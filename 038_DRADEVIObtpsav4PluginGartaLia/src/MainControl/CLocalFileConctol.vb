@@ -1356,7 +1356,8 @@ Namespace MainControl
             deviceData.FWVersion = _DeviceManagementInfo.FWVersion
             ' This blanks FWVersion on the caller's management info object, not on a copy. It has
             ' to stay after the line above that reads FWVersion into deviceData. The container
-            ' header built below then carries an empty firmware version.
+            ' header built below then carries an empty firmware version; the caller's gets its own
+            ' back once it is built.
             _DeviceManagementInfo.FWVersion = ""
             ' The exported copy keeps only DeviceDataB02. DeviceData and DeviceDataB01 are cleared
             ' on the copy, while the caller's device keeps all three.
@@ -1366,6 +1367,7 @@ Namespace MainControl
 
             Dim _BackupContainer As BackupV42.CCommonBackupContainer
             _BackupContainer = psa.v4.BackupV42.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), deviceData)
+            _DeviceManagementInfo.FWVersion = deviceData.FWVersion
 
             ' No folder is prepended here: _FileName is used as given, unlike the local file path
             ' in WriteToLocalFile.
