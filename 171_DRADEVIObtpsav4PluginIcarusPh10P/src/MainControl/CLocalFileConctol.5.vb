@@ -35,6 +35,7 @@ Namespace MainControl
             'BackupV4 2017.12.01 ins end
 
             Dim _Container As BackupV65.CCommonBackupContainer = BackupV65.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), _Copy)
+            _DeviceManagementInfo.FWVersion = _Copy.FWVersion
             Dim _FName As String = _FileName
             Return BackupV65.CBackupDataFactory.SaveWithCryptoTo(_Container, _FName, cryptoKey)
 
