@@ -1297,8 +1297,8 @@ Public Class CLocalFileConctol
         copyDeviceData.FWVersion = _DeviceManagementInfo.FWVersion
 
         ' This runs after the copy has taken the real FWVersion. The exported device keeps that
-        ' value while the container's management info gets "1", and the caller's info object still
-        ' holds "1" after return.
+        ' value while the container's management info gets "1"; the caller's info object gets its
+        ' own back once the container is built.
         _DeviceManagementInfo.FWVersion = "1"
 
         'バックアップで未使用なので、データを削除している
@@ -1307,6 +1307,7 @@ Public Class CLocalFileConctol
         copyDeviceData.DeviceDataB01 = Nothing
 
         Dim cc As CCommonBackupContainer = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), copyDeviceData)
+        _DeviceManagementInfo.FWVersion = copyDeviceData.FWVersion
         Dim bf As String = _FileName
         Dim bReturn As Boolean = CBackupDataFactory.SaveWithCryptoTo(cc, bf, cryptoKey)
         cc.Dispose()
