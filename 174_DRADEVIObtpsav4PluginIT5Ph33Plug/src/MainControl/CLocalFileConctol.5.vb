@@ -18,13 +18,14 @@ Namespace MainControl
                 .MacAddress = _DeviceManagementInfo.MacAddress
                 .ModelName = _DeviceManagementInfo.ModelName
                 .FWVersion = _DeviceManagementInfo.FWVersion
-                ' FWVersion was read into the copy on the line above. From here on it is blank on
-                ' the caller's management info, so keep this order.
+                ' FWVersion was read into the copy on the line above. Until the container is built it
+                ' is blank on the caller's management info, so keep this order.
                 _DeviceManagementInfo.FWVersion = ""
                 ' Both data sets are cleared on the export copy before the container is built.
                 .DeviceData = Nothing
                 .DeviceDataB01 = Nothing
                 data = BackupV67.CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), exportDevice)
+                _DeviceManagementInfo.FWVersion = .FWVersion
             End With
             Return BackupV67.CBackupDataFactory.SaveWithCryptoTo(data, _FileName, cryptoKey)
         End Function
