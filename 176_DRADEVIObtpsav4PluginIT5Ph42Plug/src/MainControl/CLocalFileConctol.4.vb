@@ -33,7 +33,7 @@ Partial Public Class CLocalFileConctol
 
         ' This clears FWVersion on the caller's management info as well, so the saved management
         ' info carries an empty version and the firmware version travels only on the exported
-        ' device.
+        ' device. The caller's gets its own back once the container is built.
         _DeviceManagementInfo.FWVersion = ""
 
         ' The backup keeps no configuration data, including the VLAN variants.
@@ -44,6 +44,7 @@ Partial Public Class CLocalFileConctol
         exportDevice.DeviceDataB01VLAN = Nothing
 
         Dim exportCon As CCommonBackupContainer = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), exportDevice)
+        _DeviceManagementInfo.FWVersion = exportDevice.FWVersion
 
         Return CBackupDataFactory.SaveWithCryptoTo(exportCon, _FileName, cryptoKey)
     End Function
