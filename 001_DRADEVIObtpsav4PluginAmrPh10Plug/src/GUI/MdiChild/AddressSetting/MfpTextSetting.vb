@@ -334,11 +334,9 @@ Partial Public Class MfpTextSetting
         ' keeps list order, so the same position is selected again afterwards.
         Dim intItemIndex As Integer = lstTitle.SelectedIndices.Item(0)
         With Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
-            ' The number is read back from the second list cell, so the number column must be the
-            ' first visible column after status. The button is enabled only for a non-default
-            ' entry, so the cell ends in a space, not "*". For example, "03 " gives 3, and
-            ' ContentNo is stored as "3" without the leading zero.
-            .ContentNo = CInt(lstTitle.SelectedItems.Item(0).SubItems(1).Text).ToString()
+            ' The number is read from the selected body, whatever the column layout. For example,
+            ' "03" gives 3, and ContentNo is stored as "3" without the leading zero.
+            .ContentNo = CInt(Me.SelectedObject(0).ContentNo).ToString()
         End With
         Me.DispListView()
         lstTitle.SelectedItems.Clear()
