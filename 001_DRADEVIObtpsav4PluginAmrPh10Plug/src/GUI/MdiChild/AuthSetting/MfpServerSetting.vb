@@ -575,11 +575,9 @@ Namespace GUI.MdiChild.AuthSetting
 
             '選択されたデータ
             objServerSetting = m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
-            ' Reads the number back from the second column as GetItemData case 1 wrote it, which
-            ' assumes that column shows ItemNo 1. The button is enabled only for a non-default
-            ' row, whose text ends in a space rather than '*'. So '03 ' gives DefaultServer '3',
-            ' without the leading zero.
-            objServerSetting.DefaultServer = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+            ' Reads the number from the selected server, whatever the column layout. So '03' gives
+            ' DefaultServer '3', without the leading zero.
+            objServerSetting.DefaultServer = CInt(Me.SelectedObject(0).Index).ToString
 
             If objServerSetting.DefaultServer.Equals(objOriginalServerSetting.DefaultServer) Then
                 objServerSetting.DefaultServerModifyFlag = False
