@@ -688,11 +688,9 @@ Public Class MfpServerSetting
         Dim objServerSettingB02 As CServerSetting = m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.ServerSetting
         Dim objServerSetting As CServerSetting = m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
 
-        ' The number column reads "NN" followed by "*" or a space. This button is enabled only for
-        ' a row that is not the default, so the text ends in a space, which CInt accepts: "03 "
-        ' gives 3, and DefaultServer becomes "3". SubItems(1) must be the number column, so the
-        ' first visible column after the status column has to be item number 1.
-        objServerSetting.DefaultServer = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+        ' The number is read from the selected server, whatever the column layout: "03" gives 3,
+        ' and DefaultServer becomes "3".
+        objServerSetting.DefaultServer = CInt(Me.SelectedObject(0).Index).ToString
 
         ' The flag is cleared when the choice matches the original default, so switching back
         ' counts as no change.
