@@ -741,7 +741,7 @@ Namespace GUI.MdiChild.AuthSetting
 
             'デフォルトの現在の値を設定
             '複数行選択されていてもindex０選択のデータをデフォルトに設定
-            objNewServerSetting.DefaultServer = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+            objNewServerSetting.DefaultServer = CInt(Me.SelectedObject(0).Index).ToString
             ' DefaultServerModifyFlag stays True only while the chosen number differs from the
             ' DeviceDataB02 default, so picking the original default again clears it.
             If objNewServerSetting.DefaultServer.Equals(objServerSetting.DefaultServer) Then
