@@ -685,11 +685,9 @@ Public Class MfpServerSetting
         Dim o_data_32_2 As CServerSetting
         Dim o_temp_data_32_2 As CServerSetting = m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.ServerSetting
         o_data_32_2 = m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
-        ' Column 1 holds the zero-padded number plus a marker. This button is enabled only for a
-        ' row that is neither default nor alternate, so the marker is a single space and CInt
-        ' accepts it: "03 " becomes 3 and is stored as "3". This also requires the first visible
-        ' column after status to be the server-number column.
-        o_data_32_2.DefaultServer = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+        ' The number is read from the selected server, whatever the column layout: "03" becomes 3
+        ' and is stored as "3".
+        o_data_32_2.DefaultServer = CInt(Me.SelectedObject(0).Index).ToString
         ' The modify flag is compared against the saved setting, so choosing the saved default
         ' again clears it.
         If o_data_32_2.DefaultServer.Equals( _
@@ -734,7 +732,7 @@ Public Class MfpServerSetting
             Dim o_data_32_2 As CServerSetting
             Dim o_temp_data_32_2 As CServerSetting = m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.ServerSetting
             o_data_32_2 = m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
-            o_data_32_2.AlternativeServerSetting.Detail.AlternativeServerSelect = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+            o_data_32_2.AlternativeServerSetting.Detail.AlternativeServerSelect = CInt(Me.SelectedObject(0).Index).ToString
             If o_data_32_2.AlternativeServerSetting.Detail.AlternativeServerSelect.Equals( _
                 o_temp_data_32_2.AlternativeServerSetting.Detail.AlternativeServerSelect) Then
                 o_data_32_2.AlternateServerModifyFlag = False
