@@ -699,11 +699,9 @@ Public Class MfpServerSetting
         Dim originalServerSetting As CServerSetting = m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.ServerSetting
         Dim serverSetting As CServerSetting = m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
 
-        ' The selected row's second column is taken to be the index text built by GetItemData case
-        ' 1. This button is enabled only for an entry that is neither default nor alternate, so
-        ' the text is two digits plus a space. For example "07 " converts to 7 and is stored as
-        ' "7", the unpadded form DefaultServer uses; a "*" suffix would fail the conversion.
-        serverSetting.DefaultServer = CType(lstTitle.SelectedItems.Item(0).SubItems(1).Text, Integer).ToString
+        ' The number is read from the selected server's Index, whatever the column layout. For
+        ' example "07" converts to 7 and is stored as "7", the unpadded form DefaultServer uses.
+        serverSetting.DefaultServer = CType(Me.SelectedObject(0).Index, Integer).ToString
         ' Choosing the original default again clears the modify flag.
         If serverSetting.DefaultServer.Equals(originalServerSetting.DefaultServer) Then
             serverSetting.DefaultServerModifyFlag = False
@@ -728,7 +726,7 @@ Public Class MfpServerSetting
             Dim originalServerSetting As CServerSetting = m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.ServerSetting
             Dim serverSetting As CServerSetting = m_DeviceInfo.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
 
-            serverSetting.AlternativeServerSetting.Detail.AlternativeServerSelect = CType(lstTitle.SelectedItems.Item(0).SubItems(1).Text, Integer).ToString
+            serverSetting.AlternativeServerSetting.Detail.AlternativeServerSelect = CType(Me.SelectedObject(0).Index, Integer).ToString
 
             ' Choosing the original alternate again clears its modify flag.
             If serverSetting.AlternativeServerSetting.Detail.AlternativeServerSelect.Equals(originalServerSetting.AlternativeServerSetting.Detail.AlternativeServerSelect) Then
