@@ -342,11 +342,9 @@ Public Class MfpTitleSetting
         intIndex = lstTitle.SelectedIndices(0)
 
         With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
-            ' This parses the second column's text back into a number, so that column must be the
-            ' subject number. The button is enabled only for a non-default row, so the text ends
-            ' in a space rather than "*". For example, "03 " becomes 3 and is stored as "3",
-            ' without padding.
-            .SubjectNo = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString()
+            ' The number is taken from the selected subject, whatever the column layout. For
+            ' example, "03" becomes 3 and is stored as "3", without padding.
+            .SubjectNo = CInt(Me.SelectedObject(0).SubjectNo).ToString()
         End With
 
         DispListView()
