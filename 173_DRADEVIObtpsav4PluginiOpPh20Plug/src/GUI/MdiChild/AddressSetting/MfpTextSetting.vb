@@ -373,13 +373,13 @@ Public Class MfpTextSetting
         ' The row position is taken before DispListView clears the items. Rows are rebuilt in the
         ' same order, so the same position reselects the same setting.
         Dim intIndex As Integer = lstTitle.SelectedIndices(0)
-        ' The number is read from the displayed text. For example, "03 " becomes "3", which drops
+        ' The number is read from the selected body. For example, "03" becomes "3", which drops
         ' the leading zero.
         With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
 
             '090911 本文二桁対応 IF接続造り直し
             '091104 先頭0削除
-            .ContentNo = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+            .ContentNo = CInt(Me.SelectedObject(0).ContentNo).ToString
         End With
 
         'Modify 2007/07/31
