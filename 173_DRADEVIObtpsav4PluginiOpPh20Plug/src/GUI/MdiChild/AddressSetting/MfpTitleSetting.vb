@@ -371,10 +371,9 @@ Public Class MfpTitleSetting
         Dim objUserSetting As DataObjectV34.Device.AdminSetting.Permanent.Parameter.CEMailDefault
         objUserSetting = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.ScanDefault.SendDetailMode.Email
 
-        ' This relies on sub-item 1 showing the number column. The button is only enabled for a
-        ' non-default row, so the text ends in a space rather than "*", and "03 " becomes 3,
-        ' stored as "3".
-        objUserSetting.SubjectNo = CInt(lstTitle.SelectedItems(0).SubItems(1).Text).ToString
+        ' The number is taken from the selected subject, whatever the column layout: "03"
+        ' becomes 3, stored as "3".
+        objUserSetting.SubjectNo = CInt(Me.SelectedObject(0).SubjectNo).ToString
         objUserSetting = Nothing
 
         '再表示
