@@ -1349,7 +1349,7 @@ Public Class CLocalFileConctol
         device.ModelName = _DeviceManagementInfo.ModelName
         device.FWVersion = _DeviceManagementInfo.FWVersion
         ' FWVersion is kept in the device copy but blanked in the management info that is
-        ' converted for the container.
+        ' converted for the container; the caller's gets its own back once the container is built.
         _DeviceManagementInfo.FWVersion = ""
         'バージョン情報を削除した
         device.DeviceData = Nothing
@@ -1359,6 +1359,7 @@ Public Class CLocalFileConctol
 
         Dim container As CCommonBackupContainer
         container = CBackupDataFactory.CreateBackupContainer(CConvertUtil.ConvertDeviceManagementInfo(_DeviceManagementInfo), device)
+        _DeviceManagementInfo.FWVersion = device.FWVersion
         Dim savePath As String = _FileName
         Dim result As Boolean = CBackupDataFactory.SaveWithCryptoTo(container, savePath, cryptoKey)
 
