@@ -416,6 +416,8 @@ Public Class MfpUserSettingVLAN
             End If
         End With
 
+        objFUserEdit.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -1609,7 +1611,7 @@ Public Class MfpUserSettingVLAN
                     End If
 
                     '次に空き行がある場所を指定
-                    intObjectPasteIndex = intInsertIndex + 1
+                    If intInsertIndex >= 0 Then intObjectPasteIndex = intInsertIndex + 1
                 End With
 
             Next
@@ -1753,14 +1755,14 @@ Public Class MfpUserSettingVLAN
                         ' with the same name all get the first match.
                         strCardId = arrCardId.Item(hashName.IndexOf(objAuthUserInfo.AuthUserSetting.UserName))
                         strCardType = arrCardType.Item(hashName.IndexOf(objAuthUserInfo.AuthUserSetting.UserName))
-                        ' A user is changed only if the read card ID differs from the original
-                        ' one. The user is marked Edited only if it then differs from its
-                        ' original.
-                        If Not strCardId.Equals(objOriginalinfo.UserAuthData.AuthData) Then
+                        ' A user is changed if it has no original or the read card ID differs
+                        ' from the original one. A user with an original is marked Edited only
+                        ' if it then differs from that original.
+                        If objOriginalinfo Is Nothing OrElse Not strCardId.Equals(objOriginalinfo.UserAuthData.AuthData) Then
                             objAuthUserInfo.UserAuthData.AuthData = strCardId
                             objAuthUserInfo.UserAuthData.CardType = strCardType
                             objAuthUserInfo.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02VLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
-                            If Not GetOriginalInfo(GetObjectIndex(objListItem)).Equals(objAuthUserInfo) Then
+                            If objOriginalinfo IsNot Nothing AndAlso Not objOriginalinfo.Equals(objAuthUserInfo) Then
                                 objAuthUserInfo.EditFlag = EEditFlag.Edited
                             End If
                             GetObject(GetObjectIndex(objListItem)) = objAuthUserInfo
