@@ -618,106 +618,106 @@ Public Class MfpCounterInfo
     Private Function SetPaperType(ByVal sPaperType As String) As String
 
         ' CustomPaperN returns the name of TrayList(N - 1). For example, CustomPaper3 gives
-        ' TrayList(2).Name. TrayList must hold at least N entries for a paper type of CustomPaper
-        ' N to be looked up.
+        ' TrayList(2).Name. Without that tray, or with an empty name, its own resource label is
+        ' returned.
         Select Case sPaperType
             Case "CustomPaper1"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 0 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper1", "", "")
             Case "CustomPaper2"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 1 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper2", "", "")
             Case "CustomPaper3"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 2 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper3", "", "")
             Case "CustomPaper4"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 3 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper4", "", "")
             Case "CustomPaper5"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 4 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper5", "", "")
             Case "CustomPaper6"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 5 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper6", "", "")
             Case "CustomPaper7"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 6 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper7", "", "")
             Case "CustomPaper8"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 7 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper8", "", "")
             Case "CustomPaper9"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 8 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper9", "", "")
             Case "CustomPaper10"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 9 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper10", "", "")
             Case "CustomPaper11"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 10 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper11", "", "")
             Case "CustomPaper12"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 11 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper12", "", "")
             Case "CustomPaper13"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 12 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper13", "", "")
             Case "CustomPaper14"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 13 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper14", "", "")
             Case "CustomPaper15"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 14 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper15", "", "")
             Case "CustomPaper16"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 15 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper16", "", "")
             Case "CustomPaper17"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 16 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper17", "", "")
             Case "CustomPaper18"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 17 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper18", "", "")
             Case "CustomPaper19"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 18 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper19", "", "")
             Case "CustomPaper20"
-                If Not sPaperType Is Nothing AndAlso sPaperType.Length > 0 Then
+                If Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 19 AndAlso Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name <> "" Then
                     Return Me.m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name
                 End If
                 Return CResource.GetResource("Message_Counter_PaperType_CustomPaper20", "", "")
