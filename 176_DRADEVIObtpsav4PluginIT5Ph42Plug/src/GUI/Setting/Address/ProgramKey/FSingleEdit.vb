@@ -506,13 +506,14 @@ Public Class FSingleEdit
                 _strFaxNo = myEditProgramKey.SendConfiguration.AddressInfo.FaxMode.PhoneNumber
             End If
 
-            Dim _FF As New FFaxNoInputTwice(_strFaxNo, myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
-            ' Cancelling the second entry leaves the dialog open with DialogResult unchanged, so
-            ' the key is not accepted.
-            If _FF.ShowDialog = Windows.Forms.DialogResult.Cancel Then
-                '処理終了する　（OK押下無効）
-                Exit Sub
-            End If
+            Using _FF As New FFaxNoInputTwice(_strFaxNo, myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
+                ' Cancelling the second entry leaves the dialog open with DialogResult unchanged, so
+                ' the key is not accepted.
+                If _FF.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                    '処理終了する　（OK押下無効）
+                    Exit Sub
+                End If
+            End Using
         End If
         'イベント発生元（上位フォーム）へのOKを通知
         DialogResult = Windows.Forms.DialogResult.OK
