@@ -243,6 +243,7 @@ Public Class UCtlSelectDial
             mySelectAbbrNo = objSelectList.SelectedID
             Call DispData()
         End If
+        objSelectList.Dispose()
     End Sub
 
 End Class
