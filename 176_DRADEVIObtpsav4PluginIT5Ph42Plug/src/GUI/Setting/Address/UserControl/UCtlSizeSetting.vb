@@ -38,6 +38,7 @@ Public Class UCtlSizeSetting
     End Property
 
     Public Sub SetData(ByVal strMilli As String)
+        RemoveHandlerProcess()
         Dim intMicroMeter As Integer
         ' Non-numeric input and a failed conversion both load 0.
         If IsNumeric(strMilli) Then
