@@ -199,7 +199,7 @@ Public Class FList
             ' No sorter is set, so rows stay in list order and _DefaultIndex still points at the
             ' default row.
             .ListViewItemSorter = Nothing
-            If Not myParameterInfo.FDeviceView.GetTemplate.TrackTemplateList Is Nothing Then
+            If Not myParameterInfo.FDeviceView.GetTemplate.AuthSettingTemplateList Is Nothing Then
                 For Each objTemplate As CAuthSettingTemplate In Me.myParameterInfo.FDeviceView.GetTemplate.AuthSettingTemplateList
                     If IsView(objTemplate, myVLANDetail) Then
                         ' Numbering counts shown rows only, and the default gets a trailing "*".
