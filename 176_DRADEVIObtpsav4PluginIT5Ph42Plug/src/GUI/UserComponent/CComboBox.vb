@@ -49,10 +49,10 @@ Namespace GUI.UserComponent
                 strMessage = CResource.GetResource("ToolTipDefault_ComboBox", "", "")
 
                 Dim itemName As String = CTitle.GetItemName(objLabelTitle.Text)
-                ' A trailing colon triggers the removal, but every colon in the name is then
-                ' removed, e.g. "Mode:" becomes "Mode".
+                ' A trailing colon is removed from the name,
+                ' e.g. "Mode:" becomes "Mode".
                 If itemName.EndsWith(":") Then
-                    itemName = itemName.Replace(":", "")
+                    itemName = itemName.Substring(0, itemName.Length - 1)
                 End If
                 Call CTitle.DispToolTip(objComboBox, objToolTip, itemName, strMessage)
 #If Not IOPPH20PLUGIN AndAlso Not IOPPH10PLUGIN AndAlso Not ICARUSPH10PLUGIN AndAlso Not AMRPH10PLUGIN AndAlso Not IT5PH33PLUGIN AndAlso Not GSMIOPPH10PLUGIN AndAlso Not MITALIOPLUGIN AndAlso Not PELMEDOR Then
