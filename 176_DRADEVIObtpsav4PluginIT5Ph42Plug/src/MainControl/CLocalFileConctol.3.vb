@@ -345,7 +345,7 @@ Partial Public Class CLocalFileConctol
             ' a Public owner. Other settings, such as SMB encryption, fall back to the new
             ' object's defaults. RemoveAt plus Add leaves Count unchanged, so the fixed loop bound
             ' stays in range, and the new box ends up at the end of the list.
-            For i As Integer = 0 To _Device.DeviceData.DeviceBox.UserBoxList.Count - 1
+            For i As Integer = _Device.DeviceData.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                 Dim b As DataObjectV613.Device.Box.CBoxInfo = _Device.DeviceData.DeviceBox.UserBoxList(i)
 
                 If publicboxnames.ContainsKey(b.ComInf.BoxName) Then
@@ -716,7 +716,7 @@ Partial Public Class CLocalFileConctol
 
             Next
 
-            For i As Integer = 0 To _Device.DeviceData.DeviceBox.UserBoxList.Count - 1
+            For i As Integer = _Device.DeviceData.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                 Dim b As DataObjectV613.Device.Box.CBoxInfo = _Device.DeviceData.DeviceBox.UserBoxList(i)
 
                 If publicboxnames_vlan.ContainsKey(b.ComInf.BoxName) Then
