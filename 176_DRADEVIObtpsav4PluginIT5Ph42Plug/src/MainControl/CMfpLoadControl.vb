@@ -296,11 +296,14 @@ Namespace MainControl
                     End If
                 End If
             Catch ex As Exception
-
+                m_LoadResult = False
+                If m_Reload = False Then
+                    Dim mbEx As New CMessageBox(m_IT5Ph42Plugin.MessageBoxTitle)
+                    mbEx.ShowErrorMsg(m_Parent, "Message_LoadError", "")
+                End If
             Finally
-                ' The sequence is released and a collection forced on every outcome. Because
-                ' exceptions are swallowed, m_LoadResult keeps its last value, which is False
-                ' unless it was set earlier.
+                ' The sequence is released and a collection forced on every outcome. An
+                ' exception sets m_LoadResult to False.
                 mfpLoad = Nothing
                 GC.Collect()
 
@@ -323,9 +326,12 @@ Namespace MainControl
 #End Region
         Private Function chkwsdl() As Boolean
             Dim filenames() As System.Reflection.MemberInfo
-            filenames = GetType(Define.Schema.Constant.Parameter.SDKWSDLFileName).GetMembers(Reflection.BindingFlags.Public)
+            filenames = GetType(Define.Schema.Constant.Parameter.SDKWSDLFileName).GetMembers(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
             Dim wsdlfiles() As String
             wsdlfiles = System.IO.Directory.GetFiles(m_DataFolderPath & "Define\IT5Ph42Plugin\WSDL")
+            For j As Integer = 0 To wsdlfiles.Length - 1
+                wsdlfiles(j) = System.IO.Path.GetFileNameWithoutExtension(wsdlfiles(j))
+            Next
             Dim int As Integer = 0
             For Each file In filenames
                 int = Array.IndexOf(wsdlfiles, file.Name)
@@ -333,7 +339,7 @@ Namespace MainControl
                     Exit For
                 End If
             Next
-            If int > 0 Then
+            If int >= 0 Then
                 chkwsdl = True
             Else
                 chkwsdl = False
