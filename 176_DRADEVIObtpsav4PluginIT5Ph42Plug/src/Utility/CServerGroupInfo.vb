@@ -68,7 +68,7 @@ Public Class CServerGroupInfo
         Dim aryServerSelect As New Specialized.StringCollection
         ' Only servers flagged NO_EDIT, EDITED or ADDED are offered. Any other flag keeps a server
         ' out of the choices.
-        For Each objAuthServerInfo As DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
+        For Each objAuthServerInfo As DataObjectV613.Device.UserAuth.Parameter.CAuthenticationServerInfo In objDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
             Select Case objAuthServerInfo.EditFlag
                 Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                     Call aryServerSelect.Add(objAuthServerInfo.Index())
