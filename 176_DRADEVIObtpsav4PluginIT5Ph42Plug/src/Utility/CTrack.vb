@@ -236,10 +236,10 @@ Namespace Utility
                     intTmp = CInt(objAuthentication.AuthCapability.MaxEntry) - intAssignedUser
                 End If
 
-                ' This runs after the branches above, so it also applies when tracking is "None"
-                ' and takes the result below zero. With both modes on: 1000 MaxEntry - 300
+                ' This runs after the branches above and is skipped when tracking is "None". With
+                ' both modes on: 1000 MaxEntry - 300
                 ' assigned - 100 allocated = 600.
-                If .AuthMode.AuthType.Equals("DeviceAndExtServer") Then
+                If .AuthMode.AuthType.Equals("DeviceAndExtServer") AndAlso .TrackMode.TrackType <> "None" Then
                     intTmp = intTmp - CInt(.AuthMode.ExtServerAllocation)
                 End If
             End With
@@ -409,13 +409,13 @@ Namespace Utility
 
         Public Shared Function PasswordAgreementOk(ByVal _Password As String, ByVal sMinPasswordLength As String) As Boolean
             Dim minLength As Integer
-            ' A non-numeric or empty minimum length leaves minLength at 0. Only the null check and
-            ' the repeated-character check then apply.
+            ' A non-numeric or empty minimum length leaves minLength at 0. Only the null, empty and
+            ' repeated-character checks then apply.
             Integer.TryParse(sMinPasswordLength, minLength)
             If _Password Is Nothing Then
                 Return False
             End If
-            If _Password.Length < minLength Then
+            If _Password.Length = 0 OrElse _Password.Length < minLength Then
                 Return False
             End If
             ' Rejects a password made of one repeated character: "1111" fails, while "1112"
