@@ -931,7 +931,7 @@ Namespace Utility
             Dim intMinPasswordLength As Integer
             ' If the minimum length is not a number, it parses as 0 and no length limit applies.
             Int32.TryParse(sMinPasswordLength, intMinPasswordLength)
-            If _Password Is Nothing Then Return False
+            If String.IsNullOrEmpty(_Password) Then Return False
             If _Password.Length < intMinPasswordLength Then Return False
 
             ' A password made of one repeated character fails, e.g. "aaaaaaaa". With a minimum of
