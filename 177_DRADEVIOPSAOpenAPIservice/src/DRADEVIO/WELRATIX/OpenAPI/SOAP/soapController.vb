@@ -186,7 +186,7 @@ Public Class SoapController
         Dim SoapAction As String = SoapActionHeader & m_OpenAPIPath & "#" & SoapActionMethod
         Dim strUrl As String
         If Not UseProxy Then
-            strUrl = "/" & m_OpenAPIPath
+            strUrl = m_OpenAPIPath
         Else
             strUrl = m_URL
         End If
@@ -210,7 +210,7 @@ Public Class SoapController
         Dim SoapAction As String = SoapActionHeader & m_OpenAPIPath & "#" & SoapActionMethod
         Dim strUrl As String
         If Not UseProxy Then
-            strUrl = "/" & m_OpenAPIPath
+            strUrl = m_OpenAPIPath
         Else
             strUrl = m_URL
         End If
@@ -414,7 +414,8 @@ Public Class SoapController
                 End Select
             ElseIf ex.Status = System.Net.WebExceptionStatus.TrustFailure Then
                 LastErrorCode = ErrorCode.HttpTrustFailure
-
+            ElseIf ex.Status = System.Net.WebExceptionStatus.Timeout Then
+                LastErrorCode = ErrorCode.HttpTimeOutError
             ElseIf ex.Status = System.Net.WebExceptionStatus.ConnectFailure Then
                 LastErrorCode = ErrorCode.ConnectFailure
             ElseIf ex.Status = System.Net.WebExceptionStatus.NameResolutionFailure Then
@@ -473,11 +474,7 @@ Public Class SoapController
             Do
                 strMessage = insReader.ReadLine
             Loop Until strMessage = ""
-            Dim strBody As String = ""
-            Do
-                strMessage = insReader.ReadLine()
-                strBody = strBody & strMessage
-            Loop Until strMessage = ""
+            Dim strBody As String = insReader.ReadToEnd()
 
             getWebResponseBySocket = strBody
         End If
@@ -517,11 +514,7 @@ Public Class SoapController
             Do
                 strMessage = insReader.ReadLine
             Loop Until strMessage = ""
-            Dim strBody As String = ""
-            Do
-                strMessage = insReader.ReadLine()
-                strBody = strBody & strMessage
-            Loop Until strMessage = ""
+            Dim strBody As String = insReader.ReadToEnd()
 
             getWebResponseBySocketDebug = strBody
         End If
