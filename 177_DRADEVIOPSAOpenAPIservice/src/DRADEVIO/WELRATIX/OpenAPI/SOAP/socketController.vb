@@ -21,11 +21,16 @@ Public Class SocketController
             For Each address As IPAddress In hostEntry.AddressList
                 Dim ipe As New IPEndPoint(address, port)
                 Dim tempSocket As New Socket(ipe.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
-                tempSocket.Connect(ipe)
+                Try
+                    tempSocket.Connect(ipe)
+                Catch connectEx As SocketException
+                    Console.WriteLine("Message : " + connectEx.Message)
+                End Try
                 If tempSocket.Connected Then
                     mySocket = tempSocket
                     Exit For
                 End If
+                tempSocket.Close()
             Next
         Catch ex As SocketException
             Console.WriteLine("SocketException caught!!!")
@@ -41,38 +46,24 @@ Public Class SocketController
 
     End Function
 
-    Public Shared Function socketSendRecieve(ByVal server As String, ByVal port As Integer, ByVal sendBytes As Byte()) As String
+    Private Shared Function receiveString(ByVal mySocket As Socket, ByVal recvBuffer As Byte()) As String
         Dim bytesRecd As Int32
-        Dim recvBuffer(2048) As Byte
-        Dim strRet As String = Nothing
-
-        Dim mySocket As Socket = connectSocket(server, port)
-
-        If mySocket Is Nothing Then
-            Return Nothing
-        End If
-
-        mySocket.Send(sendBytes, sendBytes.Length, SocketFlags.None)
+        Dim strRet As String = ""
 
         Dim utf8 As System.Text.Encoding = System.Text.Encoding.UTF8
+        Dim decoder As System.Text.Decoder = utf8.GetDecoder()
+        Dim chars(utf8.GetMaxCharCount(recvBuffer.Length)) As Char
 
-        bytesRecd = mySocket.Receive(recvBuffer, recvBuffer.Length, SocketFlags.None)
-        strRet = utf8.GetString(recvBuffer, 0, bytesRecd)
-
-        While (bytesRecd > 0)
+        Do
             bytesRecd = mySocket.Receive(recvBuffer, recvBuffer.Length, SocketFlags.None)
-            strRet = strRet + utf8.GetString(recvBuffer, 0, bytesRecd)
-        End While
+            strRet = strRet + New String(chars, 0, decoder.GetChars(recvBuffer, 0, bytesRecd, chars, 0, bytesRecd = 0))
+        Loop While (bytesRecd > 0)
 
         Return strRet
     End Function
 
-    Public Shared Function socketSendRecieve(ByVal server As String, ByVal port As Integer, ByVal sendBytes1 As Byte(), ByVal sendBytes2 As Byte()) As String
-        Dim bytesRecd As Int32
-        Dim recvBuffer(255) As Byte
-        Dim strRet As String = Nothing
-
-        Dim utf8 As System.Text.Encoding = System.Text.Encoding.UTF8
+    Public Shared Function socketSendRecieve(ByVal server As String, ByVal port As Integer, ByVal sendBytes As Byte()) As String
+        Dim recvBuffer(2048) As Byte
 
         Dim mySocket As Socket = connectSocket(server, port)
 
@@ -80,19 +71,33 @@ Public Class SocketController
             Return Nothing
         End If
 
-        mySocket.Send(sendBytes1, sendBytes1.Length, SocketFlags.None)
-        System.Threading.Thread.Sleep(200)
-        mySocket.Send(sendBytes2, sendBytes2.Length, SocketFlags.None)
+        Try
+            mySocket.Send(sendBytes, sendBytes.Length, SocketFlags.None)
 
-        bytesRecd = mySocket.Receive(recvBuffer, recvBuffer.Length, SocketFlags.None)
-        strRet = utf8.GetString(recvBuffer, 0, bytesRecd)
+            Return receiveString(mySocket, recvBuffer)
+        Finally
+            mySocket.Close()
+        End Try
+    End Function
 
-        While (bytesRecd > 0)
-            bytesRecd = mySocket.Receive(recvBuffer, recvBuffer.Length, SocketFlags.None)
-            strRet = strRet + utf8.GetString(recvBuffer, 0, bytesRecd)
-        End While
+    Public Shared Function socketSendRecieve(ByVal server As String, ByVal port As Integer, ByVal sendBytes1 As Byte(), ByVal sendBytes2 As Byte()) As String
+        Dim recvBuffer(255) As Byte
 
-        Return strRet
+        Dim mySocket As Socket = connectSocket(server, port)
+
+        If mySocket Is Nothing Then
+            Return Nothing
+        End If
+
+        Try
+            mySocket.Send(sendBytes1, sendBytes1.Length, SocketFlags.None)
+            System.Threading.Thread.Sleep(200)
+            mySocket.Send(sendBytes2, sendBytes2.Length, SocketFlags.None)
+
+            Return receiveString(mySocket, recvBuffer)
+        Finally
+            mySocket.Close()
+        End Try
     End Function
 
 
