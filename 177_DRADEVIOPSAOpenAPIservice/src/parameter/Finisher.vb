@@ -251,7 +251,7 @@ Public Class CFinisherSupportFunction
 	Public ZFold As Boolean
 
 	' Zigzag Fold
-	<System.Xml.Serialization.XmlElement(ElementName:="ZigzagFoｌd", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)> _
+	<System.Xml.Serialization.XmlElement(ElementName:="ZigzagFold", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)> _
 	Public ZigzagFoｌd As Boolean
 
 	' Letter Fold
