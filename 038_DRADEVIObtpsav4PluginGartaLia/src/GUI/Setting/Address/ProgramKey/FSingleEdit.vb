@@ -475,12 +475,13 @@ Namespace GUI.Setting.Address.ProgramKey
                 End If
 
                 '■ファクス二度入力画面呼び出し
-                Dim FaxTwiceForm As New FFaxNoInputTwice(faxNo, Me.myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
-                ' Cancelling the second entry returns without closing, so the user can correct the
-                ' number and press OK again.
-                If FaxTwiceForm.ShowDialog() = DialogResult.Cancel Then
-                    Return
-                End If
+                Using FaxTwiceForm As New FFaxNoInputTwice(faxNo, Me.myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
+                    ' Cancelling the second entry returns without closing, so the user can correct the
+                    ' number and press OK again.
+                    If FaxTwiceForm.ShowDialog() = DialogResult.Cancel Then
+                        Return
+                    End If
+                End Using
             End If
 
             '入力エラーなし
