@@ -343,12 +343,13 @@ Namespace GUI.Setting.Address.ProgramKey
                     Else
                         strFaxNo = myEditProgramKey.SendConfiguration.AddressInfo.FaxMode.PhoneNumber
                     End If
-                    Dim frmFaxInput2 As New UserControl.FFaxNoInputTwice(strFaxNo, myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
-                    ' Cancel in the second fax-number dialog returns without setting DialogResult,
-                    ' so this dialog stays open.
-                    If frmFaxInput2.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-                        Exit Sub
-                    End If
+                    Using frmFaxInput2 As New UserControl.FFaxNoInputTwice(strFaxNo, myParameterInfo, "/data/ABU2_addressEdit.html#Two ")
+                        ' Cancel in the second fax-number dialog returns without setting DialogResult,
+                        ' so this dialog stays open.
+                        If frmFaxInput2.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
+                            Exit Sub
+                        End If
+                    End Using
                 End If
 
                 ' Setting DialogResult closes the modal dialog with OK.
