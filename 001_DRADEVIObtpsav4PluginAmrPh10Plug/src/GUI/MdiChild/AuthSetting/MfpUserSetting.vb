@@ -390,6 +390,7 @@ Public Class MfpUserSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+        FEdit.Dispose()
 
     End Sub
 
@@ -1162,7 +1163,7 @@ Public Class MfpUserSetting
                 m_DeviceInfo.DeviceData.Authentication.UserCollection.Item(intLastItemCount).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
             End If
 
-            intFirstItemIndex = intSetIndex + 1
+            If intSetIndex >= 0 Then intFirstItemIndex = intSetIndex + 1
         Next
         '表示
         DispListView()
