@@ -1623,8 +1623,8 @@ Namespace GUI.MdiChild.AuthSetting
                     If Not blnIsValid Then .Item(intCollectObjectIndex).EditFlag = CEnumDefine.EEditFlag.Err_Entry
                 End With
 
-                ' After an append intStartIndex is -1, so the next search starts again at row 0.
-                intSetIndex = intStartIndex + 1
+                ' After an append the start is kept, since no empty row remains from there on.
+                If intStartIndex >= 0 Then intSetIndex = intStartIndex + 1
             Next
 
             ' The list is rebuilt from the collection and then the original selection is restored
