@@ -1440,9 +1440,9 @@ Namespace GUI.MdiChild.AuthSetting
 
                 End With
 
-                ' The next search starts after the slot just used. After an append,
-                ' intCollectIndex is -1, so the search starts again at row 0.
-                intBaseIndex = intCollectIndex + 1
+                ' The next search starts after the slot just used. After an append the
+                ' start is kept, since no empty row remains from there on.
+                If intCollectIndex >= 0 Then intBaseIndex = intCollectIndex + 1
             Next intIndex
 
             'コピーしたオブジェクトを選択状態にする
