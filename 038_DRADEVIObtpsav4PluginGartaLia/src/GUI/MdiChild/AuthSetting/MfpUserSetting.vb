@@ -1353,7 +1353,7 @@ Public Class MfpUserSetting
                     .Item(myPasteLine).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
-            strListIndex = myPasteIndex + 1
+            If myPasteIndex >= 0 Then strListIndex = myPasteIndex + 1
         Next intLine
 
         DispListView()
