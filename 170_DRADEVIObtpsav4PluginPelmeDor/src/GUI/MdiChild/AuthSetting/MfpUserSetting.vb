@@ -1334,7 +1334,7 @@ Partial Public Class MfpUserSetting
                     .Item(intAddIndex).EditFlag = Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
-            intTargetObjectIndex = intSearchIndex + 1
+            If intSearchIndex >= 0 Then intTargetObjectIndex = intSearchIndex + 1
         Next
         DispListView()
         ' DispListView rebuilt every row, so the selection saved before pasting is restored here
