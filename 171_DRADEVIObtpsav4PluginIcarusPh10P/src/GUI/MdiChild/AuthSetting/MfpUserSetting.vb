@@ -1939,9 +1939,9 @@ Namespace GUI.MdiChild.AuthSetting
 
                 End With
 
-                ' After an append the index goes from -1 to 0, so the next search starts again at
-                ' the first row.
-                intUpdateIndex = intUpdateIndex + 1
+                ' After an append no empty row remains from the start on, so the next search
+                ' starts past the last row.
+                intUpdateIndex = If(intUpdateIndex < 0, lstUser.Items.Count, intUpdateIndex + 1)
 
             Next
 
