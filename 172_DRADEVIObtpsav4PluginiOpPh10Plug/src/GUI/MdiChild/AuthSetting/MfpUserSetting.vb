@@ -1596,9 +1596,9 @@ Public Class MfpUserSetting
 
             End With
 
-            ' The next search starts one row after the slot just filled. After an append
-            ' intNewObjectIndex is -1, so the next search starts again from row 0.
-            intListViewIndex = intNewObjectIndex + 1
+            ' The next search starts one row after the slot just filled. After an append the
+            ' start is kept, since no empty row remains from there on.
+            If intNewObjectIndex >= 0 Then intListViewIndex = intNewObjectIndex + 1
 
         Next intTargetIndex
 
