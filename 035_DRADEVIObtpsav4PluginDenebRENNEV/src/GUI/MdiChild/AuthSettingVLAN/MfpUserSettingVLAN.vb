@@ -1615,10 +1615,10 @@ Public Class MfpUserSettingVLAN
                     Me.m_DeviceInfo.DeviceDataVLAN.Authentication.TrackCollection, False, strAddAddressBook, Me.m_DeviceInfo.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) Then
                     .Item(intResetIndex).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
-                ' After an append the search index is -1, so the next search restarts from row 0.
+                ' After an append the start is kept, since no empty row remains from there on.
                 ' The list view is not redrawn inside this loop, so appended users are never
                 ' candidates for overwriting.
-                intFirstListIndex = intPasteObjectIndex + 1
+                If intPasteObjectIndex >= 0 Then intFirstListIndex = intPasteObjectIndex + 1
             End With
 
         Next
@@ -1770,15 +1770,15 @@ Public Class MfpUserSettingVLAN
             NewCardID = CardIDList(UserNameList.IndexOf(Info.AuthUserSetting.UserName))
             NewCardType = CardTypeList(UserNameList.IndexOf(Info.AuthUserSetting.UserName))
             ' The new card ID is compared with the device's original data, not the working copy.
-            ' The card ID, type and auth method are written only when they differ from the
-            ' original.
-            If Not NewCardID.Equals(OldInfo.UserAuthData.AuthData) Then
+            ' The card ID, type and auth method are written when there is no original or they
+            ' differ from it.
+            If OldInfo Is Nothing OrElse Not NewCardID.Equals(OldInfo.UserAuthData.AuthData) Then
                 Info.UserAuthData.AuthData = NewCardID
                 Info.UserAuthData.CardType = NewCardType
                 Info.UserAuthData.DeviceAuthMethod = m_DeviceInfo.DeviceDataB02VLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
 
                 ' Modified is set only if the whole user now differs from its original.
-                If Not GetOriginalInfo(GetObjectIndex(itm)).Equals(Info) Then
+                If OldInfo IsNot Nothing AndAlso Not OldInfo.Equals(Info) Then
                     Info.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
                 Me.GetObject(GetObjectIndex(itm)) = Info
