@@ -547,104 +547,104 @@ Public Class MfpCounterInfo
         Select Case sPaperType
 
             Case _PaperType1
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 0 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(0).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper1", "", "")
                 End If
                 ' CustomPaperN reads the tray at zero-based index N - 1. For example, CustomPaper1
                 ' uses TrayList.Item(0) and CustomPaper12 uses TrayList.Item(11).
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(0).Name
             Case _PaperType2
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 1 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(1).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper2", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(1).Name
             Case _PaperType3
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 2 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(2).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper3", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(2).Name
             Case _PaperType4
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 3 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(3).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper4", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(3).Name
             Case _PaperType5
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 4 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(4).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper5", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(4).Name
             Case _PaperType6
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 5 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(5).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper6", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(5).Name
             Case _PaperType7
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 6 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(6).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper7", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(6).Name
             Case _PaperType8
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 7 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(7).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper8", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(7).Name
             Case _PaperType9
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 8 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(8).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper9", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(8).Name
             Case _PaperType10
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 9 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(9).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper10", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(9).Name
             Case _PaperType11
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 10 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(10).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper11", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(10).Name
             Case _PaperType12
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 11 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(11).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper12", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(11).Name
             Case _PaperType13
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 12 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(12).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper13", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(12).Name
             Case _PaperType14
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 13 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(13).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper14", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(13).Name
             Case _PaperType15
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 14 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(14).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper15", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(14).Name
             Case _PaperType16
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 15 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(15).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper16", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(15).Name
             Case _PaperType17
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 16 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(16).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper17", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(16).Name
             Case _PaperType18
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 17 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(17).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper18", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(17).Name
             Case _PaperType19
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 18 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(18).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper19", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(18).Name
             Case _PaperType20
-                If ((sPaperType Is Nothing) OrElse (Len(sPaperType) <= 0)) Then
+                If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count <= 19 OrElse m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(19).Name = "" Then
                     Return MfpLibrary.CResource.GetResource("Message_Counter_PaperType_CustomPaper20", "", "")
                 End If
                 Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Item(19).Name
