@@ -562,125 +562,123 @@ Public Class MfpCounterInfo
 		' "Message_Counter_PaperType." followed by the code.
 		Select Case (sPaperType)
 			Case "CustomPaper1"
-				' sPaperType equals the Case label inside this branch, so it is never Nothing here
-				' and the tray name is returned. CustomPaperN reads TrayList(N - 1); for example,
-				' CustomPaper3 reads TrayList(2). TrayList must therefore hold at least N entries
-				' whenever the device reports CustomPaperN.
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				' CustomPaperN reads TrayList(N - 1); for example, CustomPaper3 reads TrayList(2).
+				' Without that tray, or with an empty name, its own resource label is returned.
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 0 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(0).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper1", "", "")
 				End If
 			Case "CustomPaper2"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 1 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(1).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper2", "", "")
 				End If
 			Case "CustomPaper3"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 2 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(2).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper3", "", "")
 				End If
 			Case "CustomPaper4"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 3 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(3).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper4", "", "")
 				End If
 			Case "CustomPaper5"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 4 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(4).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper5", "", "")
 				End If
 			Case "CustomPaper6"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 5 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(5).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper6", "", "")
 				End If
 			Case "CustomPaper7"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 6 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(6).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper7", "", "")
 				End If
 			Case "CustomPaper8"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 7 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(7).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper8", "", "")
 				End If
 			Case "CustomPaper9"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 8 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(8).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper9", "", "")
 				End If
 			Case "CustomPaper10"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 9 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(9).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper10", "", "")
 				End If
 			Case "CustomPaper11"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 10 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(10).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper11", "", "")
 				End If
 			Case "CustomPaper12"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 11 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(11).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper12", "", "")
 				End If
 			Case "CustomPaper13"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 12 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(12).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper13", "", "")
 				End If
 			Case "CustomPaper14"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 13 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(13).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper14", "", "")
 				End If
 			Case "CustomPaper15"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 14 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(14).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper15", "", "")
 				End If
 			Case "CustomPaper16"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 15 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(15).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper16", "", "")
 				End If
 			Case "CustomPaper17"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 16 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(16).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper17", "", "")
 				End If
 			Case "CustomPaper18"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 17 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(17).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper18", "", "")
 				End If
 			Case "CustomPaper19"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 18 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(18).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper19", "", "")
 				End If
 			Case "CustomPaper20"
-				If Not sPaperType Is Nothing OrElse sPaperType.Length > 0 Then
+				If m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList.Count > 19 AndAlso m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name <> "" Then
 					Return m_DeviceInfo.DeviceData.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.InputUnit.TrayList(19).Name
 				Else
 					Return CResource.GetResource("Message_Counter_PaperType_CustomPaper20", "", "")
