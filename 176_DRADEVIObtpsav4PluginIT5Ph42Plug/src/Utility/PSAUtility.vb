@@ -320,7 +320,7 @@ Namespace Utility
 
 			' Only servers whose EditFlag is eEscape, eEdited or eNew become choices; any other
 			' flag drops the server from the list.
-			For Each objICCServerGroupServerInfo As CIccServerGroupServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList
+			For Each objICCServerGroupServerInfo As CIccServerGroupServerInfo In objDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList
 				Select Case objICCServerGroupServerInfo.EditFlag
 					Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
 						'保持しておく
