@@ -93,7 +93,7 @@ Public Class CServerGroupInfo
         Dim strServerSelectIndexList As New StringCollection
 
         ' Add all servers
-        For Each objASInfo As CAuthenticationServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
+        For Each objASInfo As CAuthenticationServerInfo In objDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.AuthenticationServerInfoList
             Dim objEditFlag As CEnumDefine.EEditFlag = objASInfo.EditFlag
             ' Only servers with these edit flags are offered. A server with any other flag never
             ' appears in either list.
