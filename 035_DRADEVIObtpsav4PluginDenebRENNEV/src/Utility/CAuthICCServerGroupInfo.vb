@@ -117,7 +117,7 @@ Namespace Utility
 			' サーバー選択を取得
 			Dim ServerSelectItemList As New System.Collections.Specialized.StringCollection
 			' 認証ICCサーバー情報リスト
-			For Each objIccServerInfo As DataObjectV71.Device.UserAuth.Parameter.CIccServerGroupServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList
+			For Each objIccServerInfo As DataObjectV71.Device.UserAuth.Parameter.CIccServerGroupServerInfo In objDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList
 				'編集状態判定
 				Select Case (objIccServerInfo.EditFlag)
 					' Only servers whose edit flag is Modified, 1 (Appended) or 3 (Registered) become candidates. Any other
@@ -125,9 +125,6 @@ Namespace Utility
 					Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
 						 CType(1, DataObjectV71.Device.Common.CEnumDefine.EEditFlag), _
 						 CType(3, DataObjectV71.Device.Common.CEnumDefine.EEditFlag)
-						' Candidates are read from DeviceDataB02, but the servers already taken
-						' are read from DeviceData below. Both must describe the same servers for
-						' the filtering to match.
 						ServerSelectItemList.Add(objIccServerInfo.Index)
 				End Select
 			Next
