@@ -132,7 +132,7 @@ Namespace Utility
             Dim objSimpleServerGroupInfoIndexScList As New Collections.Specialized.StringCollection
 
             'Get pool Index of CSimpleServerGroupServerInfo
-            For Each objSimpleServerGroupServerInfo As v4.DataObjectV71.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In objDevice.DeviceDataB02.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList
+            For Each objSimpleServerGroupServerInfo As v4.DataObjectV71.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In objDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList
                 Select Case objSimpleServerGroupServerInfo.EditFlag
                     Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
                     v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
