@@ -198,7 +198,11 @@ Namespace MainControl
         End If
 
       Catch ex As Exception
-
+        Me.m_LoadResult = False
+        If Me.m_Reload = False Then
+          Dim msgbox As New CMessageBox(Me.m_AmrPh10Plugin.MessageBoxTitle)
+          msgbox.ShowErrorMsg("Message_LoadError", "")
+        End If
       Finally
         ctrl = Nothing
         ' The controller reference is released and a collection is forced after every attempt,
