@@ -282,6 +282,11 @@ Namespace MainControl
                 End If
 
             Catch ex As Exception
+                m_LoadResult = False
+                If (Not m_Reload) Then
+                    Dim mb As New Library.CMessageBox(m_Phase3Plugin.MessageBoxTitle)
+                    mb.ShowErrorMsg("Message_LoadError", "")
+                End If
             Finally
                 ' The controller is released and a collection is forced on every path, including
                 ' when an exception is raised inside the Try.
