@@ -150,7 +150,7 @@ Namespace MainControl
 #Region "ログイン"
         Private Sub loadMfpInfo()
             Dim loadControl As CLoadController
-            ' Any exception is swallowed. m_LoadResult, m_LastError and m_Device then keep the
+            ' Any exception counts as a failed load. m_LastError and m_Device then keep the
             ' values they had before the call.
             Try
                 ' A reload skips both the settings read and the detail info read.
@@ -192,7 +192,11 @@ Namespace MainControl
 
                 End If
             Catch ex As Exception
-
+                m_LoadResult = False
+                If Not (m_Reload) Then
+                    Dim msg As New CMessageBox(m_PelmeDor.MessageBoxTitle)
+                    msg.ShowErrorMsg("Message_LoadError")
+                End If
             Finally
                 loadControl = Nothing
                 'メモリの解放 - Test
