@@ -207,8 +207,8 @@ Namespace MainControl
                     Me.m_LastSdkError = _LoadController.LastSdkError
                     Me.m_LastError = _LoadController.LastError
                     ' A message box is shown only on a first load, and only when the error is
-                    ' neither UserCancel nor Success. An exception skips all of this and leaves
-                    ' m_LoadResult as it was.
+                    ' neither UserCancel nor Success. An exception counts as a failed load and
+                    ' shows the generic load error.
                     If Me.m_Reload = False Then
                         If Me.m_LastError <> SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL Then
                             If Me.m_LastError <> SdkLibV65.ComSequence.CSdkSequence.ESDKLIBERROR.NO_ERROR Then
@@ -226,6 +226,11 @@ Namespace MainControl
                 End If
 
             Catch ex As Exception
+                Me.m_LoadResult = False
+                If Me.m_Reload = False Then
+                    Dim _MessageBox As New v4.Plugin.IcarusPh10Plugin.Library.CMessageBox(Me.m_IcarusPh10Plugin.MessageBoxTitle)
+                    _MessageBox.ShowErrorMsg("Message_LoadError")
+                End If
             Finally
                 'Load関係は全てClearする
                 _LoadController = Nothing
