@@ -283,9 +283,9 @@ Public Class CTrack
 
             End If
 
-            ' This deduction is applied after whichever branch above ran, e.g. 800 with an
-            ' ExtServerAllocation of 100 gives 700.
-            If .AuthMode.AuthType.Equals("DeviceAndExtServer") Then
+            ' This deduction is applied after whichever branch above ran, unless tracking is off,
+            ' e.g. 800 with an ExtServerAllocation of 100 gives 700.
+            If .AuthMode.AuthType.Equals("DeviceAndExtServer") AndAlso .TrackMode.TrackType <> "None" Then
                 intMaxCount = intMaxCount - CInt(.AuthMode.ExtServerAllocation)
             End If
 
