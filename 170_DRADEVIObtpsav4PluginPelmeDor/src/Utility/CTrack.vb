@@ -341,9 +341,9 @@ Namespace Utility
                 End If
 
                 '最大値 - 外部利用数
-                If .AuthMode.AuthType.Equals("DeviceAndExtServer") Then
-                    ' The external-server allocation is taken off whatever the branches above
-                    ' produced, including 0, so the result can be negative. Example: MaxEntry
+                If .AuthMode.AuthType.Equals("DeviceAndExtServer") AndAlso .TrackMode.TrackType <> "None" Then
+                    ' The external-server allocation is taken off what the branches above
+                    ' produced, unless tracking is off. Example: MaxEntry
                     ' 1000, 200 assigned users and an allocation of 100 give 700.
                     intMaxCount -= CInt(.AuthMode.ExtServerAllocation)
                 End If
