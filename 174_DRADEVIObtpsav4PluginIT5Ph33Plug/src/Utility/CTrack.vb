@@ -248,9 +248,9 @@ Public Class CTrack
 
             End If
             '外部サーバー併用の場合、さらに「外部サーバー割当」を減算
-            If .AuthMode.AuthType.Equals("DeviceAndExtServer") Then
-                ' This runs after whichever branch above set the value. Continuing the example, an
-                ' ExtServerAllocation of 100 leaves 700.
+            If .AuthMode.AuthType.Equals("DeviceAndExtServer") AndAlso .TrackMode.TrackType <> "None" Then
+                ' This runs after the branch above set the value, unless tracking is off. Continuing
+                ' the example, an ExtServerAllocation of 100 leaves 700.
                 intReturn -= CInt(.AuthMode.ExtServerAllocation)
             End If
         End With
