@@ -1003,8 +1003,8 @@ Namespace Utility
             Int32.TryParse(sMinPasswordLength, nMinPasswordLength)
 
             ' パスワード文字数チェック
-            If _Password Is Nothing Then
-                ' Nothing never passes.
+            If String.IsNullOrEmpty(_Password) Then
+                ' Nothing and an empty password never pass.
                 Return False
             End If
             ' With no parsable minimum, any length passes here.
