@@ -794,7 +794,7 @@ Namespace Utility
 			Dim iMinPasswordLength As Integer
 			' A minimum that does not parse is treated as 0.
 			Integer.TryParse(sMinPasswordLength, iMinPasswordLength)
-			If _Password Is Nothing Then
+			If String.IsNullOrEmpty(_Password) Then
 				Return False
 			End If
 
