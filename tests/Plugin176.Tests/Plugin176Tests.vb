@@ -195,6 +195,11 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub EmptyTrackPasswordFailsThePasswordRuleWithoutAMinimumLength()
+        Assert.False(Utility.CTrack.PasswordAgreementOk("", "0"))
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CIT5Ph42Plugin = NewPlugin()
         Dim confirmed As Boolean = True
