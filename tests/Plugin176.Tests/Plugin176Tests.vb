@@ -716,6 +716,12 @@ Public Class Plugin176Tests
                                                                   Find(Of TextBox)(dialog, "txtServerAddress").Text = "card2.example.test"
                                                                   Find(Of RadioButton)(dialog, "rdoOther").Checked = True
                                                               End Sub))
+        ' The card server group's editor offers the server just filled.
+        Dim groups As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AuthICCServerGroupInfoList, "MfpICCServerGroupInfo")
+        Find(Of ListView)(groups, "lstTitle").Items(0).Selected = True
+        Dim offered As Integer
+        Answering(Sub() Find(Of Button)(groups, "btnEdit_Acs").PerformClick(), Sub(dialog) offered = Find(Of ComboBox)(dialog, "cmbServerSelect1").Items.Count)
+        Assert.Equal(2, offered)
         Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
 
         Dim reopened As FDeviceView = Open(NewPlugin())
