@@ -412,10 +412,10 @@ Namespace Utility
             ' A non-numeric or empty minimum length leaves minLength at 0. Only the null, empty and
             ' repeated-character checks then apply.
             Integer.TryParse(sMinPasswordLength, minLength)
-            If _Password Is Nothing Then
+            If String.IsNullOrEmpty(_Password) Then
                 Return False
             End If
-            If _Password.Length = 0 OrElse _Password.Length < minLength Then
+            If _Password.Length < minLength Then
                 Return False
             End If
             ' Rejects a password made of one repeated character: "1111" fails, while "1112"

@@ -1595,8 +1595,7 @@ Partial Public Class MfpUserSetting
 
             End With
             ' After an overwrite, the next search starts on the row after the one just filled.
-            ' After an append the start stays at the new user, past the last row, since no empty
-            ' row remains from there on.
+            ' After an append the start is kept, since no empty row remains from there on.
             If intCopyIndex >= 0 Then intFromIndex = intCopyIndex + 1
         Next
 
