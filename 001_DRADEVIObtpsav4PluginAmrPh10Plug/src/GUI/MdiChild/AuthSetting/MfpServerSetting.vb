@@ -687,6 +687,7 @@ Namespace GUI.MdiChild.AuthSetting
                     Finally
 
                     End Try
+                    frmSelectMode.Dispose()
                     Exit Sub
             End Select
 
