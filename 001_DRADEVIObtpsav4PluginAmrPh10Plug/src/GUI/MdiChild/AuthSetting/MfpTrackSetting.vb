@@ -302,6 +302,7 @@ Partial Public Class MfpTrackSetting
                 End If
             End With
         Catch objException As Exception
+            myMessageBox.ShowErrorMsgJapanese(objException.Message, "")
         Finally
             objListColumnSetting.Dispose()
             objListColumnSetting = Nothing
@@ -464,6 +465,9 @@ Partial Public Class MfpTrackSetting
                 Call m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
         End With
+
+        objEdit.Dispose()
+        objEdit = Nothing
     End Sub
 
     '/*******************************************************************************/
@@ -1620,7 +1624,8 @@ Partial Public Class MfpTrackSetting
                             ' The user is compared with its stored original by AuthNo. The flag
                             ' moves between eExist and eEdit depending on whether the user now
                             ' differs. Users without an AuthNo keep their flag.
-                            objUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(.AuthUserSetting.AuthNo).Copy
+                            objUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(.AuthUserSetting.AuthNo)
+                            If Not objUserInfo Is Nothing Then objUserInfo = objUserInfo.Copy
 
                             If .EditFlag = CEnumDefine.EEditFlag.Registered Then
                                 If (objUserInfo Is Nothing = False) _
