@@ -75,6 +75,7 @@ Public Class UCtlListSelect
 
         With Me.cmbData
             .BeginUpdate()
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = ConboList
             .DisplayMember = "DisplayMember"
