@@ -462,8 +462,9 @@ Namespace Library
         ''' dialog was closed.
         ''' </summary>
         Private Sub ShowMessageBoxWarning()
-            Dim oFMsgBox As New DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Common.FMsgBoxWithLog(myMessageBoxTitle, myMessage, myLogFileName)
-            oFMsgBox.ShowDialog(myParent)
+            Using oFMsgBox As New DRADEVIO.bt.psa.v4.Plugin.AmrPh10Plugin.GUI.Common.FMsgBoxWithLog(myMessageBoxTitle, myMessage, myLogFileName)
+                oFMsgBox.ShowDialog(myParent)
+            End Using
             myDialogResult = DialogResult.OK
 
         End Sub
