@@ -987,7 +987,7 @@ Public Class CUser
                    Not objUserInfoLoop.IsDeleted AndAlso _
                    objUserInfoLoop.UserAuthData.DeviceAuthMethod = "CardAuth" AndAlso _
                    objUserInfoLoop.UserAuthData.AuthData <> "" AndAlso _
-                   objUserInfoLoop.UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData AndAlso _
+                   String.Equals(objUserInfoLoop.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) AndAlso _
                    objUserInfoLoop.UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
 
                     '特別チェック
