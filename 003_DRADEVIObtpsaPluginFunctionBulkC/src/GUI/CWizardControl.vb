@@ -91,6 +91,7 @@ Namespace GUI
 				Dim f As CFormatMessage = New CFormatMessage()
 				f.MakeBusinessLogicLayerMessage(ex.Message)
 				MessageBox.Show(f.FormatMessage(), f.FormatTitle(Me.[GetType]().Name))
+				Return False
 			Finally
 				If Not oFMain Is Nothing Then
 					' Errors from Dispose are ignored so they cannot hide the dialog result or an
