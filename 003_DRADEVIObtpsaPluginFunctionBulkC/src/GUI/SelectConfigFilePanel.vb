@@ -157,6 +157,9 @@ Partial Public Class SelectConfigFilePanel
             End If
 
         Catch ex As Exception
+            m_NextEnable = saveNextEnable
+            RaiseEvent OnButtonEnableChanged()
+            MessageBox.Show(ex.Message, ParentForm.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         Finally
             dlg.Dispose()
@@ -177,21 +180,25 @@ Partial Public Class SelectConfigFilePanel
                     RaiseEvent OnButtonEnableChanged()
                     Return
                 Else
+                    ' RowFile is taken from the password dialog only when that dialog did not
+                    ' return Cancel.
+                    m_WizardSetting.RowFile = fPass.RowFile
                     txtFilePath2.Text = strFileSel
                     ' A new table replaces any earlier selection, so at most one file is held,
                     ' always under key 1.
                     m_WizardSetting.ConfigFileList = New Collections.Hashtable
                     m_WizardSetting.ConfigFileList.Add(1, strFileSel)
-                    ' RowFile is taken from the password dialog only when that dialog did not
-                    ' return Cancel.
-                    m_WizardSetting.RowFile = fPass.RowFile
                     ' Next is enabled only after a file has been chosen and the password dialog
                     ' has been accepted.
                     m_NextEnable = True
                     RaiseEvent OnButtonEnableChanged()
                 End If
             Catch ex As Exception
-
+                m_NextEnable = saveNextEnable
+                RaiseEvent OnButtonEnableChanged()
+                MessageBox.Show(ex.Message, ParentForm.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Finally
+                fPass.Dispose()
             End Try
         End If
     End Sub
