@@ -138,10 +138,12 @@ Partial Public Class SelectSourceDevicePanel
         Dim targetConfig As String = Path.Combine(configPath, Path.GetFileName(configFile))
         ' File.Copy without overwrite throws IOException when the target exists, so an earlier
         ' copy is deleted first.
-        If File.Exists(targetConfig) Then
-            File.Delete(targetConfig)
+        If Not String.Equals(Path.GetFullPath(configFile), Path.GetFullPath(targetConfig), System.StringComparison.OrdinalIgnoreCase) Then
+            If File.Exists(targetConfig) Then
+                File.Delete(targetConfig)
+            End If
+            File.Copy(configFile, targetConfig)
         End If
-        File.Copy(configFile, targetConfig)
         ' Later pages read entry 1 and get the copied path, not the file the user chose.
         m_WizardSetting.ConfigFileList.Add(1, targetConfig)
 
@@ -340,11 +342,6 @@ Partial Public Class SelectSourceDevicePanel
                     End Select
                 Next iItemCnt
 
-                ' Counted before the permission filter below. A selected device hidden by that
-                ' filter still counts here, while iTotalCnt counts only rows that are added.
-                If info.IsSelected1 Then
-                    iSelectCnt += 1
-                End If
                 ' A device is hidden when the function is to be loaded, its access limit is on and
                 ' it lacks permission for that function.
                 If m_WizardSetting.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Authentication).DoLoad AndAlso info.AccessLimitOn _
@@ -356,6 +353,11 @@ Partial Public Class SelectSourceDevicePanel
                     Continue For
                 End If
 
+                ' Counted after the permission filter above, like iTotalCnt, so only listed rows
+                ' count.
+                If info.IsSelected1 Then
+                    iSelectCnt += 1
+                End If
                 iTotalCnt += 1
                 alItems.Add(lvi)
             End If
