@@ -295,8 +295,8 @@ Public Class CMaintenanceDataUtility
             syncFlag = MaintenanceDevice.DataSync(idx)
 
             ' For Delete, Update or synced rows, each entry this host holds under the row is
-            ' written as a copy of its unedited baseline carrying the row's flag. A synced row
-            ' with NoEdit passes NoEdit through.
+            ' written as a copy carrying the row's flag: the edited entry for Update rows, the
+            ' unedited baseline otherwise. A synced row with NoEdit passes NoEdit through.
             If eventLogExCertInfo.EditFlag = CEnumDefine.EEditFlag.Delete _
             OrElse eventLogExCertInfo.EditFlag = CEnumDefine.EEditFlag.Update _
             OrElse syncFlag = True Then
@@ -308,6 +308,9 @@ Public Class CMaintenanceDataUtility
                     Dim targetRelation As CTargetRelation
                     For Each targetRelation In targetRelationList
                         Dim newEventLogExCertInfo = originalDevice.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList(targetRelation.DataIndex).Copy()
+                        If eventLogExCertInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                            newEventLogExCertInfo = originalDevice.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList(targetRelation.DataIndex).Copy()
+                        End If
                         newEventLogExCertInfo.EditFlag = eventLogExCertInfo.EditFlag
                         device.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList.Add(newEventLogExCertInfo)
                     Next
