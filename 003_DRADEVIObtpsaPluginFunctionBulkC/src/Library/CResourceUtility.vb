@@ -302,8 +302,8 @@ Namespace Library
         ''' <param name="_Menu">            対象メニュー。省略可</param>
         ''' <remarks></remarks>
         Public Shared Sub SetResource(ByVal _form As Form, ByVal targetControl As Control, Optional ByVal _ToolTip As ToolTip = Nothing, Optional ByVal _Menu As MainMenu = Nothing)
-            ' The root is the target control's full type name, not the form's; the caption, the
-            ' menu keys and the child keys all start with it.
+            ' The root is the form's full type name; the caption, the menu keys and the keys of
+            ' the controls inside the target control all start with it.
             Dim sRootName As String
             Dim control As Control
             Dim oType As Type
@@ -312,7 +312,7 @@ Namespace Library
             Dim controlIdx As Integer
             Dim sTemp As String
 
-            sRootName = targetControl.GetType.FullName
+            sRootName = _form.GetType.FullName
             '
             ' フォームのテキストを設定
             '
@@ -332,8 +332,8 @@ Namespace Library
                 End If
             Next
 
-            For controlIdx = 0 To _form.Controls.Count - 1
-                control = CType(_form.Controls(controlIdx), Control)
+            For controlIdx = 0 To targetControl.Controls.Count - 1
+                control = CType(targetControl.Controls(controlIdx), Control)
 
                 If mySetTextControlNameList.Contains(control.GetType().FullName) AndAlso control.Name.EndsWith(NOT_TARGET_SUFFIX) = False Then
                     control.Text = GetResource(control, sRootName)
@@ -513,8 +513,9 @@ Namespace Library
 
                 If sToolTipText.StartsWith("_") Then
                     'resource not found.
+                    sToolTipText = ""
                 End If
-                ' A missing key is still set, so the tooltip then shows the "_"-prefixed key.
+                ' A missing key leaves the tooltip empty.
                 _ToolTip.SetToolTip(target, sToolTipText)
             End If
         End Sub
@@ -647,7 +648,7 @@ Namespace Library
                 strResourceCode = Replace(strResourceCode, ".", "_")
                 ' Only MissingManifestResourceException is turned into ""; any other exception
                 ' reaches the caller.
-                Return My.Resources.ResourceManager.GetString(strResourceCode)
+                Return My.Resources.ResourceManager.GetString(strResourceCode, objCultureInfo)
             Catch e As MissingManifestResourceException
                 '例外が発生した場合は""を返す
                 Return ""
