@@ -339,7 +339,7 @@ Public Class CDefineItem
             If Me.FormatPattern.Equals(.FormatPattern) = False Then
                 Return False
             End If
-            If Me.ErrorFormatPatternValue.Equals(.ErrorFormatPatternValue) = False Then
+            If String.Equals(Me.ErrorFormatPatternValue, .ErrorFormatPatternValue) = False Then
                 Return False
             End If
             If Me.ErrorStatus <> .ErrorStatus Then
@@ -397,7 +397,13 @@ Public Class CDefineItem
             End If
             ' TypeName comes from the end of the linked restriction chain, not from this type's
             ' own base name. See getTypeName.
-            Dim objSchemaSimpleTypeRestriction As XmlSchemaSimpleTypeRestriction = objXmlSchemaSimpleType.Content
+            Dim objSchemaSimpleTypeRestriction As XmlSchemaSimpleTypeRestriction = TryCast(objXmlSchemaSimpleType.Content, XmlSchemaSimpleTypeRestriction)
+            If objSchemaSimpleTypeRestriction Is Nothing Then
+                ' XmlSchemaSimpleTypeRestriction以外の case 
+                Return
+            End If
+            Dim blnOwnMinLength As Boolean = False
+            Dim blnOwnMaxLength As Boolean = False
             ' データ型 
             Me.TypeName = getTypeName(objSchemaSimpleTypeRestriction)
 
@@ -442,6 +448,7 @@ Public Class CDefineItem
                             objXmlSchemaMinLengthFacet = objXmlSchemaObject.Item(intCnt)
                             If objXmlSchemaMinLengthFacet.Value <> "" Then
                                 Me.MinLength = objXmlSchemaMinLengthFacet.Value
+                                blnOwnMinLength = True
                             End If
                             '---------------------------------------------------
                         ElseIf strTypeName = "XmlSchemaMaxLengthFacet" Then
@@ -450,6 +457,7 @@ Public Class CDefineItem
                             objXmlSchemaMaxLengthFacet = objXmlSchemaObject.Item(intCnt)
                             If objXmlSchemaMaxLengthFacet.Value <> "" Then
                                 Me.MaxLength = objXmlSchemaMaxLengthFacet.Value
+                                blnOwnMaxLength = True
                             End If
                             '---------------------------------------------------
                         ElseIf strTypeName = "XmlSchemaEnumerationFacet" Then
@@ -488,22 +496,22 @@ Public Class CDefineItem
                         Dim strTypeName As String
 
                         ' Only one level of base is read, and only its length and pattern facets.
-                        ' Because this pass runs after the type's own facets, base length facets
-                        ' replace the values found above. Base patterns are appended after this
+                        ' Base length facets apply only where this type has no length facet of
+                        ' its own. Base patterns are appended after this
                         ' type's own patterns.
                         For intCnt = 0 To objXmlSchemaObjectBase.Count - 1
                             strTypeName = objXmlSchemaObjectBase.Item(intCnt).GetType().Name
                             If strTypeName = "XmlSchemaMinLengthFacet" Then
                                 '文字列：最小文字数
                                 objXmlSchemaMinLengthFacet = objXmlSchemaObjectBase.Item(intCnt)
-                                If objXmlSchemaMinLengthFacet.Value <> "" Then
+                                If objXmlSchemaMinLengthFacet.Value <> "" AndAlso blnOwnMinLength = False Then
                                     Me.MinLength = objXmlSchemaMinLengthFacet.Value
                                 End If
                                 '----------------------------------------------------
                             ElseIf strTypeName = "XmlSchemaMaxLengthFacet" Then
                                 '文字列：最大文字数
                                 objXmlSchemaMaxLengthFacet = objXmlSchemaObjectBase.Item(intCnt)
-                                If objXmlSchemaMaxLengthFacet.Value <> "" Then
+                                If objXmlSchemaMaxLengthFacet.Value <> "" AndAlso blnOwnMaxLength = False Then
                                     Me.MaxLength = objXmlSchemaMaxLengthFacet.Value
                                 End If
                                 '----------------------------------------------------
