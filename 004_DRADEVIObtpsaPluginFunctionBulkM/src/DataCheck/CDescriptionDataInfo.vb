@@ -24,6 +24,9 @@ Public Class CDescriptionDataInfo
     ''' </summary>
     Private myNowSetIndex As Integer
 
+    ''' <summary>展開中のXmlSchemaComplexType</summary>
+    Private myExpandingTypes As ArrayList = New ArrayList
+
     ''' <summary>
     ''' サービス名取得
     ''' </summary>
@@ -217,8 +220,8 @@ Public Class CDescriptionDataInfo
     ''' <param name="objXmlSchemaElement">格納対象CElement</param>
     ''' <remarks></remarks>
     Private Sub setElement(ByVal objSetSchema As ArrayList, ByVal objXmlSchemaElement As XmlSchemaElement)
-        ' Every item passed in must be an XmlSchemaElement. Other particles, such as xs:any inside
-        ' a sequence, fail the conversion with an exception.
+        ' Every item passed in must be an XmlSchemaElement. Other particles fail the conversion
+        ' with an exception, so callers pass elements only.
         Dim objElemnt As CElement = New CElement
         objElemnt.SchemaElement = objXmlSchemaElement
         objSetSchema.Add(objElemnt)
@@ -236,8 +239,8 @@ Public Class CDescriptionDataInfo
 
         ' Types are matched to elements by local name only. Each match adds a new CComplexType
         ' wrapper with fresh CElement children, so a type used by several elements is expanded
-        ' once per use. Only xs:all and xs:sequence produce children. A type that contains an
-        ' element of its own type, directly or indirectly, recurses without end.
+        ' once per use. Only xs:all and xs:sequence produce children. A type that is already
+        ' being expanded on the current path is not expanded again.
         For intCnt1 = 0 To objSetSchema.Count - 1
             Dim objCElement As CElement = objSetSchema(intCnt1)
             Dim intCnt2 As Integer
@@ -262,15 +265,20 @@ Public Class CDescriptionDataInfo
                                 Dim objXmlSchemaSequence As XmlSchemaSequence = objXmlSchemaComplexType.Particle
                                 Dim intCnt3 As Integer
                                 For intCnt3 = 0 To objXmlSchemaSequence.Items.Count - 1
-                                    setElement(objCComplexType.Schemas, objXmlSchemaSequence.Items(intCnt3))
+                                    If TypeOf objXmlSchemaSequence.Items(intCnt3) Is XmlSchemaElement Then
+                                        setElement(objCComplexType.Schemas, objXmlSchemaSequence.Items(intCnt3))
+                                    End If
                                 Next
                             End If
 
 
                             ' Children are matched against the whole type list, so nested named
                             ' types resolve at any depth.
-                            If objCComplexType.Schemas IsNot Nothing AndAlso objCComplexType.Schemas.Count > 0 Then
+                            If objCComplexType.Schemas IsNot Nothing AndAlso objCComplexType.Schemas.Count > 0 _
+                            AndAlso Not myExpandingTypes.Contains(objXmlSchemaComplexType) Then
+                                myExpandingTypes.Add(objXmlSchemaComplexType)
                                 setComplexType(objCComplexType.Schemas, objComplexTypes)
+                                myExpandingTypes.Remove(objXmlSchemaComplexType)
                             End If
                         End If
                     End If
