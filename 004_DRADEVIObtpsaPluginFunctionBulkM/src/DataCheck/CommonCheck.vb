@@ -78,10 +78,12 @@ Public Class CommonCheck
                 Case "bytestring"
                     If Not IsMinLengthUTF8(strValue, .MinLength) Then
                         objDefineItem.ErrorStatus = DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Fixed.ERR_STATUS.MinLength
+                        .IsError = True
                         Return (False)
                     End If
                     If Not IsMaxLengthUTF8(strValue, .MaxLength) Then
                         objDefineItem.ErrorStatus = DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Fixed.ERR_STATUS.MaxLength
+                        .IsError = True
                         Return (False)
                     End If
 
