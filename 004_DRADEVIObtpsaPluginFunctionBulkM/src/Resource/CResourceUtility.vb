@@ -228,9 +228,9 @@ Public Class CResourceUtility
 	       BindingFlags.GetProperty Or BindingFlags.NonPublic Or _
 	       BindingFlags.Instance Or BindingFlags.Public
 
-		' GetProperties without flags returns only public properties, and only those of exact type
+		' GetProperties uses the binding flags above, and only properties of exact type
 		' MenuItem get a caption. Each key is root.propertyName.
-		Dim porp() As PropertyInfo = tp.GetProperties
+		Dim porp() As PropertyInfo = tp.GetProperties(bindattribute)
 		Dim i As Integer
 		Dim name As String
 
@@ -288,7 +288,7 @@ Public Class CResourceUtility
 	       BindingFlags.GetProperty Or BindingFlags.NonPublic Or _
 	       BindingFlags.Instance Or BindingFlags.Public
 
-		Dim porp() As PropertyInfo = tp.GetProperties
+		Dim porp() As PropertyInfo = tp.GetProperties(bindattribute)
 		Dim i As Integer
 		Dim name As String
 		For i = 0 To porp.Length - 1
@@ -356,7 +356,7 @@ Public Class CResourceUtility
 	       BindingFlags.GetProperty Or BindingFlags.NonPublic Or _
 	       BindingFlags.Instance Or BindingFlags.Public
 
-		Dim porp() As PropertyInfo = tp.GetProperties
+		Dim porp() As PropertyInfo = tp.GetProperties(bindattribute)
 		Dim i As Integer
 		Dim name As String
 		For i = 0 To porp.Length - 1
@@ -411,7 +411,7 @@ Public Class CResourceUtility
 	       BindingFlags.GetProperty Or BindingFlags.NonPublic Or _
 	       BindingFlags.Instance Or BindingFlags.Public
 
-		Dim porp() As PropertyInfo = tp.GetProperties
+		Dim porp() As PropertyInfo = tp.GetProperties(bindattribute)
 		Dim i As Integer
 		Dim name As String
 		For i = 0 To porp.Length - 1
