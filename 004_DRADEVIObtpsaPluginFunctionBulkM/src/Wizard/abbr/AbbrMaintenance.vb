@@ -191,6 +191,7 @@ Partial Public Class AbbrMaintenance
 		Dim i As Integer
 		Dim itemArr As ListViewItem()
 
+		m_nNormalIndexLimit = 0
 		For i = 0 To m_MaintenanceDevice.DeviceData.Address.AbbrCollection.Count - 1
 
 			abbr = m_MaintenanceDevice.DeviceData.Address.AbbrCollection(i)
