@@ -57,6 +57,7 @@ Namespace Wizard.abbr
 
         Private Sub updateDisplay()
             'アクリル用
+            Dim savedDeviceType As CEnumDefine.TargetModelType = myDeviceType
             Select Case mySendMode
                 Case CEnumDefine.SendModeType.Fax
                     rdoFax_Acs.Checked = True
@@ -65,7 +66,7 @@ Namespace Wizard.abbr
                     rdoSipFax_Acs.Checked = True
             End Select
 
-            Select Case myDeviceType
+            Select Case savedDeviceType
                 Case CEnumDefine.TargetModelType.Color
                     rdoDeviceTypeColor_Acs.Checked = True
                 ' Any device type other than colour is shown as mono.
