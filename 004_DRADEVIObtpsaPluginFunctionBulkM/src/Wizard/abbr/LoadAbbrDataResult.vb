@@ -247,6 +247,7 @@ Partial Public Class LoadAbbrDataResult
         ' The timer starts before any access begins. Rows still show the start image, so no tick
         ' can end the load early.
         Me.ObserverTimer.Interval = 1000
+        RemoveHandler ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         AddHandler ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         Me.ObserverTimer.Start()
 
@@ -342,7 +343,9 @@ Partial Public Class LoadAbbrDataResult
             wk.Execute()
 
         Catch ex As Exception
-
+            ' The rows of this host are shown as failed and no result is passed on.
+            wk = Nothing
+            Me.BeginInvoke(New showLoadErrorDelegate(AddressOf Me.showLoadError), New Object() {_DeviceInfo})
         End Try
 
         Return wk
@@ -363,7 +366,9 @@ Partial Public Class LoadAbbrDataResult
             Dim _MfpAccessAsyncDelegate As MfpAccessAsyncDelegate = CType(ar.AsyncState, MfpAccessAsyncDelegate)
             Dim device As CAbstractMfpAccess = _MfpAccessAsyncDelegate.EndInvoke(ar)
             Dim _UpdateLoadResultDelegate As New updateLoadResultDelegate(AddressOf Me.updateLoadResult)
-            Me.BeginInvoke(_UpdateLoadResultDelegate, New Object() {device}) '自分のスレッドで処理
+            If device IsNot Nothing Then
+                Me.BeginInvoke(_UpdateLoadResultDelegate, New Object() {device}) '自分のスレッドで処理
+            End If
 
         Catch ex As Exception
 
@@ -387,6 +392,22 @@ Partial Public Class LoadAbbrDataResult
 
     Public Delegate Sub updateLoadResultDelegate(ByVal device As CAbstractMfpAccess)
 
+    Private Delegate Sub showLoadErrorDelegate(ByVal _DeviceInfo As CDeviceManagementInfo)
+
+    ''' <summary>
+    ''' Shows the rows of a device whose access could not be completed as failed.
+    ''' </summary>
+    Private Sub showLoadError(ByVal _DeviceInfo As CDeviceManagementInfo)
+        For Each listViewItem As ListViewItem In ltvDeviceList.Items
+            If _DeviceInfo.HostAddress.Equals(Convert.ToString(listViewItem.Tag)) Then
+                listViewItem.Text = m_strStatus_ERROR2
+                listViewItem.StateImageIndex = IMG_INDEX_ERROR
+            End If
+        Next
+        RaiseEvent OnDeviceAccessEvent(_DeviceInfo, True, -4, m_strStatus_ERROR2, "")
+        RaiseEvent OnDeviceLockEvent(_DeviceInfo, True)
+    End Sub
+
     'MAP用ログレベル 20140205 Start
     ''' <summary>
     ''' 端末に設定値を読み込みに行く同期エンドの場合の処理（画面を更新する等）
@@ -405,6 +426,14 @@ Partial Public Class LoadAbbrDataResult
         Dim errorCode As Integer = 0
 
         Dim _DeviceInfo As CDeviceManagementInfo = Me.getManagementInfobyHostAddress(hostAddress)
+        If _AbstractMfpAccess.TypeOfOperation = CDevice.VLANCase.Positve Then
+            For Each _Device As CDeviceManagementInfo In Me.m_DeviceManagementInfoCollection
+                If hostAddress.Equals(_Device.HostAddress) AndAlso _Device.TypeOfNetwork = "NW2" Then
+                    _DeviceInfo = _Device
+                    Exit For
+                End If
+            Next
+        End If
 
         'SC-0083 2014/08/28 start
         '並び替えを行うために 追加
@@ -424,6 +453,7 @@ Partial Public Class LoadAbbrDataResult
             Else
                 bErrorByNotSupportAddres = True
                 result = False
+                resultVlan = False
                 errorCode = 80
             End If
         Else
