@@ -247,7 +247,7 @@ Public Class SelectDevice
                         If Not objDMI.AdminInfo.SavePassword Then
                             leftDeviceCount -= 1
 
-                            Dim dlg As New BulkMaintenance.Wizard.common.FAdminPassword
+                            Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
                             dlg.TargetDeviceManagementInfo = objDMI
 
                             If leftDeviceCount > 0 Then
@@ -271,6 +271,7 @@ Public Class SelectDevice
                             objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                             applyOtherMfp = dlg.ApplyOther
+                            End Using
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
                                 lastAdminPassword = objDMI.AdminInfo.Password
@@ -291,7 +292,7 @@ Public Class SelectDevice
                         If Not objDMI.AdminInfo.SavePassword Then
                             leftDeviceCount -= 1
 
-                            Dim dlg As New BulkMaintenance.Wizard.common.FAdminPassword
+                            Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
                             dlg.TargetDeviceManagementInfo = objDMI
 
                             If leftDeviceCount > 0 Then
@@ -312,6 +313,7 @@ Public Class SelectDevice
                             objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                             applyOtherMfp = dlg.ApplyOther
+                            End Using
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
                                 lastAdminPassword = objDMI.AdminInfo.Password
@@ -330,7 +332,7 @@ Public Class SelectDevice
                         If Not objDMI.AdminInfo.SavePassword Then
                             leftDeviceCount -= 1
 
-                            Dim dlg As New BulkMaintenance.Wizard.common.FAdminPassword
+                            Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
                             dlg.TargetDeviceManagementInfo = objDMI
 
                             If leftDeviceCount > 0 Then
@@ -351,6 +353,7 @@ Public Class SelectDevice
                             objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                             applyOtherMfp = dlg.ApplyOther
+                            End Using
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
                                 lastAdminPassword = objDMI.AdminInfo.Password
@@ -679,7 +682,7 @@ Public Class SelectDevice
                 If Not applyOtherMfp Then
                     leftDeviceCount -= 1
 
-                    Dim dlg As New BulkMaintenance.Wizard.common.FAdminPassword
+                    Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
                     dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
                     dlg.TargetDeviceManagementInfo = objDMI
 
@@ -701,6 +704,7 @@ Public Class SelectDevice
                     objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                     applyOtherMfp = dlg.ApplyOther
+                    End Using
                     ' The admin password and both API credentials are carried to every later
                     ' matched device.
                     If applyOtherMfp Then
@@ -720,7 +724,7 @@ Public Class SelectDevice
                 If Not applyOtherMfp Then
                     leftDeviceCount -= 1
 
-                    Dim dlg As New BulkMaintenance.Wizard.common.FAdminPassword
+                    Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
                     dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
                     dlg.TargetDeviceManagementInfo = objDMI
 
@@ -740,6 +744,7 @@ Public Class SelectDevice
                     objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                     applyOtherMfp = dlg.ApplyOther
+                    End Using
                     If applyOtherMfp Then
                         lastSetting.AdminInfo.Password = objDMI.AdminInfo.Password
                         lastSetting.OpenApiInfo.OpenApiUserName = objDMI.OpenApiInfo.OpenApiUserName
@@ -757,7 +762,7 @@ Public Class SelectDevice
                 If Not applyOtherMfp Then
                     leftDeviceCount -= 1
 
-                    Dim dlg As New BulkMaintenance.Wizard.common.FAdminPassword
+                    Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
                     dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
                     dlg.TargetDeviceManagementInfo = objDMI
 
@@ -777,6 +782,7 @@ Public Class SelectDevice
                     objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                     applyOtherMfp = dlg.ApplyOther
+                    End Using
                     If applyOtherMfp Then
                         lastSetting.AdminInfo.Password = objDMI.AdminInfo.Password
                         lastSetting.OpenApiInfo.OpenApiUserName = objDMI.OpenApiInfo.OpenApiUserName
