@@ -381,15 +381,31 @@ Public Class WriteAbbrDataResult
             ' The address is recorded only after Execute returns. updateLoadProgress mirrors
             ' progress to the following row only for addresses already in this list.
             If _Device.TypeOfOperation.Equals(CDevice.VLANCase.VLANBoth) Then
-                Me.lstVLANBothSupportHostAddress.Add(_Device.HostAddress)
+                SyncLock Me.lstVLANBothSupportHostAddress
+                    Me.lstVLANBothSupportHostAddress.Add(_Device.HostAddress)
+                End SyncLock
             End If
 
         Catch ex As Exception
-
+            If __MfpAccess Is Nothing Then
+                Me.BeginInvoke(New Action(Of String)(AddressOf Me.markWriteError), New Object() {_Device.HostAddress})
+            End If
         End Try
 
         Return __MfpAccess
     End Function
+
+    ''' <summary>
+    ''' Shows the error result on every row of the device when no writer could be built.
+    ''' </summary>
+    Private Sub markWriteError(ByVal hostAddress As String)
+        For Each __ListViewItem As ListViewItem In Me.ltvDeviceList.Items
+            If hostAddress.Equals(Convert.ToString(__ListViewItem.Tag)) Then
+                __ListViewItem.Text = CResourceUtility.getResource("Status_Abnormal_End")
+                __ListViewItem.StateImageIndex = IMG_INDEX_ERROR
+            End If
+        Next
+    End Sub
 
     'IAsyncResultを介して、範囲なしロード結果はロードする。
     Private Sub endWriteToDeviceCallback(ByVal ar As IAsyncResult)
@@ -401,7 +417,9 @@ Public Class WriteAbbrDataResult
 
             ' Keyed by host address. A retry overwrites the entry, so the log button opens the
             ' latest run's log.
-            Me.m_LogFileNameList.Item(__MfpAccess.HostAddress) = __MfpAccess.LogFileName
+            SyncLock Me.m_LogFileNameList.SyncRoot
+                Me.m_LogFileNameList.Item(__MfpAccess.HostAddress) = __MfpAccess.LogFileName
+            End SyncLock
 
             Dim __updateDelegate As New updateLoadResultDelegate(AddressOf Me.updateLoadResult)
             ' Marshals the row update to the UI thread without waiting for it.
@@ -484,19 +502,21 @@ Public Class WriteAbbrDataResult
                 __ListViewItem.Text = String.Format(Me.m_strStatus_1, progressValue.ToString("0").PadLeft(2))
                 __ListViewItem.StateImageIndex = IMG_INDEX_PROCESS
 
-                If lstVLANBothSupportHostAddress.Count > 0 Then
+                SyncLock lstVLANBothSupportHostAddress
+                    If lstVLANBothSupportHostAddress.Count > 0 Then
 
-                    If lstVLANBothSupportHostAddress.Contains(hostAddress) Then
-                        ' Relies on the NW2 row of a two-network device sitting directly after its
-                        ' NW1 row, as showDeviceManagementInfoCollection builds it; a column sort
-                        ' that separates the two rows moves this update onto another row.
-                        Me.ltvDeviceList.Items(__ListViewItem.Index + 1).Text = String.Format(Me.m_strStatus_1, progressValue.ToString("0").PadLeft(2))
-                        Me.ltvDeviceList.Items(__ListViewItem.Index + 1).StateImageIndex = IMG_INDEX_PROCESS
+                        If lstVLANBothSupportHostAddress.Contains(hostAddress) Then
+                            ' Relies on the NW2 row of a two-network device sitting directly after its
+                            ' NW1 row, as showDeviceManagementInfoCollection builds it; a column sort
+                            ' that separates the two rows moves this update onto another row.
+                            Me.ltvDeviceList.Items(__ListViewItem.Index + 1).Text = String.Format(Me.m_strStatus_1, progressValue.ToString("0").PadLeft(2))
+                            Me.ltvDeviceList.Items(__ListViewItem.Index + 1).StateImageIndex = IMG_INDEX_PROCESS
+                        End If
+                        ' Exits only when the list is non-empty. Otherwise the loop goes on, and every
+                        ' row with this tag is updated, including both rows of a two-network device.
+                        Exit For
                     End If
-                    ' Exits only when the list is non-empty. Otherwise the loop goes on, and every
-                    ' row with this tag is updated, including both rows of a two-network device.
-                    Exit For
-                End If
+                End SyncLock
             End If
         Next
     End Sub
@@ -692,6 +712,12 @@ Public Class WriteAbbrDataResult
                 Continue For
             End If
             Dim strHostAddress As String = Convert.ToString(Me.ltvDeviceList.Items(index).Tag)
+            For Each __ListViewItem As ListViewItem In Me.ltvDeviceList.Items
+                If strHostAddress.Equals(Convert.ToString(__ListViewItem.Tag)) Then
+                    __ListViewItem.Text = CResourceUtility.getResource("Status_Waiting")
+                    __ListViewItem.StateImageIndex = IMG_INDEX_WAIT
+                End If
+            Next
             For Each __MfpDevice As CDevice In Me.m_DeviceList
                 ' Matches rows to devices by host address, the same key stored in the row Tag.
                 If __MfpDevice.HostAddress.Equals(strHostAddress) Then
