@@ -101,7 +101,7 @@ Public Class CUtil
                 .pszDisplayName = New String(" "c, 255)
                 .lpszTitle = strDialogExplanation
                 If lngFC = GET_NETWORK_FOLDER.NETWORK_FOLDER Then
-                    .ulFlags = BIF_BROWSEINCLUDEFILES
+                    .ulFlags = BIF_RETURNONLYFSDIRS
                 Else
                     .ulFlags = BIF_BROWSEFORCOMPUTER
                 End If
