@@ -131,7 +131,7 @@ Namespace Wizard.track
 			' Output order follows the relations. Hosts missing from _DeviceList are skipped, so
 			' the result can be shorter than the relation list.
 			For Each relation As CDeviceManagementInfo In Relations
-				If DeviceDic.Contains(relation.HostAddress) Then
+				If relation IsNot Nothing AndAlso DeviceDic.Contains(relation.HostAddress) Then
 					result.Add(DeviceDic(relation.HostAddress))
 				End If
 			Next
