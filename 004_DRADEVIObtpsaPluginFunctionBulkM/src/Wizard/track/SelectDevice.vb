@@ -218,7 +218,7 @@ Public Class SelectDevice
                     'パスワード保存デバイス以外を選択した時は残りのパスワード保存無デバイス数を更新
                     unselectedCount = unselectedCount - 1
                     'パスワードを持っていないASデバイスの場合は、ダイアログを表示してパスワードの設定をする
-                    Dim f As New FAdminPassword
+                    Using f As New FAdminPassword
                     f.TargetDeviceManagementInfo = deviceManagementInfo
                     If unselectedCount > 0 Then
                         '自身以外に対象が残っている
@@ -250,6 +250,7 @@ Public Class SelectDevice
                         'パスワードを取得
                         isApplyOtherPasswordOnly = deviceManagementInfo.AdminInfo.Password
                     End If
+                    End Using
                 Else
                     ' Only the save flag and admin password are carried to other devices here.
                     ' OpenApi user name and password are not carried.
@@ -556,7 +557,7 @@ Public Class SelectDevice
                     'パスワード再設定デバイス以外を選択した時は残りのパスワード再設定対象デバイス数を更新
                     unselectedCount = unselectedCount - 1
 
-                    Dim f As New FAdminPassword
+                    Using f As New FAdminPassword
                     With f
                         ' Help is set on this dialog only. The dialog opened by the select button
                         ' gets no help settings.
@@ -590,6 +591,7 @@ Public Class SelectDevice
                         buf.OpenApiInfo.OpenApiUserName = deviceManagementInfo.OpenApiInfo.OpenApiUserName
                         buf.OpenApiInfo.OpenApiPassword = deviceManagementInfo.OpenApiInfo.OpenApiPassword
                     End If
+                    End Using
                 Else
                     If isApplyOther = True Then
                         deviceManagementInfo.AdminInfo.Password = buf.AdminInfo.Password
