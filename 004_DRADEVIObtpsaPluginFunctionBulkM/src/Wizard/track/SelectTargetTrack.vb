@@ -311,9 +311,9 @@ Public Class SelectTargetTrack
             End If
         Next
 
-        ' No wrap prompt appears when the search began right after row 0. The prompt does appear
-        ' when nothing was highlighted, and the wrap loop is then empty.
-        If Not isFound AndAlso (lastSelectedIndex <> 0) Then
+        ' No wrap prompt appears when nothing was highlighted, because the search then already
+        ' covered every row.
+        If Not isFound AndAlso (currentIndex > 0) Then
             If (MessageBox.Show(CResourceUtility.getResource("Warning_SearchFromBegin"), CResourceUtility.getResource("Title_Check"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes) Then
                 '先頭から
                 For i = 0 To currentIndex - 1
