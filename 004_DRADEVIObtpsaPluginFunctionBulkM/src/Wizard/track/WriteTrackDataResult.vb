@@ -249,11 +249,11 @@ Public Class WriteTrackDataResult
     Private Function startWriteToDevice(ByVal _Device As CDevice) As CAbstractMfpAccess
         Dim _AbstractMfpAccess As CAbstractMfpAccess = Nothing
 
-        'SysObjectId'
-        Dim _TargetDevice As CDevice = CMaintenanceDataUtility.MakeWriteTrackDevice(_Device, Me.m_MaintenanceDevice)
-
-        Dim oManagementInfo As CDeviceManagementInfo = getManagementInfobyHostAddress(_TargetDevice.HostAddress)
         Try
+            'SysObjectId'
+            Dim _TargetDevice As CDevice = CMaintenanceDataUtility.MakeWriteTrackDevice(_Device, Me.m_MaintenanceDevice)
+
+            Dim oManagementInfo As CDeviceManagementInfo = getManagementInfobyHostAddress(_TargetDevice.HostAddress)
             Thread.CurrentThread.CurrentUICulture = Me.culture
             _AbstractMfpAccess = New CWriteMaintenanceTrack(Me.m_LogFolder)
             _AbstractMfpAccess.HostAddress = _TargetDevice.HostAddress
@@ -278,9 +278,21 @@ Public Class WriteTrackDataResult
             RaiseEvent OnDeviceAccessEvent(oManagementInfo, False, 0, "", "")
             _AbstractMfpAccess.Execute()
         Catch ex As Exception
+            If _AbstractMfpAccess Is Nothing Then
+                Me.BeginInvoke(New Action(Of String)(AddressOf Me.updateLoadError), New Object() {_Device.HostAddress})
+            End If
         End Try
         Return _AbstractMfpAccess
     End Function
+
+    Private Sub updateLoadError(ByVal hostAddress As String)
+        For Each oItem As ListViewItem In ltvDeviceList.Items
+            If hostAddress.Equals(Convert.ToString(oItem.Tag)) Then
+                oItem.Text = CResourceUtility.getResource("Status_Abnormal_End")
+                oItem.StateImageIndex = IMG_INDEX_ERROR
+            End If
+        Next
+    End Sub
 
     Private Sub endWriteToDeviceCallback(ByVal ar As IAsyncResult)
         Try
@@ -288,7 +300,9 @@ Public Class WriteTrackDataResult
             Dim _Device As CAbstractMfpAccess = _start.EndInvoke(ar)
             ' Records the log name per host address for btnLog_Acs_Click. A retry overwrites the
             ' earlier entry.
-            Me.m_LogFileNameList(_Device.HostAddress) = _Device.LogFileName
+            SyncLock Me.m_LogFileNameList.SyncRoot
+                Me.m_LogFileNameList(_Device.HostAddress) = _Device.LogFileName
+            End SyncLock
             Dim _update As New updateLoadResultDelegate(AddressOf Me.updateLoadResult)
             ' Control.BeginInvoke moves the row update onto the UI thread.
             Dim _Ar1 As IAsyncResult = Me.BeginInvoke(_update, New Object() {_Device})
@@ -530,6 +544,7 @@ Public Class WriteTrackDataResult
         '2009.08.08 END
         'timer
         Me.ObserverTimer.Interval = 1000
+        RemoveHandler Me.ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         AddHandler Me.ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         Me.ObserverTimer.Start()
 
@@ -543,6 +558,8 @@ Public Class WriteTrackDataResult
         For nIndex As Integer = 0 To ltvDeviceList.Items.Count - 1
             If ltvDeviceList.Items(nIndex).StateImageIndex = IMG_INDEX_ERROR Then
                 Dim oHostAddress As String = Convert.ToString(ltvDeviceList.Items(nIndex).Tag)
+                ltvDeviceList.Items(nIndex).Text = CResourceUtility.getResource("Status_Waiting")
+                ltvDeviceList.Items(nIndex).StateImageIndex = IMG_INDEX_WAIT
                 For Each _theDevice As CDevice In Me.m_DeviceList
                     ' No Exit For here, so every device with that host address is restarted.
                     If _theDevice.HostAddress.Equals(oHostAddress) Then
