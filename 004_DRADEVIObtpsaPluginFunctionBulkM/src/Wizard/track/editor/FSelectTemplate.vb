@@ -73,6 +73,7 @@ Public Class FSelectTemplate
 
     Public Sub loadTemplate()
         m_Template = Plugin.InterfaceDefine.Template.CTemplate.CreateInstance(TemplateFileName)
+        m_TemplateV50 = m_Template
         getDefaultTemplate()
     End Sub
 
@@ -255,7 +256,9 @@ Public Class FSelectTemplate
             If m_BeforeSelected < 0 OrElse m_BeforeSelected > ltvTemplte.Items.Count - 1 Then
                 m_BeforeSelected = 0
             End If
-            ltvTemplte.Items(m_BeforeSelected).Selected = True
+            If ltvTemplte.Items.Count > 0 Then
+                ltvTemplte.Items(m_BeforeSelected).Selected = True
+            End If
         Else
             m_BeforeSelected = ltvTemplte.SelectedIndices(0)
         End If
