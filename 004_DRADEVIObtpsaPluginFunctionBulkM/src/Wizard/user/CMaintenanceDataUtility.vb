@@ -218,7 +218,7 @@ Public Class CMaintenanceDataUtility
         Dim tmpDeviceManagementInfoList As CDeviceManagementInfoCollection = GetTargetDeviceManagementList(dataIndex, MaintenanceDevice, _DeviceManagementInfoCollection)
 
         For Each deviceManagementInfo As CDeviceManagementInfo In tmpDeviceManagementInfoList
-            If (memberHashTable.Contains(deviceManagementInfo.HostAddress)) Then
+            If deviceManagementInfo IsNot Nothing AndAlso (memberHashTable.Contains(deviceManagementInfo.HostAddress)) Then
                 deviceList.Add(CType((memberHashTable(deviceManagementInfo.HostAddress)), DataObjectV30B.CDevice))
             End If
         Next
