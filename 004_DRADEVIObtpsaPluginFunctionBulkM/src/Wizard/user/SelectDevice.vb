@@ -315,7 +315,7 @@ Public Class SelectDevice
                             nw2Offset = nw2Offset - 1
 
                             '再入力する
-                            Dim AdminPasswordDialog As New FAdminPassword
+                            Using AdminPasswordDialog As New FAdminPassword
                             AdminPasswordDialog.TargetDeviceManagementInfo = device
                             ' Decremented before this check, so with 3 prompts the option is
                             ' enabled for the first two dialogs and disabled for the last.
@@ -346,6 +346,7 @@ Public Class SelectDevice
                                     passwd = device.AdminInfo.Password
                                 End If
                             End If
+                            End Using
                         Else
                             ' This also overwrites devices that already had a saved password, once
                             ' apply-to-others was chosen.
@@ -366,7 +367,7 @@ Public Class SelectDevice
                             nw2Offset = nw2Offset - 1
 
                             '再入力する
-                            Dim AdminPasswordDialog As New FAdminPassword
+                            Using AdminPasswordDialog As New FAdminPassword
                             AdminPasswordDialog.TargetDeviceManagementInfo = device
                             If nw2Offset > 0 Then
                                 AdminPasswordDialog.EnalbeApplyOtherMfp = True
@@ -388,6 +389,7 @@ Public Class SelectDevice
                                     passwd = device.AdminInfo.Password
                                 End If
                             End If
+                            End Using
                         Else
                             If changePasswd = True Then
                                 device.AdminInfo.SavePassword = changePasswdValue
@@ -404,7 +406,7 @@ Public Class SelectDevice
                             nw2Offset = nw2Offset - 1
 
                             '再入力する
-                            Dim AdminPasswordDialog As New FAdminPassword
+                            Using AdminPasswordDialog As New FAdminPassword
                             AdminPasswordDialog.TargetDeviceManagementInfo = device
                             If nw2Offset > 0 Then
                                 AdminPasswordDialog.EnalbeApplyOtherMfp = True
@@ -426,6 +428,7 @@ Public Class SelectDevice
                                     passwd = device.AdminInfo.Password
                                 End If
                             End If
+                            End Using
                         Else
                             If changePasswd = True Then
                                 device.AdminInfo.SavePassword = changePasswdValue
@@ -854,7 +857,7 @@ Public Class SelectDevice
                     If changePasswd = False Then
                         nw2Offset = nw2Offset - 1
                         '再入力する
-                        Dim AdminPasswordDialog As New FAdminPassword
+                        Using AdminPasswordDialog As New FAdminPassword
                         'ヘルプへの処理
                         AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
                         AdminPasswordDialog.TargetDeviceManagementInfo = device
@@ -880,6 +883,7 @@ Public Class SelectDevice
                                 passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
                             End If
                         End If
+                        End Using
                     Else
                         '全てを変更った
                         If changePasswd = True Then
@@ -896,7 +900,7 @@ Public Class SelectDevice
                     If changePasswd = False Then
                         nw2Offset = nw2Offset - 1
                         '再入力する
-                        Dim AdminPasswordDialog As New FAdminPassword
+                        Using AdminPasswordDialog As New FAdminPassword
                         'ヘルプへの処理
                         AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
                         AdminPasswordDialog.TargetDeviceManagementInfo = device
@@ -918,6 +922,7 @@ Public Class SelectDevice
                                 passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
                             End If
                         End If
+                        End Using
                     Else
                         '全てを変更った
                         If changePasswd = True Then
@@ -933,7 +938,7 @@ Public Class SelectDevice
                     If changePasswd = False Then
                         nw2Offset = nw2Offset - 1
                         '再入力する
-                        Dim AdminPasswordDialog As New FAdminPassword
+                        Using AdminPasswordDialog As New FAdminPassword
                         'ヘルプへの処理
                         AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
                         AdminPasswordDialog.TargetDeviceManagementInfo = device
@@ -955,6 +960,7 @@ Public Class SelectDevice
                                 passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
                             End If
                         End If
+                        End Using
                     Else
                         '全てを変更った
                         If changePasswd = True Then
