@@ -242,6 +242,7 @@ Namespace Wizard.user
             devListForData.DataLabel = Me.ltvDeviceList.Columns(1).Text
             devListForData.Data = Me.ltvDeviceList.SelectedItems(0).SubItems(1).Text
             devListForData.ShowDialog(Me)
+            devListForData.Dispose()
         End Sub
 
 
@@ -251,6 +252,7 @@ Namespace Wizard.user
             AddHandler searchForm.SearchKey, AddressOf OnSearch
             searchForm.HelpProvider1.HelpNamespace = m_HelpNamespace
             searchForm.ShowDialog(Me)
+            searchForm.Dispose()
         End Sub
 
         ''' <summary>
@@ -287,9 +289,9 @@ Namespace Wizard.user
             Next
 
             If Not isFound Then
-                ' If the base row was row 0, the forward pass already covered every other row, so
+                ' If no row was selected, the forward pass already covered every row, so
                 ' no restart is offered.
-                If baseIndex <> 0 Then
+                If startIndex <> 0 Then
                     If MessageBox.Show(CResourceUtility.getResource("Warning_SearchFromBegin"), CResourceUtility.getResource("Title_Check"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                         For i As Integer = 0 To startIndex - 1
                             If Me.ltvDeviceList.Items(i).SubItems(1).Text.IndexOf(Keyword) <> -1 Then
