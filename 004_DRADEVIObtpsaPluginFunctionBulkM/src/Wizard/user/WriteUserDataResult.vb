@@ -64,7 +64,7 @@ Public Class WriteUserDataResult
 
     'ステータス管理
     Private m_StatusHash As New Hashtable
-    Private m_LogFileNameList As New Hashtable
+    Private m_LogFileNameList As Hashtable = Hashtable.Synchronized(New Hashtable)
 
     'グルーピングオプション
     Private m_AppOption As CAppOption
@@ -566,6 +566,8 @@ Public Class WriteUserDataResult
         For i As Integer = 0 To Me.ltvDeviceList.Items.Count - 1
             If Me.ltvDeviceList.Items(i).StateImageIndex = IMG_INDEX_ERROR Then
                 Dim hostaddress As String = Convert.ToString(Me.ltvDeviceList.Items(i).Tag)
+                Me.ltvDeviceList.Items(i).Text = CResourceUtility.getResource("Status_Waiting")
+                Me.ltvDeviceList.Items(i).StateImageIndex = IMG_INDEX_WAIT
                 For Each dev As CDevice In m_DeviceList
                     If dev.HostAddress.Equals(hostaddress) Then
                         Dim asyncResult As IAsyncResult = dele.BeginInvoke(dev, AddressOf endWriteToDeviceCallback, dele)
