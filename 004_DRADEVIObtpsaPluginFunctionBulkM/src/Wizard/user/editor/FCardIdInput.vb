@@ -202,7 +202,7 @@ Public Class FCardIdInput
             ' One pass per byte: a 16-character ID runs i from 0 to 7 and reads characters 0-1,
             ' 2-3 and so on up to 14-15.
             For i = 0 To (val_str.Length \ 2 - 1)
-                If Byte.TryParse(val_str.Substring((i * 2), 1) & val_str.Substring((i * 2) + 1, 1), Globalization.NumberStyles.HexNumber, Nothing, temp_value) = False Then
+                If Byte.TryParse(val_str.Substring((i * 2), 1) & val_str.Substring((i * 2) + 1, 1), Globalization.NumberStyles.AllowHexSpecifier, Nothing, temp_value) = False Then
                     System.Windows.Forms.MessageBox.Show( _
                     CResourceUtility.getResource("ValidateError_HexFormat"), _
                     System.Windows.Forms.Application.ProductName, _
@@ -238,12 +238,12 @@ Public Class FCardIdInput
             Case "FcfGeneral", "FcfCampus", "Ssfc"
                 txtCardId.MaxLength = 544
             Case "Multiple"
-            Case "Android"
+            Case "Android", "MifarePid"
                 txtCardId.MaxLength = 32
             Case "ExtraCardType_117"
                 txtCardId.MaxLength = 256
             Case Else
-                txtCardId.MaxLength = 32
+                txtCardId.MaxLength = 1024
         End Select
     End Sub
 
