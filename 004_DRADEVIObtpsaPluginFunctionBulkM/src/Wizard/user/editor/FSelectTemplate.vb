@@ -304,6 +304,9 @@ Public Class FSelectTemplate
     ''' longer fits the list.
     ''' </summary>
     Private Sub forceSelect()
+        If Me.ltvTemplte.Items.Count = 0 Then
+            Return
+        End If
         If Me.ltvTemplte.SelectedIndices.Count = 0 Then
             If (Me.m_BeforeSelected < 0) OrElse (Me.m_BeforeSelected > Me.ltvTemplte.Items.Count - 1) Then
                 Me.m_BeforeSelected = 0
