@@ -93,6 +93,7 @@ Partial Public Class FUserEdit
             End If
 
         Catch ex As Exception
+            MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Execution continues to updateButtonEnable below after a read, a failed read, or an
             ' exception from the reader.
@@ -175,6 +176,7 @@ Partial Public Class FUserEdit
             End If
 
         Catch ex As Exception
+            MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             objAuth = Nothing
         End Try
