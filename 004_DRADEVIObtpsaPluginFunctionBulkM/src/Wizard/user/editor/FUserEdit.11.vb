@@ -237,9 +237,9 @@ Partial Public Class FUserEdit
         Dim orgEditFlag As v3.DataObjectV30B.Device.Common.CEnumDefine.EEditFlag
         For Each orgUserInfo As v3.DataObjectV30B.Device.UserAuth.CUserInfo In m_OriginalUserList
             ' Unlike the other card types, users are picked by their OtherIcEditFlag being Add,
-            ' NoEdit or Edit, not by an Is… property. The key collected is SsfcEditFlag.
+            ' NoEdit or Edit, not by an Is… property. The key collected is OtherIcEditFlag.
             If orgUserInfo.UserAuthData.OtherIcEditFlag = v3.DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.Add Or orgUserInfo.UserAuthData.OtherIcEditFlag = v3.DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.NoEdit Or orgUserInfo.UserAuthData.OtherIcEditFlag = v3.DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.Edit Then
-                depList(orgUserInfo.UserAuthData.SsfcEditFlag.ToString()) = orgUserInfo.UserAuthData.AuthDataOther
+                depList(orgUserInfo.UserAuthData.OtherIcEditFlag.ToString()) = orgUserInfo.UserAuthData.AuthDataOther
             End If
         Next
 
