@@ -38,10 +38,11 @@ Namespace Wizard.user.editor
             ' Holds the enum flags as their ToString text, so they are compared by name.
             Dim li As New ArrayList
             For Each oUserInfo As CUserInfo In m_OriginalUserList
-                ' Any user whose registered type starts with "ExtraCardType" is included whatever
-                ' sCardType is asked for. Its flag for the requested type is then collected too.
+                ' A user whose registered type starts with "ExtraCardType" is included only when
+                ' sCardType also starts with "ExtraCardType". Its flag for that type is then collected.
                 If (oUserInfo.UserAuthData.CardType.Equals(sCardType) OrElse _
-                    oUserInfo.UserAuthData.CardType.StartsWith("ExtraCardType")) Then
+                    (oUserInfo.UserAuthData.CardType.StartsWith("ExtraCardType") AndAlso _
+                     sCardType IsNot Nothing AndAlso sCardType.StartsWith("ExtraCardType"))) Then
 
                     ' Types not listed here add nothing to li, unless sCardType itself starts with
                     ' "ExtraCardType". A Nothing sCardType adds nothing.
