@@ -18,9 +18,9 @@ Partial Public Class FUserEdit
     ''' <remarks></remarks>
     Private Sub updateToGui()
 
-        ' The Catch is empty, so any exception stops the loading silently and leaves the screen
-        ' partly filled. The Finally block still re-attaches the grid, check list and combo
-        ' handlers.
+        ' The Catch shows any exception, which stops the loading and leaves the screen partly
+        ' filled, and it re-attaches the print limit handlers. The Finally block still
+        ' re-attaches the grid, check list and combo handlers.
         Try
 
             ' Returning inside Try still runs the Finally block, which attaches the four grid and
@@ -598,9 +598,9 @@ Partial Public Class FUserEdit
                 coll_UseAdbCopyFromCopyAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.CopyCustomPattern.Custom2.IsEnable) = 1
                 coll_UseBioAuthFromCopyAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.CopyCustomPattern.Custom3.IsEnable) = 1
 
-                coll_UseDirectCopyFromScanAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.CopyCustomPattern.Custom1.IsEnable) = 1
-                coll_UseAdbCopyFromScanAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.CopyCustomPattern.Custom2.IsEnable) = 1
-                coll_UseBioAuthFromScanAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.CopyCustomPattern.Custom3.IsEnable) = 1
+                coll_UseDirectCopyFromScanAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.ScanCustomPattern.Custom1.IsEnable) = 1
+                coll_UseAdbCopyFromScanAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.ScanCustomPattern.Custom2.IsEnable) = 1
+                coll_UseBioAuthFromScanAuthority.Item(device.DeviceData.Authentication.AuthCustomPatternSetting.ScanCustomPattern.Custom3.IsEnable) = 1
 
             Next
             ' When users are being appended and no user supplied a biometric flag, a NotUse entry
@@ -750,7 +750,7 @@ Partial Public Class FUserEdit
 
                             ConvertFunction2V30(FunctionLimitGridDataTypeEnum.Type_ColorAndBlack, list_FunctionLimit_AllowCopy, str_temp)
                             ' Only three-way values were collected. str_temp must hold a string
-                            ' that CBool accepts, otherwise CBool throws and the empty Catch ends
+                            ' that CBool accepts, otherwise CBool throws and the Catch ends
                             ' the loading.
                             coll_AllowCopy.Item(CBool(str_temp)) = 1
 
@@ -967,8 +967,6 @@ Partial Public Class FUserEdit
             setEmpowermentAuthority(coll_Admin, coll_BoxAdmin, coll_AddAuthority, _
                                         coll_AdminType, coll_SecurityAdmin, coll_NetworkAdmin, coll_AuthAdmin)
 
-            AddHandler chkLimitBw_Acs.CheckStateChanged, AddressOf chkLimitBw_Acs_CheckStateChanged
-
             'オブジェクト有効無効設定(ユーザ所有カスタムパターンとデバイス所有カスタムパターンまとめて設定)
             If m_EveryUserPatternEnable Then
 
@@ -1090,10 +1088,17 @@ Partial Public Class FUserEdit
             End If
 
         Catch ex As Exception
+            RemoveHandler chkLimitTotal_Acs.CheckStateChanged, AddressOf chkLimitTotal_Acs_CheckStateChanged
+            RemoveHandler chkLimitColor_Acs.CheckStateChanged, AddressOf chkLimitColor_Acs_CheckStateChanged
+            RemoveHandler chkLimitBw_Acs.CheckStateChanged, AddressOf chkLimitBw_Acs_CheckStateChanged
+            AddHandler chkLimitTotal_Acs.CheckStateChanged, AddressOf chkLimitTotal_Acs_CheckStateChanged
+            AddHandler chkLimitColor_Acs.CheckStateChanged, AddressOf chkLimitColor_Acs_CheckStateChanged
+            AddHandler chkLimitBw_Acs.CheckStateChanged, AddressOf chkLimitBw_Acs_CheckStateChanged
+            MessageBox.Show(ex.Message)
         Finally
 
             ' These handlers are re-attached in Finally, so they run again even after a failure.
-            ' The print limit handlers are re-attached inside the Try, further up.
+            ' The print limit handlers are re-attached inside the Try, further up, and in the Catch.
             AddHandler dgvFunctionLimit.CellValueChanged, AddressOf afterDgvFunctionLimitCellValueChanged
             AddHandler clbFunctionLimit.ItemCheck, AddressOf afterFunctionLimitCheckListValueChanged
 
