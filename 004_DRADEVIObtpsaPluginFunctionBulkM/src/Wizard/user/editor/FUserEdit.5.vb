@@ -291,6 +291,7 @@ Namespace Wizard.user.editor
 
             If tableEditAdminType.Count > 1 Then
                 chkEmpowermentEditAdminType.Checked = True
+                chkEmpowermentEditAdminType.CheckState = CheckState.Indeterminate
             ElseIf tableEditAdminType.Contains("On") Then
                 chkEmpowermentEditAdminType.CheckState = CheckState.Checked
             ElseIf tableEditAdminType.ContainsKey(True) Then
