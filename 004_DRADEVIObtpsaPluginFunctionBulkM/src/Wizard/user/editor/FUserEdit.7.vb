@@ -484,7 +484,7 @@ Namespace Wizard.user.editor
       Dim targetControls As Specialized.StringCollection = New Specialized.StringCollection()
       myICCardForm.CardType = "Felica"
       myICCardForm.WithTypeA = False
-      ' Any exception from the reader dialog is caught here without a message. The finally block
+      ' Any exception from the reader dialog is caught here and a message is shown. The finally block
       ' and updateButtonEnable still run.
       Try
         If myICCardForm.ShowDialog(Me) Then
@@ -515,6 +515,7 @@ Namespace Wizard.user.editor
           MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
       Catch ex As Exception
+        MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       Finally
         myICCardForm = Nothing
         arithmeticExceptionAvoid()
