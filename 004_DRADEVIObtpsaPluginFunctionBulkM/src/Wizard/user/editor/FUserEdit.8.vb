@@ -60,6 +60,7 @@ Partial Public Class FUserEdit
                 End If
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 cardPlugin = Nothing
                 ' This is in Finally, so the floating-point control word is rewritten after the
@@ -96,7 +97,7 @@ Partial Public Class FUserEdit
                     MessageBox.Show(bt.psa.PluginFunction.BulkMaintenance.Resource.CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 cardPlugin = Nothing
             End Try
@@ -129,6 +130,7 @@ Partial Public Class FUserEdit
                     MessageBox.Show(bt.psa.PluginFunction.BulkMaintenance.Resource.CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 cardPlugin = Nothing
             End Try
