@@ -45,6 +45,7 @@ Namespace Wizard.user.editor
                     MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Catch ex As Exception
+                MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 myFcf = Nothing
                 ' Running in Finally means this call follows the dialog whether the read
@@ -82,6 +83,7 @@ Namespace Wizard.user.editor
                     MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Catch ex As Exception
+                MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 myFcf = Nothing
                 arithmeticExceptionAvoid()
@@ -104,8 +106,8 @@ Namespace Wizard.user.editor
                             End If
                             UserTmp.UserAuthData.EditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.None
                             UserTmp.UserAuthData.SsfcEditFlag = DataObjectV30B.Device.Common.CEnumDefine.EEditFlag.None
-                            ' cardid is assigned only inside the loop. If no user qualifies, the
-                            ' text box below is filled from its initial value, while
+                            ' cardid is assigned only inside the loop. The text box below is
+                            ' filled from getCardUserID of the raw CardID, while
                             ' EnableSsfcData still gets the converted card ID.
                             cardid = CSsfcCard.GetSsfcCardDataDAFormat(myFcf.CardID)
                             UserTmp.UserAuthData.AuthDataSsfc = cardid
@@ -114,12 +116,13 @@ Namespace Wizard.user.editor
                         End If
                     Next
                     lblRegstStatus_Ssfc.Text = CResourceUtility.getResource("EditStatus_MODIFY")
-                    txtCardID_Ssfc.Text = getCardUserID(cardid)
+                    txtCardID_Ssfc.Text = getCardUserID(myFcf.CardID)
                     EnableSsfcData = CSsfcCard.GetSsfcCardDataDAFormat(myFcf.CardID)
                 Else
                     MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Catch ex As Exception
+                MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 myFcf = Nothing
                 arithmeticExceptionAvoid()
@@ -154,6 +157,7 @@ Namespace Wizard.user.editor
                     MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Catch ex As Exception
+                MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 myHid = Nothing
                 arithmeticExceptionAvoid()
@@ -262,6 +266,7 @@ Namespace Wizard.user.editor
                     MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Catch ex As Exception
+                MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 ' This Finally has no arithmeticExceptionAvoid call.
                 myMifarePid = Nothing
@@ -346,6 +351,7 @@ Namespace Wizard.user.editor
                     MessageBox.Show(CResourceUtility.getResource("Message_ReadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
             Catch ex As Exception
+                MessageBox.Show(CResourceUtility.getResource("Message_ReadError") & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 myLegicPid = Nothing
             End Try
