@@ -39,6 +39,7 @@ Public Class UCtlDetailBindDirection
 
 		_Checked = chkEnabled_Acs.Checked
 		_BindDirection = BindDirection
+		_Enabled = (_Checked <> myOriginalAutoSetting) OrElse (_BindDirection <> myOriginalDirection)
 
     End Sub
 
