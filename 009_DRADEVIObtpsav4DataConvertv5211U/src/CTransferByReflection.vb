@@ -24,12 +24,18 @@ Public Class CTransferByReflection
                         Dim _sourceValue As String = Convert.ToString(_sourceProperty.GetValue(inSource, Nothing))
                         _targetProperty.SetValue(outTarget, _sourceValue, Nothing)
                     Else
-                        ' Other types are recursed into, never assigned; Nothing on either side
-                        ' skips the property.
+                        ' Value types are assigned when the source value fits the target type; other
+                        ' types are recursed into, never assigned. Nothing on either side skips the property.
                         Dim _sourceValue As Object = _sourceProperty.GetValue(inSource, Nothing)
-                        Dim _targetPropertyValue As Object = _targetProperty.GetValue(outTarget, Nothing)
-                        If _sourceValue IsNot Nothing AndAlso _targetPropertyValue IsNot Nothing Then
-                            Transfer(_sourceValue, _targetPropertyValue)
+                        If _targetProperty.PropertyType.IsValueType Then
+                            If _targetProperty.PropertyType.IsInstanceOfType(_sourceValue) Then
+                                _targetProperty.SetValue(outTarget, _sourceValue, Nothing)
+                            End If
+                        Else
+                            Dim _targetPropertyValue As Object = _targetProperty.GetValue(outTarget, Nothing)
+                            If _sourceValue IsNot Nothing AndAlso _targetPropertyValue IsNot Nothing Then
+                                Transfer(_sourceValue, _targetPropertyValue)
+                            End If
                         End If
                     End If
                 End If
