@@ -45,9 +45,8 @@ Namespace V30tov5211.Address
             Dim intAddCount As Integer = 0
             Dim intMoveCount As Integer = 0
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below destList.Count -
-            ' 1.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is below destList.Count.
+            If intStartIndex < destList.Count Then
 
                 ' Collects, in ascending order, the positions from intStartIndex onward whose flag
                 ' is Add or Changed. Only these slots are overwritten.
