@@ -54,10 +54,9 @@ Namespace V30tov5211.UserAuth
 
             With destList
 
-                ' Scanning happens only when intStartIndex is at least two below Count. For
-                ' example, with Count 5, start 3 scans items 3 and 4, while start 4 returns 0
-                ' without scanning.
-                If intStartIndex < .Count - 1 Then
+                ' Scanning happens when intStartIndex is below Count. For example, with
+                ' Count 5, start 3 scans items 3 and 4, and start 4 scans item 4.
+                If intStartIndex < .Count Then
                     For intLoopCount = intStartIndex To .Count - 1
 
                         Select Case .Item(intLoopCount).EditFlag
