@@ -51,7 +51,7 @@ Public Class CUser
         Dim index As Integer = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 'データ項目数分インデックス番号を採番する
                 For I = intStartIndex To .Count - 1
                     ' Collects, in order, the destination positions from intStartIndex whose flag
