@@ -55,9 +55,9 @@ Namespace V31tov5211.Address
             intMoveIndex = 0
 
             With destList
-                ' Work happens only when intStartIndex is below .Count - 1. Otherwise nothing is
+                ' Work happens only when intStartIndex is below .Count. Otherwise nothing is
                 ' touched and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' 更新対象項目の取得
                     For intIndex = intStartIndex To .Count - 1
                         ' This collects, in ascending order, the destination positions from
