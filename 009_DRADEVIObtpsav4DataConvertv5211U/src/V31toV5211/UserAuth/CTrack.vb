@@ -45,10 +45,10 @@ Namespace V31tov5211.UserAuth
 
             Dim shCount As Integer = 0
             With destList
-                ' The scan runs only when at least two entries lie from intStartIndex to the end.
-                ' For example, with Count 5 a start index of 3 scans entries 3 and 4, but a start
-                ' index of 4 scans nothing and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' The scan runs only when at least one entry lies from intStartIndex to the end.
+                ' For example, with Count 5 a start index of 4 scans entry 4, but a start
+                ' index of 5 scans nothing and 0 is returned.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Records, in list order, the positions of entries marked INSERT or
                         ' UPDATE. Entries with any other flag are neither recorded nor changed.
