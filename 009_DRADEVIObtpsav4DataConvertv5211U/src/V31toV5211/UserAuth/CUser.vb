@@ -50,9 +50,9 @@ Namespace V31tov5211.UserAuth
 
             Dim shCount As Integer = 0
             With destList
-                ' Needs at least two entries from intStartIndex to the end; otherwise nothing is
+                ' Needs at least one entry from intStartIndex to the end; otherwise nothing is
                 ' changed and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
