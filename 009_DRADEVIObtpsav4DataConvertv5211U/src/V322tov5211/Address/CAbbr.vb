@@ -30,7 +30,7 @@ Namespace V322tov5211.Address
             Dim j As Integer = 0
 
             'Delete
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intCount = intStartIndex To destList.Count - 1
 
                     Select Case destList(intCount).EditFlag
