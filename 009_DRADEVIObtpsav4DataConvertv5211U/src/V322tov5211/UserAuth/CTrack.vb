@@ -47,10 +47,10 @@ Public Class CTrack
         Dim intAddCount As Integer = 0
 
         With destList
-            ' Returns 0 without writing anything when the start index is at or past the last slot.
-            ' A start index equal to the final slot also returns here, so that slot is never
+            ' Returns 0 without writing anything when the start index is past the last slot.
+            ' A start index equal to the final slot is still processed, so that slot can be
             ' filled.
-            If intStartIndex >= .Count - 1 Then
+            If intStartIndex > .Count - 1 Then
                 Return intAddCount
             End If
 
@@ -87,6 +87,9 @@ Public Class CTrack
                         ' order, so the n-th qualifying source item lands in indexList(n). The
                         ' return value is not needed because the existing slot object is changed
                         ' in place.
+                        If intAddCount >= indexItem Then
+                            Exit For
+                        End If
                         destItem = ConvertItem(sourceItem, destList(indexList(intAddCount)), IsMonochrome)
 
                         intAddCount += 1
