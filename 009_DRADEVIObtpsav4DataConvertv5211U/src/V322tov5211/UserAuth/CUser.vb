@@ -60,9 +60,8 @@ Namespace V322tov5211.UserAuth
             Dim destObj As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.CUserInfo
 
             With destList
-                ' Nothing is merged and 0 is returned unless intStartIndex is below Count - 1.
-                ' When the start index is the last item, that item is not scanned either.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is merged and 0 is returned unless intStartIndex is below Count.
+                If (intStartIndex < .Count) Then
                     For idx = intStartIndex To (.Count - 1)
                         Select Case .Item(idx).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
