@@ -58,9 +58,9 @@ Namespace V32tov5211.Address
             Dim localCounter As Integer = 0
             Dim intResult As Integer = 0
 
-            ' When intStartIndex is destList.Count - 1 or beyond, nothing is overwritten and 0 is
+            ' When intStartIndex is destList.Count or beyond, nothing is overwritten and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
 
                 For i = intStartIndex To destList.Count - 1
 
