@@ -48,9 +48,9 @@ Namespace V32tov5211.UserAuth
             Dim index_cnt As Integer = 0
             Dim count As Integer = 0
             With destList
-                ' Nothing moves unless intStartIndex is below the last index. With 5 entries, a
-                ' start of 3 scans indices 3 and 4, while a start of 4 returns 0.
-                If ((intStartIndex) < ((.Count) - (1))) Then
+                ' Nothing moves unless intStartIndex is at most the last index. With 5 entries, a
+                ' start of 3 scans indices 3 and 4, a start of 4 scans index 4, and 5 returns 0.
+                If ((intStartIndex) <= ((.Count) - (1))) Then
 
                     For i = intStartIndex To .Count - 1
 
