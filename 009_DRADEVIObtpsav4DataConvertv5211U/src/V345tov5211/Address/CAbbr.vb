@@ -77,6 +77,9 @@ Namespace V345tov5211.Address
                 If iCountTargets >= 1 Then
                     '編集対象が存在する場合
                     For Each targetBase In sourceList
+                        If iSourceIndexCount >= iCountTargets Then
+                            Exit For
+                        End If
                         ' Source entries with any other edit flag, or with an unsupported send
                         ' mode, are skipped and use up no slot, so later entries keep their order
                         ' of pairing.
