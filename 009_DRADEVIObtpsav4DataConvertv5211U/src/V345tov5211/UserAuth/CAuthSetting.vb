@@ -56,6 +56,8 @@ Namespace V345tov5211.UserAuth
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             .EnablePrint2 = "Off"
@@ -76,6 +78,8 @@ Namespace V345tov5211.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
