@@ -54,6 +54,7 @@ Namespace V345tov5211.UserAuth
                                     ' The existing slot object is passed, so the conversion writes
                                     ' into it in place. Source records with other flags take no
                                     ' slot.
+                                    If intDestCount >= c Then Exit For
                                     Call ConvertItem(oItem, .Item(intListIndex(intDestCount)), IsMonochrome)
                                     intDestCount = intDestCount + 1
                             End Select
