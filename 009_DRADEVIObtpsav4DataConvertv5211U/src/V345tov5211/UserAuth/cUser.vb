@@ -72,6 +72,7 @@ Namespace V345tov5211.UserAuth
                                     ' and the returned reference is not needed. A source record
                                     ' with any other edit flag takes no slot, so the next eligible
                                     ' one goes into the same slot.
+                                    If intDestCount >= c Then Exit For
                                     Call CUser.ConvertItem(oItem, .Item(intListIndex(intDestCount)), oAppOption)
                                     ' intDestCount is both the position of the next slot in
                                     ' intListIndex and the final result.
