@@ -54,9 +54,9 @@ Namespace V34tov5211.Address
             Dim intCopyCount As Integer = 0
 
             With destList
-                ' Nothing is done, and 0 is returned, unless intStartIndex is below the last index
-                ' of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is done, and 0 is returned, unless intStartIndex is at or below the last
+                ' index of destList.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -75,7 +75,7 @@ Namespace V34tov5211.Address
                                 ' Source entries with any other EditFlag, or with a send mode that
                                 ' IsEnableSendMode rejects, use up no slot.
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    If IsEnableSendMode(src) Then
+                                    If IsEnableSendMode(src) AndAlso intCopyCount < intassistCount Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that object's fields and the entry keeps its position in
                                         ' destList.
