@@ -53,10 +53,10 @@ Namespace V34tov5211.UserAuth
             Dim objItem As DataObjectV34.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Work is done only when at least two entries lie from intStartIndex to the end.
-                ' Example: with Count 5, start 3 scans positions 3 and 4, and start 4 does nothing
-                ' and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Work is done only when at least one entry lies from intStartIndex to the end.
+                ' Example: with Count 5, start 3 scans positions 3 and 4, and start 4 scans
+                ' position 4.
+                If intStartIndex <= (.Count - 1) Then
                     'インデックス退避
                     For intLoopCounter = intStartIndex To .Count - 1
                         Select Case .Item(intLoopCounter).EditFlag
@@ -71,10 +71,10 @@ Namespace V34tov5211.UserAuth
 
                     'データ移送
                     If intArrCounter > 0 Then
-                        ' Eligible source items fill the slots in order. Their number must not
-                        ' exceed the slots found, otherwise arrIndex(intCounter) runs past the end
-                        ' and raises IndexOutOfRangeException.
+                        ' Eligible source items fill the slots in order. Once every slot found
+                        ' has been filled, the remaining source items are not written.
                         For Each objItem In sourceList
+                            If intCounter >= intArrCounter Then Exit For
                             Select Case objItem.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 	DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
