@@ -46,7 +46,7 @@ Namespace V34tov5211.UserAuth
             Dim intEditCount As Integer = 0
             Dim intEditIndexList() As Integer = Nothing
             Dim intDestEndCnt As Integer = 0
-            If intStartIndex >= destList.Count - 1 Then
+            If intStartIndex >= destList.Count Then
                 Return 0
             End If
             ' Only dest entries flagged NewAdvance or Update from intStartIndex onward can receive
@@ -79,6 +79,9 @@ Namespace V34tov5211.UserAuth
                         ' and 5 are editable, the first qualifying source goes into destList(2)
                         ' and the second into destList(5). The return value counts only these
                         ' writes.
+                        If intDestEndCnt >= intEditCount Then
+                            Exit For
+                        End If
                         ConvertItem(source, destList(intEditIndexList(intDestEndCnt)), oAppOption)
                         intDestEndCnt += 1
                     Case Else
