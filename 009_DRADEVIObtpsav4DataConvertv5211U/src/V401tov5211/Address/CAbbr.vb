@@ -75,9 +75,9 @@ Namespace V401tov5211.Address
          Dim arrEditIndex() As Integer = Nothing ' destList で編集フラグがedit or addのインデックスを格納
          Dim intMove As Integer = 0   ' destList に物理移動するたびにカウントを加算
 
-         ' The comparison is against the last index, so when intStartIndex is at or past the last
+         ' The comparison is against the last index, so when intStartIndex is past the last
          ' index nothing is written and 0 is returned.
-         If intStartIndex < destList.Count - 1 Then
+         If intStartIndex <= destList.Count - 1 Then
 
             For i = intStartIndex To destList.Count - 1
                ' Slots with any other flag are skipped and never receive source data.
@@ -106,7 +106,7 @@ Namespace V401tov5211.Address
                           Device.Common.CEnumDefine.EEditFlag.Modified, _
                           Device.Common.CEnumDefine.EEditFlag.Registered
                         ' 送信先が使用可能なものは追加する
-                        If IsEnableSendMode(sourceItem) = True Then
+                        If intMove < intEdited AndAlso IsEnableSendMode(sourceItem) = True Then
                            ' Each written item takes the next unused collected slot, so intMove is
                            ' also the position in arrEditIndex. Fields that ConvertItem does not
                            ' set keep the slot's previous values.
