@@ -52,9 +52,9 @@ Namespace V401tov5211.UserAuth
             c = 0
 
             With oDest
-                ' When intStartIndex is not below Count - 1, nothing is scanned and 0 is returned.
-                ' With Count 5, a start of 4 gives 0.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is not below Count, nothing is scanned and 0 is returned.
+                ' With Count 5, a start of 5 gives 0.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -77,6 +77,7 @@ Namespace V401tov5211.UserAuth
                         ' example, marked indexes {3, 4} and source flags Add, (other), Modify
                         ' send the Add item to 3 and the Modify item to 4, returning 2.
                         For Each oSource In sourceList
+                            If c >= j Then Exit For
                             Select Case oSource.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
