@@ -55,8 +55,8 @@ Namespace V401tov5211.UserAuth
             c = 0
 
             With oDest
-                ' When intStartIndex is not below Count - 1, nothing is scanned and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is not below Count, nothing is scanned and 0 is returned.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -77,6 +77,7 @@ Namespace V401tov5211.UserAuth
                         ' marked indexes {0, 2} and source flags NoEdit, Modify fill 0 and then 2,
                         ' returning 2.
                         For Each oSource In sourceList
+                            If c >= j Then Exit For
                             Select Case oSource.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
