@@ -55,11 +55,11 @@ Namespace V40tov5211.Address
             Dim intV5EditNo() As Integer = Nothing
             size = 0
             Dim t As Integer = 0
-            ' Scanning happens only when intStartIndex < Count - 1. With one or no entries from
+            ' Scanning happens only when intStartIndex <= Count - 1. With no entries from
             ' intStartIndex on, nothing is moved and 0 is returned.
             With destList
                 '指定された開始コレクション以降の連想配列をチェック
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' 登録_v4のコレクション中のifelse文：登録チェックを行う
                         Select Case .Item(i).EditFlag
