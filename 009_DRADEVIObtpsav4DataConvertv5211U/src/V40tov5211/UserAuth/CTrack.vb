@@ -37,9 +37,9 @@ Namespace V40tov5211.UserAuth
             Dim intsourceIndex As Integer = 0
 
             With destList
-                ' When intStartIndex is at or past the last index, nothing is scanned and 0 is
+                ' When intStartIndex is past the last index, nothing is scanned and 0 is
                 ' returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case dest.Device.Common.CEnumDefine.EEditFlag.Appended, _
