@@ -56,6 +56,9 @@ Namespace V40tov5211.UserAuth
 									' Pairing is by position. The n-th source record with a NONE,
 									' NEW or UPDATE flag overwrites the n-th collected slot, and
 									' any other source record is skipped without using a slot.
+									If intCount >= intNum Then
+										Exit For
+									End If
 									ConvertItem(source, .Item(intArrayIndex(intCount)), oAppOption)
 									intCount += 1
 								Case Else
