@@ -53,10 +53,10 @@ Namespace V41tov5211.Address
             _count = 0
 
             With destList
-                ' The slots are searched only when intStartIndex is below .Count - 1; otherwise
+                ' The slots are searched only when intStartIndex is below .Count; otherwise
                 ' nothing is written and 0 is returned. Example: with 5 entries, a start index of
-                ' 4 or more writes nothing.
-                If intStartIndex < .Count - 1 Then
+                ' 5 or more writes nothing.
+                If intStartIndex < .Count Then
                     'Confirm Existing record on v1
                     For i = intStartIndex To .Count - 1
                         ' _editFlag holds list positions, not flags. Example: from index 0, flags
@@ -93,11 +93,10 @@ CONTINUE_COLLECTION:
                                     DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'Not Condition
-                                    If IsEnableSendMode(_item) = True Then
-                                        ' Each qualifying source entry takes the next slot, so
-                                        ' there must not be more of them than slots found. One
-                                        ' more would index past _editFlag and raise
-                                        ' IndexOutOfRangeException. The existing entry is filled
+                                    If IsEnableSendMode(_item) = True AndAlso _count < _encRecordNumber Then
+                                        ' Each qualifying source entry takes the next slot; once
+                                        ' every slot found is filled, further qualifying entries
+                                        ' are skipped. The existing entry is filled
                                         ' in place, so any field ConvertItem does not set keeps
                                         ' its previous value.
                                         ConvertItem(_item, .Item(_editFlag(_count)))
