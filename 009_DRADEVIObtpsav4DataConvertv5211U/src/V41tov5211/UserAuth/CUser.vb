@@ -25,9 +25,9 @@ Namespace V41tov5211.UserAuth
             Dim nCnt As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below the last index. Otherwise 0 is returned
+                ' Runs only when intStartIndex is not past the last index. Otherwise 0 is returned
                 ' and destList is untouched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
