@@ -49,9 +49,9 @@ Namespace V421tov5211.Address
             Dim source As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr
 
             With destList
-                ' Scanning runs only when intStartIndex is below Count - 1. Otherwise nothing is
-                ' moved and 0 is returned; for example, Count 10 with intStartIndex 9 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Scanning runs only when intStartIndex is below Count. Otherwise nothing is
+                ' moved and 0 is returned; for example, Count 10 with intStartIndex 10 returns 0.
+                If intStartIndex < .Count Then
                     For li = intStartIndex To .Count - 1
                         ' Slots flagged Delete or Unused count as free and are recorded in
                         ' ascending index order. For example, start 2 with slots 3 and 7 free
