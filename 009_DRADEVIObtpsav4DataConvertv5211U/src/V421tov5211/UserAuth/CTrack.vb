@@ -52,9 +52,9 @@ Public Class CTrack
         intArrayCount = 0
         lngSourceIndex = Nothing
 
-        ' When intStartIndex is not below Count - 1 the whole pass is skipped and 0 is returned.
-        ' For example, with Count 5 the start index must be 3 or less.
-        If intStartIndex < destList.Count - 1 Then
+        ' When intStartIndex is above Count - 1 the whole pass is skipped and 0 is returned.
+        ' For example, with Count 5 the start index must be 4 or less.
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                     Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -79,6 +79,9 @@ Public Class CTrack
                         Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If j >= intArrayCount Then
+                                Exit For
+                            End If
                             ' The source entry overwrites the j-th writable slot. Slot order
                             ' follows the destination list, not the source.
                             ConvertItem(item, destList.Item(lngSourceIndex(j)), IsMonochrome)
