@@ -46,9 +46,9 @@ Namespace V422tov5211.Address
             Dim cntTarget As Integer = 0
             Dim cnt As Integer = 0
 
-            ' Runs only when at least two entries remain from intStartIndex. With 5 entries, a
-            ' start index of 4 or more returns 0 and leaves destList untouched.
-            If intStartIndex < destList.Count - 1 Then
+            ' Runs only when at least one entry remains from intStartIndex. With 5 entries, a
+            ' start index of 5 or more returns 0 and leaves destList untouched.
+            If intStartIndex < destList.Count Then
 
                 For i = intStartIndex To destList.Count - 1
                     ' Only entries flagged ADD or DELETE count as reusable slots, and entries with
