@@ -208,7 +208,7 @@ Namespace V422tov5211.UserAuth
 				If (length > 0) Then
 					Try
 						enumerator = sourceList.GetEnumerator
-						Do While enumerator.MoveNext
+						Do While (destPos < length) AndAlso enumerator.MoveNext
 							Dim current As Src.CTrackInfo = CType(enumerator.Current, Src.CTrackInfo)
 							Select Case current.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Deleted
