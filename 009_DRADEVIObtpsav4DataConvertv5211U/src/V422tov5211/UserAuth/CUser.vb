@@ -59,8 +59,8 @@ Namespace V422tov5211.UserAuth
             With destList
 
                 '編集対象インデックスをカウント
-                If intStartIndex < .Count - 1 Then
-                    ' This runs only when intStartIndex is below the last index of destList.
+                If intStartIndex < .Count Then
+                    ' This runs only when intStartIndex is below the count of destList.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -97,6 +97,10 @@ Namespace V422tov5211.UserAuth
 
                                     Continue For
                             End Select
+
+                            If intCount >= intDestEditCount Then
+                                Exit For
+                            End If
 
                             '変換処理呼出
                             ConvertItem(source, .Item(intDestEditIndexs(intCount)), oAppOption)
