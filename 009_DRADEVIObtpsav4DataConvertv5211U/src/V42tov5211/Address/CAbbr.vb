@@ -35,9 +35,9 @@ Public Class CAbbr
         Dim loopNum As Integer = 0
 
         With destList
-            ' Nothing is done and 0 is returned unless intStartIndex is below Count - 1. A start
-            ' index at the last item also gives 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is done and 0 is returned unless intStartIndex is at or below Count - 1. A
+            ' start index at the last item is still processed.
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in ascending order, the indices from intStartIndex onward whose flag
                 ' is Edited or NoChange_Added. For example, flags [Edited, Deleted,
                 ' NoChange_Added] starting at 3 give ary = {3, 5}.
