@@ -64,6 +64,8 @@ Public Class CAuthSetting
                             .EnablePrint2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -85,6 +87,8 @@ Public Class CAuthSetting
                             .EnableCopy2 = "All"
                         ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
