@@ -39,9 +39,9 @@ Namespace V42tov5211.UserAuth
             Dim destIndex() As Integer = Nothing
             Dim indexCount As Integer = 0
             With destList
-                ' Runs only when at least two destination entries exist from intStartIndex onward.
+                ' Runs only when at least one destination entry exists from intStartIndex onward.
                 ' Otherwise nothing is written and the function returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only entries flagged Update or Read become reuse slots. Their empty Case
                         ' branches fall through to the index recording below, while every other
