@@ -64,9 +64,9 @@ Public Class CUser
             ' 対象データのインデックスを取得
             '----------------------------------------
             ' インデックス取得
-            If intStartIndex < .Count - 1 Then
-                ' Reached only when intStartIndex is below the last index: with 5 entries, a start
-                ' of 4 or more collects nothing and returns 0.
+            If intStartIndex <= .Count - 1 Then
+                ' Reached only when intStartIndex is not past the last index: with 5 entries, a start
+                ' of 5 or more collects nothing and returns 0.
                 Dim i As Integer
                 For i = intStartIndex To .Count - 1     ' MAXに変更は除外
                     ' Only Add and Delete entries of the destination become slots; any other flag
