@@ -73,7 +73,7 @@ Public Class CConvertDevice
             Return v30DeviceData
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Return v30DeviceData
