@@ -50,9 +50,9 @@ Namespace V50tov5211.Address
             Dim arrEditItemList() As Integer = Nothing
             Dim intIdx As Integer
             With destList
-                ' The slot search runs only when intStartIndex is below the last index. Otherwise
-                ' nothing is changed and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' The slot search runs only when intStartIndex is at or below the last index.
+                ' Otherwise nothing is changed and 0 is returned.
+                If intStartIndex <= (.Count - 1) Then
                     For intIdx = intStartIndex To (.Count - 1)
                         ' Only destination entries flagged Add or Update become slots, in index
                         ' order. Entries flagged Delete or anything else are passed over.
