@@ -42,8 +42,8 @@ Namespace V511stov5211.Address
 			intCntTarget = 0
 			intCntIndex = 0
 			Dim destWork As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Address.CAbbrCollection = destList
-			' Nothing is moved and 0 is returned unless intStartIndex is below destList.Count - 1.
-			If intStartIndex < destWork.Count - 1 Then
+			' Nothing is moved and 0 is returned unless intStartIndex is below destList.Count.
+			If intStartIndex < destWork.Count Then
 
 				' Collects, in ascending order, the indexes of destination slots flagged EDIT or
 				' DELETE. For example, flags [INIT, EDIT, ADD, DELETE] with start 0 give targets
@@ -67,6 +67,9 @@ Namespace V511stov5211.Address
 					' check are used. Each one overwrites the next collected slot in order, and
 					' intCntIndex counts the slots filled.
 					For Each item As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbr In sourceList
+						If intCntIndex >= intCntTarget Then
+							Exit For
+						End If
 						Select Case item.EditFlag
 							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 
