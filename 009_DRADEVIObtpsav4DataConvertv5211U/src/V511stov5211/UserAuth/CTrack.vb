@@ -43,9 +43,9 @@ Public Class CTrack
         Dim ccnt As Integer = 0
         ''編集対象のindexと配列番号を取得
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1. With Count 5, start
-            ' indexes 0 to 3 are scanned, while 4 or more return 0 and leave the list as it was.
-            If intStartIndex < .Count - 1 Then
+            ' The scan runs only when intStartIndex is below Count. With Count 5, start
+            ' indexes 0 to 4 are scanned, while 5 or more return 0 and leave the list as it was.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ''変換元がEditのものの配列を取得
                     Select Case .Item(i).EditFlag
