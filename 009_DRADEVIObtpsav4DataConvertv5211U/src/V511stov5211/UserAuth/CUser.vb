@@ -44,9 +44,9 @@ Public Class CUser
         Dim ccnt As Integer = 0
         ''編集対象のindexと配列番号を取得
         With destList
-            ' The scan runs only when intStartIndex is below Count - 1. With Count 3, starts 0 and
-            ' 1 are scanned, while 2 or more return 0.
-            If intStartIndex < .Count - 1 Then
+            ' The scan runs only when intStartIndex is below Count. With Count 3, starts 0 to
+            ' 2 are scanned, while 3 or more return 0.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ''変換元がEditのものの配列を取得
                     Select Case .Item(i).EditFlag
