@@ -65,10 +65,9 @@ Public Class CAbbr
                         Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                             If (IsEnableSendMode(source)) Then
-                                ' The existing dest entry is overwritten in place. An eligible
-                                ' source beyond the number of slots indexes past the end of
-                                ' intMove and raises IndexOutOfRangeException, so callers must not
-                                ' supply more than intCount of them.
+                                ' The existing dest entry is overwritten in place. Once all
+                                ' intCount slots are used, the remaining sources are not taken.
+                                If intSendPoint >= intCount Then Exit For
                                 ConvertItem(source, destList.Item(intMove(intSendPoint)))
                                 intSendPoint += 1
                             End If
