@@ -45,9 +45,9 @@ Public Class CUser
         Dim intWriteCount As Integer = 0
 
         With destList
-            ' The overwrite pass runs only when intStartIndex is below Count - 1. With 5 items, a
-            ' start of 4 or more writes nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' The overwrite pass runs only when intStartIndex is below Count. With 5 items, a
+            ' start of 5 or more writes nothing and returns 0.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ' Only destination items from intStartIndex on that are flagged
                     ' DeleteThenInsert or Modify become overwrite slots, kept in ascending index
