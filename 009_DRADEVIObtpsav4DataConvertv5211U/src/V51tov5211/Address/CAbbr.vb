@@ -48,7 +48,7 @@ Namespace V51tov5211.Address
             ' position. The return value is the number of slots overwritten.
             With destList
                 '編集フラグが'該当のアイテムを検索
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
                             Case V5211Def.EEditFlag.Modified, V5211Def.EEditFlag.Appended
