@@ -65,6 +65,7 @@ Public Class CTrack
                             DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                            If intMergeCnt >= intEditCnt Then Exit For
                             ConvertItem(sourceItem, destList(intArrIndex(intMergeCnt)), IsMonochrome)
                             intMergeCnt = intMergeCnt + 1
                     End Select
