@@ -70,6 +70,7 @@ Public Class CUser
                             DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                            If intMergeCnt >= intEditCnt Then Exit For
                             ConvertItem(sourceItem, destList(intArrIndex(intMergeCnt)), oAppOption, IsMonochrome)
                             intMergeCnt = intMergeCnt + 1
                     End Select
