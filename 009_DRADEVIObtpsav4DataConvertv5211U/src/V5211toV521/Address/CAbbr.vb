@@ -76,11 +76,11 @@ Public Class CAbbr
                     Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
-                        If IsEnableSendMode(sourceData) Then               'バージョン間で送信方法で拡張された場合、機能できない送信方法の場合は変換しない。
+                        If IsEnableSendMode(sourceData) AndAlso cntMove < cntEditFlag Then               'バージョン間で送信方法で拡張された場合、機能できない送信方法の場合は変換しない。
                             ' The slot's existing object is passed, so ConvertItem fills it
                             ' instead of creating one. Its EditFlag is replaced by the mapped
-                            ' source flag. More qualifying source items than collected slots runs
-                            ' past the end of arrEditFlag and throws.
+                            ' source flag. Qualifying source items beyond the collected slots
+                            ' are not moved.
                             ConvertItem(sourceData, destList.Item(arrEditFlag(cntMove)))
                             cntMove += 1
                         End If
