@@ -59,9 +59,9 @@ Namespace V5211toV521.UserAuth
       Dim idx As Integer = 0
 
       With destList
-        ' Scanning happens only if at least two items remain from intStartIndex. Otherwise nothing
+        ' Scanning happens only if at least one item remains from intStartIndex. Otherwise nothing
         ' changes and 0 is returned.
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex < .Count Then
           For i = intStartIndex To .Count - 1
             ' Only Add and LoadEdited slots are collected as targets, in ascending index order.
             Select Case CType(.Item(i), DestUserAuth.CTrackInfo).EditFlag
