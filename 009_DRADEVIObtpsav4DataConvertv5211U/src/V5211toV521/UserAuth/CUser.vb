@@ -58,9 +58,9 @@ Namespace V5211toV521.UserAuth
       Dim idx As Integer = 0
 
       With destList
-        ' This only runs when at least two destination items remain from intStartIndex. For
-        ' example, with Count 5, a start of 3 scans items 3 and 4, while a start of 4 returns 0.
-        If intStartIndex < .Count - 1 Then
+        ' This only runs when at least one destination item remains from intStartIndex. For
+        ' example, with Count 5, a start of 4 scans item 4, while a start of 5 returns 0.
+        If intStartIndex < .Count Then
           For i = intStartIndex To .Count - 1
             ' Only slots flagged Add or LoadEdited can receive converted data. Every other slot is
             ' skipped and keeps its position.
