@@ -43,9 +43,9 @@ Namespace V521toV5211.Address
 
             Dim Abbr As DataObjectV521.Device.Address.CAbbr
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below Count - 1.
-                ' With Count = 5, only a start index of 0 to 3 does any work.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written and 0 is returned unless intStartIndex is below Count.
+                ' With Count = 5, only a start index of 0 to 4 does any work.
+                If intStartIndex < .Count Then
                     For lngI = intStartIndex To .Count - 1
                         ' Records the indices of the Add or Update entries in ascending order.
                         ' Each one is a slot that one source entry can fill.
