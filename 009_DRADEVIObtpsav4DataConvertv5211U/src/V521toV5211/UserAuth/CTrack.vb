@@ -44,8 +44,8 @@ Namespace V521toV5211.UserAuth
             Dim item As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Nothing is written, and 0 is returned, unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written, and 0 is returned, unless intStartIndex is below Count.
+                If intStartIndex < .Count Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -65,6 +65,9 @@ Namespace V521toV5211.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered,
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered,
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intCount >= intNum Then
+                                        Exit For
+                                    End If
                                     ' Overwrites the slot's fields, including its EditFlag, which
                                     ' then takes the source item's flag.
                                     ConvertItem(item, .Item(arrInt(intCount)), IsMonochrome)
