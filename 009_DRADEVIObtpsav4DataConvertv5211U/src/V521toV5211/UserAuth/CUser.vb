@@ -65,6 +65,9 @@ Namespace V521toV5211.UserAuth
                 If oldIndex > 0 Then
                     nIndex = 0
                     For Each source As SrcUserAuth.CUserInfo In sourceList
+                        If nIndex >= oldIndex Then
+                            Exit For
+                        End If
                         Select Case source.EditFlag
                             ' Only source records flagged Nothing, Clear or Add are written. Each
                             ' one takes the next free slot in order, so the first two go to slots
