@@ -50,9 +50,9 @@ Public Class CAbbr
         Dim itr As DataObjectV5211.Device.Address.CAbbr
 
         With destList
-            ' Runs only when intStartIndex is at most Count - 2. Otherwise nothing is scanned and
+            ' Runs only when intStartIndex is at most Count - 1. Otherwise nothing is scanned and
             ' 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ''Free entries
                 For intIndex = intStartIndex To .Count - 1
                     ' A slot counts as free when its EditFlag is Delete or Empty. Other slots are
@@ -80,9 +80,9 @@ Public Class CAbbr
                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' unused do not send
-                                If IsEnableSendMode(itr) Then
-                                    ' Precondition: there may be at most intCount sendable source
-                                    ' entries, since intMoveCount indexes arrIndex directly. The
+                                If intMoveCount < intCount AndAlso IsEnableSendMode(itr) Then
+                                    ' Sendable entries beyond the intCount free slots are not moved,
+                                    ' since intMoveCount indexes arrIndex directly. The
                                     ' slot object is written in place, and fields ConvertItem does
                                     ' not copy keep the slot's previous values.
                                     ConvertItem(itr, .Item(arrIndex(intMoveCount)))
