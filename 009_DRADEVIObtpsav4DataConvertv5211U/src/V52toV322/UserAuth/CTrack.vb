@@ -39,9 +39,9 @@ Namespace V52toV322.UserAuth
             Dim intWriteIndex As Integer = 0
             Dim sourceData As CTrackInfo
             With destList
-                ' Writing happens only when intStartIndex is below the last row. With start on the
-                ' last row, past the end, or an empty list, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Writing happens only when intStartIndex is within the list. With start past the
+                ' end, or an empty list, nothing is written and 0 is returned.
+                If intStartIndex < .Count Then
                     ' 書き込み位置を格納配列に格納
                     For intRow = intStartIndex To .Count - 1
                         ' Rows flagged Add or Modify from intStartIndex onward become write slots,
