@@ -47,9 +47,9 @@ Namespace V52toV322.UserAuth
             Dim intWriteIndex As Integer = 0
             Dim sourceData As CUserInfo
             With destList
-                ' Writing happens only when intStartIndex is below the last row. Otherwise, or for
+                ' Writing happens only when intStartIndex is at or below the last row. Otherwise, or for
                 ' an empty list, 0 is returned and nothing changes.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' 書き込み位置を格納配列に格納
                     For intRow = intStartIndex To .Count - 1
                         ' Only rows flagged Add or Modify from intStartIndex onward are recorded
