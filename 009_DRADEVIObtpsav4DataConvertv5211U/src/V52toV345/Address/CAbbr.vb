@@ -54,9 +54,9 @@ Namespace V52toV345.Address
             With destList
                 cntNew = 0
                 destRangeIndex = 0
-                ' When intStartIndex is Count - 1 or higher, no slot is collected and 0 is
+                ' When intStartIndex is Count or higher, no slot is collected and 0 is
                 ' returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     '1. create a DestIndexList
                     For i = intStartIndex To .Count - 1
                         ' Step 1 records the free slot indexes in ascending order. For example,
@@ -86,7 +86,7 @@ Namespace V52toV345.Address
                                 Case CEnumDefine.EEditFlag.Appended, _
                                     CEnumDefine.EEditFlag.Registered, _
                                     CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(value) = True Then
+                                    If IsEnableSendMode(value) = True AndAlso destRangeIndex < destIndexCount Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place instead of creating one. Fields that
                                         ' ConvertItem does not assign keep the values of the entry
