@@ -32,8 +32,8 @@ Namespace V52toV345.UserAuth
             cnt = 0
             Index = 0
             Dim dest As v4.DataObjectV5211.Device.UserAuth.CTrackInfoCollection = destList
-            ' A start index at or past dest.Count - 1 merges nothing and returns 0.
-            If intStartIndex < dest.Count - 1 Then
+            ' A start index at or past dest.Count merges nothing and returns 0.
+            If intStartIndex < dest.Count Then
                 For i = intStartIndex To dest.Count - 1
                     Select Case dest(i).EditFlag
                         ' Get/New の場合
