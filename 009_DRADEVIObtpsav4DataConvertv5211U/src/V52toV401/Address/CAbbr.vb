@@ -83,8 +83,11 @@ Namespace V52toV401.Address
                                     If CAbbr.IsEnableSendMode(source) Then
                                         ' The slot object is not Nothing, so ConvertItem writes
                                         ' into it in place. Each qualifying source takes the next
-                                        ' free slot, and callers must supply no more qualifying
-                                        ' sources than free slots found.
+                                        ' free slot, and once every free slot is used the
+                                        ' remaining sources are not moved.
+                                        If intMoveCount >= intIndexCount Then
+                                            Exit For
+                                        End If
                                         CAbbr.ConvertItem(source, .Item(intIndexList(intMoveCount)))
                                         intMoveCount += 1
                                     End If
