@@ -42,9 +42,9 @@ Namespace V52toV401.UserAuth
             Dim intEditCount    As Integer = 0
             Dim intCount        As Integer = 0
             With destList
-                ' Work is done only when intStartIndex is before the last index. With Count 5, a
-                ' start of 3 scans indices 3 and 4, but a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Work is done only when intStartIndex is at or before the last index. With Count 5,
+                ' a start of 4 scans index 4, but a start of 5 returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case v5211Device.Common.CEnumDefine.EEditFlag.Appended
