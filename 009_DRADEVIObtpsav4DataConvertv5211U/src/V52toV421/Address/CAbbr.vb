@@ -56,9 +56,9 @@ Public Class CAbbr
         intEditAbbrPos = 0
         ' ディストコレクション内で変更が発生しているアドレスのインデックス位置をリスト化する。
         With destList
-            ' Nothing is collected or written unless intStartIndex is below the last index of
-            ' destList. In that case the method returns 0 and destList is left as it was.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is collected or written unless intStartIndex is at or below the last index of
+            ' destList. Otherwise the method returns 0 and destList is left as it was.
+            If intStartIndex <= .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     ' Only eDelete and eUpdate entries at or after intStartIndex count as free
                     ' slots. All other entries keep their content.
