@@ -43,10 +43,10 @@ Public Class CTrack
         Dim x As Integer = 0
 
         With destList
-            ' Nothing is moved unless at least two destination rows lie at or after intStartIndex.
-            ' For example, with Count = 5 and intStartIndex = 4 the test is 4 < 4, so the method
+            ' Nothing is moved unless at least one destination row lies at or after intStartIndex.
+            ' For example, with Count = 5 and intStartIndex = 5 the test is 5 < 5, so the method
             ' returns 0 without touching any row.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For intRow = intStartIndex To destList.Count - 1
                     Select Case .Item(intRow).EditFlag
                         Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Appended
