@@ -42,9 +42,9 @@ Public Class CUser
         Dim x As Integer = 0
 
         With destList
-            ' Nothing is moved unless at least two destination rows lie at or after intStartIndex.
-            ' For example, Count = 3 with intStartIndex = 2 returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved unless at least one destination row lies at or after intStartIndex.
+            ' For example, Count = 3 with intStartIndex = 3 returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For intRow = intStartIndex To destList.Count - 1
                     Select Case .Item(intRow).EditFlag
                         Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Appended
