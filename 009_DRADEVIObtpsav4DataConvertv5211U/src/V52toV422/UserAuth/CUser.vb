@@ -43,10 +43,10 @@ Public Class CUser
 		move_index = 0
 		Dim sourceindex As Integer = 0
 
-		' Nothing is written unless intStartIndex is below Count - 1; otherwise 0 is returned.
+		' Nothing is written unless intStartIndex is below Count; otherwise 0 is returned.
 		With destList
 			'New追加方式
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex < .Count Then
 				' Collects, in order, the positions from intStartIndex onward whose EditFlag is
 				' NewAdd or Delete. These are the slots that edited source entries overwrite.
 				For index = intStartIndex To .Count - 1
