@@ -49,8 +49,8 @@ Namespace V52toV511s.Address
             Dim ret As Integer = 0
             Dim s As DataAddress.CAbbr
             With destList
-                ' When intStartIndex is not below Count - 1, nothing is written and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' When intStartIndex is above Count - 1, nothing is written and 0 is returned.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case EEditFlag.Appended, EEditFlag.Modified
