@@ -58,7 +58,7 @@ Namespace V52toV512s.Address
 
             With destList
                 '差分位置の抽出
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' A slot counts as free only when its EditFlag is None or Empty, so slots
                         ' already holding edited data keep their contents.
