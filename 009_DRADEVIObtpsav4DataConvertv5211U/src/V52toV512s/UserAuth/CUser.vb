@@ -42,9 +42,9 @@ Namespace V52toV512s.UserAuth
             Dim intEditFlagNullIndex As Integer = 0
             Dim intEditFlagNotNullIndex As Integer = 0
             Dim arrIndex() As Integer = Nothing
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index. For
-            ' example, with Count 5 only starts 0 to 3 do any work.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is at most the last index. For
+            ' example, with Count 5 only starts 0 to 4 do any work.
+            If intStartIndex <= destList.Count - 1 Then
                 With destList
                     ' Collects, in ascending order, the positions from intStartIndex on whose user
                     ' is flagged Delete or AddDelete. For example, flags at 1 and 4 give arrIndex
