@@ -49,10 +49,10 @@ Namespace V52tov5211.Address
             Dim lngMoveIndex As Integer = 0
 
             With destList
-                ' Nothing is moved and 0 is returned unless intStartIndex is below .Count - 1. For
-                ' example, with Count 5 a start index of 4 returns 0 even if item 4 is flagged
-                ' Update.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned unless intStartIndex is below .Count. For
+                ' example, with Count 5 a start index of 4 still checks item 4 for Update or
+                ' Delete.
+                If intStartIndex < .Count Then
                     For lngIndex = intStartIndex To .Count - 1
                         Select Case .Item(lngIndex).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
