@@ -26,9 +26,9 @@ Namespace V52tov5211.UserAuth
             Dim intExeCount As Integer = 0
 
             With destList
-                ' Runs only when at least two entries lie at or after intStartIndex. Otherwise
+                ' Runs only when at least one entry lies at or after intStartIndex. Otherwise
                 ' nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intCount = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, _
