@@ -44,7 +44,7 @@ Public Class CUser
 
 		With destList
 			'intStartIndexを開始位置として保存先リスト数までのループ
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				For intIndex = intStartIndex To .Count - 1
 					'データ更新と新規登録の位置を退避する
 					Select Case .Item(intIndex).EditFlag
@@ -61,6 +61,9 @@ Public Class CUser
 				'退避したデータ更新と新規登録対象データの分だけループ
 				If intDestIndexNo > 0 Then
 					For Each sourceItem As DataObjectV52.Device.UserAuth.CUserInfo In sourceList
+						If intSourceIndexNo >= intDestIndexNo Then
+							Exit For
+						End If
 						Select Case sourceItem.EditFlag
 							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, _
