@@ -41,9 +41,8 @@ Namespace v5211toV30
 
             Dim _NewCDeviceData As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
 
-            ' Any exception is swallowed and the partly filled object is returned. For example,
-            ' Address may be set while Authentication is missing its collections, and the caller
-            ' gets no sign of failure.
+            ' Any exception is passed on to the caller. For example, if Address is set but
+            ' Authentication fails, no partly filled object is returned.
             Try
                 ' ##### Set Address
                 _NewCDeviceData.Address = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CAddress()
@@ -86,6 +85,7 @@ Namespace v5211toV30
                 Return _NewCDeviceData
 
             Catch ex As Exception
+                Throw
             End Try
             Return _NewCDeviceData
 
