@@ -56,7 +56,7 @@ Public Class CTrack
         With destList
 
             ' 処理前に、更新対象ユーザー情報の indexを取得
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 ' Only existing entries flagged NewData or UpdateData, from intStartIndex on, are
                 ' overwritten. Other entries keep their contents.
