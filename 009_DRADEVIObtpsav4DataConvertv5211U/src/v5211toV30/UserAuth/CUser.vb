@@ -45,9 +45,9 @@ Namespace v5211toV30.UserAuth
 
 			intSourceIndex = 0
 			Dim intIndexListIndex As Integer = 0
-			' Merging happens only when intStartIndex is below Count - 1. For example, with Count
-			' 5, start 3 merges and start 4 returns 0 without touching destList.
-			If (intStartIndex < (CType(destList, System.Collections.CollectionBase).Count - 1)) Then
+			' Merging happens only when intStartIndex is below Count. For example, with Count
+			' 5, start 4 merges and start 5 returns 0 without touching destList.
+			If (intStartIndex < CType(destList, System.Collections.CollectionBase).Count) Then
 				' This collects, in order, the indexes of destination entries flagged Add or
 				' Update. Only these slots receive converted data, and all other entries are left
 				' as they are.
@@ -81,6 +81,7 @@ Namespace v5211toV30.UserAuth
 								' The nth source item flagged Add, NoUpdate or Update is written
 								' into the nth collected slot. It is converted in place into the
 								' existing destination object, so the return value is not needed.
+								If (intIndexListIndex >= intSourceIndex) Then Exit For
 								ConvertItem(sourceItem, destList(arrUpdateTargetIndex(intIndexListIndex)), oAppOption)
 
 								intIndexListIndex += 1
