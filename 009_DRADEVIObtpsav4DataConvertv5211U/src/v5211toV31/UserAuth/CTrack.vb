@@ -46,6 +46,9 @@ Namespace v5211toV31.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intCntr >= chgCnt Then
+                                        Exit For
+                                    End If
                                     ConvertItem(oneSource, .Item(aryIdx(intCntr)))
                                     intCntr = intCntr + 1
                                 Case Else
