@@ -54,7 +54,7 @@ Namespace v5211toV31.UserAuth
             Dim copyCount As Integer = 0
 
             ' 開始インデックスの調整
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' 変更対象インデックスリストの取得
                 For destIndex = intStartIndex To destList.Count - 1
                     Select Case destList(destIndex).EditFlag
@@ -77,6 +77,7 @@ Namespace v5211toV31.UserAuth
                         ' flags are skipped and do not use up a destination slot.
                         Select Case sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If copyCount >= updateCount Then Exit For
                                 ' 変換処理の呼び出し
                                 ConvertItem(sourceItem, destList(updateIndexList(copyCount)), oAppOption)
                                 ' カウントアップ
