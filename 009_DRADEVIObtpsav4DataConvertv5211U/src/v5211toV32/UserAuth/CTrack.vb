@@ -44,7 +44,7 @@ Namespace v5211toV32.UserAuth
 
             With destList
                 'ｺﾋﾟｰしたデータをoriginに埋め込み
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         'コピーするレコード検索
                         If .Item(i).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified _
