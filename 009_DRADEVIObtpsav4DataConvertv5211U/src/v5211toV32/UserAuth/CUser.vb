@@ -48,9 +48,9 @@ Namespace v5211toV32.UserAuth
             Dim existIndex() As Integer = Nothing
             Dim j As Integer
 
-            ' Nothing is collected or written unless intStartIndex lies below the last index of
-            ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is collected or written unless intStartIndex lies at or below the last index
+            ' of destList.
+            If intStartIndex <= destList.Count - 1 Then
                 For cnt = intStartIndex To destList.Count - 1
                     Select Case destList(cnt).EditFlag
                         Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
