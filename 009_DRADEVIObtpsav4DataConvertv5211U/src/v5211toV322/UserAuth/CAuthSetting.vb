@@ -100,7 +100,7 @@ Namespace v5211toV322.UserAuth
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         ElseIf srcFunctionLimit.EnablePrint2 = "BlackOnly" OrElse srcFunctionLimit.EnableCopy2 = "BlackOnly" Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
