@@ -41,7 +41,7 @@ Public Class CTrack
         Dim index As Integer = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 '新規追加、編集のみ取得する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
