@@ -45,7 +45,7 @@ Public Class CUser
         Dim index As Integer = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 '新規追加、編集のみ取得する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
