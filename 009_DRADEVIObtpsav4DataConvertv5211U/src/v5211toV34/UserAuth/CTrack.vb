@@ -27,9 +27,9 @@ Public Shared Function MoveCollection(ByVal sourceList As DataObjectV5211.Device
 
     With destList
 
-        ' Slots are collected only when intStartIndex is at least two below Count. With Count 5, a
-        ' start of 3 is scanned but a start of 4 is not.
-        If intStartIndex < .Count() - 1 Then
+        ' Slots are collected only when intStartIndex is below Count. With Count 5, a
+        ' start of 4 is scanned but a start of 5 is not.
+        If intStartIndex < .Count() Then
             ' destList 内に,修正q Or 削除r 　のがあれば,
             ' IntIndex()＝それらの配列場所を入れる配列       ※intEditCount＝データ数
             For i = intStartIndex To .Count() - 1
@@ -48,6 +48,7 @@ Public Shared Function MoveCollection(ByVal sourceList As DataObjectV5211.Device
                         Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The n-th changed source item overwrites the n-th collected slot, in
                             ' list order. NoChange items and other flags do not consume a slot.
+                            If intCurrent >= intEditCount Then Exit For
                             ConvertItem(sourceItem, .Item(intIndex(intCurrent)))
                             intCurrent = intCurrent + 1
 
