@@ -69,6 +69,7 @@ Namespace v5211toV34.UserAuth
 
                     If intRCnt > 0 Then
                         For Each sourceTempItem As bt.psa.v4.DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
+                            If intDestIndex >= intRCnt Then Exit For
                             ' Only source items flagged NON, ADD or DELETE take a slot. Items with
                             ' any other flag are skipped without using up a destination entry.
                             Select Case sourceTempItem.EditFlag
