@@ -40,8 +40,8 @@ Namespace v5211toV345.Address
             Dim address As DataObjectV5211.Device.Address.CAbbr
 
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written unless intStartIndex is at most Count - 1.
+                If intStartIndex <= .Count - 1 Then
                     ' Only slots from intStartIndex onward that are flagged Add or Update become
                     ' targets, and they are recorded in order.
                     For j As Integer = intStartIndex To .Count - 1
@@ -65,7 +65,7 @@ Namespace v5211toV345.Address
                                 ' Entries with other flags, and entries with a rejected send mode,
                                 ' take no slot.
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
-                                    If IsEnableSendMode(address) Then
+                                    If IsEnableSendMode(address) AndAlso intWriteIndex < intSendCount Then
                                         ' The slot object is filled in place, and its EditFlag is
                                         ' replaced from the source flag.
                                         ConvertItem(address, .Item(intSendObjectIndex(intWriteIndex)))
