@@ -39,7 +39,7 @@ Namespace v5211toV345.UserAuth
             Dim iResult As Integer = 0
 
             ' 状態が新規追加・変更のシーケンス探す
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
