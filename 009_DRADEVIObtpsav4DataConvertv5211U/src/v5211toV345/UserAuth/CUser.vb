@@ -40,9 +40,9 @@ Namespace v5211toV345.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is before the last item of destList;
+                ' Nothing is moved unless intStartIndex is a valid index of destList;
                 ' otherwise the result is 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in order, the positions from intStartIndex onward whose items are
                     ' flagged Delete or Update; these slots are overwritten in place.
                     For i = intStartIndex To .Count - 1
@@ -56,9 +56,10 @@ Namespace v5211toV345.UserAuth
 
                     If intLength > 0 Then
                         ' Source items flagged None, Add or Update each fill the next collected
-                        ' slot in order; source items with any other flag are skipped and use no
-                        ' slot.
+                        ' slot in order until every slot is filled; source items with any other
+                        ' flag are skipped and use no slot.
                         For Each sourceItem As DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
+                            If intCount >= intLength Then Exit For
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(arrIndex(intCount)), oAppOption)
