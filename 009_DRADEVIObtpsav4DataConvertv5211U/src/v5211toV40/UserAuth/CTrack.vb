@@ -40,9 +40,9 @@ Public Class CTrack
         Dim IndexList As Integer() = Nothing
         Cnt = 0
         Dim intTotalNoneExecptedData As Integer = 0
-        ' Nothing moves and 0 is returned unless intStartIndex is at least two below
-        ' destList.Count, so a start at the last index or beyond leaves destList untouched.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing moves and 0 is returned unless intStartIndex is below
+        ' destList.Count, so a start beyond the last index leaves destList untouched.
+        If intStartIndex <= destList.Count - 1 Then
             '1.get total none excepted data and find uid
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
