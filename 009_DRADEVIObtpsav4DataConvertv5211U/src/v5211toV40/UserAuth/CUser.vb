@@ -57,7 +57,7 @@ Namespace v5211toV40.UserAuth
                                           ByVal intStartIndex As Integer, _
                                           ByVal oAppOption As InterfaceDefine.AppOption.CAppOption) As Integer
             '不正パラメータチェック		
-            If intStartIndex >= destList.Count - 1 Then Return 0
+            If intStartIndex >= destList.Count Then Return 0
             Dim intRow As Integer
             Dim queIndex() As Integer = Nothing
             Dim intQueIndex As Integer = 0
@@ -93,6 +93,7 @@ Namespace v5211toV40.UserAuth
                                 ' The row object is filled in place, so the return value is not
                                 ' needed. Its AuthUserSetting is replaced by a new object, not
                                 ' merged.
+                                If i >= intQueIndex Then Exit For
                                 CUser.ConvertItem(scrItem, .Item(queIndex(i)), oAppOption)
                                 i += 1
                         End Select
