@@ -341,10 +341,9 @@ Public Class WriteConfigDataResult
 
             Dim cfgData As Byte() = Nothing
             Dim eSecProcess As New CCryptoController
-            ' If encryption fails, ConfigFile is still set, as a two-element array of zeros, and
-            ' the write is still executed.
+            ' If encryption fails, nothing is written; the Catch below ends the device as failed.
             If Not eSecProcess.CreateMfpEnpryptoConfig(Me.m_WizardSetting.RowFile, _setWorker.AdminPassword, cfgData) Then
-                ReDim _setWorker.ConfigFile(1)
+                Throw New InvalidOperationException("CreateMfpEnpryptoConfig failed")
             Else
                 ' The upper bound is length minus one, so the copy is the same size; 100 bytes
                 ' gives indices 0 to 99.
@@ -516,6 +515,11 @@ Public Class WriteConfigDataResult
             End If
 
         Catch ex As Exception
+            ' The page can still be left once every device has ended.
+            If myRunningHush.Count = 0 AndAlso Not m_NextEnable Then
+                myCaptionTitle = CResourceUtility.GetResourceMessage("Info_Finish_Write_WithAbnormalEnd")
+                setEnableBotton(True)
+            End If
         Finally
             ' Runs even if the block above throws, so every device that was locked in
             ' WriteBG_DoWork gets its completion report and unlock. It runs only when a list row
