@@ -557,6 +557,7 @@ Partial Public Class FWizardMain
                 e.Cancel = Not m_CloseAllow
             ElseIf btnNext_Acs.Enabled Then
                 btnNext_Acs.PerformClick()
+                e.Cancel = Not m_CloseAllow
             Else
                 e.Cancel = True
             End If
