@@ -535,6 +535,7 @@ Namespace Wizard.user
                     e.Cancel = Not m_CloseAllow
                 ElseIf btnNext_Acs.Enabled = True Then
                     btnNext_Acs.PerformClick()
+                    e.Cancel = Not m_CloseAllow
                 Else
                     e.Cancel = True
                 End If
