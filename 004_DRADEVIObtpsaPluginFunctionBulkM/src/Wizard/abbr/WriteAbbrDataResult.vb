@@ -318,6 +318,7 @@ Public Class WriteAbbrDataResult
 
         '定期的に処理状況を更新す
         Me.ObserverTimer.Interval = 1000
+        RemoveHandler Me.ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         AddHandler Me.ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         Me.ObserverTimer.Start()
 
@@ -699,6 +700,7 @@ Public Class WriteAbbrDataResult
 
         '定期的に処理状況を更新す
         Me.ObserverTimer.Interval = 1000
+        RemoveHandler Me.ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         AddHandler Me.ObserverTimer.Tick, AddressOf Me.ObserverTimer_Tick
         Me.ObserverTimer.Start()
 
