@@ -150,6 +150,30 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub ADeviceWithoutAnAddressBookShowsNoSuccessOnEitherNetworkRow()
+        ' devices that use their VLAN network (one access reads both networks) but keep no address book
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-maintenance.xml"))
+        data.SelectSingleNode("//AbbrConfiguration//Support").InnerText = "false"
+        data.Save(Path.Combine(m_Folder, "device-without-abbr.xml"))
+        For i As Integer = 0 To 1
+            m_Devices(i).Stop()
+            m_Devices(i) = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device-without-abbr.xml"))
+            m_Devices(i).Start(0)
+        Next
+        Dim list As CDeviceManagementInfoCollection = DeviceList()
+        For Each info As CDeviceManagementInfo In list
+            info.SysObjectId = "1.3.6.1.4.1.18334.1.1.1.2.1.32.1.2"
+        Next
+        Dim wizard As New CAbbrMaintenanceWizard(list, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+        Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .CancelOn = "LoadAbbrDataResult"}
+            wizard.Execute()
+            Dim notSupported As String = DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Resource.CResourceUtility.getResource("Status_NotSupport_Address")
+            Assert.True(driver.Results.Where(Function(row) row = notSupported).Count() = 4, String.Join(",", driver.Results) & " | " & String.Join(",", driver.Pages))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ATrackSyncedInTheTrackWizardIsWrittenToTheDeviceThatLacksIt()
         ' the second stand-in without the track Lab
         Dim data As New Xml.XmlDocument

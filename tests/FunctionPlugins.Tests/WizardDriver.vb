@@ -227,6 +227,7 @@ Friend Class WizardDriver
                 If m_Done.Add(page) Then
                     Pages.Add(page.GetType().Name)
                     If page.GetType().Name = CancelOn Then
+                        If Find(page, "ltvDeviceList") IsNot Nothing Then Results.AddRange(CType(Find(page, "ltvDeviceList"), ListView).Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
                         Click(dialog, Find(dialog, "btnCancel"))
                         Return
                     End If
