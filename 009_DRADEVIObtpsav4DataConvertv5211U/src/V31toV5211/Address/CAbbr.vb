@@ -78,9 +78,8 @@ Namespace V31tov5211.Address
 
                     ' ソース内容を宛先に移送
                     If intUpdateSourceIndexTable_Len > 0 Then
-                        ' The k-th qualifying source entry fills the k-th collected slot. There
-                        ' must be no more qualifying sources than slots, or the slot lookup throws
-                        ' IndexOutOfRangeException.
+                        ' The k-th qualifying source entry fills the k-th collected slot. Once the
+                        ' slots run out, the remaining sources are not moved.
                         For Each recInfoTable As v3.DataObjectV31.Device.Address.CAbbr In sourceList
                             ' Source entries with any other edit flag are skipped and do not use
                             ' up a slot.
@@ -95,6 +94,7 @@ Namespace V31tov5211.Address
                                         ' overwrites its fields in place instead of allocating
                                         ' one. Fields it does not assign keep the slot's previous
                                         ' values.
+                                        If intMoveIndex >= intUpdateSourceIndexTable_Len Then Exit For
                                         Call ConvertItem(recInfoTable, _
                                                          destList(intUpdateSourceIndexTable(intMoveIndex)))
 
