@@ -51,10 +51,10 @@ Namespace V322tov5211.Address
                         Select Case src.EditFlag
                             Case 0, 1, 3
                                 If IsEnableSendMode(src) = True Then
-                                    ' Slots are filled in ascending index order. There must be no
-                                    ' more matching source entries than collected slots, or
-                                    ' arrCounter(j) throws IndexOutOfRangeException. Slots left
-                                    ' over keep their previous content.
+                                    ' Slots are filled in ascending index order. Once the
+                                    ' collected slots run out, the remaining source entries are
+                                    ' not moved. Slots left over keep their previous content.
+                                    If j >= i Then Exit For
                                     ConvertItem(src, destList(arrCounter(j)))
                                     j += 1
                                 End If
