@@ -89,11 +89,10 @@ Namespace V32tov5211.Address
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The nth qualifying source entry is written to slot
-                                ' localIndex(n). The qualifying source entries must not outnumber
-                                ' the collected slots, otherwise localIndex(intResult) is out of
-                                ' range and an IndexOutOfRangeException is thrown. Surplus slots
-                                ' are left untouched.
+                                ' localIndex(n). Once the collected slots run out, the remaining
+                                ' source entries are not moved. Surplus slots are left untouched.
                                 If IsEnableSendMode(element) = True Then
+                                    If intResult >= localCounter Then Exit For
                                     ' dest is a reference type, so ConvertItem changes the
                                     ' existing list item itself and its return value is not
                                     ' needed. The item's EditFlag also takes the source entry's
