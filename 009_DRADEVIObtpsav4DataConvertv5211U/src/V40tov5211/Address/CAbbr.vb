@@ -95,10 +95,11 @@ Namespace V40tov5211.Address
 
                                     ' This is the same filter as CreateCollection, so dropped
                                     ' items use no slot. The t-th qualifying source item goes into
-                                    ' the t-th collected slot. There must not be more qualifying
-                                    ' items than size, as intV5EditNo has only size elements.
+                                    ' the t-th collected slot. Once the size slots run out, the
+                                    ' remaining items are not moved.
                                     ' Slots left over keep their old contents and flag.
                                     If IsEnableSendMode(item) Then
+                                        If t >= size Then Exit For
                                         '引き渡し先の送信先種別に合ったものに変換
                                         ConvertItem(item, destList(intV5EditNo(t)))
                                         '合計数カウントアップ
