@@ -70,13 +70,14 @@ Namespace V421tov5211.Address
                             Select Case source.EditFlag
                                 ' Only sources flagged NoEdit, Add or Update that have a supported
                                 ' send mode take a slot, in source order, each taking the next
-                                ' free index. There must be at least as many free slots as such
-                                ' sources, since freeIndexList holds exactly freeCount entries.
+                                ' free index. Once the freeCount free slots run out, the remaining
+                                ' sources are not moved.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
                                         ' The existing slot object is overwritten in place. Its
                                         ' fields that ConvertItem does not set keep their old
                                         ' values, and its EditFlag is taken from the source.
+                                        If moveCount >= freeCount Then Exit For
                                         ConvertItem(source, .Item(freeIndexList(moveCount)))
                                         moveCount += 1
                                     End If
