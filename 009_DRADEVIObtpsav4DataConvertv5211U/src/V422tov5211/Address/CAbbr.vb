@@ -78,10 +78,11 @@ Namespace V422tov5211.Address
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
-                                    ' targetsIdx holds exactly cntTarget entries, so sourceList
-                                    ' must not yield more qualifying items than there are slots.
+                                    ' targetsIdx holds exactly cntTarget entries, so once they run
+                                    ' out the remaining qualifying items are not moved.
                                     ' The slot is filled in place and keeps any field ConvertItem
                                     ' does not set.
+                                    If cnt >= cntTarget Then Exit For
                                     ConvertItem(source, destList.Item(targetsIdx(cnt)))
                                     cnt += 1
                                 End If
