@@ -65,9 +65,9 @@ Public Class CAbbr
                                  DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If (IsEnableSendMode(abbr)) = True Then
-                                    ' There must be no more qualifying source entries than
-                                    ' collected slots. Otherwise ary(loopNum) runs past the array
-                                    ' and throws IndexOutOfRangeException.
+                                    ' Once the collected slots run out, the remaining qualifying
+                                    ' source entries are not moved.
+                                    If loopNum >= intNum Then Exit For
                                     ConvertItem(abbr, .Item(ary(loopNum)))
                                     loopNum = loopNum + 1
                                 End If
