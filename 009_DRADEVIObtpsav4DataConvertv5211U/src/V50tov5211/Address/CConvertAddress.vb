@@ -86,10 +86,11 @@ Namespace V50tov5211.Address
                                         ' either.
                                         If (IsEnableSendMode(source)) Then
                                             ' Each qualifying source entry takes the next slot in
-                                            ' order, so there must be at least as many slots as
-                                            ' qualifying source entries. With slots {2, 4}, the
+                                            ' order, and once the slots run out the remaining
+                                            ' entries are not moved. With slots {2, 4}, the
                                             ' first qualifying entry fills index 2 and the second
                                             ' fills index 4.
+                                            If retRegCount >= intEditItemIdx Then Exit For
                                             Call ConvertItem(source, destList.Item(arrEditItemList(retRegCount)))
                                             retRegCount += 1
                                         End If
