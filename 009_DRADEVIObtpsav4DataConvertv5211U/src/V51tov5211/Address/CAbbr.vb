@@ -71,9 +71,9 @@ Namespace V51tov5211.Address
                                 Case V51Def.EEditFlag.Registered, V51Def.EEditFlag.Modified, V51Def.EEditFlag.Deleted
                                     If (IsEnableSendMode(itemSource) = True) Then
                                         ' The nth qualifying source item fills the nth recorded
-                                        ' slot. There must be no more qualifying source items than
-                                        ' recorded slots (intCount), or the index runs past the
-                                        ' end of intEditList.
+                                        ' slot. Once the recorded slots (intCount) run out, the
+                                        ' remaining source items are not moved.
+                                        If intMoveCount >= intCount Then Exit For
                                         ConvertItem(itemSource, .Item(intEditList(intMoveCount))) 'copy data
                                         intMoveCount = intMoveCount + 1
                                     End If
