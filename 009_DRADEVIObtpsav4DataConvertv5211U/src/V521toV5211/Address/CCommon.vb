@@ -70,8 +70,9 @@ Namespace V521toV5211.Address
                                     If IsEnableSendMode(Abbr) = True Then
                                         ' The destination entry is not Nothing, so ConvertItem
                                         ' fills it in place. Each call uses up one recorded slot.
-                                        ' The qualifying source entries must not outnumber the
-                                        ' recorded slots, or aryDestIndex is indexed past its end.
+                                        ' Once the recorded slots run out, the remaining source
+                                        ' entries are not moved.
+                                        If intCnt >= intTempContol Then Exit For
                                         ConvertItem(Abbr, .Item(aryDestIndex(intCnt)))
                                         intCnt = intCnt + 1
                                     End If
