@@ -86,9 +86,9 @@ Public Class CAbbr
                                 If IsEnableSendMode(source) Then
                                     ' The existing entry is overwritten in place, field by field.
                                     ' Fields that ConvertItem does not assign keep their old
-                                    ' values. Callers must not supply more qualifying sources than
-                                    ' there are slots, because the slot array is indexed without a
-                                    ' bound check.
+                                    ' values. Once the slots run out, the remaining qualifying
+                                    ' sources are not moved.
+                                    If intEditAbbrPos >= intEditAbbrCount Then Exit For
                                     ConvertItem(source, .Item(intEditAbbrIndex(intEditAbbrPos)))
                                     intEditAbbrPos = intEditAbbrPos + 1
                                 End If
