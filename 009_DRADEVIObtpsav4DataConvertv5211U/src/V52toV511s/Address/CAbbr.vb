@@ -66,12 +66,13 @@ Namespace V52toV511s.Address
                     If Count > 0 Then
                         ' Only source entries that are not themselves being inserted or modified
                         ' are used. Each one with a supported send mode fills the next collected
-                        ' slot, so the source may hold no more such entries than there are slots.
+                        ' slot; once the slots run out, the remaining entries are not moved.
                         For Each s In sourceList
                             Select Case s.EditFlag
                                 Case EEditFlag.Deleted, EEditFlag.Registered, EEditFlag.Registered
                                     ' 有効なモードだった場合
                                     If IsEnableSendMode(s) Then
+                                        If ret >= Count Then Exit For
                                         ConvertItem(s, .Item(arry(ret)))
                                         ret += 1
                                     End If
