@@ -81,10 +81,10 @@ Namespace V52toV512s.Address
                                     CEnumDefine.EEditFlag.Modified, _
                                     CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceAddr) = True Then
-                                        ' There must be at least as many free slots as edited,
-                                        ' usable source entries. One more would read past the end
-                                        ' of intIndex and raise IndexOutOfRangeException. The
+                                        ' Once the free slots run out, the remaining edited
+                                        ' source entries are not moved. The
                                         ' slot's existing object is overwritten in place.
+                                        If intDestIndex >= j Then Exit For
                                         ConvertItem(sourceAddr, .Item(intIndex(intDestIndex)))
                                         intDestIndex = intDestIndex + 1
                                     End If
