@@ -75,11 +75,11 @@ Namespace V52tov5211.Address
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) = True Then
 
-                                        ' There must be a free slot for every qualifying source
-                                        ' entry. With 3 slots, a fourth qualifying entry indexes
-                                        ' past editFlagList and throws. The slot item is not
+                                        ' With 3 slots, a fourth qualifying entry is not moved.
+                                        ' The slot item is not
                                         ' Nothing, so ConvertItem fills it in place and any field
                                         ' it does not copy keeps its old value.
+                                        If lngMoveIndex >= lngIndex2 Then Exit For
                                         ConvertItem(source, .Item(editFlagList(lngMoveIndex)))
                                         lngMoveIndex = lngMoveIndex + 1
                                     End If
