@@ -38,9 +38,8 @@ Public Class CAbbr
     Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Address.CAbbrCollection, ByRef destList As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
 
         ' Overwrites existing destList slots in place and never adds or removes items. The work
-        ' runs only when intStartIndex is below the last index: with 5 items, a start of 3 scans
-        ' slots 3 and 4, a start of 4 does nothing and 0 is returned. A collection of one item is
-        ' never changed.
+        ' runs only when intStartIndex is at or below the last index: with 5 items, a start of 4
+        ' scans slot 4, a start of 5 does nothing and 0 is returned.
         Dim i As Integer
         Dim sourceData As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Address.CAbbr
         Dim arrEditFlag() As Integer = Nothing
@@ -48,7 +47,7 @@ Public Class CAbbr
         Dim cntMove As Integer = 0
 
         'コレクションの移動修正（既存のコレクションサイズ１を保持したままいじる場合）
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             'EditFlagが編集系の場所を抜出し（登録、更新）
             For i = intStartIndex To destList.Count - 1
                 ' Only slots marked Register or Update count as free to overwrite. Their indexes
