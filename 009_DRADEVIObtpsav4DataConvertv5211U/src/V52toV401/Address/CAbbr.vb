@@ -52,11 +52,10 @@ Namespace V52toV401.Address
             Dim intIndexCount As Integer = 0 '実際の数とは異なる
             Dim intMoveCount As Integer = 0 '実際の数
 
-            ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1, so a
-            ' start index equal to the last slot scans no slot.
+            ' Nothing is moved and 0 is returned unless intStartIndex is at or below Count - 1.
             With destList
                 'IFAX以外の開始インデックスを抽出
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged Delete or None count as free. Slots holding Normal,
                         ' Update or Add data are left untouched.
