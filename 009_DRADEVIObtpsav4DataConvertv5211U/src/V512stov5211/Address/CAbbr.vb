@@ -40,9 +40,9 @@ Public Class CAbbr
         Dim intCount As Integer = 0
         Dim intSendPoint As Integer = 0
 
-        ' Runs only when intStartIndex is before the last index. Otherwise nothing is overwritten
-        ' and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Runs only when intStartIndex is at or before the last index. Otherwise nothing is
+        ' overwritten and 0 is returned.
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 ' Only slots at or after intStartIndex that are flagged Add or Update are reused.
                 ' Slots with any other edit flag stay untouched.
