@@ -45,9 +45,9 @@ Namespace v5211toV31.Address
             Dim source As V4.DataObjectV5211.Device.Address.CAbbr
 
             With destList
-                ' This runs only when at least two items lie at or after intStartIndex; otherwise
+                ' This runs only when at least one item lies at or after intStartIndex; otherwise
                 ' nothing changes and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     ' 更新対象のindexesを調べる
                     For intLoop = intStartIndex To .Count - 1
