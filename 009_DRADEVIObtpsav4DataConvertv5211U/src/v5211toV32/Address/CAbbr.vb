@@ -48,9 +48,9 @@ Namespace v5211toV32.Address
             intLoop = 0
             Dim intCnt As Integer = 0
             With destList
-                ' Slots are only gathered when intStartIndex is below the last index of destList.
-                ' Otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Slots are only gathered when intStartIndex is at or below the last index of
+                ' destList. Otherwise nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Entries flagged Update or Invalid count as reusable slots, because the
                         ' empty Case bodies fall through to the append below. Every other flag is
