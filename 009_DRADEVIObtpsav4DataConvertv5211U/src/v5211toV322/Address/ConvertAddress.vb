@@ -43,9 +43,9 @@ Namespace v5211toV322.Address
             Dim intFinishCnt As Integer = 0
 
             With destList
-                ' The scan and the merge run only when intStartIndex is below the last index of
-                ' the destination.
-                If intStartIndex < (.Count - 1) Then
+                ' The scan and the merge run only when intStartIndex is at or below the last
+                ' index of the destination.
+                If intStartIndex <= (.Count - 1) Then
                     For intIndex = intStartIndex To (.Count - 1)
 
                         Select Case .Item(intIndex).EditFlag
@@ -81,7 +81,9 @@ Namespace v5211toV322.Address
 
                                     ' The existing destination object is passed in, so its fields
                                     ' are overwritten rather than a new entry being added to the
-                                    ' list.
+                                    ' list. Once the slots run out, the remaining entries are not
+                                    ' moved.
+                                    If intFinishCnt >= intChgCount Then Exit For
                                     ConvertItem(v5211CAbbr, .Item(objChgList(intFinishCnt)))
                                     intFinishCnt += 1
                             End Select
