@@ -50,9 +50,9 @@ Namespace v5211toV34.Address
             Dim sourceItem As DataObjectV5211.Device.Address.CAbbr
 
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1; for example with
-                ' Count 5, a start of 4 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written unless intStartIndex is at or below Count - 1; for example
+                ' with Count 5, a start of 5 or more returns 0.
+                If intStartIndex <= .Count - 1 Then
                     '対象のインデックスを覚えておく
                     For i = intStartIndex To .Count - 1
                         ' Modified and Added fall through to the recording step below; every other
@@ -85,7 +85,9 @@ Namespace v5211toV34.Address
                                     If CAbbr.IsEnableSendMode(sourceItem) Then
                                         ' Passing the existing entry makes ConvertItem fill that
                                         ' object in place, because it only creates a new one when
-                                        ' given Nothing.
+                                        ' given Nothing. Once the recorded positions run out, the
+                                        ' remaining items are not moved.
+                                        If destCnt >= iArrCnt Then Exit For
                                         CAbbr.ConvertItem(sourceItem, .Item(iArr(destCnt)))
                                         destCnt += 1
                                     End If
