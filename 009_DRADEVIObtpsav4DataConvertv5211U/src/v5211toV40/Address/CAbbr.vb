@@ -82,7 +82,9 @@ Namespace v5211toV40.Address
 								If IsEnableSendMode(source) = True Then
 									' The existing destination object is written in place, so its
 									' list position and any fields ConvertItem does not set are
-									' kept.
+									' kept. Once the recorded slots run out, the remaining
+									' sources are not moved.
+									If arrayIndex >= actualCount Then Exit For
 									ConvertItem(source, destList.Item(arr(arrayIndex)))
 									arrayIndex = arrayIndex + 1
 								End If
