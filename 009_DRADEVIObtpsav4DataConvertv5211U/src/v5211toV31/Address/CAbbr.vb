@@ -66,8 +66,8 @@ Namespace v5211toV31.Address
                         ' The nth source flagged Add, Update or Delete with a usable send mode
                         ' overwrites the destList item at the nth collected index. For example,
                         ' with edit indexes {3, 7} and eligible sources A then B, A goes into item
-                        ' 3 and B into item 7. There must be no more eligible sources than
-                        ' collected indexes, or the array lookup throws.
+                        ' 3 and B into item 7. Once the collected indexes run out, the remaining
+                        ' eligible sources are not moved.
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -76,6 +76,7 @@ Namespace v5211toV31.Address
                                     ' A skipped source takes no slot, so the next eligible source
                                     ' gets the index it would have used.
                                     If IsEnableSendMode(source) Then
+                                        If intIndex >= intEditSize Then Exit For
                                         ConvertItem(source, .Item(intEditIndexes(intIndex)))
                                         intIndex += 1
                                     End If
