@@ -44,9 +44,9 @@ Namespace v5211toV40.Address
 			Dim actualCount As Integer = 0
 			Dim arrayIndex As Integer = 0
 
-			' Nothing is scanned unless intStartIndex lies before the last index. With 5 entries,
-			' a start index of 3 scans indexes 3 and 4, but a start index of 4 returns 0.
-			If (intStartIndex < destList.Count - 1) Then
+			' Nothing is scanned unless intStartIndex lies at or before the last index. With 5
+			' entries, a start index of 4 scans index 4, but a start index of 5 returns 0.
+			If (intStartIndex <= destList.Count - 1) Then
 				'destListにインデックスの開始位置から順にチェックし、
 				'EditFlag=Delete and Update の要素があればindex値を保存する。
 				For index = intStartIndex To destList.Count - 1
