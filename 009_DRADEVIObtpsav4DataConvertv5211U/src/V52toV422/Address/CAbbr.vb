@@ -58,7 +58,7 @@ Namespace V52toV422.Address
 
             With destList
                 '引数の開始位置より後に、追加/変更/削除がされているか判定する
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For intCount = intStartIndex To (.Count - 1)
                         ' Only NoChange and Delete entries fall through and are recorded as slots;
                         ' every other flag goes straight to the next index.
@@ -88,10 +88,10 @@ Namespace V52toV422.Address
                                     If (IsEnableSendMode(abbr) = True) Then
 
                                         ' The slot already holds an entry, so ConvertItem
-                                        ' overwrites that object field by field. The number of
-                                        ' qualifying source entries must not exceed the recorded
-                                        ' slots; one more indexes past anArrayNumber and throws
-                                        ' IndexOutOfRangeException.
+                                        ' overwrites that object field by field. Once the recorded
+                                        ' slots run out, the remaining source entries are not
+                                        ' moved.
+                                        If intMoveIndex >= intListCount Then Exit For
                                         ConvertItem(abbr, .Item(anArrayNumber(intMoveIndex)))
 
                                         ' This counts the slots filled and is what the method
