@@ -38,8 +38,8 @@ Public Class CAbbr
         Dim intEditIndex As Integer() = Nothing
         Dim intCount As Integer = 0
         Dim intSouIndex As Integer = 0
-        ' When intStartIndex is at or past the last index, nothing is scanned and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' When intStartIndex is past the last index, nothing is scanned and 0 is returned.
+        If intStartIndex <= destList.Count - 1 Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
 
@@ -66,6 +66,7 @@ Public Class CAbbr
                             If (IsEnableSendMode(source) = True) Then
                                 ' The slot is not Nothing, so its existing object is overwritten
                                 ' field by field, EditFlag included, instead of being replaced.
+                                If intSouIndex >= intCount Then Exit For
                                 ConvertItem(source, destList.Item(intEditIndex(intSouIndex)))
                                 intSouIndex = intSouIndex + 1
                             End If
