@@ -43,7 +43,7 @@ Namespace v5211toV41.Address
                                               ByRef destList As DataObjectV41.Device.Address.CAbbrCollection, _
                                               ByVal intStartIndex As Integer) As Integer
 
-            ' When intStartIndex is not below destList.Count - 1, nothing is searched or
+            ' When intStartIndex is past destList.Count - 1, nothing is searched or
             ' overwritten and 0 is returned.
             Dim intIndex As Integer
             Dim arySearchList As Integer() = Nothing
@@ -51,7 +51,7 @@ Namespace v5211toV41.Address
             Dim intNewCount As Integer = 0
 
             '>>新規・置換コピーさせるID検索
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
                 'SearchList作成
                 For intIndex = intStartIndex To destList.Count - 1
@@ -75,8 +75,8 @@ Namespace v5211toV41.Address
                 If intNum > 0 Then
 
                     ' Source entries are taken in collection order and fill the slots in that
-                    ' order. The count of qualifying entries must not exceed the slots found, or
-                    ' arySearchList(intNewCount) throws IndexOutOfRangeException.
+                    ' order. Once the slots found run out, the remaining qualifying entries are
+                    ' not moved.
                     For Each item As DataObjectV5211.Device.Address.CAbbr In sourceList
                         '一致する番号が見つかった場合は上書きする
                         Select Case item.EditFlag
@@ -94,6 +94,7 @@ Namespace v5211toV41.Address
                                     ' ConvertItem does not set keep their former values,
                                     ' ReferLicence is reset to defaults, and the slot's Add or
                                     ' Copy flag is replaced by the mapped source flag.
+                                    If intNewCount >= intNum Then Exit For
                                     Call ConvertItem(item, destList(arySearchList(intNewCount)))
                                     intNewCount += 1
                                 End If
