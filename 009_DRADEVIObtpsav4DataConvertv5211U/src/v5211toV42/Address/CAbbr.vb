@@ -38,9 +38,9 @@ Public Class CAbbr
         Dim intSetCount As Integer = 0
         intCount = 0
 
-        ' Slots are collected only when intStartIndex lies before the last position. Otherwise
-        ' intCount stays 0 and nothing is written.
-        If intStartIndex < destList.Count - 1 Then
+        ' Slots are collected only when intStartIndex lies at or before the last position.
+        ' Otherwise intCount stays 0 and nothing is written.
+        If intStartIndex <= destList.Count - 1 Then
             For intLoop = intStartIndex To destList.Count - 1
 
                 Dim flag As Boolean = _
@@ -61,8 +61,8 @@ Public Class CAbbr
         If intCount > 0 Then
             ' Each added, deleted or modified entry with an accepted send mode takes the next
             ' collected slot, in source order. For example, with slots 4 and 7, the first such
-            ' entry overwrites dest item 4 and the second overwrites item 7. There must be no more
-            ' such entries than collected slots, since intTarget is indexed by intSetCount.
+            ' entry overwrites dest item 4 and the second overwrites item 7. Once the collected
+            ' slots run out, the remaining entries are not moved.
             For Each item As DataObjectV5211.Device.Address.CAbbr In sourceList
                 Select Case item.EditFlag
                     Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -71,6 +71,7 @@ Public Class CAbbr
 
                         'ChangeListがある場合のみコピー実行
                         If IsEnableSendMode(item) Then
+                            If intSetCount >= intCount Then Exit For
                             ConvertItem(item, destList.Item(intTarget(intSetCount)))
                             intSetCount += 1
                         End If
