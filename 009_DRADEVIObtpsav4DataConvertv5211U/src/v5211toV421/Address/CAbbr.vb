@@ -56,7 +56,7 @@ Namespace v5211toV421.Address
 
             '新しい着目開始位置を求める
             '旧 着目開始位置＋移動済みの着目数以降のリストが変換の対象となる
-            If intStartIndex < destInstance.Count - 1 Then
+            If intStartIndex <= destInstance.Count - 1 Then
                 ' Collects, in order, the indices of target slots flagged Append or Update, and no
                 ' other slot is overwritten. Example: start 2 with flags Append, None, Update,
                 ' Update at 2 to 5 gives slots 2, 4 and 5.
@@ -77,7 +77,8 @@ Namespace v5211toV421.Address
                 If 0 < intMappingCount Then
                     ' The n-th source entry that is flagged Append, Update or Delete and is not
                     ' fax-type is written into the n-th collected slot, so the pairing depends
-                    ' purely on order. Unedited source entries use no slot.
+                    ' purely on order. Unedited source entries use no slot. Once the slots run
+                    ' out, the remaining entries are not moved.
                     For Each source As DataObjectV5211.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
 
@@ -89,6 +90,7 @@ Namespace v5211toV421.Address
                                     ' Overwrites the existing target object in place. Its EditFlag
                                     ' is replaced from the source, so a Delete entry can land in a
                                     ' slot that was flagged Append or Update.
+                                    If intCount >= intMappingCount Then Exit For
                                     ConvertItem(source, destInstance.Item(intMappingList(intCount)))
                                     intCount += 1
                                 Else
