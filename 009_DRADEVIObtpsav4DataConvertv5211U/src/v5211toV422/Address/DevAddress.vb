@@ -33,9 +33,9 @@ Namespace v5211toV422.Address
             Dim intCounter As Integer = 0
             Dim intCntUpd As Integer = 0
             Dim listUpdItem() As Integer = Nothing
-            ' When intStartIndex is at or past the last index, nothing is overwritten and 0 is
+            ' When intStartIndex is past the last index, nothing is overwritten and 0 is
             ' returned.
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex <= destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -49,8 +49,8 @@ Namespace v5211toV422.Address
                 ' Without a reusable slot the source is not read at all.
                 If (intCounter > 0) Then
                     Dim item As DataObjectV5211.Device.Address.CAbbr
-                    ' Qualifying source entries beyond the number of collected slots would index
-                    ' past the end of listUpdItem and throw.
+                    ' Qualifying source entries beyond the number of collected slots are not
+                    ' moved.
                     For Each item In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -58,6 +58,7 @@ Namespace v5211toV422.Address
                                     ' ConvertItem is handed an existing item, so only the fields
                                     ' it assigns change. Other fields of the reused entry keep
                                     ' their old values.
+                                    If intCntUpd >= intCounter Then Exit For
                                     CAbbr.ConvertItem(item, destList(listUpdItem(intCntUpd)))
                                     intCntUpd += 1
                                 End If
