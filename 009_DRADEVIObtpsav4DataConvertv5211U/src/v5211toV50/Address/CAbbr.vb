@@ -49,7 +49,7 @@ Public Class CAbbr
         Dim n As Integer = 0
         With destList
             ' Loop to check the new element
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -67,8 +67,8 @@ Public Class CAbbr
                 If count > 0 Then
                     ' Example: slots at 1, 3 and 4 were collected and two source entries qualify.
                     ' The first fills slot 1, the second fills slot 3, and 2 is returned. Each
-                    ' qualifying entry takes the next slot, so more qualifying entries than slots
-                    ' would index past the array.
+                    ' qualifying entry takes the next slot; once the slots run out, the remaining
+                    ' entries are not moved.
                     For Each element As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Address.CAbbr In sourceList
                         Select Case element.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -79,6 +79,7 @@ Public Class CAbbr
                                 If IsEnableSendMode(element) Then
                                     ' The slot is converted in place through ByRef, so the
                                     ' existing destination object is updated and not replaced.
+                                    If n >= count Then Exit For
                                     ConvertItem(element, .Item(arrNewCollectionIndex(n)))
                                     n += 1
                                 End If
