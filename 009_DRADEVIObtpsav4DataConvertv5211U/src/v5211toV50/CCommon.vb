@@ -42,7 +42,7 @@ Public Class CTrack
         Dim intCorrespondenceKeyList() As Integer = Nothing
         With destList
             'destListで編集されていない（EditFlag.None）ものを配列に保持させる
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         ' Only entries flagged None or Registed may be overwritten. Their indexes
@@ -60,8 +60,8 @@ Public Class CTrack
                         Select Case sourceItem.EditFlag
                             ' Each source item flagged None, Registed or Update takes the next
                             ' gathered slot. Items with any other flag are skipped and use no
-                            ' slot. The caller must make sure there are at least as many free
-                            ' slots as eligible source items. For example, with free slots [1,3,4]
+                            ' slot. Once the free slots run out, the remaining eligible source
+                            ' items are not moved. For example, with free slots [1,3,4]
                             ' and source flags Update, (other), None, entries 1 and 3 are
                             ' overwritten and 2 is returned.
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -69,6 +69,7 @@ Public Class CTrack
                                 ' in place. Its TrackSetting is replaced by a new object, not
                                 ' edited. Its counters are replaced only when the source has
                                 ' counters.
+                                If intCount >= intDataNum Then Exit For
                                 ConvertItem(sourceItem, .Item(intCorrespondenceKeyList(intCount)), oAppOption, IsMonochrome)
                                 intCount += 1
                         End Select
@@ -262,7 +263,7 @@ Namespace UserAuth
             Dim intCorrespondenceKeyList() As Integer = Nothing
             With destList
                 'destListで編集されていない（EditFlag.None）ものを配列に保持させる
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -276,12 +277,13 @@ Namespace UserAuth
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Each source item flagged None, Registed or Update takes the next
-                                ' gathered slot, in order. Other flags are skipped. There must be
-                                ' at least as many free slots as eligible items.
+                                ' gathered slot, in order. Other flags are skipped. Once the free
+                                ' slots run out, the remaining eligible items are not moved.
                                 Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing entry is edited in place. Its AuthUserSetting
                                     ' is replaced by a new object, so its previous refer-licence
                                     ' data is dropped.
+                                    If intCount >= intDataNum Then Exit For
                                     ConvertItem(sourceItem, .Item(intCorrespondenceKeyList(intCount)), oAppOption)
                                     intCount += 1
                             End Select
