@@ -49,7 +49,7 @@ Namespace v5211toV51.Address
             Dim sourceItem As DataObjectV5211.Device.Address.CAbbr
 
             With destList
-                If intStartIndex < .Count - 1 Then          '呼出側で取り込むべき項目開始位置より、現在取り込まれているリストが短い場合、そこには処理対象となる項目は含まれないため、処理を行わない
+                If intStartIndex <= .Count - 1 Then          '呼出側で取り込むべき項目開始位置より、現在取り込まれているリストが短い場合、そこには処理対象となる項目は含まれないため、処理を行わない
                     '置き換えできる場所を検索する
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -79,7 +79,9 @@ Namespace v5211toV51.Address
                                         ' Eligible entries fill the slots in order. In the example
                                         ' the first goes to slot 2, the second to slot 3, and 2 is
                                         ' returned. The slot keeps its object, and ConvertItem
-                                        ' overwrites its fields, EditFlag included.
+                                        ' overwrites its fields, EditFlag included. Once the slots
+                                        ' run out, the remaining entries are not moved.
+                                        If intInsertCount >= intDestCount Then Exit For
                                         ConvertItem(sourceItem, .Item(arrDestItemNoArray(intInsertCount)))
                                         intInsertCount += 1
                                     End If
