@@ -44,7 +44,7 @@ Namespace v5211toV52.Address
             With destList
                 '自分自身を移動する場合
                 '開始インデックス以降で編集されている項目の要素番号を、一旦記録
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For j = intStartIndex To .Count - 1
                         Select Case .Item(j).EditFlag
                             Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -76,7 +76,9 @@ Namespace v5211toV52.Address
                                     'sendModeにより
                                     If IsEnableSendMode(abbr) Then
                                         ' The existing row is reused, so any field ConvertItem
-                                        ' does not assign keeps its earlier value.
+                                        ' does not assign keeps its earlier value. Once the rows
+                                        ' run out, the remaining entries are not moved.
+                                        If intReturnIndex >= intIndex Then Exit For
                                         ConvertItem(abbr, .Item(intList(intReturnIndex)))
                                         intReturnIndex = intReturnIndex + 1
                                     End If
