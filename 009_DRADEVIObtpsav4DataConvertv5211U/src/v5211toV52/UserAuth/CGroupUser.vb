@@ -56,10 +56,10 @@ Namespace v5211toV52.UserAuth
             Dim intci As v4.DataObjectV5211.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1. With 5 destination
-                ' items, a start of 3 scans indices 3 and 4, while a start of 4 moves nothing and
-                ' returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved unless intStartIndex is at or below Count - 1. With 5
+                ' destination items, a start of 4 scans index 4, while a start of 5 moves nothing
+                ' and returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     ' This collects, in index order, the positions of destination items flagged
                     ' Modify or Delete. Only these slots are ever written.
                     For i = intStartIndex To .Count - 1
@@ -90,6 +90,7 @@ Namespace v5211toV52.UserAuth
                                     ' so the return value is not needed. TrackSetting is replaced,
                                     ' but a source with no TrackCounter leaves that slot's
                                     ' previous TrackCounter in place.
+                                    If intAddedCount >= intCount Then Exit For
                                     ConvertItem(intci, .Item(aryIndex(intAddedCount)), oAppOption, IsMonochrome)
                                     intAddedCount = intAddedCount + 1
                             End Select
@@ -329,8 +330,8 @@ Namespace v5211toV52.UserAuth
 
             With destList
                 ' The same start-index rule as in CTrack.MoveCollection applies. With Count 5, a
-                ' start of 4 returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' start of 5 returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     ' This collects the positions of Modify or Delete items in the destination, in
                     ' index order.
                     For i = intStartIndex To .Count - 1
@@ -358,6 +359,7 @@ Namespace v5211toV52.UserAuth
                                     ' The item is written in place. AuthUserSetting is always
                                     ' replaced, but AuthCounter is replaced only when the source
                                     ' has one.
+                                    If intAddedCount >= intCount Then Exit For
                                     ConvertItem(intci, .Item(aryIndex(intAddedCount)), oAppOption)
                                     intAddedCount = intAddedCount + 1
                             End Select
