@@ -45,9 +45,9 @@ Public Class CAbbr
         Dim intCountCandidate As Integer = 0
         Dim intCountIndex As Integer = 0
 
-        ' Slots are searched only when intStartIndex is below the last index of destList.
+        ' Slots are searched only when intStartIndex is at or below the last index of destList.
         ' Otherwise nothing is written and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 ' A slot counts as free when its flag is NotEdit or Delete. Free slot indexes are
                 ' kept in ascending order, so sources fill them front to back. Example: with
@@ -72,9 +72,10 @@ Public Class CAbbr
                              DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If IsEnableSendMode(source) Then
-                                ' The slot's existing object is overwritten in place. Eligible
-                                ' sources must not outnumber free slots, because arrIndex holds
-                                ' only intCountCandidate entries.
+                                ' The slot's existing object is overwritten in place. Once the
+                                ' intCountCandidate free slots run out, the remaining sources are
+                                ' not moved.
+                                If intCountIndex >= intCountCandidate Then Exit For
                                 ConvertItem(source, destList(arrIndex(intCountIndex)))
                                 intCountIndex += 1
                             End If
