@@ -41,9 +41,9 @@ Namespace v5211tov512s.Address
             Dim moveCount As Integer = 0
             Dim pos As Integer = 0
 
-            ' When intStartIndex is not below destList.Count - 1, no slot is scanned and 0 is
+            ' When intStartIndex is past destList.Count - 1, no slot is scanned and 0 is
             ' returned.
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex <= destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     With destList
                         ' Only slots flagged Delete or NONE are reusable; every other slot keeps
@@ -72,7 +72,9 @@ Namespace v5211tov512s.Address
                                 If CAbbr.IsEnableSendMode(s) = True Then
                                     ' The slot already holds an entry, so ConvertItem overwrites
                                     ' it field by field. Fields that ConvertItem does not assign
-                                    ' keep the old slot's values.
+                                    ' keep the old slot's values. Once the free slots run out,
+                                    ' the remaining entries are not moved.
+                                    If pos >= moveCount Then Exit For
                                     CAbbr.ConvertItem(s, destList(moveIndexList(pos)))
                                     ' pos advances only for entries actually written, so it is
                                     ' both the index of the next free slot and the count returned.
