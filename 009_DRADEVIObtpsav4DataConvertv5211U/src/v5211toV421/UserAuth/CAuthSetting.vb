@@ -106,15 +106,15 @@ Public Class CAuthSetting
                         End If
 
 
-                        ' If either Print or Copy is "All" or "BlackOnly", both ColorPrint and
-                        ' BwPrint are turned on. Otherwise ColorPrint stays on and BwPrint is off.
-                        ' For example, Print "Off" and Copy "Off" give ColorPrint True and BwPrint
-                        ' False.
+                        ' If either Print or Copy is "All", both ColorPrint and BwPrint are turned
+                        ' on; if either is "BlackOnly", only BwPrint is. Otherwise ColorPrint stays
+                        ' on and BwPrint is off. For example, Print "Off" and Copy "Off" give
+                        ' ColorPrint True and BwPrint False.
                         If .EnablePrint2 = "All" OrElse .EnableCopy2 = "All" Then
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
