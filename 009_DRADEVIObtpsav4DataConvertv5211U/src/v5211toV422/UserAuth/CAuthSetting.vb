@@ -113,7 +113,7 @@ Public Class CAuthSetting
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     ElseIf fl.EnablePrint2 = "BlackOnly" OrElse fl.EnableCopy2 = "BlackOnly" Then
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
