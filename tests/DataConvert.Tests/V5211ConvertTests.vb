@@ -48,4 +48,53 @@ Public Class V5211ConvertTests
         Assert.Equal("All", setting.PublicUserSetting.FunctionLimit.EnablePrint2)
     End Sub
 
+    <Fact>
+    Public Sub AddressMoveFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first sendable entry fills it, the others are left.
+        Dim data As V5211.CDeviceData = NewV5211Data()
+        Dim v31Sources As V31.Address.CAbbrCollection = v5211toV31.CConvertDevice.DataDataToV31(data, New CAppOption).Address.AbbrCollection
+        For Each abbr As V5211.Address.CAbbr In data.Address.AbbrCollection
+            abbr.EditFlag = V5211.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim v31Abbrs As New V31.Address.CAbbrCollection
+        v31Abbrs.Add(New V31.Address.CAbbr With {.EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, v5211toV31.Address.CAbbr.MoveCollection(data.Address.AbbrCollection, v31Abbrs, 0))
+        Assert.Equal("Sales", v31Abbrs(0).Name)
+
+        For Each abbr As V31.Address.CAbbr In v31Sources
+            abbr.EditFlag = V31.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim abbrs As New V5211.Address.CAbbrCollection
+        abbrs.Add(New V5211.Address.CAbbr With {.EditFlag = V5211.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V31toV5211.Address.CAbbr.MoveCollection(v31Sources, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+    End Sub
+
+    <Fact>
+    Public Sub DataDataToV30PassesAFailedStepOn()
+        ' Without an app option the authentication step fails; no part-converted device is returned.
+        Dim data As V5211.CDeviceData = NewV5211Data()
+        Dim v50Data = v5211toV50.CConvertDevice.DataDataToV50(data, New CAppOption, False)
+        Assert.ThrowsAny(Of Exception)(Function() v5211toV30.CConvertDevice.DataDataToV30(data, Nothing))
+        Assert.ThrowsAny(Of Exception)(Function() V50toV30.CConvertDevice.DataDataToV30(v50Data, Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub BlackOnlyPublicUserPrintsNoColourDownToV322AndV345()
+        Dim data As V5211.CDeviceData = NewV5211Data()
+        With data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+            .EnablePrint2 = "BlackOnly"
+            .EnableCopy2 = "Off"
+        End With
+        Assert.False(v5211toV322.CConvertDevice.DataDataToV322(data, New CAppOption).Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+        Assert.False(v5211toV345.CConvertDevice.DataDataToV345(data, New CAppOption).Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub ReflectionTransferCopiesValueTypes()
+        Dim abbr As V5211.Address.CAbbr = NewV5211Data().Address.AbbrCollection(0)
+        abbr.IsLinkedToTsi = True
+        Assert.True(v5211toV52.Address.CAbbr.Convert(abbr).IsLinkedToTsi)
+    End Sub
+
 End Class
