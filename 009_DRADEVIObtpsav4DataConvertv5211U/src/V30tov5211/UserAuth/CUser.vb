@@ -71,13 +71,14 @@ Public Class CUser
                 '編集対象が存在する場合
                 If intEditCount > 0 Then
                     ' Qualifying source entries (eEdit, eNone, eNew) fill the collected slots one
-                    ' by one in source order. There must be no more of them than slots, or
-                    ' intEditIndex(index) throws.
+                    ' by one in source order. Once the slots are used up, the remaining
+                    ' qualifying sources are skipped.
                     For Each source As DataObjectV30.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'ポインタを設定する
                                 'DestがEditObjectの場合は処理を行わない。
+                                If index >= intEditCount Then Exit For
                                 n = intEditIndex(index)
                                 ' dest is an existing item, so ConvertItem overwrites it in place
                                 ' and its return value is not needed.
