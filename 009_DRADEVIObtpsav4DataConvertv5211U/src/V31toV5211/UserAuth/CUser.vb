@@ -74,8 +74,9 @@ Namespace V31tov5211.UserAuth
                                 Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' There must be no more matching source entries than recorded
-                                    ' destination positions, since iIndex is read at shCount.
+                                    ' Once the recorded destination positions are used up, the
+                                    ' remaining matching source entries are skipped.
+                                    If shCount >= shEditFlagCount Then Exit For
                                     ConvertItem(oSourceInstance, .Item(iIndex(shCount)), oAppOption)
                                     shCount += 1
                             End Select
