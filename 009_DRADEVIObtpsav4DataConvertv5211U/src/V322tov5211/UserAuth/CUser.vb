@@ -88,9 +88,9 @@ Namespace V322tov5211.UserAuth
 
                                     ' Pairing is by position only: the n-th qualifying source
                                     ' record is written onto the n-th collected destination index.
-                                    ' If the source has more Add/Update/Notification records than
-                                    ' indices were collected, sourceIdxList(sourceCount) goes past
-                                    ' the end and throws.
+                                    ' Once the collected indices are used up, the remaining
+                                    ' Add/Update/Notification records are skipped.
+                                    If sourceCount >= count Then Exit For
                                     destObj = .Item(sourceIdxList(sourceCount))
                                     ConvertItem(sourceObj, destObj, oAppOption)
                                     sourceCount += 1
