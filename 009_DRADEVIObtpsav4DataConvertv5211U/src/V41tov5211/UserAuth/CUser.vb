@@ -46,14 +46,14 @@ Namespace V41tov5211.UserAuth
                     Next
 
                     If nCountUp > 0 Then
-                        ' Eligible source entries must not outnumber the collected slots. An extra
-                        ' one would read past the end of nIndex and throw
-                        ' IndexOutOfRangeException.
+                        ' Once the collected slots are used up, the remaining eligible source
+                        ' entries are skipped.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The return value is discarded, so the overwrite relies on
                                     ' ConvertItem changing the passed entry itself.
+                                    If nCnt >= nCountUp Then Exit For
                                     ConvertItem(item, .Item(nIndex(nCnt)), oAppOption)
                                     nCnt += 1
                                     Exit Select
