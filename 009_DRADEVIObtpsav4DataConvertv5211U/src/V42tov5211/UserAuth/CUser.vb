@@ -97,10 +97,11 @@ Public Class CUser
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by position: the nth source item flagged Add, Delete
-                                ' or Update is written into the nth collected slot. Such source
-                                ' items must not outnumber the slots, or intIndex is read past its
-                                ' end and throws. The object returned is the slot itself, filled
-                                ' in place, its EditFlag included.
+                                ' or Update is written into the nth collected slot. Once the slots
+                                ' are used up, the remaining such source items are skipped. The
+                                ' object returned is the slot itself, filled in place, its EditFlag
+                                ' included.
+                                If intConvertCount >= intValidCount Then Exit For
                                 ConvertItem(Item, .Item(intIndex(intConvertCount)), oAppOption)
                                 intConvertCount = intConvertCount + 1
                         End Select
