@@ -64,10 +64,11 @@ Public Class CUser
                         Select Case source.EditFlag
                             Case V511s.Device.Common.CEnumDefine.EEditFlag.Modified, V511s.Device.Common.CEnumDefine.EEditFlag.Deleted, V511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The n-th qualifying source user fills the n-th collected
-                                ' destination index, so both lists must keep the same order. More
-                                ' qualifying source users than collected indexes would run
-                                ' aryIndex(ccnt) past its end. The object is changed in place, so
+                                ' destination index, so both lists must keep the same order. Once
+                                ' the collected indexes are used up, the remaining qualifying
+                                ' source users are skipped. The object is changed in place, so
                                 ' the return value is not needed.
+                                If ccnt >= aryIndexL Then Exit For
                                 ConvertItem(source, destList(aryIndex(ccnt)), oAppOption)
                                 ccnt += 1
                         End Select
