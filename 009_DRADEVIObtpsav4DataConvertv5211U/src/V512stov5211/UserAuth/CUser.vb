@@ -69,9 +69,10 @@ Public Class CUser
                                 ' Each source item flagged Add, Delete or Modify fills the next
                                 ' collected slot in order. With slots 2 and 5, the first such item
                                 ' overwrites index 2 and the second overwrites index 5. Items with
-                                ' other flags use no slot. There must be at least as many slots as
-                                ' flagged source items, or reading past the slot array throws. The
-                                ' result is ignored because the existing item is filled in place.
+                                ' other flags use no slot. Once the slots are used up, the remaining
+                                ' flagged source items are skipped. The result is ignored because
+                                ' the existing item is filled in place.
+                                If intWriteCount >= intOverwriteItemCount Then Exit For
                                 ConvertItem(sourceItem, destList(intOverwriteItemIndexArray(intWriteCount)), oAppOption)
                                 intWriteCount += 1
                             Case Else
