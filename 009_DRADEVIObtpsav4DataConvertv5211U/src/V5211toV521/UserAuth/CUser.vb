@@ -85,12 +85,13 @@ Namespace V5211toV521.UserAuth
           If cnt > 0 Then
 
             ' The Nth NonEdit, LoadEdited or Delete source item is written into the Nth collected
-            ' slot, so both sequences must be in the same order. There must be at least as many
-            ' slots as matching source items.
+            ' slot, so both sequences must be in the same order. Once the slots are used up, the
+            ' remaining matching source items are skipped.
             For Each sourceItem As SrcUserAuth.CUserInfo In sourceList
               Select Case sourceItem.EditFlag
                 Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                   ' The item is converted in place, so the returned reference is not needed.
+                  If idx >= cnt Then Exit For
                   ConvertItem(sourceItem, .Item(SearchIndex(idx)), oAppOption)
                   idx += 1
 
