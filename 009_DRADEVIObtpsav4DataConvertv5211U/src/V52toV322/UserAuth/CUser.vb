@@ -68,13 +68,13 @@ Namespace V52toV322.UserAuth
                         For Each sourceData In sourceList
                             Select Case sourceData.EditFlag
                                 ' Qualifying source items fill the Add/Modify slots in row order.
-                                ' Their number must not exceed the slots found, since each one
-                                ' indexes intWriteArray by intWriteIndex. Example: slots at rows 2
-                                ' and 5 with two NoChange source items overwrite those rows and
-                                ' return 2.
+                                ' Once the slots found are used up, the remaining ones are
+                                ' skipped. Example: slots at rows 2 and 5 with two NoChange source
+                                ' items overwrite those rows and return 2.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing row object is updated in place, so the return
                                     ' value is not needed.
+                                    If intWriteIndex >= intWriteCount Then Exit For
                                     ConvertItem(sourceData, .Item(intWriteArray(intWriteIndex)), oAppOption)
                                     intWriteIndex += 1
                             End Select
