@@ -57,9 +57,8 @@ Namespace V52toV401.UserAuth
                         intEditCount += 1
                     Next
                     If intEditCount > 0 Then
-                        ' Each matching source item takes the next recorded slot. sourceList may
-                        ' hold no more such items than intEditCount, since one more would index
-                        ' past arrEditList and throw.
+                        ' Each matching source item takes the next recorded slot. Once the
+                        ' intEditCount slots are used up, the remaining such items are skipped.
                         For Each source As v5211Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case v5211Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -68,6 +67,7 @@ Namespace V52toV401.UserAuth
 
                                     ' The slot item is passed as dest, so ConvertItem writes into
                                     ' it instead of creating a new item.
+                                    If intCount >= intEditCount Then Exit For
                                     ConvertItem(source, .Item(arrEditList(intCount)), oAppOption)
                                     intCount += 1
                             End Select
