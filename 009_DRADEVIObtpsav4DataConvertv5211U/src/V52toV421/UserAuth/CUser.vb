@@ -63,8 +63,8 @@ Public Class CUser
 
                 If y > 0 Then
                     ' Pairing is positional: the n-th source item flagged None, Insert or Delete
-                    ' overwrites the n-th collected row. The collected rows must be at least as
-                    ' many as those source items.
+                    ' overwrites the n-th collected row. Once the collected rows are used up, the
+                    ' remaining such source items are skipped.
                     For Each item As CommonObjectDataV5211.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
                             Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -76,6 +76,7 @@ Public Class CUser
 
                         ' The destination row is updated in place, so the return value is not
                         ' needed.
+                        If x >= y Then Exit For
                         ConvertItem(item, .Item(iarry(x)), oAppOption)
 
                         x += 1
