@@ -73,6 +73,7 @@ Public Class CUser
 							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+								If sourceindex >= move_index Then Exit For
 								ConvertItem(sourceItem, .Item(index_buf(sourceindex)), oAppOption)
 								sourceindex += 1
 							Case Else
