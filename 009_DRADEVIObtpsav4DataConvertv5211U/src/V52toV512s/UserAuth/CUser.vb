@@ -62,13 +62,14 @@ Namespace V52toV512s.UserAuth
 
                     If intEditFlagNullIndex > 0 Then
                         ' Users flagged Nothing, Add or Update fill the collected slots in order,
-                        ' and other users use no slot. There must be no more such users than
-                        ' slots, or arrIndex is read past its end and throws.
+                        ' and other users use no slot. Once the slots are used up, the remaining
+                        ' such users are skipped.
                         For Each oSourceItem As CUserInfo In sourceList
                             Select Case oSourceItem.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' The existing object in destList is overwritten in place, so
                                     ' the return value is not needed.
+                                    If intEditFlagNotNullIndex >= intEditFlagNullIndex Then Exit For
                                     ConvertItem(oSourceItem, destList(arrIndex(intEditFlagNotNullIndex)), oAppOption)
                                     intEditFlagNotNullIndex += 1
                             End Select
