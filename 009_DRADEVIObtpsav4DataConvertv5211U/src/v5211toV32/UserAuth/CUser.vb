@@ -68,12 +68,12 @@ Namespace v5211toV32.UserAuth
                     j = 0
                     For Each source As CUserInfo In sourceList
                         Select Case source.EditFlag
-                            ' Only these source flags consume a slot. There must be no more of
-                            ' them than the existCnt collected slots, or existIndex(j) runs past
-                            ' its end.
+                            ' Only these source flags consume a slot. Once the existCnt collected
+                            ' slots are used up, the remaining ones are skipped.
                             Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Registered
                                 ' The return value is not needed, because ConvertItem fills the
                                 ' passed destination object itself.
+                                If j >= existCnt Then Exit For
                                 ConvertItem(source, destList(existIndex(j)), oAppOption)
                                 j += 1
                         End Select
