@@ -69,6 +69,7 @@ Public Class CUser
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If index >= itemMoveCount Then Exit For
                                 ConvertItem(item, destList.Item(arrIndex(index)), oAppOption)
                                 index += 1
                             Case Else
