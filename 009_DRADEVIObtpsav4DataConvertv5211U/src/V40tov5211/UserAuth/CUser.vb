@@ -33,9 +33,9 @@ Namespace V40tov5211.UserAuth
 			Dim intArrayIndex() As Integer = Nothing
 			Dim source As DataObjectV40.Device.UserAuth.CUserInfo
 			With destList
-				' Nothing is moved when intStartIndex is at or past the last index of destList,
+				' Nothing is moved when intStartIndex is past the last index of destList,
 				' and the function then returns 0.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
