@@ -39,9 +39,9 @@ Public Class CUser
         intEditCnt = 0
         Dim intMergeCnt As Integer = 0
 
-        ' Nothing is merged unless intStartIndex lies before the last index of destList. If it is
-        ' at or past the last index, or the list is empty, the result is 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is merged unless intStartIndex lies at or before the last index of destList. If
+        ' it is past the last index, or the list is empty, the result is 0.
+        If intStartIndex <= destList.Count - 1 Then
             ' Collects, in list order, the indexes from intStartIndex onward whose edit flag is
             ' Add_ or Change. Only these slots receive data.
             For intIndex = intStartIndex To destList.Count - 1
