@@ -39,13 +39,13 @@ Namespace V521toV5211.UserAuth
             ' Set destHolder
             destHolder = destList
 
-            ' oldIndex counts the free slots found. If intStartIndex is not below the last index,
-            ' or no slot is free, nothing is written and 0 is returned.
+            ' oldIndex counts the free slots found. If intStartIndex is past the last index, or no
+            ' slot is free, nothing is written and 0 is returned.
             oldIndex = 0
             newIndex = Nothing
 
             ' Get Index
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList.Item(index).EditFlag
                         ' Only slots flagged Clear or Nothing are free; every other flag keeps its
