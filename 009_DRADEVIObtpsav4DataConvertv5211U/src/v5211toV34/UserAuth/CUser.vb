@@ -49,9 +49,9 @@ Namespace v5211toV34.UserAuth
 
             With destList
 
-                ' Nothing is touched and 0 is returned when intStartIndex is not below Count - 1,
+                ' Nothing is touched and 0 is returned when intStartIndex is past the last index,
                 ' which includes an empty destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
