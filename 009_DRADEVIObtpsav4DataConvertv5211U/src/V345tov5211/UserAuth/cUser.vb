@@ -45,8 +45,8 @@ Namespace V345tov5211.UserAuth
             c = 0
             Dim intDestCount As Integer = 0
             With destList
-                ' Nothing is moved and 0 is returned unless intStartIndex is below Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     ' Example: Count 5, intStartIndex 1 and flags eNormal, eAdd, eDelete, eNormal
                     ' at 1..4 give intListIndex {1, 3, 4} and c = 3. Slots flagged eAdd in the
                     ' destination are never reused.
