@@ -35,9 +35,9 @@ Namespace V32tov5211.UserAuth
             Dim d1 As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo
             Dim d2 As CUserInfo
 
-            ' Nothing is converted and 0 is returned unless intStartIndex is below destList.Count
-            ' - 1, so a start index at the last entry or beyond leaves destList untouched.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is converted and 0 is returned unless intStartIndex is at most destList.Count
+            ' - 1, so a start index beyond the last entry leaves destList untouched.
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in order, the indexes of destination entries flagged Add or Update;
                 ' only these receive converted data.
                 For i = intStartIndex To destList.Count - 1
@@ -56,10 +56,10 @@ Namespace V32tov5211.UserAuth
                     For Each d1 In sourceList
                         Select Case d1.EditFlag
                             ' Source items flagged Add, Update or Delete are paired one by one, in
-                            ' order, with the collected destination indexes. If more source items
-                            ' match than indexes were collected, c(iCopyToIndex) raises an
-                            ' IndexOutOfRangeException.
+                            ' order, with the collected destination indexes. Once the collected
+                            ' indexes are used up, the remaining source items are skipped.
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If iCopyToIndex >= iCopyIndex Then Exit For
                                 d2 = destList(c(iCopyToIndex))
                                 ConvertItem(d1, d2, oAppOption)
                                 iCopyToIndex += 1
