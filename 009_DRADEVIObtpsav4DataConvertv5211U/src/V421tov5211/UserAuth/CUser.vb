@@ -37,7 +37,7 @@ Public Class CUser
     ''' Writes source entries into existing destination entries instead of adding new ones.
     ''' Destination slots from intStartIndex onward flagged Edit or Insert are paired, in list
     ''' order, with source entries flagged NoEdit, AfterAdd or Edit. Returns how many entries were
-    ''' converted, or 0 when the start index is not below Count - 1 or no slot is writable.
+    ''' converted, or 0 when the start index is past the last index or no slot is writable.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As SrcUserAuth.CUserInfoCollection,
                                             ByRef destList As DestUserAuth.CUserInfoCollection, _
@@ -52,7 +52,7 @@ Public Class CUser
         intArrayCount = 0
         lngSourceIndex = Nothing
 
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                     Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -75,6 +75,7 @@ Public Class CUser
                         Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If j >= intArrayCount Then Exit For
                             ConvertItem(item, destList.Item(lngSourceIndex(j)), oAppOption)
                             j = j + 1
                     End Select
