@@ -40,9 +40,9 @@ Public Class CUser
         Dim targetIndex() As Integer = Nothing
         Dim cnt As Integer = 0
 
-        ' When intStartIndex is at or past the last index, the list is left as it is and 0 is
+        ' When intStartIndex is past the last index, the list is left as it is and 0 is
         ' returned.
-        If (intStartIndex < destList.Count - 1) Then
+        If (intStartIndex <= destList.Count - 1) Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -57,13 +57,14 @@ Public Class CUser
 
             If (cnt > 0) Then
                 Dim ii As Integer = 0
-                ' Only Non, Mod and Chg_NoDisp users use a slot. Their number must not exceed cnt,
-                ' because targetIndex(ii) is read with no bound check.
+                ' Only Non, Mod and Chg_NoDisp users use a slot. Once the cnt slots are used up,
+                ' the remaining ones are skipped.
                 For Each targetItem As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                     Select Case targetItem.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The entry is overwritten in place, EditFlag included, so the
                             ' returned reference is dropped.
+                            If ii >= cnt Then Exit For
                             ConvertItem(targetItem, destList(targetIndex(ii)), oAppOption, IsMonochrome)
                             ii += 1
                     End Select
