@@ -34,9 +34,9 @@ Namespace V52toV345.UserAuth
             cnt = 0
             Index = 0
             Dim dest As v4.DataObjectV5211.Device.UserAuth.CUserInfoCollection = destList
-            ' Nothing is merged unless intStartIndex is below dest.Count - 1. A start on the last
-            ' slot or past it returns 0 and leaves destList unchanged.
-            If intStartIndex < dest.Count - 1 Then
+            ' Nothing is merged unless intStartIndex is at most dest.Count - 1. A start past the
+            ' last slot returns 0 and leaves destList unchanged.
+            If intStartIndex <= dest.Count - 1 Then
                 For i = intStartIndex To dest.Count - 1
                     Select Case dest(i).EditFlag
                         ' Get/New の場合
@@ -50,8 +50,8 @@ Namespace V52toV345.UserAuth
 
                 ' 新規項目処理
                 If cnt > 0 Then
-                    ' Each new source item takes the next collected slot. The number of new items
-                    ' must not exceed cnt, or destIndexList(Index) goes out of range.
+                    ' Each new source item takes the next collected slot. Once the cnt slots are
+                    ' used up, the remaining new items are skipped.
                     For Each item As v4.DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
                         ' new の場合
                         Select Case item.EditFlag
@@ -61,6 +61,7 @@ Namespace V52toV345.UserAuth
                                 ' Values are written into the existing destination object, so the
                                 ' item inside destList changes without being reassigned. The
                                 ' return value is not needed.
+                                If Index >= cnt Then Exit For
                                 ConvertItem(item, dest(destIndexList(Index)), oAppOption)
                                 Index += 1
                         End Select
