@@ -48,9 +48,9 @@ Public Class CUser
 
       'コレクション内の終わりから調査、追加・置換要素のインデックスをプールする
       With destList
-        ' Nothing is pooled or copied unless at least two entries lie at or after intStartIndex,
-        ' so a start on the last entry returns 0.
-        If intStartIndex < .Count - 1 Then
+        ' Nothing is pooled or copied unless at least one entry lies at or after intStartIndex,
+        ' so a start past the last entry returns 0.
+        If intStartIndex <= .Count - 1 Then
           ' Slots are pooled in ascending index order, and qualifying source entries fill them in
           ' that same order.
           For i As Integer = intStartIndex To .Count - 1
@@ -67,14 +67,14 @@ Public Class CUser
 
           '追加・置換要素が見つかった場合、各要素をプールの順番でコピー
           If poolCount > 0 Then
-            ' Source entries with any other edit flag are skipped and use no slot. If more entries
-            ' qualify than slots were pooled, poolIndexes is overrun and an
-            ' IndexOutOfRangeException is raised.
+            ' Source entries with any other edit flag are skipped and use no slot. Once the pooled
+            ' slots are used up, the remaining qualifying entries are skipped.
             For Each entry As SrcUserAuth.CUserInfo In sourceList
               Select Case entry.EditFlag
                 Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                   ' The pooled entry is passed as dest, so it is overwritten in place and the
                   ' return value is not needed.
+                  If destIndex >= poolCount Then Exit For
                   ConvertItem(entry, .Item(poolIndexes(destIndex)), oAppOption)
 
                   destIndex += 1
