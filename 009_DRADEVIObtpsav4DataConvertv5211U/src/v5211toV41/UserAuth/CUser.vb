@@ -30,9 +30,9 @@ Namespace v5211toV41.UserAuth
             Dim intCount As Integer = 0
             Dim intAppendCount As Integer = 0
             With destList
-                ' Nothing is moved unless at least two slots exist from intStartIndex onward. For
-                ' example, a list of 5 with intStartIndex 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless at least one slot exists from intStartIndex onward. For
+                ' example, a list of 5 with intStartIndex 5 returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         ' Only destination entries flagged Insert or Update are reused as targets,
                         ' and their indexes are collected in list order.
@@ -62,6 +62,7 @@ Namespace v5211toV41.UserAuth
                                 Case Else
                                     Continue For
                             End Select
+                            If intAppendCount >= intCount Then Exit For
                             CUser.ConvertItem(item, .Item(intTargetList(intAppendCount)), oAppOption)
                             intAppendCount += 1
                         Next
