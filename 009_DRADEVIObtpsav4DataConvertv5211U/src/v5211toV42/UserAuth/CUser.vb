@@ -64,7 +64,7 @@ Namespace v5211toV42.UserAuth
             Dim destItem As DstCNDNS.CUserInfo
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         '## 処理対象確認
                         Select Case .Item(intCnt).EditFlag
@@ -94,6 +94,7 @@ Namespace v5211toV42.UserAuth
                                     ' slots in order: the first such item overwrites the dest item
                                     ' at the first saved index, the second goes to the next, and
                                     ' so on. Source items with any other flag take no slot.
+                                    If intCnt2 >= intDestPtrCnt Then Exit For
                                     destItem = .Item(intDestPtrArr(intCnt2))
                                     ' ConvertItem fills destItem in place, so the object already
                                     ' held in destList is updated rather than swapped for a new
