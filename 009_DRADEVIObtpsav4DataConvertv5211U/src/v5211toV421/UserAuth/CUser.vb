@@ -71,9 +71,9 @@ Namespace v5211toV421.UserAuth
 			Dim intArray() As Integer = Nothing
 
 			With destList
-				' Runs only when intStartIndex is below Count - 1. Otherwise nothing is written
+				' Runs only when intStartIndex is at most Count - 1. Otherwise nothing is written
 				' and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Collects, in order, the indexes of destination entries flagged New_ or
 					' Rewrite as the slots to fill.
 					For i = intStartIndex To .Count - 1
@@ -91,11 +91,12 @@ Namespace v5211toV421.UserAuth
 					If intCount > 0 Then
 						Dim vDestItem As Dst.CUserInfo
 						' Source entries flagged None, Update or Delete take the slots in order,
-						' and other flags use no slot. More matching source entries than slots
-						' makes intArray(count) run past its end.
+						' and other flags use no slot. Once the slots are used up, the remaining
+						' matching source entries are skipped.
 						For Each vSourceItem As Src.CUserInfo In sourceList
 							Select Case vSourceItem.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
+									If count >= intCount Then Exit For
 									vDestItem = ConvertItem(CType(vSourceItem, Src.CUserInfo), .Item(intArray(count)), oAppOption)
 									count = count + 1
 							End Select
