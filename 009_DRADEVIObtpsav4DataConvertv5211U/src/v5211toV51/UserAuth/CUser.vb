@@ -59,10 +59,10 @@ Namespace v5211toV51.UserAuth
             Dim intDestCount As Integer = 0
 
 
-            ' Returns 0 and leaves destList untouched when intStartIndex is at or past the last
-            ' index. With Count 5, a start of 4 already returns 0, and an empty destList always
+            ' Returns 0 and leaves destList untouched when intStartIndex is past the last
+            ' index. With Count 5, a start of 5 returns 0, and an empty destList always
             ' returns 0.
-            If intStartIndex >= destList.Count - 1 Then
+            If intStartIndex > destList.Count - 1 Then
                 Return intDestCount
             End If
 
@@ -97,11 +97,12 @@ Namespace v5211toV51.UserAuth
                                  v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' 上書きコピー
+                                If intDestCount >= intTargetCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intTargetIndex(intDestCount)), oAppOption)
                                 ' Each source item flagged New, Edit or NoChanged takes the next
                                 ' recorded slot in source order. Items with any other flag consume
-                                ' no slot. The number of such source items must not exceed
-                                ' intTargetCount.
+                                ' no slot. Once intTargetCount slots are filled, the remaining
+                                ' such source items are skipped.
                                 intDestCount = intDestCount + 1
                         End Select
                     Next sourceItem
