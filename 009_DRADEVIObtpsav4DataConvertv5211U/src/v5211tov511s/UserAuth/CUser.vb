@@ -42,9 +42,9 @@ Namespace v5211tov511s.UserAuth
             Dim cntProcess As Integer = 0
 
             With destList
-                ' When the start index is at or past the last item, no slot is sought and the
+                ' When the start index is past the last item, no slot is sought and the
                 ' method returns 0.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     '開始位置より右にて再利用可能かチェック
                     For cntItem = intStartIndex To (.Count - 1)
                         ' A slot is reusable when its flag is Delete or NoEdit. Items flagged Add
@@ -73,6 +73,7 @@ Namespace v5211tov511s.UserAuth
                                 Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing object in place, so destList
                                     ' sees the change without the return value being stored.
+                                    If cntProcess >= reusableCount Then Exit For
                                     ConvertItem(sourceItem, .Item(reusableIndexList(cntProcess)), oAppOption)
                                     cntProcess += 1
                                 Case Else
