@@ -70,9 +70,9 @@ Public Class CUser
 
         'コピー先オブジェクトをループし、コピーを行う領域を予め求める
         With destList
-            ' Slots are only searched when intStartIndex is below Count - 1. A start at or beyond
+            ' Slots are only searched when intStartIndex is at most Count - 1. A start beyond
             ' Count - 1 returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' Only destination items flagged _Add or _Update become slots, in list order.
                     ' For example, flags Update, None, Add from the start index give two slots.
