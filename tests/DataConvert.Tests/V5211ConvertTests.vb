@@ -1,5 +1,7 @@
 Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device
 Imports V5211 = DRADEVIO.bt.psa.v4.DataObjectV5211.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertv5211.UnityToUnity
@@ -95,6 +97,27 @@ Public Class V5211ConvertTests
         Dim abbr As V5211.Address.CAbbr = NewV5211Data().Address.AbbrCollection(0)
         abbr.IsLinkedToTsi = True
         Assert.True(v5211toV52.Address.CAbbr.Convert(abbr).IsLinkedToTsi)
+    End Sub
+
+    <Fact>
+    Public Sub UsersMovedFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        Dim v5211Users As V5211.UserAuth.CUserInfoCollection = NewV5211Data().Authentication.UserCollection
+        For Each u As V5211.UserAuth.CUserInfo In v5211Users
+            u.EditFlag = V5211.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim v521Users As New V521.UserAuth.CUserInfoCollection
+        v521Users.Add(New V521.UserAuth.CUserInfo With {.EditFlag = V521.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V5211toV521.UserAuth.CUser.MoveCollection(v5211Users, v521Users, 0, New CAppOption))
+        Assert.Equal("alice", v521Users(0).AuthUserSetting.UserName)
+
+        Dim v30Users As V30.UserAuth.CUserInfoCollection = V31ConvertTests.NewV30Data().Authentication.UserCollection
+        For Each u As V30.UserAuth.CUserInfo In v30Users
+            u.EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim users As New V5211.UserAuth.CUserInfoCollection
+        users.Add(New V5211.UserAuth.CUserInfo With {.EditFlag = V5211.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V30tov5211.UserAuth.CUser.MoveCollection(v30Users, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
 End Class
