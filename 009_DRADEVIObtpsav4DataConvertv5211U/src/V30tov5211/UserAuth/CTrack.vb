@@ -76,9 +76,8 @@ Namespace V30tov5211.UserAuth
                     If intCount > 0 Then
 
                         ' Each None, Replace or Add source overwrites the next recorded slot. With
-                        ' slots {2, 4}, the first two such sources fill items 2 and 4. Qualifying
-                        ' sources must not outnumber the slots, because one more indexes past
-                        ' arrDestIndex and throws IndexOutOfRangeException.
+                        ' slots {2, 4}, the first two such sources fill items 2 and 4. Once the
+                        ' slots are used up, the remaining qualifying sources are skipped.
                         For Each source In sourceList
                             Select Case source.EditFlag
 
@@ -87,6 +86,7 @@ Namespace V30tov5211.UserAuth
                                     ' ConvertItem changes the existing item in place. Its dest is
                                     ' ByVal, but the object itself is shared, so the collection
                                     ' sees the change.
+                                    If intArrayCount >= intCount Then Exit For
                                     ConvertItem(source, .Item(arrDestIndex(intArrayCount)))
                                     intArrayCount = intArrayCount + 1
 
