@@ -70,13 +70,14 @@ Namespace V31tov5211.UserAuth
                         ' Source and destination are paired by position: the n-th source entry
                         ' flagged NONE, INSERT or UPDATE is written into the n-th recorded
                         ' destination entry. Source entries with other flags are skipped and use
-                        ' up no slot. There must be no more such source entries than recorded
-                        ' positions, because iIndex is read at shCount.
+                        ' up no slot. Once the recorded positions are used up, the remaining such
+                        ' source entries are skipped.
                         For Each oSourceInstance As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
                             Select Case oSourceInstance.EditFlag
                                 Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If shCount >= shEditFlagCount Then Exit For
                                     ConvertItem(oSourceInstance, .Item(iIndex(shCount)))
                                     shCount += 1
                             End Select
