@@ -74,15 +74,15 @@ Namespace V32tov5211.UserAuth
                     If (0 < (index_cnt)) Then
 
                         ' Source entries flagged AllKeep, Update or Add fill the collected slots
-                        ' in order, the first match going into the first slot. The number of
-                        ' matching source entries must not exceed the number of slots, or
-                        ' index_s(count) is out of range.
+                        ' in order, the first match going into the first slot. Once the slots
+                        ' are used up, the remaining matching source entries are skipped.
                         For Each destData As v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case destData.EditFlag
                                 Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' ConvertItem writes into the existing slot object, so the
                                     ' entry keeps its position in destList but takes the source's
                                     ' converted edit flag.
+                                    If count >= index_cnt Then Exit For
                                     ConvertItem(destData, destList(index_s(count)))
                                     count += 1
                             End Select
