@@ -27,14 +27,14 @@ Namespace V345tov5211.UserAuth
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV345.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV5211.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer, ByVal IsMonochrome As Boolean) As Integer
             ' Same rules as the user move. Slots from intStartIndex onward flagged eDelete or
             ' eNormal are reused and filled in order by source records flagged eDelete, eNormal or
-            ' eAdd. Returns the number of slots overwritten, and 0 unless intStartIndex is below
-            ' Count - 1.
+            ' eAdd. Returns the number of slots overwritten, and 0 when intStartIndex is past the
+            ' last index.
             Dim i, c As Integer
             Dim intListIndex() As Integer = Nothing
             c = 0
             Dim intDestCount As Integer = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
