@@ -64,9 +64,9 @@ Namespace V40tov5211.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                      DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    ' Matching source entries must not outnumber the collected
-                                    ' slots, because an extra one indexes past arytargetIndex and
-                                    ' throws IndexOutOfRangeException.
+                                    ' Once the collected slots are used up, the remaining
+                                    ' matching source entries are skipped.
+                                    If intsourceIndex >= intCount Then Exit For
                                     ConvertItem(source, .Item(arytargetIndex(intsourceIndex)))
                                     intsourceIndex += 1
 
