@@ -53,8 +53,8 @@ Namespace V41tov5211.UserAuth
                     ' nIndex is still Nothing when no slot matched, so this check has to come
                     ' before any read of it.
                     If nCountUp > 0 Then
-                        ' Eligible source entries must not outnumber the collected slots. One more
-                        ' would index past the end of nIndex and throw IndexOutOfRangeException.
+                        ' Once the collected slots are used up, the remaining eligible source
+                        ' entries are skipped.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
                                 ' Source entries with any other flag are skipped and use up no
@@ -62,6 +62,7 @@ Namespace V41tov5211.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The return value is discarded, so the overwrite depends on
                                     ' ConvertItem changing the passed entry itself.
+                                    If nCnt >= nCountUp Then Exit For
                                     ConvertItem(item, .Item(nIndex(nCnt)))
                                     nCnt += 1
                                     Exit Select
