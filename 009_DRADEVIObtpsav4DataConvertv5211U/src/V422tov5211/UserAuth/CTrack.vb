@@ -182,7 +182,7 @@ Namespace V422tov5211.UserAuth
 		''' Finds the Add or Update entries from intStartIndex onward and reuses them in order, one
 		''' for each source item flagged NoChange, NoCheck or Delete. For example, with reusable
 		''' entries at 3 and 5 and source flags NoChange, Add, Delete, the first item goes to 3 and
-		''' the third to 5, and 2 is returned. When intStartIndex is not below list.Count - 1,
+		''' the third to 5, and 2 is returned. When intStartIndex is past the last index,
 		''' nothing is overwritten and 0 is returned.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As Src.CTrackInfoCollection, ByRef destList As Dst.CTrackInfoCollection, ByVal intStartIndex As Integer, ByVal IsMonochrome As Boolean) As Integer
@@ -192,7 +192,7 @@ Namespace V422tov5211.UserAuth
 			Dim i As Integer
 			Dim enumerator As IEnumerator = Nothing
 			Dim list As Dst.CTrackInfoCollection = destList
-			If (intStartIndex < (list.Count - 1)) Then
+			If (intStartIndex <= (list.Count - 1)) Then
 				i = intStartIndex
 				Do While (i <= (list.Count - 1))
 					Select Case list.Item(i).EditFlag
