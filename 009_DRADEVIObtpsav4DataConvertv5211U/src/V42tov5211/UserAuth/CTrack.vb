@@ -66,9 +66,8 @@ Namespace V42tov5211.UserAuth
                         listindex = 0
 
                         ' Source items flagged Add, Delete or Update are written into the recorded
-                        ' slots in order. Each slot must have a matching item, so the slots must
-                        ' be at least as many as those items. Otherwise destIndex(listindex) is
-                        ' read past its end.
+                        ' slots in order. Once the slots are used up, the remaining such items are
+                        ' skipped.
                         For Each targetInfo In sourceList
                             Select Case targetInfo.EditFlag
                                 Case v42.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -77,6 +76,7 @@ Namespace V42tov5211.UserAuth
 
                                     ' The slot is filled in place, so the destination collection
                                     ' is changed without adding or removing entries.
+                                    If listindex >= indexCount Then Exit For
                                     ConvertItem(targetInfo, .Item(destIndex(listindex)), IsMonochrome)
 
                                     listindex += 1
