@@ -69,10 +69,11 @@ Public Class CTrack
                                 ' into the n-th collected destination index. Example: destination
                                 ' hits at 2 and 5 take the first and second qualifying source
                                 ' items. Both lists must keep their edited items in the same
-                                ' order. The source must not have more qualifying items than were
-                                ' collected, or aryIndex(ccnt) runs past the array end. The return
+                                ' order. Once the collected indexes are used up, the remaining
+                                ' qualifying items are skipped. The return
                                 ' value is dropped because the existing destination object is
                                 ' changed in place.
+                                If ccnt >= aryIndexL Then Exit For
                                 ConvertItem(source, destList(aryIndex(ccnt)), IsMonochrome)
                                 ccnt += 1
                         End Select
