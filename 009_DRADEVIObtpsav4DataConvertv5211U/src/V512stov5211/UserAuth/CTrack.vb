@@ -70,10 +70,11 @@ Public Class CTrack
                                 ' Each source item flagged Add, Delete or Modify fills the next
                                 ' collected slot in order. With slots 2 and 5, the first such item
                                 ' overwrites index 2 and the second overwrites index 5. Items with
-                                ' other flags use no slot. There must be at least as many slots as
-                                ' flagged source items, or reading past the slot array throws. The
+                                ' other flags use no slot. Once the slots are used up, the remaining
+                                ' flagged source items are skipped. The
                                 ' return value is ignored because the existing destination item is
                                 ' filled in place.
+                                If intWriteCount >= intOverwriteItemCount Then Exit For
                                 ConvertItem(sourceItem, destList(intOverwriteItemIndexArray(intWriteCount)), IsMonochrome)
                                 intWriteCount += 1
                             Case Else
