@@ -36,9 +36,9 @@ Public Class CTrack
         intEditCnt = 0
         Dim intMergeCnt As Integer = 0
 
-        ' Runs only when intStartIndex is before the last index of destList. Otherwise 0 is
-        ' returned and nothing changes.
-        If intStartIndex < destList.Count - 1 Then
+        ' Runs only when intStartIndex is at or before the last index of destList. Otherwise 0
+        ' is returned and nothing changes.
+        If intStartIndex <= destList.Count - 1 Then
             ' Slot indexes are kept in list order because the pairing below is positional.
             For intIndex = intStartIndex To destList.Count - 1
                 Select Case destList.Item(intIndex).EditFlag
