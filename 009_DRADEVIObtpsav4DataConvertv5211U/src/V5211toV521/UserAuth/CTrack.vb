@@ -84,12 +84,13 @@ Namespace V5211toV521.UserAuth
 
           If cnt > 0 Then
 
-            ' Matching source items consume the collected slots in order, one each. The slot count
-            ' must not be smaller than the number of matching sources.
+            ' Matching source items consume the collected slots in order, one each. Once the slots
+            ' are used up, the remaining matching sources are skipped.
             For Each sourceItem As SrcUserAuth.CTrackInfo In sourceList
               Select Case sourceItem.EditFlag
                 Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                   ' The conversion updates the slot object directly.
+                  If idx >= cnt Then Exit For
                   ConvertItem(sourceItem, .Item(SearchIndex(idx)), oAppOption, IsMonochrome)
                   idx += 1
 
