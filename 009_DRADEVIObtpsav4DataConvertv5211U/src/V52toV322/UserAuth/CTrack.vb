@@ -60,14 +60,14 @@ Namespace V52toV322.UserAuth
                         For Each sourceData In sourceList
                             Select Case sourceData.EditFlag
                                 ' Source items flagged NoCheck, NoChange or Delete fill the write
-                                ' slots in order. The number of such items must not exceed the
-                                ' slots found, since each one indexes intWriteArray by
-                                ' intWriteIndex. Example: dest flags from row 1 are Add, NoChange,
+                                ' slots in order. Once the slots found are used up, the remaining
+                                ' such items are skipped. Example: dest flags from row 1 are Add, NoChange,
                                 ' Modify, so the slots are rows 1 and 3. Two qualifying source
                                 ' items overwrite those rows and 2 is returned.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Converts into the existing row object in place, so the
                                     ' return value is not needed.
+                                    If intWriteIndex >= intWriteCount Then Exit For
                                     ConvertItem(sourceData, .Item(intWriteArray(intWriteIndex)))
                                     intWriteIndex += 1
                             End Select
