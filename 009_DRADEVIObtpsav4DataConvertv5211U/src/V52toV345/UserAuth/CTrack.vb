@@ -47,8 +47,8 @@ Namespace V52toV345.UserAuth
 
                 ' 新規項目処理
                 If cnt > 0 Then
-                    ' The new source items must not outnumber the collected slots, or
-                    ' destIndexList(Index) goes out of range.
+                    ' Once the collected slots are used up, the remaining new source items
+                    ' are skipped.
                     For Each item As v4.DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                         ' new の場合
                         Select Case item.EditFlag
@@ -57,6 +57,7 @@ Namespace V52toV345.UserAuth
                              v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Writes into the existing destination item in place, so the
                                 ' result is not reassigned.
+                                If Index >= cnt Then Exit For
                                 ConvertItem(item, dest(destIndexList(Index)))
                                 Index += 1
                         End Select
