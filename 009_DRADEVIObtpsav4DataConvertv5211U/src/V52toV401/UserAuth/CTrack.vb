@@ -55,9 +55,8 @@ Namespace V52toV401.UserAuth
                         intEditCount += 1
                     Next
                     If intEditCount > 0 Then
-                        ' Each matching source item takes the next recorded slot. sourceList may
-                        ' therefore hold no more such items than intEditCount, since one more
-                        ' would index past arrEditList and throw.
+                        ' Each matching source item takes the next recorded slot. Once the
+                        ' intEditCount slots are used up, the remaining such items are skipped.
                         For Each source As v5211Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case v5211Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -66,6 +65,7 @@ Namespace V52toV401.UserAuth
 
                                     ' The slot item is passed as dest, so ConvertItem writes into
                                     ' it instead of creating a new item.
+                                    If intCount >= intEditCount Then Exit For
                                     ConvertItem(source, .Item(arrEditList(intCount)))
                                     intCount += 1
                             End Select
