@@ -77,8 +77,9 @@ Public Class CTrack
                         End Select
 
                         ' The result is discarded because the existing destination row is changed
-                        ' in place. The number of qualifying source items must not exceed the
-                        ' number of collected rows, or iarry(x) runs past its last index.
+                        ' in place. Once the collected rows are used up, the remaining qualifying
+                        ' source items are skipped.
+                        If x >= y Then Exit For
                         ConvertItem(item, .Item(iarry(x)))
 
                         x += 1
