@@ -72,6 +72,7 @@ Public Class CTrack
 							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+								If sourceindex >= move_index Then Exit For
 								ConvertItem(sourceItem, .Item(index_buf(sourceindex)))
 								sourceindex += 1
 							Case Else
