@@ -62,13 +62,14 @@ Namespace V52toV512s.UserAuth
 
                     If intEditFlagNullIndex > 0 Then
                         ' Source items flagged Nothing, Add or Update fill the collected slots in
-                        ' order, and other items use no slot. There must be no more such items
-                        ' than slots, or arrIndex is read past its end and throws.
+                        ' order, and other items use no slot. Once the slots are used up, the
+                        ' remaining such items are skipped.
                         For Each oSourceItem As CTrackInfo In sourceList
                             Select Case oSourceItem.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' ConvertItem writes into the object already held in destList,
                                     ' so its return value is not needed.
+                                    If intEditFlagNotNullIndex >= intEditFlagNullIndex Then Exit For
                                     ConvertItem(oSourceItem, destList(arrIndex(intEditFlagNotNullIndex)))
                                     intEditFlagNotNullIndex += 1
                             End Select
