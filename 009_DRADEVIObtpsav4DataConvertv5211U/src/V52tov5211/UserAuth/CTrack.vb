@@ -44,8 +44,8 @@ Namespace V52tov5211.UserAuth
                     If intMoveCount > 0 Then
                         ' Example with intStartIndex 0: dest flags [Delete, Add, NoneChange] give
                         ' slots 0 and 2. Source flags [Change, Delete, Add] then write Change into
-                        ' slot 0 and Add into slot 2, and the method returns 2. Having more
-                        ' eligible source entries than slots raises IndexOutOfRangeException.
+                        ' slot 0 and Add into slot 2, and the method returns 2. Once the slots
+                        ' are used up, the remaining eligible source entries are skipped.
                         For Each objUser In sourceList
 
                             Select Case objUser.EditFlag
@@ -55,6 +55,7 @@ Namespace V52tov5211.UserAuth
 
                                     ' The destination entry is updated in place, so the same
                                     ' object stays in destList.
+                                    If intExeCount >= intMoveCount Then Exit For
                                     ConvertItem(objUser, .Item(ArrIndex(intExeCount)), IsMonochrome)
                                     intExeCount = intExeCount + 1
                             End Select
