@@ -87,10 +87,10 @@ Public Class CTrack
                         Select Case srcTrackInfo.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                ' Each qualifying source item fills the next collected slot, so
-                                ' the number of NoOperation, NewData or DeleteData source items
-                                ' must not exceed the number of slots, or this index runs past the
-                                ' array.
+                                ' Each qualifying source item fills the next collected slot. Once
+                                ' the slots are used up, the remaining NoOperation, NewData or
+                                ' DeleteData source items are skipped.
+                                If intReturnIndex >= intEditCount Then Exit For
                                 ConvertItem(srcTrackInfo, .Item(intEditWithAuthList(intReturnIndex)))
                                 intReturnIndex = intReturnIndex + 1
                         End Select
