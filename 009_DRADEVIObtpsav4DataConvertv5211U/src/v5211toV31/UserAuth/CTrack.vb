@@ -21,9 +21,8 @@ Namespace v5211toV31.UserAuth
             Dim cnt As Integer = 0
             Dim intCntr As Integer = 0
             With destList
-                ' Nothing is moved unless at least two items lie from intStartIndex to the end of
-                ' destList.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= (.Count - 1) Then
                     ' Collects, in order, the positions of destList items flagged Add or Replace.
                     ' Only these slots are written over below.
                     For idx = intStartIndex To .Count - 1
