@@ -63,11 +63,12 @@ Namespace v5211toV32.UserAuth
                         For Each oldObj As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                             ' Source records with the None flag are also written. The n-th
                             ' qualifying source record goes into the n-th flagged destination row,
-                            ' so both lists must be in the same order. The qualifying source
-                            ' records must not outnumber intCopyCount.
+                            ' so both lists must be in the same order. Once the intCopyCount rows
+                            ' are used up, the remaining qualifying source records are skipped.
                             Select Case oldObj.EditFlag
                                 Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    If intIndex >= intCopyCount Then Exit For
                                     ConvertItem(oldObj, .Item(intDestIndex(intIndex)))
                                     intIndex += 1
                             End Select
