@@ -70,6 +70,7 @@ Public Class CTrack
                                  DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The existing entry is filled in place, so the returned reference
                                 ' is not needed.
+                                If index >= itemMoveCount Then Exit For
                                 ConvertItem(item, destList.Item(arrIndex(index)))
                                 index += 1
                             Case Else
