@@ -65,6 +65,7 @@ Namespace v5211toV345.UserAuth
                                 ' positions 3 and 5 were found, the first such source item is
                                 ' written into destList(3) and the second into destList(5). The
                                 ' existing object is updated in place.
+                                If iResult >= iArrayCount Then Exit For
                                 ConvertItem(objTrackInfoSource, destList(aryIndexOfCollection(iResult)))
                                 iResult += 1
                         End Select
