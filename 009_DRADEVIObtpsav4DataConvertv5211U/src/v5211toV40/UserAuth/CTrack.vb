@@ -67,6 +67,7 @@ Public Class CTrack
                             ' ConvertItem fills the existing object in place, so the entry inside
                             ' destList itself is changed. Its EditFlag is replaced by the
                             ' converted source flag.
+                            If intTotalNoneExecptedData >= Cnt Then Exit For
                             ConvertItem(item, destList(IndexList(intTotalNoneExecptedData)))
                             intTotalNoneExecptedData = intTotalNoneExecptedData + 1
                     End Select
