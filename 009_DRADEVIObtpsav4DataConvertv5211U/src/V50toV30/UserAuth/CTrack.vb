@@ -37,8 +37,8 @@ Public Class CTrack
         Dim destitem As V30UserAuth.CTrackInfo
 
         With destList
-            ' The scan runs only when intStartIndex is before the last destination item.
-            If (intStartIndex < .Count - 1) Then
+            ' The scan runs only when intStartIndex is at or before the last destination item.
+            If (intStartIndex <= .Count - 1) Then
                 For idx = intStartIndex To .Count - 1
                     Select Case .Item(idx).EditFlag
                         Case V30Common.CEnumDefine.EEditFlag.Modified, V30Common.CEnumDefine.EEditFlag.Appended
@@ -56,8 +56,8 @@ Public Class CTrack
                 '変更がない場合は上書き処理を行わない
                 If indexNum > 0 Then
                     ' The nth source item flagged None, Read or Delete overwrites the nth kept
-                    ' destination index. The two must therefore match in order, and there must be
-                    ' no more such source items than kept indices.
+                    ' destination index. The two must therefore match in order. Once the kept indices
+                    ' are used up, the remaining such source items are skipped.
                     For Each item As V50UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case V50Common.CEnumDefine.EEditFlag.Registered, V50Common.CEnumDefine.EEditFlag.Registered, V50Common.CEnumDefine.EEditFlag.Deleted
@@ -66,6 +66,7 @@ Public Class CTrack
                                 Continue For
                         End Select
                         ' The V30 item is changed in place, so the list itself is not replaced.
+                        If count >= indexNum Then Exit For
                         destitem = .Item(indexRange(count))
                         ConvertItem(item, destitem)
 
