@@ -39,9 +39,8 @@ Public Class CTrack
         Dim cnt As Integer = 0
         Dim ii As Integer = 0
 
-        ' Nothing runs unless intStartIndex is below Count - 1. When it is at the last index or
-        ' beyond, destList is not touched and 0 is returned.
-        If (intStartIndex < destList.Count - 1) Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If (intStartIndex <= destList.Count - 1) Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -56,13 +55,14 @@ Public Class CTrack
 
             If (cnt > 0) Then
                 ' Source items flagged Non, Mod or Chg_NoDisp fill the collected slots in order,
-                ' and any other flag uses no slot. The number of such items must not exceed cnt,
-                ' since targetIndex(ii) is read with no bound check.
+                ' and any other flag uses no slot. Once the cnt slots are used up, the remaining such
+                ' items are skipped.
                 For Each targetItem As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                     Select Case targetItem.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The existing entry is overwritten in place, including its EditFlag,
                             ' so the return value is not needed here.
+                            If ii >= cnt Then Exit For
                             ConvertItem(targetItem, destList(targetIndex(ii)), IsMonochrome)
                             ii += 1
                     End Select
