@@ -42,9 +42,8 @@ Namespace V52toV511s.UserAuth
             intIdxCnt = 0
             moveCnt = 0
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1. With Count 5, the
-                ' start must be 0 to 3.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex <= .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         Select Case .Item(intCnt).EditFlag
                             Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
@@ -61,6 +60,7 @@ Namespace V52toV511s.UserAuth
                         For Each source As CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
+                                    If moveCnt >= intIdxCnt Then Exit For
                                     ConvertItem(source, .Item(intIdxList(moveCnt)))
                                     moveCnt = moveCnt + 1
                                 Case Else
