@@ -57,9 +57,8 @@ Public Class CTrack
         Dim intCount As Integer = 0
 
         With destList
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below Count - 1, so at
-            ' least two destination items must lie from the start index on.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= .Count - 1 Then
                 'インデックス退避
                 For intSort = intStartIndex To .Count - 1
                     Select Case .Item(intSort).EditFlag
@@ -79,6 +78,7 @@ Public Class CTrack
                     For Each ElementSource As CTrackInfo In sourceList
                         Select Case ElementSource.EditFlag
                             Case CNS.EEditFlag.Appended, CNS.EEditFlag.Registered, CNS.EEditFlag.Modified
+                                If intCount >= intWork Then Exit For
                                 ConvertItem(ElementSource, .Item(intIndexes(intCount)))
                                 intCount += 1
                             Case Else
