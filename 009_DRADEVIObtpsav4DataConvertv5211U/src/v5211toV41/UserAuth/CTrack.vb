@@ -40,8 +40,8 @@ Namespace v5211toV41.UserAuth
             Dim source As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Nothing is written unless intStartIndex is before the last destination item.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written unless intStartIndex is at or before the last destination item.
+                If intStartIndex <= .Count - 1 Then
                     ' Get Dest Index
                     For i = intStartIndex To .Count - 1
                         ' Only destination items flagged None or Add are reused as targets, and
@@ -65,6 +65,7 @@ Namespace v5211toV41.UserAuth
                                     ' collected slots one by one, so the nth qualifying source
                                     ' item lands on the nth reusable destination item. Source
                                     ' items with any other flag are skipped and use no slot.
+                                    If intSourceIndex >= intDestFlagIndex Then Exit For
                                     ConvertItem(source, .Item(doSetDestFlag(intSourceIndex)))
                                     intSourceIndex = intSourceIndex + 1
                             End Select
