@@ -48,9 +48,9 @@ Namespace v5211toV42.UserAuth
             '次の格納インデックスの初期化
             Dim intIndex As Integer = 0
 
-            ' The mapping and the update run only when intStartIndex is below destList.Count - 1.
+            ' The mapping and the update run only when intStartIndex is at most destList.Count - 1.
             ' Otherwise nothing changes and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
                 For intLoopCounter As Integer = intStartIndex To destList.Count - 1
                     With destList(intLoopCounter)
@@ -75,6 +75,7 @@ Namespace v5211toV42.UserAuth
                             ' reusable row in place. For example, if the reusable rows are {1, 3},
                             ' the first such item goes to row 1 and the second to row 3.
                             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intIndex >= intMapCount Then Exit For
                                 ConvertItem(sourceItem, destList(intMap(intIndex)))
                                 intIndex += 1
                             Case Else
