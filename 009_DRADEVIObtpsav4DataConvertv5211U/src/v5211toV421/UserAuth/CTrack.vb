@@ -62,9 +62,8 @@ Namespace v5211toV421.UserAuth
 			Dim intCount As Integer = 0
 			Dim intArray() As Integer = Nothing
 			With destList
-				' Runs only when intStartIndex is below Count - 1. A start at the last index or
-				' beyond writes nothing and returns 0.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex <= .Count - 1 Then
 					' Collects, in list order, the indexes of destination entries flagged New_ or
 					' Rewrite. These are the slots to fill.
 					For i = intStartIndex To .Count - 1
@@ -85,13 +84,14 @@ Namespace v5211toV421.UserAuth
 						' and entries with other flags use no slot. For example, destination flags
 						' [None, New_, Rewrite] with start 0 give slots 1 and 2, so source entries
 						' flagged Update then None overwrite entries 1 and 2 and 2 is returned.
-						' There must be no more matching source entries than slots, or
-						' intArray(count) runs past its end.
+						' Once the slots are used up, the remaining matching source entries
+						' are skipped.
 						For Each vSourceItem As Src.CTrackInfo In sourceList
 							Select Case vSourceItem.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
 									' ConvertItem fills the passed entry itself, so the collection
 									' sees the change without storing the return value.
+									If count >= intCount Then Exit For
 									vDestItem = ConvertItem(CType(vSourceItem, Src.CTrackInfo), .Item(intArray(count)))
 									count = count + 1
 							End Select
