@@ -64,9 +64,9 @@ Public Class CTrack
 
         'コピー先オブジェクトをループし、コピーを行う領域を予め求める
         With destList
-            ' Slots are only searched when intStartIndex is below Count - 1. For example, with
-            ' Count 5, a start index of 4 or more finds no slots and the method returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Slots are only searched when intStartIndex is at most Count - 1. For example, with
+            ' Count 5, a start index of 5 or more finds no slots and the method returns 0.
+            If intStartIndex <= .Count - 1 Then
                 ' Collects the destination indexes whose EditFlag is _Add or _Update, in list
                 ' order. Items with any other flag are never written. For example, flags Add,
                 ' None, Update, Add at indexes 1 to 4 with start 1 give the slots [1, 3, 4].
