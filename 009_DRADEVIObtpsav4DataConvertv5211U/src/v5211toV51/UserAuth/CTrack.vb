@@ -60,9 +60,9 @@ Namespace v5211toV51.UserAuth
             Dim intDestIndex As Integer = 0
 
             With destList
-                ' Returns 0 without touching destList when intStartIndex is at or past the last
-                ' index of destList, so a start at the final position converts nothing.
-                If intStartIndex >= .Count - 1 Then Return 0
+                ' Returns 0 without touching destList when intStartIndex is past the last index of
+                ' destList.
+                If intStartIndex > .Count - 1 Then Return 0
 
                 ' Collects, in order, the positions of destination items flagged Update or Add;
                 ' these are the only slots the source items are written into.
@@ -91,6 +91,7 @@ Namespace v5211toV51.UserAuth
                         Select Case oItem.EditFlag
                             Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Appended
                                 '同一ＩＤが存在する場合は、上書きなので、同じインデックスを対象にする
+                                If intDestIndex >= intCount Then Exit For
                                 ConvertItem(oItem, .Item(intIndexList(intDestIndex)), oAppOption, IsMonochrome)
                                 intDestIndex += 1
                             Case Else
