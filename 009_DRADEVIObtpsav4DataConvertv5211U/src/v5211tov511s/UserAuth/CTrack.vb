@@ -41,8 +41,8 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is converted and 0 is returned unless intStartIndex is below the last index.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is converted and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex <= (.Count - 1) Then
 
                 '
                 ' 変換対象配列の導出
@@ -78,13 +78,14 @@ Public Class CTrack
 
                         ' Matching source items fill the collected targets in order. For example,
                         ' targets 2, 4 and 5 take the first three such items, and 3 is returned.
-                        ' More matching items than targets throws an index error.
+                        ' Once the targets are used up, the remaining matching items are skipped.
                         Select Case item.EditFlag
 
                             Case V5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  V5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  V5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                                If TargetCounter >= TargetArrayCount Then Exit For
                                 ConvertItem(item, .Item(TargetArray(TargetCounter)))
                                 TargetCounter += 1
 
