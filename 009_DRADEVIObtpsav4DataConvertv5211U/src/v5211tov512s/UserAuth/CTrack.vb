@@ -42,8 +42,8 @@ Namespace v5211tov512s.UserAuth
 
             With destList
                 ' Work happens only when the range from intStartIndex to the end holds at least
-                ' two items. Otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' one item. Otherwise nothing is written and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
 
                     ' Collect, in list order, the positions of destination items flagged Confirmed
                     ' or SkipConfirmed. Only these slots are overwritten.
@@ -61,13 +61,14 @@ Namespace v5211tov512s.UserAuth
                         ' Source items flagged None, Add or SkipAdd fill the collected slots one
                         ' by one, in order. Example: with slots 2, 5 and 7 and sources A (Add), B
                         ' (another flag) and C (None), A goes into 2, C goes into 5, and 2 is
-                        ' returned. There must be no more qualifying source items than collected
-                        ' slots, or lIndex(m) is read past its end.
+                        ' returned. Once the collected slots are used up, the remaining qualifying
+                        ' source items are skipped.
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                             If source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
                                 source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
                                 source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
+                                If m >= lCounter Then Exit For
                                 ConvertItem(source, .Item(lIndex(m)))
                                 m += 1
                             End If
