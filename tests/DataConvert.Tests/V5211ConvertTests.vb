@@ -120,4 +120,24 @@ Public Class V5211ConvertTests
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub TracksMovedEitherWayFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' Two tracks to move, one free slot, the start on it: the first track fills it.
+        Dim v30Tracks = V31ConvertTests.NewV30Data().Authentication.TrackCollection
+        v30Tracks(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        v30Tracks.Add(New V30.UserAuth.CTrackInfo With {.EditFlag = v30Tracks(0).EditFlag})
+        Dim tracks As New V5211.UserAuth.CTrackInfoCollection
+        tracks.Add(New V5211.UserAuth.CTrackInfo With {.EditFlag = V5211.Common.CEnumDefine.EEditFlag.Deleted})
+        Assert.Equal(1, V30tov5211.UserAuth.CTrack.MoveCollection(v30Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim v5211Tracks = NewV5211Data().Authentication.TrackCollection
+        v5211Tracks(0).EditFlag = V5211.Common.CEnumDefine.EEditFlag.Appended
+        v5211Tracks.Add(New V5211.UserAuth.CTrackInfo With {.EditFlag = V5211.Common.CEnumDefine.EEditFlag.Appended})
+        Dim v30Slots As New V30.UserAuth.CTrackInfoCollection
+        v30Slots.Add(New V30.UserAuth.CTrackInfo With {.EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, v5211toV30.UserAuth.CTrack.MoveCollection(v5211Tracks, v30Slots, 0))
+        Assert.Equal("Accounting", v30Slots(0).TrackSetting.TrackName)
+    End Sub
+
 End Class
