@@ -257,6 +257,7 @@ Public Class SelectTargetTrack
         fDeviceList.Data = ltvDeviceList.SelectedItems(0).SubItems(1).Text
 
         fDeviceList.ShowDialog(Me)
+        fDeviceList.Dispose()
 
     End Sub
 
@@ -271,6 +272,7 @@ Public Class SelectTargetTrack
         RemoveHandler f.SearchKey, AddressOf OnSearch
         AddHandler f.SearchKey, AddressOf OnSearch
         f.ShowDialog(Me)
+        f.Dispose()
 
     End Sub
 
