@@ -335,6 +335,7 @@ Namespace Wizard.abbr
             fAbbr.DataLabel = ltvDeviceList.Columns(1).Text
             fAbbr.Data = ltvDeviceList.SelectedItems.Item(0).SubItems(1).Text
             fAbbr.ShowDialog(Me)
+            fAbbr.Dispose()
 
         End Sub
 
@@ -346,6 +347,7 @@ Namespace Wizard.abbr
             fSearchkey.HelpProvider1.HelpNamespace = m_HelpNamespace
 
             fSearchkey.ShowDialog(Me)
+            fSearchkey.Dispose()
         End Sub
 
         Private Sub OnSearch(ByVal sender As Form, ByVal Keyword As String)
@@ -381,9 +383,9 @@ Namespace Wizard.abbr
                 End If
             Next
 
-            ' The wrap prompt is not shown when the first row was highlighted. In that case row 0
-            ' itself is not searched again.
-            If (Not matchFlag) AndAlso (searchPoint <> 0) AndAlso (MessageBox.Show(CResourceUtility.getResource("Warning_SearchFromBegin"), CResourceUtility.getResource("Title_Check"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+            ' The wrap prompt is not shown when nothing was highlighted, because the search then
+            ' already covered every row.
+            If (Not matchFlag) AndAlso (currentIndex > 0) AndAlso (MessageBox.Show(CResourceUtility.getResource("Warning_SearchFromBegin"), CResourceUtility.getResource("Title_Check"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
                 ' The wrap-around pass covers rows up to and including the previously highlighted
                 ' row.
                 For i As Integer = 0 To currentIndex - 1
