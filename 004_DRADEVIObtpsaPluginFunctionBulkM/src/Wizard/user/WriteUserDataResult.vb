@@ -259,12 +259,12 @@ Public Class WriteUserDataResult
     Private Function startWriteToDevice(ByVal _Device As CDevice) As CAbstractMfpAccess
         Dim dev As CAbstractMfpAccess = Nothing
 
-        ' The device that is written comes from the maintenance data. When it has no SysObjectId,
-        ' the one from the management info is used.
-        Dim device As CDevice = CMaintenanceDataUtility.MakeWriteUserDevice(_Device, m_MaintenanceDevice)
-        Dim cDeviceMng As CDeviceManagementInfo = Me.getManagementInfobyHostAddress(device.HostAddress)
-
         Try
+            ' The device that is written comes from the maintenance data. When it has no SysObjectId,
+            ' the one from the management info is used.
+            Dim device As CDevice = CMaintenanceDataUtility.MakeWriteUserDevice(_Device, m_MaintenanceDevice)
+            Dim cDeviceMng As CDeviceManagementInfo = Me.getManagementInfobyHostAddress(device.HostAddress)
+
             'カルチャの設定
             Thread.CurrentThread.CurrentUICulture = culture
 
@@ -295,12 +295,24 @@ Public Class WriteUserDataResult
 
             dev.Execute()
         Catch ex As Exception
+            If dev Is Nothing Then
+                BeginInvoke(New Action(Of String)(AddressOf updateLoadError), New Object() {_Device.HostAddress})
+            End If
         End Try
 
         ' dev is returned even if Execute threw, so the callback still records the log name and
         ' updates the row.
         Return dev
     End Function
+
+    Private Sub updateLoadError(ByVal hostAddress As String)
+        For Each lvitem As ListViewItem In ltvDeviceList.Items
+            If hostAddress.Equals(Convert.ToString(lvitem.Tag)) Then
+                lvitem.Text = CResourceUtility.getResource("Status_Abnormal_End")
+                lvitem.StateImageIndex = IMG_INDEX_ERROR
+            End If
+        Next
+    End Sub
 
     Private Sub endWriteToDeviceCallback(ByVal ar As System.IAsyncResult)
         Try
@@ -552,6 +564,7 @@ Public Class WriteUserDataResult
         Me.myNextButton.Enabled = False
 
         ObserverTimer.Interval = 1000
+        RemoveHandler ObserverTimer.Tick, AddressOf ObserverTimer_Tick
         AddHandler ObserverTimer.Tick, AddressOf ObserverTimer_Tick
         ObserverTimer.Start()
 
