@@ -174,6 +174,19 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub ASearchFromNoHighlightedRowThatFindsNothingDoesNotOfferToSearchAgain()
+        ' with no row highlighted the search has already covered every row
+        For Each wizardPage As Tuple(Of Type, String) In {Tuple.Create(GetType(CTrackMaintenanceWizard), "SelectTargetTrack"), Tuple.Create(GetType(CUserMaintenanceWizard), "SelectTargetUser"), Tuple.Create(GetType(CAbbrMaintenanceWizard), "SelectTargetAbbr")}
+            Dim wizardType As Type = wizardPage.Item1, page As String = wizardPage.Item2
+            Dim wizard As Object = Activator.CreateInstance(wizardType, DeviceList(), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+            Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .Search = "nowhere", .CancelOn = page}
+                wizard.Execute()
+                Assert.True(driver.Pages.Contains(page) AndAlso Not driver.Messages.Any(Function(m) m.Contains("from the beginning")), wizardType.Name & ": " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ATrackSyncedInTheTrackWizardIsWrittenToTheDeviceThatLacksIt()
         ' the second stand-in without the track Lab
         Dim data As New Xml.XmlDocument

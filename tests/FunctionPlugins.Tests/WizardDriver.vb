@@ -49,6 +49,8 @@ Friend Class WizardDriver
     Public ImportCards As Boolean
     ''' <summary>The row (by the text of one of its columns) that a page with a Delete button deletes before going on.</summary>
     Public DeleteRow As String = ""
+    ''' <summary>The keyword that a page with a Search button searches for first, no row highlighted.</summary>
+    Public Search As String = ""
 
     Public Sub New()
         AddHandler m_Timer.Tick, AddressOf Answer
@@ -142,6 +144,13 @@ Friend Class WizardDriver
                     Find(dialog, "txtPassword").Text = NewUser & "pw"
                 End If
                 Click(dialog, Find(dialog, "btnOK"))
+            Case "FSearchKey"
+                If m_Done.Add(dialog) Then
+                    Find(dialog, "txtSearchKeyword").Text = Search
+                    Click(dialog, Find(dialog, "btnSearch"))
+                ElseIf m_Done.Add(Tuple.Create(dialog, 0)) Then
+                    Click(dialog, Find(dialog, "btnCancel"))
+                End If
             Case "FCardIdInput"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtCardId").Text = CardId
@@ -224,6 +233,13 @@ Friend Class WizardDriver
                 End If
                 ' a page that works on the devices (004's load pages) offers Cancel once they have answered
                 If page.GetType().Name = CancelOn AndAlso Not Find(dialog, "btnCancel").Enabled Then Return
+                If Search.Length > 0 AndAlso Find(page, "btnSearch_Acs") IsNot Nothing AndAlso m_Done.Add(page.GetType().Name & ":search") Then
+                    For Each item As ListViewItem In CType(Find(page, "ltvDeviceList"), ListView).Items
+                        item.Selected = False
+                    Next
+                    Click(dialog, Find(page, "btnSearch_Acs"))
+                    Return
+                End If
                 If m_Done.Add(page) Then
                     Pages.Add(page.GetType().Name)
                     If page.GetType().Name = CancelOn Then
