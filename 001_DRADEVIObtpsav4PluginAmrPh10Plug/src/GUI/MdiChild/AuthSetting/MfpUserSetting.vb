@@ -432,6 +432,14 @@ Public Class MfpUserSetting
                 objEditState.ScanToUSBEnabledCheck.Move(objEdit.AuthUserSetting.FunctionLimit.IsEnableScanToUsb, objUser.AuthUserSetting.FunctionLimit.IsEnableScanToUsb)
                 ' アドレス手入力
                 objEditState.AddressManualInputEnabledCheck.Move(objEdit.AuthUserSetting.FunctionLimit.IsEnableAddressManualInput, objUser.AuthUserSetting.FunctionLimit.IsEnableAddressManualInput)
+                'EnableAuthDevice
+                objEditState.EnableAuthDevice.Move(objEdit.AuthUserSetting.FunctionLimit.IsEnableAuthDevice, objUser.AuthUserSetting.FunctionLimit.IsEnableAuthDevice)
+                ' Mobile
+                objEditState.EnableMobilePrint.Move(objEdit.AuthUserSetting.FunctionLimit.IsEnableMobilePrint, objUser.AuthUserSetting.FunctionLimit.IsEnableMobilePrint)
+                'UsbRead
+                objEditState.EnableUsbRead.Move(objEdit.AuthUserSetting.FunctionLimit.IsEnableUsbRead, objUser.AuthUserSetting.FunctionLimit.IsEnableUsbRead)
+                ' Web browser
+                objEditState.EnableWebBrowser.Move(objEdit.AuthUserSetting.FunctionLimit.IsEnableWebBrowser, objUser.AuthUserSetting.FunctionLimit.IsEnableWebBrowser)
                 '--- リミット
                 objEditState.LimitSetting.Move(objEdit.AuthUserSetting, objUser.AuthUserSetting, objEdit.IsExecuteCounterClear, objUser.IsExecuteCounterClear)
 
