@@ -778,6 +778,7 @@ Public Class MfpServerSetting
                     frmselectMode.AuthServerType = "ActiveDirectory"
 
                     If frmselectMode.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                        frmselectMode.Dispose()
                         Exit Sub
                     End If
 
