@@ -866,6 +866,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                         Else
 
+                            frm.Dispose()
                             Exit Sub
 
                         End If
