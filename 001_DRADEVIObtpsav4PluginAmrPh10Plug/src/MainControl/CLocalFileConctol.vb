@@ -106,6 +106,7 @@ Public Class CLocalFileConctol
         Dim securityLevelType = viewFrame.SelectSecurityLevelType
         Dim sipFaxType = viewFrame.SelectSipFaxType
 
+        viewFrame.Dispose()
         viewFrame = Nothing
 
         Dim mifareKey1 As String = ""
@@ -125,6 +126,7 @@ Public Class CLocalFileConctol
             mifareKey2 = viewFrame2.MifareKey2
             keyNo = viewFrame2.KeyNo
             blockNo = viewFrame2.BlockNo
+            viewFrame2.Dispose()
             viewFrame2 = Nothing
         End If
 
@@ -135,6 +137,7 @@ Public Class CLocalFileConctol
             viewFrame3.ShowDialog()
             idStamp = viewFrame3.IdStamp
             pidLength = viewFrame3.PidLength
+            viewFrame3.Dispose()
             viewFrame3 = Nothing
         End If
 
