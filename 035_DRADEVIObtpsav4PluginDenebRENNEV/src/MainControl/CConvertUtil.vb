@@ -21,7 +21,7 @@ Namespace MainControl
             result.AccessLimitOn = source.AccessLimitOn
             ' Copy is called on the converted list, so a Nothing AccessPermissionList throws here.
             ' LoadConfigList, by contrast, is passed through as Nothing.
-            result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
+            If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName
