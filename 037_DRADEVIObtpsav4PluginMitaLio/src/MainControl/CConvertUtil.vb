@@ -18,7 +18,7 @@ Namespace MainControl
 
             result.AccessLimitOn = source.AccessLimitOn
             ' If AccessPermissionList is Nothing, the Nothing returned makes .Copy throw.
-            result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+            If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName
