@@ -15,7 +15,7 @@ Namespace MainControl
             Dim dest As New DRADEVIO.bt.psa.v4.BackupV67.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             dest.AccessLimitOn = source.AccessLimitOn
-            dest.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+            If source.AccessPermissionList IsNot Nothing Then dest.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
             dest.AdminInfo.Password = source.AdminInfo.Password
             dest.FWVersion = source.FWVersion
             dest.GroupName = source.GroupName
