@@ -523,6 +523,7 @@ Namespace Library
             ' however the dialog closes.
             Dim myForm As New FMsgBoxWithLog(Me.myMessageBoxTitle, myMessage, myLogFileName)
             myForm.ShowDialog(myParent)
+            myForm.Dispose()
             Me.myDialogResult = DialogResult.OK
         End Sub
         Public Delegate Sub showMessageDelegate()
