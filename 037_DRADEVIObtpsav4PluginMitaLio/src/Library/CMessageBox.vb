@@ -294,6 +294,7 @@ Namespace Library
             Dim fw As FMsgBoxWithLog
             fw = New FMsgBoxWithLog(myMessageBoxTitle, myMessage, myLogFileName)
             fw.ShowDialog(myParent)
+            fw.Dispose()
             myDialogResult = Windows.Forms.DialogResult.OK
         End Sub
 
