@@ -464,6 +464,7 @@ Namespace Library
         Private Sub ShowMessageBoxWarning()
             Dim oFMsgBox As New GUI.Common.FMsgBoxWithLog(myMessageBoxTitle, myMessage, myLogFileName)
             oFMsgBox.ShowDialog(myParent)
+            oFMsgBox.Dispose()
             myDialogResult = DialogResult.OK
 
         End Sub
