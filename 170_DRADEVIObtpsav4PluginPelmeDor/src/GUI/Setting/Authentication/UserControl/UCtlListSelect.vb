@@ -48,6 +48,7 @@ Namespace GUI.Setting.Authentication.UserControl
             Next
             With cmbData
                 .BeginUpdate()
+                .DataSource = Nothing
                 .Items.Clear()
                 .DataSource = ccbCollection
                 ' These strings must match property names on CComboBoxListItem, because binding
