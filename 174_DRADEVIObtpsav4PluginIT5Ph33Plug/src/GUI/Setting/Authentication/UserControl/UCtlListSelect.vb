@@ -61,6 +61,7 @@ Public Class UCtlListSelect
         With Me.cmbData
             .BeginUpdate()
             '初期化
+            .DataSource = Nothing
             .Items.Clear()
             'コレクションをセット
             .DataSource = objList
