@@ -65,6 +65,7 @@ Public Class UCtlListSelect
         'ComboBoxの下にスクロールバーが表示される対応
         With cmbData
             .BeginUpdate()
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = objListcollection
             .DisplayMember = "DisplayMember"
