@@ -224,6 +224,16 @@ Public Class Plugin001Tests
                      opened.TargetDevice.DeviceData.Authentication.UserCollection.Cast(Of CUserInfo).Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
+    <Fact>
+    Public Sub DeviceWhoseAccessPermissionListIsUnsetIsExported()
+        Dim plugin As CAmrPh10Plugin = NewPlugin()
+        Dim view As FDeviceView = Open(plugin)
+        plugin.TargetDeviceManagementInfo.AccessPermissionList = Nothing
+        Dim exported As String = Path.Combine(m_Folder, "exported.dat")
+        Assert.True(MainControl.CLocalFileConctol.ExportToFile(view.TargetDevice, plugin.TargetDeviceManagementInfo, exported, CryptoKey))
+        Assert.NotNull(MainControl.CLocalFileConctol.ImportLocalFile(exported, CryptoKey))
+    End Sub
+
     ''' <summary>Types the path into a file dialog (Mono's: a form whose file name is its editable combo box).</summary>
     Private Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
         For Each box As ComboBox In Combos(dialog)
