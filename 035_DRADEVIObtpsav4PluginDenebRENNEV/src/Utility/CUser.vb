@@ -359,7 +359,7 @@ Namespace Utility
                                 ' 8-character default 4 bytes.
                                 For nLoop As Integer = 0 To strLoopBuffer.Length \ 2 - 1
                                     ' Each pair must be valid hex.
-                                    If Byte.TryParse(strLoopBuffer.Substring(nLoop * 2, 1) & strLoopBuffer.Substring((nLoop * 2) + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, nicardbyte) = False Then
+                                    If Byte.TryParse(strLoopBuffer.Substring(nLoop * 2, 1) & strLoopBuffer.Substring((nLoop * 2) + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, nicardbyte) = False Then
                                         Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
                                         strErrorResource = "ValidateError_HexFormat"
                                         Return False
