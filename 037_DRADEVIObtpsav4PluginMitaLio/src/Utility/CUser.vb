@@ -211,7 +211,7 @@ Namespace Utility
                         For index = 0 To (strHexData.Length \ 2) - 1
                             ' Each pair must parse as one hex byte, so "0A" passes and "G1" fails.
                             ' The parsed byte is not kept.
-                            If Byte.TryParse(strHexData.Substring(index * 2, 1) & strHexData.Substring(index * 2 + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, bt) = False Then
+                            If Byte.TryParse(strHexData.Substring(index * 2, 1) & strHexData.Substring(index * 2 + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, bt) = False Then
                                 MitaLio.Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
                                 strErrorResource = "ValidateError_HexFormat"
                                 Return False
