@@ -333,7 +333,7 @@ Namespace Utility
                             ' "0A1B" gives the pairs "0A" and "1B", that is 10 and 27. A pair such
                             ' as "G1" fails and ends the check with a hex format error.
                             For intLengthCount = 0 To (IcCardString.Length \ 2) - 1
-                                If Not Byte.TryParse(IcCardString.Substring(intLengthCount * 2, 1) & IcCardString.Substring((intLengthCount * 2) + 1, 1), NumberStyles.HexNumber, Nothing, ValueResult) Then
+                                If Not Byte.TryParse(IcCardString.Substring(intLengthCount * 2, 1) & IcCardString.Substring((intLengthCount * 2) + 1, 1), NumberStyles.AllowHexSpecifier, Nothing, ValueResult) Then
                                     Validater.ErrorItem_AUTH_USER_SETTING = AUTH_USER_SETTING.IcCard_ID_Input_Error
 
                                     strErrorResource = "ValidateError_HexFormat"
