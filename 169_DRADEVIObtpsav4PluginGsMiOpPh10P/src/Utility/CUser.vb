@@ -228,7 +228,7 @@ Namespace Utility
 						For intCharIndex As Integer = 0 To tmpString.Length \ 2 - 1
 							' Each pair of characters must parse as one hex byte, e.g. "0A" or
 							' "ff"; "G1" fails.
-							If Byte.TryParse(tmpString.Substring(intCharIndex * 2, 1) & tmpString.Substring(intCharIndex * 2 + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, byteID) = False Then
+							If Byte.TryParse(tmpString.Substring(intCharIndex * 2, 1) & tmpString.Substring(intCharIndex * 2 + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, byteID) = False Then
 								Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
 								strErrorResource = "ValidateError_HexFormat"
 								Return False
