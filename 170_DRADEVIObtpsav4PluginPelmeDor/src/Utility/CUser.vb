@@ -272,7 +272,7 @@ Namespace Utility
                             ' "0A1B" is read as 0A and 1B, and "0G" is rejected. The parsed byte
                             ' is not kept; only whether it parses matters.
                             For l = 0 To strHex.Length \ 2 - 1
-                                If Not Byte.TryParse(strHex.Substring(l * 2, 1) + strHex.Substring(l * 2 + 1, 1), Globalization.NumberStyles.HexNumber, Nothing, bt) Then
+                                If Not Byte.TryParse(strHex.Substring(l * 2, 1) + strHex.Substring(l * 2 + 1, 1), Globalization.NumberStyles.AllowHexSpecifier, Nothing, bt) Then
                                     Define.Validater.ErrorItem_AUTH_USER_SETTING = AUTH_USER_SETTING.IcCard_ID_Input_Error
                                     strErrorResource = "ValidateError_HexFormat"
                                     Return False
