@@ -297,7 +297,7 @@ Namespace Utility
                                 ' 0x1F, while "0A1G" fails on "1G". Only whether the pair parses
                                 ' matters; the value itself is not used.
                                 For startIndex = 0 To .Length \ 2 - 1
-                                    If Not Byte.TryParse(.Substring(startIndex * 2, 1) & .Substring((startIndex * 2) + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, bytHexVal) Then
+                                    If Not Byte.TryParse(.Substring(startIndex * 2, 1) & .Substring((startIndex * 2) + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, bytHexVal) Then
                                         Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
                                         strErrorResource = Fixed.ERR_RESOURCE.Validate_HexFormat
                                         Return False
