@@ -213,7 +213,7 @@ Namespace Utility
                                 ' as 16 pairs.
                                 For j As Integer = 0 To (strOneData.Length \ 2) - 1
                                     ' 2文字ずつ16進数にチェックする
-                                    If Not Byte.TryParse(strOneData.Substring(j * 2, 1) & strOneData.Substring(j * 2 + 1, 1), Globalization.NumberStyles.HexNumber, Nothing, bytOneData) Then
+                                    If Not Byte.TryParse(strOneData.Substring(j * 2, 1) & strOneData.Substring(j * 2 + 1, 1), Globalization.NumberStyles.AllowHexSpecifier, Nothing, bytOneData) Then
                                         Define.Validater.ErrorItem_AUTH_USER_SETTING = Constant.Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
                                         strErrorResource = "ValidateError_HexFormat"
                                         Return (False)
