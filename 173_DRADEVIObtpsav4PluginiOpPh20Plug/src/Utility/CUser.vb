@@ -209,7 +209,7 @@ Namespace Utility
                         For intCount As Integer = 0 To (str.Length \ 2) - 1
                             ' Each two-character slice must parse as one hex byte: "1A" gives 26
                             ' and passes, "1G" fails.
-                            If Not Byte.TryParse(str.Substring(intCount * 2, 1) & str.Substring((intCount * 2) + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, bytValue) Then
+                            If Not Byte.TryParse(str.Substring(intCount * 2, 1) & str.Substring((intCount * 2) + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, bytValue) Then
                                 '16進数でない
                                 Validater.ErrorItem_AUTH_USER_SETTING = AUTH_USER_SETTING.IcCard_ID_Input_Error
                                 strErrorResource = "ValidateError_HexFormat"
