@@ -313,7 +313,7 @@ Namespace Utility
 								' times and gives 0A, 1B, 2C and 3D.
 								For cnt = 0 To test.Length \ 2 - 1
 									Dim objbyte As Byte
-                                    If Byte.TryParse(test.Substring(cnt * 2, 1) + test.Substring((cnt * 2) + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, objbyte) = False Then
+                                    If Byte.TryParse(test.Substring(cnt * 2, 1) + test.Substring((cnt * 2) + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, objbyte) = False Then
                                         Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.Constant.Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
 										strErrorResource = "ValidateError_HexFormat"
 										Return False
