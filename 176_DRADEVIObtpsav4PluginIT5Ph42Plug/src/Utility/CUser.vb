@@ -319,7 +319,7 @@ Namespace Utility
                         Dim work_hex_b As Byte
                         Dim work_auth_dataX As String = objUserInfo.UserAuthData.AuthData
                         For cnt1 As Integer = 0 To (work_auth_dataX.Length \ 2) - 1
-                            If Byte.TryParse((work_auth_dataX.Substring(cnt1 * 2, 1) & work_auth_dataX.Substring(cnt1 * 2 + 1, 1)), System.Globalization.NumberStyles.HexNumber, Nothing, work_hex_b) = False Then
+                            If Byte.TryParse((work_auth_dataX.Substring(cnt1 * 2, 1) & work_auth_dataX.Substring(cnt1 * 2 + 1, 1)), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, work_hex_b) = False Then
                                 Validater.ErrorItem_AUTH_USER_SETTING = Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
                                 strErrorResource = "ValidateError_HexFormat"
                                 Return False
