@@ -169,4 +169,15 @@ Partial Public Class BulkMaintenanceTests
             End Sub)
     End Sub
 
+    ''' <summary>The user editor's card-ID dialog refuses an ID of the right length that holds a space beside a hex digit.</summary>
+    <Fact>
+    Public Sub ACardIdWithASpaceIsRefusedInTheCardIdDialog()
+        Using driver As New WizardDriver, dialog As New DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user.editor.FCardIdInput With {.CardType = "Felica", .DispCardType = "Felica", .CardId = ""}
+            dialog.Show()
+            dialog.Controls.Find("txtCardId", True)(0).Text = "FEDCBA98765432 1"
+            CType(dialog.Controls.Find("btnOK", True)(0), Windows.Forms.Button).PerformClick()
+            Assert.True(dialog.DialogResult <> Windows.Forms.DialogResult.OK AndAlso driver.Messages.Count = 1, String.Join(" | ", driver.Messages))
+        End Using
+    End Sub
+
 End Class
