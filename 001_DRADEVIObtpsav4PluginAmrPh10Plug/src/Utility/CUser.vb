@@ -256,7 +256,7 @@ Public Class CUser
                         For Ix = 0 To pTemp.Length \ 2 - 1
                             ' Each two-character pair must parse as one hex byte, so "3F" and "3f"
                             ' pass and "3G" fails.
-                            If Byte.TryParse(pTemp.Substring(Ix * 2, 1) & pTemp.Substring(Ix * 2 + 1, 1), System.Globalization.NumberStyles.HexNumber, Nothing, wykByT) = False Then
+                            If Byte.TryParse(pTemp.Substring(Ix * 2, 1) & pTemp.Substring(Ix * 2 + 1, 1), System.Globalization.NumberStyles.AllowHexSpecifier, Nothing, wykByT) = False Then
                                 Define.Validater.ErrorItem_AUTH_USER_SETTING = Define.constant.Fixed.AUTH_USER_SETTING.IcCard_ID_Input_Error
                                 strErrorResource = "ValidateError_HexFormat"
                                 Return False
