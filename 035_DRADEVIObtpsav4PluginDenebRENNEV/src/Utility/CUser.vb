@@ -1515,14 +1515,14 @@ Namespace Utility
                     ' Each row in turn.
                     Dim objIter As DataObjectV71.Device.UserAuth.CUserInfo = .Item(nLoop)
                     ' intListIndex -1 compares against every row. Only CardAuth rows with a
-                    ' non-empty ID count, and both ID and card type must match exactly. This
-                    ' comparison is case-sensitive, so "0a" and "0A" are different here, unlike
+                    ' non-empty ID count, and both ID and card type must match. The ID
+                    ' comparison ignores case, so "0a" and "0A" are the same here, like
                     ' the upper-cased check in Validator.
                     If nLoop <> intListIndex _
                         AndAlso objIter.IsDeleted() = False _
                         AndAlso objIter.UserAuthData.DeviceAuthMethod = "CardAuth" _
                         AndAlso objIter.UserAuthData.AuthData <> "" _
-                        AndAlso objIter.UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData _
+                        AndAlso String.Equals(objIter.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) _
                         AndAlso objIter.UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
                         ' Match found.
                         blnDuplicate = True
