@@ -956,8 +956,8 @@ Namespace Utility
                                         , ByVal objUserDataCollection As CUserInfoCollection _
                                         , ByVal objAuthSetting As DataObjectV401.Device.UserAuth.CAuthSetting) As Boolean
             ' Only live entries registered with card authentication and non-empty card data count.
-            ' Data and card type must match exactly, so letter case matters here, unlike the
-            ' upper-cased search in Validator. objUserInfo's own auth method is not checked.
+            ' Data must match ignoring letter case, like the upper-cased search in Validator,
+            ' and card type exactly. objUserInfo's own auth method is not checked.
             IsDuplicate_IcCard = False
             With objUserDataCollection
 
@@ -967,7 +967,7 @@ Namespace Utility
                             objUserInfoItem.IsDeleted = False AndAlso _
                             objUserInfoItem.UserAuthData.DeviceAuthMethod = "CardAuth" AndAlso _
                         objUserInfoItem.UserAuthData.AuthData <> "" AndAlso _
-                        objUserInfoItem.UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData AndAlso _
+                        String.Equals(objUserInfoItem.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) AndAlso _
                          objUserInfoItem.UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
 
                         IsDuplicate_IcCard = True
