@@ -1415,7 +1415,7 @@ Namespace Utility
                            Not .IsDeleted() AndAlso _
                            .UserAuthData.DeviceAuthMethod = "CardAuth" AndAlso _
                            .UserAuthData.AuthData <> "" AndAlso _
-                           .UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData AndAlso _
+                           String.Equals(.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) AndAlso _
                            .UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
 
                             blnIsDuplicate = True
