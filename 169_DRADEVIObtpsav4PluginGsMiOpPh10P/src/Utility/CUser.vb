@@ -1183,8 +1183,8 @@ Namespace Utility
 												  ByVal objAuthSetting As DataObjectV345.Device.UserAuth.CAuthSetting) As Boolean
 
 			' A card clash needs the other record to be undeleted and under CardAuth, with a
-			' non-empty ID and the same card type. Unlike Validator, the IDs are compared exactly,
-			' so "ab" and "AB" differ.
+			' non-empty ID and the same card type. Like Validator, the IDs are compared ignoring case,
+			' so "ab" and "AB" clash.
 			Dim blnResult As Boolean = False
 			'２－－－
 			'ＩＣカードによる重複を判定
@@ -1198,7 +1198,7 @@ Namespace Utility
 					If i <> intListIndex AndAlso Not .IsDeleted _
 				   AndAlso .UserAuthData.DeviceAuthMethod = "CardAuth" _
 				   AndAlso .UserAuthData.AuthData <> "" _
-				   AndAlso .UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData _
+				   AndAlso String.Equals(.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) _
 				   AndAlso .UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
 						blnResult = True
 						Exit For
