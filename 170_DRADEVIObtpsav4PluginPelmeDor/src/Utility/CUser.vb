@@ -1320,13 +1320,13 @@ Namespace Utility
                     With .Item(i)
                         ' This only finds a duplicate when the incoming user uses card
                         ' authentication and both card IDs are non-empty. The IDs are compared
-                        ' exactly as stored, without the upper-casing that Validator applies, and
+                        ' ignoring case, like the upper-casing that Validator applies, and
                         ' the card types must also match.
                         If i <> intListIndex AndAlso _
                             Not .IsDeleted AndAlso _
                             objUserInfo.UserAuthData.DeviceAuthMethod = "CardAuth" AndAlso _
                             .UserAuthData.AuthData <> "" AndAlso _
-                            .UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData AndAlso _
+                            String.Equals(.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) AndAlso _
                             .UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
                             blnResult = True
                             Exit For
