@@ -1087,7 +1087,7 @@ Namespace Utility
                                            ByVal objUserDataCollection As CUserInfoCollection, _
                                            ByVal objAuthSetting As DataObjectV65.Device.UserAuth.CAuthSetting) As Boolean
             ' True if another live user using context authentication has the same non-empty card
-            ' ID and the same card type. IDs are compared as stored, without the upper-casing
+            ' ID and the same card type. IDs are compared ignoring case, like the upper-casing
             ' Validator uses.
             Dim index As Integer = 0
             Dim objUserData As CUserInfo
@@ -1099,7 +1099,7 @@ Namespace Utility
                     If index <> intListIndex AndAlso _
                        Not (objUserData.IsDeleted) _
                         AndAlso (Not objUserData.UserAuthData.DeviceAuthMethod = "") AndAlso objUserData.UserAuthData.DeviceAuthMethod = Fixed.CONTEXT_AUTHENTICATION _
-                        AndAlso (Not objUserData.UserAuthData.AuthData = "") AndAlso objUserData.UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData _
+                        AndAlso (Not objUserData.UserAuthData.AuthData = "") AndAlso String.Equals(objUserData.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) _
                         AndAlso (objUserData.UserAuthData.CardType = objUserInfo.UserAuthData.CardType) Then
                         blnReturnValue = True
                         Exit For
