@@ -1126,7 +1126,7 @@ Namespace Utility
           ByVal objAuthSetting As DataObjectV40.Device.UserAuth.CAuthSetting) As Boolean
 
             ' Only entries using card authentication with a non-empty ID take part. A match needs
-            ' the same ID, compared case-sensitively, and the same card type. objAuthSetting is
+            ' the same ID, compared ignoring case, and the same card type. objAuthSetting is
             ' not read.
             Dim blnDuplicate As Boolean = False
 
@@ -1143,7 +1143,7 @@ Namespace Utility
                         Else
                             If (.UserAuthData.DeviceAuthMethod = "CardAuth") Then
                                 If Not (.UserAuthData.AuthData = "") Then
-                                    If (.UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData) Then
+                                    If String.Equals(.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) Then
                                         If (.UserAuthData.CardType = objUserInfo.UserAuthData.CardType) Then
                                             blnDuplicate = True
                                             Exit For
@@ -1175,7 +1175,7 @@ Namespace Utility
 
             ' Every source user is compared with every non-deleted target user. On a match the
             ' source card ID is cleared, which also stops it matching later targets. Returns True
-            ' if any ID was cleared. Unlike the per-user overload, this comparison ignores case.
+            ' if any ID was cleared. Like the per-user overload, this comparison ignores case.
             Dim blnDuplicate As Boolean = False
 
             With objFromData
