@@ -943,7 +943,7 @@ Namespace Utility
 
         ''' <summary>
         ''' Returns True when another live card-authenticated entry has the same non-empty card ID
-        ''' and the same card type. The ID comparison is exact. Passing -1 as intListIndex compares
+        ''' and the same card type. The ID comparison ignores case. Passing -1 as intListIndex compares
         ''' against every entry.
         ''' </summary>
         Public Shared Function IsDuplicate_IcCard(ByVal objUserInfo As DataObjectV34.Device.UserAuth.CUserInfo _
@@ -960,7 +960,7 @@ Namespace Utility
                     AndAlso Not objUser.IsDeleted _
                     AndAlso objUser.UserAuthData.DeviceAuthMethod = "CardAuth" _
                     AndAlso objUser.UserAuthData.AuthData <> "" _
-                    AndAlso objUser.UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData _
+                    AndAlso String.Equals(objUser.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) _
                     AndAlso objUser.UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
 
                         blnIsDuplicate = True
