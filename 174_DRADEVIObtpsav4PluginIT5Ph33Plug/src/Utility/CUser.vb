@@ -1138,13 +1138,13 @@ Namespace Utility
             With objUserDataCollection
                 For intLoop = 0 To .Count - 1
                     With .Item(intLoop)
-                        ' Card IDs are compared exactly here, without upper-casing. Only rows
+                        ' Card IDs are compared ignoring case here, as in Validator. Only rows
                         ' using CardAuth with a non-empty ID and the same card type count.
                         If intLoop <> intListIndex AndAlso _
                            .IsDeleted = False AndAlso _
                            .UserAuthData.DeviceAuthMethod = "CardAuth" AndAlso _
                            .UserAuthData.AuthData <> "" AndAlso _
-                           .UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData AndAlso _
+                           String.Equals(.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) AndAlso _
                            .UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
                             blnResult = True
                             Exit For
