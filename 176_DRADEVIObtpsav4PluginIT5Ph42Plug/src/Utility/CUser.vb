@@ -1393,7 +1393,7 @@ Namespace Utility
                                            , objAuthSetting As DataObjectV613.Device.UserAuth.CAuthSetting _
                                            ) As Boolean
             ' Two rows clash only when the existing row uses card authentication with a non-empty
-            ' ID and both the ID and the card type are equal. IDs are compared as stored, without
+            ' ID and both the ID and the card type are equal. IDs are compared ignoring case, like
             ' the upper-casing Validator uses. An intListIndex of -1 compares against every row.
             Dim blnFind As Boolean = False
             With objUserDataCollection
@@ -1402,7 +1402,7 @@ Namespace Utility
                         If intUserIndex <> intListIndex Then
                             If .IsDeleted = False Then
                                 If .UserAuthData.DeviceAuthMethod = "CardAuth" AndAlso .UserAuthData.AuthData <> "" Then
-                                    If .UserAuthData.AuthData = objUserInfo.UserAuthData.AuthData AndAlso .UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
+                                    If String.Equals(.UserAuthData.AuthData, objUserInfo.UserAuthData.AuthData, StringComparison.OrdinalIgnoreCase) AndAlso .UserAuthData.CardType = objUserInfo.UserAuthData.CardType Then
                                         blnFind = True
                                         Exit For
                                     End If
