@@ -7,9 +7,8 @@ Public Class CConvertUtil
     Public Shared Function ConvertDeviceManagementInfo(ByVal source As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) As DRADEVIO.bt.psa.v4.BackupV69.MfpData.DeviceManagement.CBackupDeviceManagementInfo
         Dim target As New BackupV69.MfpData.DeviceManagement.CBackupDeviceManagementInfo()
         target.AccessLimitOn = source.AccessLimitOn
-        ' source.AccessPermissionList must not be Nothing. The helper returns Nothing for it, and
-        ' Copy() would then throw.
-        target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
+        ' An unset source.AccessPermissionList leaves the new target's own empty list.
+        If source.AccessPermissionList IsNot Nothing Then target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
         ' source.AdminInfo and source.OpenApiInfo must be non-Nothing. The new target must also
         ' create its own AdminInfo and OpenApiInfo.
         target.AdminInfo.Password = source.AdminInfo.Password
