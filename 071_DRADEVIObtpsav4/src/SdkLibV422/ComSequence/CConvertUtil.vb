@@ -19,9 +19,8 @@ Namespace SdkLibV422.ComSequence
       Dim target As New DRADEVIO.bt.psa.v4.BackupV422.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
       target.AccessLimitOn = source.AccessLimitOn
-      ' source.AccessPermissionList must be set, because Copy is called on the helper's result and
-      ' the helper returns Nothing for a Nothing list.
-      target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
+      ' An unset source.AccessPermissionList leaves the new target's own empty list.
+      If source.AccessPermissionList IsNot Nothing Then target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
 
       ' AdminInfo and OpenApiInfo are written member by member, so both must already exist on the
       ' source and on the new target.
