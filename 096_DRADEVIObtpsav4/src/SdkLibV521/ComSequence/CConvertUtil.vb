@@ -19,7 +19,7 @@ Public Class CConvertUtil
         target.AccessLimitOn = source.AccessLimitOn
 
         ' The permission entries are rebuilt in the backup types, one new object per entry.
-        target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
+        If source.AccessPermissionList IsNot Nothing Then target.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy()
 
         '変換元にはAdminIDがないためコピーソースに含まれない
         target.AdminInfo.Password = source.AdminInfo.Password
