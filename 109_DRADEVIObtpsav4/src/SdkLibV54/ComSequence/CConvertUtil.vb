@@ -19,9 +19,8 @@ Public Class CConvertUtil
         Dim ret As New MfpDeviceManagement.CBackupDeviceManagementInfo
 
         ret.AccessLimitOn = source.AccessLimitOn
-        ' source.AccessPermissionList must not be Nothing here, because Copy is called on the
-        ' converted list.
-        ret.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+        ' An unset source.AccessPermissionList leaves the new record's own empty list.
+        If source.AccessPermissionList IsNot Nothing Then ret.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
         ret.AdminInfo.Password = source.AdminInfo.Password
         ret.FWVersion = source.FWVersion
         ret.GroupName = source.GroupName
