@@ -14,7 +14,7 @@ Namespace SdkLibV67.ComSequence
             Dim m_BackupDeviceManagementInfo As New CBackupDeviceManagementInfo
             With m_BackupDeviceManagementInfo
                 .AccessLimitOn = source.AccessLimitOn
-                .AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
+                If source.AccessPermissionList IsNot Nothing Then .AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
                 .AdminInfo.Password = source.AdminInfo.Password
                 .FWVersion = source.FWVersion
                 .GroupName = source.GroupName
