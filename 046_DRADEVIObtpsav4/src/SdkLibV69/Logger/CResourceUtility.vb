@@ -269,11 +269,13 @@ Namespace SdkLibV69.Logger
                 'フォームレベルのコントロール処理
                 If myToolTipTargetControlNameList.Contains(target.GetType().FullName) Then
                     ' Example: parent "A.FMain" and control "txtIp" give "A.FMain.txtIp.ToolTip",
-                    ' read as "A_FMain_txtIp_ToolTip". A missing entry sets "_" plus that key as
-                    ' the tooltip text.
+                    ' read as "A_FMain_txtIp_ToolTip". A missing entry leaves the tooltip
+                    ' empty.
                     key = _parentName & "." & target.Name
                     toolTipKey = key & ".ToolTip"
-                    _ToolTip.SetToolTip(target, GetResource(toolTipKey))
+                    Dim toolTipText As String = GetResource(toolTipKey)
+                    If toolTipText.StartsWith("_") Then toolTipText = ""
+                    _ToolTip.SetToolTip(target, toolTipText)
                 End If
 
             End If
