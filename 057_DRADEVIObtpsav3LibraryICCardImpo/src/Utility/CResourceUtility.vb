@@ -79,7 +79,9 @@ Namespace Utility
 
                 If _ToolTip IsNot Nothing AndAlso Array.IndexOf(myToolTipTargetTypes, _control.GetType) >= 0 _
                         AndAlso (notTargetControls Is Nothing OrElse Array.Exists(notTargetControls, Function(c) c.Name = _control.Name) = False) Then
-                    _ToolTip.SetToolTip(_control, getResource(_RootName & "." & _control.Name & ".ToolTip"))
+                    Dim toolTipText As String = getResource(_RootName & "." & _control.Name & ".ToolTip")
+                    If toolTipText.StartsWith("_") Then toolTipText = ""
+                    _ToolTip.SetToolTip(_control, toolTipText)
                 End If
 
                 ' ListView の列見出しは各パネルが設定する
