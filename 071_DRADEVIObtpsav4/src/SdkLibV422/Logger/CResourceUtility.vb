@@ -226,10 +226,11 @@ Namespace SdkLibV422.Logger
             If _ToolTip Is Nothing Then
                 canToolTip = False
             End If
-            ' Nothing is set without a ToolTip. A missing resource gives a tooltip of "_" plus the
-            ' key, not an empty one.
+            ' Nothing is set without a ToolTip. A missing resource leaves the tooltip empty.
             If canToolTip AndAlso (myToolTipTargetControlNameList.Contains(target.GetType.FullName)) Then
-                _ToolTip.SetToolTip(target, GetResource(_parentName & "." & target.Name & ".ToolTip"))
+                Dim toolTipText As String = GetResource(_parentName & "." & target.Name & ".ToolTip")
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
             End If
 
 
