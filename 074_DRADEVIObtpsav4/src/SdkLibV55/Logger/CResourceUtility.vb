@@ -227,8 +227,7 @@ Namespace SdkLibV55.Logger
         Private Shared Sub setResourceToolTip(ByVal _parentName As String, ByVal target As Control, _
                                               ByVal _ToolTip As System.Windows.Forms.ToolTip)
             ' The ID is the root, the control Name and ".ToolTip", e.g.
-            ' "NS.FMain.txtHost.ToolTip". A missing entry still sets a tooltip, showing the
-            ' underscore-prefixed ID.
+            ' "NS.FMain.txtHost.ToolTip". A missing entry leaves the tooltip empty.
             Dim e_ResourceID As String
             Dim e_Text As String
             Dim e_SetToolTip As Boolean = True
@@ -238,6 +237,7 @@ Namespace SdkLibV55.Logger
                 e_ResourceID = e_ResourceID & ".ToolTip"
 
                 e_Text = GetResource(e_ResourceID)
+                If e_Text.StartsWith("_") Then e_Text = ""
                 '2013.02.14 ToolTip設定
                 _ToolTip.SetToolTip(target, e_Text)
             End If
