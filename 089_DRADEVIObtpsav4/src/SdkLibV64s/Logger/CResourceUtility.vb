@@ -224,7 +224,9 @@ Namespace SdkLibV64s.Logger
                 ' Key example: "Ns.FMain.txtName.ToolTip".
                 Dim name As String = _parentName & "." & target.Name
                 Dim toolTipId As String = name & ".ToolTip"
-                _ToolTip.SetToolTip(target, GetResource(toolTipId))
+                Dim toolTipText As String = GetResource(toolTipId)
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
             End If
         End Sub
 
