@@ -276,13 +276,14 @@ Namespace SdkLibV521.Logger
 
             If aUseFg Then
 
-                ' The key is root.ControlName.ToolTip. A missing resource still sets a tooltip,
-                ' showing the "_"-prefixed key that GetResource falls back to.
+                ' The key is root.ControlName.ToolTip. A missing resource leaves the tooltip empty.
                 If myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
                     Dim aParentName As String = _parentName & "." & target.Name
                     Dim aName As String = aParentName & ".ToolTip"
 
-                    _ToolTip.SetToolTip(target, GetResource(aName))
+                    Dim toolTipText As String = GetResource(aName)
+                    If toolTipText.StartsWith("_") Then toolTipText = ""
+                    _ToolTip.SetToolTip(target, toolTipText)
                 End If
 
             End If
