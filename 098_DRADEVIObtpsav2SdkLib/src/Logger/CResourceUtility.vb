@@ -190,7 +190,9 @@ Namespace Logger
                 ' But toolbutton?
                 Dim fieldName As String = _parentName & "." & target.Name
                 Dim toolTipKey As String = fieldName & ".ToolTip"
-                _ToolTip.SetToolTip(target, CResourceUtility.GetResource(toolTipKey))
+                Dim toolTipText As String = CResourceUtility.GetResource(toolTipKey)
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
             End If
         End Sub
 
