@@ -292,9 +292,10 @@ Namespace Logger
         myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
         Dim ctrlName As String = _parentName + "." + target.Name
         Dim resourceId As String = ctrlName + ".ToolTip"
-        ' The key is root, control name and ".ToolTip". A missing entry still sets the
-        ' "_"-prefixed key as the tooltip, because GetResource never returns blank.
-        _ToolTip.SetToolTip(target, GetResource(resourceId))
+        ' The key is root, control name and ".ToolTip". A missing entry leaves the tooltip empty.
+        Dim toolTipText As String = GetResource(resourceId)
+        If toolTipText.StartsWith("_") Then toolTipText = ""
+        _ToolTip.SetToolTip(target, toolTipText)
 
       End If
 
