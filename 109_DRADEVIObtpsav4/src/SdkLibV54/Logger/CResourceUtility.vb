@@ -207,7 +207,9 @@ Namespace SdkLibV54.Logger
             If bToolTipSetting = True AndAlso myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
                 Dim targetResourceName As String = _parentName + "." + target.Name
                 Dim resourceName As String = targetResourceName + ".ToolTip"
-                _ToolTip.SetToolTip(target, CResourceUtility.GetResource(resourceName))
+                Dim toolTipText As String = CResourceUtility.GetResource(resourceName)
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
 
             End If
         End Sub
