@@ -202,7 +202,9 @@ Namespace SdkLibV63.Logger
 			If (canSetTooltip AndAlso myToolTipTargetControlNameList.Contains(target.GetType().FullName)) Then
 				Dim sTargetKey As String = _parentName & "." & target.Name
 				Dim sToolTipKey As String = sTargetKey & ".ToolTip"
-				_ToolTip.SetToolTip(target, GetResource(sToolTipKey))
+				Dim toolTipText As String = GetResource(sToolTipKey)
+				If toolTipText.StartsWith("_") Then toolTipText = ""
+				_ToolTip.SetToolTip(target, toolTipText)
 			End If
 		End Sub
 
