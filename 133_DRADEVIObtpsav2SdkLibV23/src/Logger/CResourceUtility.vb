@@ -235,8 +235,10 @@ Namespace Logger
                     ' For example "App.Forms.FMain.btnOk.ToolTip".
                     Dim resourceNameW As String = resourceName & ".ToolTip"
 
-                    ' A missing key is not left blank: the tooltip shows "_" followed by the key.
-                    _ToolTip.SetToolTip(target, GetResource(resourceNameW))
+                    ' A missing key leaves the tooltip empty.
+                    Dim toolTipText As String = GetResource(resourceNameW)
+                    If toolTipText.StartsWith("_") Then toolTipText = ""
+                    _ToolTip.SetToolTip(target, toolTipText)
                 End If
             End If
 
