@@ -115,7 +115,9 @@ Namespace SdkLibV53.Logger
             If Tooltip_Flag AndAlso myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
                 Dim key As String = _parentName & "." & target.Name
                 Dim toolTipResourceId = key & ".ToolTip"
-                _ToolTip.SetToolTip(target, CResourceUtility.GetResource(toolTipResourceId))
+                Dim toolTipText As String = CResourceUtility.GetResource(toolTipResourceId)
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
             End If
         End Sub
 
