@@ -167,7 +167,9 @@ Public Class CResourceUtility
             If myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
                 Dim parentName As String = _parentName & "." & target.Name
                 Dim controlIDName As String = parentName & ".ToolTip"
-                _ToolTip.SetToolTip(target, GetResource(controlIDName))
+                Dim toolTipText As String = GetResource(controlIDName)
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
             End If
         End If
     End Sub
