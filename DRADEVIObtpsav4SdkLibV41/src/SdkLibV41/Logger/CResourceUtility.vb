@@ -269,14 +269,16 @@ Namespace SdkLibV41.Logger
             End If
 
             ' With no ToolTip component there is no tooltip pass. Otherwise only listed types get
-            ' one, and a missing key sets the "_" fallback text rather than clearing the tooltip.
+            ' one, and a missing key leaves the tooltip empty.
             If IsAutoSetToolTip AndAlso myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
                 ' Example key: btnOk on A.B.FMain uses A.B.FMain.btnOk.ToolTip.
                 Dim controlDictionaryKey As String = _parentName & "." & target.Name
 
                 Dim key As String = controlDictionaryKey & ".ToolTip"
                 ' ToolTip追加
-                _ToolTip.SetToolTip(target, GetResource(key))
+                Dim toolTipText As String = GetResource(key)
+                If toolTipText.StartsWith("_") Then toolTipText = ""
+                _ToolTip.SetToolTip(target, toolTipText)
             End If
 
         End Sub
