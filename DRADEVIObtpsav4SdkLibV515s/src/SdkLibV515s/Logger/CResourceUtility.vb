@@ -295,9 +295,11 @@ Namespace SdkLibV515s.Logger
         'get basename
         Dim baseName As String = _parentName & "." & target.Name
         ' Example: root "A.B.MyForm" and TextBox "txtIp" give the key "A.B.MyForm.txtIp.ToolTip".
-        ' A missing entry puts the "_" placeholder text into the tooltip.
+        ' A missing entry leaves the tooltip empty.
         Dim tipKey As String = baseName & ".ToolTip"
-        _ToolTip.SetToolTip(target, GetResource(tipKey))
+        Dim toolTipText As String = GetResource(tipKey)
+        If toolTipText.StartsWith("_") Then toolTipText = ""
+        _ToolTip.SetToolTip(target, toolTipText)
 
       End If
 
