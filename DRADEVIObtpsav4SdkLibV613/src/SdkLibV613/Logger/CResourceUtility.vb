@@ -227,11 +227,13 @@ Public Class CResourceUtility
 
         'ｃ）ToolTipの設定
         If bToolTip AndAlso myToolTipTargetControlNameList.Contains(target.GetType.FullName) Then
-            ' Key example: "App.FMain.btnOk.ToolTip". With no such resource the tooltip shows
-            ' "_App.FMain.btnOk.ToolTip".
+            ' Key example: "App.FMain.btnOk.ToolTip". With no such resource the tooltip
+            ' is left empty.
             sResName = _parentName + "." + target.Name
             Dim sToolTipName As String = sResName + ".ToolTip"
-            _ToolTip.SetToolTip(target, GetResource(sToolTipName))
+            Dim toolTipText As String = GetResource(sToolTipName)
+            If toolTipText.StartsWith("_") Then toolTipText = ""
+            _ToolTip.SetToolTip(target, toolTipText)
         End If
     End Sub
 #End Region
