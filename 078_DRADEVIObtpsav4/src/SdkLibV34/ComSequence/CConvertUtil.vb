@@ -20,7 +20,7 @@ Namespace SdkLibV34.ComSequence
 			' source must not be Nothing, because this first access would throw
 			' NullReferenceException.
 			result.AccessLimitOn = source.AccessLimitOn
-			result.AccessPermissionList = If(source.AccessPermissionList Is Nothing, Nothing, CConvertUtil.convertAccessPermessionList(source.AccessPermissionList).Copy())
+			If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = CConvertUtil.convertAccessPermessionList(source.AccessPermissionList).Copy()
 			' Writes into the AdminInfo and OpenApiInfo objects the new record already holds
 			' instead of replacing them.
 			result.AdminInfo.Password = source.AdminInfo.Password
