@@ -17,7 +17,7 @@ Namespace SdkLibV50.ComSequence
             Dim result As New BackupV50.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            result.AccessPermissionList = If(source.AccessPermissionList Is Nothing, Nothing, convertAccessPermessionList(source.AccessPermissionList).Copy)
+            If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
             result.GroupName = source.GroupName
