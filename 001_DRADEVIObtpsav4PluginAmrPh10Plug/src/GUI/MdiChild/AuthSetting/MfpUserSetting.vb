@@ -265,8 +265,7 @@ Public Class MfpUserSetting
             End With
 
         Catch objException As Exception
-            ' Any failure in the dialog or the refresh ends the handler without a message. Finally
-            ' still disposes the form.
+            myMessageBox.ShowErrorMsgJapanese(objException.Message, "")
             Exit Sub
         Finally
             FormListColumnSetting.Dispose()
