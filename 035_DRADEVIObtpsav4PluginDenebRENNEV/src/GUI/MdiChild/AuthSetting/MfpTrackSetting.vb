@@ -313,7 +313,7 @@ Namespace GUI.MdiChild.AuthSetting
 		Private Sub btnListColumnSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnListColumnSetting_AcsD.Click
 			Dim FListColumn As New Common.FListColumnSetting(m_ParameterInfo.TrackListColumn, m_ParameterInfo.HelpFolderPath)
 
-			' The empty Catch discards any exception from the dialog or the refresh. Finally
+			' An exception from the dialog or the refresh is shown in an error message. Finally
 			' disposes the dialog either way.
 			Try
 				With FListColumn
@@ -335,6 +335,7 @@ Namespace GUI.MdiChild.AuthSetting
 				End With
 
 			Catch ex As Exception
+				myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
 			Finally
 				FListColumn.Dispose()
 				FListColumn = Nothing
