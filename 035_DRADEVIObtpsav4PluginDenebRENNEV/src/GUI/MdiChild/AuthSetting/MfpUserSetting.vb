@@ -314,7 +314,7 @@ Namespace GUI.MdiChild.AuthSetting
                         End If
                     End With
                 Catch ex As Exception
-
+                    myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
                 End Try
             End Using
 
