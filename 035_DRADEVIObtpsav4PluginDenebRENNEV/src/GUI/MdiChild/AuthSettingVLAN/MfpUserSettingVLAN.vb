@@ -316,7 +316,7 @@ Public Class MfpUserSettingVLAN
                 End If
             End With
         Catch ex As Exception
-            'キャンセルされた場合
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             mfplcs.Dispose()
             mfplcs = Nothing
