@@ -362,7 +362,7 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                 End If
             End With
         Catch ex As Exception
-
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             ' The dialog is disposed even if refreshing the list throws.
             dlgSetting.Dispose()
