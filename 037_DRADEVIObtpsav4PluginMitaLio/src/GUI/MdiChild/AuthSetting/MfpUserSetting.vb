@@ -305,7 +305,7 @@ Namespace GUI.MdiChild.AuthSetting
                     End If
                 End With
             Catch ex As Exception
-
+                myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
             Finally
                 fListColumnSetting.Dispose()
                 fListColumnSetting = Nothing
