@@ -256,7 +256,7 @@ Namespace GUI.MdiChild.AuthSetting
         Private Sub btnListColumnSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnListColumnSetting_AcsD.Click
             ' The dialog works on the current column list and replaces it only on OK. After that,
             ' the list must be rebuilt because the subitem layout changed. Exceptions here are
-            ' caught and discarded.
+            ' shown in an error message.
             Using objList As New GUI.Common.FListColumnSetting(m_ParameterInfo.TrackListColumn, m_ParameterInfo.HelpFolderPath)
                 Try
                     With objList
@@ -269,7 +269,7 @@ Namespace GUI.MdiChild.AuthSetting
                         End If
                     End With
                 Catch ex As Exception
-
+                    Me.myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
                 End Try
             End Using
         End Sub
