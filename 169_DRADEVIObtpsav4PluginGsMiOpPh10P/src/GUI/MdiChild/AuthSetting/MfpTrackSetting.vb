@@ -269,8 +269,8 @@ Public Class MfpTrackSetting
 
     Private Sub btnListColumnSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnListColumnSetting_AcsD.Click
         Dim frmListColumnSetting As New DRADEVIO.bt.psa.v4.Plugin.GsMiOpPh10Plugin.GUI.Common.FListColumnSetting(m_ParameterInfo.TrackListColumn, m_ParameterInfo.HelpFolderPath)
-        ' Any exception from the dialog or the redraw is caught and dropped. The form is disposed
-        ' in every case.
+        ' Any exception from the dialog or the redraw is shown in an error message. The form
+        ' is disposed in every case.
         Try
             With frmListColumnSetting
                 If frmListColumnSetting.ShowDialog() = DialogResult.OK Then
@@ -293,6 +293,7 @@ Public Class MfpTrackSetting
                 End If
             End With
         Catch ex As Exception
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             frmListColumnSetting.Dispose()
             frmListColumnSetting = Nothing
