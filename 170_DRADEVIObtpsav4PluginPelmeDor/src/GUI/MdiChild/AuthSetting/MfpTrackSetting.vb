@@ -281,7 +281,7 @@ Public Class MfpTrackSetting
                 End If
             End With
         Catch ex As Exception
-
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             objListDispItemSetting.Dispose()
             objListDispItemSetting = Nothing
