@@ -251,7 +251,7 @@ Partial Public Class MfpUserSetting
         Try
             With objFrmListColumnSetting
                 ' On OK, the new column set replaces the stored one and the list is rebuilt. An
-                ' exception is caught without a message, and the dialog is disposed either way.
+                ' exception is shown in an error message, and the dialog is disposed either way.
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     m_ParameterInfo.UserListColumn = .ListColumnCollection
                     CUser.ResetListColumns(m_ParameterInfo.UserListColumn, Me.lstUser)
@@ -262,6 +262,7 @@ Partial Public Class MfpUserSetting
                 End If
             End With
         Catch objException As System.Exception
+            myMessageBox.ShowErrorMsgJapanese(objException.Message, "")
         Finally
             objFrmListColumnSetting.Dispose()
             objFrmListColumnSetting = Nothing
