@@ -406,7 +406,7 @@ Namespace GUI.MdiChild.AuthSetting
                 End With
 
             Catch ex As Exception
-                '例外は無視
+                myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
 
             Finally
 
