@@ -219,7 +219,7 @@ Public Class MfpTrackSetting
                     End If
                 End With
             Catch ex As Exception
-
+                myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
             End Try
         End Using
     End Sub
