@@ -325,7 +325,7 @@ Public Class MfpUserSetting
                 End If
             End With
         Catch ex As Exception
-
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             ' Runs whether or not the dialog or the rebuild throws.
             FListColumnSetting.Dispose()
