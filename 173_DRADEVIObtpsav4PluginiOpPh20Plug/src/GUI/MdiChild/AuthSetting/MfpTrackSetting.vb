@@ -273,6 +273,7 @@ Public Class MfpTrackSetting
                     End If
                 End With
             Catch exp As Exception
+                myMessageBox.ShowErrorMsgJapanese(exp.Message, "")
             End Try
         End Using
 
