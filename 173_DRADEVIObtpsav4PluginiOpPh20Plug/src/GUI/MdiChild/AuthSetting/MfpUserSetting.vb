@@ -397,6 +397,7 @@ Namespace GUI.MdiChild.AuthSetting
                     End With
 
                 Catch Exp As Exception
+                    myMessageBox.ShowErrorMsgJapanese(Exp.Message, "")
                 End Try
 
             End Using
