@@ -220,8 +220,8 @@ Namespace GUI.MdiChild.AuthSetting
         Private Sub btnListColumnSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnListColumnSetting_AcsD.Click
             Dim objListColumnSetting As Common.FListColumnSetting
             objListColumnSetting = New Common.FListColumnSetting(m_ParameterInfo.TrackListColumn, m_ParameterInfo.HelpFolderPath)
-            ' Any exception from the dialog or the refresh is caught and ignored. The dialog is
-            ' disposed in every case.
+            ' Any exception from the dialog or the refresh is shown in an error message. The dialog
+            ' is disposed in every case.
             Try
                 With objListColumnSetting
                     If .ShowDialog() = DialogResult.OK Then
@@ -236,6 +236,7 @@ Namespace GUI.MdiChild.AuthSetting
                     End If
                 End With
             Catch ex As Exception
+                myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
             Finally
                 objListColumnSetting.Dispose()
                 objListColumnSetting = Nothing
