@@ -276,7 +276,7 @@ Public Class MfpUserSettingVLAN
                 End If
             End With
         Catch ex As Exception
-
+            myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
         Finally
             objListColumnSetting.Dispose()
             objListColumnSetting = Nothing
