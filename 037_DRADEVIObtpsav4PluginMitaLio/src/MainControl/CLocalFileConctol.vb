@@ -639,6 +639,7 @@ Namespace MainControl
                 selectDeviceAuth = .SelectDeviceAuthMethodType
                 selectSecurityLevel = .SelectSecurityLevelType
                 selectSipFax = .SelectSipFaxType
+                .Dispose()
             End With
 
             '機器基本情報設定
