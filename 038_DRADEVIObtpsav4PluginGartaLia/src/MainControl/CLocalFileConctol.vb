@@ -107,6 +107,7 @@ Namespace MainControl
                 selectedAuthMethod = .SelectDeviceAuthMethodType
                 selectedSecurityLevel = .SelectSecurityLevelType
                 selectedSipFax = .SelectSipFaxType
+                .Dispose()
             End With
 
             With newDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.EnableCardType
@@ -130,6 +131,7 @@ Namespace MainControl
                     mifareKey2 = .MifareKey2
                     keyNo = .KeyNo
                     blockNo = .BlockNo
+                    .Dispose()
                 End With
             End If
 
@@ -139,6 +141,7 @@ Namespace MainControl
                     .ShowDialog()
                     idStamp = .IdStamp
                     pidLength = .PidLength
+                    .Dispose()
                 End With
             End If
 
@@ -147,6 +150,7 @@ Namespace MainControl
                 With hidForm
                     .ShowDialog()
                     idLength = .IdLength
+                    .Dispose()
                 End With
             End If
 
