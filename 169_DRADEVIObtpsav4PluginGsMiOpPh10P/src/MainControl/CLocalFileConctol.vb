@@ -140,6 +140,7 @@ Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As Inter
         deviceAuthMethodType = .SelectDeviceAuthMethodType
         securityLevelType = .SelectSecurityLevelType
         sipFaxType = .SelectSipFaxType
+        .Dispose()
     End With
     ' Mifare defaults are keyNo "1" and blockNo "0". They reach the device only in the
     ' CardTypeMifarePid branch below.
@@ -157,6 +158,7 @@ Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As Inter
             mifareKey2 = .MifareKey2
             keyNo = .KeyNo
             blockNo = .BlockNo
+            .Dispose()
         End With
     End If
     Dim idStamp As String = ""
@@ -167,6 +169,7 @@ Private Shared Function createNewDeviceData(ByVal _DeviceManagementInfo As Inter
             .ShowDialog()
             idStamp = .IdStamp
             pidLength = .PidLength
+            .Dispose()
         End With
     End If
 
