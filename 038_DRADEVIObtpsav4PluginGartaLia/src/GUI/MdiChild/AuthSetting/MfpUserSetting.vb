@@ -301,6 +301,7 @@ Public Class MfpUserSetting
                     End If
                 End With
             Catch ex As Exception
+                myMessageBox.ShowErrorMsgJapanese(ex.Message, "")
             End Try
         End Using
     End Sub
