@@ -248,29 +248,29 @@ Public Class SelectDevice
                             leftDeviceCount -= 1
 
                             Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
-                            dlg.TargetDeviceManagementInfo = objDMI
+                                dlg.TargetDeviceManagementInfo = objDMI
 
-                            If leftDeviceCount > 0 Then
-                                dlg.EnalbeApplyOtherMfp = True
-                            Else
-                                dlg.EnalbeApplyOtherMfp = False
-                            End If
+                                If leftDeviceCount > 0 Then
+                                    dlg.EnalbeApplyOtherMfp = True
+                                Else
+                                    dlg.EnalbeApplyOtherMfp = False
+                                End If
 
-                            ' Cancel stops the whole pass. This device and every later one stay
-                            ' unselected, while devices handled earlier keep their new selection
-                            ' and passwords. The label refresh below still runs.
-                            If dlg.ShowDialog(Me) = DialogResult.Cancel Then
-                                Exit For
-                            End If
+                                ' Cancel stops the whole pass. This device and every later one stay
+                                ' unselected, while devices handled earlier keep their new selection
+                                ' and passwords. The label refresh below still runs.
+                                If dlg.ShowDialog(Me) = DialogResult.Cancel Then
+                                    Exit For
+                                End If
 
-                            objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
+                                objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
 
-                            objDMI.AdminInfo.SavePassword = dlg.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                                objDMI.AdminInfo.SavePassword = dlg.TargetDeviceManagementInfo.AdminInfo.SavePassword
 
-                            objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                            objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                                objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
-                            applyOtherMfp = dlg.ApplyOther
+                                applyOtherMfp = dlg.ApplyOther
                             End Using
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
@@ -293,26 +293,26 @@ Public Class SelectDevice
                             leftDeviceCount -= 1
 
                             Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
-                            dlg.TargetDeviceManagementInfo = objDMI
+                                dlg.TargetDeviceManagementInfo = objDMI
 
-                            If leftDeviceCount > 0 Then
-                                dlg.EnalbeApplyOtherMfp = True
-                            Else
-                                dlg.EnalbeApplyOtherMfp = False
-                            End If
+                                If leftDeviceCount > 0 Then
+                                    dlg.EnalbeApplyOtherMfp = True
+                                Else
+                                    dlg.EnalbeApplyOtherMfp = False
+                                End If
 
-                            If dlg.ShowDialog(Me) = DialogResult.Cancel Then
-                                Exit For
-                            End If
+                                If dlg.ShowDialog(Me) = DialogResult.Cancel Then
+                                    Exit For
+                                End If
 
-                            objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
+                                objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
 
-                            objDMI.AdminInfo.SavePassword = dlg.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                                objDMI.AdminInfo.SavePassword = dlg.TargetDeviceManagementInfo.AdminInfo.SavePassword
 
-                            objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                            objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                                objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
-                            applyOtherMfp = dlg.ApplyOther
+                                applyOtherMfp = dlg.ApplyOther
                             End Using
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
@@ -333,26 +333,26 @@ Public Class SelectDevice
                             leftDeviceCount -= 1
 
                             Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
-                            dlg.TargetDeviceManagementInfo = objDMI
+                                dlg.TargetDeviceManagementInfo = objDMI
 
-                            If leftDeviceCount > 0 Then
-                                dlg.EnalbeApplyOtherMfp = True
-                            Else
-                                dlg.EnalbeApplyOtherMfp = False
-                            End If
+                                If leftDeviceCount > 0 Then
+                                    dlg.EnalbeApplyOtherMfp = True
+                                Else
+                                    dlg.EnalbeApplyOtherMfp = False
+                                End If
 
-                            If dlg.ShowDialog(Me) = DialogResult.Cancel Then
-                                Exit For
-                            End If
+                                If dlg.ShowDialog(Me) = DialogResult.Cancel Then
+                                    Exit For
+                                End If
 
-                            objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
+                                objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
 
-                            objDMI.AdminInfo.SavePassword = dlg.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                                objDMI.AdminInfo.SavePassword = dlg.TargetDeviceManagementInfo.AdminInfo.SavePassword
 
-                            objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                            objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                                objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
-                            applyOtherMfp = dlg.ApplyOther
+                                applyOtherMfp = dlg.ApplyOther
                             End Using
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
@@ -683,27 +683,27 @@ Public Class SelectDevice
                     leftDeviceCount -= 1
 
                     Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
-                    dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
-                    dlg.TargetDeviceManagementInfo = objDMI
+                        dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
+                        dlg.TargetDeviceManagementInfo = objDMI
 
-                    If leftDeviceCount > 0 Then
-                        dlg.EnalbeApplyOtherMfp = True
-                    Else
-                        dlg.EnalbeApplyOtherMfp = False
-                    End If
+                        If leftDeviceCount > 0 Then
+                            dlg.EnalbeApplyOtherMfp = True
+                        Else
+                            dlg.EnalbeApplyOtherMfp = False
+                        End If
 
-                    If dlg.ShowDialog(Me) = DialogResult.Cancel Then
-                        Exit For
-                    End If
+                        If dlg.ShowDialog(Me) = DialogResult.Cancel Then
+                            Exit For
+                        End If
 
-                    ' SavePassword stays as it was on the device; only the admin password and the
-                    ' API credentials change in this pass.
-                    objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
+                        ' SavePassword stays as it was on the device; only the admin password and the
+                        ' API credentials change in this pass.
+                        objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
 
-                    objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                    objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                        objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                        objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
-                    applyOtherMfp = dlg.ApplyOther
+                        applyOtherMfp = dlg.ApplyOther
                     End Using
                     ' The admin password and both API credentials are carried to every later
                     ' matched device.
@@ -725,25 +725,25 @@ Public Class SelectDevice
                     leftDeviceCount -= 1
 
                     Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
-                    dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
-                    dlg.TargetDeviceManagementInfo = objDMI
+                        dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
+                        dlg.TargetDeviceManagementInfo = objDMI
 
-                    If leftDeviceCount > 0 Then
-                        dlg.EnalbeApplyOtherMfp = True
-                    Else
-                        dlg.EnalbeApplyOtherMfp = False
-                    End If
+                        If leftDeviceCount > 0 Then
+                            dlg.EnalbeApplyOtherMfp = True
+                        Else
+                            dlg.EnalbeApplyOtherMfp = False
+                        End If
 
-                    If dlg.ShowDialog(Me) = DialogResult.Cancel Then
-                        Exit For
-                    End If
+                        If dlg.ShowDialog(Me) = DialogResult.Cancel Then
+                            Exit For
+                        End If
 
-                    objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
+                        objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
 
-                    objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                    objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                        objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                        objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
-                    applyOtherMfp = dlg.ApplyOther
+                        applyOtherMfp = dlg.ApplyOther
                     End Using
                     If applyOtherMfp Then
                         lastSetting.AdminInfo.Password = objDMI.AdminInfo.Password
@@ -763,25 +763,25 @@ Public Class SelectDevice
                     leftDeviceCount -= 1
 
                     Using dlg As New BulkMaintenance.Wizard.common.FAdminPassword
-                    dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
-                    dlg.TargetDeviceManagementInfo = objDMI
+                        dlg.HelpProvider1.HelpNamespace = m_HelpNamespace
+                        dlg.TargetDeviceManagementInfo = objDMI
 
-                    If leftDeviceCount > 0 Then
-                        dlg.EnalbeApplyOtherMfp = True
-                    Else
-                        dlg.EnalbeApplyOtherMfp = False
-                    End If
+                        If leftDeviceCount > 0 Then
+                            dlg.EnalbeApplyOtherMfp = True
+                        Else
+                            dlg.EnalbeApplyOtherMfp = False
+                        End If
 
-                    If dlg.ShowDialog(Me) = DialogResult.Cancel Then
-                        Exit For
-                    End If
+                        If dlg.ShowDialog(Me) = DialogResult.Cancel Then
+                            Exit For
+                        End If
 
-                    objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
+                        objDMI.AdminInfo.Password = dlg.TargetDeviceManagementInfo.AdminInfo.Password
 
-                    objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                    objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                        objDMI.OpenApiInfo.OpenApiUserName = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                        objDMI.OpenApiInfo.OpenApiPassword = dlg.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
-                    applyOtherMfp = dlg.ApplyOther
+                        applyOtherMfp = dlg.ApplyOther
                     End Using
                     If applyOtherMfp Then
                         lastSetting.AdminInfo.Password = objDMI.AdminInfo.Password

@@ -219,37 +219,37 @@ Public Class SelectDevice
                     unselectedCount = unselectedCount - 1
                     'パスワードを持っていないASデバイスの場合は、ダイアログを表示してパスワードの設定をする
                     Using f As New FAdminPassword
-                    f.TargetDeviceManagementInfo = deviceManagementInfo
-                    If unselectedCount > 0 Then
-                        '自身以外に対象が残っている
-                        f.EnalbeApplyOtherMfp = True
-                    Else
-                        f.EnalbeApplyOtherMfp = False
-                    End If
-                    Dim ret As DialogResult = f.ShowDialog(Me)
+                        f.TargetDeviceManagementInfo = deviceManagementInfo
+                        If unselectedCount > 0 Then
+                            '自身以外に対象が残っている
+                            f.EnalbeApplyOtherMfp = True
+                        Else
+                            f.EnalbeApplyOtherMfp = False
+                        End If
+                        Dim ret As DialogResult = f.ShowDialog(Me)
 
-                    '0520 ADD
-                    If ret = Windows.Forms.DialogResult.Cancel Then
-                        ' Cancel stops the loop. The cancelled device and all later ones stay
-                        ' unselected. Devices already handled stay selected with their entered
-                        ' values.
-                        Exit For
-                    End If
+                        '0520 ADD
+                        If ret = Windows.Forms.DialogResult.Cancel Then
+                            ' Cancel stops the loop. The cancelled device and all later ones stay
+                            ' unselected. Devices already handled stay selected with their entered
+                            ' values.
+                            Exit For
+                        End If
 
-                    '0606 ADD
-                    deviceManagementInfo.AdminInfo.Password = f.TargetDeviceManagementInfo.AdminInfo.Password
-                    ' Unlike the change-password path, this also takes the save flag from the
-                    ' dialog.
-                    deviceManagementInfo.AdminInfo.SavePassword = f.TargetDeviceManagementInfo.AdminInfo.SavePassword
-                    deviceManagementInfo.OpenApiInfo.OpenApiUserName = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                    deviceManagementInfo.OpenApiInfo.OpenApiPassword = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-                    isApplyOther = f.ApplyOther
-                    If isApplyOther = True Then
-                        'パスワード保存有チェックを取得
-                        isApplyOtherPasswordOnlySave = deviceManagementInfo.AdminInfo.SavePassword
-                        'パスワードを取得
-                        isApplyOtherPasswordOnly = deviceManagementInfo.AdminInfo.Password
-                    End If
+                        '0606 ADD
+                        deviceManagementInfo.AdminInfo.Password = f.TargetDeviceManagementInfo.AdminInfo.Password
+                        ' Unlike the change-password path, this also takes the save flag from the
+                        ' dialog.
+                        deviceManagementInfo.AdminInfo.SavePassword = f.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                        deviceManagementInfo.OpenApiInfo.OpenApiUserName = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                        deviceManagementInfo.OpenApiInfo.OpenApiPassword = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                        isApplyOther = f.ApplyOther
+                        If isApplyOther = True Then
+                            'パスワード保存有チェックを取得
+                            isApplyOtherPasswordOnlySave = deviceManagementInfo.AdminInfo.SavePassword
+                            'パスワードを取得
+                            isApplyOtherPasswordOnly = deviceManagementInfo.AdminInfo.Password
+                        End If
                     End Using
                 Else
                     ' Only the save flag and admin password are carried to other devices here.
@@ -558,39 +558,39 @@ Public Class SelectDevice
                     unselectedCount = unselectedCount - 1
 
                     Using f As New FAdminPassword
-                    With f
-                        ' Help is set on this dialog only. The dialog opened by the select button
-                        ' gets no help settings.
-                        .HelpProvider1.HelpNamespace = m_HelpNamespace
-                        .HelpProvider1.SetHelpKeyword(f, m_HelpKeyword)
-                    End With
+                        With f
+                            ' Help is set on this dialog only. The dialog opened by the select button
+                            ' gets no help settings.
+                            .HelpProvider1.HelpNamespace = m_HelpNamespace
+                            .HelpProvider1.SetHelpKeyword(f, m_HelpKeyword)
+                        End With
 
-                    f.TargetDeviceManagementInfo = deviceManagementInfo
-                    If unselectedCount > 0 Then
-                        '自身以外に対象が残っている 
-                        f.EnalbeApplyOtherMfp = True
-                    Else
-                        f.EnalbeApplyOtherMfp = False
-                    End If
-                    Dim ret As DialogResult = f.ShowDialog(Me)
+                        f.TargetDeviceManagementInfo = deviceManagementInfo
+                        If unselectedCount > 0 Then
+                            '自身以外に対象が残っている 
+                            f.EnalbeApplyOtherMfp = True
+                        Else
+                            f.EnalbeApplyOtherMfp = False
+                        End If
+                        Dim ret As DialogResult = f.ShowDialog(Me)
 
-                    '0520 ADD
-                    If ret = Windows.Forms.DialogResult.Cancel Then
-                        ' Cancel stops the loop. Devices before it keep their new credentials and
-                        ' later ones keep their old ones.
-                        Exit For
-                    End If
+                        '0520 ADD
+                        If ret = Windows.Forms.DialogResult.Cancel Then
+                            ' Cancel stops the loop. Devices before it keep their new credentials and
+                            ' later ones keep their old ones.
+                            Exit For
+                        End If
 
-                    '0606 ADD
-                    deviceManagementInfo.AdminInfo.Password = f.TargetDeviceManagementInfo.AdminInfo.Password
-                    deviceManagementInfo.OpenApiInfo.OpenApiUserName = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                    deviceManagementInfo.OpenApiInfo.OpenApiPassword = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-                    isApplyOther = f.ApplyOther
-                    If isApplyOther = True Then
-                        buf.AdminInfo.Password = deviceManagementInfo.AdminInfo.Password
-                        buf.OpenApiInfo.OpenApiUserName = deviceManagementInfo.OpenApiInfo.OpenApiUserName
-                        buf.OpenApiInfo.OpenApiPassword = deviceManagementInfo.OpenApiInfo.OpenApiPassword
-                    End If
+                        '0606 ADD
+                        deviceManagementInfo.AdminInfo.Password = f.TargetDeviceManagementInfo.AdminInfo.Password
+                        deviceManagementInfo.OpenApiInfo.OpenApiUserName = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                        deviceManagementInfo.OpenApiInfo.OpenApiPassword = f.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                        isApplyOther = f.ApplyOther
+                        If isApplyOther = True Then
+                            buf.AdminInfo.Password = deviceManagementInfo.AdminInfo.Password
+                            buf.OpenApiInfo.OpenApiUserName = deviceManagementInfo.OpenApiInfo.OpenApiUserName
+                            buf.OpenApiInfo.OpenApiPassword = deviceManagementInfo.OpenApiInfo.OpenApiPassword
+                        End If
                     End Using
                 Else
                     If isApplyOther = True Then

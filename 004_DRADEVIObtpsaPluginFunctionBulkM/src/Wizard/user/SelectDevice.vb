@@ -316,36 +316,36 @@ Public Class SelectDevice
 
                             '再入力する
                             Using AdminPasswordDialog As New FAdminPassword
-                            AdminPasswordDialog.TargetDeviceManagementInfo = device
-                            ' Decremented before this check, so with 3 prompts the option is
-                            ' enabled for the first two dialogs and disabled for the last.
-                            If nw2Offset > 0 Then
-                                AdminPasswordDialog.EnalbeApplyOtherMfp = True
-                            Else
-                                AdminPasswordDialog.EnalbeApplyOtherMfp = False
-                            End If
-                            If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
-                                ' Cancel stops the whole loop. Devices handled earlier stay marked
-                                ' with their new credentials, while this device and later ones
-                                ' stay unmarked.
-                                Exit For
-                            Else
-                                device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
-                                device.AdminInfo.SavePassword = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.SavePassword
-                                device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                                device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-
-                                ' Once true, no further dialog is shown and every later matching
-                                ' device receives this password and SavePassword flag.
-                                changePasswd = AdminPasswordDialog.ApplyOther
-
-                                If changePasswd = True Then
-                                    ' Only the admin password and SavePassword are carried to the
-                                    ' other devices here. The API user name and password are not.
-                                    changePasswdValue = device.AdminInfo.SavePassword
-                                    passwd = device.AdminInfo.Password
+                                AdminPasswordDialog.TargetDeviceManagementInfo = device
+                                ' Decremented before this check, so with 3 prompts the option is
+                                ' enabled for the first two dialogs and disabled for the last.
+                                If nw2Offset > 0 Then
+                                    AdminPasswordDialog.EnalbeApplyOtherMfp = True
+                                Else
+                                    AdminPasswordDialog.EnalbeApplyOtherMfp = False
                                 End If
-                            End If
+                                If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
+                                    ' Cancel stops the whole loop. Devices handled earlier stay marked
+                                    ' with their new credentials, while this device and later ones
+                                    ' stay unmarked.
+                                    Exit For
+                                Else
+                                    device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
+                                    device.AdminInfo.SavePassword = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                                    device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                    device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+
+                                    ' Once true, no further dialog is shown and every later matching
+                                    ' device receives this password and SavePassword flag.
+                                    changePasswd = AdminPasswordDialog.ApplyOther
+
+                                    If changePasswd = True Then
+                                        ' Only the admin password and SavePassword are carried to the
+                                        ' other devices here. The API user name and password are not.
+                                        changePasswdValue = device.AdminInfo.SavePassword
+                                        passwd = device.AdminInfo.Password
+                                    End If
+                                End If
                             End Using
                         Else
                             ' This also overwrites devices that already had a saved password, once
@@ -368,27 +368,27 @@ Public Class SelectDevice
 
                             '再入力する
                             Using AdminPasswordDialog As New FAdminPassword
-                            AdminPasswordDialog.TargetDeviceManagementInfo = device
-                            If nw2Offset > 0 Then
-                                AdminPasswordDialog.EnalbeApplyOtherMfp = True
-                            Else
-                                AdminPasswordDialog.EnalbeApplyOtherMfp = False
-                            End If
-                            If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
-                                Exit For
-                            Else
-                                device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
-                                device.AdminInfo.SavePassword = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.SavePassword
-                                device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                                device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-
-                                changePasswd = AdminPasswordDialog.ApplyOther
-
-                                If changePasswd = True Then
-                                    changePasswdValue = device.AdminInfo.SavePassword
-                                    passwd = device.AdminInfo.Password
+                                AdminPasswordDialog.TargetDeviceManagementInfo = device
+                                If nw2Offset > 0 Then
+                                    AdminPasswordDialog.EnalbeApplyOtherMfp = True
+                                Else
+                                    AdminPasswordDialog.EnalbeApplyOtherMfp = False
                                 End If
-                            End If
+                                If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
+                                    Exit For
+                                Else
+                                    device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
+                                    device.AdminInfo.SavePassword = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                                    device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                    device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+
+                                    changePasswd = AdminPasswordDialog.ApplyOther
+
+                                    If changePasswd = True Then
+                                        changePasswdValue = device.AdminInfo.SavePassword
+                                        passwd = device.AdminInfo.Password
+                                    End If
+                                End If
                             End Using
                         Else
                             If changePasswd = True Then
@@ -407,27 +407,27 @@ Public Class SelectDevice
 
                             '再入力する
                             Using AdminPasswordDialog As New FAdminPassword
-                            AdminPasswordDialog.TargetDeviceManagementInfo = device
-                            If nw2Offset > 0 Then
-                                AdminPasswordDialog.EnalbeApplyOtherMfp = True
-                            Else
-                                AdminPasswordDialog.EnalbeApplyOtherMfp = False
-                            End If
-                            If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
-                                Exit For
-                            Else
-                                device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
-                                device.AdminInfo.SavePassword = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.SavePassword
-                                device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                                device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-
-                                changePasswd = AdminPasswordDialog.ApplyOther
-
-                                If changePasswd = True Then
-                                    changePasswdValue = device.AdminInfo.SavePassword
-                                    passwd = device.AdminInfo.Password
+                                AdminPasswordDialog.TargetDeviceManagementInfo = device
+                                If nw2Offset > 0 Then
+                                    AdminPasswordDialog.EnalbeApplyOtherMfp = True
+                                Else
+                                    AdminPasswordDialog.EnalbeApplyOtherMfp = False
                                 End If
-                            End If
+                                If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
+                                    Exit For
+                                Else
+                                    device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
+                                    device.AdminInfo.SavePassword = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.SavePassword
+                                    device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                    device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+
+                                    changePasswd = AdminPasswordDialog.ApplyOther
+
+                                    If changePasswd = True Then
+                                        changePasswdValue = device.AdminInfo.SavePassword
+                                        passwd = device.AdminInfo.Password
+                                    End If
+                                End If
                             End Using
                         Else
                             If changePasswd = True Then
@@ -858,31 +858,31 @@ Public Class SelectDevice
                         nw2Offset = nw2Offset - 1
                         '再入力する
                         Using AdminPasswordDialog As New FAdminPassword
-                        'ヘルプへの処理
-                        AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
-                        AdminPasswordDialog.TargetDeviceManagementInfo = device
-                        If nw2Offset > 0 Then
-                            AdminPasswordDialog.EnalbeApplyOtherMfp = True
-                        Else
-                            AdminPasswordDialog.EnalbeApplyOtherMfp = False
-                        End If
-                        If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
-                            ' Cancel ends the loop. Devices already updated keep their new
-                            ' credentials.
-                            Exit For
-                        Else
-                            device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
-                            device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                            device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-                            changePasswd = AdminPasswordDialog.ApplyOther
-                            If changePasswd = True Then
-                                ' passwd only holds the shared admin password and API credentials.
-                                ' SavePassword is neither copied nor changed in this handler.
-                                passwd.AdminInfo.Password = device.AdminInfo.Password
-                                passwd.OpenApiInfo.OpenApiUserName = device.OpenApiInfo.OpenApiUserName
-                                passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
+                            'ヘルプへの処理
+                            AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
+                            AdminPasswordDialog.TargetDeviceManagementInfo = device
+                            If nw2Offset > 0 Then
+                                AdminPasswordDialog.EnalbeApplyOtherMfp = True
+                            Else
+                                AdminPasswordDialog.EnalbeApplyOtherMfp = False
                             End If
-                        End If
+                            If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
+                                ' Cancel ends the loop. Devices already updated keep their new
+                                ' credentials.
+                                Exit For
+                            Else
+                                device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
+                                device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                                changePasswd = AdminPasswordDialog.ApplyOther
+                                If changePasswd = True Then
+                                    ' passwd only holds the shared admin password and API credentials.
+                                    ' SavePassword is neither copied nor changed in this handler.
+                                    passwd.AdminInfo.Password = device.AdminInfo.Password
+                                    passwd.OpenApiInfo.OpenApiUserName = device.OpenApiInfo.OpenApiUserName
+                                    passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
+                                End If
+                            End If
                         End Using
                     Else
                         '全てを変更った
@@ -901,27 +901,27 @@ Public Class SelectDevice
                         nw2Offset = nw2Offset - 1
                         '再入力する
                         Using AdminPasswordDialog As New FAdminPassword
-                        'ヘルプへの処理
-                        AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
-                        AdminPasswordDialog.TargetDeviceManagementInfo = device
-                        If nw2Offset > 0 Then
-                            AdminPasswordDialog.EnalbeApplyOtherMfp = True
-                        Else
-                            AdminPasswordDialog.EnalbeApplyOtherMfp = False
-                        End If
-                        If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
-                            Exit For
-                        Else
-                            device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
-                            device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                            device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-                            changePasswd = AdminPasswordDialog.ApplyOther
-                            If changePasswd = True Then
-                                passwd.AdminInfo.Password = device.AdminInfo.Password
-                                passwd.OpenApiInfo.OpenApiUserName = device.OpenApiInfo.OpenApiUserName
-                                passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
+                            'ヘルプへの処理
+                            AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
+                            AdminPasswordDialog.TargetDeviceManagementInfo = device
+                            If nw2Offset > 0 Then
+                                AdminPasswordDialog.EnalbeApplyOtherMfp = True
+                            Else
+                                AdminPasswordDialog.EnalbeApplyOtherMfp = False
                             End If
-                        End If
+                            If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
+                                Exit For
+                            Else
+                                device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
+                                device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                                changePasswd = AdminPasswordDialog.ApplyOther
+                                If changePasswd = True Then
+                                    passwd.AdminInfo.Password = device.AdminInfo.Password
+                                    passwd.OpenApiInfo.OpenApiUserName = device.OpenApiInfo.OpenApiUserName
+                                    passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
+                                End If
+                            End If
                         End Using
                     Else
                         '全てを変更った
@@ -939,27 +939,27 @@ Public Class SelectDevice
                         nw2Offset = nw2Offset - 1
                         '再入力する
                         Using AdminPasswordDialog As New FAdminPassword
-                        'ヘルプへの処理
-                        AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
-                        AdminPasswordDialog.TargetDeviceManagementInfo = device
-                        If nw2Offset > 0 Then
-                            AdminPasswordDialog.EnalbeApplyOtherMfp = True
-                        Else
-                            AdminPasswordDialog.EnalbeApplyOtherMfp = False
-                        End If
-                        If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
-                            Exit For
-                        Else
-                            device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
-                            device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
-                            device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
-                            changePasswd = AdminPasswordDialog.ApplyOther
-                            If changePasswd = True Then
-                                passwd.AdminInfo.Password = device.AdminInfo.Password
-                                passwd.OpenApiInfo.OpenApiUserName = device.OpenApiInfo.OpenApiUserName
-                                passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
+                            'ヘルプへの処理
+                            AdminPasswordDialog.HelpProvider1.HelpNamespace = m_HelpNamespace
+                            AdminPasswordDialog.TargetDeviceManagementInfo = device
+                            If nw2Offset > 0 Then
+                                AdminPasswordDialog.EnalbeApplyOtherMfp = True
+                            Else
+                                AdminPasswordDialog.EnalbeApplyOtherMfp = False
                             End If
-                        End If
+                            If (AdminPasswordDialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel) Then
+                                Exit For
+                            Else
+                                device.AdminInfo.Password = AdminPasswordDialog.TargetDeviceManagementInfo.AdminInfo.Password
+                                device.OpenApiInfo.OpenApiUserName = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiUserName
+                                device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
+                                changePasswd = AdminPasswordDialog.ApplyOther
+                                If changePasswd = True Then
+                                    passwd.AdminInfo.Password = device.AdminInfo.Password
+                                    passwd.OpenApiInfo.OpenApiUserName = device.OpenApiInfo.OpenApiUserName
+                                    passwd.OpenApiInfo.OpenApiPassword = device.OpenApiInfo.OpenApiPassword
+                                End If
+                            End If
                         End Using
                     Else
                         '全てを変更った
