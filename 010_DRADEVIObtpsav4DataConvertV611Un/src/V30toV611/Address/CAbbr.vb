@@ -56,9 +56,9 @@ Public Class CAbbr
         count = 0
 
         With destList
-            ' Work is done only when intStartIndex is below Count - 1. With the start at the last
-            ' index or beyond, nothing changes and 0 is returned.
-            If Not intStartIndex >= .Count - 1 Then
+            ' Work is done only when intStartIndex is below Count. With the start beyond the last
+            ' index, nothing changes and 0 is returned.
+            If Not intStartIndex >= .Count Then
                 ' Collects, in ascending order, the positions from intStartIndex onward whose flag
                 ' is Delete or Update. These are the slots that get reused.
                 For intNum = intStartIndex To destList.Count - 1
@@ -81,12 +81,11 @@ Public Class CAbbr
                         Select Case original.EditFlag
                             Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '   暗号化avoBoxとUSBMemory機能を除く
-                                If IsEnableSendMode(original) Then
+                                If count < intCount AndAlso IsEnableSendMode(original) Then
                                     ' The slot object is overwritten in place, including its
                                     ' EditFlag, which then follows the source flag instead of
-                                    ' Delete or Update. The number of qualifying source entries
-                                    ' must not exceed intCount, or intIndex(count) runs past the
-                                    ' array.
+                                    ' Delete or Update. Qualifying source entries beyond
+                                    ' intCount are not moved, as no slot remains for them.
                                     ConvertItem(original, destList.Item(intIndex(count)))
                                     count = count + 1
                                 End If
