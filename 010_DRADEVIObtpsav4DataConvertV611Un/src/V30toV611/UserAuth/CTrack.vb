@@ -55,9 +55,9 @@ Namespace V30toV611.UserAuth
 
             With destList
 
-                ' Work is done only when intStartIndex is below the last index of destList;
+                ' Work is done only when intStartIndex is at or below the last index of destList;
                 ' otherwise nothing is converted and 0 is returned.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For intLoop = intStartIndex To (.Count - 1)
 
                         Select Case .Item(intLoop).EditFlag
@@ -89,6 +89,7 @@ Namespace V30toV611.UserAuth
                                     ' Pairing is by order alone: the n-th source item flagged
                                     ' None, Add or Update overwrites the n-th collected destList
                                     ' slot in place. Source items with other flags use no slot.
+                                    If intIndex >= intCount Then Exit For
                                     ConvertItem(source, .Item(intWork(intIndex)))
                                     intIndex = intIndex + 1
                             End Select
