@@ -40,9 +40,9 @@ Namespace V31toV611.Address
 			Dim intUpdateCount As Integer = 0
 			Dim intResult = 0
 			With destList
-				' The scan only runs when intStartIndex is below Count - 1. Otherwise no item is
+				' The scan only runs when intStartIndex is at most Count - 1. Otherwise no item is
 				' collected and the method returns 0.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						If .Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended OrElse .Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Then
 							' The index array grows by one element per match and stays Nothing
