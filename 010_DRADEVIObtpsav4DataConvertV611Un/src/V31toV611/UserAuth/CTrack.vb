@@ -34,9 +34,9 @@ Public Class CTrack
         Dim intDestIndex As Integer = 0
 
         With destList
-            ' Nothing is copied unless at least two destination entries remain from intStartIndex
+            ' Nothing is copied unless at least one destination entry remains from intStartIndex
             ' on; otherwise the result is 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
 
                 '変換先内でEditかNewとなっているインデックスを調べ、リストに入れる
                 For i = intStartIndex To .Count - 1
@@ -66,10 +66,10 @@ Public Class CTrack
                                  v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended,
                                  v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each non-deleted source item fills the next collected slot in
-                                ' order. The source must not hold more non-deleted items than
-                                ' there are collected slots. For example, with slots 3 and 5 and
-                                ' source flags New, Delete, Edit, the New item goes into item 3
+                                ' order, until the slots run out. For example, with slots 3 and 5
+                                ' and source flags New, Delete, Edit, the New item goes into item 3
                                 ' and the Edit item into item 5.
+                                If intDestIndex >= intEditOrNewIndexCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intEditOrNewIndexList(intDestIndex)))
                                 intDestIndex = intDestIndex + 1
                         End Select
