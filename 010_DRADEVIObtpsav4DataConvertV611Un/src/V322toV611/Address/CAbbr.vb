@@ -55,9 +55,9 @@ Public Class CAbbr
         Dim existCellNum As Integer = 0
         Dim destListIndex As Integer = 0
 
-        ' Nothing is done, and 0 is returned, unless intStartIndex is before the last index of
-        ' destList. With 4 entries, a start index of 3 or more skips everything.
-        If (intStartIndex < (destList.Count - 1)) Then
+        ' Nothing is done, and 0 is returned, unless intStartIndex is at or before the last index
+        ' of destList. With 4 entries, a start index of 4 or more skips everything.
+        If (intStartIndex <= (destList.Count - 1)) Then
             For index = intStartIndex To (destList.Count - 1)
                 Select Case destList.Item(index).EditFlag
                     Case V611Obj.Device.Common.CEnumDefine.EEditFlag.Appended, _
