@@ -32,9 +32,9 @@ Namespace V322toV611.UserAuth
 			Dim convertCount As Integer = 0
 
 			With destList
-				' Slots are searched only when intStartIndex is below Count - 1; otherwise 0 is
+				' Slots are searched only when intStartIndex is at most Count - 1; otherwise 0 is
 				' returned.
-				If (intStartIndex < .Count - 1) Then
+				If (intStartIndex <= .Count - 1) Then
 					For index = intStartIndex To .Count - 1
 						Select Case (.Item(index).EditFlag)
 							Case (DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted) 'Delete
@@ -66,6 +66,7 @@ Namespace V322toV611.UserAuth
 							End Select
 							' The slot object is filled in place, so the return value is not
 							' needed.
+							If convertCount >= targetCount Then Exit For
 							ConvertItem(itemSource, .Item(targetindex(convertCount)), IsMonochrome)
 							convertCount += 1
 						Next
