@@ -52,9 +52,9 @@ Namespace V32toV611.Address
             intCount = 0
             intIndex = 0
             Dim intMoveCount As Integer = 0
-            ' Runs only when intStartIndex is before the last destination entry. Otherwise nothing
+            ' Runs only when intStartIndex is within the destination list. Otherwise nothing
             ' is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intCount = intStartIndex To destList.Count - 1
                     Select Case destList.Item(intCount).EditFlag
                         Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -68,12 +68,12 @@ Namespace V32toV611.Address
                 If intIndex > 0 Then
                     ' Pairing is by position. The n-th source entry flagged Add, Modify or Delete
                     ' with a non-fax send mode overwrites slot array(n). array has only intIndex
-                    ' entries, so such source entries must not outnumber the collected slots.
+                    ' entries, so such source entries beyond the collected slots are skipped.
                     For Each p As DataObjectV32.Device.Address.CAbbr In sourceList
                         Select Case p.EditFlag
                             Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'バージョンによって、選択不可なボタンはインポートデータに含めない。
-                                If IsEnableSendMode(p) Then
+                                If IsEnableSendMode(p) AndAlso intMoveCount < intIndex Then
                                     'バージョン4には編集モードは一つしかない。バージョン3の場合、各モードを行う
                                     ConvertItem(p, destList.Item(array(intMoveCount)))
                                     intMoveCount += 1
