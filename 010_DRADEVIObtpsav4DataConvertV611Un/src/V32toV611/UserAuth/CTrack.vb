@@ -35,9 +35,9 @@ Namespace V32toV611.UserAuth
             Dim intCount As Integer = 0
             Dim intMoveCount As Integer = 0
 
-            ' Nothing is moved unless intStartIndex is below destList.Count - 1. For example, with
-            ' 5 records the start must be 3 or less; otherwise the function returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved unless intStartIndex is at or below destList.Count - 1. For example,
+            ' with 5 records the start must be 4 or less; otherwise the function returns 0.
+            If intStartIndex <= destList.Count - 1 Then
 
                 For i = intStartIndex To destList.Count - 1
                     ' Only records already flagged Add or Modify are collected as targets, in list
@@ -69,6 +69,7 @@ Namespace V32toV611.UserAuth
 
                                 ConvertItem(sourceItem, destList.Item(index(intMoveCount)))
                                 intMoveCount = intMoveCount + 1
+                                If intMoveCount >= intCount Then Exit For
 
                             Case Else
                         End Select
