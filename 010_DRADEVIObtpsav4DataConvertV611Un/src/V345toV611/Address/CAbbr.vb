@@ -49,9 +49,9 @@ Public Class CAbbr
         Dim intPoint As Integer() = Nothing
         Dim intCopyCount As Integer = 0
 
-        ' Nothing is scanned when intStartIndex is at or beyond Count - 1, so 0 is returned. This
-        ' includes a one-entry destList.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is scanned when intStartIndex is beyond Count - 1, so 0 is returned. This
+        ' includes an empty destList.
+        If intStartIndex <= destList.Count - 1 Then
             'コピー先データと対象データがいれば
 
 
@@ -79,7 +79,7 @@ Public Class CAbbr
                         DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
                         DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変更されているならば
-                            If IsEnableSendMode(srcData) = True Then
+                            If IsEnableSendMode(srcData) = True AndAlso intCopyCount < intChCount Then
                                 'コピー
                                 CAbbr.ConvertItem(srcData, destList(intPoint(intCopyCount)))
                                 ' This is counted only after a copy, so a source skipped for its
