@@ -93,7 +93,7 @@ Namespace V34toV611.Address
                                             , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended _
                                             , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 上の三つのパターンについては更新されない
-                                If CAbbr.IsEnableSendMode(objSrc) Then
+                                If CAbbr.IsEnableSendMode(objSrc) AndAlso k < intEditCount Then
                                     ' ConvertItem writes into the existing dest object, so the
                                     ' entry keeps its position in destList. Its EditFlag is
                                     ' replaced by the value mapped from the source flag.
