@@ -53,7 +53,7 @@ Namespace V401toV611.Address
             Dim intMoveLineCount As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     ' Only destination entries flagged Add or Modify from intStartIndex onward
                     ' become target slots. Their indices are recorded in ascending order.
