@@ -155,6 +155,8 @@ Public Class CAuthSetting
 							.EnablePrint2 = "All"
 						ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
 							.EnablePrint2 = "BlackOnly"
+						Else
+							.EnablePrint2 = "Off"
 						End If
 					Else
 						.EnablePrint2 = "Off"
@@ -167,6 +169,8 @@ Public Class CAuthSetting
 							.EnablePrintSend2 = "All"
 						ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
 							.EnablePrintSend2 = "BlackOnly"
+						Else
+							.EnablePrintSend2 = "Off"
 						End If
 					Else
 						.EnablePrintSend2 = "Off"
@@ -191,6 +195,8 @@ Public Class CAuthSetting
 							.EnableCopy2 = "All"
 						ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
 							.EnableCopy2 = "BlackOnly"
+						Else
+							.EnableCopy2 = "Off"
 						End If
 					Else
 						.EnableCopy2 = "Off"
