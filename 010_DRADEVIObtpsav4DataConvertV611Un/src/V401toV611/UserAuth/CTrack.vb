@@ -40,9 +40,9 @@ Public Class CTrack
         iisize = 0
         Dim iTmpIndex As Integer = 0
         With destList
-        ' Nothing is filled unless intStartIndex is below the last index of destList. Otherwise
+        ' Nothing is filled unless intStartIndex is at or below the last index of destList. Otherwise
         ' the function returns 0 and destList is unchanged.
-        If intStartIndex < (.Count - 1) Then
+        If intStartIndex <= (.Count - 1) Then
             For ii = intStartIndex To .Count - 1
                 ' Only existing Modified or NoChange records can be overwritten. Records with any
                 ' other flag are skipped and keep their position.
@@ -60,9 +60,9 @@ Public Class CTrack
                 Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
                      DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                      DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
-                        ' Each qualifying source item takes the next collected slot in order. If
-                        ' more source items qualify than slots were found, iArrayIndex is read
-                        ' past its end and the call throws.
+                        ' Each qualifying source item takes the next collected slot in order,
+                        ' until the slots run out.
+                        If iTmpIndex >= iisize Then Exit For
                         ConvertItem(source, destList(iArrayIndex(iTmpIndex)))
                         iTmpIndex = iTmpIndex + 1
                     Case Else
