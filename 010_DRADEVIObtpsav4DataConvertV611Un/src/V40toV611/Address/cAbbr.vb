@@ -45,9 +45,9 @@ Namespace V40toV611.Address
 
             'アドレス帳が存在していればデータ移管
             With destList
-                ' The scan runs only when intStartIndex is below .Count - 1. With 5 slots, start
-                ' indexes 0 to 3 qualify, and 4 or higher returns 0 with destList untouched.
-                If intStartIndex < .Count - 1 Then
+                ' The scan runs only when intStartIndex is below .Count. With 5 slots, start
+                ' indexes 0 to 4 qualify, and 5 or higher returns 0 with destList untouched.
+                If intStartIndex < .Count Then
                     ' Delete, Modifyのインデックス番号を格納
                     For i = intStartIndex To .Count - 1
                         ' Only slots flagged delete or modify are reused. Their indexes are
@@ -64,8 +64,9 @@ Namespace V40toV611.Address
                     ' Delete, Modifyの項目を移管する
                     If intCurrentIndex > 0 Then
                         ' Each eligible source entry overwrites the next collected slot, in source
-                        ' order. Source entries flagged delete or modify take no slot, and neither
-                        ' do those that IsEnableSendMode rejects.
+                        ' order, until the collected slots run out. Source entries flagged delete
+                        ' or modify take no slot, and neither do those that IsEnableSendMode
+                        ' rejects.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered,
@@ -76,6 +77,7 @@ Namespace V40toV611.Address
                                         ' ConvertItem does not write keeps its old value. The
                                         ' slot's delete or modify flag is replaced by the source
                                         ' entry's mapped EditFlag.
+                                        If indexLen >= intCurrentIndex Then Exit For
                                         ConvertItem(item, .Item(indexList(indexLen)))
                                         indexLen += 1
                                     End If
