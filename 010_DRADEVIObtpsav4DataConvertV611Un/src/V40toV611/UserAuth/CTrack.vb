@@ -41,9 +41,9 @@ Public Class CTrack
 		Dim lngProcCount As Integer = 0
 		Dim idx As Integer = 0
 		With destList
-			' Work happens only when intStartIndex is below the last index of destList. Otherwise
+			' Work happens only when intStartIndex is at or below the last index of destList. Otherwise
 			' nothing is written and 0 is returned.
-			If intStartIndex < (.Count - 1) Then
+			If intStartIndex <= (.Count - 1) Then
 				For i = intStartIndex To (.Count - 1)
 					Select Case .Item(i).EditFlag
 						' Only slots marked Modify or Delete in destList can be reused. Their
@@ -66,6 +66,7 @@ Public Class CTrack
 							' example, with slots {2, 5} the first such item overwrites
 							' destList(2) and the second overwrites destList(5).
 							Case SASDO.Common.CEnumDefine.EEditFlag.Appended, SASDO.Common.CEnumDefine.EEditFlag.Registered, SASDO.Common.CEnumDefine.EEditFlag.Deleted
+								If idx >= lngProcCount Then Exit For
 								ConvertItem(item, .Item(index(idx)))
 								idx = idx + 1
 						End Select
