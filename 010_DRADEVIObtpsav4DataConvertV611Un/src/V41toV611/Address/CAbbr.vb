@@ -33,9 +33,9 @@ Public Class CAbbr
         Dim indexList() As Integer = Nothing
         Dim listCount As Integer = 0
         Dim setCount As Integer = 0
-        ' Returns 0 without scanning when intStartIndex is at or past the last index. For example,
-        ' with 10 entries a start index of 9 already returns 0.
-        If intStartIndex >= (destList.Count - 1) Then
+        ' Returns 0 without scanning when intStartIndex is past the last index. For example,
+        ' with 10 entries a start index of 10 returns 0.
+        If intStartIndex > (destList.Count - 1) Then
             Return setCount
         End If
 
