@@ -33,9 +33,9 @@ Public Class CTrack
         j = 0
         Dim k As Integer = 0
         With destList
-            ' The scan runs only when intStartIndex is below the last index. With Count 5, a start
-            ' of 3 checks items 3 and 4, while a start of 4 does nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' The scan runs only when intStartIndex is within the list. With Count 5, a start
+            ' of 3 checks items 3 and 4, while a start of 4 checks item 4 only.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -74,6 +74,7 @@ Public Class CTrack
                         ' The entry is changed through its reference, so the return value is not
                         ' needed. Its track setting is replaced with a new object rather than
                         ' merged.
+                        If k >= j Then Exit For
                         ConvertItem(item, .Item(diffItem(k)))
                         k += 1
                     Next
