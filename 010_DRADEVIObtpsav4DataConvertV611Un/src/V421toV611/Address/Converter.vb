@@ -84,7 +84,7 @@ Namespace V421toV611.Address
 
                                 ' Entries with a sending mode the newer device cannot use also use
                                 ' up no slot.
-                                If True = IsEnableSendMode(itemsource) Then
+                                If j < cnt AndAlso True = IsEnableSendMode(itemsource) Then
                                     ' The j-th qualifying source entry overwrites the slot at
                                     ' intReference(j). Example: start 2 with flags Add, None,
                                     ' Update, Add at positions 2 to 5 gives slots 2, 4 and 5, so
