@@ -46,9 +46,9 @@ Namespace V421toV611.UserAuth
             'Track.
             Dim source As DataObjectV421.Device.UserAuth.CTrackInfo
             With destList
-                ' The list is only rebuilt when at least two slots exist from intStartIndex to the
+                ' The list is only rebuilt when at least one slot exists from intStartIndex to the
                 ' end of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'index 리스트 생성.
                     For index = intStartIndex To .Count - 1
                         ' Only destination items flagged Add or Modified become target slots.
@@ -81,6 +81,7 @@ Namespace V421toV611.UserAuth
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored here. The existing destination item
                                 ' is filled in place through the reference passed in.
+                                If idx >= intCnt Then Exit For
                                 ConvertItem(source, .Item(intTbl(idx)), IsMonochrome)
                                 idx += 1
                             End Select
