@@ -62,7 +62,7 @@ Namespace V422toV611.Address
             Dim soAbbr As DataObjectV422.Device.Address.CAbbr
             With destList
                 '---executed items search start
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
