@@ -37,9 +37,9 @@ Public Class CTrack
         Dim intMove() As Integer = Nothing
 
         With destList
-            ' Nothing happens unless the start index is before the last item. With 5 items, a
-            ' start of 4 or more returns 0 and leaves the list untouched.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing happens unless the start index is within the list. With 5 items, a
+            ' start of 5 or more returns 0 and leaves the list untouched.
+            If intStartIndex < .Count Then
 
                 ' Collects the indices of items flagged Modify or Add, in ascending order. Items
                 ' flagged Normal in the list are never chosen as slots.
@@ -66,6 +66,7 @@ Public Class CTrack
                                     DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                                If y >= destCount Then Exit For
                                 Call ConvertItem(sourceData, .Item(intMove(y)), IsMonochrome)
                                 y = y + 1
 
