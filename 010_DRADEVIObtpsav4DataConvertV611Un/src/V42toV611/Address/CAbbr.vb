@@ -58,9 +58,9 @@ Namespace V42toV611.Address
             Dim intChangeCount As Integer = 0
 
             With destList
-                ' Nothing is mapped unless intStartIndex is below .Count - 1. Otherwise destList
+                ' Nothing is mapped unless intStartIndex is below .Count. Otherwise destList
                 ' is left as it is and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects, in ascending order, the indexes of slots flagged DELETE or MODIFY
                     ' at or after intStartIndex. For example, slots 2 to 6 with those flags at 3
                     ' and 5 give the map {3, 5}.
