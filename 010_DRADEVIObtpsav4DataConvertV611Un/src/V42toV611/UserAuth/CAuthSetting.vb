@@ -183,6 +183,8 @@ Namespace V42toV611.UserAuth
                 .EnablePrint2 = "All"
               ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                 .EnablePrint2 = "BlackOnly"
+              Else
+                .EnablePrint2 = "Off"
               End If
             Else
               ' "Off" whenever the function itself is disabled, whatever the colour flags say.
@@ -194,6 +196,8 @@ Namespace V42toV611.UserAuth
                 .EnablePrintSend2 = "All"
               ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                 .EnablePrintSend2 = "BlackOnly"
+              Else
+                .EnablePrintSend2 = "Off"
               End If
             Else
               .EnablePrintSend2 = "Off"
@@ -216,6 +220,8 @@ Namespace V42toV611.UserAuth
                 .EnableCopy2 = "All"
               ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                 .EnableCopy2 = "BlackOnly"
+              Else
+                .EnableCopy2 = "Off"
               End If
             Else
               .EnableCopy2 = "Off"
