@@ -34,8 +34,8 @@ Public Class CAbbr
         intModifiedIndexNum = 0
         intMovedNum = 0
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is scanned and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' When intStartIndex is not below Count, nothing is scanned and 0 is returned.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ' Collects the indexes of Added or Modified entries. Only these slots can
                     ' receive source entries.
@@ -50,14 +50,13 @@ Public Class CAbbr
                 If intModifiedIndexNum > 0 Then
                     ' Pairing is by position: the n-th qualifying source fills the n-th collected
                     ' slot, and Deleted sources take a slot too. If more sources qualify than
-                    ' slots were collected, intDestArry is indexed past its end and an
-                    ' IndexOutOfRangeException is thrown.
+                    ' slots were collected, the sources beyond the last slot are skipped.
                     For Each source As DataObjectV50.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intMovedNum < intModifiedIndexNum Then
                                     ' The slot is not Nothing, so ConvertItem fills the existing
                                     ' entry in place. This also replaces its EditFlag with the
                                     ' source's mapped flag.
