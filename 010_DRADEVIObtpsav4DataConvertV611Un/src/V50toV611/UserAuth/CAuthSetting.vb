@@ -146,6 +146,8 @@ Public Class CAuthSetting
                             .EnablePrint2 = "All"
                         ElseIf (source.PublicUserSetting.BwPrint.IsPrint = True) Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -157,6 +159,8 @@ Public Class CAuthSetting
                             .EnablePrintSend2 = "All"
                         ElseIf (source.PublicUserSetting.BwPrint.IsPrint = True) Then
                             .EnablePrintSend2 = "BlackOnly"
+                        Else
+                            .EnablePrintSend2 = "Off"
                         End If
                     Else
                         .EnablePrintSend2 = "Off"
@@ -179,6 +183,8 @@ Public Class CAuthSetting
                             .EnableCopy2 = "All"
                         ElseIf (source.PublicUserSetting.BwPrint.IsPrint = True) Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
