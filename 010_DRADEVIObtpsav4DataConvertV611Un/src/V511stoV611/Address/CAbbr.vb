@@ -50,9 +50,9 @@ Namespace V511stoV611.Address
 
             With destList
 
-                ' The conversion runs only when intStartIndex is below Count - 1. Otherwise
+                ' The conversion runs only when intStartIndex is at most Count - 1. Otherwise
                 ' nothing is changed and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For i = intStartIndex To .Count - 1
 
