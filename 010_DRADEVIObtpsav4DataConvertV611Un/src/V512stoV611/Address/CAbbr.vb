@@ -62,7 +62,7 @@ Namespace V512stoV611.Address
 
 			' 変換先リストでクリア状態のものを把握する （状態が0と3は無視する）
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						' Records the index of each free slot. For example, with a start of 2 and
 						' eDel flags at 3 and 5, iArray becomes {3, 5}.
@@ -87,7 +87,7 @@ Namespace V512stoV611.Address
 								DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
 
-									If CAbbr.IsEnableSendMode(item) Then
+									If intCnt < intLun AndAlso CAbbr.IsEnableSendMode(item) Then
 
 										' The slot already holds an object, so ConvertItem fills
 										' that object instead of creating a new one.
