@@ -42,7 +42,7 @@ Namespace V515stoV611.Address
 			Dim item As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Address.CAbbr
 			With destList
 				'開始インデッククスが最後まで行っていたら、初期化する項目がない為、処理していたら省く。
-				If (intStartIndex < .Count - 1) Then
+				If (intStartIndex <= .Count - 1) Then
 					'初期化する項目を洗い出し
 					For i = intStartIndex To .Count - 1
 						' Only new or moved entries are reused as targets. Every other flag is
@@ -69,7 +69,7 @@ Namespace V515stoV611.Address
 							Select Case item.EditFlag
 								'リセットフラグが立っている場合、初期化する。
 								Case DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
-									If (IsEnableSendMode(item)) Then
+									If (IsEnableSendMode(item)) AndAlso intCount < intWorkSource Then
 										' dest is not Nothing here, so ConvertItem overwrites the
 										' existing entry in place instead of creating one.
 										' intCount advances only when a slot is used.
