@@ -45,9 +45,9 @@ Namespace V51toV611.Address
             Dim intInsertIndex As Integer = 0
 
             With destList
-                ' Nothing is written and 0 is returned unless at least two items lie at or after
+                ' Nothing is written and 0 is returned unless at least one item lies at or after
                 ' intStartIndex.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intCurrentIndex = intStartIndex To .Count - 1
                         '追加されたアイテムか、今回の送信で出力されたアイテムが対象
                         Select Case .Item(intCurrentIndex).EditFlag
