@@ -51,9 +51,9 @@ Namespace V521toV611.Address
             Dim destIndex As Integer = 0
 
             With destList
-                ' The scan runs only when intStartIndex is below Count - 1. Otherwise nothing is
+                ' The scan runs only when intStartIndex is below Count. Otherwise nothing is
                 ' moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intIndex As Integer = intStartIndex To .Count - 1
                         ' Only slots flagged Modify or AddMod become targets, collected in
                         ' ascending order starting at intStartIndex.
