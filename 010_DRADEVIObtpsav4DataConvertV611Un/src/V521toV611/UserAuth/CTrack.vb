@@ -37,9 +37,9 @@ Namespace V521toV611.UserAuth
 
             '1.Check Array Items
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index. For example, with
-                ' 5 items a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at or below the last index. For example,
+                ' with 5 items a start of 5 returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -64,8 +64,7 @@ Namespace V521toV611.UserAuth
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    ' There must be no more qualifying source items than collected
-                                    ' slots, or the lookup in arrInt throws.
+                                    If intcount >= intmovecount Then Exit For
                                     ConvertItem(objressource, .Item(arrInt(intcount)), IsMonochrome)
                                     intcount += 1
                                     Exit Select
