@@ -52,7 +52,7 @@ Namespace V52toV611.Address
             Dim item As DataObjectV52.Device.Address.CAbbr
             With destList
                 ''再配置対象データが存在する
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
 
                     ' Collects, in ascending order, the positions at or after intStartIndex whose
                     ' flag is Add or Modify. Only these slots are overwritten. All other entries
@@ -94,12 +94,12 @@ Namespace V52toV611.Address
 
                     End If  ' If (ix_trg > 0) Then
 
-                End If  ' If (intStartIndex < .Count - 1) Then
+                End If  ' If (intStartIndex <= .Count - 1) Then
 
             End With ' destList
 
             ' Returns the number of slots overwritten. It is 0 when no Add or Modify slot was
-            ' found, or when intStartIndex is not below Count - 1.
+            ' found, or when intStartIndex is past the last index.
             Return copyCount
         End Function
 
