@@ -54,9 +54,9 @@ Public Class CUser
 
         Dim srcItem As DataObjectV52.Device.UserAuth.CUserInfo
         With destList
-            ' Nothing is converted and 0 is returned unless the start index lies before the last
-            ' item. A start index equal to Count - 1 also skips the scan.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted and 0 is returned unless the start index lies within the
+            ' destination list.
+            If intStartIndex < .Count Then
                 ' Collects, in order, the indices of destination items flagged Delete or Update,
                 ' which are the slots to be overwritten. For example, flags Update, other, Delete
                 ' at indices 2, 3, 4 give EditTarget = {2, 4}.
@@ -75,11 +75,11 @@ Public Class CUser
                 If intTarget > 0 Then
                     ' Source items flagged Status, Pause or Cancel are paired with the collected
                     ' slots by position. The first goes into EditTarget(0) and the second into
-                    ' EditTarget(1). Their number must not exceed intTarget, since EditTarget has
-                    ' no more entries.
+                    ' EditTarget(1). Once the intTarget slots are used up, the move stops.
                     For Each srcItem In sourceList
                         Select Case srcItem.EditFlag
                             Case v52Enum.EEditFlag.Registered, v52Enum.EEditFlag.Registered, v52Enum.EEditFlag.Registered
+                                If intSuccessCount >= intTarget Then Exit For
                                 ConvertItem(srcItem, destList(EditTarget(intSuccessCount)), oAppOption, IsMonochrome)
                                 intSuccessCount += 1
                         End Select
