@@ -41,12 +41,12 @@ Namespace V53toV611.Address
             Dim intMoveIndex() As Integer = Nothing
             Dim intListIndex As Integer = 0
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below .Count - 1. A
-            ' start at the last slot or beyond skips both passes.
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is below .Count. A
+            ' start beyond the last slot skips both passes.
             With destList
 
                 '変換結果リストのMAXに達していない場合に
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
 
                     '初期利用設定開始インデックスから開始
                     For i = intStartIndex To .Count - 1
