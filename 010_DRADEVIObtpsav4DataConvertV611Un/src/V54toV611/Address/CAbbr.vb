@@ -84,7 +84,7 @@ Namespace V54toV611.Address
                             Case KmV54.Device.Common.CEnumDefine.EEditFlag.Modified, KmV54.Device.Common.CEnumDefine.EEditFlag.Modified, KmV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'アイテムの状態が上記の場合処理する
 
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intTargetCount < intMoveCount Then
                                     'アイテムの設定タイプを見て
                                     'ファイルに保存できないモードであれば
                                     '無視
