@@ -52,7 +52,7 @@ Public Class CAbbr
         ' 対象を検索
         Dim index As Integer = 0
         With destList
-            If (intStartIndex) < (.Count - 1) Then
+            If (intStartIndex) <= (.Count - 1) Then
                 ' Only entries from intStartIndex onward are scanned, so entries before it are
                 ' never overwritten.
                 For i = intStartIndex To (.Count - 1)
@@ -90,7 +90,7 @@ Public Class CAbbr
                         Select Case data.EditFlag
                             Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 送信モードが商創以降なのか？？
-                                If True = IsEnableSendMode(data) Then
+                                If True = IsEnableSendMode(data) AndAlso index < targetCount Then
                                     ' ConvertItem overwrites the existing entry in place,
                                     ' including its EditFlag, which becomes the source's flag.
                                     ConvertItem(data, destList.Item(targetList(index)))
