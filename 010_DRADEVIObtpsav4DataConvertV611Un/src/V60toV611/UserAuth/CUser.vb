@@ -45,9 +45,9 @@ Namespace V60toV611.UserAuth
             idx = 0
 
             With destList
-                ' Nothing is moved unless at least two entries remain from intStartIndex on. For
-                ' example, with Count 5 and intStartIndex 4 this returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is moved unless at least one entry remains from intStartIndex on. For
+                ' example, with Count 5 and intStartIndex 5 this returns 0.
+                If (intStartIndex <= (.Count - 1)) Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' Only entries flagged Add or Deleted can be reused as target slots. Their
                         ' indexes are collected in list order.
@@ -65,13 +65,13 @@ Namespace V60toV611.UserAuth
 
                     If tmpCount > 0 Then
                         ' Source entries flagged Add, Deleted or Modify use up the collected slots
-                        ' one by one, in order. There must be no more of them than slots, or
-                        ' tmpNo(idx) is read past its end.
+                        ' one by one, in order, until the slots run out.
                         For Each tmpSource In sourceList
                             Select Case tmpSource.EditFlag
                                 Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so its return value is not needed here.
+                                    If idx >= tmpCount Then Exit For
                                     ConvertItem(tmpSource, .Item(tmpNo(idx)), oAppOption, IsMonochrome)
                                     idx = idx + 1
                                 Case Else
