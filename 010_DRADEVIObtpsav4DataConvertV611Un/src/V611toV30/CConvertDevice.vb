@@ -33,9 +33,9 @@ Public Class CConvertDevice
                                          ByVal _AppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
         Dim DeviceData As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
 
-        ' Any exception is swallowed and the partly built DeviceData is returned, so sections
-        ' after the failing one stay at their defaults. For example, a Nothing _DeviceData yields
-        ' an empty Address and no converted Authentication.
+        ' Any exception is passed on to the caller, so a partly built DeviceData is never
+        ' returned. For example, a Nothing _DeviceData ends the conversion with an
+        ' exception.
         Try
             ' アドレス帳情報
             DeviceData.Address = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CAddress
@@ -79,7 +79,7 @@ Public Class CConvertDevice
 
             Return DeviceData
         Catch ex As Exception
-            Return DeviceData
+            Throw
         End Try
     End Function
 
