@@ -31,8 +31,8 @@ Namespace V611toV30.UserAuth
             Dim iIdxFix As Integer = 0
             Dim source As Device.UserAuth.CTrackInfo
             With destList
-                ' Nothing is moved unless at least two dest items lie at or after intStartIndex.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless at least one dest item lies at or after intStartIndex.
+                If intStartIndex < .Count Then
                     For iIdx = intStartIndex To .Count - 1
                         Select Case .Item(iIdx).EditFlag
                             Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -45,9 +45,7 @@ Namespace V611toV30.UserAuth
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' There must be at least as many collected slots as qualifying
-                                    ' sources. Otherwise EDITFLAG_MOVES(iIdxFix) goes out of
-                                    ' range.
+                                    If iIdxFix >= Num_MOVES Then Exit For
                                     CTrack.ConvertItem(source, .Item(EDITFLAG_MOVES(iIdxFix)))
                                     iIdxFix += 1
                             End Select
