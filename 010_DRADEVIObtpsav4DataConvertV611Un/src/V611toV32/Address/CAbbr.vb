@@ -52,9 +52,9 @@ Namespace V611toV32.Address
             ' UPDATE at positions 5 to 7 give slots 5 and 7, so the first two usable source
             ' entries land there and 2 is returned.
             With destList
-                ' When intStartIndex is at or beyond Count - 1, nothing is scanned and 0 is
+                ' When intStartIndex is at or beyond Count, nothing is scanned and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     '変更を取得
                     For Count = intStartIndex To .Count - 1
                         Select Case .Item(Count).EditFlag
