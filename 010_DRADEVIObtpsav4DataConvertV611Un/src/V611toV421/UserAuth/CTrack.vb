@@ -39,7 +39,7 @@ Namespace V611toV421.UserAuth
 
             With destList
                 '▽2010/08/18 SDCアプリでDeviceCounterで部数カウントを加算する処理がおかしいバグ対応 start of the block ------------------------------------------------------------------------------
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         '△2010/08/18 SDCアプリでDeviceCounterで部数カウントを加算する処理がおかしいバグ対応  end  of the block ------------------------------------------------------------------------------
 
@@ -63,6 +63,7 @@ Namespace V611toV421.UserAuth
                                     ' The n-th source item flagged NONE, NEW or UPDATE is written
                                     ' over the n-th destination item collected above, in list
                                     ' order. Source items with other flags take no slot.
+                                    If intCount >= intIndexCount Then Exit For
                                     ConvertItem(rtn, .Item(intIndex(intCount)))
                                     intCount = intCount + 1
 
