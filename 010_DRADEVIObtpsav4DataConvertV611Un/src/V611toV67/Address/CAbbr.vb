@@ -61,9 +61,9 @@ Namespace V611toV67.Address
 
 
             With destList
-                ' Returns 0 unless intStartIndex is below Count - 1. With 5 entries, only a start
-                ' of 0 to 3 goes on to the scan.
-                If intStartIndex >= .Count - 1 Then
+                ' Returns 0 unless intStartIndex is at most Count - 1. With 5 entries, only a start
+                ' of 0 to 4 goes on to the scan.
+                If intStartIndex > .Count - 1 Then
                     Return intCriteriaCount
                 End If
 
@@ -94,7 +94,7 @@ Namespace V611toV67.Address
                         ' takes the next slot in turn. The first such entry goes to
                         ' intIndexList(0), the second to intIndexList(1).
                         Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If IsEnableSendMode(source) Then
+                            If IsEnableSendMode(source) AndAlso intCriteriaCount < intAddCount Then
                                 ' ConvertItem overwrites the slot's fields and its EditFlag with
                                 ' the mapped source flag, and replaces its ReferLicence object.
                                 CAbbr.ConvertItem(source, .Item(intIndexList(intCriteriaCount)))
