@@ -42,9 +42,9 @@ Namespace V611toV67.UserAuth
             Dim intIndexOfdestArray As Integer = 0
             Dim intCopyCount As Integer = 0
             With destList
-                ' Work happens only when intStartIndex is below the last index, so with one item
-                ' or fewer from intStartIndex on, nothing is copied and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Work happens only when intStartIndex is at or below the last index, so with no
+                ' items from intStartIndex on, nothing is copied and 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -63,9 +63,7 @@ Namespace V611toV67.UserAuth
                         For Each source In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' The number of None, Reload or Delete sources must not exceed
-                                    ' the slots collected above; one more reads past intIndexArray
-                                    ' and throws IndexOutOfRangeException.
+                                    If intCopyCount >= intIndexOfdestArray Then Exit For
                                     CTrack.ConvertItem(source, .Item(intIndexArray(intCopyCount)), oAppOption, IsMonochrome)
                                     intCopyCount += 1
                                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
