@@ -32,10 +32,10 @@ Namespace V611toV67.UserAuth
             Dim ConvertCount As Integer = 0
 
             With destList
-                ' Nothing is moved unless at least two destination entries lie at or after
-                ' intStartIndex. With 5 entries, a start of 3 scans indices 3 and 4, while a start
-                ' of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless at least one destination entry lies at or after
+                ' intStartIndex. With 5 entries, a start of 4 scans index 4, while a start
+                ' of 5 returns 0.
+                If intStartIndex < .Count Then
 
                     ' Only entries flagged eDelete or eNone count as free slots to overwrite.
                     ' Entries with any other flag keep their data.
@@ -51,12 +51,13 @@ Namespace V611toV67.UserAuth
                     Next
                     If Count > 0 Then
                         ' Each source entry flagged eUnknown, eNew or eModify takes the next free
-                        ' slot in index order. There must be at least as many free slots as such
-                        ' entries. Entries with other flags are skipped and use no slot.
+                        ' slot in index order, until the free slots run out. Entries with other
+                        ' flags are skipped and use no slot.
                         For Each li As DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CUserInfo In sourceList
                             Select Case li.EditFlag
                                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     '変換処理に差は無い
+                                    If ConvertCount >= Count Then Exit For
                                     ConvertItem(li, .Item(dblTargetIndex(ConvertCount)), oAppOption)
                                     ConvertCount = ConvertCount + 1
                             End Select
