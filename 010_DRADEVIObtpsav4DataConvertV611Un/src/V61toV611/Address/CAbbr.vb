@@ -35,7 +35,7 @@ Namespace V61toV611.Address
             intCnt = 0
             intWork = 0
             With destList
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     For intWork = intStartIndex To .Count - 1
                         ' The empty Add and Update cases leave the Select and record the index.
                         ' Every other flag skips that entry.
@@ -64,6 +64,7 @@ Namespace V61toV611.Address
                                     If Not IsEnableSendMode(work) Then Continue For
                                     ' dest is not Nothing here, so ConvertItem overwrites the
                                     ' fields of the existing entry instead of creating one.
+                                    If intCnt <= intSourceIndex Then Exit For
                                     CAbbr.ConvertItem(work, .Item(intDestIndex(intSourceIndex)))
                                     intSourceIndex += 1
                             End Select
