@@ -95,9 +95,9 @@ Namespace V62toV611.Address
             '新しいリストの要素数をループカウンタにする
             With destList
 
-                ' Nothing is done unless intStartIndex is at least two below the end: with Count =
-                ' 5, a start of 3 scans indexes 3 and 4, while a start of 4 returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is done unless intStartIndex is within the list: with Count = 5, a start
+                ' of 4 scans index 4, while a start of 5 returns 0.
+                If (intStartIndex <= (.Count - 1)) Then
 
                     '指定行からリストの末尾に行くまでループ
                     For intIndex = intStartIndex To (.Count - 1)
