@@ -36,7 +36,7 @@ Namespace V63toV611.Address
 
             With destList
                 'Add した要素は insert ぽく登録
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'Add/None でfor をまわす
                     For i = intStartIndex To .Count - 1
                         ' Add and None have empty cases, so they drop through and are recorded as
