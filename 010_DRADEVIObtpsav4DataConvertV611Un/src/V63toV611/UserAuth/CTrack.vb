@@ -41,9 +41,9 @@ Namespace V63toV611.UserAuth
             Dim EditIndexList() As Integer = Nothing
             Dim EditRecCount As Integer = 0
             Dim PosIndex As Integer = 0
-            ' Returns 0 without touching destList when intStartIndex is at or past its last index,
-            ' so a start on the final slot moves nothing.
-            If intStartIndex < destList.Count - 1 Then
+            ' Returns 0 without touching destList when intStartIndex is past its last index,
+            ' so a start beyond the final slot moves nothing.
+            If intStartIndex < destList.Count Then
                 ' Collects, in list order, the indexes of dest items flagged Add or Replace. These
                 ' are the only slots that source items may be written into.
                 For EditIndex = intStartIndex To destList.Count - 1
@@ -72,10 +72,9 @@ Namespace V63toV611.UserAuth
                     For Each curItem In sourceList
                         Select Case curItem.EditFlag
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' Precondition: the number of eligible source items must not
-                                ' exceed EditRecCount, or EditIndexList(PosIndex) throws
-                                ' IndexOutOfRangeException. Items are updated in place, so
-                                ' destList itself is never replaced.
+                                ' Once the EditRecCount slots are used up, the move stops. Items
+                                ' are updated in place, so destList itself is never replaced.
+                                If PosIndex >= EditRecCount Then Exit For
                                 ConvertItem(curItem, destList(EditIndexList(PosIndex)), IsMonochrome)
                                 PosIndex += 1
                         End Select
