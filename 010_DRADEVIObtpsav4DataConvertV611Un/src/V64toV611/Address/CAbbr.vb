@@ -44,9 +44,9 @@ Namespace V64toV611.Address
 
             With destList
                 ' Nothing is collected or written, and 0 is returned, unless intStartIndex is
-                ' below the last index. For example, with Count 5, a start of 3 is processed but a
-                ' start of 4 is not.
-                If intStartIndex < .Count - 1 Then
+                ' at or below the last index. For example, with Count 5, a start of 4 is processed
+                ' but a start of 5 is not.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
