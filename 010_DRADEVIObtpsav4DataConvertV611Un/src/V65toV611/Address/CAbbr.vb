@@ -49,9 +49,9 @@ Namespace V65toV611.Address
             intDestCount = 0
             Dim intSourceIndex As Integer = 0
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1. For example, with
-                ' Count 5, start indexes 0 to 3 proceed and 4 returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is written unless intStartIndex is below Count. For example, with
+                ' Count 5, start indexes 0 to 4 proceed and 5 returns 0.
+                If (intStartIndex < .Count) Then
                     For intDestIndex = intStartIndex To (.Count - 1)
                         ' Slots with any other edit flag are passed over and never reused.
                         Select Case .Item(intDestIndex).EditFlag
