@@ -39,9 +39,9 @@ Namespace V66stoV611.Address
             Dim j As Integer = 0
 
             With destList
-                ' When intStartIndex is at or past the last index, nothing is moved and zero is
+                ' When intStartIndex is past the last index, nothing is moved and zero is
                 ' returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
 
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
