@@ -37,7 +37,7 @@ Public Class CAbbr
 
 		With destList
 			'上書き先数が上書き開始位置の結果で上書き先数;-1以下の場合
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				'上書き先数が上書き開始位置から上書き先コレクション数;-1分の新規or更新データのインデックスを取得し上書き領域を作成する
 				For i = intStartIndex To .Count - 1
 					'データの追加を行う
@@ -58,8 +58,8 @@ Public Class CAbbr
 				'データ数が0より大きい場合上書き処理を行う
 				If j > 0 Then
 					' Each source entry flagged new, updated or deleted, with a send mode that is
-					' not a job template, takes the next collected slot in order. Entries with any
-					' other flag use up no slot.
+					' not a job template, takes the next collected slot in order while any remain.
+					' Entries with any other flag use up no slot.
 					For Each item As DataObjectV66.Device.Address.CAbbr In sourceList
 						Select Case item.EditFlag
 							'新規と更新データは網羅、一部上書き処理を行う
@@ -67,7 +67,7 @@ Public Class CAbbr
 							   , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified _
 							   , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 								'送信モードが通常の場合のみコンバートを行う
-								If (IsEnableSendMode(item) = True) Then
+								If (IsEnableSendMode(item) = True) AndAlso intPos < j Then
 									' The slot object is filled in place. Members that ConvertItem
 									' does not assign keep their previous values, and the slot's
 									' EditFlag becomes the one mapped from the source entry.
