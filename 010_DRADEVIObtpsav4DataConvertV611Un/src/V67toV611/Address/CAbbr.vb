@@ -43,9 +43,9 @@ Namespace V67toV611.Address
             jj = 0
             Dim index As Integer = 0
 
-            ' Runs only when the start index is below the last slot, so a start index equal to the
+            ' Runs only when the start index is within the destination, so a start index past the
             ' last slot writes nothing and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' データ情報リストに書き込む
                 For ii = intStartIndex To destList.Count - 1
                     ' Slots flagged eDelete or eNone are treated as free. Their positions are
@@ -71,7 +71,7 @@ Namespace V67toV611.Address
                             Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If IsEnableSendMode(item) Then
+                                If index < jj AndAlso IsEnableSendMode(item) Then
                                     ' 書き込む
                                     ConvertItem(item, destList(arrNo(index)))
                                     index = index + 1
