@@ -23,9 +23,10 @@ Public Class CTransferByReflection
                 If prSource Is Nothing Then
                     Continue For
                 End If
-                ' Strings are written through Convert.ToString. Every other property recurses
-                ' into the target's existing instance rather than replacing it, so Nothing on
-                ' either side leaves the target untouched.
+                ' Strings are written through Convert.ToString, and value types (including enums)
+                ' are converted and written directly. Every other property recurses into the
+                ' target's existing instance rather than replacing it, so Nothing on either side
+                ' leaves the target untouched.
                 If pr.PropertyType.Name.Equals("String") Then
                     Dim name As String = Convert.ToString(prSource.GetValue(inSource, Nothing))
                     pr.SetValue(outTarget, name, Nothing)
@@ -35,6 +36,14 @@ Public Class CTransferByReflection
 
 
                     If sourceValue IsNot Nothing Then
+                        Dim valueType As Type = If(Nullable.GetUnderlyingType(pr.PropertyType), pr.PropertyType)
+                        If valueType.IsEnum Then
+                            pr.SetValue(outTarget, [Enum].ToObject(valueType, sourceValue), Nothing)
+                            Continue For
+                        ElseIf valueType.IsValueType Then
+                            pr.SetValue(outTarget, Convert.ChangeType(sourceValue, valueType), Nothing)
+                            Continue For
+                        End If
                         If targetValue Is Nothing Then
                             Continue For
                         End If
