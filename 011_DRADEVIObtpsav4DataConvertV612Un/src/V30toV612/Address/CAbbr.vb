@@ -42,9 +42,9 @@ Namespace V30toV612.Address
             Dim addCount As Integer = 0
 
             With destList
-                ' Runs only while intStartIndex is below the last index of destList; otherwise
+                ' Runs only while intStartIndex is at most the last index of destList; otherwise
                 ' nothing is overwritten and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Collects, in ascending order, the indexes of destination slots flagged
                         ' AddItem or DeleteItem from intStartIndex onward. These slots are the
