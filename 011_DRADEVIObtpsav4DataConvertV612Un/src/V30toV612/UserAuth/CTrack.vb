@@ -30,9 +30,9 @@ Namespace V30toV612.UserAuth
             Dim j As Integer = 0
 
             With destList
-                ' Nothing is copied unless at least two destination items lie at or after
-                ' intStartIndex, so a start index at the last item returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is copied unless at least one destination item lies at or after
+                ' intStartIndex.
+                If intStartIndex <= .Count - 1 Then
                     ' Collect, in order, the indexes of destination items flagged Add or Modify;
                     ' these are the only slots that receive converted data.
                     For i = intStartIndex To .Count - 1
@@ -48,6 +48,7 @@ Namespace V30toV612.UserAuth
                         ' The nth source item flagged Untouched, Add or Modify is written over the
                         ' nth collected slot; other source items are skipped and use no slot.
                         For Each sourceItem As DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
+                            If j >= intNumber Then Exit For
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Passing the existing item makes ConvertItem update it in
