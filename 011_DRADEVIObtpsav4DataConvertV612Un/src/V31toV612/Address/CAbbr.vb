@@ -32,7 +32,7 @@ Namespace V31toV612.Address
             Dim i As Integer, cnt As Integer = 0
             Dim index() As Integer = Nothing, indexCount As Integer = 0, indexCnt As Integer = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' The ADD and INIT cases are empty so that they fall through to recording
                         ' the item. Every other flag skips it.
@@ -55,7 +55,7 @@ Namespace V31toV612.Address
                             ' destination item.
                             Select Case item.EditFlag
                                 Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(item) Then
+                                    If indexCnt < indexCount AndAlso IsEnableSendMode(item) Then
                                         ' Items are filled in order. The first moved entry goes to
                                         ' the lowest matching item, the next to the following one,
                                         ' and so on. Example: items 3 and 5 match, so two moved
