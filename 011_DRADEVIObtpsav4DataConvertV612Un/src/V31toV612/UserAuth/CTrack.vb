@@ -43,7 +43,7 @@ Namespace V31toV612.UserAuth
 
 			With destList
 				'開始インデックス未満のArray数が総数より小さい時
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					'編集フラグ条件に当てはまるインデックスを控える
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
