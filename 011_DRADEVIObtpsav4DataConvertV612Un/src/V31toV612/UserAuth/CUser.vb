@@ -38,9 +38,9 @@ Namespace V31toV612.UserAuth
             Dim Index As Integer = 0
 
             With destList
-                ' When intStartIndex is not below Count - 1, no slot is searched, destList is left
+                ' When intStartIndex is not below Count, no slot is searched, destList is left
                 ' as it is and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     'リストの位置を取得
                     For i = intStartIndex To .Count - 1
                         ' Only entries flagged StateAdd or StateUpdate count as free slots. For
@@ -70,6 +70,7 @@ Namespace V31toV612.UserAuth
                                      SrcDevice.Common.CEnumDefine.EEditFlag.Registered
                                     ' The existing destination object is written in place, so the
                                     ' list keeps the same instances at the same positions.
+                                    If Index >= intLength Then Exit For
                                     ConvertItem(source, destList.Item(intArray(Index)), oAppOption)
                                     Index += 1
                             End Select
