@@ -48,7 +48,7 @@ Namespace V322toV612.Address
 
             With destList '編集分のみ差分をmerge
                 ' When this test fails, destList is left untouched and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case V612.Device.Common.CEnumDefine.EEditFlag.Modified, V612.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -72,7 +72,7 @@ Namespace V322toV612.Address
                                 ' target slot.
                                 Case V322.Device.Common.CEnumDefine.EEditFlag.Registered, V322.Device.Common.CEnumDefine.EEditFlag.Appended, V322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' アドレス帳の送信機能"ADBOX"はIIBへは送信しない。送信機能="ADBOX"のまま書き戻されると壊れた状態になる
-                                    If IsEnableSendMode(Abbr) Then
+                                    If IsEnableSendMode(Abbr) AndAlso j < count Then
                                         ' The target is not Nothing here, so ConvertItem updates
                                         ' the existing object rather than creating one.
                                         ' ReferLicence is replaced, and the other nested settings
