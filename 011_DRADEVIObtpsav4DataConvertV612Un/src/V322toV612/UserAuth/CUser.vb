@@ -60,6 +60,7 @@ Namespace V322toV612.UserAuth
                                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    If intProcessCount >= intMatchCount Then Exit For
                                     ConvertItem(iSource, .Item(iDestindex(intProcessCount)), oAppOption)
                                     intProcessCount += 1
                             End Select
