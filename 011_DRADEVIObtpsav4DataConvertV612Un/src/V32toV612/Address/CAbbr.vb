@@ -52,10 +52,10 @@ Namespace V32toV612.Address
             Dim intArr() As Integer = Nothing
             Dim intCnt As Integer = 0
             Dim intCntConverted As Integer = 0
-            ' Nothing is done and 0 is returned unless intStartIndex is below Count - 1. For
-            ' example, with Count 5, a start of 3 scans slots 3 and 4, while a start of 4 returns
-            ' 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done and 0 is returned unless intStartIndex is at most Count - 1. For
+            ' example, with Count 5, a start of 3 scans slots 3 and 4, while a start of 4 scans
+            ' slot 4 only.
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case (destList.Item(intIndex)).EditFlag
                         Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
@@ -75,9 +75,9 @@ Namespace V32toV612.Address
                             ' with any other flag is passed over and uses none.
                             Case V32Common.CEnumDefine.EEditFlag.Registered, V32Common.CEnumDefine.EEditFlag.Appended, V32Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(objSource) Then
-                                    ' Eligible source items must not outnumber the collected
-                                    ' slots. One more would index past the end of intArr and
-                                    ' throw.
+                                    ' Eligible source items beyond the collected slots are
+                                    ' not converted.
+                                    If intCntConverted >= intCnt Then Exit For
                                     ConvertItem(objSource, destList.Item(intArr(intCntConverted)))
                                     intCntConverted = intCntConverted + 1
                                 End If
