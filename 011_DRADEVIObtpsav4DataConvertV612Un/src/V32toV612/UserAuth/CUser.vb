@@ -36,7 +36,7 @@ Public Class CUser
 
 		With destList
 			' When this is false, nothing is converted and 0 is returned.
-			If intStartIndex < (.Count - 1) Then
+			If intStartIndex < .Count Then
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
 						Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
