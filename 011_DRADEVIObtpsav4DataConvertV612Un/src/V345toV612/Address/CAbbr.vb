@@ -51,9 +51,9 @@ Namespace V345toV612.Address
 			Dim intAlive As Integer = 0
 
 
-			' Nothing is copied unless intStartIndex is below destList.Count - 1. With five
-			' entries, for example, start 3 proceeds but start 4 returns 0.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is copied unless intStartIndex is below destList.Count. With five
+			' entries, for example, start 4 proceeds but start 5 returns 0.
+			If intStartIndex < destList.Count Then
 
 				'変換先データコレクションオブジェクトのインデックスを参照して、
 				'対象インデックスを調べる
@@ -85,7 +85,7 @@ Namespace V345toV612.Address
 							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
 								' Entries rejected by IsEnableSendMode take no slot and are not
 								' counted in j.
-								If IsEnableSendMode(item) Then
+								If IsEnableSendMode(item) AndAlso j < intAlive Then
 									ConvertItem(item, destList.Item(aryIndex(j)))
 									j += 1
 								End If
