@@ -29,7 +29,7 @@ Namespace V345toV612.UserAuth
 
 			'目的リストに変更があるインデックスを調べる
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					For l_intTargetidx = intStartIndex To .Count - 1
 						' Only destination entries flagged Add or Change from intStartIndex on
 						' become targets; all other entries are left as they are.
