@@ -45,7 +45,7 @@ Namespace V345toV612.UserAuth
 
             cnt = 0
             'コピー先のインデックスを作成する
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only destination entries at or after intStartIndex are candidates, so earlier
                 ' entries are never overwritten by this call.
                 For i = intStartIndex To destList.Count - 1
@@ -77,6 +77,7 @@ Namespace V345toV612.UserAuth
                             ' source with flag None, Add or Update is written into the n-th
                             ' destination with flag Update or Transfer. No key is compared, so
                             ' both lists must be in the same order.
+                            If sourceCnt >= cnt Then Exit For
                             Call ConvertItem(oItem, destList(destIndex(sourceCnt)), oAppOption)
                             sourceCnt = sourceCnt + 1
                     End Select
