@@ -49,9 +49,9 @@ Namespace V34toV612.Address
             Dim i As Integer = 0
 
             With destList
-                ' When intStartIndex is not below destList.Count - 1, no slot is collected and 0
+                ' When intStartIndex is not below destList.Count, no slot is collected and 0
                 ' is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intLoopIndex = intStartIndex To .Count - 1
                         Select Case destList(intLoopIndex).EditFlag
                             Case V612Define.EEditFlag.Appended, V612Define.EEditFlag.Modified
@@ -78,7 +78,7 @@ Namespace V34toV612.Address
                             ' EditFlag with the mapped source flag.
                             Select Case item.EditFlag
                                 Case V34Define.EEditFlag.Appended, V34Define.EEditFlag.Modified, V34Define.EEditFlag.Deleted
-                                    If IsEnableSendMode(item) Then
+                                    If IsEnableSendMode(item) AndAlso i < intCount Then
                                         Call ConvertItem(item, destList(aryAddIndex(i)))
                                         i += 1
                                     End If
