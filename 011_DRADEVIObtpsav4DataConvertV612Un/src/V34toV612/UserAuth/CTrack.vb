@@ -29,9 +29,9 @@ Namespace V34toV612.UserAuth
             Dim lngNo() As Integer = Nothing
             Dim lngProcessCount As Integer = 0
             With destList
-                ' Nothing is processed and 0 is returned unless intStartIndex is below the last
-                ' index, so a start index on the last item also skips the work.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is processed and 0 is returned unless intStartIndex is at or below the
+                ' last index.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in ascending order, the indices of destination items flagged
                     ' Modify or Delete from intStartIndex onward; these are the only slots that
                     ' get overwritten.
@@ -51,10 +51,11 @@ Namespace V34toV612.UserAuth
                         For Each source As TheBase.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case TheBase.Device.Common.CEnumDefine.EEditFlag.Registered, TheBase.Device.Common.CEnumDefine.EEditFlag.Appended, TheBase.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' Needs no more qualifying source items than collected slots,
-                                    ' or lngNo is indexed past its end. ConvertItem writes into
+                                    ' Stops once every collected slot is used, so extra
+                                    ' qualifying source items are not converted. ConvertItem writes into
                                     ' the existing destination object, so the list entry itself
                                     ' changes.
+                                    If lngProcessCount >= lngCount Then Exit For
                                     ConvertItem(source, .Item(lngNo(lngProcessCount)))
                                     lngProcessCount += 1
                             End Select
