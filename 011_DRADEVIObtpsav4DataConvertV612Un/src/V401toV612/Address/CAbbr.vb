@@ -49,7 +49,7 @@ Public Class CAbbr
         Dim intArrCount As Integer = 0
 
         '1パス目：EditFlgが「変更」「削除」のインデックスを退避
-        If (intStartIndex < destList.Count - 1) Then
+        If (intStartIndex <= destList.Count - 1) Then
             For i = intStartIndex To destList.Count - 1
                 If (destList(i).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted OrElse _
                     destList(i).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified) Then
