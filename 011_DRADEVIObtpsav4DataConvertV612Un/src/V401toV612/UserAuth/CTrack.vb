@@ -38,9 +38,9 @@ Namespace V401toV612.UserAuth
             Dim sourceItem As Src.UserAuth.CTrackInfo
 
             With destList
-                ' Slots are looked for only when intStartIndex is below the last index. Otherwise
+                ' Slots are looked for only when intStartIndex is at most the last index. Otherwise
                 ' nothing is moved and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case Dst.Common.CEnumDefine.EEditFlag.Deleted, Dst.Common.CEnumDefine.EEditFlag.NotRegistered
