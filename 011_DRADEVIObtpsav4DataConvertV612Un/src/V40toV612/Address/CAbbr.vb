@@ -49,9 +49,9 @@ Namespace V40toV612.Address
             Dim index As Integer() = Nothing
             Dim count As Integer = 0
 
-            ' Nothing is written, and 0 is returned, unless intStartIndex is below the last index
-            ' of destList.
-            If intStartIndex < (destList.Count - 1) Then
+            ' Nothing is written, and 0 is returned, unless intStartIndex is at or below the last
+            ' index of destList.
+            If intStartIndex <= (destList.Count - 1) Then
                 For i = intStartIndex To (destList.Count - 1) Step 1
                     ' Only slots flagged Modified or None are reused, and slots with any other
                     ' flag are left untouched. Example: with intStartIndex 1 and slots 1 to 4
@@ -81,11 +81,10 @@ Namespace V40toV612.Address
                                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                                If IsEnableSendMode(tmp) Then
+                                If count < arrayCount AndAlso IsEnableSendMode(tmp) Then
 
-                                    ' Slots are filled in the order they were found. The number of
-                                    ' qualifying source entries must not exceed arrayCount, or
-                                    ' index(count) throws IndexOutOfRangeException. The slot
+                                    ' Slots are filled in the order they were found. Qualifying
+                                    ' source entries beyond arrayCount are not written. The slot
                                     ' object is not Nothing, so ConvertItem fills it in place.
                                     CAbbr.ConvertItem(tmp, destList(index(count)))
                                     count += 1
