@@ -65,9 +65,9 @@ Namespace V40toV612.UserAuth
 			''EditFlagをもとに、移行更新を行うためのインデックス配列を作成
 			''----------------------------------------------------------------
 			collectionDst = destList
-			' Indexes are collected only when the start index is below the last position.
+			' Indexes are collected only when the start index is within the list.
 			' Otherwise the list stays empty, nothing is converted, and 0 is returned.
-			If intStartIndex < (collectionDst.Count - 1) Then
+			If intStartIndex <= (collectionDst.Count - 1) Then
 				For intLoop = intStartIndex To collectionDst.Count - 1
 					Select Case collectionDst.Item(intLoop).EditFlag
 						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
