@@ -44,10 +44,10 @@ Namespace V41toV612.Address
             intCount = 0
             intArrayIndex = 0
 
-            ' When intStartIndex is not below Count - 1, nothing is written and 0 is returned.
+            ' When intStartIndex is past the last index, nothing is written and 0 is returned.
             With destList
                 'Add、Mod、Delの件数を取得する
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -72,11 +72,11 @@ Namespace V41toV612.Address
 
                                     'モードタイプ判定処理を入れた場合の処理順は動かさないこと(インデックスの狂いが発生するため)
                                     '領域制限 SendModeType.FileUpload以降は代入可能か確認する
-                                    If IsEnableSendMode(item) = True Then
+                                    If IsEnableSendMode(item) = True AndAlso intArrayIndex < intCount Then
                                         ' Each qualifying source entry takes the next collected
-                                        ' slot in order. Dest is not Nothing here, so the existing
-                                        ' item's fields are overwritten rather than a new item
-                                        ' being created.
+                                        ' slot in order, while slots remain. Dest is not Nothing
+                                        ' here, so the existing item's fields are overwritten
+                                        ' rather than a new item being created.
                                         ConvertItem(item, .Item(intIndexList(intArrayIndex)))
 
                                         ' The index advances only after a conversion. Entries
