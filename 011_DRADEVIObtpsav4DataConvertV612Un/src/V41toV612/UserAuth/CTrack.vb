@@ -24,11 +24,11 @@ Namespace V41toV612.UserAuth
     ''' コレクションの移送
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As V41.Device.UserAuth.CTrackInfoCollection, ByRef destList As V612.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
-      ' Returns 0 without copying when intStartIndex is at or beyond destList.Count - 1, so at
-      ' least two entries must remain from the start index.
+      ' Returns 0 without copying when intStartIndex is at or beyond destList.Count, so at
+      ' least one entry must remain from the start index.
       Dim indexDest As Integer = 0
       'データ数チェック
-      If intStartIndex >= destList.Count - 1 Then
+      If intStartIndex >= destList.Count Then
         Return 0
       End If
       '有効なデータの対応するデータを抽出
