@@ -19,9 +19,9 @@ Namespace V421toV612.UserAuth
             Dim intEditNumberList As Integer() = Nothing
             Dim MoveCount As Integer = 0
             With destList
-                ' Nothing is moved and 0 is returned unless at least two destination entries lie
+                ' Nothing is moved and 0 is returned unless at least one destination entry lies
                 ' at or after intStartIndex.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
