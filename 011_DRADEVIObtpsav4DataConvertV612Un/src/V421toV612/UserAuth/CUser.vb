@@ -43,9 +43,8 @@ Public Class CUser
         '--------------------------------------------------------------
         ' 転送ループ
         '--------------------------------------------------------------
-        If intStartIndex >= pDestList.Count - 1 Then Return intCopyCount
-        ' The early return above yields 0 when the start index is at or beyond the last entry, so
-        ' a start on the final entry copies nothing.
+        If intStartIndex > pDestList.Count - 1 Then Return intCopyCount
+        ' The early return above yields 0 when the start index is beyond the last entry.
         For i = intStartIndex To pDestList.Count - 1
 
             ' オブジェクト存在判定
@@ -75,9 +74,9 @@ Public Class CUser
                     Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
-                        ' Eligible sources fill the collected slots in source order. If there are
-                        ' more eligible sources than slots, intCopyIdx is indexed past its end and
-                        ' an IndexOutOfRangeException is raised.
+                        ' Eligible sources fill the collected slots in source order. Once every
+                        ' slot is filled, the remaining sources are not converted.
+                        If intCopyCnt >= intCopyCount Then Exit For
                         ConvertItem(oSource, pDestList(intCopyIdx(intCopyCnt)), oAppOption)
                         intCopyCnt += 1
                 End Select
