@@ -59,10 +59,10 @@ Namespace V422toV612.Address
 
             '該当するインデックスのアドレス帳情報を取得
             With destList
-                ' Nothing changes and 0 is returned unless intStartIndex is below the last index.
-                ' A start at the last entry or beyond, or an empty destList, therefore does
+                ' Nothing changes and 0 is returned unless intStartIndex is at or below the last
+                ' index. A start beyond the last entry, or an empty destList, therefore does
                 ' nothing.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -79,8 +79,8 @@ Namespace V422toV612.Address
                     'Convert後のアドレス帳情報を取得
                     If count > 0 Then
                         ' Qualifying source entries are paired with the collected slots in order,
-                        ' the first going to the lowest index. There must be no more of them than
-                        ' slots, since intArray holds exactly count indexes.
+                        ' the first going to the lowest index. Those beyond the number of slots
+                        ' are not copied, since intArray holds exactly count indexes.
                         For Each item As DataOV422.Device.Address.CAbbr In sourceList
                             Select Case item.EditFlag
                                 ' Source entries flagged Delete take no slot, and neither do those
@@ -88,7 +88,7 @@ Namespace V422toV612.Address
                                 Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(item) Then
+                                    If IsEnableSendMode(item) AndAlso intCount < count Then
                                         ' The slot is overwritten field by field, and its edit
                                         ' flag is replaced by the mapped source flag, so a slot
                                         ' flagged Delete stops being Delete. Slots left over once
