@@ -43,7 +43,7 @@ Public Class CTrack
 
         '移行元の取得済みのインデックスを取得
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     ' Only slots flagged None or Update, from intStartIndex onward, are collected
                     ' as targets. Earlier slots and slots with other flags are left untouched.
@@ -74,7 +74,7 @@ Public Class CTrack
             End If
         End With
         ' Returns the number of source items written, not the number of slots found. It is 0 when
-        ' no slot qualified or when intStartIndex is not below Count - 1.
+        ' no slot qualified or when intStartIndex is not below Count.
         Return intIndex
     End Function
 
