@@ -78,6 +78,7 @@ Public Class CUser
                                 ' keeps its item references. The n-th moved item goes to the n-th
                                 ' free index, so with {3, 4} above two eligible items land in
                                 ' slots 3 and 4.
+                                If intMoveCount >= intCount Then Exit For
                                 ConvertItem(item, .Item(intIndexList(intMoveCount)), oAppOption)
                                 intMoveCount += 1
                         End Select
