@@ -34,9 +34,9 @@ Public Class CAbbr
         Dim tmp_count1 As Integer = 0
         Dim tmp_count2 As Integer = 0
 
-        ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing is
-        ' written and 0 is returned.
-        If (intStartIndex < destList.Count - 1) Then
+        ' Runs only when intStartIndex is not beyond the last index of destList. Otherwise nothing
+        ' is written and 0 is returned.
+        If (intStartIndex <= destList.Count - 1) Then
             For i = intStartIndex To destList.Count - 1
 
                 Select Case destList(i).EditFlag
