@@ -33,9 +33,9 @@ Public Class CTrack
         Dim intChangeIndex As Integer = 0
         '----主処理-----------------------------------------------------------------
         With destList
-            ' Flagged entries are looked for only when intStartIndex is below .Count - 1.
+            ' Flagged entries are looked for only when intStartIndex is below .Count.
             ' Otherwise destList is left untouched and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in ascending order, the indices of destination entries flagged Add or
                 ' Modify. These are the only entries that converted source items may overwrite.
                 For intIndex = intStartIndex To .Count - 1
@@ -59,6 +59,7 @@ Public Class CTrack
                                 ' Converting into an existing entry keeps that object in destList
                                 ' but replaces its TrackSetting and, when the source has one, its
                                 ' TrackCounter.
+                                If intChangeIndex >= intChangeCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeArray(intChangeIndex)), IsMonochrome)
                                 intChangeIndex = intChangeIndex + 1
                         End Select
