@@ -44,9 +44,9 @@ Namespace V42toV612.UserAuth
             Dim updateCount As Integer = 0
 
             With destList
-                ' Exit Function returns 0. This happens whenever the start index is at or past the
+                ' Exit Function returns 0. This happens whenever the start index is past the
                 ' last destination index.
-                If intStartIndex >= .Count - 1 Then Exit Function
+                If intStartIndex > .Count - 1 Then Exit Function
 
                 ' Destination entries flagged Delete or Move become slots that are reused.
                 ' Example: flags [None, Delete, Move, Add] with start 0 give itemIndexes {1, 2}
