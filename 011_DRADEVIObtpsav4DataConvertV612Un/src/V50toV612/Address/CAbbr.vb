@@ -63,7 +63,7 @@ Namespace V50toV612.Address
             Dim destIndexCount As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DestEnumType.EEditFlag.Appended, DestEnumType.EEditFlag.Modified
@@ -80,6 +80,7 @@ Namespace V50toV612.Address
                         ' Change and passes IsEnableSendMode goes into the n-th collected slot.
                         ' Source entries with another flag or a skipped send mode use no slot.
                         For Each souceData As SourceAbbr In sourceList
+                            If destIndexCount >= checkCount Then Exit For
                             Select Case souceData.EditFlag
                                 Case SourceEnumType.EEditFlag.Registered, SourceEnumType.EEditFlag.Appended, SourceEnumType.EEditFlag.Modified
                                     If IsEnableSendMode(souceData) Then
