@@ -58,8 +58,8 @@ Public Class CUser
         intDestIndex = 0
 
         With destList
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below .Count - 1.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is at most .Count - 1.
+            If intStartIndex <= .Count - 1 Then
                 ' 編集フラグが"Delete"または"Modified"の行の行インデックスを
                 ' intDestFlagに設定していく
                 For intIndex = intStartIndex To .Count - 1
