@@ -51,10 +51,10 @@ Namespace V511stoV612.Address
 			Dim intIndex As Integer = 0
 			Dim intAddressCount As Integer = 0
 
-			' Nothing is changed and 0 is returned unless intStartIndex is less than
-			' destList.Count - 1. For example, with 5 entries, start 3 goes ahead and start 4 does
+			' Nothing is changed and 0 is returned unless intStartIndex is at most
+			' destList.Count - 1. For example, with 5 entries, start 4 goes ahead and start 5 does
 			' not.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				For intCnt = intStartIndex To destList.Count - 1
 					' Only slots flagged Delete or Overwrite can be reused. Their indexes are
 					' collected in ascending order and filled in that order.
