@@ -45,9 +45,9 @@ Namespace V511stoV612.UserAuth
             Dim item As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Nothing is written unless intStartIndex is below the last index. A start index
-                ' equal to Count - 1, or beyond it, returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is written unless intStartIndex is at or below the last index. A start
+                ' index beyond it returns 0.
+                If (intStartIndex <= .Count - 1) Then
                     'Move±Ûin‚ÌíœAÒW•Ï‚Ìƒf[ƒ^Ý’è‚ª‘¶Ý‚·‚éê‡‚ÍA‘¥êæƒf[ƒ^‚Ö‚ÌÝ’è‚ðs‚¤
                     '‘¥êæ‚Ì“o˜^APŽÒ‚Ì‡‚É‚Ý‚Ä‚¢‚­
                     For i = intStartIndex To .Count - 1
