@@ -51,8 +51,8 @@ Public Class CUser
 		iCount = 0
 
 		With destList
-			' Returns 0 and changes nothing when intStartIndex is at or past the last index.
-			If intStartIndex < .Count - 1 Then
+			' Returns 0 and changes nothing when intStartIndex is past the last index.
+			If intStartIndex <= .Count - 1 Then
 				'データソースの編集済み要素のインデックスを列挙してiArrayに保持する
 				For i = intStartIndex To .Count - 1
 
@@ -85,6 +85,9 @@ Public Class CUser
 								DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
 								DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
 
+								If iCount >= iArrayCount Then
+									Exit For
+								End If
 								ConvertItem(source, .Item(iArray(iCount)), oAppOption)
 								'iArrayの配列分だけ设(iCount)をインクリメント
 								iCount = iCount + 1
