@@ -49,9 +49,9 @@ Namespace V512stoV612.Address
             Dim intCnt As Integer = 0
             Dim srcItem As DataObjectV512s.Device.Address.CAbbr
 
-            ' Returns 0 without touching destList when intStartIndex is the last index of destList
-            ' or beyond it.
-            If intStartIndex >= destList.Count - 1 Then
+            ' Returns 0 without touching destList when intStartIndex is beyond the last index of
+            ' destList.
+            If intStartIndex > destList.Count - 1 Then
                 Return 0
             End If
 
