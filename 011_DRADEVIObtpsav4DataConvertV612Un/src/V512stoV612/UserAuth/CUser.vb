@@ -45,7 +45,7 @@ Public Class CUser
         Dim intARow As Integer = 0		'The number of index after copying a counter collection
 
         'Processing out of the edit object of out of the target list
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             ' Collects the indexes of destination rows flagged Add or Update, in list order. Other
             ' rows are skipped and stay unchanged.
             For intIdx = intStartIndex To destList.Count - 1
