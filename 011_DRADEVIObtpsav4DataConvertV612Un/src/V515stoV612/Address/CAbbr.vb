@@ -44,9 +44,9 @@ Namespace V515stoV612.Address
             Dim index As Integer = 0
 
             With destList
-                ' Nothing is overwritten and 0 is returned unless intStartIndex is below .Count -
-                ' 1. For example, with 5 items a start index of 4 or more does nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is overwritten and 0 is returned unless intStartIndex is below .Count.
+                ' For example, with 5 items a start index of 5 or more does nothing.
+                If intStartIndex < .Count Then
                     '以降の作っても追加されたのなら
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -76,7 +76,7 @@ Namespace V515stoV612.Address
                                 Case V515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      V515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      V515s.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    If IsEnableSendMode(source) Then
+                                    If IsEnableSendMode(source) AndAlso index < j Then
                                         ' dest is not Nothing here, so ConvertItem writes into the
                                         ' existing slot object rather than creating one. Fields
                                         ' ConvertItem does not set keep the slot's earlier values,
