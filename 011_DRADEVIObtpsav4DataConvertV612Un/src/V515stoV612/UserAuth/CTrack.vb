@@ -56,7 +56,7 @@ Namespace V515stoV612.UserAuth
 
                     If intCount > 0 Then
                         ' Each source flagged Deleted, DeletedChecked or None overwrites the next
-                        ' recorded slot in turn. Sources with any other flag are skipped and use
+                        ' recorded slot in turn until the slots run out. Sources with any other flag are skipped and use
                         ' no slot.
                         For Each source As p515sAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
@@ -64,6 +64,9 @@ Namespace V515stoV612.UserAuth
                                         p515s.CEnumDefine.EEditFlag.Deleted, _
                                         p515s.CEnumDefine.EEditFlag.Registered
 
+                                    If intEditCount >= intCount Then
+                                        Exit For
+                                    End If
                                     ConvertItem(source, .Item(intArr(intEditCount)), IsMonochrome)
                                     intEditCount += 1
 
