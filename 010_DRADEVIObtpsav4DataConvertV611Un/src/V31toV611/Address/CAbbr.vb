@@ -31,8 +31,8 @@ Namespace V31toV611.Address
 		''' Writes converted source entries over existing destination items instead of adding new
 		''' ones, and returns how many were written. Pairing is by order only: the first qualifying
 		''' source entry goes into the first Added or Updated item found from intStartIndex on, the
-		''' second into the second, and so on. The qualifying source entries must not outnumber
-		''' those items.
+		''' second into the second, and so on. Qualifying source entries beyond those items are
+		''' not written.
 		''' </summary>
 		Public Overloads Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbrCollection, ByRef destList As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
 			Dim i As Integer
@@ -69,7 +69,7 @@ Namespace V31toV611.Address
 									DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 								' Fax-only entries take no slot. This is the same filter
 								' CreateCollection uses, so both methods skip the same entries.
-								If IsEnableSendMode(v) Then
+								If intResult < intUpdateCount AndAlso IsEnableSendMode(v) Then
 									ConvertItem(v, .Item(intTempIndexs(intResult)))
 									intResult = intResult + 1
 								End If
