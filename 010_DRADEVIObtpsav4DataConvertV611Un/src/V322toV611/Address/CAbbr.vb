@@ -71,16 +71,15 @@ Public Class CAbbr
             Next
 
             If existCellNum > 0 Then
-                ' The source must not hold more qualifying entries than there are slots.
-                ' indexList(destListIndex) is the next unused slot, and reading past its end
-                ' throws IndexOutOfRangeException. Source entries with other edit flags are
+                ' indexList(destListIndex) is the next unused slot. Qualifying entries beyond
+                ' the last slot are not moved. Source entries with other edit flags are
                 ' skipped and use no slot.
                 For Each itemValue As V322Obj.Device.Address.CAbbr In sourceList
                     Select Case itemValue.EditFlag
                         Case V322Obj.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              V322Obj.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              V322Obj.Device.Common.CEnumDefine.EEditFlag.Modified
-                            If IsEnableSendMode(itemValue) Then
+                            If destListIndex < existCellNum AndAlso IsEnableSendMode(itemValue) Then
                                 ' The existing entry is passed as dest, so ConvertItem fills it
                                 ' instead of creating a new one. This also replaces the entry's
                                 ' EditFlag with the converted source flag.
