@@ -54,8 +54,8 @@ Namespace V34toV611.Address
             ' 移動件数
             MoveCollection = 0
 
-            ' Nothing is moved and 0 is returned unless intStartIndex is below destList.Count - 1.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is below destList.Count.
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     ' 確認すべき項目かどうか
                     Select Case destList.Item(i).EditFlag
