@@ -87,12 +87,10 @@ Namespace V401toV611.Address
                                      USA610.Common.CEnumDefine.EEditFlag.Modified
 
                                     'Dam Serverを宛先履歴から取り除く。
-                                    If IsEnableSendMode(objSrc) Then
+                                    If intMoveLineCount < intEdit AndAlso IsEnableSendMode(objSrc) Then
                                         ' Pairing is by position only: the nth qualifying source
-                                        ' entry is written into the nth recorded slot. If
-                                        ' qualifying source entries outnumber the slots,
-                                        ' arrEditColums is indexed past its end and an
-                                        ' IndexOutOfRangeException is thrown.
+                                        ' entry is written into the nth recorded slot. Qualifying
+                                        ' source entries beyond the slots are not written.
                                         ConvertItem(objSrc, .Item(arrEditColums(intMoveLineCount)))
                                         intMoveLineCount += 1
                                     End If
