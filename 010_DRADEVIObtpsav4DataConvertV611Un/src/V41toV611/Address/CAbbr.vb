@@ -56,14 +56,14 @@ Public Class CAbbr
         'アドレス帳の項目をセットする
         If listCount > 0 Then
             ' Qualifying source entries fill the free slots in order: the first goes to
-            ' indexList(0), the next to indexList(1), and so on. There must be no more qualifying
-            ' entries than free slots, since indexList has only listCount elements.
+            ' indexList(0), the next to indexList(1), and so on. Qualifying entries beyond the
+            ' listCount free slots are not moved.
             For Each item As DataObjectV41.Device.Address.CAbbr In sourceList
                 ' Only source entries flagged Add, Delete or Edit are moved. Unchanged entries are
                 ' skipped and use up no slot.
                 Select Case item.EditFlag
                     Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
-                        If IsEnableSendMode(item) = True Then
+                        If IsEnableSendMode(item) = True AndAlso setCount < listCount Then
                             ' The slot's EditFlag was already read above, so it is not Nothing and
                             ' ConvertItem overwrites its fields in place. Fields ConvertItem does
                             ' not set keep the slot's previous values.
