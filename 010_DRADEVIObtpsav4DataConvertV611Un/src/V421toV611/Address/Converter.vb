@@ -47,9 +47,9 @@ Namespace V421toV611.Address
             Dim cnt As Integer = 0
             Dim j As Integer = 0
 
-            ' Nothing is written and 0 is returned unless intStartIndex is below destList.Count -
-            ' 1. With 5 entries, the start index must be 3 or less.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned unless intStartIndex is below destList.Count.
+            ' With 5 entries, the start index must be 4 or less.
+            If intStartIndex < destList.Count Then
 
                 ' Collect, in order, the positions from intStartIndex onward whose entry is
                 ' flagged Update or Add. These are the only slots that get overwritten.
