@@ -84,13 +84,13 @@ Namespace V422toV611.Address
                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '---move EditFlag=0,1,3 items to destList
-                                    If IsEnableSendMode(soAbbr) Then
+                                    If IsEnableSendMode(soAbbr) AndAlso intCount < j Then
                                         ' Each qualifying source entry takes the next recorded
                                         ' position in order. The slot entry is not Nothing, so
                                         ' ConvertItem fills that existing object in place. This
                                         ' includes its EditFlag, which replaces the Add or _Update
-                                        ' value that selected the slot. There must be at least as
-                                        ' many recorded positions as qualifying source entries.
+                                        ' value that selected the slot. Qualifying source entries
+                                        ' beyond the recorded positions are not moved.
                                         ConvertItem(soAbbr, .Item(intFindIndexs(intCount)))
                                         intCount = intCount + 1
                                     End If
