@@ -89,11 +89,9 @@ Namespace V42toV611.Address
                                 Case V42Common.CEnumDefine.EEditFlag.Appended, _
                                      V42Common.CEnumDefine.EEditFlag.Deleted, _
                                      V42Common.CEnumDefine.EEditFlag.Modified
-                                    ' The number of source entries reaching this point must not
-                                    ' exceed intMapIndex, or intIndexMapList(intChangeCount)
-                                    ' throws IndexOutOfRangeException. Entries with an
-                                    ' unconvertible send mode use no slot.
-                                    If (True = IsEnableSendMode(it)) Then
+                                    ' Source entries beyond the intMapIndex slots are not moved.
+                                    ' Entries with an unconvertible send mode use no slot.
+                                    If (True = IsEnableSendMode(it)) AndAlso intChangeCount < intMapIndex Then
                                         ' The slot is not Nothing, so it is updated in place.
                                         ' Fields ConvertItem does not set keep the slot's former
                                         ' values, while AbbrNo and EditFlag are taken from the
