@@ -89,10 +89,9 @@ Namespace V511stoV611.Address
                                     Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    ' The number of eligible source items must not exceed the
-                                    ' number of gathered slots. Indexing work(k) past its last
-                                    ' element throws IndexOutOfRangeException.
-                                    If True = IsEnableSendMode(sourceItem) Then
+                                    ' Eligible source items beyond the number of gathered slots
+                                    ' are not moved.
+                                    If True = IsEnableSendMode(sourceItem) AndAlso k < j Then
                                         ' dest is not Nothing here, so ConvertItem fills the
                                         ' existing object in place instead of allocating a new
                                         ' one.
