@@ -65,13 +65,12 @@ Namespace V51toV611.Address
 
                     If intSendEditCount > 0 Then
                         ' The n-th source that is APPEND, EDIT or RESET and has an enabled send
-                        ' mode goes into the n-th recorded slot. There must be no more such
-                        ' sources than slots, because the array is indexed directly by
-                        ' intInsertIndex.
+                        ' mode goes into the n-th recorded slot. Such sources beyond the
+                        ' recorded slots are not moved.
                         For Each source As DataObjectV51.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    If IsEnableSendMode(source) Then
+                                    If IsEnableSendMode(source) AndAlso intInsertIndex < intSendEditCount Then
                                         ConvertItem(source, .Item(intSendEditIndex(intInsertIndex)))
                                         intInsertIndex += 1
                                     End If
