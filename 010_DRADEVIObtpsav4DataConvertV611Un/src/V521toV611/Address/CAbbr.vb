@@ -79,7 +79,7 @@ Namespace V521toV611.Address
                                      com.CEnumDefine.EEditFlag.Deleted
                                     ' This is the same send mode filter as CreateCollection, so an
                                     ' item skipped there uses no slot here either.
-                                    If IsEnableSendMode(updateItem) Then
+                                    If IsEnableSendMode(updateItem) AndAlso destIndex < arrCount Then
                                         ' dest is not Nothing here, so ConvertItem writes into the
                                         ' existing item instead of creating one. Fields it does
                                         ' not set keep their current values.
