@@ -70,9 +70,8 @@ Namespace V52toV611.Address
 
                     If (ix_trg > 0) Then
                         ' Source entries fill the collected slots in source order. The first
-                        ' eligible entry goes to the lowest slot. The number of eligible source
-                        ' entries must not exceed ix_trg, or arIx(copyCount) goes past the end of
-                        ' the array and throws.
+                        ' eligible entry goes to the lowest slot. Eligible source entries beyond
+                        ' the ix_trg slots are not moved.
                         For Each item In sourceList
                             Select Case item.EditFlag
                                 ' Source entries with any other edit flag are skipped and use no
@@ -81,7 +80,7 @@ Namespace V52toV611.Address
                                      DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                    If (IsEnableSendMode(item)) Then
+                                    If (IsEnableSendMode(item)) AndAlso copyCount < ix_trg Then
                                         ' Writes into the existing destination object. Any field
                                         ' that ConvertItem does not set keeps the value the slot
                                         ' already had.
