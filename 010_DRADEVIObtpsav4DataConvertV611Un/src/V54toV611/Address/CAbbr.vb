@@ -49,8 +49,8 @@ Namespace V54toV611.Address
             Dim intMoveCount As Integer = 0
             Dim intTargetCount As Integer = 0
 
-            ' Nothing is moved and 0 is returned unless the start index is below Count - 1.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned unless the start index is below Count.
+            If intStartIndex < destList.Count Then
                 With destList
                     ' Collects, in ascending order, the positions from intStartIndex on whose flag
                     ' is original or modified. Only these slots are overwritten below.
