@@ -71,15 +71,14 @@ Namespace V611toV32.Address
 
                     If intIndex > 0 Then       '削除以外に変更（追加or更新）があった場合
                         Dim SourceItem As v4.DataObjectV611.Device.Address.CAbbr
-                        ' The number of source entries that pass both the flag check and the
-                        ' send-mode check must not exceed the number of slots found, or
-                        ' intDel(intResult) is out of range.
+                        ' Source entries that pass both the flag check and the send-mode check
+                        ' beyond the number of slots found are not moved.
                         For Each SourceItem In sourceList
                             Select Case SourceItem.EditFlag
                                 ' Entries with any other flag neither take a slot nor advance
                                 ' intResult.
                                 Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If (IsEnableSendMode(SourceItem)) Then
+                                    If (IsEnableSendMode(SourceItem)) AndAlso intResult < intIndex Then
                                         CAbbr.ConvertItem(SourceItem, destList(intDel(intResult)))
                                         intResult += 1
                                     End If
