@@ -130,8 +130,7 @@ Namespace V62toV611.Address
 
                             ' Pairing is by order, not by ID: the n-th usable source entry flagged
                             ' New, Update or NoSetting overwrites the destination entry at
-                            ' listMatch(n). Such source entries must not outnumber the slots, or
-                            ' listMatch(i) raises IndexOutOfRangeException.
+                            ' listMatch(n). Such source entries beyond the slots are not moved.
                             Select Case (preItem.EditFlag)
 
                                 Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -144,6 +143,7 @@ Namespace V62toV611.Address
                                     End If
 
                                     'かぶるIDであればデータを移行
+                                    If (i >= listIndex) Then Exit For
                                     ConvertItem(preItem, .Item(listMatch(i)))
                                     ' Counted only after the copy, so an entry skipped for its
                                     ' send mode uses no slot.
