@@ -58,15 +58,14 @@ Namespace V63toV611.Address
                     'None　Delete　Update を Add の古い設定から登録していく
                     If intFindCount > 0 Then
                         ' Source entries are matched to slots by order alone: the n-th qualifying
-                        ' source entry goes into the n-th recorded slot. The number of qualifying
-                        ' source entries must not exceed intFindCount, or intFindIndex is read
-                        ' past its end and throws.
+                        ' source entry goes into the n-th recorded slot. Qualifying source entries
+                        ' beyond intFindCount are not moved.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Source entries flagged Add are left out here, as are entries
                                 ' rejected by IsEnableSendMode, so neither uses up a slot.
                                 Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If IsEnableSendMode(sourceItem) AndAlso MoveCollection < intFindCount Then
                                         ' dest is not Nothing here, so ConvertItem writes onto the
                                         ' existing destination object; members it does not set
                                         ' keep their earlier values.
