@@ -84,9 +84,9 @@ Namespace V64toV611.Address
                                      DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' Each qualifying non-fax source takes the next collected slot
-                                    ' in order. The qualifying sources must not outnumber the
-                                    ' collected slots (j), or wIndex is indexed past its end.
-                                    If IsEnableSendMode(source) Then
+                                    ' in order. Qualifying sources beyond the collected slots (j)
+                                    ' are not moved.
+                                    If IsEnableSendMode(source) AndAlso wCount < j Then
                                         ' The slot already holds an item, so ConvertItem fills
                                         ' that object instead of creating a new one.
                                         ConvertItem(source, .Item(wIndex(wCount)))
