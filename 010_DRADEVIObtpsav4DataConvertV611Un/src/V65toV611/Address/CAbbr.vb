@@ -69,11 +69,10 @@ Namespace V65toV611.Address
                                 ' Source entries with other edit flags, and those rejected by
                                 ' IsEnableSendMode, use up no slot.
                                 Case DevCom65.CEnumDefine.EEditFlag.Modified, DevCom65.CEnumDefine.EEditFlag.Modified, DevCom65.CEnumDefine.EEditFlag.Modified
-                                    If (IsEnableSendMode(source)) Then
-                                        ' There must be at least as many slots as eligible source
-                                        ' entries, or aryDestIndexes is indexed past its end and
-                                        ' IndexOutOfRangeException is thrown. Fields ConvertItem
-                                        ' does not assign keep the slot's previous values.
+                                    If (IsEnableSendMode(source)) AndAlso intSourceIndex < intDestCount Then
+                                        ' Eligible source entries beyond the slots are not moved.
+                                        ' Fields ConvertItem does not assign keep the slot's
+                                        ' previous values.
                                         ConvertItem(source, .Item(aryDestIndexes(intSourceIndex)))
                                         intSourceIndex = intSourceIndex + 1
                                     End If
