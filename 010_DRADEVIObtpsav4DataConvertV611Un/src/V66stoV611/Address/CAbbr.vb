@@ -63,11 +63,11 @@ Namespace V66stoV611.Address
                                 ' Only source entries flagged None, Delete or End are moved.
                                 ' Entries with any other flag are left out.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    ' Each moved entry uses targetNo(j) with no bound check, so
-                                    ' eligible source entries must not outnumber targetCount. The
+                                    ' Each moved entry uses targetNo(j). Eligible source entries
+                                    ' beyond targetCount are not moved. The
                                     ' slot object is changed in place: fields ConvertItem doesn't
                                     ' assign keep their old values, and its EditFlag is replaced.
-                                    If True = IsEnableSendMode(targetItem) Then
+                                    If True = IsEnableSendMode(targetItem) AndAlso j < targetCount Then
                                         'データ移行
                                         ConvertItem(targetItem, .Item(targetNo(j)))
                                         j = j + 1
