@@ -51,7 +51,7 @@ Namespace V60toV611.Address
             With destList
                 '新規追加の編集対象indexを抽出し配列に次々と格納
                 '＝新規追加分が格納されているindexまで検索する
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Slot indexes are collected in ascending order. Dest entries with any other
                     ' flag are never touched.
                     For i = intStartIndex To .Count - 1
@@ -69,9 +69,8 @@ Namespace V60toV611.Address
                         '変換元にある追加データからどんどん変換する
                         For Each source As V60.Device.Address.CAbbr In sourceList
                             ' Source entries flagged ADD, MODIFY or DELETE are eligible, and
-                            ' unchanged ones take no slot. Eligible sources must not outnumber the
-                            ' collected slots, because one more indexes past intIndexList and
-                            ' throws.
+                            ' unchanged ones take no slot. Eligible sources beyond the collected
+                            ' slots are not moved.
                             Select Case source.EditFlag
                                 Case V60.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      V60.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -79,6 +78,7 @@ Namespace V60toV611.Address
                                     ' FaxServer-related entries are skipped before a slot is
                                     ' taken, so they do not shift later pairings.
                                     If IsEnableSendMode(source) = False Then Continue For
+                                    If intResultCount >= intIndexCount Then Exit For
                                     ' The dest entry is overwritten in place, including its
                                     ' EditFlag, which becomes the mapped source flag.
                                     ConvertItem(source, _
