@@ -48,9 +48,9 @@ Public Class CAbbr
         Dim index As Integer = 0
         Dim listIndex As Integer
 
-        ' Nothing is done unless intStartIndex is below the last index; with 5 entries only a
-        ' start of 0 to 3 proceeds, and 0 is returned otherwise.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is done unless intStartIndex is at or below the last index; with 5 entries
+        ' only a start of 0 to 4 proceeds, and 0 is returned otherwise.
+        If intStartIndex <= destList.Count - 1 Then
             ' Collects, in list order, the positions of entries flagged Update or Delete; only
             ' these slots can be overwritten.
             For listIndex = intStartIndex To (destList.Count - 1) Step 1
@@ -79,6 +79,7 @@ Public Class CAbbr
 
                             ' 存在しているデータの読み飛ばし
                             If IsEnableSendMode(src) = False Then Continue For
+                            If index >= destIndex Then Exit For
 
                             With destList
                                 ' Each written entry takes the next collected slot in order, so
