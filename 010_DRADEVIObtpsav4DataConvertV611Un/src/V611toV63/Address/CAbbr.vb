@@ -59,9 +59,9 @@ Namespace V611toV63.Address
                                     ' converted delete flag instead of being skipped.
                                     Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                         ' Each qualifying source item takes the next slot index in
-                                        ' order; the slot array holds only as many indexes as
-                                        ' slots were found.
+                                        ' order; entries beyond the slots found are not moved.
                                         If IsEnableSendMode(sourceListItem) = True _
+                                            AndAlso intAbbrCount < intTotalAbbrCount _
                                         Then
                                             ' 指定された位置にデータを入れていく
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
