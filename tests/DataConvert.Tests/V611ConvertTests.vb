@@ -40,4 +40,32 @@ Public Class V611ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub AddressMoveCollectionFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first of the three entries fills it, the others are left.
+        Dim abbrs As New V611.Address.CAbbrCollection
+        abbrs.Add(New V611.Address.CAbbr With {.EditFlag = V611.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V20toV611.Address.CAbbr.MoveCollection(V23ConvertTests.NewV20Data().Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+        abbrs(0).EditFlag = V611.Common.CEnumDefine.EEditFlag.Deleted
+        abbrs(0).Name = ""
+        Assert.Equal(1, V40toV611.Address.CAbbr.MoveCollection(V40ConvertTests.NewV40Data().Address.AbbrCollection, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        ' Down from V6.11 to the bulk-copy formats.
+        Dim v611Abbrs As V611.Address.CAbbrCollection = V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), New CAppOption, False).Address.AbbrCollection
+        Dim v67Abbrs As New DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CAbbrCollection
+        v67Abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V611toV67.Address.CAbbr.MoveCollection(v611Abbrs, v67Abbrs, 0))
+        Assert.Equal("Sales", v67Abbrs(0).Name)
+        Dim v32Abbrs As New DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbrCollection
+        v32Abbrs.Add(New DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V611toV32.Address.CAbbr.MoveCollection(v611Abbrs, v32Abbrs, 0))
+        Assert.Equal("Sales", v32Abbrs(0).Name)
+        Dim v31Abbrs As New V31.Address.CAbbrCollection
+        v31Abbrs.Add(New V31.Address.CAbbr With {.EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V611toV31.Address.CAbbr.MoveCollection(v611Abbrs, v31Abbrs, 0))
+        Assert.Equal("Sales", v31Abbrs(0).Name)
+    End Sub
+
 End Class
