@@ -73,8 +73,7 @@ Namespace V515stoV612.UserAuth
                             'Copy
                             If source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy Then
                                 ' Each server-side boolean maps to "All" when true and "Off" when
-                                ' false. The server side never yields "BlackOnly" and leaves
-                                ' EnablePrintSend2 untouched.
+                                ' false. The server side never yields "BlackOnly".
                                 .EnableCopy2 = "All"
                             Else
                                 .EnableCopy2 = "Off"
