@@ -173,14 +173,11 @@ Public Class CAuthSetting
 
                 'FunctionLimit  
                 With .FunctionLimit
-                    ' The five Enable values for the public user are read from the server
-                    ' setting's function limit, not from PublicUserSetting; from IsEnableBox on,
-                    ' the public user's own limit is used.
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint 'V63 
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan 'V63 
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend 'V63 
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy 'V63 
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend 'V63 
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint 'V63 
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan 'V63 
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend 'V63 
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy 'V63 
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend 'V63 
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox 'V65
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput 'V65
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb 'V65
