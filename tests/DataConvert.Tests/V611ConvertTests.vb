@@ -68,4 +68,15 @@ Public Class V611ConvertTests
         Assert.Equal("Sales", v31Abbrs(0).Name)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsDownToV67AndV61()
+        Dim opt As New CAppOption
+        Dim v611Data As V611.CDeviceData = V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), opt, False)
+        v611Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
+        v611Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+
+        Assert.Equal("Off", V611toV67.CConvertDevice.DataDatatoV67(v611Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V611toV61.CConvertDevice.DataDataToV61(v611Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+    End Sub
+
 End Class

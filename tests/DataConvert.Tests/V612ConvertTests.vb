@@ -29,4 +29,23 @@ Public Class V612ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsUpFromV61V64AndV67()
+        Dim opt As New CAppOption
+        Dim v61Data = DRADEVIO.bt.psa.v4.DataConvertV61.UnityToUnity.V20toV61.CConvertDevice.DataDatatoV61(V23ConvertTests.NewV20Data(), opt, False)
+        v61Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
+        v61Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+        Assert.Equal("Off", V61toV612.CConvertDevice.DataDatatoV612(v61Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+
+        Dim v64Data = DRADEVIO.bt.psa.v4.DataConvertV64.UnityToUnity.V20toV64.CConvertDevice.DataDatatoV64(V23ConvertTests.NewV20Data(), opt, False)
+        v64Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
+        v64Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+        Assert.Equal("Off", V64toV612.CConvertDevice.DataDatatoV612(v64Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+
+        Dim v67Data = DRADEVIO.bt.psa.v4.DataConvertV67.UnityToUnity.V20toV67.CConvertDevice.DataDatatoV67(V23ConvertTests.NewV20Data(), opt, False)
+        v67Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
+        v67Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+        Assert.Equal("Off", V67toV612.CConvertDevice.DataDatatoV612(v67Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+    End Sub
+
 End Class
