@@ -217,7 +217,7 @@ Namespace V612toV322.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
