@@ -217,7 +217,7 @@ Public Class CAuthSetting
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     ElseIf objSource.EnablePrint2 = "BlackOnly" OrElse objSource.EnablePrintSend2 = "BlackOnly" OrElse objSource.EnableCopy2 = "BlackOnly" Then
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
