@@ -48,4 +48,20 @@ Public Class V612ConvertTests
         Assert.Equal("Off", V67toV612.CConvertDevice.DataDatatoV612(v67Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
     End Sub
 
+    <Fact>
+    Public Sub BlackOnlyPublicUserPrintsNoColourDownToV322AndV422()
+        Dim opt As New CAppOption
+        Dim v612Data As V612.CDeviceData = V20toV612.CConvertDevice.DataDatatoV612(V23ConvertTests.NewV20Data(), opt, False)
+        With v612Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+            .EnablePrint2 = "BlackOnly"
+            .EnablePrintSend2 = "Off"
+            .EnableCopy2 = "Off"
+        End With
+
+        Dim v322User = V612toV322.CConvertDevice.DataDataToV322(v612Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Dim v422User = V612toV422.CConvertDevice.DataDataToV422(v612Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(v322User.ColorPrint.IsPrint Or v422User.ColorPrint.IsPrint)
+        Assert.True(v322User.BwPrint.IsPrint And v422User.BwPrint.IsPrint)
+    End Sub
+
 End Class
