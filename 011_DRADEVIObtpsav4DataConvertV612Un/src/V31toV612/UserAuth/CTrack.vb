@@ -61,9 +61,8 @@ Namespace V31toV612.UserAuth
 					Next
 					If editIndex > 0 Then
 						' Source entries flagged None, Update or Delete fill the free slots in
-						' order; entries with other flags are skipped and take no slot. There must
-						' be at least as many free slots as such entries, or destIndexs(movecount)
-						' is out of range.
+						' order; entries with other flags are skipped and take no slot. Once the free
+						' slots are used up, the remaining entries are not moved.
 						For Each sourceItem In sourceList
 							Select Case sourceItem.EditFlag
 								Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -72,6 +71,7 @@ Namespace V31toV612.UserAuth
 
 									' The existing destination object is overwritten in place, so
 									' the collection itself never grows here.
+									If movecount >= editIndex Then Exit For
 									ConvertItem(sourceItem, .Item(destIndexs(movecount)))
 									movecount += 1
 							End Select
