@@ -34,7 +34,7 @@ Namespace V322toV612.UserAuth
             With destList
                 ' Existing target records are updated in place, so destList keeps its count and
                 ' order.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only target records flagged Inserted or Updated are collected as slots,
                         ' in list order. All other records are skipped and left unchanged.
