@@ -61,8 +61,9 @@ Public Class CUser
 								Continue For
 						End Select
 
-						' Each qualifying source item takes the next collected slot, so there must
-						' be at least as many slots as qualifying source items.
+						' Each qualifying source item takes the next collected slot, until the
+						' slots run out.
+						If DestIndex >= count Then Exit For
 						ConvertItem(sourceItem, .Item(iArr(DestIndex)), oAppOption)
 						DestIndex += 1
 					Next
