@@ -50,6 +50,7 @@ Namespace V345toV612.UserAuth
 									' Pairing is by order. With l_intChange = {3, 5}, the first
 									' changed source entry is written over item 3 and the second
 									' over item 5.
+									If l_intSrcidx >= l_intChangeCnt Then Exit For
 									ConvertItem(l_objSource, .Item(l_intChange(l_intSrcidx)), IsMonochrome)
 									l_intSrcidx += 1
 							End Select
