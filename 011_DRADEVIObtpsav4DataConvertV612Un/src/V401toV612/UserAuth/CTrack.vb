@@ -56,9 +56,9 @@ Namespace V401toV612.UserAuth
                             Select Case sourceItem.EditFlag
                                 Case Src.Common.CEnumDefine.EEditFlag.Registered, Src.Common.CEnumDefine.EEditFlag.Appended, Src.Common.CEnumDefine.EEditFlag.Modified
                                     ' Live source items fill the free slots in scan order, the
-                                    ' first item taking the lowest index. There must be at least
-                                    ' as many free slots as live items, because movedCount indexes
-                                    ' emptyIndexes with no bound check.
+                                    ' first item taking the lowest index. Live items beyond the
+                                    ' number of free slots are not moved.
+                                    If movedCount >= emptyCount Then Exit For
                                     ConvertItem(sourceItem, .Item(emptyIndexes(movedCount)))
                                     movedCount += 1
                             End Select
