@@ -91,10 +91,11 @@ Namespace V40toV612.UserAuth
 					'すべて移行対象データ
 					Select Case item.EditFlag
 						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
-							' The source must not hold more ADD, NONE or UPDATE items than
-							' positions collected, or this lookup runs past the array. The
+							' ADD, NONE or UPDATE items beyond the positions collected are
+							' not converted. The
 							' existing destination object is filled in place, so the return value
 							' is not needed.
+							If intIndex >= intEditFlagCount Then Exit For
 							ConvertItem(item, collectionDst.Item(intEditFlagIndexs(intIndex)))
 							intIndex += 1
 					End Select
