@@ -48,14 +48,14 @@ Namespace V41toV612.UserAuth
       Next
       If lngCount > 0 Then
         ' Pairs the nth source entry flagged Current, New_Add or Update with the nth collected
-        ' target index. If more source entries qualify than target slots were collected, indexing
-        ' intArray throws.
+        ' target index. Source entries beyond the collected target slots are not copied.
         For Each Source As V41.Device.UserAuth.CTrackInfo In sourceList
           Select Case Source.EditFlag
             Case V41.Device.Common.CEnumDefine.EEditFlag.Registered, _
                  V41.Device.Common.CEnumDefine.EEditFlag.Appended, _
                  V41.Device.Common.CEnumDefine.EEditFlag.Modified
               'データコピー
+              If indexDest >= lngCount Then Exit For
               CTrack.ConvertItem(Source, destList(intArray(indexDest)))
               indexDest += 1
           End Select
