@@ -43,9 +43,9 @@ Namespace V421toV612.UserAuth
                                     DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The nth source entry flagged None, Add or Update overwrites
                                     ' the destination entry at the nth collected index. Source
-                                    ' entries with any other flag use no slot. If there are more
-                                    ' such source entries than collected indices, the lookup runs
-                                    ' past intEditNumberList and throws.
+                                    ' entries with any other flag use no slot. Such source entries
+                                    ' beyond the collected indices are not moved.
+                                    If MoveCount >= n Then Exit For
                                     ConvertItem(Item, .Item(intEditNumberList(MoveCount)), IsMonochrome)
                                     MoveCount += 1
                             End Select
