@@ -66,6 +66,7 @@ Public Class CTrack
                                 ' qualifying source item overwrites the nth collected destination
                                 ' slot in place, so both lists must be in the same order. Source
                                 ' items with any other EditFlag are skipped and use up no slot.
+                                If intIndex >= intCount Then Exit For
                                 ConvertItem(infoItem, .Item(intTmp(intIndex)), IsMonochrome)
                                 intIndex += 1
                         End Select
