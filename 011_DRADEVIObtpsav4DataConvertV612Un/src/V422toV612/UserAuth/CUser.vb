@@ -45,9 +45,9 @@ Public Class CUser
         Dim item As V422.Device.UserAuth.CUserInfo
 
         With destList
-            ' Free slots are searched only when the start index is before the last entry.
+            ' Free slots are searched only when the start index is at or before the last entry.
             ' Otherwise nothing is moved and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 '移動先となる項目のインデックスを取得
                 For i = intStartIndex To .Count - 1
                     ' Only slots flagged Delete or Empty count as free. Any other flag skips the
