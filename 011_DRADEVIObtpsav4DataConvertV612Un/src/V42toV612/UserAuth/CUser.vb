@@ -67,8 +67,7 @@ Namespace V42toV612.UserAuth
             If updateCount <= 0 Then Exit Function
 
             ' Only source entries flagged None, Add or Update are written, in order, into the
-            ' collected slots. Their number must not exceed updateCount, or itemIndexes(pageCnt)
-            ' throws IndexOutOfRangeException.
+            ' collected slots. Those beyond updateCount are not written.
             For Each item As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                 Select Case item.EditFlag
                     Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -79,6 +78,7 @@ Namespace V42toV612.UserAuth
                 End Select
                 ' ConvertItem fills the existing destination object in place, so its return value
                 ' is not needed here.
+                If pageCnt >= updateCount Then Exit For
                 ConvertItem(item, destList(itemIndexes(pageCnt)), oAppOption)
                 pageCnt += 1
             Next
