@@ -79,13 +79,14 @@ Public Class CUser
                 ' 更新データがある場合、1件ずつデータを移行する
                 If intUpdateCount > 0 Then
                     ' Each Added, Modified or None source entry takes the next collected row;
-                    ' other entries are skipped and use no row. The source must not hold more such
-                    ' entries than rows collected.
+                    ' other entries are skipped and use no row. Such entries beyond the rows
+                    ' collected are not moved.
                     For Each item As SrcUserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
                             Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                 ' The row object is updated in place, so the returned reference is
                                 ' not needed.
+                                If intDestIndex >= intUpdateCount Then Exit For
                                 ConvertItem(item, .Item(intDestFlag(intDestIndex)), oAppOption, IsMonochrome)
                                 intDestIndex += 1
                             Case Else
