@@ -67,8 +67,7 @@ Namespace V511stoV612.UserAuth
                     '@2008‹@Åvp‚Ö‚ÌŽÒŒËO—Í
                     If idxParamCnt > 0 Then
                         ' Each source entry with an Added, Unchanged or Modified flag takes the
-                        ' next collected slot. There must be at least as many slots as such source
-                        ' entries.
+                        ' next collected slot, until the slots run out.
                         For Each item In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -78,6 +77,7 @@ Namespace V511stoV612.UserAuth
                                     ' The return value is ignored. ConvertItem updates the passed
                                     ' destination object in place, so the entry at that index
                                     ' changes directly.
+                                    If sdx >= idxParamCnt Then Exit For
                                     ConvertItem(item, .Item(idxParams(sdx)), IsMonochrome)
                                     sdx += 1
                             End Select
