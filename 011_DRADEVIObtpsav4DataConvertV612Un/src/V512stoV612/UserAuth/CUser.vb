@@ -74,8 +74,9 @@ NextCount:
                         Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended,
                              DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified,
                              DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
-                            ' The number of flagged source items must not exceed the number of
-                            ' collected rows, or arrIdx is indexed past its end.
+                            ' Flagged source items beyond the number of collected rows are not
+                            ' converted.
+                            If intARow >= intMax Then Exit For
                             ConvertItem(Source, destList(arrIdx(intARow)), oAppOption)
                             intARow += 1
                     End Select
