@@ -1,6 +1,7 @@
 Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
 Imports V612 = DRADEVIO.bt.psa.v4.DataObjectV612.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV612.UnityToUnity
@@ -62,6 +63,27 @@ Public Class V612ConvertTests
         Dim v422User = V612toV422.CConvertDevice.DataDataToV422(v612Data, opt).Authentication.AuthSetting.PublicUserSetting
         Assert.False(v322User.ColorPrint.IsPrint Or v422User.ColorPrint.IsPrint)
         Assert.True(v322User.BwPrint.IsPrint And v422User.BwPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub TracksAndUsersMovedUpFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' Two tracks to move, one free slot, the start on it: the first track fills it.
+        Dim v30Tracks = V31ConvertTests.NewV30Data().Authentication.TrackCollection
+        v30Tracks(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        v30Tracks.Add(New V30.UserAuth.CTrackInfo With {.EditFlag = v30Tracks(0).EditFlag})
+        Dim tracks As New V612.UserAuth.CTrackInfoCollection
+        tracks.Add(New V612.UserAuth.CTrackInfo With {.EditFlag = V612.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V30toV612.UserAuth.CTrack.MoveCollection(v30Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim v31Users = DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V30toV31.CConvertDevice.DataDataToV31(V31ConvertTests.NewV30Data()).Authentication.UserCollection
+        For Each u As V31.UserAuth.CUserInfo In v31Users
+            u.EditFlag = V31.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim users As New V612.UserAuth.CUserInfoCollection
+        users.Add(New V612.UserAuth.CUserInfo With {.EditFlag = V612.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V31toV612.UserAuth.CUser.MoveCollection(v31Users, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
 End Class
