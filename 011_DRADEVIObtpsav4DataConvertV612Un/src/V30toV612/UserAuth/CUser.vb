@@ -48,7 +48,7 @@ Namespace V30toV612.UserAuth
             ' Overwrites existing destination rows in place instead of adding new ones.
             ' Destination rows flagged Add or Update from intStartIndex onward are paired in order
             ' with source rows flagged None, Add or Update. Nothing is done unless intStartIndex
-            ' is below the last index. For example, with 5 rows and a start of 4, the method
+            ' is at or below the last index. For example, with 5 rows and a start of 5, the method
             ' returns 0.
             Dim i As Integer
             Dim count As Integer
@@ -57,7 +57,7 @@ Namespace V30toV612.UserAuth
             Dim intUpdateCount As Integer = 0
 
             '直近に更新された位置(Index)を取得
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     '登録された行はスルー
                     Select Case destList(i).EditFlag
@@ -79,14 +79,14 @@ Namespace V30toV612.UserAuth
                 If count > 0 Then
                     Dim source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo
                     For Each source In sourceList
-                        ' Precondition: qualifying source rows must not outnumber the recorded
-                        ' indexes, or intIndex is read past its end.
+                        ' Qualifying source rows beyond the recorded indexes are not moved.
                         Select Case source.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered,
                                  DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended,
                                  DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is not needed, because ConvertItem fills the
                                 ' given destination row in place.
+                                If intUpdateCount >= count Then Exit For
                                 ConvertItem(source, destList(intIndex(intUpdateCount)), oAppOption)
                                 intUpdateCount = intUpdateCount + 1
                         End Select
