@@ -35,9 +35,9 @@ Namespace V322toV612.UserAuth
             cnt = 0
             Dim j As Integer = 0
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below Count - 1,
-                ' so a start index on the last entry or beyond leaves destList untouched.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is converted and 0 is returned unless intStartIndex is below Count,
+                ' so a start index beyond the last entry leaves destList untouched.
+                If (intStartIndex <= .Count - 1) Then
                     ' Collects, in order, the indexes of destination entries marked Add or Update;
                     ' these are the only slots that may be overwritten.
                     For i = intStartIndex To .Count - 1
@@ -59,6 +59,7 @@ Namespace V322toV612.UserAuth
                         For Each sourceItem As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If j >= cnt Then Exit For
                                     ConvertItem(sourceItem, .Item(aryConvert(j)), IsMonochrome)
 
                                     j += 1
