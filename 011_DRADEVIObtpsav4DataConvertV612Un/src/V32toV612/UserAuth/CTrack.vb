@@ -30,9 +30,9 @@ Public Class CTrack
         Dim srcCount As Integer = 0
 
         With destList
-            ' Nothing is touched unless intStartIndex is below the last index, so a start at the
-            ' last item or beyond leaves destList unchanged and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is touched unless intStartIndex is at or below the last index, so a start
+            ' beyond the last item leaves destList unchanged and returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For index = intStartIndex To .Count - 1
                     With .Item(index)
                         Select Case .EditFlag
@@ -60,6 +60,7 @@ Public Class CTrack
                                 ' strictly in order, so the n-th qualifying source record
                                 ' overwrites the record at idxs(n). The return value counts how
                                 ' many were written.
+                                If srcCount >= counter Then Exit For
                                 ConvertItem(sourceItem, .Item(idxs(srcCount)))
                                 srcCount += 1
                         End Select
