@@ -40,10 +40,10 @@ Public Class CUser
         Dim j As Integer = 0
 
         With destList
-            ' Runs only when intStartIndex is below Count - 1, so at least two entries must lie
+            ' Runs only when intStartIndex is at most Count - 1, so at least one entry must lie
             ' from the start index to the end. With Count 5 and intStartIndex 2, indexes 2 to 4
-            ' are scanned; with intStartIndex 4 nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' are scanned; with intStartIndex 5 nothing is converted and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 '追加部分のEditFlagが、Add, Changeのインデックスを調べる
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -66,8 +66,8 @@ Public Class CUser
                     For Each sourceItem As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                         ' Pairing is by position: the j-th source item flagged Change, Add or
                         ' Normal is written into the j-th recorded destination index. Items with
-                        ' other flags are skipped and use no slot, and the qualifying source items
-                        ' must not outnumber intCount.
+                        ' other flags are skipped and use no slot, and qualifying source items
+                        ' beyond intCount are not moved.
                         Select Case sourceItem.EditFlag
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 
@@ -76,6 +76,7 @@ Public Class CUser
                         End Select
 
                         '変換関数の呼び出し
+                        If j >= intCount Then Exit For
                         ConvertItem(sourceItem, .Item(intIndexList(j)), oAppOption)
 
                         ' j is the return value: the number of destination entries actually
