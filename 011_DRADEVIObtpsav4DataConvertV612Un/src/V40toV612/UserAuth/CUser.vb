@@ -40,9 +40,9 @@ Namespace V40toV612.UserAuth
 			Dim intRetCnt As Integer = 0
 			Dim intObjIdx() As Integer = Nothing
 
-			' Nothing is merged and 0 is returned unless the start index is below Count - 1. For
-			' example, with 5 destination entries the start index must be 3 or less.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is merged and 0 is returned unless the start index is below Count. For
+			' example, with 5 destination entries the start index must be 4 or less.
+			If intStartIndex <= destList.Count - 1 Then
 				For intLoopCnt = intStartIndex To destList.Count - 1
 					Select Case destList(intLoopCnt).EditFlag
 						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -68,6 +68,7 @@ Namespace V40toV612.UserAuth
 										DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The return value is ignored because ConvertItem fills the
 								' existing destination object.
+								If intRetCnt >= intEditCnt Then Exit For
 								Call ConvertItem(objSource, destList(intObjIdx(intRetCnt)), oAppOption)
 								intRetCnt = intRetCnt + 1
 						End Select
