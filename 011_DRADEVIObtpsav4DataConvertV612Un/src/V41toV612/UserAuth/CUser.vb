@@ -74,6 +74,7 @@ Namespace V41toV612.UserAuth
                                 Case SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Modified
                                     ' Eligible sources fill the mapped entries in order. Source
                                     ' item k of this kind goes to the k-th Add or Edit entry.
+                                    If intDesStartIndex >= intDesMapLength Then Exit For
                                     ConvertItem(oSource, .Item(intDestIndexMap(intDesStartIndex)), oAppOption)
                                     intDesStartIndex += 1
                             End Select
