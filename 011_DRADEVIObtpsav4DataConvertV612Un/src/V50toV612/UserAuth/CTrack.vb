@@ -19,7 +19,7 @@ Public Class CTrack
 
     ''' <summary>
     ''' Writes converted source items over existing destination entries and returns how many were
-    ''' written. When intStartIndex is at or past the last index of destList, nothing is written and
+    ''' written. When intStartIndex is past the last index of destList, nothing is written and
     ''' 0 is returned.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DataObjectV50.Device.UserAuth.CTrackInfoCollection, _
@@ -32,7 +32,7 @@ Public Class CTrack
         Dim intConvertCount As Integer = 0
 
         With destList
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' Collects, in order, the positions from intStartIndex onward whose flag is EDITED
                 ' or ADDED. These are the only slots that get overwritten.
                 For intIndex = intStartIndex To (.Count - 1)
@@ -49,13 +49,14 @@ Public Class CTrack
                 If 0 < intChangeCount Then
                     ' Source items are paired with collected slots by order: the nth EDITED,
                     ' UNCHANGED or ADDED source item goes into the nth collected slot. Source
-                    ' items with any other flag consume no slot. There must be at least as many
-                    ' collected slots as matching source items.
+                    ' items with any other flag consume no slot. Matching source items beyond the
+                    ' collected slots are not moved.
                     For Each sourceItem As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
                             , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intConvertCount >= intChangeCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intChanged(intConvertCount)), IsMonochrome)
                                 intConvertCount = intConvertCount + 1
                         End Select
