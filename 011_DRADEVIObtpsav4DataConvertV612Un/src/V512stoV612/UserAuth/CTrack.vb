@@ -42,9 +42,9 @@ Public Class CTrack
         Dim j As Integer = 0
 
         With destList
-            ' Nothing is converted and 0 is returned unless intStartIndex is below Count - 1, so a
-            ' start at the last index or beyond leaves destList unchanged.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted and 0 is returned unless intStartIndex is below Count, so a
+            ' start beyond the last index leaves destList unchanged.
+            If intStartIndex <= .Count - 1 Then
                 'Search list object that edit data need to add
                 For i = intStartIndex To .Count - 1
                     ' The empty Add and Update cases fall through to record the index; every other
@@ -73,6 +73,7 @@ Public Class CTrack
                                 ' Source items are paired with target slots in order: the nth
                                 ' source item with NoEdit, Update or Add overwrites the nth Add or
                                 ' Update entry found from intStartIndex onward.
+                                If j >= iCurrent Then Exit For
                                 ConvertItem(item, destList(intAry_Edit(j)), IsMonochrome)
                                 j = j + 1
                         End Select
