@@ -49,7 +49,7 @@ Namespace V521toV612.UserAuth
             ' overwritten.
             With destList
                 '移動元のインデックスを集める
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -74,10 +74,10 @@ Namespace V521toV612.UserAuth
                                 Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' More qualifying source items than collected slots makes
-                                    ' intDestIndex(intCount) throw IndexOutOfRangeException. The
-                                    ' return value is dropped because the slot's object is changed
-                                    ' in place.
+                                    ' Once the collected slots are used up, the remaining source
+                                    ' items are not moved. The return value is dropped because the
+                                    ' slot's object is changed in place.
+                                    If intCount >= j Then Exit For
                                     ConvertItem(objItem, .Item(intDestIndex(intCount)), IsMonochrome)
                                     intCount = intCount + 1
                             End Select
@@ -85,7 +85,7 @@ Namespace V521toV612.UserAuth
                     End If
                 End If
             End With
-            ' Number of slots written, which equals the number of qualifying source items.
+            ' Number of slots written: the qualifying source items, up to the collected slots.
             Return intCount
         End Function
         'シングルデータ*********************************************************************
