@@ -33,9 +33,9 @@ Namespace V52toV612.UserAuth
             Dim checkCount As Integer = 0
 
             Dim count As Integer = 0
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index of
-            ' destList, so an empty destList always returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is at or below the last index
+            ' of destList, so an empty destList always returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -59,6 +59,7 @@ Namespace V52toV612.UserAuth
                                 ' The item is written in place into the next free slot, so that
                                 ' slot keeps its object identity. With free slots {2, 4}, the
                                 ' first two eligible source items land at indexes 2 and 4.
+                                If count >= checkCount Then Exit For
                                 ConvertItem(sourceItem, destList(checkedArray(count)), IsMonochrome)
                                 count += 1
                         End Select
