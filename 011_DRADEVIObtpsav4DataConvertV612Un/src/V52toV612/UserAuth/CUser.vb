@@ -36,7 +36,7 @@ Namespace V52toV612.UserAuth
             Dim intErrIndexList() As Integer = Nothing
             intErrorCount = 0
             intCount = 0
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     ' Only destination entries flagged Edit or Add, from intStartIndex onward, are
                     ' collected as target slots, in ascending index order.
@@ -61,6 +61,7 @@ Namespace V52toV612.UserAuth
                             DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing destination object is filled in place, so the entry
                                 ' keeps its position in destList.
+                                If intCount >= intErrorCount Then Exit For
                                 ConvertItem(sourceItem, destList.Item(intErrIndexList(intCount)), oAppOption, IsMonochrome)
                                 intCount = intCount + 1
                         End Select
