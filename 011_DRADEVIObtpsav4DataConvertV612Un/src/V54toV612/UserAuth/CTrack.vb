@@ -30,9 +30,9 @@ Namespace V54toV612.UserAuth
 			j = 0
 			Dim intCount As Integer = 0
 
-			' Needs at least two destination entries from intStartIndex on. With Count = 5, a
-			' start of 3 proceeds and a start of 4 returns 0.
-			If intStartIndex < destList.Count - 1 Then
+			' Needs at least one destination entry from intStartIndex on. With Count = 5, a
+			' start of 4 proceeds and a start of 5 returns 0.
+			If intStartIndex <= destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					' Records, in order, the destination positions marked Update or Add. These are
 					' the only slots the source items may overwrite.
@@ -55,6 +55,7 @@ Namespace V54toV612.UserAuth
 							Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
 								' ConvertItem fills the existing destination object in place, so
 								' the return value is not needed here.
+								If intCount >= j Then Exit For
 								ConvertItem(sourceItem, destList(destIndex(intCount)), IsMonochrome)
 								intCount += 1
 						End Select
