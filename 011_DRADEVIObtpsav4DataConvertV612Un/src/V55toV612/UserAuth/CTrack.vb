@@ -21,8 +21,8 @@ Namespace V55toV612.UserAuth
             Dim intTabIndex As Integer = 0
             Dim intEditedCounter As Integer = 0
             With destList
-                ' With no entries after intStartIndex, nothing is filled and 0 is returned.
-                If intStartIndex >= (.Count - 1) Then
+                ' With no entry at or after intStartIndex, nothing is filled and 0 is returned.
+                If intStartIndex > (.Count - 1) Then
                     Return intEditedCounter
                 End If
                 ' Only entries flagged Add or Modified, from intStartIndex on, can receive source
@@ -48,6 +48,7 @@ Namespace V55toV612.UserAuth
                 For Each sourceItem As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
                         Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If intEditedCounter >= intTabIndex Then Exit For
                             Call ConvertItem(sourceItem, .Item(intDestTabIndexList(intEditedCounter)), IsMonochrome)
                             intEditedCounter += 1
                         Case Else
