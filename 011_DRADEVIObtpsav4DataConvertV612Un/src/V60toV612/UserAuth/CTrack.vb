@@ -29,7 +29,7 @@ Namespace V60toV612.UserAuth
       With destList
         ' MoveCollection writes the edited source items into existing destination slots, working
         ' from intStartIndex onwards. Slots are free when their EditFlag is NoChange or None.
-        If intStartIndex < (.Count - 1) Then
+        If intStartIndex <= (.Count - 1) Then
           For i = intStartIndex To .Count - 1
 
             Select Case .Item(i).EditFlag
@@ -62,6 +62,7 @@ Namespace V60toV612.UserAuth
 
                   ' Passing an existing destination object makes ConvertItem overwrite it in place
                   ' rather than create a new one.
+                  If j >= count Then Exit For
                   ConvertItem(tempItem, destList.Item(maps(j)), IsMonochrome)
                   j += 1
 
