@@ -25,7 +25,7 @@ Namespace V611toV612.UserAuth
 			Dim after_edited_idx As Integer = 0
 			Dim sourceUnit As DataObjectV611.Device.UserAuth.CTrackInfo
 			Dim s As DataObjectV612.Device.UserAuth.CTrackInfoCollection = destList
-			If intStartIndex < s.Count - 1 Then
+			If intStartIndex <= s.Count - 1 Then
 				For i = intStartIndex To s.Count - 1
 					' Only CREATE and UPDATE entries are collected as targets. All other
 					' destination entries are left untouched.
@@ -49,9 +49,10 @@ Namespace V611toV612.UserAuth
 								DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted, _
 								DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
 								' Each matching source entry overwrites the next collected
-								' destination entry in place, pairing them in list order. The
-								' number of NOACTION, DELETE or READONLY source entries must not
-								' exceed after_idx, or arrEditUnit is indexed past its end.
+								' destination entry in place, pairing them in list order.
+								' NOACTION, DELETE or READONLY source entries beyond after_idx
+								' are not moved.
+								If after_edited_idx >= after_idx Then Exit For
 								ConvertItem(sourceUnit, s(arrEditUnit(after_edited_idx)), IsMonochrome)
 								after_edited_idx = after_edited_idx + 1
 						End Select
