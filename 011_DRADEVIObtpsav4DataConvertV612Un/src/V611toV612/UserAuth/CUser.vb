@@ -59,7 +59,7 @@ Public Class CUser
 
         With destList
             '新しい項目の位置を探す
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex2 As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex2).EditFlag
                         Case V612EditFlag.Deleted, V612EditFlag.NotRegistered
@@ -80,6 +80,7 @@ Public Class CUser
                             ' Converts into the object already in the slot, so the return value is
                             ' not needed. Fields that ConvertItem leaves untouched keep the slot's
                             ' old values.
+                            If intCounter2 >= intCounter Then Exit For
                             ConvertItem(Item, destList(intIndex(intCounter2)), oAppOption, IsMonochrome)
                             intCounter2 = intCounter2 + 1
                     End Select
