@@ -28,9 +28,9 @@ Namespace V612toV51.UserAuth
             intDestIndex = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below the last destination index;
+                ' Nothing is moved unless intStartIndex is at or below the last destination index;
                 ' otherwise the result is 0.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex <= (.Count - 1)) Then
                     For i = intStartIndex To (.Count - 1)
                         '転送前データのEditフラグ判定
                         Select Case .Item(i).EditFlag
@@ -58,8 +58,8 @@ Namespace V612toV51.UserAuth
                             '転送元データのEditフラグ判定
                             Select Case sourceItem.EditFlag
                                 ' Each source item flagged Unknown, None or Delete overwrites the
-                                ' next collected slot, in order. There must be no more of these
-                                ' items than there are collected slots.
+                                ' next collected slot, in order. Once the slots are used up, the
+                                ' remaining items are not moved.
                                 Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -70,6 +70,7 @@ Namespace V612toV51.UserAuth
                             End Select
 
                             '転送元データをデータリストに追加
+                            If intDestIndex >= intListMaxNum Then Exit For
                             ConvertItem(sourceItem, .Item(intListIndex(intDestIndex)), oAppOption)
                             ' intDestIndex counts the slots filled and is returned. For example, 3
                             ' slots and 2 qualifying sources return 2.
