@@ -40,9 +40,9 @@ Namespace V612toV61.UserAuth
 
             With destList '←書き込み側のコレクション
 
-                ' Nothing is written unless intStartIndex is below the last index of destList. In
-                ' that case 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written unless intStartIndex is at or below the last index of
+                ' destList. Otherwise 0 is returned.
+                If intStartIndex <= .Count - 1 Then
 
                     ' Only entries from intStartIndex onward whose EditFlag is Add or Update count
                     ' as free slots. Their positions are gathered in list order.
@@ -67,6 +67,7 @@ Namespace V612toV61.UserAuth
                         For Each source As V12.CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
+                                    If intCount2 >= intCount Then Exit For
                                     ConvertItem(source, .Item(aryIndex(intCount2)), oAppOption)
                                     intCount2 = intCount2 + 1
                                 Case Else
