@@ -33,10 +33,9 @@ Namespace V61toV612.UserAuth
             Dim itemSourceList As DataObjV61Dev.CTrackInfo
 
             With destList
-                ' Returns 0 without converting anything when the start index is at or past the
-                ' last destination index, so a start pointing at the final item also converts
-                ' nothing.
-                If intStartIndex >= ((.Count) - 1) Then Return intCount
+                ' Returns 0 without converting anything when the start index is past the last
+                ' destination index.
+                If intStartIndex > ((.Count) - 1) Then Return intCount
 
                 ' Records, in order, the indices of destination items flagged New or Modify from
                 ' the start index onward. Only these slots are written to afterwards.
@@ -65,8 +64,9 @@ Namespace V61toV612.UserAuth
 
                             ' Source items are paired with the collected destination slots by
                             ' position. The first convertible source item updates the first New or
-                            ' Modify slot, and so on. If there are more such source items than
-                            ' slots, this indexing goes past the end of the array.
+                            ' Modify slot, and so on. Source items beyond the slots are not
+                            ' moved.
+                            If intCount >= intEditFlagIndexCount Then Exit For
                             Call CTrack.ConvertItem(itemSourceList, .Item(intEditFlagIndex(intCount)), IsMonochrome)
                             intCount = intCount + 1
                     End Select
