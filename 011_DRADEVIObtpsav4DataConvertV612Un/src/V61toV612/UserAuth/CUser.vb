@@ -41,9 +41,9 @@ Namespace V61toV612.UserAuth
             Dim userInfo As DataObjectV61.Device.UserAuth.CUserInfo
 
             With destList
-                ' When intStartIndex is .Count - 1 or higher, nothing is scanned or converted and
-                ' 0 is returned. Example: with 5 items and start 4, the block is skipped.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is .Count or higher, nothing is scanned or converted and
+                ' 0 is returned. Example: with 5 items and start 5, the block is skipped.
+                If intStartIndex <= .Count - 1 Then
                     For destinationIndex = intStartIndex To .Count - 1
                         Select Case .Item(destinationIndex).EditFlag
                             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -68,8 +68,8 @@ Namespace V61toV612.UserAuth
 
                                     ' The nth source item with one of these three flags overwrites
                                     ' the nth added or updated destination found above, in order.
-                                    ' The count of such source items must not exceed updateCount,
-                                    ' or upDateIndex is read past its end.
+                                    ' Such source items beyond updateCount are not moved.
+                                    If sourceCount >= updateCount Then Exit For
                                     ConvertItem(userInfo, .Item(upDateIndex(sourceCount)), oAppOption, IsMonochrome)
                                     sourceCount += 1
 
