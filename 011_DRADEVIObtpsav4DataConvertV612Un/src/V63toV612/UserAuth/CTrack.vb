@@ -53,7 +53,7 @@ Namespace V63toV612.UserAuth
 
             With destList
                 'Add index of update item to intUpdateList
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
                     ' Only entries flagged Edit or Link are collected, in ascending index order.
                     ' Entries with any other flag are never overwritten.
                     For i = intStartIndex To destList.Count - 1
@@ -82,6 +82,7 @@ Namespace V63toV612.UserAuth
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                                     'Convert item data
+                                    If intCount >= intUpdateIndex Then Exit For
                                     ConvertItem(sourceItem, .Item(intUpdateList(intCount)), IsMonochrome)
 
                                     ' This counts the updated entries and also serves as the
