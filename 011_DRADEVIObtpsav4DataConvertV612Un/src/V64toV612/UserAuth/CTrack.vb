@@ -29,9 +29,9 @@ Namespace V64toV612.UserAuth
             Dim object1 As DataObjectV64.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Scanning happens only when intStartIndex is below the last index. With 5
-                ' entries, a start of 4 or more leaves destList untouched and the result is 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Scanning happens only when intStartIndex is at or below the last index. With 5
+                ' entries, a start of 5 or more leaves destList untouched and the result is 0.
+                If intStartIndex <= (.Count - 1) Then
                     For i0 = intStartIndex To .Count - 1
                         ' Only entries flagged Modified or Added from intStartIndex on become
                         ' update targets, kept in list order.
@@ -51,8 +51,9 @@ Namespace V64toV612.UserAuth
                         For Each object1 In sourceList
                             Select Case object1.EditFlag
                                 Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' More qualifying source items than collected indexes would
-                                    ' read past the end of iIndex.
+                                    ' Qualifying source items beyond the collected indexes are
+                                    ' not moved.
+                                    If sourceCount >= iCount Then Exit For
                                     ConvertItem(object1, .Item(iIndex(sourceCount)), IsMonochrome)
                                     sourceCount += 1
                             End Select
