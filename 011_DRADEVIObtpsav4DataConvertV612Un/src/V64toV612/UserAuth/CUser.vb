@@ -28,9 +28,9 @@ Public Class CUser
 
         ' Index計算
         With destList
-            ' Nothing is converted unless intStartIndex is below Count - 1, so a start index on
-            ' the last item or past it returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted unless intStartIndex is below Count, so a start index past
+            ' the last item returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -52,8 +52,8 @@ Public Class CUser
                     ' Pairing is by position: the nth source item that is not DELETED is written
                     ' into the dest item at the nth collected ADDED/UPDATED index. Example: if
                     ' dest indexes 3 and 5 are collected, the first two non-deleted sources go
-                    ' into items 3 and 5. sourceList must not hold more non-deleted items than
-                    ' indexes were collected.
+                    ' into items 3 and 5. Non-deleted items beyond the collected indexes are not
+                    ' moved.
                     For Each source As DataObjectV64.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -61,6 +61,7 @@ Public Class CUser
                                 DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The dest item is updated in place, so the return value of
                                 ' ConvertItem is not needed here.
+                                If convertCount >= count Then Exit For
                                 ConvertItem(source, .Item(aryEditIndex(convertCount)), oAppOption, IsMonochrome)
                                 convertCount += 1
                             Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETED
