@@ -44,9 +44,9 @@ Namespace V66stoV612.UserAuth
 
             With destList
 
-                ' When intStartIndex is the last index or beyond, nothing is written and 0 is
+                ' When intStartIndex is beyond the last index, nothing is written and 0 is
                 ' returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -76,8 +76,9 @@ Namespace V66stoV612.UserAuth
                                 ' other source flag is skipped and takes no slot.
                                 Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    ' The n-th copied source entry fills the n-th usable slot, so
-                                    ' qualifying source entries must not outnumber usable slots.
+                                    ' The n-th copied source entry fills the n-th usable slot;
+                                    ' qualifying source entries beyond the usable slots are not moved.
+                                    If movedcount >= j Then Exit For
                                     ConvertItem(sourceItem, .Item(fromIndex(movedcount)), IsMonochrome)
                                     movedcount += 1
                             End Select
