@@ -28,9 +28,9 @@ Namespace V67toV612.UserAuth
             Dim intIndexes() As Integer = Nothing, intIndexSize As Integer = 0
             Dim intCount As Integer = 0
             With destList
-                ' Filling runs only when the start index is below the last index. For a list of 5
-                ' items, start indexes 0 to 3 qualify, while 4 or more return 0.
-                If intStartIndex < .Count - 1 Then
+                ' Filling runs only when the start index is at or below the last index. For a list of 5
+                ' items, start indexes 0 to 4 qualify, while 5 or more return 0.
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in ascending order, the destination indexes flagged add or
                     ' mod_add. For flags add, none, mod_add at indexes 2, 3, 4, this gives {2, 4}.
                     For i = intStartIndex To .Count - 1
@@ -51,6 +51,7 @@ Namespace V67toV612.UserAuth
                                 Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination item is overwritten in place, so
                                     ' the return value is not needed.
+                                    If intCount >= intIndexSize Then Exit For
                                     ConvertItem(source, .Item(intIndexes(intCount)), IsMonochrome)
                                     intCount += 1
                             End Select
