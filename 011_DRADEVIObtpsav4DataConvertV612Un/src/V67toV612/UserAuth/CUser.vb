@@ -46,9 +46,9 @@ Public Class CUser
         Dim index2 As Integer = 0
 
         With destList
-            ' When intStartIndex is at or past the last index of destList, nothing is converted
+            ' When intStartIndex is past the last index of destList, nothing is converted
             ' and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -73,8 +73,9 @@ Public Class CUser
                                 ' The n-th matching source row overwrites the n-th collected row.
                                 ' For example, with rows 3 and 7 collected, the first matching
                                 ' source row goes into 3 and the second into 7. Source rows with
-                                ' other flags are skipped and take no slot, so the matching source
-                                ' rows must be no more than the collected ones.
+                                ' other flags are skipped and take no slot, and matching source
+                                ' rows beyond the collected ones are not moved.
+                                If index2 >= count Then Exit For
                                 ConvertItem(sourceItem, .Item(index(index2)), oAppOption, IsMonochrome)
                                 index2 += 1
                         End Select
