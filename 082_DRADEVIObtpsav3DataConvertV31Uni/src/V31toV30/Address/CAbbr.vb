@@ -37,9 +37,9 @@ Namespace V31toV30.Address
 
             Dim ret As Integer = 0
 
-            ' Nothing happens unless intStartIndex is below the last index of destList. Otherwise
+            ' Nothing happens unless intStartIndex is at most the last index of destList. Otherwise
             ' 0 is returned and destList stays unchanged.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in order, the positions of dest entries flagged Add or Modify from
                 ' intStartIndex on, and only these slots get overwritten. Example: start 2 with
                 ' flags Add, None, Modify, Add at 2 to 5 gives slots 2, 4 and 5.
