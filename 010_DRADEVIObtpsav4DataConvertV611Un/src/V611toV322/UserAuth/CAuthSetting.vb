@@ -189,8 +189,8 @@ Namespace V611toV322.UserAuth
                             End If
 
                             ' Print permission follows print, print-send and copy together. Any
-                            ' "All" or "BlackOnly" among them sets both flags True; otherwise
-                            ' BwPrint becomes False. ColorPrint.IsPrint ends True in every branch.
+                            ' "All" among them sets both flags True; otherwise a "BlackOnly" sets
+                            ' Color False and Bw True, and else BwPrint becomes False.
                             ' Example: all three "Off" gives Color True and Bw False.
                             If .EnablePrint2 = "All" _
                                 OrElse .EnablePrintSend2 = "All" _
@@ -200,7 +200,7 @@ Namespace V611toV322.UserAuth
                             ElseIf .EnablePrint2 = "BlackOnly" _
                                 OrElse .EnablePrintSend2 = "BlackOnly" _
                                 OrElse .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
