@@ -180,17 +180,12 @@ Public Class CAuthSetting
                     .IsSend = source.PublicUserSetting.ColorSend.IsSend
                 End With
 
-                'パブリックユーザー設定中のFunction制限はデバイス設定の物と合わせる
-
                 With .FunctionLimit
-                    ' These five come from the device's ServerSetting FunctionLimit string fields,
-                    ' not from the public user's own and not from the *2 fields used above. The
-                    ' remaining limits keep the public user's values.
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
