@@ -149,13 +149,11 @@ Namespace V64toV611.UserAuth
             .IsSend = source.PublicUserSetting.ColorSend.IsSend
           End With
           With .FunctionLimit
-            ' These five values are read from the server setting's function limit, while the
-            ' remaining flags come from the public user setting.
-            .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-            .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-            .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-            .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-            .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+            .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+            .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+            .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+            .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+            .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
             .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
             .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
             .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
