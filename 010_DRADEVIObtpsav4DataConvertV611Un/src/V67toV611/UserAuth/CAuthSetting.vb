@@ -156,14 +156,12 @@ Namespace V67toV611.UserAuth
                     'Add 2015/08/04 #3420
                     With .FunctionLimit
                         'Mod 2018/09/26 #3984
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
-                        ' From here on, the public user's limits come from
-                        ' PublicUserSetting.FunctionLimit.
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox 'Add 2016/05/02 #3560
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
