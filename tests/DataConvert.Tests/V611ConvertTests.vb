@@ -2,6 +2,10 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device
+Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421.Device
+Imports V66 = DRADEVIO.bt.psa.v4.DataObjectV66.Device
+Imports V67 = DRADEVIO.bt.psa.v4.DataObjectV67.Device
 Imports V611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity
@@ -69,14 +73,63 @@ Public Class V611ConvertTests
     End Sub
 
     <Fact>
-    Public Sub PublicUserKeepsItsOwnFunctionLimitsDownToV67AndV61()
+    Public Sub MoveCollectionFillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: two qualifying source tracks (or users), the first fills it.
+        Dim v30Tracks = V31ConvertTests.NewV30Data().Authentication.TrackCollection
+        v30Tracks(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        v30Tracks.Add(v30Tracks(0))
+        Dim tracks As New V611.UserAuth.CTrackInfoCollection
+        tracks.Add(New V611.UserAuth.CTrackInfo With {.EditFlag = V611.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V30toV611.UserAuth.CTrack.MoveCollection(v30Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim v611Data As V611.CDeviceData = V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        Dim v611Tracks = v611Data.Authentication.TrackCollection
+        v611Tracks(0).EditFlag = V611.Common.CEnumDefine.EEditFlag.Modified
+        v611Tracks.Add(v611Tracks(0))
+        Dim v30Dest As New V30.UserAuth.CTrackInfoCollection
+        v30Dest.Add(New V30.UserAuth.CTrackInfo With {.EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V611toV30.UserAuth.CTrack.MoveCollection(v611Tracks, v30Dest, 0))
+        Assert.Equal("Accounting", v30Dest(0).TrackSetting.TrackName)
+
+        For Each user As V611.UserAuth.CUserInfo In v611Data.Authentication.UserCollection
+            user.EditFlag = V611.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim users As New V67.UserAuth.CUserInfoCollection
+        users.Add(New V67.UserAuth.CUserInfo With {.EditFlag = V67.Common.CEnumDefine.EEditFlag.Deleted})
+        Assert.Equal(1, V611toV67.UserAuth.CUser.MoveCollection(v611Data.Authentication.UserCollection, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnLimitsAndBlackOnlyPrintDownFromV611()
         Dim opt As New CAppOption
         Dim v611Data As V611.CDeviceData = V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), opt, False)
-        v611Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
-        v611Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+        With v611Data.Authentication.AuthSetting
+            .AuthMode.ServerSetting.FunctionLimit.EnableCopy = "All"
+            .PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+            .PublicUserSetting.FunctionLimit.EnablePrint2 = "BlackOnly"
+            .PublicUserSetting.FunctionLimit.EnablePrintSend2 = "Off"
+            .PublicUserSetting.FunctionLimit.EnableCopy2 = "Off"
+        End With
 
+        Dim v66Data As V66.CDeviceData = V611toV66.CConvertDevice.DataDatatoV66(v611Data, opt, False)
+        Assert.Equal("Off", v66Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
         Assert.Equal("Off", V611toV67.CConvertDevice.DataDatatoV67(v611Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
         Assert.Equal("Off", V611toV61.CConvertDevice.DataDataToV61(v611Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Dim v421Data As V421.CDeviceData = V611toV421.CConvertDevice.DataDataToV421(v611Data, opt)
+        Assert.False(v421Data.Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+        Assert.True(v421Data.Authentication.AuthSetting.PublicUserSetting.BwPrint.IsPrint)
+        Dim v322Data As V322.CDeviceData = V611toV322.CConvertDevice.DataDataToV322(v611Data, opt)
+        Assert.False(v322Data.Authentication.AuthSetting.PublicUserSetting.ColorPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub AFailedStepDownToV30IsPassedOn()
+        ' Authentication without its auth setting: the V3.0 data is not returned as if converted.
+        Dim v611Data As V611.CDeviceData = V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        v611Data.Authentication.AuthSetting = Nothing
+        Assert.ThrowsAny(Of Exception)(Function() V611toV30.CConvertDevice.DataDataToV30(v611Data, New CAppOption))
     End Sub
 
 End Class
