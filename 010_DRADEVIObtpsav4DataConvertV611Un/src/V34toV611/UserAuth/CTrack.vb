@@ -36,7 +36,7 @@ Public Class CTrack
 
         With destList
 
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 For i = intStartIndex To .Count - 1
 
@@ -73,6 +73,7 @@ Public Class CTrack
                                 ' The existing destination object is filled in place, so it keeps
                                 ' its position, and its EditFlag is replaced by the one mapped
                                 ' from the source.
+                                If intIndex >= intSavedCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intSavedIndexList(intIndex)))
 
                                 intIndex = intIndex + 1
