@@ -47,7 +47,7 @@ Namespace V40toV611.UserAuth
 		Dim intSource As Integer = 0
 				
 		With destList 
-		   If intStartIndex < .Count - 1 Then 
+		   If intStartIndex <= .Count - 1 Then 
 		   
 			  For intDestList = intStartIndex To .Count - 1 
 			  
@@ -63,6 +63,7 @@ Namespace V40toV611.UserAuth
 			  If intCount > 0
 				 For Each oSource As DataObjectV40.Device.UserAuth.CUserInfo In sourceList 
 				
+					If intSource >= intCount Then Exit For
 					' Source items flagged None, Update or Add each take the next collected target
 					' in order. Items with any other flag are skipped and use up no target. For
 					' example, if the targets are indices 3 and 5 and the sources are flagged None
