@@ -37,9 +37,9 @@ Namespace V515stoV611.UserAuth
 
             Dim intConvertCount As Integer = 0
             With destList
-                ' Nothing is converted when intStartIndex is at or past the last destination
+                ' Nothing is converted when intStartIndex is past the last destination
                 ' index, and the function then returns 0.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For index = intStartIndex To .Count - 1
                         Select Case CType(.Item(index).EditFlag, DataObjectV611.Device.Common.CEnumDefine.EEditFlag)
                             Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -66,6 +66,7 @@ SKIPNODE:
                                     ' item fills the first Add or Update slot at or after
                                     ' intStartIndex. The destination item is changed in place, so
                                     ' the value ConvertItem returns is not needed here.
+                                    If intConvertCount >= intDestCount Then Exit For
                                     ConvertItem(sItem, .Item(arrayIndex(intConvertCount)), oAppOption)
                                     intConvertCount += 1
                             End Select
