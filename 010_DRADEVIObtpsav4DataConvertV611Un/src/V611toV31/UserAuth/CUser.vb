@@ -46,7 +46,7 @@ Namespace V611toV31.UserAuth
             With destList
 
                 '編集フラグ削除がセット
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For i = intStartIndex To .Count - 1
                         '新規追加分を除外する
@@ -66,6 +66,7 @@ Namespace V611toV31.UserAuth
                                     DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered,
                                     DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'コピー元の編集フラグによる処理
+                                    If intCopyCount >= j Then Exit For
                                     ConvertItem(oSource, .Item(intUpdateIndex(intCopyCount)), oAppOption)
 
                                     intCopyCount = intCopyCount + 1
