@@ -44,9 +44,9 @@ Namespace V61toV611.UserAuth
             Dim intConvCnt As Integer = 0
 
             ' Only entries from intStartIndex to the end are scanned. For example, with Count 5
-            ' and intStartIndex 2, indices 2 to 4 are checked. With intStartIndex 4 or more,
+            ' and intStartIndex 2, indices 2 to 4 are checked. With intStartIndex 5 or more,
             ' nothing is scanned and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
                         Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -69,6 +69,7 @@ Namespace V61toV611.UserAuth
                                 ' destination entry. Pairing is by position only, never by
                                 ' TrackID, so both lists must list the changed entries in the same
                                 ' order.
+                                If intConvCnt >= intUpdateArrayCount Then Exit For
                                 ConvertItem(item, destList(intUpdateArray(intConvCnt)), IsMonochrome)
                                 intConvCnt = intConvCnt + 1
                         End Select
