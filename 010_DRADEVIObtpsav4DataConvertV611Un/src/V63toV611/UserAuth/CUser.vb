@@ -26,8 +26,8 @@ Public Class CUser
         Dim moveCount As Integer = 0
         Dim sourceItem As DataObjectV63.Device.UserAuth.CUserInfo
         With destList
-            ' When intStartIndex is at or past the last index, nothing is moved and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' When intStartIndex is past the last index, nothing is moved and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' The empty Delete and Empty branches leave the Select and reach the ReDim
                     ' below. Every other flag skips the slot.
@@ -47,10 +47,9 @@ Public Class CUser
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' Each movable source item takes the next free slot, so there must
-                                ' be at least as many free slots as movable items. Otherwise
-                                ' indexList is read past its end. The slot object is overwritten
-                                ' in place.
+                                ' Each movable source item takes the next free slot, until the
+                                ' free slots run out. The slot object is overwritten in place.
+                                If moveCount >= indexCount Then Exit For
                                 ConvertItem(sourceItem, .Item(indexList(moveCount)), oAppOption, IsMonochrome)
                                 moveCount += 1
                         End Select
