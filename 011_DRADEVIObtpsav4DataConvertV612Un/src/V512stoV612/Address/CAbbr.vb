@@ -80,13 +80,11 @@ Namespace V512stoV612.Address
                     For Each srcItem In sourceList
                         Select Case srcItem.EditFlag
                             Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
-                                If IsEnableSendMode(srcItem) Then
+                                If IsEnableSendMode(srcItem) AndAlso intCnt < intAddCount Then
                                     intCnt += 1
-                                    ' The number of such source entries must not exceed
-                                    ' intAddCount. One more reads arrNewAbbrNo past its end and
-                                    ' throws IndexOutOfRangeException. The slot object is not
-                                    ' Nothing, so it is filled in place, and its AbbrNo and
-                                    ' EditFlag are overwritten from the source.
+                                    ' Source entries beyond intAddCount are not moved. The slot
+                                    ' object is not Nothing, so it is filled in place, and its
+                                    ' AbbrNo and EditFlag are overwritten from the source.
                                     ConvertItem(srcItem, .Item(arrNewAbbrNo(intCnt - 1)))
                                 End If
                         End Select
