@@ -70,7 +70,7 @@ Namespace V30toV612.Address
                                 ' Entries carrying other flags, and broadcast fax entries, consume
                                 ' no slot.
                                 Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If IsEnableSendMode(sourceItem) AndAlso addCount < intCount Then
                                         ' The existing destination object is updated in place, so
                                         ' its EditFlag is also replaced by the flag mapped from
                                         ' the source.
