@@ -72,10 +72,8 @@ Public Class CAbbr
                         Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
-                            If (CAbbr.IsEnableSendMode(item)) Then
-                                ' intArrCount has to stay below insertArrayIndex, so the source
-                                ' must not have more qualifying entries than there are saved
-                                ' slots.
+                            If (CAbbr.IsEnableSendMode(item)) AndAlso intArrCount < insertArrayIndex Then
+                                ' Qualifying entries beyond the saved slots are not moved.
                                 ConvertItem(item, destList(intArrIndex(intArrCount)))
                                 intArrCount = intArrCount + 1
                             End If
