@@ -62,9 +62,9 @@ Public Class CAbbr
                         ' A source entry with any other flag is skipped and uses no slot.
                         Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                            ' Each accepted source entry takes the next slot. There must not be
-                            ' more accepted entries than slots collected in tmp.
-                            If (IsEnableSendMode(item1)) Then
+                            ' Each accepted source entry takes the next slot. Accepted entries
+                            ' beyond the slots collected in tmp are not moved.
+                            If (IsEnableSendMode(item1)) AndAlso tmp_count2 < tmp_count1 Then
                                 ' Updates the existing destination object in place, so properties
                                 ' that ConvertItem does not set keep their earlier values.
                                 ConvertItem(item1, destList(tmp(tmp_count2)))
