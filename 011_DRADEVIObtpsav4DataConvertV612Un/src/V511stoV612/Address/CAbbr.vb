@@ -70,14 +70,13 @@ Namespace V511stoV612.Address
 					intIndex += 1
 				Next
 				If intIndex > intNotFound Then
-					' The number of qualifying source entries must not exceed the slots found;
-					' otherwise indexing intListNo throws IndexOutOfRangeException.
+					' Qualifying source entries beyond the slots found are not moved.
 					For Each sorceItem As DataObjectV511s.Device.Address.CAbbr In sourceList
 						Select Case sorceItem.EditFlag
 							' Only Delete, Update and Write source entries are moved. Other edit
 							' flags are ignored and do not use a slot.
 							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
-								If IsEnableSendMode(sorceItem) = True Then
+								If IsEnableSendMode(sorceItem) = True AndAlso intAddressCount < intIndex Then
 									' The existing slot object is passed in, so it is overwritten
 									' in place rather than replaced.
 									ConvertItem(sorceItem, destList(intListNo(intAddressCount)))
