@@ -2,6 +2,19 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V32 = DRADEVIO.bt.psa.v3.DataObjectV32.Device
+Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device
+Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device
+Imports V345 = DRADEVIO.bt.psa.v4.DataObjectV345.Device
+Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports V41 = DRADEVIO.bt.psa.v4.DataObjectV41.Device
+Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42.Device
+Imports V422 = DRADEVIO.bt.psa.v4.DataObjectV422.Device
+Imports V50 = DRADEVIO.bt.psa.v4.DataObjectV50.Device
+Imports V511s = DRADEVIO.bt.psa.v4.DataObjectV511s.Device
+Imports V512s = DRADEVIO.bt.psa.v4.DataObjectV512s.Device
+Imports V515s = DRADEVIO.bt.psa.v4.DataObjectV515s.Device
 Imports V612 = DRADEVIO.bt.psa.v4.DataObjectV612.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV612.UnityToUnity
@@ -84,6 +97,53 @@ Public Class V612ConvertTests
         users.Add(New V612.UserAuth.CUserInfo With {.EditFlag = V612.Common.CEnumDefine.EEditFlag.Modified})
         Assert.Equal(1, V31toV612.UserAuth.CUser.MoveCollection(v31Users, users, 0, New CAppOption))
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+    End Sub
+
+    ''' <summary>Two sendable e-mail entries, Sales then Support, with the given edit flag.</summary>
+    Private Shared Function TwoEntries(Of TList As New, TAbbr As New)(flag As Object) As TList
+        Dim list As Object = New TList
+        For Each name In {"Sales", "Support"}
+            Dim abbr As Object = New TAbbr
+            abbr.Name = name
+            abbr.EditFlag = flag
+            abbr.SendConfiguration.AddressInfo.SendMode = "Email"
+            list.Add(abbr)
+        Next
+        Return list
+    End Function
+
+    ''' <summary>One V6.1.2 slot with the given flag, the start on it: the first entry fills it, the second is left.</summary>
+    Private Shared Sub AssertMoveFillsTheOneSlot(flag As V612.Common.CEnumDefine.EEditFlag, move As Func(Of V612.Address.CAbbrCollection, Integer))
+        Dim slots As New V612.Address.CAbbrCollection
+        slots.Add(New V612.Address.CAbbr With {.EditFlag = flag})
+        Assert.Equal(1, move(slots))
+        Assert.Equal("Sales", slots(0).Name)
+    End Sub
+
+    <Fact>
+    Public Sub AddressesMovedUpToV612FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        Dim modified = V612.Common.CEnumDefine.EEditFlag.Modified
+        AssertMoveFillsTheOneSlot(V612.Common.CEnumDefine.EEditFlag.Appended, Function(s) V30toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V30.Address.CAbbrCollection, V30.Address.CAbbr)(V30.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(V612.Common.CEnumDefine.EEditFlag.Appended, Function(s) V31toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V31.Address.CAbbrCollection, V31.Address.CAbbr)(V31.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V322toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V322.Address.CAbbrCollection, V322.Address.CAbbr)(V322.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V32toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V32.Address.CAbbrCollection, V32.Address.CAbbr)(V32.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V345toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V345.Address.CAbbrCollection, V345.Address.CAbbr)(V345.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V34toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V34.Address.CAbbrCollection, V34.Address.CAbbr)(V34.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V401toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V401.Address.CAbbrCollection, V401.Address.CAbbr)(V401.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V40toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V40.Address.CAbbrCollection, V40.Address.CAbbr)(V40.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V41toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V41.Address.CAbbrCollection, V41.Address.CAbbr)(V41.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V422toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V422.Address.CAbbrCollection, V422.Address.CAbbr)(V422.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V42toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V42.Address.CAbbrCollection, V42.Address.CAbbr)(V42.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V50toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V50.Address.CAbbrCollection, V50.Address.CAbbr)(V50.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V511stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V511s.Address.CAbbrCollection, V511s.Address.CAbbr)(V511s.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V512stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V512s.Address.CAbbrCollection, V512s.Address.CAbbr)(V512s.Common.CEnumDefine.EEditFlag.Registered), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V515stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V515s.Address.CAbbrCollection, V515s.Address.CAbbr)(V515s.Common.CEnumDefine.EEditFlag.Registered), s, 0))
+    End Sub
+
+    <Fact>
+    Public Sub ReflectionTransferCopiesValueTypes()
+        Dim abbr As New V515s.Address.CAbbr With {.Name = "Sales", .IsLinkedToTsi = True}
+        Assert.True(V515stoV612.Address.CAbbr.Convert(abbr).IsLinkedToTsi)
     End Sub
 
 End Class
