@@ -39,7 +39,7 @@ Namespace V421toV612.Address
 			With destList
 
 				'設定変換領域の検索
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Example: with slots 5 and 8 flagged Modify, intUpdateListIndex becomes {5,
 					' 8} and intUpdateCount is 2.
 					For i = intStartIndex To .Count - 1
@@ -68,7 +68,7 @@ Namespace V421toV612.Address
 							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								'Enable Sendモードチェック
-								If IsEnableSendMode(Source) Then
+								If IsEnableSendMode(Source) AndAlso j < intUpdateCount Then
 
 									' Each qualifying source takes the next collected slot, in
 									' collection order. The slot's existing object is filled in
