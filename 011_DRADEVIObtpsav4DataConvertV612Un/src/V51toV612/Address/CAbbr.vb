@@ -53,16 +53,16 @@ Namespace V51toV612.Address
             Dim intSearchKeyCount As Integer = 0    '2.検索に一致したデータをカウントする変数
 
             '検索キーの作成
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '1. 検索対象が作成されているか検証を行う
                 '    最初のFor文：
                 'Noキーによる検索を行い一致するデータがあったかを確認する。
                 For objIndex = intStartIndex To destList.Count - 1
                     ' Only destination entries flagged Modified or NW_Reflected become targets.
                     ' The two empty cases fall through to the recording below, and every other
-                    ' flag skips the slot. Keys are collected only when intStartIndex lies before
-                    ' the last destination index. Example: with 5 destination entries,
-                    ' intStartIndex must be 0 to 3, or intCnt stays 0 and nothing is moved.
+                    ' flag skips the slot. Keys are collected only when intStartIndex lies at or
+                    ' before the last destination index. Example: with 5 destination entries,
+                    ' intStartIndex must be 0 to 4, or intCnt stays 0 and nothing is moved.
                     Select Case DirectCast(destList(objIndex), DataObjectV612.Device.Address.CAbbr).EditFlag
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -91,11 +91,10 @@ Namespace V51toV612.Address
                     ' slot 2 receives the first qualifying entry and slot 5 the second.
                     Select Case data.EditFlag
                         Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If (IsEnableSendMode(data)) Then
+                            If (IsEnableSendMode(data)) AndAlso intSearchKeyCount < intCnt Then
                                 ' The existing destination object is overwritten in place and
-                                ' keeps any member ConvertItem does not set. There must be no more
-                                ' qualifying source entries than collected slots, or intSearchKeys
-                                ' is indexed past its end.
+                                ' keeps any member ConvertItem does not set. Qualifying source
+                                ' entries beyond the collected slots are not moved.
                                 ConvertItem(data, destList(intSearchKeys(intSearchKeyCount)))
                                 intSearchKeyCount = intSearchKeyCount + 1
                             End If
