@@ -38,9 +38,9 @@ Namespace V521toV612.Address
             Dim count As Integer = 0
             Dim iIndex As Integer = 0
 
-            ' The scan runs only when intStartIndex is below destList.Count - 1. Otherwise nothing
-            ' is touched and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' The scan runs only when intStartIndex is at most destList.Count - 1. Otherwise
+            ' nothing is touched and 0 is returned.
+            If intStartIndex <= destList.Count - 1 Then
                 For ind = intStartIndex To destList.Count - 1
                     If destList.Item(ind).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
                        destList.Item(ind).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified Then
@@ -63,7 +63,7 @@ Namespace V521toV612.Address
                             abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             ' An entry rejected by the send mode check does not use up a slot,
                             ' because iIndex only advances after a write.
-                            If IsEnableSendMode(abbr) Then
+                            If IsEnableSendMode(abbr) AndAlso iIndex < count Then
                                 ' The existing entry object is overwritten field by field,
                                 ' including its EditFlag, so it keeps its position in destList.
                                 Call ConvertItem(abbr, destList.Item(token(iIndex)))
