@@ -36,9 +36,9 @@ Namespace V52toV612.Address
 
             '2.1.0．コンバート先に存在する1つの数を数える
             With destList
-                ' Nothing is reused unless intStartIndex is below Count - 1. A start on the last
-                ' item, or an empty list (Count - 1 = -1), returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is reused unless intStartIndex is at most Count - 1. A start past the
+                ' last item, or an empty list (Count - 1 = -1), returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case EEditFlag.Modified, EEditFlag.Deleted
@@ -63,7 +63,7 @@ Namespace V52toV612.Address
                             ' None entries are.
                             Select Case source.EditFlag
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    If IsEnableSendMode(source) Then
+                                    If IsEnableSendMode(source) AndAlso intIndex < intCountTarget Then
                                         '2.1.5．取得した1つをコンバート先の編集フラグが削除(2)または修正(4)の1つ目にコンバートする
                                         ConvertItem(source, .Item(intCountCopyTarget(intIndex)))
 
