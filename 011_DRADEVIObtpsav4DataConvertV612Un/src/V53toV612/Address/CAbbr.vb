@@ -44,9 +44,9 @@ Public Class CAbbr
         Dim intConvertCount As Integer = 0
         Dim abbr As V53.Device.Address.CAbbr
         With destList
-            ' If intStartIndex is the last index or beyond, nothing is done and 0 is returned.
-            ' Example: Count 5, start 4 gives 4 < 4, which is False.
-            If intStartIndex < .Count - 1 Then
+            ' If intStartIndex is beyond the last index, nothing is done and 0 is returned.
+            ' Example: Count 5, start 4 gives 4 <= 4, which is True.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case CType(.Item(i), V612.Device.Address.CAbbr).EditFlag
                         Case V612.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -68,8 +68,8 @@ Public Class CAbbr
 
                                 ' A source entry must pass both the flag filter and the send-mode
                                 ' filter before it takes a slot. The Nth qualifying entry goes
-                                ' into the Nth slot.
-                                If IsEnableSendMode(abbr) Then
+                                ' into the Nth slot, while slots remain.
+                                If IsEnableSendMode(abbr) AndAlso intConvertCount < intIndex Then
                                     cabbr = (CType(destList, V612.Device.Address.CAbbrCollection))(intAbbrIndex(intConvertCount))
                                     ' The existing dest object is filled in place. Properties that
                                     ' ConvertItem does not assign keep their earlier values.
