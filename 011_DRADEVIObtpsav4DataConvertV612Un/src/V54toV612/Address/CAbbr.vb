@@ -35,9 +35,9 @@ Namespace V54toV612.Address
             iEditFlagCount = 0
             Dim iSourcePos As Integer = 0
             With destList
-                ' The bound is Count - 1, so a start index on the last entry or beyond it leaves
-                ' destList untouched.
-                If intStartIndex < .Count - 1 Then
+                ' The bound is Count - 1, so a start index beyond the last entry leaves destList
+                ' untouched.
+                If intStartIndex <= .Count - 1 Then
 
 
                     ' Records the positions of entries flagged Add or Modify, in index order. Only
@@ -53,14 +53,13 @@ Namespace V54toV612.Address
                     Next
                     If iEditFlagCount > 0 Then
                         ' Each qualifying source entry takes the next recorded position in order.
-                        ' There must be at least as many recorded positions as qualifying source
-                        ' entries, or aryPos is indexed past its end.
+                        ' Qualifying source entries beyond the recorded positions are not moved.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Source entries with any other edit flag, or with a rejected send
                                 ' mode, are skipped and use up no position.
                                 Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If IsEnableSendMode(sourceItem) AndAlso iSourcePos < iEditFlagCount Then
                                         ' dest is not Nothing here, so ConvertItem fills the
                                         ' existing entry and creates no new one. Its return value
                                         ' is not needed.
