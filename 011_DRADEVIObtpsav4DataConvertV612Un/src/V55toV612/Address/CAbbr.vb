@@ -68,9 +68,9 @@ Namespace V55toV612.Address
             Dim cntAdd As Integer = 0
             Dim j As Integer = 0
             With destList
-                ' Nothing is touched unless intStartIndex is below Count - 1, so a start on the
-                ' last entry or beyond it returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is touched unless intStartIndex is at most Count - 1, so a start beyond
+                ' the last entry returns 0.
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -90,10 +90,9 @@ Namespace V55toV612.Address
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The same send mode filter as CreateCollection applies, so
-                                    ' rejected entries use no slot either. The qualifying source
-                                    ' entries must not outnumber the collected slots, or
-                                    ' idxList(j) is indexed past its end.
-                                    If IsEnableSendMode(sourceItem) = True Then
+                                    ' rejected entries use no slot either. Qualifying source
+                                    ' entries beyond the collected slots are not moved.
+                                    If IsEnableSendMode(sourceItem) = True AndAlso j < cntAdd Then
                                         ' The destination item is an existing entry here, so
                                         ' ConvertItem fills that entry instead of creating a new
                                         ' one.
