@@ -62,7 +62,7 @@ Namespace V60toV612.Address
             ' never replaced; only its entries change.
             With destList
                 '** Search delete data
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For intIndex = intStartIndex To (.Count - 1)
 
                         ' Modify and Delete have empty branches so that they fall through and
@@ -95,7 +95,7 @@ Namespace V60toV612.Address
                                      bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended,
                                      bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                    If (IsEnableSendMode(item)) Then
+                                    If (IsEnableSendMode(item)) AndAlso intDataindex < intDataCount Then
                                         ' The existing destination entry is overwritten in place,
                                         ' so slot order decides which source entry lands where.
                                         ConvertItem(item, .Item(intTarget(intDataindex)))
