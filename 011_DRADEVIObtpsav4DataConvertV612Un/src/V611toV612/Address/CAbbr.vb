@@ -40,9 +40,9 @@ Namespace V611toV612.Address
             Dim intTable As Integer()
             intTable = Nothing
             Dim intCount As Integer = 0
-            ' Scanning needs at least two entries from intStartIndex on. With Count 10, a start of
-            ' 8 scans indexes 8 and 9, while a start of 9 returns 0.
-            If (intStartIndex < destList.Count - 1) Then
+            ' Scanning needs at least one entry from intStartIndex on. With Count 10, a start of
+            ' 8 scans indexes 8 and 9, while a start of 9 scans index 9 only.
+            If (intStartIndex <= destList.Count - 1) Then
                 '直近にDBサーバから読み込んだ最新のデータ数だけ検索する
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -73,12 +73,10 @@ Namespace V611toV612.Address
                                 '2.新規追加(未送信) W
                                 '3.新規で作って更新(未送信) W
                                 '4.削除(未送信) d
-                                If IsEnableSendMode(sourceItem) Then
+                                If IsEnableSendMode(sourceItem) AndAlso intCount < intNo Then
                                     ' The slot's existing object is passed, so ConvertItem fills
                                     ' it in place instead of creating a new one. Eligible source
-                                    ' entries must not outnumber the free slots, or
-                                    ' intTable(intCount) runs past the end of the array and throws
-                                    ' IndexOutOfRangeException.
+                                    ' entries beyond the free slots are not moved.
                                     ConvertItem(sourceItem, destList(intTable(intCount)))
                                     intCount += 1
                                 End If
