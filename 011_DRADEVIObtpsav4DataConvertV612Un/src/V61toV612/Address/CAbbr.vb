@@ -33,8 +33,8 @@ Namespace V61toV612.Address
 
             lengthUpdate = 0
             With destList
-                ' The scan runs only when intStartIndex is before the last index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' The scan runs only when intStartIndex is at or before the last index of destList.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             ' Only destination entries marked ADD or UPDATE become slots. Their
@@ -58,10 +58,10 @@ Namespace V61toV612.Address
                                 Case V61Common.CEnumDefine.EEditFlag.Appended, V61Common.CEnumDefine.EEditFlag.Modified _
                                     , V61Common.CEnumDefine.EEditFlag.Deleted
                                     'ket hop xoa va update
-                                    If IsEnableSendMode(abbr) Then
+                                    If IsEnableSendMode(abbr) AndAlso count < lengthUpdate Then
                                         ' Kept source entries fill the slots one by one in
-                                        ' collection order. There must be no more kept source
-                                        ' entries than slots found. For example, slots at 3 and 7
+                                        ' collection order. Kept source entries beyond the slots
+                                        ' found are not moved. For example, slots at 3 and 7
                                         ' receive the first and second kept entries.
                                         ConvertItem(abbr, .Item(arrayUpdate(count)))
                                         count = count + 1
