@@ -63,11 +63,11 @@ Public Class CAbbr
         Dim sourceItem As DataConvertV62.Device.Address.CAbbr
         With destList
 
-            ' The scan runs only when intStartIndex is below Count - 1; otherwise nothing is moved
+            ' The scan runs only when intStartIndex <= Count - 1; otherwise nothing is moved
             ' and 0 is returned. Slots from intStartIndex onward whose EditFlag is ERED or EDEL
             ' count as free and are collected in aryIndex. Example: Count 10, start 4, ERED at 5
             ' and EDEL at 8 gives aryIndex = {5, 8}, j = 2.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
 
                     Select Case .Item(i).EditFlag
@@ -85,9 +85,9 @@ Public Class CAbbr
                 Next
 
                 If j > 0 Then
-                    ' Each qualifying source item takes the next free slot in order. There must be
-                    ' no more source items with EADD, ENON or EFIL and an allowed send mode than
-                    ' there are free slots, because aryIndex has only j entries.
+                    ' Each qualifying source item takes the next free slot in order. Source items
+                    ' with EADD, ENON or EFIL and an allowed send mode beyond the j free slots are
+                    ' not moved.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataConvertV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -95,7 +95,7 @@ Public Class CAbbr
                                 DataConvertV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' 表示対象内のアドレスのみ変換する
-                                If IsEnableSendMode(sourceItem) Then
+                                If IsEnableSendMode(sourceItem) AndAlso k < j Then
 
                                     ' dest is not Nothing here, so the existing slot is
                                     ' overwritten in place. Its EditFlag is replaced by
