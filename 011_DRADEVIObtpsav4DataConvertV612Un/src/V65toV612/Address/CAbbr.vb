@@ -37,9 +37,9 @@ Public Class CAbbr
         Dim j As Integer = 0
 
         With destList
-            ' When intStartIndex is not below Count - 1, nothing is collected and 0 is returned.
-            ' For example, Count 5 with start 4 writes nothing.
-            If intStartIndex < (.Count - 1) Then
+            ' When intStartIndex is beyond Count - 1, nothing is collected and 0 is returned.
+            ' For example, Count 5 with start 5 writes nothing.
+            If intStartIndex <= (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
                     ' Only not-edited or hidden entries count as free slots. Entries in any other
                     ' edit state are never overwritten.
@@ -59,7 +59,7 @@ Public Class CAbbr
                             ' Only new, old and deleted-new sources are written. Other sources are
                             ' skipped and use up no slot.
                             Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                If CAbbr.IsEnableSendMode(source) Then
+                                If CAbbr.IsEnableSendMode(source) AndAlso j < intDataArrayCount Then
                                     ' The j-th qualifying source goes into the j-th collected
                                     ' slot. For example, with free slots at 2, 5 and 7, the first
                                     ' qualifying source lands in item 2 and the second in item 5.
