@@ -49,7 +49,7 @@ Namespace V66stoV612.Address
 
 			With destList
 				'前段で変換された数を確認
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For intIndex = intStartIndex To .Count - 1
 						'addition and delete
 						Select Case .Item(intIndex).EditFlag
@@ -69,7 +69,7 @@ Namespace V66stoV612.Address
 						For Each givObj In sourceList
 							Select Case givObj.EditFlag
 								Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
-									If IsEnableSendMode(givObj) = True Then
+									If IsEnableSendMode(givObj) = True AndAlso intCount < intChangedCount Then
 										' An existing item is passed, so ConvertItem fills it in
 										' place and does not create a new one.
 										ConvertItem(givObj, .Item(intChangedIndex(intCount)))
