@@ -60,9 +60,9 @@ Public Class CAbbr
 
     With destList
 
-      ' Runs only when intStartIndex is below the last index of destList. Otherwise nothing is
+      ' Runs only when intStartIndex is at most the last index of destList. Otherwise nothing is
       ' overwritten and 0 is returned.
-      If intStartIndex < .Count - 1 Then
+      If intStartIndex <= .Count - 1 Then
 
         ' Collects, in ascending order, the positions at or after intStartIndex whose flag is
         ' Modified or Added. Only these slots get overwritten. Example: start 2 with flags Added,
@@ -80,9 +80,8 @@ Public Class CAbbr
 
         If intCount > 0 Then
 
-          ' Each eligible source item takes the next collected slot, strictly by position. There
-          ' must be no more eligible source items than slots, or reading intDestIndex past its end
-          ' throws.
+          ' Each eligible source item takes the next collected slot, strictly by position.
+          ' Eligible source items beyond the slots are not moved.
           For Each SourceItem As KON_V66.Device.Address.CAbbr In sourceList
 
             Select Case SourceItem.EditFlag
@@ -93,7 +92,7 @@ Public Class CAbbr
                    KON_V66.Device.Common.CEnumDefine.EEditFlag.Modified, _
                    KON_V66.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                If IsEnableSendMode(SourceItem) Then
+                If IsEnableSendMode(SourceItem) AndAlso intToIndex < intCount Then
                   ' The slot's existing object is overwritten in place, including its EditFlag,
                   ' which ends up mapped from the source flag.
                   ConvertItem(SourceItem, .Item(intDestIndex(intToIndex)))
