@@ -61,12 +61,12 @@ Namespace V63toV612.Address
             Dim sourceItem As DataObjectV63.Device.Address.CAbbr
 
 
-            ' The scan runs only when intStartIndex < Count - 1. With Count 5 and start 3, indices
-            ' 3 and 4 are scanned. With start 4, nothing is scanned and 0 is returned.
+            ' The scan runs only when intStartIndex <= Count - 1. With Count 5 and start 3, indices
+            ' 3 and 4 are scanned. With start 4, index 4 alone is scanned.
             With destList
 
                 '変換の必要があるアイテムを探す
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     '操作リストのうち、操作前からあったアイテムで、かつ変更が入ったデータを操作配列に蓄積
                     For intIndex = intStartIndex To .Count - 1
@@ -104,7 +104,7 @@ Namespace V63toV612.Address
                                     ' This is the same filter CreateCollection applies. A source
                                     ' entry that CreateCollection would drop consumes no slot here
                                     ' either.
-                                    If IsEnableSendMode(sourceItem) Then
+                                    If IsEnableSendMode(sourceItem) AndAlso i < intTargetCount Then
                                         'i番目の元のデータを移し変える
                                         ConvertItem(sourceItem, .Item(aryConvertTargetIndex(i)))
 
