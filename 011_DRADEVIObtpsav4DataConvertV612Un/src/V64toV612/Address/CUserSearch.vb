@@ -56,9 +56,9 @@ Namespace V64toV612.Address
 			j = 0
 
 			With destList
-				' With a start index at or beyond the last index, nothing is collected and 0 is
+				' With a start index beyond the last index, nothing is collected and 0 is
 				' returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Only destination items flagged Add or Update become target slots. Their
 					' indexes are kept in ascending order.
 					For i = intStartIndex To .Count - 1
@@ -84,7 +84,7 @@ Namespace V64toV612.Address
 									, V64.Device.Common.CEnumDefine.EEditFlag.Appended _
 									, V64.Device.Common.CEnumDefine.EEditFlag.Modified
 									'宛先設定のみコンバートを各行うから除く
-									If CAbbr.IsEnableSendMode(sourceData) Then
+									If CAbbr.IsEnableSendMode(sourceData) AndAlso j < intCount Then
 										' The next source item goes into the next collected slot
 										' in order. ConvertItem overwrites that existing item in
 										' place instead of adding a new one.
