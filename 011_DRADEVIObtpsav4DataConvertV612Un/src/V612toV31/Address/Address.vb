@@ -50,9 +50,9 @@ Namespace V612toV31.Address
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Nothing happens unless intStartIndex is below Count - 1. With 5 items the start
-                ' index must be 3 or less; otherwise 0 is returned and destList is left unchanged.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing happens unless intStartIndex is below Count. With 5 items the start
+                ' index must be 4 or less; otherwise 0 is returned and destList is left unchanged.
+                If intStartIndex <= .Count - 1 Then
                     '追加または変更データを抽出
                     For i = intStartIndex To .Count - 1
                         With .Item(i)
@@ -82,7 +82,7 @@ Namespace V612toV31.Address
                                     '移送対象データが発見された
                                     '-----------------------------------
 
-                                    If IsEnableSendMode(src) Then
+                                    If IsEnableSendMode(src) AndAlso intMoveCount < intTargetCount Then
                                         ' The existing item is passed in, so its fields are
                                         ' overwritten in place and it keeps its position in
                                         ' destList.
