@@ -51,9 +51,9 @@ Public Class CAbbr
         Dim abbr As DataObjectV612.Device.Address.CAbbr
 
         With destList
-            ' Nothing is collected or copied unless at least two entries lie at or after
+            ' Nothing is collected or copied unless at least one entry lies at or after
             ' intStartIndex; otherwise 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 'コピー予定の数を数える
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -77,7 +77,7 @@ Public Class CAbbr
                             ' Delete and any other flag fall to the empty Case Else and use no
                             ' slot.
                             Case srcEnum.EEditFlag.Registered, srcEnum.EEditFlag.Appended, srcEnum.EEditFlag.Registered
-                                If CAbbr.IsEnableSendMode(abbr) Then
+                                If CAbbr.IsEnableSendMode(abbr) AndAlso intEditPos < intEditTotal Then
                                     ' Each written item takes the next collected slot, one slot
                                     ' per item. Its EditFlag is replaced by the mapped source
                                     ' flag, so the slot no longer reads Update or Delete.
