@@ -41,8 +41,8 @@ Namespace V612toV34.Address
             Dim intPoint As Integer = 0
             With destList
 
-                ' Returns 0 with destList unchanged when intStartIndex is at or past Count - 1.
-                If intStartIndex >= .Count - 1 Then
+                ' Returns 0 with destList unchanged when intStartIndex is past Count - 1.
+                If intStartIndex > .Count - 1 Then
                     Return i
                 End If
 
@@ -70,7 +70,7 @@ Namespace V612toV34.Address
                             ' Sources with any other edit flag are passed over without taking a
                             ' slot.
                             Case EEditFlag.Appended, EEditFlag.Deleted, EEditFlag.Registered
-                                If IsEnableSendMode(source) = True Then
+                                If IsEnableSendMode(source) = True AndAlso i < intPoint Then
                                     ' Slots are filled in source order. An existing slot object is
                                     ' filled in place, so fields ConvertItem does not assign keep
                                     ' their previous values.
