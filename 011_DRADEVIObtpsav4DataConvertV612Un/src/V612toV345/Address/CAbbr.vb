@@ -60,9 +60,9 @@ Namespace V612toV345.Address
 
             '移送先コレクションの書き換え座標の抽出
             With destList
-                ' Nothing is scanned or written unless intStartIndex is below the last index of
+                ' Nothing is scanned or written unless intStartIndex is at most the last index of
                 ' destList; otherwise the method returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only Normal and Empty slots may be overwritten. Their Case bodies are
                         ' empty, so control falls through to record the index, while every other
@@ -92,7 +92,7 @@ Namespace V612toV345.Address
                                     V612.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                     V612.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                                    If IsEnableSendMode(childSource) Then
+                                    If IsEnableSendMode(childSource) AndAlso intAddCount < intDestCount Then
                                         ' The k-th qualifying source entry fills the k-th free
                                         ' slot. With free slots {3, 5}, the first goes to item 3
                                         ' and the second to item 5.
