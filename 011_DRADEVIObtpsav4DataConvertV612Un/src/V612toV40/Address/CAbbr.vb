@@ -42,9 +42,9 @@ Namespace V612toV40.Address
             Dim MoveItem() As Integer = Nothing
             Dim targetCount As Integer = 0
             Dim organizeNum As Integer = 0
-            ' With at most one slot left from intStartIndex onward, nothing is collected and
-            ' nothing is moved.
-            If intStartIndex >= (destList.Count - 1) Then
+            ' With no slot left from intStartIndex onward, nothing is collected and nothing is
+            ' moved.
+            If intStartIndex > (destList.Count - 1) Then
                 Return 0
             End If
 
@@ -75,14 +75,13 @@ Namespace V612toV40.Address
             For Each itemWork As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr In sourceList
                 Select Case itemWork.EditFlag
                     Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
-                        If Not IsEnableSendMode(itemWork) Then
+                        If Not IsEnableSendMode(itemWork) OrElse organizeNum >= targetCount Then
                             Continue For
                         End If
                         ' Each eligible source entry fills the next collected slot. For example,
                         ' with usable slots 3 and 5, the first eligible entry lands in 3 and the
-                        ' second in 5. There must be at least as many slots as eligible entries.
-                        ' The existing object is filled in place, so the return value is not
-                        ' needed.
+                        ' second in 5. Eligible entries beyond the slots are not moved. The
+                        ' existing object is filled in place, so the return value is not needed.
                         ConvertItem(itemWork, destList.Item(MoveItem(organizeNum)))
                         organizeNum += 1
                     Case Else
