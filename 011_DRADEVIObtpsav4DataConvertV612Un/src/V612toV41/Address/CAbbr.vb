@@ -61,8 +61,8 @@ Namespace V612toV41.Address
             With destList
 
                 ' No indexes are collected, and nothing is overwritten, unless intStartIndex is
-                ' less than Count - 1.
-                If intStartIndex < .Count - 1 Then
+                ' at most Count - 1.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case V41Common.CEnumDefine.EEditFlag.Modified, _
@@ -91,7 +91,7 @@ Namespace V612toV41.Address
                                  V6Common.CEnumDefine.EEditFlag.Modified
                                 ' This is the same filter CreateCollection uses, so both paths
                                 ' skip the same destinations.
-                                If IsEnableSendMode(itemV6) Then
+                                If IsEnableSendMode(itemV6) AndAlso intIndex < listIndex Then
                                     ' 変換
                                     CAbbr.ConvertItem(itemV6, .Item(intList(intIndex)))
                                     ' Pairing is by position. The nth converted source goes into
