@@ -45,9 +45,9 @@ Public Class CAbbr
         Dim intIndex() As Integer = Nothing
 
         With destList
-            ' The destination is left untouched unless intStartIndex is below Count - 1. For
-            ' example, with 5 entries a start of 4 or more fills nothing.
-            If intStartIndex < (.Count - 1) Then
+            ' The destination is left untouched unless intStartIndex is at most Count - 1. For
+            ' example, with 5 entries a start of 5 or more fills nothing.
+            If intStartIndex <= (.Count - 1) Then
 
                 For intLoop As Integer = intStartIndex To (.Count - 1)
                     Select Case .Item(intLoop).EditFlag
@@ -69,7 +69,7 @@ Public Class CAbbr
                             ' Only entries flagged All, Add or Modify are moved. Other flags are
                             ' skipped and take no slot.
                             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If True = IsEnableSendMode(source) Then
+                                If True = IsEnableSendMode(source) AndAlso intDestCount < intCount Then
                                     ' The existing slot object is passed in, so ConvertItem
                                     ' overwrites its fields rather than replacing it. Slots are
                                     ' taken in the order they were found.
