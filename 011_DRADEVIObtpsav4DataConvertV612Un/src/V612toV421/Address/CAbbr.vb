@@ -40,10 +40,9 @@ Namespace V612toV421.Address
             Dim lngIndx As Integer = 0
             Dim i As Integer = 0
 
-            ' Nothing is done unless intStartIndex is strictly below destList.Count - 1. For
-            ' example, with Count = 5, a start index of 3 proceeds and a start index of 4 returns
-            ' 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done unless intStartIndex is at most destList.Count - 1. For example,
+            ' with Count = 5, a start index of 4 proceeds and a start index of 5 returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 For indx = intStartIndex To destList.Count - 1
                     ' Only items from intStartIndex onward flagged DELETE or MODIFIED are reusable
                     ' slots; their indexes are kept in list order.
@@ -63,10 +62,9 @@ Namespace V612toV421.Address
                         Select Case source.EditFlag
                             ' MODIFIED source entries are never written here, and fax-type send
                             ' modes are skipped as well. Each written source takes the next slot
-                            ' in order, so there must be at least as many slots as such sources or
-                            ' arrayIndex(i) runs past its end.
+                            ' in order; sources beyond the slots are not written.
                             Case SV.Device.Common.CEnumDefine.EEditFlag.Appended, SV.Device.Common.CEnumDefine.EEditFlag.Deleted, SV.Device.Common.CEnumDefine.EEditFlag.Registered
-                                If IsEnableSendMode(source) = True Then
+                                If IsEnableSendMode(source) = True AndAlso i < lngIndx Then
                                     ConvertItem(source, destList(arrayIndex(i)))
                                     i = i + 1
                                 End If
