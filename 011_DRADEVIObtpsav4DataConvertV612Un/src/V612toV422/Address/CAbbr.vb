@@ -36,9 +36,9 @@ Public Class CAbbr
 
         intCount = 0
         intPutCount = 0
-        ' When intStartIndex is not below the last index of destList, nothing is written and 0 is
+        ' When intStartIndex is beyond the last index of destList, nothing is written and 0 is
         ' returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For intLoop = intStartIndex To destList.Count - 1
                 ' DELETED and UPDATED have empty cases, so they fall through to record the index.
                 ' Every other flag skips the slot.
@@ -63,7 +63,7 @@ Public Class CAbbr
                     ' consume a slot. Entries with other flags are skipped.
                     Select Case data.EditFlag
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
-                            If IsEnableSendMode(data) Then
+                            If IsEnableSendMode(data) AndAlso intPutCount < intCount Then
                                 ConvertItem(data, destList.Item(intIdx(intPutCount)))
                                 intPutCount += 1
                             End If
