@@ -36,9 +36,9 @@ Namespace V612toV50.Address
             Dim intArrEditFlagChangeNo() As Integer = Nothing
             Dim intArrEditFlagChangeIndex As Integer = 0
             Dim intArrNum As Integer = 0
-            ' Nothing is touched and 0 is returned unless intStartIndex is below the last index.
-            ' With 10 entries, intStartIndex must be 8 or less.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is touched and 0 is returned unless intStartIndex is at most the last index.
+            ' With 10 entries, intStartIndex must be 9 or less.
+            If intStartIndex <= destList.Count - 1 Then
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
                         Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -57,10 +57,10 @@ Namespace V612toV50.Address
                                  DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Entries filtered out here use no slot, matching
-                                ' CreateCollection. Qualifying source entries must not outnumber
-                                ' the slots, because each one takes the next index from the slot
-                                ' array.
-                                If IsEnableSendMode(source) Then
+                                ' CreateCollection. Each qualifying source entry takes the next
+                                ' index from the slot array; entries beyond the slots are not
+                                ' moved.
+                                If IsEnableSendMode(source) AndAlso intArrNum < intArrEditFlagChangeIndex Then
                                     ' dest is not Nothing here, so ConvertItem fills the existing
                                     ' destination object rather than creating a new one.
                                     ConvertItem(source, destList(intArrEditFlagChangeNo(intArrNum)))
