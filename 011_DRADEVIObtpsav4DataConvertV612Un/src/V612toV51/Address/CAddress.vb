@@ -41,7 +41,7 @@ Namespace V612toV51.Address
 
             ' set target list
             With destList
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         ' The Modified and Deleted cases have empty bodies on purpose. They fall
                         ' out of the Select and record the slot; every other flag skips it.
@@ -69,14 +69,13 @@ Namespace V612toV51.Address
                             Select Case targetImage.EditFlag
                                 Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                                    If Not IsEnableSendMode(targetImage) Then
+                                    If Not IsEnableSendMode(targetImage) OrElse rtnValue >= ubIndexer Then
                                         Continue For
                                     End If
                                     ' rtnValue is both the count so far and the index of the next
                                     ' free slot. For example, with slots 3 and 7 free, the first
                                     ' eligible entry goes to slot 3 and the second to slot 7.
-                                    ' There must be at least as many free slots as eligible source
-                                    ' entries.
+                                    ' Eligible source entries beyond the free slots are not moved.
                                     CAbbr.ConvertItem(targetImage, destList(destIndexer(rtnValue)))
                                     rtnValue += 1
                             End Select
@@ -85,7 +84,7 @@ Namespace V612toV51.Address
                 End If
             End With
 
-            ' This is the number of slots overwritten, which equals the number of eligible source
+            ' This is the number of slots overwritten, which can be fewer than the eligible source
             ' entries.
             Return rtnValue
         End Function
