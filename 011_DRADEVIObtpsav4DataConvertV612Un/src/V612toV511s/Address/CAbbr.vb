@@ -45,9 +45,9 @@ Namespace V612toV511s.Address
 			intConvertCnt = 0
 			i = 0
 			With destList
-				' When intStartIndex is at or past the last destination index, nothing is written
-				' and 0 is returned.
-				If intStartIndex < (.Count - 1) Then
+				' When intStartIndex is past the last destination index, nothing is written and 0
+				' is returned.
+				If intStartIndex <= (.Count - 1) Then
 					'Get UPDATE and ADD index
 					For intUpdateIndex = intStartIndex To .Count - 1
 						Select Case .Item(intUpdateIndex).EditFlag
@@ -71,7 +71,7 @@ Namespace V612toV511s.Address
 								' written, and only if they also pass the send mode check.
 								Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 									'Condition to dest
-									If IsEnableSendMode(itemSource) Then
+									If IsEnableSendMode(itemSource) AndAlso i < intConvertCnt Then
 										' Source and destination entries are paired by order of
 										' appearance, not by AbbrNo. i counts the writes and
 										' becomes the return value.
