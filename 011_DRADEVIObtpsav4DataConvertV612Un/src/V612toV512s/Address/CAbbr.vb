@@ -50,7 +50,7 @@ Namespace V612toV512s.Address
             Dim intConvertCount As Integer = 0
 
             '''' padding リストを作成する
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex <= (destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only slots flagged New_Entry or Changed_Changing are reused, and all other
                     ' slots are left untouched. Example: intStartIndex = 2 with flags New_Entry,
@@ -71,8 +71,8 @@ Namespace V612toV512s.Address
                 If lngCount > 0 Then
                     ' Sources fill slots in their own order: the first eligible source goes to
                     ' padding(0), the next to padding(1), and so on. With more eligible sources
-                    ' than slots, padding(intConvertCount) throws IndexOutOfRangeException. With
-                    ' fewer, the remaining slots keep their old contents.
+                    ' than slots, the extra ones are not written. With fewer, the remaining slots
+                    ' keep their old contents.
                     For Each source As DataObjectV612.Device.Address.CAbbr In sourceList
                         ''利用する
                         Select Case source.EditFlag
@@ -84,7 +84,7 @@ Namespace V612toV512s.Address
                                 ' A source must also pass IsEnableSendMode to take a slot.
                                 ' ConvertItem then overwrites the existing object in that slot
                                 ' field by field instead of creating a new one.
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intConvertCount < lngCount Then
                                     ''Abbrデータ変換
                                     ConvertItem(source, destList.Item(padding(intConvertCount)))
 
