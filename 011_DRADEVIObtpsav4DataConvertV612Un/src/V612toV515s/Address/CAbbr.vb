@@ -53,7 +53,7 @@ Namespace V612toV515s.Address
             ' Normal, so slots 2 and 3 are saved. Sources A (Add), B (Delete), C (Normal) then put
             ' A into slot 2 and C into slot 3, and 2 is returned.
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
                             Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -75,7 +75,7 @@ Namespace V612toV515s.Address
                                      DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '保持したインデックスに上書きする
-                                    If IsEnableSendMode(cI) Then
+                                    If IsEnableSendMode(cI) AndAlso intCounter < intCount Then
                                         ' dest is not Nothing here, so ConvertItem writes into the
                                         ' existing object, and properties it does not assign keep
                                         ' their old values.
