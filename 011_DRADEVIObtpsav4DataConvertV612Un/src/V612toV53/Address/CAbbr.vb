@@ -44,9 +44,9 @@ Namespace V612toV53.Address
             Dim intReplaceIndex() As Integer = Nothing
             Dim intComditionCount As Integer = 0
             Dim intTotalCount As Integer = 0
-            ' The comparison is strict, so work is done only when intStartIndex is before the last
-            ' index. A start at or past the last entry returns 0 and leaves destList untouched.
-            If intStartIndex < (destList.Count - 1) Then
+            ' Work is done only when intStartIndex is at or before the last index. A start past
+            ' the last entry returns 0 and leaves destList untouched.
+            If intStartIndex <= (destList.Count - 1) Then
                 For intLoopCnt = intStartIndex To destList.Count - 1
                     Select Case destList(intLoopCnt).EditFlag
                         Case 2, 4
@@ -66,7 +66,7 @@ Namespace V612toV53.Address
                         Select Case objSource.EditFlag
                             Case 0, 1, 3
                                 '<!--20220124-->
-                                If IsEnableSendMode(objSource) = True Then
+                                If IsEnableSendMode(objSource) = True AndAlso intTotalCount < intComditionCount Then
                                     ' The slot already holds an entry, so ConvertItem fills that
                                     ' object instead of creating one. Fields it does not assign
                                     ' keep their previous values.
