@@ -63,10 +63,10 @@ Namespace V612toV54.Address
             Dim _listConvertIndex() As Integer = Nothing
             Dim _moveCnt As Integer = 0
             With destList
-                ' This runs only when intStartIndex is below Count - 1; otherwise nothing is
+                ' This runs only when intStartIndex is at most Count - 1; otherwise nothing is
                 ' touched and 0 is returned. With Count 5, a start of 3 scans indexes 3 and 4, and
-                ' a start of 4 scans nothing.
-                If intStartIndex < .Count - 1 Then
+                ' a start of 4 scans index 4.
+                If intStartIndex <= .Count - 1 Then
                     For _cnt = intStartIndex To .Count - 1
                         ' Only destination items flagged Add or Edit become slots, collected in
                         ' list order.
@@ -88,7 +88,7 @@ Namespace V612toV54.Address
                                 Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    If IsEnableSendMode(_source) Then
+                                    If IsEnableSendMode(_source) AndAlso _moveCnt < _convertCnt Then
                                         ' Each accepted source overwrites the next collected slot
                                         ' in order; with slots at 3 and 5, the first accepted
                                         ' source goes to 3 and the second to 5. The existing item
