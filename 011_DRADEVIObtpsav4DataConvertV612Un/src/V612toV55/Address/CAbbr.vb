@@ -35,9 +35,9 @@ Namespace V612toV55.Address
             intUpdateFlag = 0
             Dim intCount As Integer = 0
             With destList
-                ' When intStartIndex is not below .Count - 1, no slots are collected and 0 is
+                ' When intStartIndex is beyond .Count - 1, no slots are collected and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intStart = intStartIndex To .Count - 1
                         Select Case .Item(intStart).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -58,6 +58,7 @@ Namespace V612toV55.Address
                         ' NoSend] give source 1 into item 3, source 3 into item 5, and a return of
                         ' 2.
                         For Each sourceParam As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr In sourceList
+                            If intCount >= intUpdateFlag Then Exit For
                             Select Case sourceParam.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(sourceParam) Then
