@@ -60,7 +60,7 @@ Public Class CAbbr
 
         With destList
             '新規追加されたアイテムのインデックス を格納しておく。
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     If .Item(i).EditFlag = DefCmnDataObj60.CEnumDefine.EEditFlag.Appended Or _
                         .Item(i).EditFlag = DefCmnDataObj60.CEnumDefine.EEditFlag.Modified Then
@@ -79,9 +79,10 @@ Public Class CAbbr
             If intDestIndexListCount > 0 Then
                 ' Source items are paired with destination slots purely by order. Example: slots
                 ' recorded at 5 and 7, source items [Add A, Delete B, Replace C]. A goes into slot
-                ' 5, C into slot 7, and the result is 2. The number of qualifying source items
-                ' must not exceed the recorded slots, or intDestIndexList is indexed past its end.
+                ' 5, C into slot 7, and the result is 2. Qualifying source items beyond the
+                ' recorded slots are not moved.
                 For Each item As DefDataObj.CAbbr In sourceList
+                    If intSourceIndexListCount >= intDestIndexListCount Then Exit For
                     Select Case item.EditFlag
                         ' Undefined, Auto and Delete items, and items with a send mode V60 lacks,
                         ' consume no slot. Later items therefore shift to earlier slots.
