@@ -53,7 +53,7 @@ Namespace V612toV61.Address
 
       With destList
         ' 10件保場スルデータを選別
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For iIndex = intStartIndex To .Count - 1
             ' Only slots flagged DELETE or MODIFY may be overwritten. Their indexes are gathered
             ' in ascending order, one array element per slot.
@@ -69,15 +69,14 @@ Namespace V612toV61.Address
 
           ' 10件データごとに引き継ぎ
           If iCounter > 0 Then
-            ' Source entries are matched to slots in collection order. The number of eligible
-            ' source entries must not exceed iCounter, because aryIndex holds exactly that many
-            ' indexes.
+            ' Source entries are matched to slots in collection order. Eligible source entries
+            ' beyond the iCounter indexes in aryIndex are not moved.
             For Each baseItem As DataObjectV612.Device.Address.CAbbr In sourceList
               Select Case baseItem.EditFlag
                 ' Source entries with any flag other than ADD, READ or DELETE use no slot.
                 Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                   ' 機能制限モード
-                  If True = DataConvertV612.UnityToUnity.V612toV61.Address.CAbbr.IsEnableSendMode(baseItem) Then
+                  If True = DataConvertV612.UnityToUnity.V612toV61.Address.CAbbr.IsEnableSendMode(baseItem) AndAlso iTargetCount < iCounter Then
                     ' The existing entry is passed, so ConvertItem fills it instead of creating a
                     ' new one. Fields that ConvertItem does not set keep the slot's earlier
                     ' values.
