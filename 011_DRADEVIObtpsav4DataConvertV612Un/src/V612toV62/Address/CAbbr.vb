@@ -51,9 +51,9 @@ Public Class CAbbr
         Dim intList() As Integer = Nothing
         index = 0
         i = 0
-        ' Work is done only when intStartIndex is below Count - 1; otherwise nothing is touched
-        ' and 0 is returned. For example, with 10 entries a start index of 9 returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Work is done only when intStartIndex is at most Count - 1; otherwise nothing is touched
+        ' and 0 is returned. For example, with 10 entries a start index of 10 returns 0.
+        If intStartIndex <= destList.Count - 1 Then
             For j As Integer = intStartIndex To destList.Count - 1
                 ' Update and Insert have empty Case bodies, so they fall through to the recording
                 ' step below. Every other flag skips the slot.
@@ -78,9 +78,8 @@ Public Class CAbbr
                              DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The i-th qualifying source overwrites the i-th recorded slot in
-                            ' place. The number of qualifying sources must not exceed the recorded
-                            ' slots, because i indexes intList without a bound check.
-                            If IsEnableSendMode(source) Then
+                            ' place. Qualifying sources beyond the recorded slots are not moved.
+                            If IsEnableSendMode(source) AndAlso i < index Then
                                 ConvertItem(source, destList(intList(i)))
                                 i = i + 1
                             End If
