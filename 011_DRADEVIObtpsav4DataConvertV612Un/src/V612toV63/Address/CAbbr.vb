@@ -49,9 +49,9 @@ Namespace V612toV63.Address
             Dim intTargetCnt As Integer = 0      '変換対象となる件数
             '変換対象となるインデックスを確認
             With destList
-                ' Nothing is scanned unless intStartIndex is below Count - 1. Otherwise the method
-                ' returns 0 and destList is left as it was.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is scanned unless intStartIndex is at most Count - 1. Otherwise the
+                ' method returns 0 and destList is left as it was.
+                If (intStartIndex <= .Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         ' VB Case blocks do not fall through. An empty Case body just leaves the
                         ' Select, so Added and Updated both reach the index recording below, while
@@ -86,16 +86,15 @@ Namespace V612toV63.Address
                                     ' taken. The target passed below is not Nothing, so
                                     ' ConvertItem rewrites that existing entry, and any field it
                                     ' does not copy keeps its old value.
-                                    If IsEnableSendMode(Item) = False Then
+                                    If IsEnableSendMode(Item) = False OrElse intCnt >= intTargetCnt Then
                                         Continue For
                                     End If
 
                                     '更新、追加情報
                                     ConvertItem(Item, .Item(arrTargetIdx(intCnt)))
                                     ' Advancing only after a conversion pairs the nth qualifying
-                                    ' source entry with the nth recorded index. arrTargetIdx has
-                                    ' intTargetCnt slots, so qualifying source entries must not
-                                    ' outnumber them.
+                                    ' source entry with the nth recorded index. Qualifying source
+                                    ' entries beyond the intTargetCnt slots are not moved.
                                     intCnt += 1
                             End Select
                         Next
