@@ -47,9 +47,9 @@ Namespace V612toV64.Address
 			Dim intArrIndex() As Integer = Nothing
 			Dim intCount As Integer = 0
 
-			' Slots are scanned only when intStartIndex is below the last index. For example, with
-			' 5 slots and a start of 2, slots 2 to 4 are checked.
-			If intStartIndex < destList.Count - 1 Then
+			' Slots are scanned only when intStartIndex is at most the last index. For example,
+			' with 5 slots and a start of 2, slots 2 to 4 are checked.
+			If intStartIndex <= destList.Count - 1 Then
 
 				For i = intStartIndex To destList.Count - 1
 
@@ -74,7 +74,7 @@ Namespace V612toV64.Address
 						Select Case source.EditFlag
 							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-								If IsEnableSendMode(source) Then
+								If IsEnableSendMode(source) AndAlso intCount < intIndex Then
 									' The slot object is passed in, so ConvertItem overwrites it
 									' in place instead of creating a new item.
 									ConvertItem(source, destList(intArrIndex(intCount)))
