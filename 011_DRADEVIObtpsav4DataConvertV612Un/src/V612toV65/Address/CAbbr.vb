@@ -45,7 +45,7 @@ Namespace V612toV65.Address
             '  編集対象数のカウント
             '========================================
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Slot positions are gathered in ascending order. The n-th source entry
                     ' written goes to the n-th flagged slot.
                     For i = intStartIndex To .Count - 1
@@ -77,7 +77,7 @@ Namespace V612toV65.Address
 
                             ' Excluded send modes are skipped without using up a slot, so flagged
                             ' slots are consumed only by entries that are actually written.
-                            If IsEnableSendMode(address) Then
+                            If IsEnableSendMode(address) AndAlso intUpdateCount < intTargetNumber Then
                                 ' dest is not Nothing here, so ConvertItem overwrites the fields
                                 ' of the existing object in that slot rather than replacing the
                                 ' slot.
