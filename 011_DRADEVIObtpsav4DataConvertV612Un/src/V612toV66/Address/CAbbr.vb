@@ -43,9 +43,9 @@ Namespace V612toV66.Address
             Dim aryMark As Integer() = Nothing
             Dim intBeginIndex As Integer = 0
 
-            ' When intStartIndex is at or past the last index of destList, nothing is written and
-            ' 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' When intStartIndex is past the last index of destList, nothing is written and 0 is
+            ' returned.
+            If intStartIndex <= destList.Count - 1 Then
                 For intBeginIndex = intStartIndex To destList.Count - 1
 
                     Select Case destList.Item(intBeginIndex).EditFlag
@@ -72,10 +72,9 @@ Namespace V612toV66.Address
                                  DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified 'Update
 
                                 ' Each qualifying source entry takes the next marked slot in
-                                ' order. The number of source entries with an allowed flag and a
-                                ' usable send mode must not exceed intBeginAbbrCount, or
-                                ' aryMark(intAddCount) runs past the end of the array.
-                                If IsEnableSendMode(target) Then
+                                ' order. Source entries with an allowed flag and a usable send
+                                ' mode beyond intBeginAbbrCount are not moved.
+                                If IsEnableSendMode(target) AndAlso intAddCount < intBeginAbbrCount Then
                                     ' dest is not Nothing here, so the existing V66 object is
                                     ' updated. Fields that ConvertItem does not set keep their
                                     ' earlier values.
