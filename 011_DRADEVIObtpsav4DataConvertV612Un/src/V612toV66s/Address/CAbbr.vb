@@ -44,9 +44,9 @@ Namespace V612toV66s.Address
             Dim index As Integer = 0
             Dim result As Integer = 0
 
-            ' Nothing is changed and 0 is returned unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is changed and 0 is returned unless intStartIndex is at most the last index
+            ' of destList.
+            If intStartIndex <= destList.Count - 1 Then
                 For index = intStartIndex To destList.Count - 1
 
                     Select Case destList(index).EditFlag
@@ -77,10 +77,9 @@ Namespace V612toV66s.Address
                                  DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Group entries are skipped here as in CreateCollection, so they
-                                ' use up no target slot. The qualifying source items must not
-                                ' outnumber the marked targets, or editFlagIndexList(result) runs
-                                ' past the end of the array.
-                                If IsEnableSendMode(sourceItem) Then
+                                ' use up no target slot. Qualifying source items beyond the
+                                ' marked targets are not moved.
+                                If IsEnableSendMode(sourceItem) AndAlso result < maxIndex Then
 
                                     ' The target already exists, so ConvertItem fills it in place.
                                     ' Fields that ConvertItem does not set keep their earlier
