@@ -15,6 +15,23 @@ Imports V50 = DRADEVIO.bt.psa.v4.DataObjectV50.Device
 Imports V511s = DRADEVIO.bt.psa.v4.DataObjectV511s.Device
 Imports V512s = DRADEVIO.bt.psa.v4.DataObjectV512s.Device
 Imports V515s = DRADEVIO.bt.psa.v4.DataObjectV515s.Device
+Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421.Device
+Imports V51 = DRADEVIO.bt.psa.v4.DataObjectV51.Device
+Imports V521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device
+Imports V52 = DRADEVIO.bt.psa.v4.DataObjectV52.Device
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
+Imports V54 = DRADEVIO.bt.psa.v4.DataObjectV54.Device
+Imports V55 = DRADEVIO.bt.psa.v4.DataObjectV55.Device
+Imports V60 = DRADEVIO.bt.psa.v4.DataObjectV60.Device
+Imports V611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device
+Imports V61 = DRADEVIO.bt.psa.v4.DataObjectV61.Device
+Imports V62 = DRADEVIO.bt.psa.v4.DataObjectV62.Device
+Imports V63 = DRADEVIO.bt.psa.v4.DataObjectV63.Device
+Imports V64 = DRADEVIO.bt.psa.v4.DataObjectV64.Device
+Imports V65 = DRADEVIO.bt.psa.v4.DataObjectV65.Device
+Imports V66s = DRADEVIO.bt.psa.v4.DataObjectV66s.Device
+Imports V66 = DRADEVIO.bt.psa.v4.DataObjectV66.Device
+Imports V67 = DRADEVIO.bt.psa.v4.DataObjectV67.Device
 Imports V612 = DRADEVIO.bt.psa.v4.DataObjectV612.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV612.UnityToUnity
@@ -138,6 +155,23 @@ Public Class V612ConvertTests
         AssertMoveFillsTheOneSlot(modified, Function(s) V511stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V511s.Address.CAbbrCollection, V511s.Address.CAbbr)(V511s.Common.CEnumDefine.EEditFlag.Modified), s, 0))
         AssertMoveFillsTheOneSlot(modified, Function(s) V512stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V512s.Address.CAbbrCollection, V512s.Address.CAbbr)(V512s.Common.CEnumDefine.EEditFlag.Registered), s, 0))
         AssertMoveFillsTheOneSlot(modified, Function(s) V515stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V515s.Address.CAbbrCollection, V515s.Address.CAbbr)(V515s.Common.CEnumDefine.EEditFlag.Registered), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V421toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V421.Address.CAbbrCollection, V421.Address.CAbbr)(V421.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V51toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V51.Address.CAbbrCollection, V51.Address.CAbbr)(V51.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V521toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V521.Address.CAbbrCollection, V521.Address.CAbbr)(V521.Common.CEnumDefine.EEditFlag.Registered), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V52toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V52.Address.CAbbrCollection, V52.Address.CAbbr)(V52.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V53toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V53.Address.CAbbrCollection, V53.Address.CAbbr)(V53.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V54toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V54.Address.CAbbrCollection, V54.Address.CAbbr)(V54.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V55toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V55.Address.CAbbrCollection, V55.Address.CAbbr)(V55.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V60toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V60.Address.CAbbrCollection, V60.Address.CAbbr)(V60.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(V612.Common.CEnumDefine.EEditFlag.Registered, Function(s) V611toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V611.Address.CAbbrCollection, V611.Address.CAbbr)(V611.Common.CEnumDefine.EEditFlag.Registered), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V61toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V61.Address.CAbbrCollection, V61.Address.CAbbr)(V61.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(V612.Common.CEnumDefine.EEditFlag.Registered, Function(s) V62toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V62.Address.CAbbrCollection, V62.Address.CAbbr)(V62.Common.CEnumDefine.EEditFlag.Appended), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V63toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V63.Address.CAbbrCollection, V63.Address.CAbbr)(V63.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V64toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V64.Address.CAbbrCollection, V64.Address.CAbbr)(V64.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(V612.Common.CEnumDefine.EEditFlag.Registered, Function(s) V65toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V65.Address.CAbbrCollection, V65.Address.CAbbr)(V65.Common.CEnumDefine.EEditFlag.Appended), s, 0))
+        AssertMoveFillsTheOneSlot(V612.Common.CEnumDefine.EEditFlag.Appended, Function(s) V66stoV612.Address.CAbbr.MoveCollection(TwoEntries(Of V66s.Address.CAbbrCollection, V66s.Address.CAbbr)(V66s.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V66toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V66.Address.CAbbrCollection, V66.Address.CAbbr)(V66.Common.CEnumDefine.EEditFlag.Modified), s, 0))
+        AssertMoveFillsTheOneSlot(modified, Function(s) V67toV612.Address.CAbbr.MoveCollection(TwoEntries(Of V67.Address.CAbbrCollection, V67.Address.CAbbr)(V67.Common.CEnumDefine.EEditFlag.Modified), s, 0))
     End Sub
 
     <Fact>
