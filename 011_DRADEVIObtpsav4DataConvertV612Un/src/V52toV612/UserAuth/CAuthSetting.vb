@@ -138,14 +138,12 @@ Namespace V52toV612.UserAuth
                     With .ColorSend
                         .IsSend = source.PublicUserSetting.ColorSend.IsSend
                     End With
-                    ' The first five limits come from the server setting's FunctionLimit, not the
-                    ' public user's own. The remaining limits come from the public user.
                     With .FunctionLimit
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
