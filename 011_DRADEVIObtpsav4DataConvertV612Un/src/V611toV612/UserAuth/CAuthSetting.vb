@@ -163,15 +163,12 @@ Namespace V611toV612.UserAuth
                     With .ColorSend
                         .IsSend = source.PublicUserSetting.ColorSend.IsSend
                     End With
-                    ' The five Enable values without the Is prefix come from the server setting's
-                    ' function limit, not from the public user's own; the remaining flags come
-                    ' from the public user.
                     With .FunctionLimit
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
