@@ -149,13 +149,11 @@ Public Class CAuthSetting
                     .IsSend = source.PublicUserSetting.ColorSend.IsSend
                 End With
                 With .FunctionLimit
-                    ' These five values come from the server setting's function limits. The flags
-                    ' below come from the public user's own function limits.
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
