@@ -58,8 +58,8 @@ Public Class V611ConvertTests
 
         ' Down from V6.11 to the bulk-copy formats.
         Dim v611Abbrs As V611.Address.CAbbrCollection = V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), New CAppOption, False).Address.AbbrCollection
-        Dim v67Abbrs As New DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CAbbrCollection
-        v67Abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Dim v67Abbrs As New V67.Address.CAbbrCollection
+        v67Abbrs.Add(New V67.Address.CAbbr With {.EditFlag = V67.Common.CEnumDefine.EEditFlag.Modified})
         Assert.Equal(1, V611toV67.Address.CAbbr.MoveCollection(v611Abbrs, v67Abbrs, 0))
         Assert.Equal("Sales", v67Abbrs(0).Name)
         Dim v32Abbrs As New DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbrCollection
