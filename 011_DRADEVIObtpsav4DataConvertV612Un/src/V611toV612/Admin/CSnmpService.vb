@@ -24,10 +24,9 @@ Namespace V611toV612.Admin
                     End If
                 Next
                 .SnmpV3AccessAuthority.Lifetime = source.SnmpV3AccessAuthority.Lifetime
-                ' &= appends rather than assigns, so any text already in dest stays in front.
-                ' Nothing on either side counts as an empty string.
-                .SnmpV3AccessAuthority.AuthoritySetting.ReadAuthorityPassword &= source.SnmpV3AccessAuthority.AuthoritySetting.ReadAuthorityPassword
-                .SnmpV3AccessAuthority.AuthoritySetting.WriteAuthorityPassword &= source.SnmpV3AccessAuthority.AuthoritySetting.WriteAuthorityPassword
+                ' The source passwords replace any text already in dest.
+                .SnmpV3AccessAuthority.AuthoritySetting.ReadAuthorityPassword = source.SnmpV3AccessAuthority.AuthoritySetting.ReadAuthorityPassword
+                .SnmpV3AccessAuthority.AuthoritySetting.WriteAuthorityPassword = source.SnmpV3AccessAuthority.AuthoritySetting.WriteAuthorityPassword
             End With
 
             Return (dest)
