@@ -34,11 +34,11 @@ Namespace V612toV345.Admin
                 With .Admission
                     .IsEnable = source.Admission.IsEnable
 
+                    .AddressRangeList.Clear()
                     For i = 0 To source.Admission.AddressRangeList.Count - 1
 
-                        ' Ranges are appended: entries already in dest's list are kept, so
-                        ' converting onto a filled dest adds to it. An empty source list adds
-                        ' nothing.
+                        ' Entries already in dest's list are removed first, so converting onto a
+                        ' filled dest replaces its ranges. An empty source list leaves it empty.
                         .AddressRangeList.Add(ConvertList(source.Admission.AddressRangeList(i)))
                     Next
 
@@ -49,10 +49,11 @@ Namespace V612toV345.Admin
                     .IsEnable = source.Rejection.IsEnable
 
 
+                    .AddressRangeList.Clear()
                     For i = 0 To source.Rejection.AddressRangeList.Count - 1
 
-                        ' The reject list follows the same rule: ranges are appended after any
-                        ' existing entries.
+                        ' The reject list follows the same rule: existing entries are replaced
+                        ' by the source ranges.
                         .AddressRangeList.Add(ConvertList(source.Rejection.AddressRangeList(i)))
 
                     Next
