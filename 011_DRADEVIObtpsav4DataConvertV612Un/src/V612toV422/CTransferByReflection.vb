@@ -10,14 +10,15 @@ Friend Class CTransferByReflection
 
     ''' <summary>
     ''' dest is ByRef Object, so callers must pass an Object variable. The instance itself is filled
-    ''' in place. A member is copied only when its name exists on both types.
+    ''' in place. A member is copied only when its name exists on both types; a property also
+    ''' needs a setter and a type that takes the source value.
     ''' </summary>
     Public Shared Sub Transfer(ByVal source As Object, ByRef dest As Object)
 
         Dim sourceClass As Type = source.[GetType]()
         Dim destClass As Type = dest.[GetType]()
 
-        Dim destPropertyList As PropertyInfo() = destClass.GetProperties(BindingFlags.[Default])
+        Dim destPropertyList As PropertyInfo() = destClass.GetProperties()
 
         'フィールド探索begin
         Dim fieldName As String, destFieldInfo As FieldInfo, sourceFieldInfo As FieldInfo
@@ -49,7 +50,7 @@ Friend Class CTransferByReflection
             For Each destProperty In destPropertyList
 
                 destName = destProperty.Name
-                If sourceName = destName Then
+                If sourceName = destName AndAlso destProperty.CanWrite AndAlso destProperty.PropertyType.IsAssignableFrom(sourceProperty.PropertyType) Then
                     destProperty.SetValue(dest, sourceProperty.GetValue(source, Nothing), Nothing)
                     Exit For
                 End If
@@ -60,11 +61,11 @@ Friend Class CTransferByReflection
     End Sub
 
     ''' <summary>
-    ''' Returns the public field names found on both types. Intersect drops duplicates and keeps the
+    ''' Returns the public instance field names found on both types. Intersect drops duplicates and keeps the
     ''' order of the source type.
     ''' </summary>
     Shared Function GetFieldInfo(ByVal source As Type, ByVal dest As Type) As List(Of String)
-        Dim sourceFieldInfoList As IEnumerable(Of String) = source.GetFields().Select(Function(x) x.Name)
+        Dim sourceFieldInfoList As IEnumerable(Of String) = source.GetFields(BindingFlags.Instance Or BindingFlags.Public).Select(Function(x) x.Name)
         Dim destFieldList As IEnumerable(Of String) = dest.GetFields().Select(Function(y) y.Name)
         Dim corresFieldList As IEnumerable(Of String) = sourceFieldInfoList.Intersect(destFieldList).Select(Function(z) z)
         Dim listField As List(Of String) = corresFieldList.ToList()
