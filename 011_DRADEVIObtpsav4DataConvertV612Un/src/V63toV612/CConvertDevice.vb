@@ -10,7 +10,7 @@ Public Class CConvertDevice
     ''' Only identity fields are copied into a new object; every other field of the result keeps the
     ''' value set by its constructor.
     ''' </summary>
-    Public Shared Function DevicetoV612(ByVal _Device As DataObjectV612.CDevice) As DataObjectV612.CDevice
+    Public Shared Function DevicetoV612(ByVal _Device As DataObjectV63.CDevice) As DataObjectV612.CDevice
 
         Dim V612Device As New DataObjectV612.CDevice
 
