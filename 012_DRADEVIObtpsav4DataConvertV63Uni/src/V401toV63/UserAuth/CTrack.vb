@@ -21,9 +21,9 @@ Namespace V401toV63.UserAuth
             idx = 0
             Dim count As Integer = 0
             Dim dest As ObjV63.Device.UserAuth.CTrackInfoCollection = destList
-            ' Only runs when the start index lies before the last item, so a start at the last
-            ' index or beyond moves nothing and returns 0.
-            If intStartIndex < dest.Count - 1 Then
+            ' Only runs when the start index lies within the collection, so a start beyond the
+            ' last index moves nothing and returns 0.
+            If intStartIndex <= dest.Count - 1 Then
                 For i = intStartIndex To dest.Count - 1
                     ' Only slots flagged as added count as targets. Their indexes are kept in
                     ' ascending order in arrInt, which grows by one per slot.
@@ -49,6 +49,7 @@ Namespace V401toV63.UserAuth
                             Case ObjV401.Device.Common.CEnumDefine.EEditFlag.Registered, ObjV401.Device.Common.CEnumDefine.EEditFlag.Modified, ObjV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot object is overwritten in place, so the change shows in
                                 ' destList without reassigning it.
+                                If count >= idx Then Exit For
                                 CTrack.ConvertItem(moveItem, dest(arrInt(count)))
                                 count += 1
                         End Select
