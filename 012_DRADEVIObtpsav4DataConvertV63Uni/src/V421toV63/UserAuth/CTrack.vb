@@ -58,7 +58,7 @@ Namespace V421toV63.UserAuth
             ' 一旦全てのTrackを検索し、
             ' 変更があったものをリスト化
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         ' Only destination items at or after intStartIndex that are flagged Add or
                         ' Edit can be overwritten, and their indexes are kept in list order.
@@ -75,13 +75,14 @@ Namespace V421toV63.UserAuth
                     If intEditItemCount > 0 Then
                         ' Pairing is by position only: the nth source item flagged None, Add or
                         ' Edit overwrites the nth destination item collected above. Both lists
-                        ' must keep the same order, and the source must not hold more such items
-                        ' than were collected.
+                        ' must keep the same order; such items beyond the collected ones are not
+                        ' copied.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intCurrentIndex >= intEditItemCount Then Exit For
                                     ' 対象のアイテムをコピーする
                                     ConvertItem(sourceItem, destList(intEditItemList(intCurrentIndex)), IsMonochrome)
                                     intCurrentIndex += 1
