@@ -169,6 +169,8 @@ Namespace V422toV63.UserAuth
                 .EnablePrint2 = "All"
               ElseIf source.PublicUserSetting.BwPrint.IsPrint
                 .EnablePrint2 = "BlackOnly"
+              Else
+                .EnablePrint2 = "Off"
               End If
             Else
               .EnablePrint2 = "Off"
@@ -180,6 +182,8 @@ Namespace V422toV63.UserAuth
                 .EnablePrintSend2 = "All"
               ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                 .EnablePrintSend2 = "BlackOnly"
+              Else
+                .EnablePrintSend2 = "Off"
               End If
             Else
               .EnablePrintSend2 = "Off"
@@ -202,6 +206,8 @@ Namespace V422toV63.UserAuth
                 .EnableCopy2 = "All"
               ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
                 .EnableCopy2 = "BlackOnly"
+              Else
+                .EnableCopy2 = "Off"
               End If
             Else
               .EnableCopy2 = "Off"
