@@ -47,9 +47,9 @@ Namespace V42toV63.UserAuth
             intCount = 0
             intUpdateCount = 0
             With destList
-                ' Nothing is done unless intStartIndex is below .Count - 1. With 5 entries, a
-                ' start of 3 scans indices 3 and 4, while a start of 4 returns 0.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is done unless intStartIndex is below .Count. With 5 entries, a
+                ' start of 3 scans indices 3 and 4, while a start of 4 scans index 4.
+                If (intStartIndex < .Count) Then
                     '追加もしくは更新が必要なデータのリストを作成
                     For intListIndex = intStartIndex To .Count - 1
                         Select Case .Item(intListIndex).EditFlag
@@ -70,12 +70,12 @@ Namespace V42toV63.UserAuth
                         For Each oUserInfo As bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                             '追加、削除、更新のみの処理
                             Select Case oUserInfo.EditFlag
-                                ' Delete-flagged source entries also take a destination slot. The
-                                ' flagged source entries must not outnumber the collected indices,
-                                ' or intIndex is read past its end.
+                                ' Delete-flagged source entries also take a destination slot. Flagged
+                                ' source entries beyond the collected indices are not written.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted _
                                     , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intUpdateCount >= intCount Then Exit For
                                     '値をコピー
                                     CUser.ConvertItem(oUserInfo, destList.Item(intIndex(intUpdateCount)), oAppOption)
                                     intUpdateCount = intUpdateCount + 1
