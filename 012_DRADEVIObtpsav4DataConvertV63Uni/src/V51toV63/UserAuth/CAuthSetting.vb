@@ -197,6 +197,8 @@ Namespace V51toV63.UserAuth
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             .EnablePrint2 = "Off"
@@ -207,6 +209,8 @@ Namespace V51toV63.UserAuth
                                 .EnablePrintSend2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         Else
                             .EnablePrintSend2 = "Off"
@@ -230,6 +234,8 @@ Namespace V51toV63.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
