@@ -50,9 +50,9 @@ Namespace V30toV69.Address
 
             With destList
 
-                ' The scan runs only when intStartIndex is below Count - 1. Otherwise no slot is
+                ' The scan runs only when intStartIndex is below Count. Otherwise no slot is
                 ' touched and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -84,13 +84,12 @@ Namespace V30toV69.Address
                                 Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered,
                                      bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified,           ' Updateの[ABBR change]
                                      bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered           ' Nothingの[ABBR change]
-                                    If IsEnableSendMode(item) Then
+                                    If intDelIndexCnt < intIndex AndAlso IsEnableSendMode(item) Then
                                         ' Slots are used in ascending order, one per moved entry.
                                         ' ConvertItem receives the existing slot entry, so its
                                         ' fields are overwritten on that same object. If more
-                                        ' entries qualify than slots were found, arrDelIndex is
-                                        ' indexed past its end and an IndexOutOfRangeException is
-                                        ' thrown.
+                                        ' entries qualify than slots were found, the entries
+                                        ' beyond the last slot are not moved.
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
                                         intDelIndexCnt += 1
                                     End If
