@@ -78,9 +78,9 @@ Namespace V31toV53.Address
             Dim intTypeCount As Integer = 0
 
             With destList
-                ' Nothing happens unless intStartIndex is below the last index. With Count 6, a
-                ' start of 5 or more returns 0 and leaves destList untouched.
-                If intStartIndex < destList.Count - 1 Then
+                ' Nothing happens unless intStartIndex is at or below the last index. With Count 6, a
+                ' start of 6 or more returns 0 and leaves destList untouched.
+                If intStartIndex <= destList.Count - 1 Then
                     For intTypeCount = intStartIndex To destList.Count - 1
                         Select Case .Item(intTypeCount).EditFlag
                             Case V53COM.CEnumDefine.EEditFlag.Modified, V53COM.CEnumDefine.EEditFlag.Deleted
@@ -106,14 +106,12 @@ Namespace V31toV53.Address
                                     , V31OBJ.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Receive-only sources are skipped here as in
                                     ' CreateCollection, so they never use a slot.
-                                    If IsEnableSendMode(source) = True Then
+                                    If IsEnableSendMode(source) = True AndAlso intIndex < intMoveCount Then
                                         ' Slots are filled in the order collected, lowest index
                                         ' first, and each slot object is changed in place because
-                                        ' dest is not Nothing. intIndex is not checked against
+                                        ' dest is not Nothing. intIndex is checked against
                                         ' intMoveCount. If there are more qualifying sources than
-                                        ' free slots, the index runs past arrSelectDelete and
-                                        ' throws IndexOutOfRangeException after the earlier slots
-                                        ' were already overwritten.
+                                        ' free slots, the remaining sources are not moved.
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
                                         intIndex = intIndex + 1
                                     End If
