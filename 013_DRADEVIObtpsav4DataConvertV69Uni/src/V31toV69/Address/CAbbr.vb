@@ -50,9 +50,9 @@ Namespace V31toV69.Address
             Dim intMax As Integer = 0
             Dim intCount As Integer = 0
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below the last
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is at or below the last
             ' destination index.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '一旦新しい項目のインデックステーブルを作成する
                 For intNowIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only Add and Delete entries become slots. Edit and UnChanged entries in the
@@ -82,7 +82,7 @@ Namespace V31toV69.Address
                                 ' are filled in source order. Example: sources A (Add), B (FTP)
                                 ' and C (Edit) with slots at 3 and 5 give A to 3 and C to 5, and
                                 ' the return value is 2.
-                                If IsEnableSendMode(item) = True Then
+                                If IsEnableSendMode(item) = True AndAlso intCount < intMax Then
                                     ' The existing destination object is overwritten in place. Its
                                     ' EditFlag becomes the mapped flag of the source entry.
                                     ConvertItem(item, destList(intDest(intCount)))
