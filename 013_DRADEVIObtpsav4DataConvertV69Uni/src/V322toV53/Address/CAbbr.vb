@@ -50,9 +50,9 @@ Namespace V322toV53.Address
             Dim targetCount As Integer = 0
 
             Dim sendIndex As Integer = 0
-            ' Nothing is written and 0 is returned unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written and 0 is returned unless intStartIndex is at or below the last
+            ' index of destList.
+            If intStartIndex <= destList.Count - 1 Then
                 For ii As Integer = intStartIndex To destList.Count - 1
                     ' Only slots flagged EditOK or Added may receive data. Their indexes are
                     ' collected in ascending order, so source items fill them front to back.
@@ -76,9 +76,12 @@ Namespace V322toV53.Address
                                 ' An entry that passes the flag check but has an excluded send
                                 ' mode also uses no slot, so later entries move up.
                                 If IsEnableSendMode(item) = True Then
-                                    ' Each qualifying source item takes the next collected slot,
-                                    ' so there must be no more qualifying items than collected
-                                    ' slots.
+                                    ' Each qualifying source item takes the next collected slot.
+                                    ' Once all collected slots are used, remaining items are not
+                                    ' copied.
+                                    If sendIndex >= targetCount Then
+                                        Exit For
+                                    End If
                                     ConvertItem(item, destList(targetList(sendIndex)))
                                     sendIndex += 1
                                 End If
