@@ -50,9 +50,9 @@ Namespace V322toV69.Address
             iCount = 0
             Dim ret As Integer = 0
             With destList
-                ' The work runs only when intStartIndex is less than destList.Count - 1. Otherwise
+                ' The work runs only when intStartIndex is at most destList.Count - 1. Otherwise
                 ' the method returns 0 and destList is left untouched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'データの存在を判断するためのワークデータを作成
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case CType(.Item(i).EditFlag, DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
@@ -79,10 +79,9 @@ Namespace V322toV69.Address
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                         DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Entries rejected by IsEnableSendMode also take no slot, so
-                                    ' ret counts only the entries actually written. The number of
-                                    ' qualifying entries must not exceed iCount, because each one
-                                    ' reads intwork(ret).
-                                    If IsEnableSendMode(entryData) = True Then
+                                    ' ret counts only the entries actually written. Qualifying
+                                    ' entries beyond the iCount slots are not moved.
+                                    If IsEnableSendMode(entryData) = True AndAlso ret < iCount Then
                                         ' The slot object is not Nothing, so ConvertItem updates
                                         ' it in place. Fields that ConvertItem does not assign
                                         ' keep the slot's previous values.
