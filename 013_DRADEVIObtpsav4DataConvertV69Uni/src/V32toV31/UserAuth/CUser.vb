@@ -43,9 +43,9 @@ Namespace V32toV31.UserAuth
 
             With destList
 
-                ' Slots are gathered only when intStartIndex is below the last index of destList;
+                ' Slots are gathered only when intStartIndex is at or below the last index of destList;
                 ' otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -60,6 +60,7 @@ Namespace V32toV31.UserAuth
                     If arrayIndex > 0 Then
 
                         For Each temp In sourceList
+                            If UpDate >= arrayIndex Then Exit For
                             Select Case temp.EditFlag
                                 ' Only NONE, EDIT and PASSWORD_EDIT source entries are written,
                                 ' and the k-th such entry fills the k-th collected slot in place.
