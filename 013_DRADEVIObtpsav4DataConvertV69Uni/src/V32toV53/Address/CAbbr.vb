@@ -53,9 +53,9 @@ Namespace V32toV53.Address
 			Dim intIndex As Integer = 0
 
 			With destList
-				' Runs only when intStartIndex is below Count - 1. Otherwise nothing in destList
+				' Runs only when intStartIndex is at most Count - 1. Otherwise nothing in destList
 				' is changed and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i As Integer = intStartIndex To .Count - 1
 						' Slots flagged D or S are not removed from destList. They stay in place
 						' and are overwritten below, so the positions of the other entries do not
@@ -77,7 +77,7 @@ Namespace V32toV53.Address
 								Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 									' The same send mode filter as CreateCollection applies, so a
 									' skipped entry does not use up a slot.
-									If CAbbr.IsEnableSendMode(xmlItem) = True Then
+									If intIndex < intDeleteCount AndAlso CAbbr.IsEnableSendMode(xmlItem) = True Then
 										' Each qualifying source entry fills the next collected
 										' slot in list order. For example, slots 4 and 7 take the
 										' first and second qualifying entries. The slot's existing
