@@ -53,7 +53,7 @@ Namespace V32toV69.Address
             With destList
                 ' An empty destList, or a start index at or past its end, skips all copying, and 0
                 ' is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only Active and Dirty slots are targets. Edit slots and any other flag
                         ' are left untouched.
@@ -79,7 +79,7 @@ Namespace V32toV69.Address
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '使用可能な送信モードを持つデバイスのみ
-                                    If IsEnableSendMode(Source) Then
+                                    If intDeviceIndex < intDestIndexNo AndAlso IsEnableSendMode(Source) Then
                                         'DestのDeviceにSourceのDeviceをコピー
                                         ConvertItem(Source, .Item(destIndexNo(intDeviceIndex)))
                                         intDeviceIndex += 1
