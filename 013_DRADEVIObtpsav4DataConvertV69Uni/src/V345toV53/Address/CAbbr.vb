@@ -51,7 +51,7 @@ Namespace V345toV53.Address
             Dim indexDestList As Integer = 0
 
             '2) Destination is Delete ,add to destination
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Only Delete and Default entries may be overwritten. Entries flagged Add, Update
                 ' or NoUpdate keep their data.
                 For i = intStartIndex To destList.Count - 1
@@ -77,8 +77,8 @@ Namespace V345toV53.Address
                                 V345Common.CEnumDefine.EEditFlag.Registered
                                 ' Skipped send modes use no slot either. The slot index advances
                                 ' only when a slot is really written. If more items qualify than
-                                ' there are free slots, reading tmpArrayIndex past its end throws.
-                                If IsEnableSendMode(item) Then
+                                ' there are free slots, the items beyond them are not carried over.
+                                If IsEnableSendMode(item) AndAlso indexDestList < tmpMaxIndex Then
                                     ' A non-Nothing dest is filled in place, so the existing entry
                                     ' in destList takes the new values. Fields that ConvertItem
                                     ' does not assign keep what the slot held before.
