@@ -22,7 +22,7 @@ Namespace V345toV53.UserAuth
         ''' <summary>
         ''' Writes each configured source user over a free slot of destList, from intStartIndex on,
         ''' and returns how many were written. It returns zero when no slot is Empty or Delete, or
-        ''' when intStartIndex is not below the last index of destList, because the scan is skipped
+        ''' when intStartIndex is past the last index of destList, because the scan is skipped
         ''' then.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As v4.DataObjectV345.Device.UserAuth.CUserInfoCollection,
@@ -37,7 +37,7 @@ Namespace V345toV53.UserAuth
             ' --------------------------------------------------------------------------------
             ' TO空き領域から移動先IndexNoのみをMoveItemIndexArrayに抽出
             ' --------------------------------------------------------------------------------
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Slot numbers are collected in ascending order, so the first configured user
                 ' lands in the lowest free slot. With start 2 and free slots 3 and 5, the array
                 ' holds 3 then 5.
@@ -68,6 +68,7 @@ Namespace V345toV53.UserAuth
                                 v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing destination object is filled in place, so the user
                                 ' keeps that slot's position in destList.
+                                If CopyCount >= MoveItemIndexCount Then Exit For
                                 ConvertItem(item, destList.Item(MoveItemIndexArray(CopyCount)), oAppOption)
                                 CopyCount += 1
                         End Select
