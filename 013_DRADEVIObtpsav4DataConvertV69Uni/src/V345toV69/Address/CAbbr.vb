@@ -42,7 +42,7 @@ Namespace V345toV69.Address
             Dim lngIndex As Integer = 0
             Dim lngCount As Integer = 0
             Dim intDestData() As Integer = Nothing
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects, in ascending order, the indexes from intStartIndex onward whose
                 ' EditFlag is Add or Update. Only these slots may be reused.
                 For i As Integer = intStartIndex To destList.Count - 1
@@ -70,7 +70,7 @@ Namespace V345toV69.Address
                                   DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Print-only entries use up no slot, so the next sendable item
                                 ' takes the slot they would have used.
-                                If IsEnableSendMode(item) Then
+                                If IsEnableSendMode(item) AndAlso lngCount < lngIndex Then
                                     ' The destination entry is not Nothing here, so ConvertItem
                                     ' updates it in place and keeps any fields it does not assign.
                                     ConvertItem(item, destList.Item(intDestData(lngCount)))
