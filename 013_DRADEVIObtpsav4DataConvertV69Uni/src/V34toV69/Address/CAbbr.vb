@@ -41,11 +41,11 @@ Public Class CAbbr
         Dim i As Integer
 
         '引数のインデックスチェック For the case of deleting all rows
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             '転送先の始まりのインデックスから末尾までEditFalgがAddまたはModifyのアイテムを探して Index を記録する([A])。
             For i = intStartIndex To destList.Count - 1
                 ' Only items from intStartIndex onward are scanned. The scan runs only when
-                ' intStartIndex is below the last index of destList. Otherwise nothing is recorded
+                ' intStartIndex is at or below the last index of destList. Otherwise nothing is recorded
                 ' or written and 0 is returned.
                 Select Case destList.Item(i).EditFlag
                     Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -70,10 +70,9 @@ Public Class CAbbr
                         Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' Slots are used in recorded order. The number of qualifying source
-                            ' items must not exceed the recorded slots, or the index runs past
-                            ' intDestStartIndex.
-                            If IsEnableSendMode(itemSource) Then
+                            ' Slots are used in recorded order. Qualifying source items beyond
+                            ' the recorded slots are not moved.
+                            If IsEnableSendMode(itemSource) AndAlso intSourceIndex < intDestStartIndexCount Then
                                 '[A]に記録された位置にあるアイテムに上書きする。
                                 ConvertItem(itemSource, destList.Item(intDestStartIndex(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
