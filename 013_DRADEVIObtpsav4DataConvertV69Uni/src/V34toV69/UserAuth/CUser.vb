@@ -41,8 +41,8 @@ Namespace V34toV69.UserAuth
             Dim intIndex As Integer = 0
             With destList
 
-                ' Nothing is moved unless intStartIndex lies before the last index of destList.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex lies at or before the last index of destList.
+                If intStartIndex <= .Count - 1 Then
                     For intWork = intStartIndex To .Count - 1 Step 1
                         Select Case (.Item(intWork).EditFlag)
                             Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -56,6 +56,7 @@ Namespace V34toV69.UserAuth
                     Next
                     If intAddCount > 0 Then
                         For Each Item As DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo In sourceList
+                            If intIndex >= intAddCount Then Exit For
                             Select Case Item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered _
                                     , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended _
