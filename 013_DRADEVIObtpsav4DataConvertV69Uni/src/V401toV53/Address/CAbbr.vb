@@ -45,9 +45,8 @@ Public Class CAbbr
 
 		With destList
 
-			' The comparison is strict, so when intStartIndex is the last index or beyond, no slot
-			' is collected and 0 is returned.
-			If (intStartIndex < (.Count - 1)) Then
+			' When intStartIndex is beyond the last index, no slot is collected and 0 is returned.
+			If (intStartIndex <= (.Count - 1)) Then
 
 				For i As Integer = intStartIndex To (.Count - 1)
 					Select Case .Item(i).EditFlag
@@ -71,9 +70,9 @@ Public Class CAbbr
 									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
-								' There must be no more qualifying source entries than collected
-								' slots, or the slot lookup runs past the end of intCheckArray.
-								If (IsEnableSendMode(Item)) Then
+								' Qualifying source entries beyond the collected slots are not
+								' moved.
+								If (IsEnableSendMode(Item)) AndAlso (intArrayIndex < intCheckArrayIndex) Then
 									' The existing slot object is filled in place, because
 									' ConvertItem only creates an object when given Nothing.
 									ConvertItem(Item, .Item(intCheckArray(intArrayIndex)))
