@@ -49,9 +49,9 @@ Namespace V401toV69.Address
             Dim sourceSubItem As DataObjectV401.Device.Address.CAbbr
 
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index. For example, with
-                ' Count 5 the start index must be 3 or less, otherwise 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at or below the last index. For example, with
+                ' Count 5 the start index must be 4 or less, otherwise 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -72,13 +72,12 @@ Namespace V401toV69.Address
                             Select Case sourceSubItem.EditFlag
                                 Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'アドレス帳に追加、更新、削除するアドレス帳だけを追加
-                                    If Not IsEnableSendMode(sourceSubItem) Then
+                                    If Not IsEnableSendMode(sourceSubItem) OrElse moveCount >= listIndex Then
 
                                     Else
                                         ' The n-th eligible source entry overwrites the n-th
-                                        ' recorded slot. The caller must make sure the eligible
-                                        ' source entries do not outnumber the recorded slots, or
-                                        ' addIndex is indexed past its end. The slot object is not
+                                        ' recorded slot. Eligible source entries beyond the
+                                        ' recorded slots are not moved. The slot object is not
                                         ' Nothing, so its fields are overwritten in place.
                                         ConvertItem(sourceSubItem, .Item(addIndex(moveCount)))
                                         moveCount = moveCount + 1
