@@ -49,7 +49,7 @@ Public Class CTrack
 		Dim counter As Integer = 0
 
 		With destList
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex < .Count Then
 				' Look for items which have EditFlag = Add/Updated
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
@@ -72,6 +72,9 @@ Public Class CTrack
 						Select Case item.EditFlag
 							' EditFlag = Nothing, Add, Updated
 							Case V401Common.CEnumDefine.EEditFlag.Registered, V401Common.CEnumDefine.EEditFlag.Appended, V401Common.CEnumDefine.EEditFlag.Modified
+								If counter >= intResult Then
+									Exit For
+								End If
 								' Update data
 								ConvertItem(item, .Item(indexes(counter)))
 								counter += 1
