@@ -41,7 +41,7 @@ Public Class CAbbr
 
         With destList
             '一旦データ移動有りのものがないか確認
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 'データを移動する場合
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -63,7 +63,7 @@ Public Class CAbbr
                         Select Case sourceItem.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '有効なデータかチェック
-                                If IsEnableSendMode(sourceItem) = True Then
+                                If IsEnableSendMode(sourceItem) = True AndAlso intCopyCount < intTempDataIndex Then
                                     ' The k-th qualifying source entry fills the k-th gathered
                                     ' slot, so the pairing depends on both collections keeping
                                     ' their order. The slot already holds an object, so
