@@ -32,7 +32,7 @@ Namespace V40toV53.UserAuth
             ia = 0
             ' 先にコレクションの数を数えておく：Addメソッドを実行すればCountは自動的に増えるため。
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' StartIndexから後ろのデータを取得したい
                     For i As Integer = intStartIndex To .Count - 1
 
@@ -54,6 +54,7 @@ Namespace V40toV53.UserAuth
                                     ' value is not needed here.
                                     ConvertItem(source, .Item(iDestList(ia)))
                                     ia += 1
+                                    If ia >= intCount Then Exit For
                             End Select
                         Next
                     End If
