@@ -37,17 +37,17 @@ Namespace V40toV69.Address
                                               ByVal intStartIndex As Integer) As Integer
 
             ' Overwrites existing destination entries in place instead of adding new ones. Returns
-            ' the number of entries written, or 0 when the start index leaves fewer than two
-            ' entries to scan.
+            ' the number of entries written, or 0 when the start index leaves no entries to
+            ' scan.
             Dim i As Integer
             Dim j As Integer = 0
             Dim iIndexes() As Integer = Nothing
 
             Dim intAddCnt As Integer = 0
 
-            ' With a start index equal to the last index, nothing is scanned and the method
-            ' returns 0. For example, with 5 entries and a start index of 4, the check fails.
-            If intStartIndex < destList.Count - 1 Then
+            ' With a start index past the last index, nothing is scanned and the method
+            ' returns 0. For example, with 5 entries and a start index of 5, the check fails.
+            If intStartIndex <= destList.Count - 1 Then
 
                 ' Collects, in order, the positions of the Add or Edit entries from the start
                 ' index onward. These positions are the only slots that source entries can be
@@ -76,7 +76,7 @@ Namespace V40toV69.Address
                             Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                                 ' Uses the same send mode filter as CreateCollection, so skipped
                                 ' entries consume no slot and do not advance j.
-                                If IsEnableSendMode(source) = True Then
+                                If IsEnableSendMode(source) = True AndAlso j < intAddCnt Then
                                     ' The existing slot object is passed, so ConvertItem fills it
                                     ' field by field. Any field that ConvertItem does not assign
                                     ' keeps the slot's previous value.
