@@ -61,7 +61,7 @@ Namespace V41toV53.Address
 #Region "移送インデックスリスト"
 
       With destList
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For index = intStartIndex To .Count - 1
             Select Case .Item(index).EditFlag
               Case NewEnum.EEditFlag.Appended, NewEnum.EEditFlag.Modified
@@ -85,7 +85,7 @@ Namespace V41toV53.Address
             Select Case abbr.EditFlag
               Case OldEnum.EEditFlag.Appended, OldEnum.EEditFlag.Modified, OldEnum.EEditFlag.Registered
                 '送信先種別
-                If IsEnableSendMode(abbr) Then
+                If IsEnableSendMode(abbr) AndAlso destIndexList < indexList Then
                   ' ConvertItem fills the existing item, so fields it does not assign keep the
                   ' values already in that slot.
                   ConvertItem(abbr, .Item(list(destIndexList)))
