@@ -44,9 +44,9 @@ Namespace V41toV53.UserAuth
 			Dim arEditDestItem() As Integer = Nothing
 
 			With destList
-				' Nothing is converted unless destList has entries after intStartIndex; otherwise
+				' Nothing is converted unless destList has entries at or after intStartIndex; otherwise
 				' 0 is returned and destList is left as it is.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					' Collects, in list order, the positions of destination entries flagged Insert
 					' or Modify. These are the only entries this method overwrites.
 					For i As Integer = intStartIndex To .Count - 1
@@ -73,6 +73,7 @@ Namespace V41toV53.UserAuth
 										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
 										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
+									If intDestIndex >= intEditItemCount Then Exit For
 									destItem = .Item(arEditDestItem(intDestIndex))
 									' The result can be ignored because destItem is changed in
 									' place.
