@@ -46,10 +46,10 @@ Namespace V422toV53.Address
             Dim arySearchIndex() As Integer = Nothing
 
             '検索し一覧を作成
-            If intStartIndex < destList.Count - 1 Then
-                ' Reached only when intStartIndex < destList.Count - 1, so at least two positions
-                ' remain. For example, with Count 5, start 3 scans positions 3 and 4, while start
-                ' 4 scans nothing and the function returns 0.
+            If intStartIndex < destList.Count Then
+                ' Reached only when intStartIndex < destList.Count, so at least one position
+                ' remains. For example, with Count 5, start 3 scans positions 3 and 4, while start
+                ' 4 scans position 4 only.
                 For i As Integer = intStartIndex To destList.Count - 1
                     ' Only slots already marked EndEdit_Add or EndEdit_Delete can be reused. Slots
                     ' in any other state are left alone.
@@ -89,6 +89,9 @@ Namespace V422toV53.Address
                                 ConvertItem(sourceAddress, destList(arySearchIndex(intIndex)))
 
                                 intIndex += 1
+                                If intIndex >= IntCount Then
+                                    Exit For
+                                End If
                             End If
 
                     End Select
