@@ -40,9 +40,9 @@ Namespace V422toV53.UserAuth
             Dim intCounter As Integer = 0
             Dim intMoveCount As Integer = 0
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below the last
+                ' Nothing is converted and 0 is returned unless intStartIndex is at most the last
                 ' index of destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'Edit, Deleteフラグのインデックスを抽出
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
@@ -63,9 +63,10 @@ Namespace V422toV53.UserAuth
                                      V422.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Eligible source items fill the collected slots in order: the
                                     ' nth Add, None or Edit item overwrites the destination item
-                                    ' at intNewIndex(n). Such items must not outnumber the
-                                    ' collected slots. Delete items in the source are passed over
+                                    ' at intNewIndex(n). Such items beyond the last
+                                    ' collected slot are not written. Delete items in the source are passed over
                                     ' and use no slot.
+                                    If intMoveCount >= intCounter Then Exit For
                                     ConvertItem(item, .Item(intNewIndex(intMoveCount)), IsMonochrome)
                                     intMoveCount += 1
                             End Select
