@@ -43,9 +43,9 @@ Public Class CAbbr
         Dim existCount As Integer = 0
         Dim convCount As Integer = 0
 
-        ' Nothing is filled and 0 is returned unless intStartIndex is below the last index of
-        ' destList.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is filled and 0 is returned unless intStartIndex is at or below the last index
+        ' of destList.
+        If intStartIndex <= destList.Count - 1 Then
             For index = intStartIndex To destList.Count - 1
                 ' A slot counts as unused only when its flag is NoDefinition or None. Slots with
                 ' any other flag are left untouched.
@@ -69,7 +69,7 @@ Public Class CAbbr
                         Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered,
                             bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified,
                             bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If IsEnableSendMode(source) = True Then
+                            If IsEnableSendMode(source) = True AndAlso convCount < existCount Then
                                 ' The existing slot object is updated in place. Fields that
                                 ' ConvertItem does not set keep the slot's previous values.
                                 ConvertItem(source, destList(existIndexList(convCount)))
