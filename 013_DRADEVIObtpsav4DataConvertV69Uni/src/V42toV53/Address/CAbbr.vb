@@ -44,9 +44,9 @@ Namespace V42toV53.Address
 
 			Dim eachDestType As DataObjectV42.Device.Address.CAbbr
 			With destList
-				' When intStartIndex is the last index or beyond, nothing is scanned and 0 is
+				' When intStartIndex is beyond the last index, nothing is scanned and 0 is
 				' returned.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For intCnt = intStartIndex To .Count - 1
 						Select Case .Item(intCnt).EditFlag
 							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -66,7 +66,7 @@ Namespace V42toV53.Address
 								Case CType(0, DataObjectV42.Device.Common.CEnumDefine.EEditFlag), CType(1, DataObjectV42.Device.Common.CEnumDefine.EEditFlag), CType(3, DataObjectV42.Device.Common.CEnumDefine.EEditFlag)
 									' The same send-mode filter as CreateCollection applies, so
 									' filtered entries use up no slot either.
-									If IsEnableSendMode(eachDestType) = True Then
+									If IsEnableSendMode(eachDestType) = True AndAlso intSumCnt < intLen Then
 										' The flagged object is updated in place. Fields that
 										' ConvertItem does not assign keep their old values.
 										ConvertItem(eachDestType, .Item(intEditSum(intSumCnt)))
