@@ -39,9 +39,9 @@ Namespace V42toV69.Address
             Dim SourceNo As Integer = 0
 
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
+                ' Nothing is written and 0 is returned unless intStartIndex is at or below the last
                 ' index of destList. Entries before intStartIndex are never touched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For OverNo = intStartIndex To .Count - 1
                         Select Case .Item(OverNo).EditFlag
                             Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -62,7 +62,7 @@ Namespace V42toV69.Address
                                 ' send mode IsEnableSendMode rejects. A skipped entry does not use
                                 ' up a slot.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
-                                    If IsEnableSendMode(sourceitem) Then
+                                    If IsEnableSendMode(sourceitem) AndAlso SourceNo < intOverNo Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that instance in place rather than creating a new one.
                                         ConvertItem(sourceitem, .Item(allOverNo(SourceNo)))
