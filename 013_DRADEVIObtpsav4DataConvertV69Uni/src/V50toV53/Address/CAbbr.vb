@@ -43,9 +43,9 @@ Public Class CAbbr
         Dim arrTargetCount = 0
         Dim count = 0
         With destList
-            ' Nothing is scanned unless intStartIndex is below the last index. A start at the last
-            ' entry or beyond returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is scanned unless intStartIndex is at or below the last index. A start beyond
+            ' the last entry returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -68,7 +68,7 @@ Public Class CAbbr
                                 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                 bIsEnableSendMode = IsEnableSendMode(source)
-                                If bIsEnableSendMode Then
+                                If bIsEnableSendMode AndAlso count < arrTargetCount Then
                                     ' ConvertItem writes into the existing target object in place,
                                     ' so fields it does not set keep their old values.
                                     ConvertItem(source, .Item(arrTargetIndex(count)))
