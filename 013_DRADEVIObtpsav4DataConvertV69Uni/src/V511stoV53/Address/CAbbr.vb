@@ -42,9 +42,9 @@ Public Class CAbbr
         Dim i As Integer = 0
 
         With destList
-            ' Scanning runs only when intStartIndex is less than Count - 1. Otherwise 0 is
+            ' Scanning runs only when intStartIndex is less than Count. Otherwise 0 is
             ' returned and destList is left untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 For j As Integer = intStartIndex To .Count - 1
                     Select Case .Item(j).EditFlag
@@ -67,14 +67,13 @@ Public Class CAbbr
                         ' EditFlagによって処理を分ける.
                         Select Case item.EditFlag
                             ' Source entries must be Read, Update or GetOnly and pass
-                            ' IsEnableSendMode. Their number must not exceed count, otherwise
-                            ' intArray(i) throws IndexOutOfRangeException.
+                            ' IsEnableSendMode. Those beyond the count slots are not moved.
                             Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 '↓2012.04.05 #130 add start
-                                If IsEnableSendMode(item) Then
+                                If IsEnableSendMode(item) AndAlso i < count Then
                                     'ソース値をデスティネーションへセット.
                                     ConvertItem(item, destList(intArray(i)))
                                     ' i is both the number of entries written so far and the
