@@ -49,9 +49,9 @@ Namespace V512stoV53.Address
             Dim intSourceIndex As Integer = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index of destList.
+                ' Nothing is moved unless intStartIndex is at or below the last index of destList.
                 ' Otherwise 0 is returned and destList is untouched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only Blank or Deleted slots from intStartIndex on are reused, and Edited and
                     ' NoEdited entries stay as they are. Example: with start 5 and flags Edited,
                     ' Blank, Deleted, NoEdited, Blank at 5 to 9, the free slots are 6, 7 and 9.
@@ -72,14 +72,14 @@ Namespace V512stoV53.Address
 
                         ' Source entries fill the free slots one each, in collection order. Blank
                         ' or Deleted source entries and those with a rejected send mode take no
-                        ' slot. There must be at least as many free slots as entries placed, since
-                        ' intTarget holds only the free indexes. In the example, two placed
+                        ' slot. Entries beyond the free slots are not placed, since intTarget
+                        ' holds only the free indexes. In the example, two placed
                         ' entries land in 6 and 7 and 2 is returned.
                         For Each orgItem As DRADEVIO.BT.PSA.V4.DataObjectV512s.Device.Address.CAbbr In sourceList
                             Select Case orgItem.EditFlag
                                 Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
 
-                                    If IsEnableSendMode(orgItem) Then
+                                    If IsEnableSendMode(orgItem) AndAlso intSourceIndex < intTargetCount Then
                                         '並び順はコレクション順に複製します
                                         ConvertItem(orgItem, destList(intTarget(intSourceIndex)))
                                         intSourceIndex += 1
