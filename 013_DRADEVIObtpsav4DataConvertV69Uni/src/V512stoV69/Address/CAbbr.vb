@@ -35,9 +35,9 @@ Namespace V512stoV69.Address
             Dim skipIndex As Integer = 0
             Dim intCurrentIndex As Integer = 0
             With destList
-                ' When intStartIndex is the last index or beyond, nothing is scanned and 0 is
+                ' When intStartIndex is beyond the last index, nothing is scanned and 0 is
                 ' returned.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
                     For index As Integer = intStartIndex To destList.Count - 1
                         Select Case destList(index).EditFlag
                             Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -53,10 +53,10 @@ Namespace V512stoV69.Address
                         For Each src As DataObjectV512s.Device.Address.CAbbr In sourceList
                             Select Case src.EditFlag
                                 ' Source entries marked not-edited are ignored. Each remaining
-                                ' entry with an enabled send mode takes the next slot in order, so
-                                ' there must be at least as many slots as such entries.
+                                ' entry with an enabled send mode takes the next slot in order
+                                ' until the slots run out.
                                 Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
-                                    If CAbbr.IsEnableSendMode(src) = True Then
+                                    If CAbbr.IsEnableSendMode(src) = True AndAlso intCurrentIndex < skipIndex Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place and the entry keeps its position in the
                                         ' target list.
