@@ -46,8 +46,8 @@ Namespace V51toV53.Address
             Dim intCounter As Integer = 0
 
             '----- 転送位置の検索 -----
-            If intStartIndex < destList.Count - 1 Then
-                ' Reached only when intStartIndex is below the last index of destList. Otherwise
+            If intStartIndex <= destList.Count - 1 Then
+                ' Reached only when intStartIndex is at or below the last index of destList. Otherwise
                 ' nothing is written and 0 is returned.
                 For intForIndex = intStartIndex To destList.Count - 1
                     ' Only slots flagged Fixing or NewTag receive data, and all other slots keep
@@ -82,7 +82,7 @@ Namespace V51toV53.Address
                                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 '----- 変換判断 -----
-                                If IsEnableSendMode(source) = False Then Continue For
+                                If IsEnableSendMode(source) = False OrElse intCounter >= intIndexList.Length Then Continue For
 
                                 '----- 変換 -----
                                 ConvertItem(source, destList(intIndexList(intCounter)))
