@@ -44,7 +44,7 @@ Public Class CAbbr
     Dim intCount As Integer = 0
 
     '初期分を新規登録である考える
-    If intStartIndex < destList.Count - 1 Then
+    If intStartIndex <= destList.Count - 1 Then
       ' Only slots at or after intStartIndex whose flag is Create or Delete can be reused. Modify
       ' and unchanged slots are left as they are.
       For intPos = intStartIndex To destList.Count - 1
@@ -71,13 +71,13 @@ Public Class CAbbr
                  DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                  DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
-              If IsEnableSendMode(item) Then
+              If IsEnableSendMode(item) AndAlso intDestCount < intCount Then
 
                 ' The slot already holds an object, so ConvertItem writes into it instead of
                 ' creating a new one.
                 Call ConvertItem(item, destList.Item(intDestIndexes(intDestCount)))
-                ' Each written entry uses up the next slot. The source must have no more
-                ' qualifying entries than intCount.
+                ' Each written entry uses up the next slot. Qualifying entries beyond the
+                ' intCount slots are not moved.
                 intDestCount += 1
               End If
           End Select
