@@ -50,7 +50,7 @@ Namespace V521toV53.Address
       Dim cntSameNo As Integer = 0
 
       '同一開始位置以降のリストに対し、ソースと突き合わせ、一致するものはコピーする。
-      If intStartIndex < destList.Count - 1 Then
+      If intStartIndex <= destList.Count - 1 Then
 
         ' Slot indexes are recorded in list order, so the nth qualifying source entry lands in the
         ' nth Added or Edited entry. For example, with intStartIndex 2 and only entries 3 and 5
@@ -68,15 +68,14 @@ Namespace V521toV53.Address
 
         '2)追加項目・削除展開された加算対象の位置と必要数が分かっているので、後はコピーしていく
         If cntAdd > 0 Then
-          ' The source must not hold more qualifying entries than there are slots, or the next
-          ' arrIndexNew lookup throws IndexOutOfRangeException.
+          ' Qualifying entries beyond the slots are not copied.
           For Each inData As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbr In sourceList
             Select Case inData.EditFlag
               ' Source entries flagged Added are skipped and never use up a slot.
               Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
-                If CAbbr.IsEnableSendMode(inData) = True Then
+                If CAbbr.IsEnableSendMode(inData) = True AndAlso cntSameNo < cntAdd Then
                   ' Only members that ConvertItem assigns are overwritten. Any other member of the
                   ' existing destination entry keeps its value.
                   CAbbr.ConvertItem(inData, destList(arrIndexNew(cntSameNo)))
