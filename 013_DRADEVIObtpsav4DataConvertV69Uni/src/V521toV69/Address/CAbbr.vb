@@ -42,9 +42,9 @@ Namespace V521toV69.Address
 
             With destList
                 ' Slots are searched only from intStartIndex onward. This block runs only while
-                ' intStartIndex is below the last index of destList; otherwise nothing is written
+                ' intStartIndex is at or below the last index of destList; otherwise nothing is written
                 ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Every slot flagged add or overwrite is recorded in list order. These are
                         ' the only places where converted entries can land.
@@ -66,12 +66,11 @@ Namespace V521toV69.Address
                                 Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Entries whose send mode is rejected are skipped without
                                     ' using up a slot.
-                                    If IsEnableSendMode(source) Then
-                                        ' There must not be more qualifying source entries than
-                                        ' recorded slots. One more would index past the end of
-                                        ' addArray and throw IndexOutOfRangeException. For
-                                        ' example, with slots 3 and 7 recorded and three
-                                        ' qualifying entries, the third entry fails.
+                                    If IsEnableSendMode(source) AndAlso currentAddIndex < addCount Then
+                                        ' Qualifying source entries beyond the recorded slots
+                                        ' are not moved. For example, with slots 3 and 7
+                                        ' recorded and three qualifying entries, the third
+                                        ' entry is left.
                                         ConvertItem(source, .Item(addArray(currentAddIndex)))
                                         currentAddIndex = currentAddIndex + 1
                                     End If
@@ -81,8 +80,7 @@ Namespace V521toV69.Address
                 End If
             End With
 
-            ' This is the number of slots filled, which equals the number of qualifying source
-            ' entries.
+            ' This is the number of slots filled.
             Return currentAddIndex
         End Function
 
