@@ -43,9 +43,9 @@ Public Class CAbbr
         Dim BackupTargetCount As Integer = 0
         Dim iUseIndex As Integer = 0
         With destList
-            ' Runs only when intStartIndex is less than Count - 1; otherwise nothing is written
-            ' and 0 is returned. For example, with 5 entries a start index of 4 or more returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Runs only when intStartIndex is less than Count; otherwise nothing is written
+            ' and 0 is returned. For example, with 5 entries a start index of 5 or more returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case V53.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -72,7 +72,7 @@ Public Class CAbbr
                             Case V52.Device.Common.CEnumDefine.EEditFlag.Appended _
                             , V52.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , V52.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso iUseIndex < BackupTargetCount Then
                                     ' The existing object is passed in, so ConvertItem overwrites
                                     ' its fields in place rather than creating a new entry.
                                     ConvertItem(source, .Item(BackupTargetIndexList(iUseIndex)))
