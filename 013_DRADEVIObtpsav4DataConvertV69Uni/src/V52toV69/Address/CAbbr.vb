@@ -53,9 +53,9 @@ Namespace V52toV69.Address
 
 			Dim i As Integer = 0 '反映すべきレコードのインデックス番号をセットするカウンタ
 			Dim abbr As DRADEVIO.bt.psa.v4.DataObjectV52.Device.Address.CAbbr
-			' Nothing is written unless intStartIndex is at most Count - 2; otherwise 0 is
+			' Nothing is written unless intStartIndex is at most Count - 1; otherwise 0 is
 			' returned and destList is unchanged.
-			If intStartIndex < destCol.Count - 1 Then
+			If intStartIndex <= destCol.Count - 1 Then
 				For i = intStartIndex To destCol.Count - 1
 					Select Case destCol(i).EditFlag
 						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -71,11 +71,11 @@ Namespace V52toV69.Address
 							' Source entries with any other edit flag take no slot.
 							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
 								'送信モードが変換後に未使用になる場所(web)は削除するので生成しない
-								If IsEnableSendMode(abbr) Then
+								If IsEnableSendMode(abbr) AndAlso CounterOrg < count Then
 									' CounterOrg advances only when a slot is written, so filtered
 									' entries leave no gap: the n-th converted entry lands in slot
-									' abbrNoList(n-1). The qualifying source entries must not
-									' outnumber count. When the slot already holds an object,
+									' abbrNoList(n-1). Entries beyond the count slots are not
+									' converted. When the slot already holds an object,
 									' ConvertItem fills that object in place.
 									ConvertItem(abbr, destCol.Item(abbrNoList(CounterOrg)))
 									CounterOrg += 1
