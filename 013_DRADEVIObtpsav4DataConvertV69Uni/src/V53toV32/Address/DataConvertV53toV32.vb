@@ -62,7 +62,7 @@ Namespace V53toV32.Address
             Dim intTempIndex As Integer = 0
             Dim intDestCounter As Integer = 0
             ' --- まずはコピー先で編集分のインデックスを取得する ---
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -83,7 +83,7 @@ Namespace V53toV32.Address
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' 変換可能な送信モードの場合追加
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intDestCounter < intTempIndex Then
                                     With destList
                                         ' The slot was already read through its EditFlag, so it is
                                         ' not Nothing, and ConvertItem fills this existing entry
@@ -100,7 +100,7 @@ Namespace V53toV32.Address
                 End If
             End If
             ' Nothing is written, and 0 is returned, when intStartIndex is not below
-            ' destList.Count - 1 or when no slot is flagged append or update.
+            ' destList.Count or when no slot is flagged append or update.
             Return intDestCounter
         End Function
 
