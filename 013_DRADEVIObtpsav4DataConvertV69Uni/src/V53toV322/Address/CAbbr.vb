@@ -84,7 +84,7 @@ Namespace V53toV322.Address
             Dim moveCount As Integer = 0
 
             '変換後の空きインデックスを求める
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex <= destList.Count - 1) Then
 
                 ' Entries before intStartIndex are never touched. With an empty destList or a
                 ' start index past its end, no slot is scanned and 0 is returned.
@@ -115,13 +115,12 @@ Namespace V53toV322.Address
                             Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 '取り込み不可のSendModeは取り込まない
-                                If (IsEnableSendMode(source) = True) Then
+                                If (IsEnableSendMode(source) = True) AndAlso (moveCount < voidCount) Then
 
                                     ' This writes into the object already in the slot, so any
                                     ' field ConvertItem does not set keeps the value that was
-                                    ' there. There must be at least as many free slots as eligible
-                                    ' sources; one more eligible source would read past the end of
-                                    ' voidIndex and throw IndexOutOfRangeException.
+                                    ' there. Eligible sources beyond the free slots are not
+                                    ' moved.
                                     ConvertItem(source, destList(voidIndex(moveCount)))
 
                                     moveCount += 1
