@@ -53,9 +53,9 @@ Namespace V53toV345.Address
             Dim intFmlCnt As Integer = 0
             Dim intItemCnt As Integer = 0
 
-            ' When intStartIndex is not below destList.Count - 1, nothing is scanned or changed
+            ' When intStartIndex is not below destList.Count, nothing is scanned or changed
             ' and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '更新、削除された床番号の取得
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
@@ -81,7 +81,7 @@ Namespace V53toV345.Address
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intItemCnt < intFmlCnt Then
                                     ' ConvertItem writes into the existing destList entry rather
                                     ' than adding one, so the collection keeps its length.
                                     ConvertItem(source, destList.Item(intArray(intItemCnt)))
