@@ -41,9 +41,9 @@ Namespace V53toV41.Address
             Dim intIndex As Integer = 0
             Dim intCommitCount As Integer = 0
 
-            ' When intStartIndex is not below the last index of destList, nothing is written and 0
+            ' When intStartIndex is past the last index of destList, nothing is written and 0
             ' is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
                 For i As Integer = intStartIndex To destList.Count - 1
 
@@ -69,10 +69,10 @@ Namespace V53toV41.Address
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                If IsEnableSendMode(source) = True Then
+                                If IsEnableSendMode(source) = True AndAlso intIndex < intCommitCount Then
                                     ' The n-th qualifying source entry overwrites the n-th
-                                    ' collected slot in place, so the qualifying source entries
-                                    ' must not outnumber intCommitCount.
+                                    ' collected slot in place; those beyond intCommitCount are
+                                    ' not moved.
                                     CAbbr.ConvertItem(source, destList(intDeleteIndexList(intIndex)))
                                     ' Advanced only after a write, so a skipped network-folder
                                     ' entry leaves no gap and the next qualifying entry takes that
