@@ -42,7 +42,7 @@ Namespace V53toV42.Address
             Dim IndexOfSend As Integer = 0
             Dim intDestIndex As Integer = 0
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For IndexofDest As Integer = intStartIndex To destList.Count - 1
                     With destList.Item(IndexofDest)
                         Select Case .EditFlag
@@ -68,7 +68,7 @@ Namespace V53toV42.Address
                             ' check above uses the V42 enum. Sources with other flags are skipped
                             ' and use up no slot.
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intDestIndex < IndexOfSend Then
                                     ' The existing object in that slot is passed, so ConvertItem
                                     ' creates no new entry and overwrites its fields.
                                     ConvertItem(source, destList(Array(intDestIndex)))
