@@ -38,10 +38,10 @@ Public Class CAbbr
         Dim itemDest As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr
 
         With destList
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index.
-            ' With five items, a start of 3 scans items 3 and 4, while a start of 4 skips the
-            ' whole move.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is at or below the last
+            ' index. With five items, a start of 3 scans items 3 and 4, while a start of 4 scans
+            ' item 4 only.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -62,7 +62,7 @@ Public Class CAbbr
 
                         Select Case itemDest.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-                                If IsEnableSendMode(itemDest) = True Then
+                                If IsEnableSendMode(itemDest) = True AndAlso j < arr.Length Then
 
                                     ' The slot object is overwritten in place. Fields that
                                     ' ConvertItem does not set keep their earlier values, and the
