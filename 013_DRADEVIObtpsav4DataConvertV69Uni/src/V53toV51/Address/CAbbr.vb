@@ -44,9 +44,9 @@ Namespace V53toV51.Address
             Dim moveAbbrE As DataObjectV53.Device.Address.CAbbr
 
             With destList
-                ' Nothing is changed and 0 is returned unless intStartIndex is below the last
+                ' Nothing is changed and 0 is returned unless intStartIndex is at or below the last
                 ' index of destList. An empty destList also returns 0.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
                     For i = intStartIndex To destList.Count - 1
 
                         Select Case destList(i).EditFlag
@@ -70,7 +70,7 @@ Namespace V53toV51.Address
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
-                                    If IsEnableSendMode(moveAbbrE) = True Then
+                                    If IsEnableSendMode(moveAbbrE) = True AndAlso cnt < arrIndexLimit Then
                                         ' The existing slot object is passed in, so ConvertItem
                                         ' writes into it in place. Fields ConvertItem does not
                                         ' assign keep the slot's old values, and the slot's
