@@ -58,9 +58,9 @@ Namespace V53toV52.Address
             Dim moveCount As Integer = 0
 
             Dim index As Integer
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index of
+            ' Nothing is moved and 0 is returned unless intStartIndex is at or below the last index of
             ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
                         Case UnityV52.Common.CEnumDefine.EEditFlag.Appended _
@@ -84,10 +84,10 @@ Namespace V53toV52.Address
                                 , UnityV53.Common.CEnumDefine.EEditFlag.Registered _
                                 , UnityV53.Common.CEnumDefine.EEditFlag.Modified
 
-                                If IsEnableSendMode(Source) Then
+                                If IsEnableSendMode(Source) AndAlso moveCount < enableProgConIndexCount Then
                                     ' Each moved entry goes into the next collected slot, in
-                                    ' order. moveCount indexes the slot array directly, so the
-                                    ' eligible sources must not outnumber the slots.
+                                    ' order. Eligible sources beyond the slots are not
+                                    ' moved.
                                     ConvertItem(Source, _
                                                 destList( _
                                                    enableProgConIndexList(moveCount)))
