@@ -37,9 +37,9 @@ Namespace V53toV521.Address
             Dim TargetCount As Integer = 0
             Dim TargetIndex As Integer = 0
 
-            ' When intStartIndex is at or past the last index, no slot is overwritten and 0 is
+            ' When intStartIndex is past the last index, no slot is overwritten and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only slots flagged Get or SetEdit may be overwritten; slots with any other flag
                 ' keep their contents. For example, flags [Get, Add_New, SetEdit, Get] with
                 ' intStartIndex 1 give TargetList {2, 3}.
@@ -62,10 +62,9 @@ Namespace V53toV521.Address
                         Select Case source.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'V50以降を参照する場合、以下SendModeは除外
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso TargetIndex < TargetCount Then
                                     ' Qualifying sources fill the collected slots in order, one
-                                    ' each. There must be no more qualifying sources than
-                                    ' TargetCount.
+                                    ' each, until the TargetCount slots run out.
                                     ConvertItem(source, destList.Item(TargetList(TargetIndex)))
                                     TargetIndex += 1
                                 End If
