@@ -61,7 +61,7 @@ Namespace V53toV69.Address
             Dim objSorceStruct As DataObjectV53.Device.Address.CAbbr
 
             With destList
-                If intStartIndex >= (.Count - 1) Then
+                If intStartIndex > (.Count - 1) Then
                 Else
                     ' Only entries from intStartIndex on are considered. Only entries flagged
                     ' Added or Member become writable slots, and any other flag leaves the entry
@@ -89,9 +89,8 @@ Namespace V53toV69.Address
                         For Each objSorceStruct In sourceList
                             ' Source entries flagged Non_Edit, Add or Update that have a sendable
                             ' mode fill the slots in order. For example, slots at 5 and 8 with
-                            ' eligible entries A then B put A into 5 and B into 8. There must be
-                            ' at least as many slots as eligible source entries, or
-                            ' intDestIndexs(intPtr) goes out of range.
+                            ' eligible entries A then B put A into 5 and B into 8. Eligible
+                            ' entries beyond the slots are not moved.
                             Select Case objSorceStruct.EditFlag
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -99,7 +98,7 @@ Namespace V53toV69.Address
 
                                     '送信可能なモードのデータのみコレクションに入れる
                                     Dim bRet As Boolean = IsEnableSendMode(objSorceStruct)
-                                    If bRet Then
+                                    If bRet AndAlso intPtr < intCount Then
                                         'ここで変換実施・FormatVariant対応
                                         ConvertItem(objSorceStruct, .Item(intDestIndexs(intPtr)))
                                         ' Advanced only after a write, so a source entry that is
