@@ -44,9 +44,9 @@ Namespace V53tov512s.Address
 			Dim intMoveCount As Integer = 0
 
 			With destList
-				' Nothing is moved when intStartIndex is at or beyond the last position of
+				' Nothing is moved when intStartIndex is beyond the last position of
 				' destList; the result is then 0.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					'空き位置を取得
 					For intCount = intStartIndex To .Count - 1
 						Select Case .Item(intCount).EditFlag
@@ -64,7 +64,7 @@ Namespace V53tov512s.Address
 						For Each source As SrcAddress.CAbbr In sourceList
 							Select Case source.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
-									If IsEnableSendMode(source) Then
+									If IsEnableSendMode(source) AndAlso intMoveCount < intDelCount Then
 										ConvertItem(source, .Item(intIndexList(intMoveCount)))
 										intMoveCount += 1
 									End If
