@@ -47,9 +47,9 @@ Public Class CAbbr
         Dim key() As Integer = Nothing
         Dim j As Integer = 0
         Dim idx As Integer = 0
-        ' Nothing is moved unless at least two slots lie from intStartIndex to the end of
+        ' Nothing is moved unless at least one slot lies from intStartIndex to the end of
         ' destList. Otherwise the function returns 0 and destList is left unchanged.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 ' Target slots whose flag is DEL or NEW are treated as free and may be
                 ' overwritten. Slots with any other flag are never touched.
@@ -75,11 +75,10 @@ Public Class CAbbr
                         Case DataObj54.Common.CEnumDefine.EEditFlag.Deleted, _
                             DataObj54.Common.CEnumDefine.EEditFlag.Modified, _
                             DataObj54.Common.CEnumDefine.EEditFlag.Appended
-                            If IsEnableSendMode(oldData) Then
-                                ' Qualifying source entries fill the free slots in order. If there
-                                ' are more of them than free slots, key(idx) throws
-                                ' IndexOutOfRangeException. Example: free slots {2, 4} and three
-                                ' qualifying entries fail on the third.
+                            If IsEnableSendMode(oldData) AndAlso idx < j Then
+                                ' Qualifying source entries fill the free slots in order. Those
+                                ' beyond the free slots are not moved. Example: free slots {2, 4}
+                                ' and three qualifying entries leave the third.
                                 ConvertItem(oldData, destList.Item(key(idx)))
                                 idx += 1
                             End If
