@@ -48,9 +48,9 @@ Namespace V55toV69.Address
             ' データ詰め整理フラグイニシャライズ
             intIndexArray = 0
 
-            ' Nothing is written, and 0 is returned, unless intStartIndex is below the last index
+            ' Nothing is written, and 0 is returned, unless intStartIndex is at or below the last index
             ' of destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For Cursor = intStartIndex To destList.Count - 1
                     Select Case destList(Cursor).EditFlag
                         Case V69.Device.Common.CEnumDefine.EEditFlag.Registered, V69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
@@ -69,9 +69,8 @@ Namespace V55toV69.Address
                                 ' 新規追加、編集と削除のみ取り込む
                             Case EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Deleted
                                 ' macで来たものがNoSetでなければ詰める
-                                If IsEnableSendMode(src) = True Then
-                                    ' Qualifying sources must not outnumber the free slots, since
-                                    ' one more indexes past intArrayTarget and throws. The slot's
+                                If IsEnableSendMode(src) = True AndAlso intCountMove < intIndexArray Then
+                                    ' Qualifying sources beyond the free slots are not moved. The slot's
                                     ' existing object is filled in place, so fields ConvertItem
                                     ' does not set keep their old values.
                                     ConvertItem(src, destList(intArrayTarget(intCountMove)))
