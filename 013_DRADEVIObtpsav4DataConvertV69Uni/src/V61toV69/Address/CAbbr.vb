@@ -44,10 +44,10 @@ Namespace V61toV69.Address
             Dim IndexAddOrUpdate() As Integer = Nothing
             Dim c As Integer = 0
             Dim j As Integer = 0
-            ' The scan runs only while intStartIndex is less than destList.Count - 1, otherwise
+            ' The scan runs only while intStartIndex is less than destList.Count, otherwise
             ' nothing changes and 0 is returned. With Count 5, start 3 scans entries 3 and 4, and
-            ' start 4 does nothing.
-            If intStartIndex < destList.Count - 1 Then
+            ' start 4 scans entry 4.
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     ' Only NotEdit and UpdateEdit entries are collected as slots. Entries with
                     ' other flags are left untouched and keep their place, and slot indexes are
@@ -73,12 +73,11 @@ Namespace V61toV69.Address
                                  DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered,
                                  DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 Dim enableSendMode As Boolean = IsEnableSendMode(source)
-                                If enableSendMode Then
+                                If enableSendMode AndAlso j < c Then
                                     ' Each qualifying source entry overwrites the next collected
                                     ' slot in order. With slots {2, 4, 5}, the first fills entry 2
-                                    ' and the second fills entry 4. There must be no more
-                                    ' qualifying source entries than slots, or IndexAddOrUpdate(j)
-                                    ' runs past the end. The slot entry is not Nothing because its
+                                    ' and the second fills entry 4. Qualifying source entries
+                                    ' beyond the slots are not moved. The slot entry is not Nothing because its
                                     ' EditFlag was read, so ConvertItem writes into it instead of
                                     ' creating a new one.
                                     ConvertItem(source, destList(IndexAddOrUpdate(j)))
