@@ -32,9 +32,9 @@ Namespace V62toV69.Address
             Dim moveCnt As Integer = 0
 
             With destList
-                ' Nothing runs unless intStartIndex is below Count - 1. With 5 entries, a start of
-                ' 4 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing runs unless intStartIndex is below Count. With 5 entries, a start of
+                ' 5 or more returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -46,8 +46,8 @@ Namespace V62toV69.Address
                         End Select
                     Next
 
-                    ' Precondition: qualifying source entries must not outnumber the collected
-                    ' slots. With 2 slots, a third match indexes past indexList and throws.
+                    ' Qualifying source entries beyond the collected slots are not moved. With 2
+                    ' slots, a third match is left.
                     If cnt > 0 Then
                         For Each buff As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbr In sourceList
                             Select Case buff.EditFlag
@@ -57,7 +57,7 @@ Namespace V62toV69.Address
 
                                     ' Entries with a dropped send mode take no slot, so later
                                     ' entries move up onto the earlier slots.
-                                    If IsEnableSendMode(buff) = True Then
+                                    If IsEnableSendMode(buff) = True AndAlso moveCnt < cnt Then
                                         ' The slot is not Nothing, so ConvertItem fills the
                                         ' existing entry instead of creating one.
                                         Call ConvertItem(buff, .Item(indexList(moveCnt)))
