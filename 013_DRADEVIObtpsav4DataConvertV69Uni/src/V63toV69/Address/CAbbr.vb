@@ -54,9 +54,9 @@ Namespace V63toV69.Address
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Nothing is scanned unless intStartIndex is below the last index. An empty
-                ' destList, or a start at or past the last index, returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is scanned unless intStartIndex is at or below the last index. An empty
+                ' destList, or a start past the last index, returns 0.
+                If intStartIndex <= .Count - 1 Then
                     '空きの短縮番号を取得する
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
@@ -80,7 +80,7 @@ Namespace V63toV69.Address
                             Select Case source.EditFlag
                                 Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     '送信可能なデータのみ移動する
-                                    If IsEnableSendMode(source) = True Then
+                                    If IsEnableSendMode(source) = True AndAlso intMoveCount < intCount Then
                                         ' ConvertItem writes into the free slot's existing object
                                         ' in place. The entry therefore keeps that slot's position
                                         ' in destList, but its AbbrNo is overwritten with the
