@@ -50,7 +50,7 @@ Namespace V64toV69.Address
             ' destListのEditFlag判定
             '   Add, Updateの場合は退避して処理を行わない
             '   上記以外は処理を行う
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Collects the indexes of V69 entries from intStartIndex onward that are flagged
                 ' Add or Update. These are the slots that get overwritten.
                 For i = intStartIndex To destList.Count - 1
@@ -77,7 +77,7 @@ Namespace V64toV69.Address
 
                                 ' The same send mode filter as CreateCollection applies, so a
                                 ' filtered source does not use up a slot.
-                                If CAbbr.IsEnableSendMode(source) = True Then
+                                If CAbbr.IsEnableSendMode(source) = True AndAlso k < j Then
                                     ' The entry is changed in place. A Delete flag is carried over
                                     ' through EditFlag and does not remove the entry from
                                     ' destList.
