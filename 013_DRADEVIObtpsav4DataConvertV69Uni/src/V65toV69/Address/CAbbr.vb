@@ -44,7 +44,7 @@ Namespace V65toV69.Address
                                               ByVal intStartIndex As Integer) As Integer
             ' Overwrites existing V69 entries in place rather than adding new ones, and returns
             ' how many were overwritten. The result is 0 when intStartIndex is not below
-            ' destList.Count - 1 or when no slot qualifies.
+            ' destList.Count or when no slot qualifies.
             Dim i As Integer
             Dim intRet As Integer = 0
             ' Holds the destination indexes that may be overwritten. It starts as Nothing and
@@ -53,7 +53,7 @@ Namespace V65toV69.Address
             Dim intMatch As Integer = 0
 
 			' add count
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex <= destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
                         Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -79,7 +79,7 @@ Namespace V65toV69.Address
                             DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' This is the same filter as CreateCollection, so a skipped entry
                                 ' uses no slot.
-                                If IsEnableSendMode(src) Then
+                                If IsEnableSendMode(src) AndAlso intMatch < intRet Then
                                     ' The existing object is passed, so ConvertItem writes into it
                                     ' and destList needs no reassignment.
                                     ConvertItem(src, destList.Item(intArr(intMatch)))
