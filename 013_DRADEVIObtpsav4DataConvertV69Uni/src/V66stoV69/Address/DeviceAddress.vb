@@ -45,8 +45,8 @@ Public Class CAbbr
         Dim s As Integer() = Nothing
 
         With destList
-            ' Nothing is written and 0 is returned unless intStartIndex is below Count - 1.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written and 0 is returned unless intStartIndex is below Count.
+            If intStartIndex <= (.Count - 1) Then
                 For iTemp = intStartIndex To .Count - 1
                     ' Collects the indexes of the usable slots into s.
                     If .Item(iTemp).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified OrElse .Item(iTemp).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered Then
@@ -64,7 +64,7 @@ Public Class CAbbr
                         ' Only source entries flagged wfAdd, wfUpdate or wfDelete are written, and
                         ' of those only the ones that pass IsEnableSendMode.
                         If c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended OrElse c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified OrElse c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted Then
-                            If IsEnableSendMode(c) Then
+                            If IsEnableSendMode(c) AndAlso int配列カウント < intArrIndex Then
                                 ' The slot entry is passed in, so ConvertItem overwrites its
                                 ' fields instead of creating a new entry.
                                 ConvertItem(c, .Item(s(int配列カウント)))
