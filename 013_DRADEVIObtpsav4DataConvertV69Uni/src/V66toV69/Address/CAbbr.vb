@@ -38,7 +38,7 @@ Public Class CAbbr
         Dim iCnt As Integer = 0
         Dim targetIndex As Integer()
         Dim movedCount As Integer = 0
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             'ターゲットのインデックスを取得
             For i = intStartIndex To destList.Count - 1
                 If destList(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended Or destList(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted Then
