@@ -65,9 +65,9 @@ Public Class CAbbr
                         ' other flag is skipped without using a slot.
                         Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                             '送信先モードがFax系以外の場合は通常登録
-                            If IsEnableSendMode(abbr) Then
-                                ' The n-th qualifying source entry overwrites the n-th slot, so
-                                ' there must be no more qualifying entries than slots. ConvertItem
+                            If IsEnableSendMode(abbr) AndAlso moveCount < intCnt Then
+                                ' The n-th qualifying source entry overwrites the n-th slot;
+                                ' entries beyond the slots are not moved. ConvertItem
                                 ' updates the slot object in place, so fields it does not assign
                                 ' keep the slot's earlier values.
                                 ConvertItem(abbr, destList(enableIndexList(moveCount)))
