@@ -45,14 +45,14 @@ Namespace V69toV31.Address
 
 			' Overwrites existing destList entries instead of adding new ones. The slots are the
 			' indexes from intStartIndex on whose EditFlag is Delete or Update. Returns how many
-			' slots were overwritten. When intStartIndex is at or past the last index of destList,
+			' slots were overwritten. When intStartIndex is past the last index of destList,
 			' nothing changes and 0 is returned.
 			Dim deleteOrEidtOldEntities As Integer() = Nothing   'all delete or update old Entities index
 			Dim deleteOrEidtOldEntitiesCount As Integer = 0      'all delete or update old Entities index count
 			Dim successCount As Integer = 0
 
 			'## find
-			If intStartIndex < (destList.Count - 1) Then
+			If intStartIndex <= (destList.Count - 1) Then
 
 				For index = intStartIndex To destList.Count - 1
 					Select Case destList(index).EditFlag
@@ -84,7 +84,7 @@ Namespace V69toV31.Address
 							   , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended                 '@@@ not use EEditFlag.Create, Extracter to make only data of EEditFlag.none
 
 								' ##Delete/Update and enable send mode, to be replaced with the old one
-								If IsEnableSendMode(disItem) Then
+								If IsEnableSendMode(disItem) AndAlso successCount < deleteOrEidtOldEntitiesCount Then
 									' Updates the existing object's fields in place. Fields that
 									' ConvertItem does not set keep their old values.
 									ConvertItem(disItem, destList(deleteOrEidtOldEntities(successCount)))
