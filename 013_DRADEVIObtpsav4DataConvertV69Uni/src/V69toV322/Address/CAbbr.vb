@@ -46,9 +46,9 @@ Namespace V69toV322.Address
             Dim intVirtualIndexList() As Integer = Nothing
             Dim intUpdownCount As Integer = 0
             Dim intSourceListUpdownCount As Integer = 0
-            ' Slots are only searched when intStartIndex is below destList.Count - 1. Otherwise
+            ' Slots are only searched when intStartIndex is below destList.Count. Otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         'Edit
@@ -73,7 +73,7 @@ Namespace V69toV322.Address
                                 ' A candidate whose send mode is not sendable is also skipped
                                 ' without using up a slot.
                                 Dim blnFlg As Boolean = IsEnableSendMode(item)
-                                If blnFlg = True Then
+                                If blnFlg = True AndAlso intSourceListUpdownCount < intUpdownCount Then
                                     ' The n-th accepted source entry is written into the object
                                     ' already in the n-th collected slot. The collection itself is
                                     ' not restructured.
