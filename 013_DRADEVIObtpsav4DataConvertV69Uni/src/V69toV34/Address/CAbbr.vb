@@ -50,10 +50,10 @@ Namespace V69toV34.Address
 
             With destList
 
-                ' When intStartIndex is Count - 1 or greater, nothing is written and 0 is
+                ' When intStartIndex is Count or greater, nothing is written and 0 is
                 ' returned. For example, with 5 entries a start of 3 scans indexes 3 and 4, and a
-                ' start of 4 scans none.
-                If (intStartIndex < .Count - 1) Then
+                ' start of 4 scans index 4.
+                If (intStartIndex <= .Count - 1) Then
                     '編集で処理しわけて、配列に格納する
                     For i = intStartIndex To .Count - 1
                         ' The flag is cast through Integer and matched against V69 enum members.
@@ -94,7 +94,7 @@ Namespace V69toV34.Address
                                     bResult = IsEnableSendMode(obj69)
                                     ' Entries with an excluded send mode also take no slot, so the
                                     ' next sendable entry gets it.
-                                    If bResult = True Then
+                                    If bResult = True AndAlso i3410 < intCount Then
                                         ' The existing destination entry is filled in place and
                                         ' keeps its position in destList.
                                         ConvertItem(obj69, .Item(array(i3410)))
