@@ -51,9 +51,9 @@ Namespace V69toV345.Address
 
             Dim count As Integer = 0
 
-            ' Nothing is done and 0 is returned unless intStartIndex is below the last index. For
-            ' example, with Count 5, intStartIndex must be 3 or less.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done and 0 is returned unless intStartIndex is at or below the last index.
+            ' For example, with Count 5, intStartIndex must be 4 or less.
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only slots flagged deleted or current count as free. Their indexes are
                     ' collected in ascending order, so the lowest free slot is filled first.
@@ -77,7 +77,7 @@ Namespace V69toV345.Address
                                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                If IsEnableSendMode(source) = True Then
+                                If IsEnableSendMode(source) = True AndAlso count < indexArrayLength Then
 
                                     ' Eligible sources fill the free slots in order. Example:
                                     ' Count 5, start 1, items 2 and 4 free gives indexArray {2,
