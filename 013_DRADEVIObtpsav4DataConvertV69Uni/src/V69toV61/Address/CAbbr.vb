@@ -52,9 +52,9 @@ Public Class CAbbr
 		Dim intArr() As Integer = Nothing
 		Dim intIndexSource As Integer = 0
 
-		' Nothing is done and 0 is returned unless intStartIndex is below the last index. With
-		' Count 5, only a start of 0 to 3 proceeds.
-		If intStartIndex < destList.Count - 1 Then
+		' Nothing is done and 0 is returned unless intStartIndex is at or below the last index.
+		' With Count 5, only a start of 0 to 4 proceeds.
+		If intStartIndex <= destList.Count - 1 Then
 			For intIndexOrig = intStartIndex To destList.Count - 1
 				'対象はDestにあって、SourceにないAddress(元となったAddressが削除された)。
 				'またはお気にいり一覧で、かつ送信モードでなくなったAddressがあった場合。
@@ -77,7 +77,7 @@ Public Class CAbbr
 						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended,
 								DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified,
 								DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
-							If IsEnableSendMode(source) Then
+							If IsEnableSendMode(source) AndAlso intIndexSource < intCount Then
 								'【VISDMパラ対策】
 								'動的配列のインデックスに+1を加算し、
 								'配列の要素を作成する場合、VISDMのコードチェックでエラーになる
