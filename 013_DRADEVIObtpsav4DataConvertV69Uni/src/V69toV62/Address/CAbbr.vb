@@ -60,7 +60,7 @@ Public Class CAbbr
         Dim fileCount As Integer = 0
 
         'Search the new File
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For loopCnt As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(loopCnt).EditFlag
                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -82,7 +82,7 @@ Public Class CAbbr
                         Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
-                            If (IsEnableSendMode(abbr)) Then
+                            If (IsEnableSendMode(abbr)) AndAlso (fileCount < addCount) Then
                                 ' The slot object is updated in place. Its EditFlag becomes the
                                 ' mapped flag of the source entry, and members ConvertItem does
                                 ' not assign keep the slot's old values.
