@@ -61,7 +61,7 @@ Namespace V69toV63.Address
                                         ' Each qualifying source item takes the next slot index in
                                         ' order; the slot array holds only as many indexes as
                                         ' slots were found.
-                                        If IsEnableSendMode(sourceListItem) = True _
+                                        If IsEnableSendMode(sourceListItem) = True AndAlso intAbbrCount < intTotalAbbrCount _
                                         Then
                                             ' 指定された位置にデータを入れていく
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
