@@ -47,7 +47,7 @@ Namespace V69toV64.Address
             Dim intDestIndex As Integer = 0
 
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
 
 
                 ' A slot can be reused only if its EditFlag is Add or None. Slots with any other
@@ -81,7 +81,7 @@ Namespace V69toV64.Address
                                 ' only indices 3 and 5 are reusable, the first accepted source
                                 ' goes to destList(3), the second to destList(5), and 2 is
                                 ' returned.
-                                If IsEnableSendMode(source) Then
+                                If IsEnableSendMode(source) AndAlso intDestIndex < intTotalCount Then
                                     '表示可能なBOXNo
                                     ConvertItem(source, destList(lstEnable(intDestIndex)))
                                     intDestIndex = intDestIndex + 1
