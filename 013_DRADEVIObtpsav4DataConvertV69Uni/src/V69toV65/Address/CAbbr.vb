@@ -49,7 +49,7 @@ Namespace V69toV65.Address
             ' after intStartIndex take the edited source entries, paired strictly by order.
             ' Example: if dest flags from intStartIndex are None, Upd, None, Del, slots 1 and 3
             ' are recorded, and the first two edited, sendable source items are written into them.
-            ' Nothing runs unless intStartIndex is before the last index of destList. Returns how
+            ' Nothing runs unless intStartIndex is at or before the last index of destList. Returns how
             ' many entries were overwritten, 0 if none.
             Dim intIDX As Integer
             Dim intDstEditIdx As Integer
@@ -60,7 +60,7 @@ Namespace V69toV65.Address
             ' Foward 1
             intCount = 0
             'Address Grosing EditFlag is "Upd" OR "Del"- add to List
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Loop 1
                 For intIDX = intStartIndex To destList.Count - 1
                     ' Destination flags use the V65 enum. Only Updated and Deleted entries become
@@ -85,13 +85,12 @@ Namespace V69toV65.Address
                             Case EEditFlag.Modified, EEditFlag.Deleted, EEditFlag.Appended
                                 ' Entries in skipped send modes consume no slot, which matches the
                                 ' filtering in CreateCollection.
-                                If IsEnableSendMode(item) Then
+                                If IsEnableSendMode(item) AndAlso intDstEditIdx < intCount Then
                                     With destList
                                         ' The slot object is not Nothing, so ConvertItem fills it
                                         ' instead of creating a new one, and its edit flag becomes
-                                        ' the source's mapped flag. There must be at least as many
-                                        ' recorded slots as qualifying source items, or
-                                        ' arrDstIndex is read past its end.
+                                        ' the source's mapped flag. Qualifying source items
+                                        ' beyond the recorded slots are not moved.
                                         ConvertItem(item, .Item(arrDstIndex(intDstEditIdx)))
                                     End With
                                     intDstEditIdx += 1
