@@ -47,8 +47,8 @@ Public Class CAbbr
 		Dim updateIndex As Integer = 0
 
 		'更新データ数をリストに抜き出す
-		If intStartIndex < destList.Count - 1 Then
-			' Nothing is scanned unless intStartIndex is below destList.Count - 1; in every other
+		If intStartIndex <= destList.Count - 1 Then
+			' Nothing is scanned unless intStartIndex is below destList.Count; in every other
 			' case the function returns 0 and destList is left unchanged.
 			For index As Integer = intStartIndex To destList.Count - 1
 
@@ -71,7 +71,7 @@ Public Class CAbbr
 						Case DV69C.CEnumDefine.EEditFlag.Registered, DV69C.CEnumDefine.EEditFlag.Appended, DV69C.CEnumDefine.EEditFlag.Modified
 							' The same send mode filter as CreateCollection applies, so a skipped
 							' source does not use up a slot.
-							If IsEnableSendMode(source) Then
+							If IsEnableSendMode(source) AndAlso increment < updateIndex Then
 								' The array holds exactly updateIndex entries, so eligible sources
 								' must not outnumber the collected slots. Continuing the example,
 								' two eligible sources go to slots 6 and 8 and the function
