@@ -36,4 +36,31 @@ Public Class V69ConvertTests
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub AddressMovesUpToV69AndV53FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' The only free slot is the last entry, and the three V2.0 entries qualify for it.
+        Dim v69Abbrs = V20toV69.CConvertDevice.DataDatatoV69(V23ConvertTests.NewV20Data(), New CAppOption, False).Address.AbbrCollection
+        v69Abbrs(2).EditFlag = V69.Common.CEnumDefine.EEditFlag.Appended
+        Assert.Equal(1, V20toV69.Address.CAbbr.MoveCollection(V23ConvertTests.NewV20Data().Address.AbbrCollection, v69Abbrs, 2))
+        Assert.Equal("Sales", v69Abbrs(2).Name)
+
+        Dim v53Abbrs = V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), New CAppOption, False).Address.AbbrCollection
+        v53Abbrs(2).EditFlag = V53.Common.CEnumDefine.EEditFlag.Appended
+        Assert.Equal(1, V20toV53.Address.CAbbr.MoveCollection(V23ConvertTests.NewV20Data().Address.AbbrCollection, v53Abbrs, 2))
+        Assert.Equal("Sales", v53Abbrs(2).Name)
+
+        ' V5.3 on up to V6.9.
+        v69Abbrs(2).EditFlag = V69.Common.CEnumDefine.EEditFlag.Appended
+        v69Abbrs(2).Name = "Old"
+        Assert.Equal(1, V53toV69.Address.CAbbr.MoveCollection(v53Abbrs, v69Abbrs, 2))
+        Assert.Equal("Sales", v69Abbrs(2).Name)
+    End Sub
+
+    <Fact>
+    Public Sub TheReflectionTransferCopiesValueTypedProperties()
+        Dim v69Data As V69.CDeviceData = V20toV69.CConvertDevice.DataDatatoV69(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        v69Data.Address.AbbrCollection(0).IsLinkedToTsi = True
+        Assert.True(V69toV67.Address.CAbbr.Convert(v69Data.Address.AbbrCollection(0)).IsLinkedToTsi)
+    End Sub
+
 End Class
