@@ -56,16 +56,15 @@ Namespace V31toV69.UserAuth
 
             With destList
 
-                ' The scan starts at intStartIndex and only runs when intStartIndex is less than
+                ' The scan starts at intStartIndex and only runs when intStartIndex is at most
                 ' destList.Count - 1.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
                     For index As Integer = intStartIndex To destList.Count - 1
                         '変換済みのdestListで判定
                         Select Case destList(index).EditFlag
                             ' On the destination side only AddModify and AddModifyDelete are
-                            ' recorded, while on the source side Modify also qualifies. The
-                            ' qualifying source items must not outnumber the recorded indexes, or
-                            ' WorkIndexes is read past its end.
+                            ' recorded, while on the source side Modify also qualifies. Qualifying
+                            ' source items beyond the last recorded index are not written.
                             Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' 転記元のAddModifyは転記するので、転記先の添え字を控える
@@ -86,6 +85,7 @@ Namespace V31toV69.UserAuth
                             Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intSourceCount >= workIndex Then Exit For
                                 ConvertItem(sourceItem, destList(WorkIndexes(intSourceCount)), oAppOption)
                                 intSourceCount = intSourceCount + 1
                         End Select
