@@ -39,9 +39,9 @@ Namespace V32toV53.UserAuth
             Dim intListCount As Integer = 0
 
             With destList
-                ' The scan runs only while the start index is below the last index of destList;
+                ' The scan runs only while the start index is at or below the last index of destList;
                 ' otherwise nothing is converted and 0 is returned.
-                If intStartIndex < (destList.Count - 1) Then
+                If intStartIndex <= (destList.Count - 1) Then
                     '===========================================================================
                     ' Create a orginal index array for result list
                     ' Get the index in destList where EditFlag = insert/updated for update the value from targetList later
@@ -63,8 +63,8 @@ Namespace V32toV53.UserAuth
                     '===========================================================================
                     If intOrgListCount > 0 Then
                         ' Qualifying source items are paired with the collected destination
-                        ' positions by order, not by any key, so there must be no more qualifying
-                        ' source items than collected positions. Example: from the start index the
+                        ' positions by order, not by any key; qualifying source items beyond the
+                        ' last collected position are not written. Example: from the start index the
                         ' destination flags are Inserted, Deleted, Updated, so orgIndex holds
                         ' start and start+2; the first qualifying source item is written at start
                         ' and the second at start+2.
@@ -79,6 +79,7 @@ Namespace V32toV53.UserAuth
                                     '===========================================================================
                                     ' Convert the related values
                                     '===========================================================================
+                                    If intListCount >= intOrgListCount Then Exit For
                                     CTrack.ConvertItem(mItem, destList.Item(orgIndex(intListCount)))
 
                                     intListCount += 1
