@@ -48,7 +48,7 @@ Namespace V32toV69.UserAuth
             'タスクリストへの書き込み
             With destList
                 '最後のレコードになったら処理を抜ける
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     'u00 新規、属性変更（新規）の行を抽出
                     For i = intStartIndex To .Count - 1
@@ -79,6 +79,7 @@ Namespace V32toV69.UserAuth
                                     ' source record fills the nth collected index. The source and
                                     ' destination must therefore list their new records in the
                                     ' same order.
+                                    If CountSet >= CountNew Then Exit For
                                     ConvertItem(sourceItem, .Item(ArrPointNew(CountSet)), oAppOption)
                                     CountSet += 1
                                 Case Else
