@@ -47,7 +47,7 @@ Namespace V40toV69.UserAuth
 		Dim intSource As Integer = 0
 				
 		With destList 
-		   If intStartIndex < .Count - 1 Then 
+		   If intStartIndex <= .Count - 1 Then 
 		   
 			  For intDestList = intStartIndex To .Count - 1 
 			  
@@ -67,6 +67,7 @@ Namespace V40toV69.UserAuth
 					' in order. Items with any other flag are skipped and use up no target. For
 					' example, if the targets are indices 3 and 5 and the sources are flagged None
 					' and Add, they go into items 3 and 5 and the function returns 2.
+					If intSource >= intCount Then Exit For
 					Select Case oSource.EditFlag 
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
