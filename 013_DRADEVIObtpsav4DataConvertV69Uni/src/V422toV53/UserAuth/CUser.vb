@@ -71,12 +71,12 @@ Namespace V422toV53.UserAuth
             Dim j As Integer = 0                                                        ' 変換数カウンタ
 
             Dim sourceIF As DataObjectV422.Device.UserAuth.CUserInfo
-            ' Nothing is converted, and 0 is returned, unless intStartIndex is below the last
-            ' index of destList.
+            ' Nothing is converted, and 0 is returned, unless intStartIndex is at or below the
+            ' last index of destList.
             Dim destIF As DataObjectV53.Device.UserAuth.CUserInfoCollection = destList
 
             '開始位置が最後より前の時、変換
-            If intStartIndex < destIF.Count - 1 Then
+            If intStartIndex <= destIF.Count - 1 Then
                 For s = intStartIndex To destIF.Count - 1
                     Select Case destIF(s).EditFlag
                         Case EEditFlag.Registered, EEditFlag.Deleted
@@ -93,14 +93,15 @@ Namespace V422toV53.UserAuth
                     ' 変換元が存在する間繰り返し 
                     For Each sourceIF In sourceList
                         ' Source records flagged Delete are skipped and take no slot. Each Regist,
-                        ' None or Change record takes the next slot. There must be at least as
-                        ' many slots as such records, or intArray(j) runs past its end.
+                        ' None or Change record takes the next slot. Such records beyond the
+                        ' last slot are not written.
                         Select Case sourceIF.EditFlag
                             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing dest record is updated in place, so destList itself
                                 ' is never reassigned despite being ByRef.
+                                If j >= intCount Then Exit For
                                 ConvertItem(sourceIF, destIF(intArray(j)), oAppOption)
                                 j += 1
                         End Select
