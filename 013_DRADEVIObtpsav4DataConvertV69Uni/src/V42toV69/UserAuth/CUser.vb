@@ -50,10 +50,10 @@ Namespace V42toV69.UserAuth
 
             Dim intSourceIndex As Integer = 0
             With destList
-                ' This runs only when at least two dest entries lie at or after intStartIndex;
-                ' with Count 5, starts 0 to 3 qualify. Otherwise nothing changes and 0 is
+                ' This runs only when at least one dest entry lies at or after intStartIndex;
+                ' with Count 5, starts 0 to 4 qualify. Otherwise nothing changes and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '前提条件：.NET Frameworkでは登録・更新・削除フラグがソートキーであること
                     '登録・更新対象の取得
                     For intIndex As Integer = intStartIndex To .Count - 1
@@ -81,11 +81,12 @@ Namespace V42toV69.UserAuth
                             Select Case info.EditFlag
                                 ' The nth qualifying source entry overwrites the nth collected
                                 ' dest entry. Source entries flagged NONE take a slot, unlike NONE
-                                ' dest entries. More qualifying source entries than collected
-                                ' indexes raises IndexOutOfRangeException.
+                                ' dest entries. Qualifying source entries beyond the last
+                                ' collected index are not written.
                                 Case v4_DeviceV42.Common.CEnumDefine.EEditFlag.Appended, v4_DeviceV42.Common.CEnumDefine.EEditFlag.Registered, v4_DeviceV42.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed, because ConvertItem writes
                                     ' into the dest entry passed to it.
+                                    If intSourceIndex >= intDestindex Then Exit For
                                     ConvertItem(info, destList.Item(intDestIndexList(intSourceIndex)), oAppOption)
                                     intSourceIndex += 1
                             End Select
