@@ -21,8 +21,8 @@ Public Class CTrack
         Dim NoEditIndex() As Integer = Nothing
         Dim NoEditCount As Integer = 0
         With destList
-            ' Scanning runs only when intStartIndex is below the last index.
-            If intStartIndex < (.Count - 1) Then
+            ' Scanning runs only when intStartIndex is at or below the last index.
+            If intStartIndex <= (.Count - 1) Then
                 ' Only entries flagged NoEdit or Edit, from intStartIndex to the end, count as
                 ' slots to reuse. Entries with other flags keep their contents.
                 For DestIndex = intStartIndex To .Count - 1
@@ -35,9 +35,9 @@ Public Class CTrack
                 Next
                 If NoEditCount > 0 Then
                     ' Source items flagged Add, NoEdit or Edit go into the collected slots in
-                    ' order. Items with any other flag are skipped and use no slot. There must be
-                    ' no more such items than slots, or NoEditIndex(RetVal) throws
-                    ' IndexOutOfRangeException. Example: slots at indexes 3 and 5 plus source
+                    ' order. Items with any other flag are skipped and use no slot. Such items
+                    ' beyond the last slot are not written.
+                    ' Example: slots at indexes 3 and 5 plus source
                     ' flags Add, Delete, Edit put the first item at 3 and the third at 5, and the
                     ' function returns 2.
                     For Each Item As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
@@ -47,6 +47,7 @@ Public Class CTrack
                                 ' changed in place. TrackSetting is still replaced by a new
                                 ' object. TrackCounter is replaced only when the source has one,
                                 ' so otherwise the entry keeps its old counters.
+                                If RetVal >= NoEditCount Then Exit For
                                 ConvertItem(Item, .Item(NoEditIndex(RetVal)), IsMonochrome)
                                 RetVal = RetVal + 1
                         End Select
