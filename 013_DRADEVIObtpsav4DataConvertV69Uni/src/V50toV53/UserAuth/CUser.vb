@@ -50,10 +50,10 @@ Namespace V50toV53.UserAuth
 
             j = 0
             With (destList)
-                ' Nothing is converted and 0 is returned when intStartIndex is the last index of
-                ' destList or beyond. For example, with Count 5, a start of 4 skips the whole
+                ' Nothing is converted and 0 is returned when intStartIndex is beyond the last
+                ' index of destList. For example, with Count 5, a start of 5 skips the whole
                 ' step.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collect, in ascending order, the destination positions from intStartIndex
                     ' whose flag is Add or None. For example, flags Update, Add, None, Add from
                     ' index 0 give idx = 1, 2, 3.
@@ -72,9 +72,9 @@ Namespace V50toV53.UserAuth
                                      DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The j-th source item with flag Active, Add or Update is
                                     ' written over the j-th collected slot, in order. Source items
-                                    ' with any other flag are skipped and use no slot. There must
-                                    ' be no more such source items than slots, or idx(j) goes out
-                                    ' of range and an IndexOutOfRangeException is thrown.
+                                    ' with any other flag are skipped and use no slot. Such source
+                                    ' items beyond the last slot are not written.
+                                    If j >= updIdx Then Exit For
                                     ConvertItem(info, .Item(idx(j)), oAppOption, IsMonochrome)
                                     j += 1
                             End Select
