@@ -40,9 +40,9 @@ Namespace V511stoV53.UserAuth
 
             Dim CollIndex As Integer = 0
             With destList
-                ' The delete-flag scan runs only when intStartIndex is below the last index. A
-                ' start at the last item or beyond leaves destList unchanged and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' The delete-flag scan runs only when intStartIndex is at or below the last index. A
+                ' start beyond the last item leaves destList unchanged and returns 0.
+                If intStartIndex <= .Count - 1 Then
                     'get the index listmark deleted
                     For i = intStartIndex To .Count - 1
                         ' Collects, in ascending order, the indexes of entries flagged Delete or
@@ -63,6 +63,7 @@ Namespace V511stoV53.UserAuth
                             ' up no slot.
                             Select Case objSource.EditFlag
                                 Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If CollIndex >= DestIndex Then Exit For
                                     ConvertItem(objSource, .Item(HostIndexes(CollIndex)), IsMonochrome)
                                     CollIndex += 1
                             End Select
