@@ -39,7 +39,7 @@ Public Class CUser
 
         With destList
             '項目の履歴を格納する項目はコピーしない
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex <= .Count - 1) Then
                 For intCnt = intStartIndex To .Count - 1
                     ' Only New or NoEdit entries are used as targets. Entries with other flags
                     ' keep their history and are skipped.
@@ -62,8 +62,8 @@ Public Class CUser
                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Qualifying source items fill the collected slots in order, so
                                 ' the first goes to intIndex(0), the second to intIndex(1), and so
-                                ' on. If there are more of them than slots, intIndex(intSourceCnt)
-                                ' is out of range and throws.
+                                ' on. Those beyond the last slot are not written.
+                                If intSourceCnt >= intUpdateCnt Then Exit For
                                 ConvertItem(SourceItem, .Item(intIndex(intSourceCnt)), oAppOption)
                                 intSourceCnt += 1
                             Case Else
