@@ -42,7 +42,7 @@ Namespace V512stoV53.UserAuth
             Dim intIndexOfIntDestIndexes As Integer = 0
             Dim intSourceIndex As Integer = 0
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intLocalSourceIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intLocalSourceIndex).EditFlag
                         Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -70,6 +70,7 @@ Namespace V512stoV53.UserAuth
 
                                 ' The returned item is not needed here because the existing
                                 ' destination object is filled in place.
+                                If intSourceIndex >= intIndexOfIntDestIndexes Then Exit For
                                 CTrack.ConvertItem( _
                                     sourceItem, _
                                     destList(intDestIndexes(intSourceIndex)), _
