@@ -61,13 +61,13 @@ Public Class CUser
         '-- 2014/09/22 中国語対応 WF.Disposed時にdestListをNothingとしているため、回避するため一時退避
         destListWork = destList
 
-        ' Stays 0 when intStartIndex is not below destListWork.Count - 1 or when no edit slot is
+        ' Stays 0 when intStartIndex is past destListWork.Count - 1 or when no edit slot is
         ' found, so the caller then gets 0 back.
         intPosision = 0
 
         '-主処理開始前処理------------------------------------------------------------
 
-        If intStartIndex < destListWork.Count - 1 Then
+        If intStartIndex <= destListWork.Count - 1 Then
 
             '-移送前処理　編集対象インデックス一覧の作成--------------------------------------
 
@@ -97,6 +97,7 @@ Public Class CUser
                         Case SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Modified
                             ' The dest entry is updated in place, so converted values land in the
                             ' caller's list objects.
+                            If intPosision >= intEditCount Then Exit For
                             Call ConvertItem(tmp_info, destListWork(intEditArray(intPosision)), oAppOption)
                             intPosision += 1
                         Case Else
