@@ -44,7 +44,7 @@ Public Class CTrack
         With destList
             ' Only entries from intStartIndex onward are scanned, so slots before it are never
             ' overwritten.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects the indices of target entries marked Modify or Delete, in ascending
                 ' order; these are the only slots this method writes into.
                 For i = intStartIndex To .Count - 1
@@ -68,10 +68,11 @@ Public Class CTrack
                                  DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                ' Each copied source fills the next collected slot in order, so
-                                ' the number of qualifying sources must not exceed intTargetCount.
-                                ' The indexed array is not bounds-checked against it. The target
+                                ' Each copied source fills the next collected slot in order, and
+                                ' qualifying sources beyond intTargetCount are not written.
+                                ' The target
                                 ' entry is updated in place, so the return value is not needed.
+                                If intDestIndex >= intTargetCount Then Exit For
                                 ConvertItem(sourceItem, .Item(intTargetIndexList(intDestIndex)), IsMonochrome)
                                 intDestIndex = intDestIndex + 1
                         End Select
