@@ -95,6 +95,7 @@ Namespace V51toV53.UserAuth
                      DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
                   'Add, Mod, Del(ゴミデータ用)である場合
                   'CUserInfo個別に処理
+                  If intMoveIndex >= intRegisterIndex Then Exit For
                   ConvertItem(item, .Item(intRegister(intMoveIndex)), oAppOption, _
                               IsMonochrome)
                   intMoveIndex += 1
