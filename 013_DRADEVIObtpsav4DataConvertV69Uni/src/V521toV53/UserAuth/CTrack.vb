@@ -34,9 +34,9 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is written and 0 is returned unless intStartIndex is below the last index.
-            ' With five slots, a start of 4 or more leaves destList untouched.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is written and 0 is returned unless intStartIndex is at or below the last index.
+            ' With five slots, a start of 5 or more leaves destList untouched.
+            If intStartIndex <= (.Count - 1) Then
 
                 ' 最大書き込み件数を超えて書き込みは実施できないため存在しているデータ分チェック
                 For i As Integer = intStartIndex To .Count - 1
@@ -79,6 +79,7 @@ Public Class CTrack
                                 ' Each Unchanged, Changed or Added source entry overwrites the
                                 ' next free slot in place, in source order. Deleted and NotDefault
                                 ' source entries are skipped and use no slot.
+                                If readIndex >= counter Then Exit For
                                 ConvertItem(data, .Item(arrIdx(readIndex)), IsMonochrome)
 
                                 readIndex += 1
