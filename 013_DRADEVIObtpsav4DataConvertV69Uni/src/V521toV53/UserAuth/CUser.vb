@@ -41,9 +41,9 @@ Namespace V521toV53.UserAuth
             Dim startPosiCount As Integer = 0
             Dim changedPosiCount As Integer = 0
             With destList
-                ' The merge runs only when intStartIndex is at least two below Count; otherwise
+                ' The merge runs only when intStartIndex is below Count; otherwise
                 ' nothing is merged and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     '追加ポジションを保管
                     For addedPosition = intStartIndex To .Count - 1
                         ' Only items at or after intStartIndex with EditFlag 2 or 4 become target
@@ -61,13 +61,14 @@ Namespace V521toV53.UserAuth
 
                         ' Items are paired in order: the nth source item with EditFlag 0, 1 or 3
                         ' is written into the nth collected slot. Items with other flags are
-                        ' skipped and use up no slot, so there must be no more such source items
-                        ' than collected slots.
+                        ' skipped and use up no slot, and such source items beyond the
+                        ' last collected slot are not written.
                         For Each shareSettingItem As SrcAuth.CUserInfo In sourceList
                             Select Case shareSettingItem.EditFlag
                                 Case 0, 1, 3
                                     ' The existing dest item is overwritten in place, so no new
                                     ' item is added and the list keeps its length.
+                                    If changedPosiCount >= startPosiCount Then Exit For
                                     ConvertItem(shareSettingItem, .Item(addedPositions(changedPosiCount)), oAppOption, IsMonochrome)
                                     changedPosiCount += 1
                             End Select
