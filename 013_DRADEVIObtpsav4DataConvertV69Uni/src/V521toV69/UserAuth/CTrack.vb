@@ -39,7 +39,7 @@ Public Class CTrack
         Dim thisItem As DataObjectV521.Device.UserAuth.CTrackInfo
         With destList
             '[項目の編集有り]のデータは削除項目を省いて登録
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         '[項目の編集有り]
@@ -63,6 +63,7 @@ Public Class CTrack
                                 ' items, so the nth qualifying source item overwrites the nth
                                 ' changed or deleted slot. Source items with any other edit flag
                                 ' are skipped and use no slot.
+                                If AddItemCount >= ConvertTargetCount Then Exit For
                                 ConvertItem(thisItem, .Item(ConvertTargetIndexList(AddItemCount)), IsMonochrome)
                                 AddItemCount += 1
                         End Select
