@@ -32,9 +32,9 @@ Namespace V521toV69.UserAuth
             Dim seqDst As DataObjectV69.Device.UserAuth.CUserInfoCollection = destList
             Dim intEndIndex As Integer
 
-            ' Nothing is converted and 0 is returned when the start index is the last position or
-            ' beyond it.
-            If intStartIndex < seqDst.Count - 1 Then
+            ' Nothing is converted and 0 is returned when the start index is beyond the last
+            ' position.
+            If intStartIndex <= seqDst.Count - 1 Then
                 ' Collects, in ascending order, the destination indexes from the start index
                 ' onward whose entry is flagged Delete or Edit. These are the slots that source
                 ' users overwrite.
@@ -60,6 +60,7 @@ Namespace V521toV69.UserAuth
                                  DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
+                                If intCount >= j Then Exit For
                                 ConvertItem(uInfp, seqDst(companyList(intCount)), oAppOption, IsMonochrome)
                                 intCount += 1
                         End Select
