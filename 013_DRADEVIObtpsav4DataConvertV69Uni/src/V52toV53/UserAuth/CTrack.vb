@@ -40,10 +40,10 @@ Public Class CTrack
 
         Dim intCopiedNum As Integer = 0             'コピー数
         With destList
-            ' The search only runs when intStartIndex is at most .Count - 2; otherwise nothing is
-            ' written and 0 is returned. With 5 entries, a start of 3 searches positions 3 and 4,
-            ' while a start of 4 returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' The search only runs when intStartIndex is at most .Count - 1; otherwise nothing is
+            ' written and 0 is returned. With 5 entries, a start of 4 searches position 4,
+            ' while a start of 5 returns 0.
+            If intStartIndex <= .Count - 1 Then
                 '追加扱いの項目を検索
                 For intSrcCollectPos = intStartIndex To .Count - 1
                     ' Destination entries flagged ADD or NOCHG are the slots that may be
@@ -70,6 +70,7 @@ Public Class CTrack
                                 ' position in ascending order. For example, with free positions 3
                                 ' and 5, the first such source entry is written to 3 and the
                                 ' second to 5.
+                                If intCopiedNum >= intSrcUncopedNum Then Exit For
                                 intEditCollectPos = intSrcUncopedPosList(intCopiedNum)
                                 ' Reusing an existing entry replaces its setting object and edit
                                 ' flag. Its counter is replaced only when the source has one;
