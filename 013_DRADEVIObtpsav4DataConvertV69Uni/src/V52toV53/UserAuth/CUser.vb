@@ -42,7 +42,7 @@ Public Class CUser
             ' Collects the positions of existing entries flagged Decrease or Reprint, from
             ' intStartIndex on. Those entries are overwritten below instead of new entries being
             ' appended.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For iCount = intStartIndex To .Count - 1
                     Select Case CType(.Item(iCount).EditFlag, DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
                         Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -60,9 +60,10 @@ Public Class CUser
                     Select Case CType(oClass.EditFlag, DataObjectV52.Device.Common.CEnumDefine.EEditFlag)
                         Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Reuses the next collected slot in order, so the k-th applicable
-                            ' source item lands in the k-th Decrease/Reprint slot. The number of
-                            ' Increase, None and Update source items must not exceed the number of
-                            ' collected slots.
+                            ' source item lands in the k-th Decrease/Reprint slot. Increase, None
+                            ' and Update source items beyond the last collected slot are not
+                            ' written.
+                            If iDes >= NoOfIncrease Then Exit For
                             ConvertItem(oClass, .Item(arrDeleteItem(iDes)), oAppOption, IsMonochrome)
                             iDes += 1
                     End Select
