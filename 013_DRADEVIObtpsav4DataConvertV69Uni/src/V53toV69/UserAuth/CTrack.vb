@@ -39,7 +39,7 @@ Namespace V53toV69.UserAuth
 
             ' When intStartIndex is Count - 1 or larger, no slot is touched and 0 is returned;
             ' with Count 5 and intStartIndex 4, the result is 0.
-            If (intStartIndex < destList_x.Count - 1) Then
+            If (intStartIndex <= destList_x.Count - 1) Then
 
                 ' Only slots flagged Added or Modified from intStartIndex onward are targets,
                 ' collected in index order.
@@ -65,6 +65,7 @@ Namespace V53toV69.UserAuth
                                 ' With targets at indexes 1 and 3, the first qualifying source
                                 ' item goes into slot 1 and the second into slot 3, giving a
                                 ' return value of 2.
+                                If convertCount >= updateCnt Then Exit For
                                 ConvertItem(sourceItem, destList_x.Item(updateList(convertCount)), IsMonochrome)
                                 convertCount = convertCount + 1
                         End Select
