@@ -34,10 +34,10 @@ Namespace V53toV69.UserAuth
             intcount = 0
             Dim intIndexCorrelation As Integer = 0
 
-            ' The scan runs only when the start index is below the last index. With five
-            ' destination records, a start of 3 scans slots 3 and 4, but a start of 4 does nothing
+            ' The scan runs only when the start index is at or below the last index. With five
+            ' destination records, a start of 4 scans slot 4, but a start of 5 does nothing
             ' and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '更新候補のレコードを検索
                 For intIndex = intStartIndex To destList.Count - 1
 
@@ -65,6 +65,7 @@ Namespace V53toV69.UserAuth
                                 ' flagged Update or Delete, in list order. The return value is
                                 ' ignored because the existing destination object is filled in
                                 ' place.
+                                If intIndexCorrelation >= intcount Then Exit For
                                 ConvertItem(oTemp, destList(intCollection(intIndexCorrelation)), oAppOption, IsMonochrome)
                                 intIndexCorrelation += 1
                             Case Else
