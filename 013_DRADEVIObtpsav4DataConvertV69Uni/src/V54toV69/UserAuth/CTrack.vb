@@ -35,9 +35,9 @@ Namespace V54toV69.UserAuth
             Dim indexCompList As Integer = 0
             Dim indexSource As Integer = 0
             With destList
-                ' Nothing is filled, and 0 is returned, unless at least two dest items lie at or
+                ' Nothing is filled, and 0 is returned, unless at least one dest item lies at or
                 ' after intStartIndex.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
@@ -57,6 +57,7 @@ Namespace V54toV69.UserAuth
 
                                     ' The slot item is changed in place, and its EditFlag is
                                     ' overwritten by the converted source flag.
+                                    If indexSource >= indexCompList Then Exit For
                                     ConvertItem(sourceItem, .Item(indexList(indexSource)), IsMonochrome)
                                     indexSource += 1
                             End Select
