@@ -35,7 +35,7 @@ Namespace V54toV69.UserAuth
             Dim intHitNumber As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects the indexes of destination entries from intStartIndex onward that
                     ' are flagged Create or Edit. Entries before intStartIndex are never updated.
                     For index As Integer = intStartIndex To .Count - 1
@@ -55,8 +55,9 @@ Namespace V54toV69.UserAuth
                                 Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
                                     ' Source and destination entries are paired by order: the n-th
                                     ' edited source item overwrites the destination entry at
-                                    ' intEditAry(n). The number of source items flagged Create,
-                                    ' Edit or All must not exceed intEditNumber.
+                                    ' intEditAry(n). Source items flagged Create,
+                                    ' Edit or All beyond intEditNumber are not written.
+                                    If intHitNumber >= intEditNumber Then Exit For
                                     ConvertItem(sourceItem, .Item(intEditAry(intHitNumber)), oAppOption, IsMonochrome)
                                     intHitNumber += 1
                             End Select
