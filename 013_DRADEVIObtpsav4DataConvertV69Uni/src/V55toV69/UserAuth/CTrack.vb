@@ -30,9 +30,9 @@ Public Class CTrack
         Dim i As Integer, intCount As Integer = 0
         Dim indexList() As Integer = Nothing
         Dim intTargetCount As Integer = 0
-        ' Nothing is scanned or copied unless intStartIndex is below destList.Count - 1. For
-        ' example, with a Count of 5, a start of 4 or more returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is scanned or copied unless intStartIndex is at most destList.Count - 1. For
+        ' example, with a Count of 5, a start of 5 or more returns 0.
+        If intStartIndex <= destList.Count - 1 Then
 
             ' Collects the indexes of dest items flagged MoveToAdd or MoveToEnd, in ascending
             ' order from intStartIndex. indexList grows by one entry for each match.
@@ -49,13 +49,14 @@ Public Class CTrack
             If intTargetCount > 0 Then
                 ' Source items flagged Add, Edit or UnChg fill the collected dest slots in order,
                 ' so the nth such item overwrites the nth flagged dest item. Items with other
-                ' flags are skipped and take no slot. indexList has no entry past intTargetCount -
-                ' 1, so there must not be more qualifying source items than slots.
+                ' flags are skipped and take no slot. Qualifying source items beyond intTargetCount
+                ' are not written.
                 For Each item As V55.UserAuth.CTrackInfo In sourceList
                     Select Case item.EditFlag
                         Case V55.Common.CEnumDefine.EEditFlag.Appended, V55.Common.CEnumDefine.EEditFlag.Modified, V55.Common.CEnumDefine.EEditFlag.Registered
                             ' ConvertItem writes into the existing dest object, so its return
                             ' value is not needed here.
+                            If intCount >= intTargetCount Then Exit For
                             ConvertItem(item, destList.Item(indexList(intCount)), IsMonochrome)
                             intCount += 1
                     End Select
