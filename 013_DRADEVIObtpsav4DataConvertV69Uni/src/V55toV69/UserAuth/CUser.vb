@@ -52,7 +52,7 @@ Public Class CUser
         With destList
             Dim i As Integer
             'インデックス指定で追加でなく入れ替えを行う
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
 
                 'まずは更新（優先するのは登録⇒変更⇒削除）
                 For i = intStartIndex To .Count - 1
@@ -86,6 +86,7 @@ Public Class CUser
 
                                 ' Converts into the existing destination object, so the entry
                                 ' keeps its position in destList.
+                                If destListIndex >= intlistCount Then Exit For
                                 ConvertItem(source2, destList.Item(arrMatchIndex(destListIndex)), oAppOption, IsMonochrome)
 
                                 destListIndex += 1
