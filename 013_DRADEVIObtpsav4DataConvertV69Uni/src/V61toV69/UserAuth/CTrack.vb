@@ -46,7 +46,7 @@ Namespace V61toV69.UserAuth
             ' Only entries from intStartIndex to the end are scanned. For example, with Count 5
             ' and intStartIndex 2, indices 2 to 4 are checked. With intStartIndex 4 or more,
             ' nothing is scanned and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
                         Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -69,6 +69,7 @@ Namespace V61toV69.UserAuth
                                 ' destination entry. Pairing is by position only, never by
                                 ' TrackID, so both lists must list the changed entries in the same
                                 ' order.
+                                If intConvCnt >= intUpdateArrayCount Then Exit For
                                 ConvertItem(item, destList(intUpdateArray(intConvCnt)), IsMonochrome)
                                 intConvCnt = intConvCnt + 1
                         End Select
@@ -213,7 +214,7 @@ Namespace V61toV69.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                     ' On a monochrome device a black-only restriction has no meaning, so
                     ' "BlackOnly" becomes "All" for copy, print and print send. Any other value is
                     ' carried over unchanged.
