@@ -54,9 +54,9 @@ Namespace V61toV69.UserAuth
 			Dim eField2 As DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag
 
 			destListWork = destList
-			' Nothing is copied unless intStartIndex is below Count - 1, so a start at the last
-			' item, or beyond it, returns 0.
-			If intStartIndex < destListWork.Count - 1 Then
+			' Nothing is copied unless intStartIndex is at most Count - 1, so a start past the last
+			' item returns 0.
+			If intStartIndex <= destListWork.Count - 1 Then
 
 				'開始位置からEditFlgがAddとHoldのデータのインデックスを取得
 				For i = intStartIndex To destListWork.Count - 1
@@ -80,6 +80,7 @@ Namespace V61toV69.UserAuth
 						Select Case eField2
 							Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
 
+								If intCount >= intEditcount Then Exit For
 								destItem = destListWork.Item(intEditIndex(intCount))
 
 								ConvertItem(item, destItem, oAppOption, IsMonochrome)
