@@ -33,9 +33,9 @@ Namespace V64toV69.UserAuth
             MoveCollection = 0
 
             With destList
-                ' Does nothing and returns 0 when intStartIndex is at or past the last index of
+                ' Does nothing and returns 0 when intStartIndex is past the last index of
                 ' destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only destination entries flagged Add or Edit, from intStartIndex on, can
                     ' receive data. For example, flags [Add, Still, Edit] starting at index 5 give
                     ' iIdx = [5, 7].
@@ -57,6 +57,7 @@ Namespace V64toV69.UserAuth
                                 Case IVCommon.CEnumDefine.EEditFlag.Registered, IVCommon.CEnumDefine.EEditFlag.Modified, IVCommon.CEnumDefine.EEditFlag.Deleted
                                     ' i starts at 0 by default and counts both the slots used and
                                     ' the return value.
+                                    If i >= j Then Exit For
                                     ConvertItem(userInfo, .Item(iIdx(i)), oAppOption, IsMonochrome)
                                     i += 1
                             End Select
