@@ -52,9 +52,9 @@ Namespace V64toV69.UserAuth
             ' destList is Initialize & UnEdit item
             With destList
 
-                ' Slots are looked for only from intStartIndex onward. When intStartIndex is not
-                ' below Count - 1, nothing is converted and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Slots are looked for only from intStartIndex onward. When intStartIndex is
+                ' past Count - 1, nothing is converted and 0 is returned.
+                If intStartIndex <= (.Count - 1) Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -91,6 +91,7 @@ Namespace V64toV69.UserAuth
                                     Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                         ' 空の項目へコンバート
+                                        If index >= count Then Exit For
                                         CTrack.ConvertItem(item, destList.Item(destIndex(index)), IsMonochrome)
 
                                         ' The slot position advances only after a conversion, so
