@@ -39,9 +39,9 @@ Namespace V65toV69.UserAuth
             Dim intAddCounter As Integer = 0
 
             With destList
-                ' When intStartIndex is at or past the last index, nothing is updated and 0 is
+                ' When intStartIndex is past the last index, nothing is updated and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To (.Count - 1)
                         ' Only Add and Addded entries are collected as targets; entries flagged
                         ' otherwise are never overwritten.
@@ -65,6 +65,7 @@ Namespace V65toV69.UserAuth
                                     DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Converts in place into the recorded item, so the entry stays
                                     ' at its position in destList.
+                                    If intAddCounter >= intArrayCounter Then Exit For
                                     ConvertItem(obj2, .Item(intArrayIndex(intAddCounter)), IsMonochrome)
                                     intAddCounter += 1
                             End Select
@@ -204,7 +205,7 @@ Namespace V65toV69.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                     ' On a monochrome device "BlackOnly" permits the same output as "All", so it
                     ' is widened to "All". Any other value is copied as it stands.
                     If IsMonochrome = False Then
