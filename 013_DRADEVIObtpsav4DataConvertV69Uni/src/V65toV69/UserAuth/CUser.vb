@@ -31,8 +31,8 @@ Namespace V65toV69.UserAuth
             Dim jj As Integer = 0
             With destList
                 'ソース情報によって更新が必要なリストを検索
-                If intStartIndex < .Count - 1 Then
-                    ' Scanning happens only when intStartIndex is below the last index of
+                If intStartIndex <= .Count - 1 Then
+                    ' Scanning happens only when intStartIndex is at or below the last index of
                     ' destList. All slot indices are gathered before any conversion, so the
                     ' EditFlag that ConvertItem rewrites cannot change which slots are chosen.
                     For ii As Integer = intStartIndex To .Count - 1
@@ -58,9 +58,10 @@ Namespace V65toV69.UserAuth
 
                                     ' Pairing is by order, not by key: the nth source entry
                                     ' flagged Add, Update or Both overwrites the nth destination
-                                    ' entry found above. If more source entries qualify than slots
-                                    ' were found, index(jj) throws IndexOutOfRangeException. Slots
+                                    ' entry found above. Qualifying source entries beyond the last
+                                    ' slot are not written. Slots
                                     ' beyond the qualifying source entries are left unchanged.
+                                    If jj >= len Then Exit For
                                     ConvertItem(source, .Item(index(jj)), oAppOption, IsMonochrome)
                                     jj += 1
                             End Select
