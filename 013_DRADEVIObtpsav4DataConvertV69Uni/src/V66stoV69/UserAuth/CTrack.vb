@@ -42,7 +42,7 @@ Namespace V66stoV69.UserAuth
             Dim cnt As Integer = 0
             With destList
                 ' When intStartIndex is Count - 1 or higher, nothing is scanned and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Deleted 対象のインデックスを配列にストアする
                         Select Case .Item(i).EditFlag
@@ -65,6 +65,7 @@ Namespace V66stoV69.UserAuth
                                 Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The result is not stored because the existing slot object is
                                     ' filled in place.
+                                    If cnt >= count Then Exit For
                                     ConvertItem(sourcetrack, .Item(index(cnt)), IsMonochrome)
                                     cnt = cnt + 1
                             End Select
