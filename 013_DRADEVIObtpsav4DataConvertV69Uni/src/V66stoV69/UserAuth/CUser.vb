@@ -31,9 +31,9 @@ Namespace V66stoV69.UserAuth
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Nothing is moved when intStartIndex is the last index or beyond, so at least two
-                ' destination items must remain from intStartIndex onward.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved when intStartIndex is beyond the last index, so at least one
+                ' destination item must remain from intStartIndex onward.
+                If intStartIndex <= .Count - 1 Then
                     Dim indexBuffer As Integer
                     For indexBuffer = intStartIndex To .Count - 1
                         ' Only destination slots flagged Add or Update are collected as targets;
@@ -52,14 +52,14 @@ Namespace V66stoV69.UserAuth
                     Next
                     If intWorkCount > 0 Then
                         ' Matching source items are paired with target slots in order: the first
-                        ' match fills work(0), the second fills work(1), and so on. The number of
-                        ' matching source items must not exceed intWorkCount, or work is indexed
-                        ' past its end.
+                        ' match fills work(0), the second fills work(1), and so on. Matching
+                        ' source items beyond intWorkCount are not written.
                         For Each sourceItem As DataObjectV66s.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 ' The source side also accepts UpdateOnlyAuthValue, which the
                                 ' destination side does not use to pick slots.
                                 Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intMoveCount >= intWorkCount Then Exit For
                                     ConvertItem(sourceItem, .Item(work(intMoveCount)), oAppOption, IsMonochrome)
                                     intMoveCount += 1
                                 Case Else
