@@ -25,9 +25,9 @@ Public Class CTrack
     Dim intDestCount As Integer = 0
 
     With destList
-      ' Slots are matched only when intStartIndex is below .Count - 1. Otherwise destList is left
+      ' Slots are matched only when intStartIndex is at most .Count - 1. Otherwise destList is left
       ' untouched and 0 is returned.
-      If intStartIndex < .Count - 1 Then
+      If intStartIndex <= .Count - 1 Then
         'PSAデータ側のコレクション状態を設定
         intProjectCount = 0
         For i = intStartIndex To .Count - 1 Step 1
@@ -48,6 +48,7 @@ Public Class CTrack
                 ' Add, None or Replace overwrites the n-th destination entry flagged Add or
                 ' Replace at or after intStartIndex. For example, destination flags from index 2
                 ' of [Add, None, Replace] give aryIndex = {2, 4}.
+                If intDestCount >= intProjectCount Then Exit For
                 ConvertItem(objFrom, .Item(aryIndex(intDestCount)), IsMonochrome)
                 intDestCount = intDestCount + 1
             End Select
@@ -157,7 +158,7 @@ Public Class CTrack
         .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
         .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
         .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-        .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+        .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
         ' Color devices keep all three color-dependent limits unchanged.
         If Not IsMonochrome Then
           .EnableCopy2 = source.FunctionLimit.EnableCopy2
