@@ -32,9 +32,9 @@ Namespace V66toV69.UserAuth
             Dim UpdateIndex() As Integer = Nothing
             Dim UpdateCount As Integer = 0
             Dim ProcCount As Integer = 0
-            ' Strict less-than: when intStartIndex is the last index, or destList has one item or
-            ' none, nothing is moved and 0 is returned.
-            If intStartIndex < (destList.Count - 1) Then
+            ' When intStartIndex is past the last index, or destList has no item,
+            ' nothing is moved and 0 is returned.
+            If intStartIndex <= (destList.Count - 1) Then
                 ' Only Update or Delete slots from intStartIndex onward take converted data, in
                 ' ascending index order. Example: start 2, flags at 2..5 of None, Update, Delete,
                 ' Add give slots 3 and 4.
@@ -52,6 +52,7 @@ Namespace V66toV69.UserAuth
                     For Each itemSource As DataObjectV66.Device.UserAuth.CUserInfo In sourceList
                         Select Case itemSource.EditFlag
                             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If ProcCount >= UpdateCount Then Exit For
                                 ConvertItem(itemSource, destList(UpdateIndex(ProcCount)), oAppOption, IsMonochrome)
                                 ProcCount += 1
                         End Select
