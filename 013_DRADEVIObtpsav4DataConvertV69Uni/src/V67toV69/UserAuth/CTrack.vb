@@ -57,9 +57,9 @@ Namespace V67toV69.UserAuth
 			Dim intConvCtr As Integer = 0
 
 			With destList
-				' Nothing is updated unless intStartIndex is below Count - 1. Otherwise the method
+				' Nothing is updated unless intStartIndex is at most Count - 1. Otherwise the method
 				' returns 0 and destList is left as it is.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					'更新対象のindexをリストに登録
 					For intIndex = intStartIndex To .Count - 1
 						' Only records flagged Modify or NoModify can be overwritten. Records with
@@ -87,6 +87,7 @@ Namespace V67toV69.UserAuth
 								 , V67.Device.Common.CEnumDefine.EEditFlag.Modified _
 								 , V67.Device.Common.CEnumDefine.EEditFlag.Appended '削除 or 変更 or 追加フラグ有
 
+									If intConvCtr >= intCtr Then Exit For
 									ConvertItem(info, .Item(intEditFlask(intConvCtr)), IsMonochrome)
 									intConvCtr += 1
 							End Select
