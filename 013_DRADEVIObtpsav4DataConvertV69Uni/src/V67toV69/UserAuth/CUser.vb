@@ -37,9 +37,9 @@ Public Class CUser
         Dim intCount As Integer = 0, intIndexCount As Integer = 0
         Dim arrInt As Integer() = Nothing
         With destList
-            ' Nothing is moved unless intStartIndex is below the last index. Otherwise the result
-            ' is 0; for example, Count 5 with start 4 returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved unless intStartIndex is at or below the last index. Otherwise the result
+            ' is 0; for example, Count 5 with start 5 returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For intLoop As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intLoop).EditFlag
                         Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -54,8 +54,8 @@ Public Class CUser
                 Next intLoop
 
                 If intCount > 0 Then
-                    ' Each qualifying source item takes the next collected slot, so there must not
-                    ' be more qualifying source items than slots. Items with any other flag are
+                    ' Each qualifying source item takes the next collected slot, and qualifying
+                    ' source items beyond the last slot are not written. Items with any other flag are
                     ' skipped and use no slot.
                     For Each vSource As DataObjectV67.Device.UserAuth.CUserInfo In sourceList
                         Select Case vSource.EditFlag
@@ -64,6 +64,7 @@ Public Class CUser
                                     DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because ConvertItem writes into the
                                 ' destination object it is given.
+                                If intIndexCount >= intCount Then Exit For
                                 ConvertItem(vSource, .Item(arrInt(intIndexCount)), oAppOption, IsMonochrome)
                                 intIndexCount += 1
                             Case Else
