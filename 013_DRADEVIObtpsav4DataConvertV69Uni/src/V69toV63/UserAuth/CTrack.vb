@@ -24,9 +24,9 @@ Namespace V69toV63.UserAuth
             Dim intMatchCount As Integer = 0
             Dim arrMatchIndex As Integer() = Nothing
             Dim intIndex As Integer = 0
-            ' If the start index is the last entry or beyond, nothing is scanned or written and 0
+            ' If the start index is beyond the last entry, nothing is scanned or written and 0
             ' is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only entries flagged Delete or None count as reusable slots. They are collected
                 ' in list order.
                 For i = intStartIndex To destList.Count - 1
@@ -47,6 +47,7 @@ Namespace V69toV63.UserAuth
                             Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored because the existing destination
                                 ' object is filled in directly.
+                                If intIndex >= intMatchCount Then Exit For
                                 CTrack.ConvertItem(item, destList(arrMatchIndex(intIndex)), oAppOption, IsMonochrome)
                                 intIndex += 1
                             Case Else
