@@ -57,10 +57,10 @@ Namespace V69toV65.UserAuth
             '--------------------------------------------------
             Dim iDestCount As Integer = 0
             With destList
-                ' Scanning runs only when intStartIndex is below Count - 1. With Count = 5, a
-                ' start of 3 checks slots 3 and 4. A start of 4 or more leaves destList untouched
+                ' Scanning runs only when intStartIndex is at most Count - 1. With Count = 5, a
+                ' start of 4 checks slot 4. A start of 5 or more leaves destList untouched
                 ' and returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For i = intStartIndex To .Count - 1
                         ' Slot indices are kept in ascending list order, which fixes the dest
@@ -95,10 +95,11 @@ Namespace V69toV65.UserAuth
                                      V69.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      V69.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Each qualifying source item overwrites the next collected
-                                    ' slot in order, so there must be at least as many ADD or
-                                    ' DELETE slots as qualifying source items. The slot object is
+                                    ' slot in order, and qualifying source items beyond the
+                                    ' last ADD or DELETE slot are not written. The slot object is
                                     ' changed in place, which is why the return value of
                                     ' ConvertItem is not needed.
+                                    If iDestCount >= iCount Then Exit For
                                     ConvertItem(item, .Item(arrDestIndex(iDestCount)), oAppOption)
                                     iDestCount += 1
                             End Select
