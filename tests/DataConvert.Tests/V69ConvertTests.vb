@@ -5,6 +5,7 @@ Imports V67 = DRADEVIO.bt.psa.v4.DataObjectV67.Device
 Imports V69 = DRADEVIO.bt.psa.v4.DataObjectV69.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device
 
 ''' <summary>Part 013: V2.0 data up to V6.9, and SdkLibV69's bulk-copy conversions down from it.</summary>
 Public Class V69ConvertTests
@@ -61,6 +62,45 @@ Public Class V69ConvertTests
         Dim v69Data As V69.CDeviceData = V20toV69.CConvertDevice.DataDatatoV69(V23ConvertTests.NewV20Data(), New CAppOption, False)
         v69Data.Address.AbbrCollection(0).IsLinkedToTsi = True
         Assert.True(V69toV67.Address.CAbbr.Convert(v69Data.Address.AbbrCollection(0)).IsLinkedToTsi)
+    End Sub
+
+    <Fact>
+    Public Sub TracksAndUsersMovedUpFillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: two qualifying source users (or tracks), the first fills it.
+        Dim opt As New CAppOption
+        Dim v53Data As V53.CDeviceData = V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), opt, False)
+        For Each user As V53.UserAuth.CUserInfo In v53Data.Authentication.UserCollection
+            user.EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim users As New V69.UserAuth.CUserInfoCollection
+        users.Add(New V69.UserAuth.CUserInfo With {.EditFlag = V69.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V53toV69.UserAuth.CUser.MoveCollection(v53Data.Authentication.UserCollection, users, 0, opt, False))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+
+        Dim v53Tracks = v53Data.Authentication.TrackCollection
+        v53Tracks(0).EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified
+        v53Tracks.Add(New V53.UserAuth.CTrackInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified})
+        Dim tracks As New V69.UserAuth.CTrackInfoCollection
+        tracks.Add(New V69.UserAuth.CTrackInfo With {.EditFlag = V69.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V53toV69.UserAuth.CTrack.MoveCollection(v53Tracks, tracks, 0, False))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim v401Data As V401.CDeviceData = V401ConvertTests.NewV401Data()
+        For Each user As V401.UserAuth.CUserInfo In v401Data.Authentication.UserCollection
+            user.EditFlag = V401.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim users53 As New V53.UserAuth.CUserInfoCollection
+        users53.Add(New V53.UserAuth.CUserInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V401toV53.UserAuth.CUser.MoveCollection(v401Data.Authentication.UserCollection, users53, 0, opt))
+        Assert.Equal("alice", users53(0).AuthUserSetting.UserName)
+
+        Dim v401Tracks = v401Data.Authentication.TrackCollection
+        v401Tracks(0).EditFlag = V401.Common.CEnumDefine.EEditFlag.Modified
+        v401Tracks.Add(New V401.UserAuth.CTrackInfo With {.EditFlag = V401.Common.CEnumDefine.EEditFlag.Modified})
+        Dim tracks53 As New V53.UserAuth.CTrackInfoCollection
+        tracks53.Add(New V53.UserAuth.CTrackInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V401toV53.UserAuth.CTrack.MoveCollection(v401Tracks, tracks53, 0))
+        Assert.Equal("Accounting", tracks53(0).TrackSetting.TrackName)
     End Sub
 
 End Class
