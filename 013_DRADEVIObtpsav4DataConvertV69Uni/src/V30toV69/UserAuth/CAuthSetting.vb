@@ -232,6 +232,8 @@ Namespace V30toV69.UserAuth
                     Else
                         If (source.PublicUserSetting.BwPrint.IsPrint() = True) Then
                             dstFunctionLimitP.EnablePrint2 = "BlackOnly"
+                        Else
+                            dstFunctionLimitP.EnablePrint2 = "Off"
                         End If
                     End If
                 Else
@@ -243,6 +245,8 @@ Namespace V30toV69.UserAuth
                     Else
                         If (source.PublicUserSetting.BwPrint.IsPrint() = True) Then
                             dstFunctionLimitP.EnablePrintSend2 = "BlackOnly"
+                        Else
+                            dstFunctionLimitP.EnablePrintSend2 = "Off"
                         End If
                     End If
                 Else
@@ -254,6 +258,8 @@ Namespace V30toV69.UserAuth
                     Else
                         If (source.PublicUserSetting.BwPrint.IsPrint() = True) Then
                             dstFunctionLimitP.EnableCopy2 = "BlackOnly"
+                        Else
+                            dstFunctionLimitP.EnableCopy2 = "Off"
                         End If
                     End If
                 Else
