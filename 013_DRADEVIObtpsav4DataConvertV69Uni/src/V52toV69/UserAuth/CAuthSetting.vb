@@ -164,15 +164,12 @@ Namespace V52toV69.UserAuth
                     End With
                     'Fill Fix Function
                     With .FunctionLimit
-                        ' The first five public user limits come from the server setting's
-                        ' FunctionLimit, not from the public user's own. The remaining ones come
-                        ' from PublicUserSetting, so changing either source changes what a public
-                        ' user may do.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        ' All limits for the public user come from PublicUserSetting.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
