@@ -168,14 +168,12 @@ Public Class CAuthSetting
                 End With
                 ' Auth.2.2.22
                 With .FunctionLimit
-                    ' For the public user, these five Enable values come from the server-setting
-                    ' function limit in source.AuthMode, not from source.PublicUserSetting. The
-                    ' remaining limits come from the public user's own settings.
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    ' All limits for the public user come from PublicUserSetting.
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
