@@ -223,16 +223,13 @@ Namespace V67toV69.UserAuth
                     ' 管制： サーバー設定:(管理者としてログインすると設定可能になる項目)
                     With .FunctionLimit
 
-                        ' The public user's five main function flags are taken from
-                        ' AuthMode.ServerSetting.FunctionLimit, not from PublicUserSetting. The
-                        ' box, address input, USB and other limits below come from
-                        ' PublicUserSetting.FunctionLimit.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint             ' プリント
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan               ' スキャン
+                        ' All limits for the public user come from PublicUserSetting.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint             ' プリント
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan               ' スキャン
 
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend ' プリントの送信
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy             ' コピー
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend       ' ファクス送信
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend ' プリントの送信
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy             ' コピー
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend       ' ファクス送信
 
                         ' </ボックス
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
