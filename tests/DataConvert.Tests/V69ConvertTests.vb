@@ -103,4 +103,32 @@ Public Class V69ConvertTests
         Assert.Equal("Accounting", tracks53(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserKeepsItsOwnLimitsAndNoColourRightAcrossV69()
+        Dim opt As New CAppOption
+        Dim v69Data As V69.CDeviceData = V20toV69.CConvertDevice.DataDatatoV69(V23ConvertTests.NewV20Data(), opt, False)
+        Dim auth = v69Data.Authentication.AuthSetting
+        auth.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "True"
+        auth.PublicUserSetting.FunctionLimit.EnableCopy = "False"
+        Dim v67Data As V67.CDeviceData = V69toV67.CConvertDevice.DataDatatoV67(v69Data, opt, False)
+        Assert.Equal("False", v67Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("False", V69toV53.CConvertDevice.DataDataToV53(v69Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        v67Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "True"
+        Assert.Equal("False", V67toV69.CConvertDevice.DataDatatoV69(v67Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+
+        ' Black-only copying gives black-and-white printing and no colour; all print-type limits off give neither.
+        Dim limit = auth.PublicUserSetting.FunctionLimit
+        limit.EnablePrint2 = "Off"
+        limit.EnablePrintSend2 = "Off"
+        For Each copy In {"BlackOnly", "Off"}
+            limit.EnableCopy2 = copy
+            Dim v322User = V69toV322.CConvertDevice.DataDataToV322(v69Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v345User = V69toV345.CConvertDevice.DataDataToV345(v69Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v421User = V69toV421.CConvertDevice.DataDataToV421(v69Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v422User = V69toV422.CConvertDevice.DataDataToV422(v69Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Assert.False(v322User.ColorPrint.IsPrint Or v345User.ColorPrint.IsPrint Or v421User.ColorPrint.IsPrint Or v422User.ColorPrint.IsPrint)
+            Assert.Equal(copy = "BlackOnly", v322User.BwPrint.IsPrint And v345User.BwPrint.IsPrint And v421User.BwPrint.IsPrint And v422User.BwPrint.IsPrint)
+        Next
+    End Sub
+
 End Class
