@@ -103,7 +103,7 @@ Namespace v5211toV322.UserAuth
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
