@@ -153,8 +153,8 @@ Namespace v5211toV345.UserAuth
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
                             ' Printに対するColorPrint, BwPrint設定対応
-                            ' カラー使用可、モノクロ使用不可
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            ' カラー使用不可、モノクロ使用不可
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
