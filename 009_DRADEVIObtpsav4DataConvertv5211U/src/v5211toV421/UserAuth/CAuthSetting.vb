@@ -107,9 +107,9 @@ Public Class CAuthSetting
 
 
                         ' If either Print or Copy is "All", both ColorPrint and BwPrint are turned
-                        ' on; if either is "BlackOnly", only BwPrint is. Otherwise ColorPrint stays
-                        ' on and BwPrint is off. For example, Print "Off" and Copy "Off" give
-                        ' ColorPrint True and BwPrint False.
+                        ' on; if either is "BlackOnly", only BwPrint is. Otherwise both are off.
+                        ' For example, Print "Off" and Copy "Off" give
+                        ' ColorPrint False and BwPrint False.
                         If .EnablePrint2 = "All" OrElse .EnableCopy2 = "All" Then
                             dest.PublicUserSetting.ColorPrint.IsPrint = True
                             dest.PublicUserSetting.BwPrint.IsPrint = True
@@ -117,7 +117,7 @@ Public Class CAuthSetting
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
 
