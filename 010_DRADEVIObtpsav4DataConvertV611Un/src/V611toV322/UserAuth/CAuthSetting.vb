@@ -190,8 +190,8 @@ Namespace V611toV322.UserAuth
 
                             ' Print permission follows print, print-send and copy together. Any
                             ' "All" among them sets both flags True; otherwise a "BlackOnly" sets
-                            ' Color False and Bw True, and else BwPrint becomes False.
-                            ' Example: all three "Off" gives Color True and Bw False.
+                            ' Color False and Bw True, and else both become False.
+                            ' Example: all three "Off" gives Color False and Bw False.
                             If .EnablePrint2 = "All" _
                                 OrElse .EnablePrintSend2 = "All" _
                                 OrElse .EnableCopy2 = "All" Then
@@ -203,7 +203,7 @@ Namespace V611toV322.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
