@@ -210,17 +210,17 @@ Public Class CAuthSetting
                     End If
 
                     ' Overrides the IsPrint values copied from the source. ColorPrint.IsPrint
-                    ' ends False only when none of print, print-send or copy is "All" and one is
-                    ' "BlackOnly". BwPrint.IsPrint ends False only when none of print,
+                    ' ends False when none of print, print-send or copy is "All". BwPrint.IsPrint
+                    ' ends False only when none of print,
                     ' print-send or copy is "All" or "BlackOnly". Example: all three "Off" gives
-                    ' color True and black-and-white False, while one "BlackOnly" gives color
+                    ' color and black-and-white False, while one "BlackOnly" gives color
                     ' False and black-and-white True.
                     If Not (.EnablePrint2 = "All" OrElse .EnablePrintSend2 = "All" OrElse .EnableCopy2 = "All") Then
                         If .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
                             dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
                     Else
