@@ -316,19 +316,18 @@ Namespace V53toV422.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                                 ' This block replaces the IsPrint flags that were copied from
                                 ' BwPrint and ColorPrint earlier, while their Limit and IsLimitOn
-                                ' fields stay as copied. ColorPrint.IsPrint comes out True on
-                                ' every branch, so only BwPrint.IsPrint depends on the checks.
+                                ' fields stay as copied. ColorPrint.IsPrint comes out True only
+                                ' on this branch, and BwPrint.IsPrint on this and the next.
                                 ' FaxSend and Scan play no part here.
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             ' The "All" test runs first, so a mix such as Print "All" with Copy
-                            ' "BlackOnly" is settled by the first branch. Both branches set the
-                            ' same values.
+                            ' "BlackOnly" is settled by the first branch.
                             ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
                                 '「AllはないがBlackOnly以上があればPrint@New2をBlackOnlyのものにする」
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 ' This branch is reached only when none of Print, PrintSend or
                                 ' Copy is "All" or "BlackOnly", for example when all three are
                                 ' "Off" or empty.
