@@ -189,10 +189,10 @@ Public Class CAuthSetting
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     ElseIf .EnablePrint2 = "BlackOnly" OrElse .EnablePrintSend2 = "BlackOnly" OrElse .EnableCopy2 = "BlackOnly" Then
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = False
                     End If
                     ' Colour sending is denied only when both scan and fax send are "Off". For
