@@ -189,9 +189,9 @@ Namespace V67toV322.UserAuth
                             End If
 
                             ' Print permission follows print, print-send and copy together. Any
-                            ' "All" or "BlackOnly" among them sets both flags True; otherwise
-                            ' BwPrint becomes False. ColorPrint.IsPrint ends True in every branch.
-                            ' Example: all three "Off" gives Color True and Bw False.
+                            ' "All" among them sets both flags True; otherwise any "BlackOnly"
+                            ' sets only BwPrint True; otherwise both flags become False.
+                            ' Example: all three "Off" gives Color False and Bw False.
                             If .EnablePrint2 = "All" _
                                 OrElse .EnablePrintSend2 = "All" _
                                 OrElse .EnableCopy2 = "All" Then
@@ -200,10 +200,10 @@ Namespace V67toV322.UserAuth
                             ElseIf .EnablePrint2 = "BlackOnly" _
                                 OrElse .EnablePrintSend2 = "BlackOnly" _
                                 OrElse .EnableCopy2 = "BlackOnly" Then
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
