@@ -209,10 +209,10 @@ Namespace V66toV421.UserAuth
 
                             ' Derives print permission from the print, print-send and copy
                             ' strings, checked in this order. Any "All" enables both. Otherwise,
-                            ' any "BlackOnly" enables black-and-white only. Otherwise color stays
-                            ' enabled and black-and-white is disabled. For example, Print "Off",
+                            ' any "BlackOnly" enables black-and-white only. Otherwise both are
+                            ' disabled. For example, Print "Off",
                             ' PrintSend "Off" and Copy "BlackOnly" gives black-and-white True and
-                            ' color False, while all three "Off" gives color True and black-and-white
+                            ' color False, while all three "Off" gives color and black-and-white
                             ' False.
                             If (.EnablePrint2 = "All") OrElse (.EnablePrintSend2 = "All") OrElse (.EnableCopy2 = "All") Then
                                 dest.PublicUserSetting.ColorPrint.IsPrint = True
@@ -221,7 +221,7 @@ Namespace V66toV421.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
 
