@@ -210,7 +210,7 @@ Namespace V66toV422.UserAuth
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
 
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
 
                             End If
