@@ -173,7 +173,7 @@ Namespace V64toV345.UserAuth
               ' Color and black-and-white print permission are derived from the print, print send
               ' and copy modes, and the IsPrint values copied above are discarded. Any "All"
               ' allows both, else any "BlackOnly" black-and-white only. For example, all three set
-              ' to "Off" gives color True and black-and-white False.
+              ' to "Off" gives color and black-and-white False.
               If (.EnablePrint2 = "All") OrElse (.EnablePrintSend2 = "All") OrElse (.EnableCopy2 = "All") Then
                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                 dest.PublicUserSetting.BwPrint.IsPrint = True
@@ -181,7 +181,7 @@ Namespace V64toV345.UserAuth
                 dest.PublicUserSetting.ColorPrint.IsPrint = False
                 dest.PublicUserSetting.BwPrint.IsPrint = True
               Else
-                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                dest.PublicUserSetting.ColorPrint.IsPrint = False
                 dest.PublicUserSetting.BwPrint.IsPrint = False
               End If
               ' Color send is allowed when scan or fax send is anything but "Off". For example,
