@@ -192,7 +192,7 @@ Namespace V64toV422.UserAuth
                         dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                      Else
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = False
                      End If
                      ' IsSend is False only when scan and fax send are both "Off". For example,
