@@ -81,4 +81,23 @@ Public Class V71ConvertTests
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub PublicUserGetsNoColourPrintFromBlackOnlyOrAllOffLimitsBelowV71()
+        ' Black-only copying gives black-and-white printing and no colour; all print-type limits off give neither.
+        Dim opt As New CAppOption
+        Dim v71Data As V71.CDeviceData = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), opt, False)
+        Dim limit = v71Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+        limit.EnablePrint2 = "Off"
+        limit.EnablePrintSend2 = "Off"
+        For Each copy In {"BlackOnly", "Off"}
+            limit.EnableCopy2 = copy
+            Dim v322User = V71toV322.CConvertDevice.DataDataToV322(v71Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v345User = V71toV345.CConvertDevice.DataDataToV345(v71Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v421User = V71toV421.CConvertDevice.DataDataToV421(v71Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Dim v422User = V71toV422.CConvertDevice.DataDataToV422(v71Data, opt).Authentication.AuthSetting.PublicUserSetting
+            Assert.False(v322User.ColorPrint.IsPrint Or v345User.ColorPrint.IsPrint Or v421User.ColorPrint.IsPrint Or v422User.ColorPrint.IsPrint)
+            Assert.Equal(copy = "BlackOnly", v322User.BwPrint.IsPrint And v345User.BwPrint.IsPrint And v421User.BwPrint.IsPrint And v422User.BwPrint.IsPrint)
+        Next
+    End Sub
+
 End Class
