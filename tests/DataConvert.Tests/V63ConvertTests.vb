@@ -2,6 +2,9 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42.Device
+Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421.Device
 Imports V63 = DRADEVIO.bt.psa.v4.DataObjectV63.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV63.UnityToUnity
@@ -33,6 +36,51 @@ Public Class V63ConvertTests
         Dim v20Data As V20.CDeviceData = V63toV20.CConvertDevice.DataDataToV20(v63Data, opt)
         Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
         Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub BlackOnlyOrNoPrintPublicUserGetsNoColourPrintDownToV322()
+        Dim opt As New CAppOption
+        Dim v63Data As V63.CDeviceData = V20toV63.CConvertDevice.DataDatatoV63(V23ConvertTests.NewV20Data(), opt, False)
+        With v63Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit
+            .EnablePrint2 = "BlackOnly"
+            .EnablePrintSend2 = "Off"
+            .EnableCopy2 = "Off"
+        End With
+        Dim blackOnly = V63toV322.CConvertDevice.DataDataToV322(v63Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(blackOnly.ColorPrint.IsPrint)
+        Assert.True(blackOnly.BwPrint.IsPrint)
+
+        v63Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnablePrint2 = "Off"
+        Dim noPrint = V63toV322.CConvertDevice.DataDataToV322(v63Data, opt).Authentication.AuthSetting.PublicUserSetting
+        Assert.False(noPrint.ColorPrint.IsPrint Or noPrint.BwPrint.IsPrint)
+    End Sub
+
+    <Fact>
+    Public Sub TracksAndUsersMovedUpToV63FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        ' Two entries to move, one free slot, the start on it: the first entry fills it.
+        Dim v401Tracks = V401ConvertTests.NewV401Data().Authentication.TrackCollection
+        v401Tracks.Add(New V401.UserAuth.CTrackInfo With {.EditFlag = v401Tracks(0).EditFlag})
+        Dim tracks As New V63.UserAuth.CTrackInfoCollection
+        tracks.Add(New V63.UserAuth.CTrackInfo With {.EditFlag = V63.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V401toV63.UserAuth.CTrack.MoveCollection(v401Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim v421Tracks = DRADEVIO.bt.psa.v4.DataConvertV421.UnityToUnity.V20toV421.CConvertDevice.DataDataToV421(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        v421Tracks.Add(New V421.UserAuth.CTrackInfo With {.EditFlag = v421Tracks(0).EditFlag})
+        tracks(0).EditFlag = V63.Common.CEnumDefine.EEditFlag.Modified
+        tracks(0).TrackSetting.TrackName = ""
+        Assert.Equal(1, V421toV63.UserAuth.CTrack.MoveCollection(v421Tracks, tracks, 0, False))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+
+        Dim v42Users = DRADEVIO.bt.psa.v4.DataConvertV42.UnityToUnity.V20toV42.CConvertDevice.DataDataToV42(V23ConvertTests.NewV20Data()).Authentication.UserCollection
+        For Each u As V42.UserAuth.CUserInfo In v42Users
+            u.EditFlag = V42.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim users As New V63.UserAuth.CUserInfoCollection
+        users.Add(New V63.UserAuth.CUserInfo With {.EditFlag = V63.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V42toV63.UserAuth.CUser.MoveCollection(v42Users, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
 End Class
