@@ -171,17 +171,17 @@ Namespace V63toV345.UserAuth
                 dest.PublicUserSetting.FunctionLimit.IsEnableFaxSend = True
               End If
               ' Color and black-and-white print permission are derived from the print, print send
-              ' and copy modes, and the IsPrint values copied above are discarded. Any "All" or
-              ' "BlackOnly" allows both. For example, all three set to "Off" gives color True and
-              ' black-and-white False.
+              ' and copy modes, and the IsPrint values copied above are discarded. Any "All"
+              ' allows both, otherwise any "BlackOnly" allows black-and-white only. For example,
+              ' all three set to "Off" gives both False.
               If (.EnablePrint2 = "All") OrElse (.EnablePrintSend2 = "All") OrElse (.EnableCopy2 = "All") Then
                 dest.PublicUserSetting.ColorPrint.IsPrint = True
                 dest.PublicUserSetting.BwPrint.IsPrint = True
               ElseIf (.EnablePrint2 = "BlackOnly") OrElse (.EnablePrintSend2 = "BlackOnly") OrElse (.EnableCopy2 = "BlackOnly") Then
-                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                dest.PublicUserSetting.ColorPrint.IsPrint = False
                 dest.PublicUserSetting.BwPrint.IsPrint = True
               Else
-                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                dest.PublicUserSetting.ColorPrint.IsPrint = False
                 dest.PublicUserSetting.BwPrint.IsPrint = False
               End If
               ' Color send is allowed when scan or fax send is anything but "Off". For example,
