@@ -222,11 +222,11 @@ Namespace V63toV421.UserAuth
                         ElseIf (.EnablePrint2 = "BlackOnly") OrElse
                             (.EnablePrintSend2 = "BlackOnly") OrElse
                             (.EnableCopy2 = "BlackOnly") Then
-                            '印刷、送信、コピーのどれかがモノクロのみならパブリックユーザはカラー、モノクロ印刷を有効にする
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            '印刷、送信、コピーのどれかがモノクロのみならパブリックユーザはモノクロ印刷のみを有効にする
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = True
                         Else
-                            dest.PublicUserSetting.ColorPrint.IsPrint = True
+                            dest.PublicUserSetting.ColorPrint.IsPrint = False
                             dest.PublicUserSetting.BwPrint.IsPrint = False
                         End If
                         ' Color sending is turned off only when both scan and fax are "Off". For
