@@ -189,10 +189,10 @@ Namespace V63toV422.UserAuth
                         dest.PublicUserSetting.ColorPrint.IsPrint = True
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                      ElseIf (.EnablePrint2 = "BlackOnly") OrElse (.EnablePrintSend2 = "BlackOnly") OrElse (.EnableCopy2 = "BlackOnly") Then
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                      Else
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = False
                      End If
                      ' IsSend is False only when scan and fax send are both "Off". For example,
