@@ -48,7 +48,7 @@ Namespace V32toV63.UserAuth
             'タスクリストへの書き込み
             With destList
                 '最後のレコードになったら処理を抜ける
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     'u00 新規、属性変更（新規）の行を抽出
                     For i = intStartIndex To .Count - 1
@@ -79,6 +79,7 @@ Namespace V32toV63.UserAuth
                                     ' source record fills the nth collected index. The source and
                                     ' destination must therefore list their new records in the
                                     ' same order.
+                                    If CountSet >= CountNew Then Exit For
                                     ConvertItem(sourceItem, .Item(ArrPointNew(CountSet)), oAppOption)
                                     CountSet += 1
                                 Case Else
@@ -270,12 +271,13 @@ Namespace V32toV63.UserAuth
                         ' Otherwise print, print-send and copy become "BlackOnly" only if
                         ' BwPrint.IsPrint is set, while scan and fax become "BlackOnly"
                         ' unconditionally. For example, with the option off, printing enabled and
-                        ' BwPrint.IsPrint false, EnablePrint2 is not assigned and keeps the value
-                        ' the new setting object was created with.
+                        ' BwPrint.IsPrint false, EnablePrint2 is "Off".
                         If oAppOption.BulkFunctionConvertTrueIsColor Then
                             .EnablePrint2 = "All"                       'V3.4上ではFacade側で生成情報を変更できない限り別のデータには入らない
                         ElseIf source.BwPrint.IsPrint Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -306,6 +308,8 @@ Namespace V32toV63.UserAuth
                             .EnableCopy2 = "All"                       'V3.4上ではFacade側で生成情報を変更できない限り別のデータには入らない
                         ElseIf source.BwPrint.IsPrint Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
