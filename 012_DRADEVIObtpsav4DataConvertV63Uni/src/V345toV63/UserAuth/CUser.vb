@@ -61,7 +61,7 @@ Namespace V345toV63.UserAuth
 
             With destList
                 '変換開始Index ～ 最後
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Collects, in list order, the indexes of ADD/COPY items from intStartIndex
                     ' onward as the slots to fill.
                     For i As Integer = intStartIndex To .Count - 1 Step 1
@@ -84,6 +84,7 @@ Namespace V345toV63.UserAuth
                                 Case CDI345.Device.Common.CEnumDefine.EEditFlag.Appended, CDI345.Device.Common.CEnumDefine.EEditFlag.Appended, CDI345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot item is converted in place, so its position in
                                     ' destList does not change.
+                                    If intDestIndex >= intAddleng Then Exit For
                                     ConvertItem(oSource, destList(addItemIndex(intDestIndex)), oAppOption)
                                     intDestIndex += 1
                                 ' Any other flag, such as RECYCLE, is skipped and uses no slot.
