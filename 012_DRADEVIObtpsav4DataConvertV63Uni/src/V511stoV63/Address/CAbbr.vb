@@ -42,7 +42,7 @@ Public Class CAbbr
         Dim j As Integer = 0
 
         'コピー対象インデックス取得
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             ' Only entries from intStartIndex onward that are flagged NEW or EDIT can be
             ' overwritten. Other entries are left as they are.
             For len = intStartIndex To destList.Count - 1
@@ -74,6 +74,7 @@ Public Class CAbbr
                             If IsEnableSendMode(source) = True Then
                                 ' dest is not Nothing here, so ConvertItem fills the existing
                                 ' object instead of creating a new one.
+                                If j >= listCount Then Exit For
                                 CAbbr.ConvertItem(source, destList(copyIndex(j)))
                                 j += 1
                             End If
