@@ -42,7 +42,7 @@ Namespace V515stoV63.Address
 			Dim item As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Address.CAbbr
 			With destList
 				'開始インデッククスが最後まで行っていたら、初期化する項目がない為、処理していたら省く。
-				If (intStartIndex < .Count - 1) Then
+				If (intStartIndex <= .Count - 1) Then
 					'初期化する項目を洗い出し
 					For i = intStartIndex To .Count - 1
 						' Only new or moved entries are reused as targets. Every other flag is
@@ -73,6 +73,7 @@ Namespace V515stoV63.Address
 										' dest is not Nothing here, so ConvertItem overwrites the
 										' existing entry in place instead of creating one.
 										' intCount advances only when a slot is used.
+										If intCount >= intWorkSource Then Exit For
 										ConvertItem(item, .Item(listWorkSource(intCount))) 'V515sデータをV11に変換する
 										intCount += 1
 									End If
