@@ -44,7 +44,7 @@ Public Class CAbbr
     Dim intCount As Integer = 0
 
     '初期分を新規登録である考える
-    If intStartIndex < destList.Count - 1 Then
+    If intStartIndex <= destList.Count - 1 Then
       ' Only slots at or after intStartIndex whose flag is Create or Delete can be reused. Modify
       ' and unchanged slots are left as they are.
       For intPos = intStartIndex To destList.Count - 1
@@ -75,6 +75,7 @@ Public Class CAbbr
 
                 ' The slot already holds an object, so ConvertItem writes into it instead of
                 ' creating a new one.
+                If intDestCount >= intCount Then Exit For
                 Call ConvertItem(item, destList.Item(intDestIndexes(intDestCount)))
                 ' Each written entry uses up the next slot. The source must have no more
                 ' qualifying entries than intCount.
