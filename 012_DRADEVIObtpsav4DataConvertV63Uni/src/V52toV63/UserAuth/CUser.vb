@@ -46,7 +46,7 @@ Public Class CUser
         intCnt = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Pass 1: record, in ascending order, every destination index from intStartIndex
                 ' onward whose EditFlag is Create or UpDate. Only these slots can be overwritten.
                 For intTrg1 As Integer = intStartIndex To .Count - 1
@@ -73,6 +73,7 @@ Public Class CUser
                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because the existing destination
                                 ' object is changed in place.
+                                If intCnt >= intWork Then Exit For
                                 ConvertItem(Item, .Item(destIndex(intCnt)), oAppOption, IsMonochrome)
                                 intCnt = intCnt + 1
                         End Select
