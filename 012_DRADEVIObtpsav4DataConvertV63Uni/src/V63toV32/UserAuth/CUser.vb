@@ -33,7 +33,7 @@ Public Class CUser
         Dim oItem As v4.DataObjectV63.Device.UserAuth.CUserInfo
 
         ' 既存目的コレクションのStartIndexから最後尾まで不要なものを削除
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             ' Collects, in order, the indexes of destination items flagged Add or UpdateAndDelete.
             ' For example, flags Add, None, UpdateAndDelete, Add at indexes 2 to 5 with
             ' intStartIndex 2 give the slots 2, 4 and 5.
@@ -54,6 +54,7 @@ Public Class CUser
                 For Each oItem In sourceList
                     Select Case oItem.EditFlag
                         Case v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If intLoop2 >= intNewCnt Then Exit For
                             CUser.ConvertItem(oItem, destList(intDeleteIndexAry(intLoop2)), oAppOption)
                             intLoop2 = intLoop2 + 1
                     End Select
