@@ -36,7 +36,7 @@ Namespace V63toV40.UserAuth
 
             With destList
                 ' DEST TOタグの格納可能数がSOURCE FROMタグの数より大きい場合
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Collects, in order, the target slots flagged NEW_ or UPDATE. For example, if
                     ' slots 2 and 5 qualify from intStartIndex 1, aryIndex becomes {2, 5}.
                     For i = intStartIndex To .Count - 1 Step 1
@@ -61,6 +61,7 @@ Namespace V63toV40.UserAuth
                                 ' flag is skipped and does not advance sourceCnt. So the n-th such
                                 ' item fills the n-th collected slot.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If sourceCnt >= arrayLength Then Exit For
                                     ConvertItem(sourceItem, destList.Item(aryIndex(sourceCnt)))
                                     sourceCnt = sourceCnt + 1
                             End Select
