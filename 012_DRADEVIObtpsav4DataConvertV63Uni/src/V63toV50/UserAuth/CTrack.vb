@@ -65,7 +65,7 @@ Public Class CTrack
         ' holding data are never overwritten.
         With destList
             '開始インデックスが最終行より前の場合
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 '移送先コレクションのデータなしの行リストを取得
                 For i = intStartIndex To .Count - 1
                     ' The first pass only collects the row numbers of empty rows. The second pass
@@ -105,6 +105,7 @@ Public Class CTrack
                                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 '移送先コレクションの該当インデックスのデータなし要素にデータセット
+                                If iSourIndex >= iDumyRowMax Then Exit For
                                 ConvertItem(vSourceData, .Item(iDumyRows(iSourIndex)), oAppOption, IsMonochrome)
                                 '移送元リストカウンタを1カウントアップ
                                 iSourIndex = iSourIndex + 1
