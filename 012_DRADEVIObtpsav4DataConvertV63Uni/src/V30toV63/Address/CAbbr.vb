@@ -50,9 +50,9 @@ Namespace V30toV63.Address
 
             With destList
 
-                ' The scan runs only when intStartIndex is below Count - 1. Otherwise no slot is
+                ' The scan runs only when intStartIndex is at most Count - 1. Otherwise no slot is
                 ' touched and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -87,10 +87,9 @@ Namespace V30toV63.Address
                                     If IsEnableSendMode(item) Then
                                         ' Slots are used in ascending order, one per moved entry.
                                         ' ConvertItem receives the existing slot entry, so its
-                                        ' fields are overwritten on that same object. If more
-                                        ' entries qualify than slots were found, arrDelIndex is
-                                        ' indexed past its end and an IndexOutOfRangeException is
-                                        ' thrown.
+                                        ' fields are overwritten on that same object. Entries that
+                                        ' qualify beyond the slots found are not moved.
+                                        If intDelIndexCnt >= intIndex Then Exit For
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
                                         intDelIndexCnt += 1
                                     End If
