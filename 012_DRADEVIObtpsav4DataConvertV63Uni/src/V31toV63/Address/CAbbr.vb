@@ -50,9 +50,9 @@ Namespace V31toV63.Address
             Dim intMax As Integer = 0
             Dim intCount As Integer = 0
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below the last
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is at or below the last
             ' destination index.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 '一旦新しい項目のインデックステーブルを作成する
                 For intNowIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only Add and Delete entries become slots. Edit and UnChanged entries in the
@@ -85,6 +85,7 @@ Namespace V31toV63.Address
                                 If IsEnableSendMode(item) = True Then
                                     ' The existing destination object is overwritten in place. Its
                                     ' EditFlag becomes the mapped flag of the source entry.
+                                    If intCount >= intMax Then Exit For
                                     ConvertItem(item, destList(intDest(intCount)))
                                     intCount += 1
                                 End If
