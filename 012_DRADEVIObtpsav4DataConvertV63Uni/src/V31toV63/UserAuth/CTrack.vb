@@ -32,11 +32,11 @@ Namespace V31toV63.UserAuth
 			' index order. Each source item flagged NONE, MODIFY or ADD fills the next such slot;
 			' other source flags are skipped and use no slot. For example, with start 1 and slots
 			' 2 and 4 flagged, the first eligible item goes to slot 2 and the next to slot 4.
-			' Returns the number of items written, 0 when the start index is not below Count - 1.
+			' Returns the number of items written, 0 when the start index is past Count - 1.
 			With destList
 
 				'更新可能なインデックスリスト作成
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For j = intStartIndex To .Count - 1
 						Select Case .Item(j).EditFlag
 							Case V63EditFlag.Modified, V63EditFlag.Appended
@@ -52,6 +52,7 @@ Namespace V31toV63.UserAuth
 						For Each item As V31.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
 							Select Case item.EditFlag
 								Case V31EditFlag.Registered, V31EditFlag.Modified, V31EditFlag.Appended
+									If intSetNum >= intUpdateNum Then Exit For
 									ConvertItem(item, .Item(intUpdate(intSetNum)))
 									intSetNum += 1
 							End Select
