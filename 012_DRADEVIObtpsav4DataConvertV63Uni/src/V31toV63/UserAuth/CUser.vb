@@ -34,9 +34,9 @@ Namespace V31toV63.UserAuth
 			Dim source As V31UserAuth.CUserInfo
 			
 			With destList
-				' When intStartIndex is not below the last index, nothing is scanned and 0 is
+				' When intStartIndex is past the last index, nothing is scanned and 0 is
 				' returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case EEditFlag.Modified, _
@@ -59,6 +59,7 @@ Namespace V31toV63.UserAuth
 									' overwrites the next collected destination slot in ascending
 									' index order, writing into the existing object. Sources with
 									' any other flag are skipped and use no slot.
+									If intIndex >= intRecordCount Then Exit For
 									ConvertItem(source, .Item(intIndexList(intIndex)), oAppOption)
 									intIndex += 1
 							End Select
