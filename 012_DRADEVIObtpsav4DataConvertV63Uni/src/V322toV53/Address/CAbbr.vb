@@ -50,9 +50,9 @@ Namespace V322toV53.Address
             Dim targetCount As Integer = 0
 
             Dim sendIndex As Integer = 0
-            ' Nothing is written and 0 is returned unless intStartIndex is below the last index of
+            ' Nothing is written and 0 is returned unless intStartIndex is at or below the last index of
             ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For ii As Integer = intStartIndex To destList.Count - 1
                     ' Only slots flagged EditOK or Added may receive data. Their indexes are
                     ' collected in ascending order, so source items fill them front to back.
@@ -76,9 +76,9 @@ Namespace V322toV53.Address
                                 ' An entry that passes the flag check but has an excluded send
                                 ' mode also uses no slot, so later entries move up.
                                 If IsEnableSendMode(item) = True Then
-                                    ' Each qualifying source item takes the next collected slot,
-                                    ' so there must be no more qualifying items than collected
-                                    ' slots.
+                                    ' Each qualifying source item takes the next collected slot;
+                                    ' those beyond the collected slots are not written.
+                                    If sendIndex >= targetCount Then Exit For
                                     ConvertItem(item, destList(targetList(sendIndex)))
                                     sendIndex += 1
                                 End If
