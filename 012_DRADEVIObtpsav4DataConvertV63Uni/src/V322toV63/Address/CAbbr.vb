@@ -50,9 +50,9 @@ Namespace V322toV63.Address
             iCount = 0
             Dim ret As Integer = 0
             With destList
-                ' The work runs only when intStartIndex is less than destList.Count - 1. Otherwise
+                ' The work runs only when intStartIndex is at most destList.Count - 1. Otherwise
                 ' the method returns 0 and destList is left untouched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'データの存在を判断するためのワークデータを作成
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case CType(.Item(i).EditFlag, DataObjectV63.Device.Common.CEnumDefine.EEditFlag)
@@ -79,13 +79,13 @@ Namespace V322toV63.Address
                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                         DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Entries rejected by IsEnableSendMode also take no slot, so
-                                    ' ret counts only the entries actually written. The number of
-                                    ' qualifying entries must not exceed iCount, because each one
-                                    ' reads intwork(ret).
+                                    ' ret counts only the entries actually written. Qualifying
+                                    ' entries beyond iCount are not written.
                                     If IsEnableSendMode(entryData) = True Then
                                         ' The slot object is not Nothing, so ConvertItem updates
                                         ' it in place. Fields that ConvertItem does not assign
                                         ' keep the slot's previous values.
+                                        If ret >= iCount Then Exit For
                                         ConvertItem(entryData, .Item(intwork(ret)))
                                         ret += 1
                                     End If
