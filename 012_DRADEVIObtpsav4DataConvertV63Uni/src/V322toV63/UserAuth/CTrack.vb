@@ -41,9 +41,9 @@ Namespace V322toV63.UserAuth
 
             With destList
 
-                ' Slots are only gathered when intStartIndex is below Count - 1. An empty list, or
-                ' a start at or past the last index, writes nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Slots are only gathered when intStartIndex is at most Count - 1. An empty list, or
+                ' a start past the last index, writes nothing and returns 0.
+                If intStartIndex <= .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         With .Item(i)
                             ' Flags 2 and 4 mark reusable slots, recorded in list order. For
@@ -71,6 +71,7 @@ Namespace V322toV63.UserAuth
                                         ' must be at least as many recorded slots as source items
                                         ' flagged 0, 1 or 3. The slot's existing object is
                                         ' overwritten in place.
+                                        If intDestIndex >= intDeletedIndex Then Exit For
                                         ConvertItem(sourceItem, destList(intBasePos(intDestIndex)), IsMonochrome)
                                         intDestIndex += 1
                                 End Select
