@@ -30,9 +30,9 @@ Public Class CUser
         Dim intNotFound As Integer() = Nothing
         Dim intIndex As Integer = 0
         Dim intCountNotFound As Integer = 0
-        ' The scan runs only when intStartIndex is below the last index. For example, with 5 slots
-        ' and a start of 4, nothing is scanned and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' The scan runs only when intStartIndex is at or below the last index. For example, with 5 slots
+        ' and a start of 5, nothing is scanned and 0 is returned.
+        If intStartIndex <= destList.Count - 1 Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -50,9 +50,9 @@ Public Class CUser
                     Select Case sourceItem.EditFlag
                         Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Each converted user takes the next free slot in order and is written
-                            ' into it in place. If there are more eligible users than free slots,
-                            ' the index runs past the end of intNotFound and throws
-                            ' IndexOutOfRangeException.
+                            ' into it in place. Eligible users beyond the free slots are not
+                            ' converted.
+                            If intCountNotFound >= intIndex Then Exit For
                             ConvertItem(sourceItem, destList(intNotFound(intCountNotFound)), oAppOption)
                             intCountNotFound += 1
                     End Select
