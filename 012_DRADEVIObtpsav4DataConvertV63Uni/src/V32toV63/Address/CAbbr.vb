@@ -51,9 +51,9 @@ Namespace V32toV63.Address
             'Tagetデバイス番号Indexを格納
             intDeviceIndex = 0
             With destList
-                ' An empty destList, or a start index at or past its end, skips all copying, and 0
+                ' An empty destList, or a start index past its end, skips all copying, and 0
                 ' is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only Active and Dirty slots are targets. Edit slots and any other flag
                         ' are left untouched.
@@ -81,6 +81,7 @@ Namespace V32toV63.Address
                                     '使用可能な送信モードを持つデバイスのみ
                                     If IsEnableSendMode(Source) Then
                                         'DestのDeviceにSourceのDeviceをコピー
+                                        If intDeviceIndex >= intDestIndexNo Then Exit For
                                         ConvertItem(Source, .Item(destIndexNo(intDeviceIndex)))
                                         intDeviceIndex += 1
                                     End If
