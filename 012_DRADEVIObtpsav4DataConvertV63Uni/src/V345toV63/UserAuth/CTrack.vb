@@ -38,9 +38,9 @@ Public Class CTrack
 
         'リストサイズ(要素数)が1より長い場合、対象があるかチェック
         With destList
-            ' Nothing is touched and 0 is returned unless intStartIndex is below the last index.
-            ' For example, with 5 entries, only start indexes up to 3 lead to a scan.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is touched and 0 is returned unless intStartIndex is at or below the last index.
+            ' For example, with 5 entries, only start indexes up to 4 lead to a scan.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -66,6 +66,7 @@ Public Class CTrack
                                 ' The n-th Added, Updated or Ignored source item goes into the
                                 ' n-th collected slot, so both lists must mark matching entries in
                                 ' the same order. Other source items are skipped and take no slot.
+                                If readCount >= updateCount Then Exit For
                                 ConvertItem(item, .Item(updateIndex(readCount)), IsMonochrome)
                                 'リストアイテムをコピー
                                 readCount += 1
