@@ -41,12 +41,12 @@ Public Class CAbbr
         Dim i As Integer
 
         '引数のインデックスチェック For the case of deleting all rows
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             '転送先の始まりのインデックスから末尾までEditFalgがAddまたはModifyのアイテムを探して Index を記録する([A])。
             For i = intStartIndex To destList.Count - 1
                 ' Only items from intStartIndex onward are scanned. The scan runs only when
-                ' intStartIndex is below the last index of destList. Otherwise nothing is recorded
-                ' or written and 0 is returned.
+                ' intStartIndex is at or below the last index of destList. Otherwise nothing is
+                ' recorded or written and 0 is returned.
                 Select Case destList.Item(i).EditFlag
                     Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
                          DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -70,11 +70,11 @@ Public Class CAbbr
                         Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
-                            ' Slots are used in recorded order. The number of qualifying source
-                            ' items must not exceed the recorded slots, or the index runs past
-                            ' intDestStartIndex.
+                            ' Slots are used in recorded order. Qualifying source items
+                            ' beyond the recorded slots are not written.
                             If IsEnableSendMode(itemSource) Then
                                 '[A]に記録された位置にあるアイテムに上書きする。
+                                If intSourceIndex >= intDestStartIndexCount Then Exit For
                                 ConvertItem(itemSource, destList.Item(intDestStartIndex(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
                             End If
