@@ -55,9 +55,9 @@ Namespace V34toV63.UserAuth
             idxCount = 0
             Dim intDestIdx As Integer = 0
 
-            ' Nothing is written and 0 is returned unless intStartIndex is below destList.Count -
+            ' Nothing is written and 0 is returned unless intStartIndex is at most destList.Count -
             ' 1.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 'sourceのEditFlagを変換しコピー対象インデックスを取得
                 For i = intStartIndex To destList.Count - 1
                     ' Only ADD and UPD target entries from intStartIndex onward become write
@@ -83,6 +83,7 @@ Namespace V34toV63.UserAuth
                         Select Case item.EditFlag
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'クローン
+                                If intDestIdx >= idxCount Then Exit For
                                 ConvertItem(item, destList(indexList(intDestIdx)), oAppOption)
                                 intDestIdx += 1
                             Case Else
