@@ -49,9 +49,9 @@ Namespace V401toV63.Address
             Dim sourceSubItem As DataObjectV401.Device.Address.CAbbr
 
             With destList
-                ' Nothing is moved unless intStartIndex is below the last index. For example, with
-                ' Count 5 the start index must be 3 or less, otherwise 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is at or below the last index. For example, with
+                ' Count 5 the start index must be 4 or less, otherwise 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -76,10 +76,10 @@ Namespace V401toV63.Address
 
                                     Else
                                         ' The n-th eligible source entry overwrites the n-th
-                                        ' recorded slot. The caller must make sure the eligible
-                                        ' source entries do not outnumber the recorded slots, or
-                                        ' addIndex is indexed past its end. The slot object is not
-                                        ' Nothing, so its fields are overwritten in place.
+                                        ' recorded slot; eligible entries beyond the recorded slots
+                                        ' are not moved. The slot object is not Nothing, so its
+                                        ' fields are overwritten in place.
+                                        If moveCount >= listIndex Then Exit For
                                         ConvertItem(sourceSubItem, .Item(addIndex(moveCount)))
                                         moveCount = moveCount + 1
                                     End If
