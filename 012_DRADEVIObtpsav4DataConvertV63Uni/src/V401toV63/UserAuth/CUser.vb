@@ -35,9 +35,9 @@ Public Class CUser
 		Dim array As Integer() = Nothing
 		Dim intTotal As Integer = 0
 		With destList
-			' When intStartIndex is the last index or beyond it, nothing is moved and 0 is
+			' When intStartIndex is beyond the last index, nothing is moved and 0 is
 			' returned.
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				For i = intStartIndex To .Count - 1
 					Select Case (.Item(i).EditFlag)
 						Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -63,6 +63,7 @@ Public Class CUser
 								' The return value is not needed because the destination entry is
 								' changed in place. Its AuthUserSetting and AuthCounter are
 								' replaced rather than merged.
+								If intCount >= intTotal Then Exit For
 								ConvertItem(item, destList(array(intCount)), oAppOption)
 								intCount += 1
 						End Select
