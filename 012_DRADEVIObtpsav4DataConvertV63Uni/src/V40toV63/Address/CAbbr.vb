@@ -45,9 +45,9 @@ Namespace V40toV63.Address
 
             Dim intAddCnt As Integer = 0
 
-            ' With a start index equal to the last index, nothing is scanned and the method
-            ' returns 0. For example, with 5 entries and a start index of 4, the check fails.
-            If intStartIndex < destList.Count - 1 Then
+            ' With a start index past the last index, nothing is scanned and the method
+            ' returns 0. For example, with 5 entries and a start index of 5, the check fails.
+            If intStartIndex <= destList.Count - 1 Then
 
                 ' Collects, in order, the positions of the Add or Edit entries from the start
                 ' index onward. These positions are the only slots that source entries can be
@@ -80,6 +80,7 @@ Namespace V40toV63.Address
                                     ' The existing slot object is passed, so ConvertItem fills it
                                     ' field by field. Any field that ConvertItem does not assign
                                     ' keeps the slot's previous value.
+                                    If j >= intAddCnt Then Exit For
                                     ConvertItem(source, destList(iIndexes(j)))
                                     j += 1
                                 End If
