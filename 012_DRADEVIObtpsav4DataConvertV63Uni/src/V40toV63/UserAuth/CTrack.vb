@@ -50,9 +50,9 @@ Namespace V40toV63.UserAuth
 
             With destList
 
-                ' Runs only when intStartIndex is at most .Count - 2, so an empty list, or a start
-                ' index on the last slot or beyond, changes nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Runs only when intStartIndex is at most .Count - 1, so an empty list, or a start
+                ' index beyond the last slot, changes nothing and returns 0.
+                If intStartIndex <= (.Count - 1) Then
 
                     '更新データのインデックスを取得
                     For intI = intStartIndex To .Count - 1
@@ -90,6 +90,7 @@ Namespace V40toV63.UserAuth
                                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination object is filled in place, so the
                                     ' return value of ConvertItem is not needed here.
+                                    If intDestIndex >= intCounter Then Exit For
                                     ConvertItem(sourceItem, .Item(intId(intDestIndex)))
                                     intDestIndex += 1
 
