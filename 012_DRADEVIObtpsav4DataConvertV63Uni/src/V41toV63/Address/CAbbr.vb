@@ -55,9 +55,9 @@ Namespace V41toV63.Address
             Dim iMatchList() As Integer = Nothing
 
             With destList
-                ' Runs only when intStartIndex is at least two below Count. With Count 5, a start
-                ' of 3 scans, but a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only when intStartIndex is below Count. With Count 5, a start
+                ' of 4 scans, but a start of 5 returns 0.
+                If intStartIndex <= .Count - 1 Then
                     '不要項目の抽出
                     For intLoopCnt = intStartIndex To .Count - 1
                         ' Slot indices are collected in ascending order, so the first qualifying
@@ -87,6 +87,7 @@ Namespace V41toV63.Address
                                         ' Each qualifying source takes the next collected slot, so
                                         ' there must be at least as many slots as qualifying
                                         ' sources.
+                                        If intDelIndex >= intMatchCnt Then Exit For
                                         ConvertItem(source, .Item(iMatchList(intDelIndex)))
                                         intDelIndex += 1
                                     End If
