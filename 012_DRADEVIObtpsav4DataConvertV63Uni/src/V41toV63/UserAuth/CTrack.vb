@@ -26,9 +26,9 @@ Namespace V41toV63.UserAuth
 			Dim sourceIndexList() As Integer = Nothing
 			Dim sourceIndexListType As Integer = 0
 			Dim intSourceIndex As Integer = 0
-			' Nothing is moved unless the start index is before the last destination item, so a
-			' start on the last item also returns 0.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is moved unless the start index is at or before the last destination item, so a
+			' start past the last item returns 0.
+			If intStartIndex <= destList.Count - 1 Then
 				'コピー先配列の編集フラグを元に、適用可能なインデックス一覧を作成する
 				For intIndex As Integer = intStartIndex To destList.Count - 1
 					Select Case destList.Item(intIndex).EditFlag
@@ -50,6 +50,7 @@ Namespace V41toV63.UserAuth
 					For Each sourceItem As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
 						Select Case sourceItem.EditFlag
 							Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+								If intSourceIndex >= sourceIndexListType Then Exit For
 								ConvertItem(sourceItem, destList.Item(sourceIndexList(intSourceIndex)))
 								intSourceIndex += 1
 							Case Else
