@@ -38,8 +38,8 @@ Public Class CAbbr
         cnt = 0
         Dim si As Integer = 0
         With destList
-            ' With intStartIndex at or beyond Count - 1 nothing is scanned and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' With intStartIndex beyond Count - 1 nothing is scanned and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -57,10 +57,9 @@ Public Class CAbbr
                         Select Case s.EditFlag
                             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(s) = True Then
-                                    ' A qualifying source beyond the last target slot makes
-                                    ' aryTargetIndex(si) throw IndexOutOfRangeException. The
-                                    ' caller must therefore supply at least as many Add/UpdateAdd
-                                    ' slots as there are qualifying sources.
+                                    ' A qualifying source beyond the last target slot is not
+                                    ' moved.
+                                    If si >= cnt Then Exit For
                                     ConvertItem(s, .Item(aryTargetIndex(si)))
                                     si += 1
                                 End If
