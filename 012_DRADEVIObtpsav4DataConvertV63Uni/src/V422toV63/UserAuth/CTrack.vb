@@ -26,9 +26,9 @@ Namespace V422toV63.UserAuth
             Dim intMatchCount As Integer = 0
             Dim intExistingCount As Integer = 0
             With destList
-                ' When intStartIndex is not below Count - 1, no entry is matched, destList is left
+                ' When intStartIndex is past Count - 1, no entry is matched, destList is left
                 ' unchanged and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex <= .Count - 1) Then
                     ' Only entries flagged Add or NoChange can be overwritten. Other entries are
                     ' skipped but keep their positions in destList.
                     For i As Integer = intStartIndex To .Count - 1
@@ -46,9 +46,9 @@ Namespace V422toV63.UserAuth
                         For Each sourceItem As Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Only NoChange, Change and Error source items use up a matched
-                                ' slot. The number of such items must not exceed intMatchCount,
-                                ' because intMatchIndex is indexed by intExistingCount.
+                                ' slot. Such items beyond intMatchCount are not converted.
                                 Case Device.Common.CEnumDefine.EEditFlag.OnError, Device.Common.CEnumDefine.EEditFlag.OnError, Device.Common.CEnumDefine.EEditFlag.OnError
+                                    If intExistingCount >= intMatchCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intMatchIndex(intExistingCount)), IsMonochrome)
                                     intExistingCount += 1
                                 Case Else
