@@ -34,9 +34,9 @@ Namespace V422toV63.UserAuth
             Dim intCheck As Integer = 0
 
             With destList
-                ' Nothing is changed unless intStartIndex is below Count - 1. For example, with 5
-                ' entries the start must be 3 or lower, otherwise 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is changed unless intStartIndex is at most Count - 1. For example, with 5
+                ' entries the start must be 4 or lower, otherwise 0 is returned.
+                If intStartIndex <= .Count - 1 Then
                     For intCount As Integer = intStartIndex To .Count - 1
                         Select Case (.Item(intCount).EditFlag)
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -56,11 +56,12 @@ Namespace V422toV63.UserAuth
                         For Each item As CUserInfo In sourceList
                             Select Case item.EditFlag
                                 ' Each source user with one of these flags takes the next
-                                ' collected position in order. Their number must not exceed
-                                ' intCurrentIndex.
+                                ' collected position in order; those beyond intCurrentIndex
+                                ' are not converted.
                                 Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intCheck >= intCurrentIndex Then Exit For
                                     ConvertItem(item, .Item(intIndexList(intCheck)), oAppOption)
                                     intCheck += 1
                             End Select
