@@ -53,9 +53,9 @@ Namespace V50toV63.Address
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Nothing is searched unless intStartIndex is at most Count - 2. For example, with
-                ' 10 slots a start of 9 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is searched unless intStartIndex is at most Count - 1. For example, with
+                ' 10 slots a start of 10 or more returns 0.
+                If intStartIndex <= .Count - 1 Then
                     '------- 空き位置の検索 -------
                     For intLoop = intStartIndex To .Count - 1
                         ' A slot is free when its flag is Delete or Empty. Free indexes are
@@ -78,10 +78,9 @@ Namespace V50toV63.Address
                             Select Case source.EditFlag
                                 Case V50Enum.EEditFlag.Registered, V50Enum.EEditFlag.Appended, V50Enum.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
-                                        ' Slots are filled in the order found. If there are more
-                                        ' eligible source entries than free slots, intIndexList is
-                                        ' indexed past its end and an IndexOutOfRangeException is
-                                        ' thrown.
+                                        ' Slots are filled in the order found. Eligible source
+                                        ' entries beyond the free slots are not moved.
+                                        If intMoveCount >= intCount Then Exit For
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
                                         intMoveCount += 1
                                     End If
