@@ -26,9 +26,9 @@ Public Class CTrack
         Dim Index As Integer = 0
 
         With destList
-            ' Only runs when intStartIndex is before the last element; a start index at or past
+            ' Only runs when intStartIndex is at or before the last element; a start index past
             ' the last element returns 0 and changes nothing.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in list order, the positions of destination items flagged Add or
                 ' Update; these are the only slots that get overwritten.
                 For i = intStartIndex To .Count - 1
@@ -41,11 +41,12 @@ Public Class CTrack
                 Next
                 If Index > 0 Then
                     ' Source items flagged None, Delete or Add fill the collected slots in order,
-                    ' so the Nth such source item overwrites the Nth collected slot. There must be
-                    ' no more of them than collected slots, or arIndex(intCount) is out of range.
+                    ' so the Nth such source item overwrites the Nth collected slot. Those beyond
+                    ' the collected slots are not converted.
                     For Each item As DataObjectV511s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case CType(item.EditFlag, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag)
                             Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If intCount >= Index Then Exit For
                                 ConvertItem(item, .Item(arIndex(intCount)), IsMonochrome)
                                 intCount += 1
                         End Select
