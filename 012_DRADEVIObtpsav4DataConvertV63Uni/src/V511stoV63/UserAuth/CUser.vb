@@ -42,9 +42,9 @@ Public Class CUser
         Dim j As Integer = 0
 
         With destList
-            ' Only runs when the start index is before the last item, so a start at the last item
-            ' or beyond converts nothing and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Only runs when the start index is at or before the last item, so a start beyond the
+            ' last item converts nothing and returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -66,6 +66,7 @@ Public Class CUser
                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is ignored because ConvertItem fills the
                                 ' existing destination object in place.
+                                If j >= cnt Then Exit For
                                 ConvertItem(objSource, .Item(indexList(j)), oAppOption)
                                 j += 1
                         End Select
@@ -254,6 +255,8 @@ Public Class CUser
                 pLimit.EnablePrint2 = "All"
             ElseIf source.BwPrint.IsPrint Then
                 pLimit.EnablePrint2 = "BlackOnly"
+            Else
+                pLimit.EnablePrint2 = "Off"
             End If
         Else
             pLimit.EnablePrint2 = "Off"
@@ -266,6 +269,8 @@ Public Class CUser
                 pLimit.EnablePrintSend2 = "All"
             ElseIf source.BwPrint.IsPrint Then
                 pLimit.EnablePrintSend2 = "BlackOnly"
+            Else
+                pLimit.EnablePrintSend2 = "Off"
             End If
         Else
             pLimit.EnablePrintSend2 = "Off"
@@ -290,6 +295,8 @@ Public Class CUser
                 pLimit.EnableCopy2 = "All"
             ElseIf source.BwPrint.IsPrint Then
                 pLimit.EnableCopy2 = "BlackOnly"
+            Else
+                pLimit.EnableCopy2 = "Off"
             End If
         Else
             pLimit.EnableCopy2 = "Off"
