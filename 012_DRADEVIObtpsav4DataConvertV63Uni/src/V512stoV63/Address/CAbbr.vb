@@ -35,9 +35,9 @@ Namespace V512stoV63.Address
             Dim skipIndex As Integer = 0
             Dim intCurrentIndex As Integer = 0
             With destList
-                ' When intStartIndex is the last index or beyond, nothing is scanned and 0 is
+                ' When intStartIndex is beyond the last index, nothing is scanned and 0 is
                 ' returned.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex <= destList.Count - 1 Then
                     For index As Integer = intStartIndex To destList.Count - 1
                         Select Case destList(index).EditFlag
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -60,6 +60,7 @@ Namespace V512stoV63.Address
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place and the entry keeps its position in the
                                         ' target list.
+                                        If intCurrentIndex >= skipIndex Then Exit For
                                         CAbbr.ConvertItem(src, .Item(skipList(intCurrentIndex)))
                                         intCurrentIndex = intCurrentIndex + 1
                                     End If
