@@ -33,9 +33,9 @@ Namespace V512stoV63.UserAuth
             Dim intRet As Integer = 0
             Dim deleteIndex() As Integer = Nothing
             Dim deleteCount As Integer = 0
-            ' When intStartIndex is at or past the last index, nothing is written and 0 is
+            ' When intStartIndex is past the last index, nothing is written and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Only slots flagged Delete or Edit can be reused, and their indexes are kept in
                 ' ascending order.
                 For editIndex = intStartIndex To destList.Count - 1
@@ -58,6 +58,7 @@ Namespace V512stoV63.UserAuth
                             , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '通信件数分処理を行う
+                                If intRet >= deleteCount Then Exit For
                                 ConvertItem(Item, destList(deleteIndex(intRet)), IsMonochrome)
                                 intRet = intRet + 1
                             Case Else
