@@ -34,7 +34,7 @@ Namespace V512stoV63.UserAuth
 
       With destList
         ''編集対象を抽出
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
           For i As Integer = intStartIndex To .Count - 1
             ' Only entries flagged DeleteFromMFP or UpdateAfterGet from intStartIndex onward
             ' receive values. Their indexes are kept in list order.
@@ -55,8 +55,9 @@ Namespace V512stoV63.UserAuth
                      DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                      DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                   ' The n-th matching source entry is written into the n-th flagged destination
-                  ' entry. Pairing is by position only, so the number of matching source entries
-                  ' must not exceed counter1.
+                  ' entry. Pairing is by position only; matching source entries beyond counter1
+                  ' are not written.
+                  If counter2 >= counter1 Then Exit For
                   Call ConvertItem(source, .Item(arrayEditIndex(counter2)), oAppOption)
                   counter2 += 1
               End Select
@@ -220,6 +221,8 @@ Namespace V512stoV63.UserAuth
               .EnablePrint2 = "All"
             ElseIf source.BwPrint.IsPrint = True Then
               .EnablePrint2 = "BlackOnly"
+            Else
+              .EnablePrint2 = "Off"
             End If
           Else
             .EnablePrint2 = "Off"
@@ -230,6 +233,8 @@ Namespace V512stoV63.UserAuth
               .EnablePrintSend2 = "All"
             ElseIf source.BwPrint.IsPrint = True Then
               .EnablePrintSend2 = "BlackOnly"
+            Else
+              .EnablePrintSend2 = "Off"
             End If
           Else
             .EnablePrintSend2 = "Off"
@@ -251,6 +256,8 @@ Namespace V512stoV63.UserAuth
               .EnableCopy2 = "All"
             ElseIf source.BwPrint.IsPrint = True Then
               .EnableCopy2 = "BlackOnly"
+            Else
+              .EnableCopy2 = "Off"
             End If
           Else
             .EnableCopy2 = "Off"
