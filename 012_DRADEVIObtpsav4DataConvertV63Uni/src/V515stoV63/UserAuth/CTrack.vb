@@ -38,9 +38,9 @@ Namespace V515stoV63.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Nothing is written unless intStartIndex is below Count - 1. Otherwise destList
+                ' Nothing is written unless intStartIndex is at most Count - 1. Otherwise destList
                 ' is left as it is and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         ' Records, in ascending order, the positions from intStartIndex onward
                         ' whose items are Added or AddedChecked. These are the slots that source
@@ -64,6 +64,7 @@ Namespace V515stoV63.UserAuth
                                         p515s.CEnumDefine.EEditFlag.Deleted, _
                                         p515s.CEnumDefine.EEditFlag.Registered
 
+                                    If intEditCount >= intCount Then Exit For
                                     ConvertItem(source, .Item(intArr(intEditCount)), IsMonochrome)
                                     intEditCount += 1
 
