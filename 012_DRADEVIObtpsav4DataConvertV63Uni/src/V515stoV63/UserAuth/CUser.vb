@@ -37,9 +37,9 @@ Namespace V515stoV63.UserAuth
 
             Dim intConvertCount As Integer = 0
             With destList
-                ' Nothing is converted when intStartIndex is at or past the last destination
+                ' Nothing is converted when intStartIndex is past the last destination
                 ' index, and the function then returns 0.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For index = intStartIndex To .Count - 1
                         Select Case CType(.Item(index).EditFlag, DataObjectV63.Device.Common.CEnumDefine.EEditFlag)
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -66,6 +66,7 @@ SKIPNODE:
                                     ' item fills the first Add or Update slot at or after
                                     ' intStartIndex. The destination item is changed in place, so
                                     ' the value ConvertItem returns is not needed here.
+                                    If intConvertCount >= intDestCount Then Exit For
                                     ConvertItem(sItem, .Item(arrayIndex(intConvertCount)), oAppOption)
                                     intConvertCount += 1
                             End Select
@@ -252,6 +253,8 @@ SKIPNODE:
                             .EnablePrint2 = "All"
                         ElseIf source.BwPrint.IsPrint Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -264,6 +267,8 @@ SKIPNODE:
                             .EnablePrintSend2 = "All"
                         ElseIf source.BwPrint.IsPrint Then
                             .EnablePrintSend2 = "BlackOnly"
+                        Else
+                            .EnablePrintSend2 = "Off"
                         End If
                     Else
                         .EnablePrintSend2 = "Off"
@@ -286,6 +291,8 @@ SKIPNODE:
                             .EnableCopy2 = "All"
                         ElseIf source.BwPrint.IsPrint Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
