@@ -41,11 +41,11 @@ Namespace V51toV63.UserAuth
             Dim intDataCount As Integer = 0
             Dim intIndex As Integer = 0
             Dim intAdvance() As Integer = Nothing
-            ' Runs only when intStartIndex is below Count - 1. Otherwise nothing is converted and
+            ' Runs only when intStartIndex is at most Count - 1. Otherwise nothing is converted and
             ' 0 is returned.
             With destList
                 '追加可能個数チェック処理
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     'データ数=新規データ
                     For i = intStartIndex To .Count - 1
                         ' Only entries flagged add or merge, from intStartIndex onward, are reused
@@ -77,6 +77,7 @@ Namespace V51toV63.UserAuth
 
                                     ' The target is filled in place, and its own EditFlag is
                                     ' replaced from the source flag.
+                                    If intIndex >= intDataCount Then Exit For
                                     ConvertItem(source, destList.Item(intAdvance(intIndex)), IsMonochrome)
 
                                     intIndex += 1
