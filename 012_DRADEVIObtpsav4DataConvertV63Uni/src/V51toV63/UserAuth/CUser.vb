@@ -39,7 +39,7 @@ Public Class CUser
         Dim intConvertedCount As Integer = 0
         With destList
             'loop to find the index of items of dest list index need to be change from
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex <= .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -56,12 +56,13 @@ Public Class CUser
 
                 If intListIndex > 0 Then
                     ' Source items with Add, Update or None are written, in order, onto the
-                    ' collected destination positions. There must be no more of them than
-                    ' collected positions, or the index below runs past the array.
+                    ' collected destination positions. Those beyond the collected positions
+                    ' are not written.
                     For Each oSourceInfo As DataObjectV51.Device.UserAuth.CUserInfo In sourceList
                         Select Case oSourceInfo.EditFlag
                             Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intConvertedCount >= intListIndex Then Exit For
                                 ConvertItem(oSourceInfo, .Item(arrListIndex(intConvertedCount)), oAppOption, IsMonochrome)
                                 intConvertedCount += 1
                         End Select
