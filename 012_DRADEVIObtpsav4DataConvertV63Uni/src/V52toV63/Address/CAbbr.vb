@@ -53,9 +53,9 @@ Namespace V52toV63.Address
 
 			Dim i As Integer = 0 '反映すべきレコードのインデックス番号をセットするカウンタ
 			Dim abbr As DRADEVIO.bt.psa.v4.DataObjectV52.Device.Address.CAbbr
-			' Nothing is written unless intStartIndex is at most Count - 2; otherwise 0 is
+			' Nothing is written unless intStartIndex is at most Count - 1; otherwise 0 is
 			' returned and destList is unchanged.
-			If intStartIndex < destCol.Count - 1 Then
+			If intStartIndex <= destCol.Count - 1 Then
 				For i = intStartIndex To destCol.Count - 1
 					Select Case destCol(i).EditFlag
 						Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -74,9 +74,10 @@ Namespace V52toV63.Address
 								If IsEnableSendMode(abbr) Then
 									' CounterOrg advances only when a slot is written, so filtered
 									' entries leave no gap: the n-th converted entry lands in slot
-									' abbrNoList(n-1). The qualifying source entries must not
-									' outnumber count. When the slot already holds an object,
+									' abbrNoList(n-1). Qualifying source entries beyond count are
+									' not written. When the slot already holds an object,
 									' ConvertItem fills that object in place.
+									If CounterOrg >= count Then Exit For
 									ConvertItem(abbr, destCol.Item(abbrNoList(CounterOrg)))
 									CounterOrg += 1
 								Else
