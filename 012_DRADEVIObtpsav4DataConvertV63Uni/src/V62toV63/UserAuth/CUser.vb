@@ -59,8 +59,8 @@ Namespace V62toV63.UserAuth
             Dim Dest As DataObjectV63.Device.UserAuth.CUserInfoCollection = destList
 
             '存在チェック
-            If intStartIndex < Dest.Count - 1 Then
-                ' Only slots from intStartIndex onward are scanned. If intStartIndex is at or past
+            If intStartIndex <= Dest.Count - 1 Then
+                ' Only slots from intStartIndex onward are scanned. If intStartIndex is past
                 ' the last index, nothing is converted and 0 is returned.
                 For i As Integer = intStartIndex To Dest.Count - 1
 
@@ -81,13 +81,14 @@ Namespace V62toV63.UserAuth
 
                 If Destpos_Count > 0 Then
                     ' The nth source user flagged Add, Update or DeleteThenUpdate goes into the
-                    ' nth target slot. With more such users than target slots,
-                    ' Destpos(intAddCount) throws IndexOutOfRangeException.
+                    ' nth target slot. Such users beyond the target slots are not
+                    ' converted.
                     For Each srcUser In sourceList
                         Select Case srcUser.EditFlag
                             Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is ignored because ConvertItem fills the
                                 ' existing slot object in place.
+                                If intAddCount >= Destpos_Count Then Exit For
                                 ConvertItem(srcUser, Dest.Item(Destpos(intAddCount)), oAppOption, IsMonochrome)
                                 intAddCount += 1
                         End Select
