@@ -33,9 +33,9 @@ Namespace V63toV30.UserAuth
             intSourceIndex = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1, so a start at the last
-                ' entry or beyond returns 0.
-                If intStartIndex >= (.Count - 1) Then
+                ' Nothing is moved if intStartIndex is past Count - 1, so only a start beyond the
+                ' last entry returns 0.
+                If intStartIndex > (.Count - 1) Then
                     Return 0
                 End If
 
@@ -59,6 +59,7 @@ Namespace V63toV30.UserAuth
                     For Each info As SrcUserAuth.CTrackInfo In sourceList
                         Select Case info.EditFlag
                             Case SrcCommon.EEditFlag.Appended, SrcCommon.EEditFlag.Modified, SrcCommon.EEditFlag.Deleted
+                                If intSourceIndex >= intAddCount Then Exit For
                                 ConvertItem(info, .Item(ArrayDiff(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
                             Case Else
