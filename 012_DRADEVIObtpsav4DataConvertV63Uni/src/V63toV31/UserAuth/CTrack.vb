@@ -32,10 +32,10 @@ Namespace V63toV31.UserAuth
 
             With DirectCast(destList, Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfoCollection)
 
-                ' Nothing is moved and 0 is returned unless at least two entries lie from
-                ' intStartIndex onward. For example, with Count = 5 and intStartIndex = 4 the
+                ' Nothing is moved and 0 is returned unless at least one entry lies from
+                ' intStartIndex onward. For example, with Count = 5 and intStartIndex = 5 the
                 ' block is skipped.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intWorkCounter = intStartIndex To .Count - 1
 
                         ' Entries flagged insert or original from intStartIndex onward are
@@ -63,6 +63,7 @@ Namespace V63toV31.UserAuth
                         For Each trackInfo As Global.DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CTrackInfo In sourceList
                             Select Case trackInfo.EditFlag()
                                 Case Global.DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, Global.DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, Global.DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intMoveCounter >= intSurplusCounter Then Exit For
                                     ConvertItem(trackInfo, .Item(arrIndex(intMoveCounter)))
                                     intMoveCounter += 1
                                 Case Else
