@@ -31,7 +31,7 @@ Namespace V63toV31.UserAuth
         ''' on, target items flagged Udate or Delete are collected in order as slots. Each source
         ''' item flagged Add, None or Update is converted into the next slot, while other source
         ''' items are skipped and use no slot. Returns the number of items written. Nothing is
-        ''' written unless intStartIndex is below Count - 1 and at least one slot is found.
+        ''' written unless intStartIndex is at most Count - 1 and at least one slot is found.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CUserInfoCollection,
                                               ByRef destList As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfoCollection,
@@ -46,7 +46,7 @@ Namespace V63toV31.UserAuth
             With destList
 
                 '編集フラグ削除がセット
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
 
                     For i = intStartIndex To .Count - 1
                         '新規追加分を除外する
@@ -66,6 +66,7 @@ Namespace V63toV31.UserAuth
                                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered,
                                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'コピー元の編集フラグによる処理
+                                    If intCopyCount >= j Then Exit For
                                     ConvertItem(oSource, .Item(intUpdateIndex(intCopyCount)), oAppOption)
 
                                     intCopyCount = intCopyCount + 1
