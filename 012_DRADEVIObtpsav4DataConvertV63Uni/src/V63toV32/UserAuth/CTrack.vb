@@ -25,8 +25,8 @@ Public Class CTrack
         Dim intLast As Integer
 
         With destList
-            ' Returns 0 without touching destList when intStartIndex is not below Count - 1.
-            If intStartIndex < .Count - 1 Then
+            ' Returns 0 without touching destList when intStartIndex is past Count - 1.
+            If intStartIndex <= .Count - 1 Then
                 ' Collects, in ascending order, the positions from intStartIndex on whose EditFlag
                 ' is ADDDED or DELETED. These are the slots that receive the converted source
                 ' items.
@@ -49,6 +49,7 @@ Public Class CTrack
                             Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified,
                                  DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered,
                                  DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DELETED
+                                If i >= intCount Then Exit For
                                 ConvertItem(Item, .Item(intIndex(i)))
                                 i += 1
                         End Select
