@@ -45,9 +45,9 @@ Public Class CTrack
         intUnknownCount = 0
         Dim intSrcIndex As Integer = 0
 
-        ' Slots are scanned only when intStartIndex is at least two below destList.Count. If it is
-        ' the last index or beyond, nothing is filled and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Slots are scanned only when intStartIndex is below destList.Count. If it is
+        ' beyond the last index, nothing is filled and 0 is returned.
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                         'Edit flag of the destItem is UnKnown, so this item is not filled.
@@ -63,8 +63,9 @@ Public Class CTrack
                     Select Case source.EditFlag
                         ' Only source items flagged None, Edit or Delete are written; Add items
                         ' are skipped and take no slot. Each written item needs its own free slot,
-                        ' so more such items than slots raises IndexOutOfRangeException.
+                        ' so such items beyond the slots are not written.
                         Case V63DeVice.Common.CEnumDefine.EEditFlag.Registered, V63DeVice.Common.CEnumDefine.EEditFlag.Modified, V63DeVice.Common.CEnumDefine.EEditFlag.Deleted
+                            If intSrcIndex >= intUnknownCount Then Exit For
                             ConvertItem(source, destList.Item(intUnknownIndexes(intSrcIndex)))
                             intSrcIndex = intSrcIndex + 1
                     End Select
