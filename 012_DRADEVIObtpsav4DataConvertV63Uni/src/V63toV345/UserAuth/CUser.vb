@@ -33,9 +33,9 @@ Namespace V63toV345.UserAuth
             Dim dest As DataObjectV345.Device.UserAuth.CUserInfoCollection
             dest = destList
 
-            ' Nothing is written and 0 is returned unless intStartIndex lies below the last index
+            ' Nothing is written and 0 is returned unless intStartIndex lies at or below the last index
             ' of destList.
-            If (intStartIndex < dest.Count - 1) Then
+            If (intStartIndex <= dest.Count - 1) Then
 
                 '既存データ不一致の場合、list.items.addRangeを使用したいので
                 '一致結果データを表す配列を作成する
@@ -60,6 +60,7 @@ Namespace V63toV345.UserAuth
                             ' slot in order. There must be at least as many slots as such rows.
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '一致結果を元に戻す
+                                If j >= cntRow Then Exit For
                                 ConvertItem(row, dest.Item(redirect(j)), oAppOption)
                                 j = j + 1
                         End Select
