@@ -44,9 +44,9 @@ Public Class CUser
 		Dim intIndexOfIntDestIndex As Integer = 0
 		Dim intIndexOfSourceList As Integer = 0
 		With destList
-			' Nothing is done and 0 is returned when intStartIndex is the last index or beyond.
+			' Nothing is done and 0 is returned when intStartIndex is beyond the last index.
 			' For example, Count 5 and start 2 scans slots 2 to 4.
-			If intStartIndex < .Count - 1 Then
+			If intStartIndex <= .Count - 1 Then
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
 						Case V40Common.CEnumDefine.EEditFlag.Modified, V40Common.CEnumDefine.EEditFlag.Appended
@@ -65,6 +65,7 @@ Public Class CUser
 					For Each sourceItem As V63UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
 							Case V63Common.CEnumDefine.EEditFlag.Registered, V63Common.CEnumDefine.EEditFlag.Appended, V63Common.CEnumDefine.EEditFlag.Modified
+								If intIndexOfSourceList >= intIndexOfIntDestIndex Then Exit For
 								ConvertItem(sourceItem, .Item(intDestIndex(intIndexOfSourceList)), oAppOption)
 								intIndexOfSourceList += 1
 						End Select
