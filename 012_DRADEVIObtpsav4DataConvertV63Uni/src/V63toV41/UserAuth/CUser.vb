@@ -39,9 +39,9 @@ Public Class CUser
         Dim intConvertCount As Integer = 0
 
         With destList
-            ' When intStartIndex is at or past the last slot, nothing is written and 0 is
+            ' When intStartIndex is past the last slot, nothing is written and 0 is
             ' returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 For intIndex = intStartIndex To (.Count - 1)
                     ' Only slots flagged Add or None are collected as free targets, in index
                     ' order.
@@ -63,6 +63,7 @@ Public Class CUser
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended,
                                     DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified,
                                     DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intConvertCount >= intArrayCount Then Exit For
                                 ConvertItem(source, .Item(intArray(intConvertCount)), oAppOption)
                                 intConvertCount += 1
                         End Select
