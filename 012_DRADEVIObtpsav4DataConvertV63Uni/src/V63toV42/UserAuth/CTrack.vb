@@ -45,9 +45,9 @@ Namespace V63toV42.UserAuth
 
             'IDから移動先リストのコレクション内のインデックスを取得
             With destList
-                ' Nothing is updated unless intStartIndex is below Count - 1, so a start at the
+                ' Nothing is updated unless intStartIndex is at most Count - 1, so a start past the
                 ' last entry or an empty list returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For id = intStartIndex To .Count - 1
                         Select Case .Item(id).EditFlag
                             Case V42Common.CEnumDefine.EEditFlag.Modified, _
@@ -70,8 +70,9 @@ Namespace V63toV42.UserAuth
                                      V63Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairs by position: the nth source item flagged eRegister,
                                     ' eAlreadyRegister or eEdit overwrites the nth recorded entry.
-                                    ' There must be at least as many recorded entries as matching
-                                    ' source items, or indexing past intDestIndex throws.
+                                    ' Matching source items beyond the recorded entries are not
+                                    ' written.
+                                    If intSourceIndexCount >= intDestIndexCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intDestIndex(intSourceIndexCount)))
                                     intSourceIndexCount += 1
                             End Select
