@@ -66,9 +66,9 @@ Namespace V63toV422.UserAuth
 
       With destList
 
-        ' Only a start index below the last position is scanned, so a start at or past the last
+        ' Only a start index at or below the last position is scanned, so a start past the last
         ' element moves nothing and returns 0.
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex <= .Count - 1 Then
 
           For c1 = intStartIndex To .Count - 1
 
@@ -102,6 +102,7 @@ Namespace V63toV422.UserAuth
                 DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
                 DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                  If c3 >= c2 Then Exit For
                   ConvertItem(objIn, .Item(aryIndex(c3)))
 
                   c3 += 1
