@@ -34,9 +34,9 @@ Namespace V63toV60.UserAuth
 
             With destList
 
-                ' The scan runs only when intStartIndex is below the last index of destList.
+                ' The scan runs only when intStartIndex is at or below the last index of destList.
                 ' Otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Only entries flagged Delete or Modify are collected as slots that can be
                         ' overwritten, in ascending index order.
@@ -56,6 +56,7 @@ Namespace V63toV60.UserAuth
                                 Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so its return value is not needed here.
+                                    If intSourceIndex >= intDestCount Then Exit For
                                     ConvertItem(oItem, .Item(intDestIndexArray(intSourceIndex)), oAppOption, IsMonochrome)
                                     intSourceIndex = intSourceIndex + 1
                             End Select
