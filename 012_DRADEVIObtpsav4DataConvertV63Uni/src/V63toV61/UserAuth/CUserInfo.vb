@@ -48,9 +48,9 @@ Public Class CUser
         Dim intExeCnt As Integer = 0
 
         With destList
-            ' Work is done only when intStartIndex is below Count - 1. With Count 5 and
-            ' intStartIndex 4 nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Work is done only when intStartIndex is at most Count - 1. With Count 5 and
+            ' intStartIndex 5 nothing is converted and 0 is returned.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -69,6 +69,7 @@ Public Class CUser
                     For Each sourceObject As DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceObject.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intExeCnt >= intEditCnt Then Exit For
                                 ConvertItem(sourceObject, .Item(intEditIdx(intExeCnt)), oAppOption)
                                 intExeCnt = intExeCnt + 1
                         End Select
