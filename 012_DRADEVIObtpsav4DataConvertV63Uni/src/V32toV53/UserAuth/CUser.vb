@@ -23,9 +23,9 @@ Namespace V32toV53.UserAuth
 
 #Region "更新・挿入"
             With destList
-                ' Only runs when the start index is before the last destination entry. If it is
-                ' the last index or beyond, nothing is updated and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                ' Only runs when the start index is at or before the last destination entry. If it
+                ' is beyond the last index, nothing is updated and 0 is returned.
+                If (intStartIndex <= .Count - 1) Then
                     ' Collects, in order, the positions of destination entries flagged Modify or
                     ' ModifyInNotExist. Entries flagged exist are left untouched.
                     For i = intStartIndex To .Count - 1
@@ -45,7 +45,7 @@ Namespace V32toV53.UserAuth
                         ' position. For example, with slots 3 and 7 collected, the first edited
                         ' source goes to entry 3 and the second to entry 7.
                         For Each item As bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
-
+                            If Count >= IndexCount Then Exit For
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Converts into the existing destination object, so the list
@@ -197,27 +197,31 @@ Namespace V32toV53.UserAuth
                     .IsEnableScanToUsb = source.FunctionLimit.IsEnableScanToUsb
 
                     ' With the colour option set, any enabled print becomes "All". Without it, it
-                    ' becomes "BlackOnly" only if black-and-white printing is allowed. Otherwise
-                    ' EnablePrint2 keeps the value it already had. Disabled print is always "Off".
+                    ' becomes "BlackOnly" if black-and-white printing is allowed and "Off" otherwise.
+                    ' Disabled print is always "Off".
                     If source.FunctionLimit.IsEnablePrint Then
                         If oAppOption.BulkFunctionConvertTrueIsColor Then
                             .EnablePrint2 = "All"
                         Else
                             If source.BwPrint.IsPrint Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         End If
                     Else
                         .EnablePrint2 = "Off"
                     End If
                     ' Same rule as print: the value depends on the colour option and the
-                    ' black-and-white print permission, and stays unchanged if neither applies.
+                    ' black-and-white print permission, and is "Off" if neither applies.
                     If source.FunctionLimit.IsEnablePrintSend Then
                         If oAppOption.BulkFunctionConvertTrueIsColor Then
                             .EnablePrintSend2 = "All"
                         Else
                             If source.BwPrint.IsPrint Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         End If
                     Else
@@ -234,7 +238,7 @@ Namespace V32toV53.UserAuth
                     Else
                         .EnableScan2 = "Off"
                     End If
-                    ' Copy follows the print rule and is left unchanged when only colour would be
+                    ' Copy follows the print rule and is "Off" when only colour would be
                     ' allowed.
                     If source.FunctionLimit.IsEnableCopy Then
                         If oAppOption.BulkFunctionConvertTrueIsColor Then
@@ -242,6 +246,8 @@ Namespace V32toV53.UserAuth
                         Else
                             If source.BwPrint.IsPrint Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         End If
                     Else
