@@ -47,7 +47,7 @@ Namespace V40toV63.UserAuth
 		Dim intSource As Integer = 0
 				
 		With destList 
-		   If intStartIndex < .Count - 1 Then 
+		   If intStartIndex <= .Count - 1 Then 
 		   
 			  For intDestList = intStartIndex To .Count - 1 
 			  
@@ -66,7 +66,9 @@ Namespace V40toV63.UserAuth
 					' Source items flagged None, Update or Add each take the next collected target
 					' in order. Items with any other flag are skipped and use up no target. For
 					' example, if the targets are indices 3 and 5 and the sources are flagged None
-					' and Add, they go into items 3 and 5 and the function returns 2.
+					' and Add, they go into items 3 and 5 and the function returns 2. Items beyond
+					' the collected targets are not converted.
+					If intSource >= intCount Then Exit For
 					Select Case oSource.EditFlag 
 					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
