@@ -37,9 +37,9 @@ Namespace V52toV63.UserAuth
             intPos = 0
             Dim intCount As Integer = 0
             With destList
-                ' When intStartIndex is Count - 1 or greater, nothing is converted and 0 is
+                ' When intStartIndex is greater than Count - 1, nothing is converted and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Only destination slots flagged Add or NoEdit_Delete, at or after
                     ' intStartIndex, may be reused. Their indexes are kept in ascending order.
                     For intIndex = intStartIndex To .Count - 1
@@ -61,9 +61,9 @@ Namespace V52toV63.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                         DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    ' There must be no more matching source items than collected
-                                    ' slots. Otherwise intIndexList(intCount) throws
-                                    ' IndexOutOfRangeException.
+                                    ' Matching source items beyond the collected slots are not
+                                    ' converted.
+                                    If intCount >= intPos Then Exit For
                                     ConvertItem(itemSource, _
                                                         destList.Item(intIndexList(intCount)), IsMonochrome)
                                     intCount = intCount + 1
