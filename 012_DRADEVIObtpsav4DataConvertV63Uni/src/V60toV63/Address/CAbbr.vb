@@ -42,9 +42,9 @@ Public Class CAbbr
         Dim refDestList As V63.Device.Address.CAbbrCollection
 
         refDestList = destList
-        ' Nothing is done, and 0 is returned, unless intStartIndex is below the last index; with 6
-        ' entries the start must be 4 or less.
-        If intStartIndex < refDestList.Count - 1 Then
+        ' Nothing is done, and 0 is returned, unless intStartIndex is at or below the last index;
+        ' with 6 entries the start must be 5 or less.
+        If intStartIndex <= refDestList.Count - 1 Then
             For intLoop As Integer = intStartIndex To refDestList.Count - 1
                 ' Collects the writable slot positions. Example: start 2 with flags None, Added,
                 ' Modified, None at positions 2 to 5 gives slots 2, 4 and 5.
@@ -66,10 +66,11 @@ Public Class CAbbr
                 For Each Item As V60.Device.Address.CAbbr In sourceList
                     Select Case CInt(Item.EditFlag)
                         Case V60.Device.Common.CEnumDefine.EEditFlag.Appended, V60.Device.Common.CEnumDefine.EEditFlag.Modified, V60.Device.Common.CEnumDefine.EEditFlag.Registered
-                            ' The number of source entries passing both the flag and the send mode
-                            ' checks must not exceed the number of collected slots, since
-                            ' intListIndexes has exactly that many elements.
+                            ' Source entries passing both the flag and the send mode checks beyond
+                            ' the collected slots are not converted, since intListIndexes has
+                            ' exactly that many elements.
                             If IsEnableSendMode(Item) Then
+                                If intListIndex >= intListIdx Then Exit For
                                 refSource = Item
                                 refDest = refDestList.Item(intListIndexes(intListIndex))
                                 ' Only the fields set in ConvertItem are overwritten; any other
