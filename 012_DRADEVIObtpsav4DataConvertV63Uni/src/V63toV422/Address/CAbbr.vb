@@ -32,9 +32,9 @@ Namespace V63toV422.Address
             Dim idx As Integer = 0
             Dim ns As Integer() = Nothing
 
-            ' Nothing is written unless intStartIndex is below destList.Count - 1. With 5 slots, a
-            ' start of 3 proceeds, while a start of 4 returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is written unless intStartIndex is at most destList.Count - 1. With 5 slots, a
+            ' start of 4 proceeds, while a start of 5 returns 0.
+            If intStartIndex <= destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -59,10 +59,11 @@ Namespace V63toV422.Address
                         Select Case source.EditFlag
                             ' Source entries flagged Edit are skipped, and Delete entries are
                             ' moved like None and Create ones. Each accepted entry takes the next
-                            ' free slot in ns, so the number of accepted entries must not exceed
-                            ' idx, the length of ns.
+                            ' free slot in ns; accepted entries beyond idx, the length of ns, are
+                            ' not moved.
                             Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
+                                    If intCurrentDeviceCount >= idx Then Exit For
                                     With destList
                                         ' The existing destination object is passed in and
                                         ' overwritten field by field. Properties that ConvertItem
