@@ -52,9 +52,9 @@ Public Class CAbbr
 		Dim intArr() As Integer = Nothing
 		Dim intIndexSource As Integer = 0
 
-		' Nothing is done and 0 is returned unless intStartIndex is below the last index. With
-		' Count 5, only a start of 0 to 3 proceeds.
-		If intStartIndex < destList.Count - 1 Then
+		' Nothing is done and 0 is returned unless intStartIndex is at or below the last index.
+		' With Count 5, only a start of 0 to 4 proceeds.
+		If intStartIndex <= destList.Count - 1 Then
 			For intIndexOrig = intStartIndex To destList.Count - 1
 				'対象はDestにあって、SourceにないAddress(元となったAddressが削除された)。
 				'またはお気にいり一覧で、かつ送信モードでなくなったAddressがあった場合。
@@ -71,13 +71,14 @@ Public Class CAbbr
 			If intCount > 0 Then
 				' Each qualifying source takes the next free slot in order: the first goes to
 				' intArr(0), the second to intArr(1). Sources with another flag or an unsupported
-				' send mode use no slot.
+				' send mode use no slot, and sources beyond the free slots are not moved.
 				For Each source As DataObjectV63.Device.Address.CAbbr In sourceList
 					Select Case source.EditFlag
 						Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended,
 								DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified,
 								DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
 							If IsEnableSendMode(source) Then
+								If intIndexSource >= intCount Then Exit For
 								'【VISDMパラ対策】
 								'動的配列のインデックスに+1を加算し、
 								'配列の要素を作成する場合、VISDMのコードチェックでエラーになる
