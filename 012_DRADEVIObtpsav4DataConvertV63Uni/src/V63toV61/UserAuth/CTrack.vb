@@ -37,9 +37,9 @@ Namespace V63toV61.UserAuth
             intRemoveMaxIndex = 0
             Dim intCurrentCount As Integer = 0
             With destList
-                ' Runs only when at least two entries lie from intStartIndex onward. Otherwise
+                ' Runs only when at least one entry lies from intStartIndex onward. Otherwise
                 ' nothing changes and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex <= (.Count - 1) Then
                     For intIndex = intStartIndex To (.Count - 1)
                         ' UPDATED and DELETED entries are both treated as free slots. Their
                         ' indexes are collected in list order.
@@ -67,6 +67,7 @@ Namespace V63toV61.UserAuth
                                     ' DELETED, NONE and intStartIndex is 2. The free slots are 3
                                     ' and 4, so two eligible source entries overwrite entry 3 and
                                     ' then entry 4, and the method returns 2.
+                                    If intCurrentCount >= intRemoveMaxIndex Then Exit For
                                     ConvertItem(sourceTracInfo, .Item(intRemoveIndex(intCurrentCount)), oAppOption, IsMonochrome)
                                     intCurrentCount += 1
                             End Select
