@@ -57,6 +57,16 @@ Public Class V63ConvertTests
     End Sub
 
     <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsDownTheBulkCopyFormats()
+        Dim opt As New CAppOption
+        Dim v63Data As V63.CDeviceData = V20toV63.CConvertDevice.DataDatatoV63(V23ConvertTests.NewV20Data(), opt, False)
+        v63Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
+        v63Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+        Assert.Equal("Off", V63toV62.CConvertDevice.DataDatatoV62(v63Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+        Assert.Equal("Off", V63toV53.CConvertDevice.DataDataToV53(v63Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy)
+    End Sub
+
+    <Fact>
     Public Sub TracksAndUsersMovedUpToV63FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
         ' Two entries to move, one free slot, the start on it: the first entry fills it.
         Dim v401Tracks = V401ConvertTests.NewV401Data().Authentication.TrackCollection
