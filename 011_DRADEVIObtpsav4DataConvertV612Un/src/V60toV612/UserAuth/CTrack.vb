@@ -215,7 +215,7 @@ Namespace V60toV612.UserAuth
           .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
           .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
           .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-          .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+          .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
 
           ' Colour devices keep all three settings as stored; only monochrome devices rewrite
           ' them.
