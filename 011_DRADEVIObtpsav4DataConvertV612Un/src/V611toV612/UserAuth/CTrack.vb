@@ -181,7 +181,7 @@ Namespace V611toV612.UserAuth
 					.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
 					.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
 					.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-					.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+					.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
 					' On monochrome devices "BlackOnly" has no meaning, so it becomes "All". Any
 					' other value is copied unchanged.
 					If (IsMonochrome = False) Then
