@@ -266,7 +266,7 @@ Namespace V63toV612.UserAuth
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
 
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
 
                     ' On a colour device the copy, print and print-send restrictions are copied
                     ' unchanged.
