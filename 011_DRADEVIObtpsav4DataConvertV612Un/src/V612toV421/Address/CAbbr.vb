@@ -229,13 +229,13 @@ Namespace V612toV421.Address
                         ' FaxConfiguration.FaxCommonMode.commLine
                         With .CommLine
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
-                            ' The check below calls Equals on the source Line and CommLine
-                            ' strings, so both must not be Nothing. When neither matches, CommLine
+                            ' The check below calls Equals on the source Line string, so it
+                            ' must not be Nothing. When neither value matches, CommLine
                             ' is not assigned, and a reused dest keeps its earlier value.
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ''To fixing 28621(0003352)
                             If (source.FaxConfiguration.FaxCommonMode.CommLine.Line).Equals("Line3") _
-                            OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.CommLine).Equals("Line4") Then
+                            OrElse (source.FaxConfiguration.FaxCommonMode.CommLine.Line).Equals("Line4") Then
                                 .CommLine = "None"
                             End If
                         End With
