@@ -220,7 +220,7 @@ Public Class CAuthSetting
                         dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = True
                     Else
-                        dest.PublicUserSetting.ColorPrint.IsPrint = True
+                        dest.PublicUserSetting.ColorPrint.IsPrint = False
                         dest.PublicUserSetting.BwPrint.IsPrint = False
                     End If
 
