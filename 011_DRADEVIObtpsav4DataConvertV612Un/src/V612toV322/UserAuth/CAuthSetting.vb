@@ -220,7 +220,7 @@ Namespace V612toV322.UserAuth
                                 dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = True
                             Else
-                                dest.PublicUserSetting.ColorPrint.IsPrint = True
+                                dest.PublicUserSetting.ColorPrint.IsPrint = False
                                 dest.PublicUserSetting.BwPrint.IsPrint = False
                             End If
                             ' Color sending is turned off only when both scan and fax-send are
