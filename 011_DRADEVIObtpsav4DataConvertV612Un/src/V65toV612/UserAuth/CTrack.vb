@@ -205,7 +205,7 @@ Namespace V65toV612.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                     ' On a monochrome device "BlackOnly" permits the same output as "All", so it
                     ' is widened to "All". Any other value is copied as it stands.
                     If IsMonochrome = False Then
