@@ -158,7 +158,7 @@ Public Class CTrack
         .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
         .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
         .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-        .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+        .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
         ' Color devices keep all three color-dependent limits unchanged.
         If Not IsMonochrome Then
           .EnableCopy2 = source.FunctionLimit.EnableCopy2
