@@ -228,7 +228,7 @@ Public Class CTrack
                 .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                 .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                 .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
 
                 ' On monochrome devices, BlackOnly restrictions for copy, print and print-send
                 ' become All; every other value is copied unchanged.
