@@ -232,7 +232,7 @@ Namespace V63toV72.UserAuth
 					.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
 					.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
 					.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-					.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+					.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
 					'v50CH
 					If IsMonochrome = False Then
 						.EnableCopy2 = source.FunctionLimit.EnableCopy2
