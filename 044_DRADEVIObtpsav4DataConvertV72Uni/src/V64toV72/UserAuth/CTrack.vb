@@ -166,7 +166,7 @@ Namespace V64toV72.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload  'File Upload 1.4.2 北米 20140207
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload  'File Download ajout
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload  'File Download ajout
 
                     ' Colour devices keep all three colour modes unchanged.
                     If IsMonochrome = False Then
