@@ -190,7 +190,7 @@ Namespace V67toV72.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                     ' On colour devices copy, print and print-send limits are copied unchanged. On
                     ' monochrome devices a "BlackOnly" value becomes "All" and any other value is
                     ' copied as is. Scan and fax limits are copied either way.
