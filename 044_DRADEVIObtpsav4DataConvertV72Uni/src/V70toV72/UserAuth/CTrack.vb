@@ -242,7 +242,7 @@ Public Class CTrack
                 .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                 .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                 .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
 
                 ' On a monochrome device a "BlackOnly" value for copy, print or print-send becomes
                 ' "All", and any other value is carried over unchanged. On a colour device all
