@@ -202,7 +202,7 @@ Namespace V60toV71.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                     ' On colour devices the three colour-mode permissions are copied unchanged.
                     If Not IsMonochrome Then
                         .EnableCopy2 = source.FunctionLimit.EnableCopy2
