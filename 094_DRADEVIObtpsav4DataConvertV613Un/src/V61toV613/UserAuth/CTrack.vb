@@ -214,7 +214,7 @@ Namespace V61toV613.UserAuth
                     .IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint
                     .IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead
                     .IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload
+                    .IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload
                     ' On a monochrome device a black-only restriction has no meaning, so
                     ' "BlackOnly" becomes "All" for copy, print and print send. Any other value is
                     ' carried over unchanged.
