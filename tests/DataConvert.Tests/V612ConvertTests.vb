@@ -80,6 +80,33 @@ Public Class V612ConvertTests
     End Sub
 
     <Fact>
+    Public Sub TracksKeepTheirOwnFileUploadAndDownloadRightsUpToV612()
+        ' Upload off and download on: each right lands on its own V6.1.2 flag.
+        Dim opt As New CAppOption
+        Dim v60Data = DRADEVIO.bt.psa.v4.DataConvertV60.UnityToUnity.V20toV60.CConvertDevice.DataDatatoV60(V23ConvertTests.NewV20Data(), opt, False)
+        Dim v611Data = DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V20toV611.CConvertDevice.DataDatatoV611(V23ConvertTests.NewV20Data(), opt, False)
+        Dim v63Data = DRADEVIO.bt.psa.v4.DataConvertV63.UnityToUnity.V20toV63.CConvertDevice.DataDatatoV63(V23ConvertTests.NewV20Data(), opt, False)
+        Dim v65Data = DRADEVIO.bt.psa.v4.DataConvertV65.UnityToUnity.V20toV65.CConvertDevice.DataDatatoV65(V23ConvertTests.NewV20Data(), opt, False)
+        Dim v66Data = DRADEVIO.bt.psa.v4.DataConvertV66.UnityToUnity.V20toV66.CConvertDevice.DataDatatoV66(V23ConvertTests.NewV20Data(), opt, False)
+        For Each limit As Object In {v60Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit, v611Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                                     v63Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit, v65Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                                     v66Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit}
+            limit.IsEnableFileUpload = False
+            limit.IsEnableFileDownload = True
+        Next
+
+        For Each limit As V612.UserAuth.Parameter.CFunctionLimit In {
+                V60toV612.CConvertDevice.DataDatatoV612(v60Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                V611toV612.CConvertDevice.DataDatatoV612(v611Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                V63toV612.CConvertDevice.DataDatatoV612(v63Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                V65toV612.CConvertDevice.DataDatatoV612(v65Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit,
+                V66toV612.CConvertDevice.DataDatatoV612(v66Data, opt, False).Authentication.TrackCollection(0).TrackSetting.FunctionLimit}
+            Assert.False(limit.IsEnableFileUpload)
+            Assert.True(limit.IsEnableFileDownload)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub BlackOnlyPublicUserPrintsNoColourDownToV322AndV422()
         Dim opt As New CAppOption
         Dim v612Data As V612.CDeviceData = V20toV612.CConvertDevice.DataDatatoV612(V23ConvertTests.NewV20Data(), opt, False)
