@@ -107,6 +107,15 @@ Public Class V612ConvertTests
     End Sub
 
     <Fact>
+    Public Sub AProgramKeyGoesDownToV422WithItsName()
+        Dim opt As New CAppOption
+        Dim v612Data As V612.CDeviceData = V20toV612.CConvertDevice.DataDatatoV612(V23ConvertTests.NewV20Data(), opt, False)
+        v612Data.Address.ProgramKeyCollection = New V612.Address.CProgramKeyCollection
+        v612Data.Address.ProgramKeyCollection.Add(New V612.Address.CProgramKey With {.KeyNo = "001", .Name = "Scan to me"})
+        Assert.Equal("Scan to me", V612toV422.CConvertDevice.DataDataToV422(v612Data, opt).Address.ProgramKeyCollection(0).Name)
+    End Sub
+
+    <Fact>
     Public Sub BlackOnlyPublicUserPrintsNoColourDownToV322AndV422()
         Dim opt As New CAppOption
         Dim v612Data As V612.CDeviceData = V20toV612.CConvertDevice.DataDatatoV612(V23ConvertTests.NewV20Data(), opt, False)
