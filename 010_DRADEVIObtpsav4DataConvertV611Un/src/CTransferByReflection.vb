@@ -38,8 +38,10 @@ Public Class CTransferByReflection
                         ' Convert.ToString turns a Nothing source value into an empty string.
                         strPropertyValueString = Convert.ToString(objPropertyInfoSource.GetValue(inSource, Nothing))
                         objPropertyInfoTarget.SetValue(outTarget, strPropertyValueString, Nothing)
+                    ElseIf objPropertyInfoTarget.PropertyType.IsValueType AndAlso objPropertyInfoTarget.PropertyType.IsAssignableFrom(objPropertyInfoSource.PropertyType) Then
+                        objPropertyInfoTarget.SetValue(outTarget, objPropertyInfoSource.GetValue(inSource, Nothing), Nothing)
                     Else
-                        ' Properties of other types are never assigned. Their nested values
+                        ' Other non-string properties are never assigned. Their nested values
                         ' are copied into the object the target already holds, and the
                         ' property is skipped when either side is Nothing.
                         objValueTypeSource = objPropertyInfoSource.GetValue(inSource, Nothing)
