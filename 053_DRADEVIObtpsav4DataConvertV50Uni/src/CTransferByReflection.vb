@@ -39,8 +39,10 @@ Public Class CTransferByReflection
                         If prop.PropertyType.Name.Equals("String") Then
                             strValue = System.Convert.ToString(sourceProperty.GetValue(inSource, Nothing))
                             prop.SetValue(outTarget, strValue, Nothing)
+                        ElseIf prop.PropertyType.IsValueType AndAlso prop.PropertyType.IsAssignableFrom(sourceProperty.PropertyType) Then
+                            prop.SetValue(outTarget, sourceProperty.GetValue(inSource, Nothing), Nothing)
                         Else
-                            ' Only String properties are assigned. Every other property is filled
+                            ' Only String and value-type properties are assigned. Every other property is filled
                             ' in place through recursion on the existing target object.
                             targetOurce = sourceProperty.GetValue(inSource, Nothing)
                             targetTargetProperty = prop.GetValue(outTarget, Nothing)
