@@ -40,12 +40,14 @@ Public Class CTransferByReflection
                         ' so string targets are always overwritten.
                         strValue = System.Convert.ToString(objSourceProperty.GetValue(inSource, Nothing))
                         objTargetProperty.SetValue(outTarget, strValue, Nothing)
+                    ElseIf objTargetProperty.PropertyType.IsValueType AndAlso objTargetProperty.PropertyType.IsAssignableFrom(objSourceProperty.PropertyType) Then
+                        objTargetProperty.SetValue(outTarget, objSourceProperty.GetValue(inSource, Nothing), Nothing)
                     Else
                         Dim objSourceChildValue As Object
                         Dim objTargetChildValue As Object
 
                         objSourceChildValue = objSourceProperty.GetValue(inSource, Nothing)
-                        ' Non-string values are never assigned. Their members are copied into
+                        ' Other non-string values are never assigned. Their members are copied into
                         ' the target's existing child, and a property is skipped when either
                         ' child is Nothing.
                         objTargetChildValue = objTargetProperty.GetValue(outTarget, Nothing)
