@@ -2,7 +2,7 @@ Public Class CTransferByReflection
 
     ''' <summary>
     ''' Copies readable and writable properties from inSource into outTarget, matching them by
-    ''' name. String properties are assigned directly. Other properties are filled in place by
+    ''' name. String and value-type properties are assigned directly. Other properties are filled in place by
     ''' recursion into the object the target already holds. outTarget is never replaced.
     ''' </summary>
     Public Shared Sub Transfer(ByVal inSource As Object, ByRef outTarget As Object)
@@ -30,6 +30,8 @@ Public Class CTransferByReflection
                         If destProp.PropertyType.Name.Equals("String") Then
                             strValue = Convert.ToString(srcProp.GetValue(inSource, Nothing))
                             destProp.SetValue(outTarget, strValue, Nothing)
+                        ElseIf destProp.PropertyType.IsValueType AndAlso destProp.PropertyType.IsAssignableFrom(srcProp.PropertyType) Then
+                            destProp.SetValue(outTarget, srcProp.GetValue(inSource, Nothing), Nothing)
                         Else
                             objSrcValue = srcProp.GetValue(inSource, Nothing)
                             objDestValue = destProp.GetValue(outTarget, Nothing)
