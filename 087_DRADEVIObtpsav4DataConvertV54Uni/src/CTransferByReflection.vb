@@ -32,6 +32,8 @@ Public Class CTransferByReflection
 					' Convert.ToString turns Nothing into "".
 					strValue = Convert.ToString(pInfoSource.GetValue(inSource, Nothing))
 					pInfoTarget.SetValue(outTarget, strValue, Nothing)
+				ElseIf pInfoTarget.PropertyType.IsValueType AndAlso pInfoTarget.PropertyType.IsAssignableFrom(pInfoSource.PropertyType) Then
+					pInfoTarget.SetValue(outTarget, pInfoSource.GetValue(inSource, Nothing), Nothing)
 				Else
 					sourceObject = pInfoSource.GetValue(inSource, Nothing)
 					targetObject = pInfoTarget.GetValue(outTarget, Nothing)
