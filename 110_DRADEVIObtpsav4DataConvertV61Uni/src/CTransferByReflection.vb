@@ -29,10 +29,12 @@ Public Class CTransferByReflection
                         ' string is written as "".
                         Dim strValue As String = Convert.ToString(sourceproperty.GetValue(inSource, Nothing))
                         targetPropertyInfo.SetValue(outTarget, strValue, Nothing)
+                    ElseIf targetPropertyInfo.PropertyType.IsValueType AndAlso targetPropertyInfo.PropertyType.IsAssignableFrom(sourceproperty.PropertyType) Then
+                        targetPropertyInfo.SetValue(outTarget, sourceproperty.GetValue(inSource, Nothing), Nothing)
                     Else
                         Dim sourceValue As Object = sourceproperty.GetValue(inSource, Nothing)
                         Dim targetValue As Object = targetPropertyInfo.GetValue(outTarget, Nothing)
-                        ' Non-string values are copied recursively into the target's existing
+                        ' Other non-string values are copied recursively into the target's existing
                         ' object. The object is never replaced, so an absent object on either side
                         ' skips the property.
                         If sourceValue Is Nothing OrElse targetValue Is Nothing Then
