@@ -35,13 +35,15 @@ Public Class CTransferByReflection
                     pi2 = ptri.GetProperty(pi1.Name)
 
                     If (pi2 IsNot Nothing) Then
-                        ' Only String properties are ever assigned. A Nothing source value
+                        ' A String property is assigned here. A Nothing source value
                         ' becomes an empty string through Convert.ToString.
                         If pi1.PropertyType.Name.Equals("String") Then
 
 
                             Dim value As String = Convert.ToString(pi2.GetValue(inSource, Nothing))
                             pi1.SetValue(outTarget, value, Nothing)
+                        ElseIf pi1.PropertyType.IsValueType AndAlso pi1.PropertyType.IsAssignableFrom(pi2.PropertyType) Then
+                            pi1.SetValue(outTarget, pi2.GetValue(inSource, Nothing), Nothing)
                         Else
 
                             ' Other properties are not assigned. The object the target already
