@@ -55,8 +55,10 @@ Public Class CTransferByReflection
                             sourceStr = Convert.ToString(sourcePropertyInfo.GetValue(inSource, Nothing))
                             'set to the out target.
                             destPropertyInfo.SetValue(outTarget, sourceStr, Nothing)
+                        ElseIf destPropertyInfo.PropertyType.IsValueType AndAlso destPropertyInfo.PropertyType.IsAssignableFrom(sourcePropertyInfo.PropertyType) Then
+                            destPropertyInfo.SetValue(outTarget, sourcePropertyInfo.GetValue(inSource, Nothing), Nothing)
                         Else
-                            ' Non-string properties are never assigned. The existing target
+                            ' Other non-string properties are never assigned. The existing target
                             ' object is filled recursively instead, and the pair is skipped
                             ' when either side is Nothing.
                             sourceObj = sourcePropertyInfo.GetValue(inSource, Nothing)
