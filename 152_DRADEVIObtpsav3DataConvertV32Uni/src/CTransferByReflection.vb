@@ -41,8 +41,10 @@ Public Class CTransferByReflection
                     If tPropSource.PropertyType.Name.Equals("String") Then
                         tString = Convert.ToString(tProperty.GetValue(inSource, Nothing))
                         tPropSource.SetValue(outTarget, tString, Nothing)
+                    ElseIf tPropSource.PropertyType.IsValueType AndAlso tPropSource.PropertyType.IsAssignableFrom(tProperty.PropertyType) Then
+                        tPropSource.SetValue(outTarget, tProperty.GetValue(inSource, Nothing), Nothing)
                     Else
-                        ' Non-string properties are never assigned. Their contents are copied
+                        ' Other non-string properties are never assigned. Their contents are copied
                         ' recursively into the instance the target already holds.
                         SData = tProperty.GetValue(inSource, Nothing)
                         DData = tPropSource.GetValue(outTarget, Nothing)
