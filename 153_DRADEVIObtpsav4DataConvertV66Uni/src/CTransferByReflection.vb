@@ -40,6 +40,8 @@ Public Class CTransferByReflection
                     If prop.PropertyType.Name.Equals("String") Then
                         strValue = Convert.ToString(propItemInfo.GetValue(inSource, Nothing))
                         prop.SetValue(outTarget, strValue, Nothing)
+                    ElseIf prop.PropertyType.IsValueType AndAlso prop.PropertyType.IsAssignableFrom(propItemInfo.PropertyType) Then
+                        prop.SetValue(outTarget, propItemInfo.GetValue(inSource, Nothing), Nothing)
                     Else
                         ' Other properties are not assigned. The existing target object is
                         ' filled recursively instead. If the target object is Nothing it is
