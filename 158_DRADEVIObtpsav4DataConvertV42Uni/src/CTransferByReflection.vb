@@ -28,6 +28,8 @@ Public Class CTransferByReflection
 							' A null source value becomes an empty string here.
 							strValue = Convert.ToString(objSourceProp.GetValue(inSource, Nothing))
 							objTargetProp.SetValue(outTarget, strValue, Nothing)
+						ElseIf objTargetProp.PropertyType.IsValueType AndAlso objTargetProp.PropertyType.IsAssignableFrom(objSourceProp.PropertyType) Then
+							objTargetProp.SetValue(outTarget, objSourceProp.GetValue(inSource, Nothing), Nothing)
 						Else
 							objSourceValue = objSourceProp.GetValue(inSource, Nothing)
 							objTargetValue = objTargetProp.GetValue(outTarget, Nothing)
