@@ -39,11 +39,13 @@ Public Class CTransferByReflection
 						If item.PropertyType.Name.Equals("String") Then
 							strValue = Convert.ToString(sourceInfo.GetValue(inSource, Nothing))
 							item.SetValue(outTarget, strValue, Nothing)
+						ElseIf item.PropertyType.IsValueType AndAlso item.PropertyType.IsAssignableFrom(sourceInfo.PropertyType) Then
+							item.SetValue(outTarget, sourceInfo.GetValue(inSource, Nothing), Nothing)
 						Else
 							objSource = sourceInfo.GetValue(inSource, Nothing)
 							objTerget = item.GetValue(outTarget, Nothing)
 
-							' Non-string properties are never assigned. The existing target
+							' Other non-string properties are never assigned. The existing target
 							' object is filled in place by recursion, so a target property
 							' that is Nothing stays Nothing.
 							If objSource Is Nothing OrElse objTerget Is Nothing Then
