@@ -51,6 +51,8 @@ Public Class CTransferByReflection
                         tmpStringValue = Convert.ToString(propertyInfoSourceTmp.GetValue(inSource, Nothing))
 
                         targetPropertyInfo.SetValue(outTarget, tmpStringValue, Nothing)
+                    ElseIf targetPropertyInfo.PropertyType.IsValueType AndAlso targetPropertyInfo.PropertyType.IsAssignableFrom(propertyInfoSourceTmp.PropertyType) Then
+                        targetPropertyInfo.SetValue(outTarget, propertyInfoSourceTmp.GetValue(inSource, Nothing), Nothing)
                     Else
                         '获取源对象和目标对象的当前属性值
                         tmpInSource = propertyInfoSourceTmp.GetValue(inSource, Nothing)
