@@ -62,6 +62,8 @@ Public Class CTransferByReflection
                         ' Any source value is written as text. A null source gives an empty
                         ' string, and numbers are formatted with the current culture.
                         targetProperty.SetValue(outTarget, stringValue, Nothing)
+                    ElseIf targetProperty.PropertyType.IsValueType AndAlso targetProperty.PropertyType.IsAssignableFrom(sourceProperty.PropertyType) Then
+                        targetProperty.SetValue(outTarget, sourceProperty.GetValue(inSource, Nothing), Nothing)
                     Else
                         '///Target is another object(not string)
                         '1.Get a source object
@@ -76,7 +78,7 @@ Public Class CTransferByReflection
                             '///The 'null' source object is not transferred
 
                         Else
-                            ' Non-string properties are never assigned. A null target stays
+                            ' Other non-string properties are never assigned. A null target stays
                             ' null. Value-type properties keep their target values, because
                             ' recursion only changes a boxed copy.
                             If targetValue Is Nothing Then
