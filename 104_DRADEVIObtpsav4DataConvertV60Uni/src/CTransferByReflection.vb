@@ -59,8 +59,10 @@ Public Class CTransferByReflection
                 If objTmpPropertyInfo.PropertyType.Name.Equals("String") = True Then
                     objStrValue = Convert.ToString(objSourcePropertyInfo.GetValue(inSource, Nothing))
                     objTmpPropertyInfo.SetValue(outTarget, objStrValue, Nothing)
+                ElseIf objTmpPropertyInfo.PropertyType.IsValueType AndAlso objTmpPropertyInfo.PropertyType.IsAssignableFrom(objSourcePropertyInfo.PropertyType) Then
+                    objTmpPropertyInfo.SetValue(outTarget, objSourcePropertyInfo.GetValue(inSource, Nothing), Nothing)
                 Else
-                    ' Other properties are never assigned here. The existing destination
+                    ' Other non-string properties are never assigned here. The existing destination
                     ' object is filled in place by recursion, and if either side is Nothing
                     ' the destination keeps its current value.
                     objObj1Value = objSourcePropertyInfo.GetValue(inSource, Nothing)
