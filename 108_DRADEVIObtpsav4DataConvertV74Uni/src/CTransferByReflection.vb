@@ -29,8 +29,12 @@ Public Class CTransferByReflection
                         pifoTarget.SetValue(outTarget, outStr, Nothing)
                         Continue For
                     End If
+                    If pifoTarget.PropertyType.IsValueType AndAlso pifoTarget.PropertyType.IsAssignableFrom(pifoSource.PropertyType) Then
+                        pifoTarget.SetValue(outTarget, pifoSource.GetValue(inSource, Nothing), Nothing)
+                        Continue For
+                    End If
 
-                    ' Non-string values are never assigned. Only an object already present on the
+                    ' Other non-string values are never assigned. Only an object already present on the
                     ' target is filled by recursion. A Nothing target property stays Nothing.
                     Dim objSource As Object = pifoSource.GetValue(inSource, Nothing)
                     Dim objTarget As Object = pifoTarget.GetValue(outTarget, Nothing)
