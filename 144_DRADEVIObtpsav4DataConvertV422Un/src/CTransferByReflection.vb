@@ -58,6 +58,10 @@ Public Class CTransferByReflection
                 propTarget.SetValue(outTarget, desc, Nothing)
                 Continue For
             End If
+            If propTarget.PropertyType.IsValueType AndAlso propTarget.PropertyType.IsAssignableFrom(propSource.PropertyType) Then
+                propTarget.SetValue(outTarget, propSource.GetValue(inSource, Nothing), Nothing)
+                Continue For
+            End If
 
             'それ以外、参照型(コレクション、ディクショナリを除く)の派生を探る
             orgInstance = propSource.GetValue(inSource, Nothing)
