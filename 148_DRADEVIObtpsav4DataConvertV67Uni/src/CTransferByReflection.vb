@@ -33,6 +33,8 @@ Public Class CTransferByReflection
                     If (vProperty.PropertyType.Name.Equals("String") = True) Then
                         strStringData = Convert.ToString(outProperty.GetValue(inSource, Nothing))
                         vProperty.SetValue(outTarget, strStringData, Nothing)
+                    ElseIf vProperty.PropertyType.IsValueType AndAlso vProperty.PropertyType.IsAssignableFrom(outProperty.PropertyType) Then
+                        vProperty.SetValue(outTarget, outProperty.GetValue(inSource, Nothing), Nothing)
                     Else
                         sourceObj = outProperty.GetValue(inSource, Nothing)
                         targetObj = vProperty.GetValue(outTarget, Nothing)
