@@ -29,9 +29,9 @@ Public Class CAbbr
         Dim item As DataObjectV34.Device.Address.CAbbr
 
         With destList
-            ' With an empty list, or with intStartIndex at or beyond the last index, nothing is
+            ' With an empty list, or with intStartIndex beyond the last index, nothing is
             ' written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
                         Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
@@ -49,7 +49,7 @@ Public Class CAbbr
                             ' Only entries flagged None, Add or Change that also have an enabled
                             ' send mode are moved. Deleted or blank source entries are skipped.
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
-                                If IsEnableSendMode(item) = True Then
+                                If IsEnableSendMode(item) = True AndAlso intIndex < intCount Then
                                     ' The n-th qualifying entry goes to the n-th free slot. Fields
                                     ' that ConvertItem does not set keep the slot's previous
                                     ' values, since no defaults are applied here.
