@@ -211,6 +211,8 @@ Namespace V51toV53.UserAuth
                                 .EnablePrint2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrint2 = "BlackOnly"
+                            Else
+                                .EnablePrint2 = "Off"
                             End If
                         Else
                             .EnablePrint2 = "Off"
@@ -221,6 +223,8 @@ Namespace V51toV53.UserAuth
                                 .EnablePrintSend2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnablePrintSend2 = "BlackOnly"
+                            Else
+                                .EnablePrintSend2 = "Off"
                             End If
                         Else
                             .EnablePrintSend2 = "Off"
@@ -246,6 +250,8 @@ Namespace V51toV53.UserAuth
                                 .EnableCopy2 = "All"
                             ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
                                 .EnableCopy2 = "BlackOnly"
+                            Else
+                                .EnableCopy2 = "Off"
                             End If
                         Else
                             .EnableCopy2 = "Off"
