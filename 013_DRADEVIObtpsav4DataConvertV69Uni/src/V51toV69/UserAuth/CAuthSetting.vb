@@ -173,6 +173,8 @@ Public Class CAuthSetting
                             .EnablePrint2 = "All"
                         ElseIf (source.PublicUserSetting.BwPrint.IsPrint) Then
                             .EnablePrint2 = "BlackOnly"
+                        Else
+                            .EnablePrint2 = "Off"
                         End If
                     Else
                         .EnablePrint2 = "Off"
@@ -184,6 +186,8 @@ Public Class CAuthSetting
                             .EnablePrintSend2 = "All"
                         ElseIf (source.PublicUserSetting.BwPrint.IsPrint) Then
                             .EnablePrintSend2 = "BlackOnly"
+                        Else
+                            .EnablePrintSend2 = "Off"
                         End If
                     Else
                         .EnablePrintSend2 = "Off"
@@ -208,6 +212,8 @@ Public Class CAuthSetting
                             .EnableCopy2 = "All"
                         ElseIf (source.PublicUserSetting.BwPrint.IsPrint) Then
                             .EnableCopy2 = "BlackOnly"
+                        Else
+                            .EnableCopy2 = "Off"
                         End If
                     Else
                         .EnableCopy2 = "Off"
