@@ -32,8 +32,8 @@ Namespace V42toV53.Address
 		''' Overwrites existing destination entries in place and returns how many were overwritten.
 		''' Only entries at intStartIndex or later that are flagged MOD or DEL are overwritten.
 		''' Qualifying source entries fill those slots in order: the first goes into the first
-		''' flagged slot, and so on. The source must not hold more qualifying entries than there are
-		''' flagged slots, because each one takes the next index from intEditSum.
+		''' flagged slot, and so on. Qualifying source entries beyond the last flagged slot are not
+		''' moved.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As DataObjectV42.Device.Address.CAbbrCollection, ByRef destList As DataObjectV53.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
 			Dim intCnt As Integer = 0
