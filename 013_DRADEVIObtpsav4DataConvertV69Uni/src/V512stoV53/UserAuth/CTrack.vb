@@ -60,8 +60,8 @@ Namespace V512stoV53.UserAuth
                     ' The n-th source item flagged Add, Modify or Delete is written into the n-th
                     ' collected destination item. Delete items take a slot too. Example:
                     ' destination flags None, Add, Modify, None, Add from index 0 give slots 1, 2
-                    ' and 4. The first three edited source items go there. A fourth would run past
-                    ' the array.
+                    ' and 4. The first three edited source items go there. A fourth is not
+                    ' written.
                     For Each sourceItem As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
