@@ -81,7 +81,7 @@ Public Class CTrack
             End If
         End With
 
-        ' Number of target slots overwritten, which equals the number of qualifying sources.
+        ' Number of target slots overwritten, at most the number of qualifying sources.
         Return intDestIndex
 
     End Function
