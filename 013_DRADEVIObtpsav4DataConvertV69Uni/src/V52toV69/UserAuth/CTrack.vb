@@ -37,7 +37,7 @@ Namespace V52toV69.UserAuth
             intPos = 0
             Dim intCount As Integer = 0
             With destList
-                ' When intStartIndex is Count - 1 or greater, nothing is converted and 0 is
+                ' When intStartIndex is Count or greater, nothing is converted and 0 is
                 ' returned.
                 If intStartIndex <= .Count - 1 Then
                     ' Only destination slots flagged Add or NoEdit_Delete, at or after
