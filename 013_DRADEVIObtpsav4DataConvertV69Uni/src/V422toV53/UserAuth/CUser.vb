@@ -225,25 +225,23 @@ Namespace V422toV53.UserAuth
                 Next counterNo
 
                 authCounter = Nothing
-
-                'V63
-                referLevelSetting = destIF.AuthUserSetting.ReferLicence.ReferLevelSetting
-                ' Refer level and refer groups are set only when the source has an AuthCounter.
-                ' Otherwise they stay as the new AuthUserSetting starts them.
-                referLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                referLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                referLevelSetting = Nothing
-
-                referGroupSetting = destIF.AuthUserSetting.ReferLicence.ReferGroupSetting
-                ' Appends 20 refer groups numbered "1" to "20" as strings. No group data is taken
-                ' from the source.
-                For tCounterNo = 1 To 20
-                    destUserReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    destUserReferLicenceGroup.ReferGroupNo = tCounterNo.ToString
-                    referGroupSetting.ReferGroupList.Add(destUserReferLicenceGroup)
-                Next
-                referGroupSetting = Nothing
             End If
+
+            'V63
+            referLevelSetting = destIF.AuthUserSetting.ReferLicence.ReferLevelSetting
+            referLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            referLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            referLevelSetting = Nothing
+
+            referGroupSetting = destIF.AuthUserSetting.ReferLicence.ReferGroupSetting
+            ' Appends 20 refer groups numbered "1" to "20" as strings. No group data is taken
+            ' from the source.
+            For tCounterNo = 1 To 20
+                destUserReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                destUserReferLicenceGroup.ReferGroupNo = tCounterNo.ToString
+                referGroupSetting.ReferGroupList.Add(destUserReferLicenceGroup)
+            Next
+            referGroupSetting = Nothing
 
             'データ操作種別 
             destIF.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
