@@ -169,8 +169,6 @@ Namespace V51toV53.UserAuth
           End With
         End If
 
-        ' The refer level and refer group steps sit inside this check too, so a source without
-        ' AuthCounter also gets no refer licence data.
         If (source.AuthCounter IsNot Nothing) Then
           ' The counter object and each of its lists are created new, so no counts from an
           ' existing destination remain.
@@ -226,30 +224,30 @@ Namespace V51toV53.UserAuth
             Next i
 
           End With
-
-          '---------------------------------------------------------------------------
-          ' ReferLevelSetting の変換
-          '---------------------------------------------------------------------------
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            ' ReferLevel is written into the AuthUserSetting rebuilt above, not into the source's
-            ' object.
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-
-          '---------------------------------------------------------------------------
-          ' ReferGroupSetting の変換
-          '---------------------------------------------------------------------------
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            ' Twenty groups are appended, numbered "1" to "20" as strings. Only ReferGroupNo is
-            ' set on each group; none of its other values come from the source.
-            For j = 1 To 20 '<- グループNo数
-              oDestGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-              oDestGroup.ReferGroupNo = j.ToString
-              .ReferGroupList.Add(oDestGroup)
-            Next
-          End With
         End If
+
+        '---------------------------------------------------------------------------
+        ' ReferLevelSetting の変換
+        '---------------------------------------------------------------------------
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          ' ReferLevel is written into the AuthUserSetting rebuilt above, not into the source's
+          ' object.
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        '---------------------------------------------------------------------------
+        ' ReferGroupSetting の変換
+        '---------------------------------------------------------------------------
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          ' Twenty groups are appended, numbered "1" to "20" as strings. Only ReferGroupNo is
+          ' set on each group; none of its other values come from the source.
+          For j = 1 To 20 '<- グループNo数
+            oDestGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            oDestGroup.ReferGroupNo = j.ToString
+            .ReferGroupList.Add(oDestGroup)
+          Next
+        End With
         '---------------------------------------------------------------------------
         ' EditFlag の変換
         '---------------------------------------------------------------------------
