@@ -74,9 +74,8 @@ Namespace V69toV30.UserAuth
                 ' Nothing is passed, so dest always gets a new setting object, even when an
                 ' existing dest is reused.
                 .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
-                ' When the source has no counter, the counter block is skipped. A reused dest
-                ' keeps its previous AuthCounter, and the refer level and refer groups below are
-                ' left unset.
+                ' When the source has no counter, the counter block is skipped and a reused dest
+                ' keeps its previous AuthCounter.
                 If (Not source.AuthCounter Is Nothing) Then
                     .AuthCounter = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -110,23 +109,23 @@ Namespace V69toV30.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends refer groups numbered "1" to "20" to the newly created setting
-                        ' for every user that has a counter.
-                        For j = 1 To 20
-                            Dim referlicence As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referlicence.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(referlicence)
-                        Next j
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends refer groups numbered "1" to "20" to the newly created setting
+                    ' for every user.
+                    For j = 1 To 20
+                        Dim referlicence As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referlicence.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(referlicence)
+                    Next j
+                End With
+
                 ' The edit flag is translated between the two formats' enum types, not copied.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
