@@ -209,23 +209,23 @@ Namespace V69toV421.UserAuth
                                 )
                     Next
                 End With
-
-                ' 3.ReferLicense の変換
-                With oDestination.AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With oDestination.AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oReferGroup As DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Adds twenty groups numbered "1" to "20" with no other fields copied from the
-                    ' source groups.
-                    For intCnt As Integer = 1 To 20
-                        oReferGroup = New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oReferGroup.ReferGroupNo = intCnt.ToString
-                        .ReferGroupList.Add(oReferGroup)
-                    Next
-                End With
             End If
+
+            ' 3.ReferLicense の変換
+            With oDestination.AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With oDestination.AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oReferGroup As DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Adds twenty groups numbered "1" to "20" with no other fields copied from the
+                ' source groups.
+                For intCnt As Integer = 1 To 20
+                    oReferGroup = New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oReferGroup.ReferGroupNo = intCnt.ToString
+                    .ReferGroupList.Add(oReferGroup)
+                Next
+            End With
             With oDestination
                 ' The edit flag is mapped through the common helper, not copied, because the two
                 ' formats use separate enum types.
