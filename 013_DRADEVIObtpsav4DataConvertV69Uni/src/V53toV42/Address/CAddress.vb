@@ -31,8 +31,8 @@ Namespace V53toV42.Address
         End Function
         ''' <summary>
         ''' Writes source entries over existing destination entries from intStartIndex on, instead
-        ''' of appending. Returns the number of entries written. Returns 0 when intStartIndex is not
-        ''' below destList.Count - 1 or no destination slot qualifies.
+        ''' of appending. Returns the number of entries written. Returns 0 when intStartIndex is past
+        ''' the last index or no destination slot qualifies.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV53.Device.Address.CAbbrCollection, ByRef destList As K.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
             Dim intInsertCount As Integer = 0
