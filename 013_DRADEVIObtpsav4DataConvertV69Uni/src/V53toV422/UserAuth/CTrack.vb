@@ -57,8 +57,8 @@ Public Class CTrack
 				' reference, delete, update, write敦侂株劓腔杅擂蚚誧
 				For Each objInfo As SrcAuth.CTrackInfo In sourceList
 					' Pairing is by position, not by TrackID: the nth source entry flagged Delete,
-					' Reference or Write overwrites the nth recorded slot. Each such source entry
-					' needs a recorded slot left.
+					' Reference or Write overwrites the nth recorded slot. Such source entries
+					' beyond the recorded slots are not written.
 					Select Case objInfo.EditFlag
 						Case SrcCommon.CEnumDefine.EEditFlag.Deleted, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Registered
 							' 盉杅擂蚚誧
