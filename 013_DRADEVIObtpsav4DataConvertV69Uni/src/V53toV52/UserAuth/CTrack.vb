@@ -75,7 +75,6 @@ Namespace V53toV52.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Qualifying source items beyond the collected slots are not
                                     ' written.
-                                    ' without a bounds check.
                                     If intCount >= intTargetCount Then Exit For
                                     Call ConvertItem(item, .Item(intTargetIndex(intCount)), oAppOption, IsMonochrome)
                                     intCount += 1
