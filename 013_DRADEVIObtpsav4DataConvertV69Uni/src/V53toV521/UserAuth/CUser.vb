@@ -54,8 +54,8 @@ Namespace V53toV521.UserAuth
             Dim sourceinfo As DataObjectV53.Device.UserAuth.CUserInfo
 
             With destList
-                ' The check is strict, so when intStartIndex is Count - 1 or higher, no slots are
-                ' collected and 0 is returned.
+                ' When intStartIndex is past the last index, no slots are collected and 0 is
+                ' returned.
                 If intStartIndex <= .Count - 1 Then
 
                     ' 追加、更新で完全に削除されたものとする
