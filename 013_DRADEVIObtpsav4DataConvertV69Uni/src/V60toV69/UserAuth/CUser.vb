@@ -83,8 +83,8 @@ Public Class CUser
 
                                 ' The k-th source item flagged Create, Update or Delete is written
                                 ' into the k-th flagged destination index, so order, not identity,
-                                ' pairs them. More flagged source items than recorded indices
-                                ' would read past intHistoryArray and throw.
+                                ' pairs them. Flagged source items beyond the recorded indices
+                                ' are not written.
                                 If intNo >= intHistoryCount Then Exit For
                                 ConvertItem(OldItem, .Item(intHistoryArray(intNo)), oAppOption, IsMonochrome)
                                 intNo += 1
