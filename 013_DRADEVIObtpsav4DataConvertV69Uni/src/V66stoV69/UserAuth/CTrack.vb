@@ -41,7 +41,7 @@ Namespace V66stoV69.UserAuth
 
             Dim cnt As Integer = 0
             With destList
-                ' When intStartIndex is Count - 1 or higher, nothing is scanned and 0 is returned.
+                ' When intStartIndex is Count or higher, nothing is scanned and 0 is returned.
                 If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         ' Deleted 対象のインデックスを配列にストアする
