@@ -131,4 +131,19 @@ Public Class V69ConvertTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub AUserWithoutCountersKeepsItsReferLevelUpToV69AndBack()
+        Dim opt As New CAppOption
+        Dim v53Data As V53.CDeviceData = V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), opt, False)
+        v53Data.Authentication.UserCollection(0).AuthCounter = Nothing
+        v53Data.Authentication.UserCollection(0).AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel = "3"
+        Dim v69Data As V69.CDeviceData = V53toV69.CConvertDevice.DataDatatoV69(v53Data, opt, False)
+        With v69Data.Authentication.UserCollection(0).AuthUserSetting.ReferLicence
+            Assert.Equal("3", .ReferLevelSetting.ReferLevel)
+            Assert.Equal(20, .ReferGroupSetting.ReferGroupList.Count)
+        End With
+        v69Data.Authentication.UserCollection(0).AuthCounter = Nothing
+        Assert.Equal("3", V69toV53.CConvertDevice.DataDataToV53(v69Data, opt, False).Authentication.UserCollection(0).AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel)
+    End Sub
+
 End Class
