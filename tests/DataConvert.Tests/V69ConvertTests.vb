@@ -58,6 +58,16 @@ Public Class V69ConvertTests
     End Sub
 
     <Fact>
+    Public Sub AnEntryMovedUpFromV63IntoAFreeSlotKeepsTheSlotsNumber()
+        Dim v63Data = DRADEVIO.bt.psa.v4.DataConvertV63.UnityToUnity.V20toV63.CConvertDevice.DataDatatoV63(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        Dim v69Abbrs As New V69.Address.CAbbrCollection
+        v69Abbrs.Add(New V69.Address.CAbbr With {.AbbrNo = "0009", .EditFlag = V69.Common.CEnumDefine.EEditFlag.NotRegistered})
+        Assert.Equal(1, V63toV69.Address.CAbbr.MoveCollection(v63Data.Address.AbbrCollection, v69Abbrs, 0))
+        Assert.Equal("Sales", v69Abbrs(0).Name)
+        Assert.Equal("0009", v69Abbrs(0).AbbrNo)
+    End Sub
+
+    <Fact>
     Public Sub TheReflectionTransferCopiesValueTypedProperties()
         Dim v69Data As V69.CDeviceData = V20toV69.CConvertDevice.DataDatatoV69(V23ConvertTests.NewV20Data(), New CAppOption, False)
         v69Data.Address.AbbrCollection(0).IsLinkedToTsi = True
