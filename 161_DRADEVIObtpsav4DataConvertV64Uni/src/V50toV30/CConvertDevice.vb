@@ -40,6 +40,7 @@ Namespace V50toV30
                     End If
                 End If
             Catch ex As Exception
+                Throw
 
             End Try
             Return ret
