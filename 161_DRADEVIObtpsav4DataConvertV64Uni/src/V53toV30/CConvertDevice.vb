@@ -69,6 +69,7 @@ Namespace V53toV30
 
                 Return new_data_v30
             Catch ex As Exception
+                Throw
             End Try
             Return new_data_v30
         End Function
