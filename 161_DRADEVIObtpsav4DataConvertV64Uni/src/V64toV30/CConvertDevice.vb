@@ -38,8 +38,8 @@ Namespace V64toV30
 
 
             Dim _DeviceDataV30 As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
-            ' Any exception raised below is caught, and the object built up to that point is
-            ' returned, so callers can receive a partly filled result.
+            ' Any exception raised below is passed on to the caller, so a partly filled result
+            ' is never returned.
             Try
                 '---Init CAddress
                 _DeviceDataV30.Address = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CAddress
@@ -85,7 +85,7 @@ Namespace V64toV30
 
                 Return _DeviceDataV30
             Catch ex As Exception
-
+                Throw
             End Try
             Return _DeviceDataV30
         End Function
