@@ -29,8 +29,7 @@ Namespace V50toV30
         ''' </summary>
         Public Shared Function DataDataToV30(ByVal _DeviceData As V50Obj.Device.CDeviceData, ByVal _AppOption As CAppOption) As V30Obj.Device.CDeviceData
             Dim objDeviceData As New V30Obj.Device.CDeviceData
-            ' Any exception is caught and discarded, and the object built up to that point is
-            ' returned, so callers can receive partial data.
+            ' Any exception is passed on to the caller, so no partial data is returned.
             Try
 
                 With objDeviceData
@@ -53,7 +52,7 @@ Namespace V50toV30
                 End With
                 Return objDeviceData
             Catch ex As Exception
-
+                Throw
             End Try
             Return objDeviceData
         End Function
