@@ -32,8 +32,7 @@ Namespace V53toV30
                                              ByVal _AppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) _
                 As DataObjectV30.Device.CDeviceData
 
-            ' This object is returned even on failure, so callers may receive a partly filled
-            ' result.
+            ' Filled step by step. If a step throws, the exception is passed on to the caller.
             Dim _Value As New DataObjectV30.Device.CDeviceData
 
             Try
@@ -78,9 +77,8 @@ Namespace V53toV30
                 Return _Value
 
             Catch ex As Exception
-                ' Any exception stops the conversion. Sections finished before it are kept, later
-                ' ones stay at their defaults, and the exception is discarded.
-                Return _Value
+                ' Any exception stops the conversion and is passed on to the caller.
+                Throw
             End Try
 
         End Function
