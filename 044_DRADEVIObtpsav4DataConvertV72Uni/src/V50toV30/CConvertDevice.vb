@@ -21,8 +21,8 @@ Namespace V50toV30
         ''' </summary>
         Public Shared Function DataDataToV30(ByVal _DeviceData As DataObjectV50.Device.CDeviceData, ByVal _AppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As DataObjectV30.Device.CDeviceData
             Dim _RetDeviceData As New DataObjectV30.Device.CDeviceData
-            ' Any exception, including a Nothing _AppOption or AuthSetting, ends the conversion
-            ' silently. The object is returned with whatever was filled in before the failure.
+            ' Any exception, including a Nothing _AppOption or AuthSetting, is passed on to the
+            ' caller, so no partly filled object is returned.
             Try
                 If _DeviceData.Authentication IsNot Nothing Then
                     _RetDeviceData.Authentication = New DataObjectV30.Device.CAuthentication
@@ -40,7 +40,7 @@ Namespace V50toV30
                     End With
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
             Return _RetDeviceData
         End Function
