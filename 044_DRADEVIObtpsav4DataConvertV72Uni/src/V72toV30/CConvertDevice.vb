@@ -31,8 +31,7 @@ Namespace V72toV30
 
         ''' <summary>
         ''' rtn.Address is always created, even when the source has no Address. rtn.Authentication
-        ''' is only set when the source has one. If any step throws, the exception is swallowed and
-        ''' rtn is returned with whatever was filled before the failure.
+        ''' is only set when the source has one. Any exception in a step is passed on to the caller.
         ''' </summary>
         Public Shared Function DataDataToV30(ByVal _DeviceData As DataObjectV72.Device.CDeviceData, ByVal _AppOption As AppOption.CAppOption) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
 
@@ -69,6 +68,7 @@ Namespace V72toV30
                 End If
                 Return rtn
             Catch ex As Exception
+                Throw
             End Try
             Return rtn
         End Function
