@@ -60,7 +60,7 @@ Public Class CConvertDevice
 
             Return ConvertDeviceDataV40
         Catch ex As Exception
-
+            Throw
         End Try
         Return ConvertDeviceDataV40
     End Function
