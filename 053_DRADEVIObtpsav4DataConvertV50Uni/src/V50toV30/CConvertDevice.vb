@@ -96,10 +96,8 @@ Public Class CConvertDevice
 
             Return objDeviceData
         Catch ex As Exception
-
+            Throw
         End Try
-        ' This is reached only after an exception above. Whatever was converted before the failure
-        ' is returned, and later sections stay unset.
         Return objDeviceData
     End Function
 
