@@ -23,8 +23,7 @@ Namespace V50toV30
 		''' </summary>
 		Public Shared Function DataDataToV30(ByVal _DeviceData As V4.DataObjectV50.Device.CDeviceData, ByVal _AppOption As CAppOption) As V3.DataObjectV30.Device.CDeviceData
 			Dim ReturnValue As New V3.DataObjectV30.Device.CDeviceData
-			' Any exception inside ends conversion, and the partly filled ReturnValue is returned.
-			' For example, users may be converted while tracks are left unset.
+			' Any exception inside is passed on to the caller, so no partly filled object is returned.
 			Try
 				'Authentication
 				If _DeviceData.Authentication IsNot Nothing Then
@@ -53,6 +52,7 @@ Namespace V50toV30
 
 				Return ReturnValue
 			Catch ex As Exception
+				Throw
 			End Try
 
 			Return ReturnValue
