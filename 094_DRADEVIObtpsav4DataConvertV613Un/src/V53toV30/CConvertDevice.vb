@@ -23,8 +23,7 @@ Public Class CConvertDevice
     Public Shared Function DataDataToV30(ByVal _DeviceData As DRADEVIO.bt.psa.v4.DataObjectV53.Device.CDeviceData, ByVal _AppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
         Dim _DeviceDataV30 As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData()
 
-        ' Any exception is caught, and the partly filled V30 data is returned. Parts converted
-        ' before the failure stay set and later parts stay unset.
+        ' Any exception is passed on to the caller, so no partly filled V30 data is returned.
         Try
 
             ' Address is always created, even when the source has none. Authentication stays
@@ -46,8 +45,7 @@ Public Class CConvertDevice
             If _DeviceData.Authentication IsNot Nothing Then
                 _DeviceDataV30.Authentication = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.CAuthentication()
 
-                ' A Nothing _AppOption throws here. The catch then returns data whose
-                ' Authentication exists but is empty.
+                ' A Nothing _AppOption throws here, and the exception is passed on to the caller.
                 Dim _SelectUser As Boolean = _AppOption.BulkFunctionConvertUserSelect 'SmartOptionに一括機能のデータ変換ダイアログを表示するか否かの設定があるか
 
                 ' Unlike the collections, AuthSetting is converted without a Nothing check.
@@ -63,7 +61,7 @@ Public Class CConvertDevice
             End If
             Return _DeviceDataV30
         Catch ex As Exception
-
+            Throw
         End Try
         Return _DeviceDataV30
     End Function
