@@ -67,9 +67,8 @@ Public Class CConvertDevice
 
             Return DataDataToV30
         Catch ex As Exception
-            ' Any exception returns the object filled up to that point, so later parts may be
-            ' missing.
-            Return DataDataToV30
+            ' Any exception is passed on to the caller, so no partly filled object is returned.
+            Throw
         End Try
     End Function
 
