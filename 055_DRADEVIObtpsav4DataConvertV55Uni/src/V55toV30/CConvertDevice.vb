@@ -90,9 +90,8 @@ Namespace V55toV30
 				Ret = DevDataRet
 
 			Catch ex As Exception
-				' On any failure, the partly filled object is returned instead of Nothing.
-				' Whatever was converted before the error is kept and the error is not reported.
-				Return DevDataRet
+				' Any failure is passed on to the caller, so no partly filled object is returned.
+				Throw
 			End Try
 			Return Ret
 		End Function
