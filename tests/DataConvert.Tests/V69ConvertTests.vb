@@ -156,4 +156,11 @@ Public Class V69ConvertTests
         Assert.Equal("3", V69toV53.CConvertDevice.DataDataToV53(v69Data, opt, False).Authentication.UserCollection(0).AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel)
     End Sub
 
+    <Fact>
+    Public Sub ConversionToV30WithoutAnAppOptionFailsInsteadOfDroppingTheUsers()
+        ' Authentication data needs the app option: the V3.0 data is not returned as if converted.
+        Dim v69Data As V69.CDeviceData = V20toV69.CConvertDevice.DataDatatoV69(V23ConvertTests.NewV20Data(), New CAppOption, False)
+        Assert.ThrowsAny(Of Exception)(Function() V69toV30.CConvertDevice.DataDataToV30(v69Data, Nothing))
+    End Sub
+
 End Class
