@@ -74,7 +74,9 @@ Namespace V30toV612.Address
                                         ' The existing destination object is updated in place, so
                                         ' its EditFlag is also replaced by the flag mapped from
                                         ' the source.
+                                        Dim strAbbrNo As String = .Item(indexList(addCount)).AbbrNo
                                         ConvertItem(sourceItem, .Item(indexList(addCount)))
+                                        .Item(indexList(addCount)).AbbrNo = strAbbrNo
                                         addCount = addCount + 1
                                     End If
                             End Select
