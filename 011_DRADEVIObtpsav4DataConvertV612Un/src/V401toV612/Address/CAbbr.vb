@@ -74,7 +74,9 @@ Public Class CAbbr
                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If (CAbbr.IsEnableSendMode(item)) AndAlso intArrCount < insertArrayIndex Then
                                 ' Qualifying entries beyond the saved slots are not moved.
+                                Dim strAbbrNo As String = destList(intArrIndex(intArrCount)).AbbrNo
                                 ConvertItem(item, destList(intArrIndex(intArrCount)))
+                                destList(intArrIndex(intArrCount)).AbbrNo = strAbbrNo
                                 intArrCount = intArrCount + 1
                             End If
                     End Select
