@@ -93,7 +93,9 @@ Namespace V422toV612.Address
                                         ' flag is replaced by the mapped source flag, so a slot
                                         ' flagged Delete stops being Delete. Slots left over once
                                         ' the source runs out keep their data and flags.
+                                        Dim strAbbrNo As String = .Item(intArray(intCount)).AbbrNo
                                         ConvertItem(item, .Item(intArray(intCount)))
+                                        .Item(intArray(intCount)).AbbrNo = strAbbrNo
                                         intCount += 1
                                     End If
                             End Select
