@@ -79,7 +79,9 @@ Namespace V511stoV612.Address
 								If IsEnableSendMode(sorceItem) = True AndAlso intAddressCount < intIndex Then
 									' The existing slot object is passed in, so it is overwritten
 									' in place rather than replaced.
+									Dim strAbbrNo As String = destList(intListNo(intAddressCount)).AbbrNo
 									ConvertItem(sorceItem, destList(intListNo(intAddressCount)))
+									destList(intListNo(intAddressCount)).AbbrNo = strAbbrNo
 									intAddressCount += 1
 								End If
 						End Select
