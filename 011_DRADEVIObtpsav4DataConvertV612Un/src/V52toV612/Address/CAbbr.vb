@@ -65,7 +65,9 @@ Namespace V52toV612.Address
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) AndAlso intIndex < intCountTarget Then
                                         '2.1.5．取得した1つをコンバート先の編集フラグが削除(2)または修正(4)の1つ目にコンバートする
+                                        Dim strAbbrNo As String = .Item(intCountCopyTarget(intIndex)).AbbrNo
                                         ConvertItem(source, .Item(intCountCopyTarget(intIndex)))
+                                        .Item(intCountCopyTarget(intIndex)).AbbrNo = strAbbrNo
 
                                         intIndex = intIndex + 1
                                     End If
