@@ -98,7 +98,9 @@ Namespace V60toV612.Address
                                     If (IsEnableSendMode(item)) AndAlso intDataindex < intDataCount Then
                                         ' The existing destination entry is overwritten in place,
                                         ' so slot order decides which source entry lands where.
+                                        Dim strAbbrNo As String = .Item(intTarget(intDataindex)).AbbrNo
                                         ConvertItem(item, .Item(intTarget(intDataindex)))
+                                        .Item(intTarget(intDataindex)).AbbrNo = strAbbrNo
                                         intDataindex += 1
                                     End If
 
