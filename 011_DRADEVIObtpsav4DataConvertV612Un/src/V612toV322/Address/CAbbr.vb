@@ -81,7 +81,9 @@ Public Class CAbbr
                                     ' Each written item takes the next collected slot, one slot
                                     ' per item. Its EditFlag is replaced by the mapped source
                                     ' flag, so the slot no longer reads Update or Delete.
+                                    Dim strAbbrNo As String = .Item(intEditArray(intEditPos)).AbbrNo
                                     CAbbr.ConvertItem(abbr, .Item(intEditArray(intEditPos)))
+                                    .Item(intEditArray(intEditPos)).AbbrNo = strAbbrNo
                                     intEditPos += 1
                                 End If
                             Case Else
