@@ -96,7 +96,9 @@ Namespace V612toV345.Address
                                         ' The k-th qualifying source entry fills the k-th free
                                         ' slot. With free slots {3, 5}, the first goes to item 3
                                         ' and the second to item 5.
+                                        Dim strAbbrNo As String = .Item(intDestArray(intAddCount)).AbbrNo
                                         ConvertItem(childSource, .Item(intDestArray(intAddCount)))
+                                        .Item(intDestArray(intAddCount)).AbbrNo = strAbbrNo
 
                                         intAddCount += 1
                                     End If
