@@ -93,7 +93,9 @@ Namespace V612toV41.Address
                                 ' skip the same destinations.
                                 If IsEnableSendMode(itemV6) AndAlso intIndex < listIndex Then
                                     ' 変換
+                                    Dim strAbbrNo As String = .Item(intList(intIndex)).AbbrNo
                                     CAbbr.ConvertItem(itemV6, .Item(intList(intIndex)))
+                                    .Item(intList(intIndex)).AbbrNo = strAbbrNo
                                     ' Pairing is by position. The nth converted source goes into
                                     ' the nth collected index.
                                     intIndex = intIndex + 1
