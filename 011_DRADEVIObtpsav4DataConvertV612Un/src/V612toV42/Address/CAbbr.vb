@@ -73,7 +73,9 @@ Public Class CAbbr
                                     ' The existing slot object is passed in, so ConvertItem
                                     ' overwrites its fields rather than replacing it. Slots are
                                     ' taken in the order they were found.
+                                    Dim strAbbrNo As String = .Item(intIndex(intDestCount)).AbbrNo
                                     ConvertItem(source, .Item(intIndex(intDestCount)))
+                                    .Item(intIndex(intDestCount)).AbbrNo = strAbbrNo
                                     intDestCount = intDestCount + 1
                                 End If
                             Case Else
