@@ -65,7 +65,9 @@ Namespace V612toV421.Address
                             ' in order; sources beyond the slots are not written.
                             Case SV.Device.Common.CEnumDefine.EEditFlag.Appended, SV.Device.Common.CEnumDefine.EEditFlag.Deleted, SV.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) = True AndAlso i < lngIndx Then
+                                    Dim strAbbrNo As String = destList(arrayIndex(i)).AbbrNo
                                     ConvertItem(source, destList(arrayIndex(i)))
+                                    destList(arrayIndex(i)).AbbrNo = strAbbrNo
                                     i = i + 1
                                 End If
 
