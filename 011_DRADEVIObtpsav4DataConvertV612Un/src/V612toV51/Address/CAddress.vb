@@ -76,7 +76,9 @@ Namespace V612toV51.Address
                                     ' free slot. For example, with slots 3 and 7 free, the first
                                     ' eligible entry goes to slot 3 and the second to slot 7.
                                     ' Eligible source entries beyond the free slots are not moved.
+                                    Dim strAbbrNo As String = destList(destIndexer(rtnValue)).AbbrNo
                                     CAbbr.ConvertItem(targetImage, destList(destIndexer(rtnValue)))
+                                    destList(destIndexer(rtnValue)).AbbrNo = strAbbrNo
                                     rtnValue += 1
                             End Select
                         Next
