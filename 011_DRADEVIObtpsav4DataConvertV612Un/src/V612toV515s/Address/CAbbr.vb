@@ -79,7 +79,9 @@ Namespace V612toV515s.Address
                                         ' dest is not Nothing here, so ConvertItem writes into the
                                         ' existing object, and properties it does not assign keep
                                         ' their old values.
+                                        Dim strAbbrNo As String = .Item(intSaveIndex(intCounter)).AbbrNo
                                         CAbbr.ConvertItem(cI, .Item(intSaveIndex(intCounter)))
+                                        .Item(intSaveIndex(intCounter)).AbbrNo = strAbbrNo
                                         ' intCounter is both the next saved slot to use and the
                                         ' count returned.
                                         intCounter += 1
