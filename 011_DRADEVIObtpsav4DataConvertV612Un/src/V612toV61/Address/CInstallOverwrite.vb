@@ -80,7 +80,9 @@ Namespace V612toV61.Address
                     ' The existing entry is passed, so ConvertItem fills it instead of creating a
                     ' new one. Fields that ConvertItem does not set keep the slot's earlier
                     ' values.
+                    Dim strAbbrNo As String = .Item(aryIndex(iTargetCount)).AbbrNo
                     DataConvertV612.UnityToUnity.V612toV61.Address.CAbbr.ConvertItem(baseItem, .Item(aryIndex(iTargetCount)))
+                    .Item(aryIndex(iTargetCount)).AbbrNo = strAbbrNo
                     iTargetCount = iTargetCount + 1
                   End If
               End Select
