@@ -81,7 +81,9 @@ Namespace V612toV65.Address
                                 ' dest is not Nothing here, so ConvertItem overwrites the fields
                                 ' of the existing object in that slot rather than replacing the
                                 ' slot.
+                                Dim strAbbrNo As String = destList(intIndices(intUpdateCount)).AbbrNo
                                 ConvertItem(address, destList(intIndices(intUpdateCount)))
+                                destList(intIndices(intUpdateCount)).AbbrNo = strAbbrNo
                                 intUpdateCount += 1
                             End If
 
