@@ -106,7 +106,9 @@ Namespace V63toV612.Address
                                     ' either.
                                     If IsEnableSendMode(sourceItem) AndAlso i < intTargetCount Then
                                         'i番目の元のデータを移し変える
+                                        Dim strAbbrNo As String = .Item(aryConvertTargetIndex(i)).AbbrNo
                                         ConvertItem(sourceItem, .Item(aryConvertTargetIndex(i)))
+                                        .Item(aryConvertTargetIndex(i)).AbbrNo = strAbbrNo
 
                                         ' i is both the next slot position and the count returned
                                         ' to the caller.
