@@ -72,7 +72,9 @@ Namespace V66stoV612.Address
 									If IsEnableSendMode(givObj) = True AndAlso intCount < intChangedCount Then
 										' An existing item is passed, so ConvertItem fills it in
 										' place and does not create a new one.
+										Dim strAbbrNo As String = .Item(intChangedIndex(intCount)).AbbrNo
 										ConvertItem(givObj, .Item(intChangedIndex(intCount)))
+										.Item(intChangedIndex(intCount)).AbbrNo = strAbbrNo
 										intCount += 1
 									End If
 							End Select
