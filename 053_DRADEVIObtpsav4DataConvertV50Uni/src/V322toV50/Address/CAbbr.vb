@@ -95,7 +95,9 @@ Namespace V322toV50.Address
                                 '送信方式が選択不可のものをインストール対象外とする（テキスト出力許可、ASF専用許可の場合のみ対象外なりうる）
                                 If IsEnableSendMode(w_source) AndAlso w_retcnt < w_cnt Then
                                     'データ追加対象の変換
+                                    Dim strAbbrNo As String = destList(changeIndex(w_retcnt)).AbbrNo
                                     DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V322toV50.Address.CAbbr.ConvertItem(w_source, destList(changeIndex(w_retcnt)))
+                                    destList(changeIndex(w_retcnt)).AbbrNo = strAbbrNo
                                     ' w_retcnt is both the returned count and the position in
                                     ' changeIndex. Once its w_cnt slots are filled, further
                                     ' qualifying source entries are not moved.
