@@ -87,7 +87,9 @@ Namespace V50toV40.Address
                                 ' source row fills row 2 and the second fills row 5. Each eligible
                                 ' source row uses up one slot, and eligible rows beyond the slots
                                 ' found are not written.
+                                Dim strAbbrNo As String = destList.Item(intMustBeCopyIndex(index)).AbbrNo
                                 ConvertItem(tempAddress, destList.Item(intMustBeCopyIndex(index)))
+                                destList.Item(intMustBeCopyIndex(index)).AbbrNo = strAbbrNo
                                 index += 1
                             End If
                     End Select
