@@ -67,7 +67,9 @@ Namespace V50toV41.Address
 									 ' The existing V41 entry is passed in, so its fields are
 									 ' overwritten and nothing is appended. Fields ConvertItem
 									 ' does not assign keep their old values.
+									 Dim strAbbrNo As String = destList(aryIndex(intCopyed)).AbbrNo
 									 ConvertItem(sourceObject, destList(aryIndex(intCopyed)))
+									 destList(aryIndex(intCopyed)).AbbrNo = strAbbrNo
 									 intCopyed += 1
 									 If intCopyed >= intCount Then Exit For
 								 End If
