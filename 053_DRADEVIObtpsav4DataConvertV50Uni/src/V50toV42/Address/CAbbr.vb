@@ -82,7 +82,9 @@ Public Class CAbbr
                                 ' The slot passed here is an existing entry, so ConvertItem writes
                                 ' into it rather than creating a new one, and its EditFlag is
                                 ' replaced by the source's mapped flag.
+                                Dim strAbbrNo As String = .Item(intEditIndex(intEditPosition)).AbbrNo
                                 ConvertItem(source, .Item(intEditIndex(intEditPosition)))
+                                .Item(intEditIndex(intEditPosition)).AbbrNo = strAbbrNo
                                 intEditPosition += 1
                             End If
                     End Select
