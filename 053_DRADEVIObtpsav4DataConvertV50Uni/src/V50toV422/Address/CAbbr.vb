@@ -78,7 +78,9 @@ Namespace V50toV422.Address
                                         ' An existing entry is passed, so ConvertItem writes into
                                         ' it instead of allocating a new one. Fields it does not
                                         ' set keep their previous values.
+                                        Dim strAbbrNo As String = .Item(intTargets(movedNo)).AbbrNo
                                         ConvertItem(TempList, .Item(intTargets(movedNo)))
+                                        .Item(intTargets(movedNo)).AbbrNo = strAbbrNo
                                         movedNo += 1
                                     End If
                             End Select
