@@ -68,7 +68,9 @@ Namespace V322toV55.Address
                                     ' slots are not copied. The destination entry is
                                     ' overwritten in place, so it keeps its position in destList.
                                     If intCount >= intPatternCount Then Exit For
+                                    Dim strAbbrNo As String = destList(intPatternIndex(intCount)).AbbrNo
                                     ConvertItem(source, destList(intPatternIndex(intCount)))
+                                    destList(intPatternIndex(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                         End Select
