@@ -70,7 +70,9 @@ Namespace V32toV31.Address
                                     ' and ConvertItem writes into that object. Accepted sources
                                     ' beyond intTargetCnt are not copied.
                                     If intCount >= intTargetCnt Then Exit For
+                                    Dim strAbbrNo As String = destList(aryTargetInfo(intCount)).AbbrNo
                                     ConvertItem(source, destList(aryTargetInfo(intCount)))
+                                    destList(aryTargetInfo(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                         End Select
