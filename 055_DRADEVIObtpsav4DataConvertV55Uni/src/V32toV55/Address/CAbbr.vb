@@ -83,8 +83,10 @@ Namespace V32toV55.Address
 								destUpdateListCount < intUpdateListCount Then
 									' The dest item is not Nothing here, so ConvertItem fills that
 									' existing object instead of creating a new one.
+									Dim strAbbrNo As String = dest(intUpdateList(destUpdateListCount)).AbbrNo
 									ConvertItem(source, dest(intUpdateList( _
 									destUpdateListCount)))
+									dest(intUpdateList(destUpdateListCount)).AbbrNo = strAbbrNo
 									destUpdateListCount += 1
 								End If
 							Case Else
