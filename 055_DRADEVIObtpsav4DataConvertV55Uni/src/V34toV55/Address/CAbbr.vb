@@ -83,7 +83,9 @@ Namespace V34toV55.Address
 										' The existing slot is passed in, so ConvertItem
 										' overwrites it in place. Its Add or Delete flag is
 										' replaced by the flag mapped from the source entry.
+										Dim strAbbrNo As String = .Item(pendingIndex(iCount)).AbbrNo
 										ConvertItem(sourceItem, .Item(pendingIndex(iCount)))
+										.Item(pendingIndex(iCount)).AbbrNo = strAbbrNo
 										iCount += 1
 									End If
 							End Select
