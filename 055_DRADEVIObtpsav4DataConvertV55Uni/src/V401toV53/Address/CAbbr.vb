@@ -77,7 +77,9 @@ Public Class CAbbr
                                     ' entry. Sources fill slots in order, and qualifying
                                     ' sources beyond the number of slots are not written.
                                     If src_index >= add_num Then Exit For
+                                    Dim strAbbrNo As String = .Item(add_index(src_index)).AbbrNo
                                     ConvertItem(source, .Item(add_index(src_index)))
+                                    .Item(add_index(src_index)).AbbrNo = strAbbrNo
                                     src_index += 1
                                 End If
                         End Select
