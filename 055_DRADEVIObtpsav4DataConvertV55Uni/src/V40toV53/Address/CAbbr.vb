@@ -137,7 +137,9 @@ Namespace V40toV53.Address
 									' entry overwrites slot intMap(k). Qualifying source entries
 									' beyond the ii available slots are not written. The slot is not Nothing, so
 									' ConvertItem fills that existing object.
+									Dim strAbbrNo As String = .Item(intMap(iii)).AbbrNo
 									ConvertItem(sourceAbbr, .Item(intMap(iii)))
+									.Item(intMap(iii)).AbbrNo = strAbbrNo
 									iii += 1
                                     End If
 
