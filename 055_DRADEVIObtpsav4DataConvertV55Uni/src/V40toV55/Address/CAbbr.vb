@@ -161,7 +161,9 @@ Public Class CAbbr
                                 ' The existing slot object is passed in, so ConvertItem overwrites
                                 ' it rather than creating a new one. reset has only Cont elements,
                                 ' so the loop ends once every free slot has been written.
+                                Dim strAbbrNo As String = destList(reset(ConvertedIndex)).AbbrNo
                                 ConvertItem(bbr, destList(reset(ConvertedIndex)))
+                                destList(reset(ConvertedIndex)).AbbrNo = strAbbrNo
                                 ConvertedIndex += 1
                             End If
                         Case Else
