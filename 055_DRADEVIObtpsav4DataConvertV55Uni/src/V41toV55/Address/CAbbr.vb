@@ -75,7 +75,9 @@ Public Class CAbbr
                                 ' Sources marked Removed never take a slot.
                                 If IsEnableSendMode(source) = True AndAlso intdestListIndex < intCount Then
                                     'ExMode制約：送信タイプがSMBの短縮は取り込まない
+                                    Dim strAbbrNo As String = .Item(arryIndex(intdestListIndex)).AbbrNo
                                     ConvertItem(source, .Item(arryIndex(intdestListIndex)))
+                                    .Item(arryIndex(intdestListIndex)).AbbrNo = strAbbrNo
                                     intdestListIndex += 1
                                 End If
                         End Select
