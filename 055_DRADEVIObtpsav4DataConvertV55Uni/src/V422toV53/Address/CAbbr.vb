@@ -87,7 +87,9 @@ Public Class CAbbr
                                 ' Qualifying source items beyond the collected slots are not
                                 ' written.
                                 If delSet >= intEdit Then Exit For
+                                Dim strAbbrNo As String = destList.Item(destEditList(delSet)).AbbrNo
                                 ConvertItem(item, destList.Item(destEditList(delSet)))
+                                destList.Item(destEditList(delSet)).AbbrNo = strAbbrNo
                                 delSet = delSet + 1
                             End If
                     End Select
