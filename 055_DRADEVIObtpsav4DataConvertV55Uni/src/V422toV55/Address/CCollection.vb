@@ -90,7 +90,9 @@ Public Class CAbbr
                             ' The slot object is overwritten in place. ConvertItem sets only the
                             ' fields it lists, so any other values of the reused slot stay as they
                             ' were.
+                            Dim strAbbrNo As String = .Item(intDestIndexs(intMoveDataCnt)).AbbrNo
                             ConvertItem(source, .Item(intDestIndexs(intMoveDataCnt)))
+                            .Item(intDestIndexs(intMoveDataCnt)).AbbrNo = strAbbrNo
                             intMoveDataCnt += 1
                         End If
                 End Select
