@@ -80,7 +80,9 @@ Public Class CAbbr
                                 ' The existing entry is overwritten in place, its EditFlag
                                 ' included; members ConvertItem does not assign keep their old
                                 ' values.
+                                Dim strAbbrNo As String = destList(intChangeIndexes(intMoveCnt)).AbbrNo
                                 ConvertItem(sourceItem, destList(intChangeIndexes(intMoveCnt)))
+                                destList(intChangeIndexes(intMoveCnt)).AbbrNo = strAbbrNo
                                 intMoveCnt += 1
                             End If
                     End Select
