@@ -74,8 +74,10 @@ Public Class CAbbr
                             If intCnt < intArrayCnt AndAlso IsEnableSendMode(sourceItem) = True Then
                                 ' The existing destination object is updated in place, so fields
                                 ' not assigned by ConvertItem keep their current values.
+                                Dim strAbbrNo As String = destList(intReplaceId(intCnt)).AbbrNo
                                 ConvertItem(sourceItem, _
                                             destList(intReplaceId(intCnt)))
+                                destList(intReplaceId(intCnt)).AbbrNo = strAbbrNo
                                 intCnt += 1
                             End If
                     End Select
