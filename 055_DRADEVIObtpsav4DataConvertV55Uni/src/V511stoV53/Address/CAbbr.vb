@@ -94,7 +94,9 @@ Public Class CAbbr
                                 ' The existing destination object is filled in place. Members that
                                 ' ConvertItem does not assign keep whatever the reused entry held
                                 ' before.
+                                Dim strAbbrNo As String = myNextList(CntArray(intOrgItemCount)).AbbrNo
                                 ConvertItem(Source, myNextList(CntArray(intOrgItemCount)))
+                                myNextList(CntArray(intOrgItemCount)).AbbrNo = strAbbrNo
                                 intOrgItemCount += 1
                             End If
                         Case Else
