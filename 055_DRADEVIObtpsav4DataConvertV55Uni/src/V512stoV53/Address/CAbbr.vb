@@ -79,7 +79,9 @@ Namespace V512stoV53.Address
 									' so later entries move up.
 									If calIdx < intListCnt AndAlso IsEnableSendMode(oldItem) Then
 										'編集後、ホストでコピーする
+										Dim strAbbrNo As String = .Item(intList(calIdx)).AbbrNo
 										ConvertItem(oldItem, .Item(intList(calIdx)))
+										.Item(intList(calIdx)).AbbrNo = strAbbrNo
 										calIdx += 1
 									End If
 								Case Else
