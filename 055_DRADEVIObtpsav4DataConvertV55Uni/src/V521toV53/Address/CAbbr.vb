@@ -94,7 +94,9 @@ Public Class CAbbr
                                     ' the first goes to the first collected position, the second
                                     ' to the next. The slot's existing entry is overwritten field
                                     ' by field.
+                                    Dim strAbbrNo As String = .Item(aryEditPostion(intIndex)).AbbrNo
                                     CAbbr.ConvertItem(SourceItem, .Item(aryEditPostion(intIndex)))
+                                    .Item(aryEditPostion(intIndex)).AbbrNo = strAbbrNo
                                     intIndex = intIndex + 1
                                     If intIndex >= index Then Exit For
                                 End If
