@@ -81,7 +81,9 @@ Public Class CAbbr
                                     ' The slot is not Nothing, so ConvertItem fills that existing
                                     ' object and it keeps its position in destList. intCountEdit
                                     ' advances only after a slot was actually written.
+                                    Dim strAbbrNo As String = .Item(intEditAbbrIndex(intCountEdit)).AbbrNo
                                     ConvertItem(sourceItem, .Item(intEditAbbrIndex(intCountEdit)))
+                                    .Item(intEditAbbrIndex(intCountEdit)).AbbrNo = strAbbrNo
                                     intCountEdit = (intCountEdit + 1)
                                 End If
 
