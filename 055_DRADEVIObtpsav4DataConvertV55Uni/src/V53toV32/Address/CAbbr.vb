@@ -85,7 +85,9 @@ Public Class CAbbr
                                 If IsEnableSendMode(source) Then
                                     ' The existing V32 entry is overwritten in place, including
                                     ' its EditFlag.
+                                    Dim strAbbrNo As String = .Item(intEntryIndexes(currentV32AbbrIndex)).AbbrNo
                                     ConvertItem(source, .Item(intEntryIndexes(currentV32AbbrIndex)))
+                                    .Item(intEntryIndexes(currentV32AbbrIndex)).AbbrNo = strAbbrNo
                                     currentV32AbbrIndex += 1
                                 End If
                         End Select
