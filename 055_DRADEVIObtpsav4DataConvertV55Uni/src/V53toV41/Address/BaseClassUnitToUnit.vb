@@ -102,7 +102,9 @@ Namespace V53toV41.Address
                                         ' The slot entry is not Nothing, so ConvertItem writes
                                         ' into it instead of creating a new entry, and its
                                         ' EditFlag becomes the source's mapped flag.
+                                        Dim strAbbrNo As String = .Item(indexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(indexList(intMoveCount)))
+                                        .Item(indexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
 
