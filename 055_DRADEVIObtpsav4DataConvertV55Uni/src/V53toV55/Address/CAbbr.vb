@@ -71,7 +71,9 @@ Namespace V53toV55.Address
                                     If IsEnableSendMode(Address) AndAlso intCnter < intCnt Then
                                         ' The slot is overwritten in place, including its
                                         ' EditFlag, so the slot's former flag does not survive.
+                                        Dim strAbbrNo As String = .Item(intIndex(intCnter)).AbbrNo
                                         ConvertItem(Address, .Item(intIndex(intCnter)))
+                                        .Item(intIndex(intCnter)).AbbrNo = strAbbrNo
                                         intCnter = intCnter + 1
                                     End If
                             End Select
