@@ -98,7 +98,9 @@ Namespace V54toV55.Address
                                     ' DeleteOnDevice. For example, with slots found at 3 and 7,
                                     ' two qualifying sources go to items 3 and 7 and the method
                                     ' returns 2.
+                                    Dim strAbbrNo As String = .Item(idx(counter)).AbbrNo
                                     ConvertItem(src, .Item(idx(counter)))
+                                    .Item(idx(counter)).AbbrNo = strAbbrNo
                                     counter += 1
                                 End If
 
