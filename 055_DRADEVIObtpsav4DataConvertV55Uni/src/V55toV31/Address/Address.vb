@@ -91,7 +91,9 @@ Namespace V55toV31.Address
                                 ' with other flags, or ineligible send modes, use no slot.
                                 If intCounter < intCount AndAlso IsEnableSendMode(source) Then
                                     ' 送信モードが"英翻訳"のアドレス帳を書き換える
+                                    Dim strAbbrNo As String = destList(intIndex(intCounter)).AbbrNo
                                     ConvertItem(source, destList(intIndex(intCounter)))
+                                    destList(intIndex(intCounter)).AbbrNo = strAbbrNo
                                     intCounter = intCounter + 1
                                 End If
                         End Select
