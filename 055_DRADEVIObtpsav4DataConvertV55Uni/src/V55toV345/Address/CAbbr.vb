@@ -82,7 +82,9 @@ Public Class CAbbr
                                 If (IsEnableSendMode(Source)) AndAlso Dest < intTargetIndex Then
                                     ' The slot's item is not Nothing here, so ConvertItem updates
                                     ' it in place and does not create a new one.
+                                    Dim strAbbrNo As String = .Item(aryIndex(Dest)).AbbrNo
                                     ConvertItem(Source, .Item(aryIndex(Dest)))
+                                    .Item(aryIndex(Dest)).AbbrNo = strAbbrNo
                                     Dest += 1
                                 End If
 
