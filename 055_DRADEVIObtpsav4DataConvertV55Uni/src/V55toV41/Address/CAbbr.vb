@@ -104,7 +104,9 @@ Namespace V55toV41.Address
 
                         ' An existing item is passed, so its fields are overwritten in place
                         ' rather than a new item being created.
+                        Dim strAbbrNo As String = .Item(arrDestIndex(intIndex)).AbbrNo
                         ConvertItem(SrcCAbbr, .Item(arrDestIndex(intIndex)))
+                        .Item(arrDestIndex(intIndex)).AbbrNo = strAbbrNo
                         intIndex = intIndex + 1
                     Next
                 End If
