@@ -65,7 +65,9 @@ Public Class CAbbr
                                 ' The existing object in that slot is overwritten in place.
                                 ' Eligible sources beyond the collected slots are not moved.
                                 If index >= intParent Then Exit For
+                                Dim strAbbrNo As String = destList(intRelationList(index)).AbbrNo
                                 ConvertItem(source, destList(intRelationList(index)))
+                                destList(intRelationList(index)).AbbrNo = strAbbrNo
                                 '設定を戻す
                                 index = index + 1
                             End If
