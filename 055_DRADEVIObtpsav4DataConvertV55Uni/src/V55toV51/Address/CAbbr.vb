@@ -83,7 +83,9 @@ Namespace V55toV51.Address
                                         ' field ConvertItem does not assign keeps the value left
                                         ' from the old slot entry, and the slot's EditFlag becomes
                                         ' the one mapped from the source.
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
