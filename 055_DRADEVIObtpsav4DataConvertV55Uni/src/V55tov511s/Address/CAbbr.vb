@@ -72,7 +72,9 @@ Namespace V55tov511s.Address
                                     If indexDest >= cntUpdate Then Exit For
                                     ' Each qualifying source takes the next slot in order.
                                     ' Qualifying sources beyond the slots are not written.
+                                    Dim strAbbrNo As String = destList(arrindexUpdate(indexDest)).AbbrNo
                                     ConvertItem(itemSource, destList(arrindexUpdate(indexDest)))
+                                    destList(arrindexUpdate(indexDest)).AbbrNo = strAbbrNo
                                     indexDest = indexDest + 1
                                 End If
                         End Select
