@@ -91,7 +91,9 @@ Namespace V345toV521.Address
                                     '変換が可能な送信モードである場合
                                     '宛先変換関連で実装　2009-04-24
                                     If iSourceIndexCount >= iCountTargets Then Exit For
+                                    Dim strAbbrNo As String = destList(iSourceIndex(iSourceIndexCount)).AbbrNo
                                     ConvertItem(targetBase, destList(iSourceIndex(iSourceIndexCount)))
+                                    destList(iSourceIndex(iSourceIndexCount)).AbbrNo = strAbbrNo
                                     '宛先変換関連で実装　2009-04-24
                                     iSourceIndexCount += 1
                                 End If
