@@ -100,7 +100,9 @@ Namespace V40toV521.Address
                                     If IsEnableSendMode(item) Then
                                         '引き渡し先の送信先種別に合ったものに変換
                                         If t >= size Then Exit For
+                                        Dim strAbbrNo As String = destList(intV5EditNo(t)).AbbrNo
                                         ConvertItem(item, destList(intV5EditNo(t)))
+                                        destList(intV5EditNo(t)).AbbrNo = strAbbrNo
                                         '合計数カウントアップ
                                         t += 1
                                     End If
