@@ -77,7 +77,9 @@ Namespace V421toV521.Address
                                         ' fields that ConvertItem does not set keep their old
                                         ' values, and its EditFlag is taken from the source.
                                         If moveCount >= freeCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(freeIndexList(moveCount)).AbbrNo
                                         ConvertItem(source, .Item(freeIndexList(moveCount)))
+                                        .Item(freeIndexList(moveCount)).AbbrNo = strAbbrNo
                                         moveCount += 1
                                     End If
                             End Select
