@@ -81,7 +81,9 @@ Namespace V422toV521.Address
                                     ' remaining qualifying items are skipped. The slot is filled in place and
                                     ' keeps any field ConvertItem does not set.
                                     If cnt >= cntTarget Then Exit For
+                                    Dim strAbbrNo As String = destList.Item(targetsIdx(cnt)).AbbrNo
                                     ConvertItem(source, destList.Item(targetsIdx(cnt)))
+                                    destList.Item(targetsIdx(cnt)).AbbrNo = strAbbrNo
                                     cnt += 1
                                 End If
 
