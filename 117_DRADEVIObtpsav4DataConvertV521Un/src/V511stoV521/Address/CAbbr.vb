@@ -75,7 +75,9 @@ Namespace V511stoV521.Address
 									' EditFlag is replaced by the flag converted from the source
 									' entry.
 									If intCntIndex >= intCntTarget Then Exit For
+									Dim strAbbrNo As String = destWork(aryTargetIndex(intCntIndex)).AbbrNo
 									ConvertItem(item, destWork(aryTargetIndex(intCntIndex)))
+									destWork(aryTargetIndex(intCntIndex)).AbbrNo = strAbbrNo
 									intCntIndex += 1
 								End If
 
