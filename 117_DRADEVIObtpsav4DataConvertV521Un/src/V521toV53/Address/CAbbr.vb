@@ -93,7 +93,9 @@ Public Class CAbbr
                                     ' to the next. The slot's existing entry is overwritten field
                                     ' by field.
                                     If intIndex >= index Then Exit For
+                                    Dim strAbbrNo As String = .Item(aryEditPostion(intIndex)).AbbrNo
                                     CAbbr.ConvertItem(SourceItem, .Item(aryEditPostion(intIndex)))
+                                    .Item(aryEditPostion(intIndex)).AbbrNo = strAbbrNo
                                     intIndex = intIndex + 1
                                 End If
                                 Continue For
