@@ -91,7 +91,9 @@ Namespace V52toV345.Address
                                         ' ConvertItem does not assign keep the values of the entry
                                         ' that was in that slot before.
                                         If destRangeIndex >= destIndexCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(destIndexList(destRangeIndex)).AbbrNo
                                         ConvertItem(value, .Item(destIndexList(destRangeIndex)))
+                                        .Item(destIndexList(destRangeIndex)).AbbrNo = strAbbrNo
                                         destRangeIndex = destRangeIndex + 1
                                     End If
                             End Select
