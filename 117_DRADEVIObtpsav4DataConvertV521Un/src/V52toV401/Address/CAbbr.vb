@@ -84,7 +84,9 @@ Namespace V52toV401.Address
                                         ' into it in place. Each qualifying source takes the next
                                         ' free slot; once they are used up, the rest are skipped.
                                         If intMoveCount >= intIndexCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         CAbbr.ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
