@@ -88,7 +88,9 @@ Public Class CAbbr
                                     ' values. Once the slots are used up, the remaining qualifying
                                     ' sources are skipped.
                                     If intEditAbbrPos >= intEditAbbrCount Then Exit For
+                                    Dim strAbbrNo As String = .Item(intEditAbbrIndex(intEditAbbrPos)).AbbrNo
                                     ConvertItem(source, .Item(intEditAbbrIndex(intEditAbbrPos)))
+                                    .Item(intEditAbbrIndex(intEditAbbrPos)).AbbrNo = strAbbrNo
                                     intEditAbbrPos = intEditAbbrPos + 1
                                 End If
                             Case Else
