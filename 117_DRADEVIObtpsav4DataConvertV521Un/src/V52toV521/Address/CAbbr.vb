@@ -78,7 +78,9 @@ Namespace V52toV521.Address
                                         ' is not Nothing, so ConvertItem fills it in place and any
                                         ' field it does not copy keeps its old value.
                                         If lngMoveIndex >= lngIndex2 Then Exit For
+                                        Dim strAbbrNo As String = .Item(editFlagList(lngMoveIndex)).AbbrNo
                                         ConvertItem(source, .Item(editFlagList(lngMoveIndex)))
+                                        .Item(editFlagList(lngMoveIndex)).AbbrNo = strAbbrNo
                                         lngMoveIndex = lngMoveIndex + 1
                                     End If
                             End Select
