@@ -87,7 +87,9 @@ Namespace V50tov52.Address
                                     ' move stops once the slots are used.
                                     If IsEnableSendMode(_aCAbbr) Then
                                         If intMoveCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intTargetIndex(intMoveCount)).AbbrNo
                                         ConvertItem(_aCAbbr, .Item(intTargetIndex(intMoveCount)))
+                                        .Item(intTargetIndex(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
