@@ -69,7 +69,9 @@ Public Class CAbbr
                             ' The existing slot object is updated in place. Fields that
                             ' ConvertItem does not set keep the slot's previous values.
                             If convCount >= existCount Then Exit For
+                            Dim strAbbrNo As String = destList(existIndexList(convCount)).AbbrNo
                             ConvertItem(source, destList(existIndexList(convCount)))
+                            destList(existIndexList(convCount)).AbbrNo = strAbbrNo
                             convCount += 1
                     End Select
                 Next
