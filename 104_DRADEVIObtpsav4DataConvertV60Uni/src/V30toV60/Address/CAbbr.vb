@@ -90,7 +90,9 @@ Namespace V30toV60.Address
                                         ' fields are overwritten on that same object. Entries left
                                         ' over once the slots run out are not moved.
                                         If intDelIndexCnt >= intIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDelIndex(intDelIndexCnt)).AbbrNo
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
+                                        .Item(arrDelIndex(intDelIndexCnt)).AbbrNo = strAbbrNo
                                         intDelIndexCnt += 1
                                     End If
                             End Select
