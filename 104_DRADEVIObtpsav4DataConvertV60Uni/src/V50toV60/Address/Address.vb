@@ -82,7 +82,9 @@ Namespace V50toV60.Address
                                         ' entries left over once the free slots run out are not
                                         ' moved.
                                         If intMoveCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
