@@ -84,7 +84,9 @@ Public Class CAbbr
                             End If
                             ' The existing destination entry is overwritten in place, including
                             ' its EditFlag, which takes the source entry's value.
+                            Dim strAbbrNo As String = .Item(arrayList(intDestListIndex)).AbbrNo
                             CAbbr.ConvertItem(sourceItem, .Item(arrayList(intDestListIndex)))
+                            .Item(arrayList(intDestListIndex)).AbbrNo = strAbbrNo
                             intDestListIndex += 1
                         End If
                 End Select
