@@ -79,7 +79,9 @@ Namespace V401toV74.Address
                                         ' fields are overwritten in place. Qualifying items beyond
                                         ' the last slot are not converted.
                                         If moveCount >= listIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(addIndex(moveCount)).AbbrNo
                                         ConvertItem(sourceSubItem, .Item(addIndex(moveCount)))
+                                        .Item(addIndex(moveCount)).AbbrNo = strAbbrNo
                                         moveCount = moveCount + 1
                                     End If
                             End Select
