@@ -80,7 +80,9 @@ Namespace V50toV74.Address
                                         ' Slots are filled in the order found. Qualifying items
                                         ' beyond the last slot are not converted.
                                         If intMoveCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
