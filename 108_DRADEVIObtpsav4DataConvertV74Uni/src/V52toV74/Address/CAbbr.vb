@@ -65,7 +65,9 @@ Namespace V52toV74.Address
                                     If IsEnableSendMode(source) Then
                                         '2.1.5．取得した1つをコンバート先の編集フラグが削除(2)または修正(4)の1つ目にコンバートする
                                         If intIndex >= intCountTarget Then Exit For
+                                        Dim strAbbrNo As String = .Item(intCountCopyTarget(intIndex)).AbbrNo
                                         ConvertItem(source, .Item(intCountCopyTarget(intIndex)))
+                                        .Item(intCountCopyTarget(intIndex)).AbbrNo = strAbbrNo
 
                                         intIndex = intIndex + 1
                                     End If
