@@ -78,7 +78,9 @@ Public Class CAbbr
                                 ' Qualifying source entries fill the free slots in order.
                                 ' Qualifying items beyond the last slot are not converted.
                                 If idx >= j Then Exit For
+                                Dim strAbbrNo As String = destList.Item(key(idx)).AbbrNo
                                 ConvertItem(oldData, destList.Item(key(idx)))
+                                destList.Item(key(idx)).AbbrNo = strAbbrNo
                                 idx += 1
                             End If
                         Case Else
