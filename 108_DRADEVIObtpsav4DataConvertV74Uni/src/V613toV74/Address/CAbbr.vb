@@ -73,7 +73,9 @@ Namespace V613toV74.Address
                                     ' ConvertItem writes into the existing object at this slot.
                                     ' Its return value is not needed because dest is not Nothing.
                                     If retCnt >= j Then Exit For
+                                    Dim strAbbrNo As String = .Item(intIndexes(retCnt)).AbbrNo
                                     ConvertItem(item, .Item(intIndexes(retCnt)))
+                                    .Item(intIndexes(retCnt)).AbbrNo = strAbbrNo
                                     retCnt += 1
                                 End If
 
