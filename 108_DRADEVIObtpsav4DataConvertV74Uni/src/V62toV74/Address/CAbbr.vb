@@ -100,8 +100,10 @@ Public Class CAbbr
                                     ' overwritten in place. Its EditFlag is replaced by
                                     ' GetEditFlag's mapping of the source flag.
                                     If k >= j Then Exit For
+                                    Dim strAbbrNo As String = .Item(aryIndex(k)).AbbrNo
                                     ConvertItem(sourceItem, _
                                                 .Item(aryIndex(k)))
+                                    .Item(aryIndex(k)).AbbrNo = strAbbrNo
                                     k = k + 1
 
                                 End If
