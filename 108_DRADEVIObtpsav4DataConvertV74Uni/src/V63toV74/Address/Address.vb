@@ -107,7 +107,9 @@ Namespace V63toV74.Address
                                     If IsEnableSendMode(sourceItem) Then
                                         'i番目の元のデータを移し変える
                                         If i >= intTargetCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(aryConvertTargetIndex(i)).AbbrNo
                                         ConvertItem(sourceItem, .Item(aryConvertTargetIndex(i)))
+                                        .Item(aryConvertTargetIndex(i)).AbbrNo = strAbbrNo
 
                                         ' i is both the next slot position and the count returned
                                         ' to the caller.
