@@ -73,7 +73,9 @@ Namespace V66stoV74.Address
 										' An existing item is passed, so ConvertItem fills it in
 										' place and does not create a new one.
 										If intCount >= intChangedCount Then Exit For
+										Dim strAbbrNo As String = .Item(intChangedIndex(intCount)).AbbrNo
 										ConvertItem(givObj, .Item(intChangedIndex(intCount)))
+										.Item(intChangedIndex(intCount)).AbbrNo = strAbbrNo
 										intCount += 1
 									End If
 							End Select
