@@ -82,7 +82,9 @@ Public Class CAbbr
                             ' fields are overwritten in place rather than replaced.
                             ' Qualifying items beyond the last slot are not converted.
                             If convertIndex >= index Then Exit For
+                            Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
+                            destList(indexList(convertIndex)).AbbrNo = strAbbrNo
 
                             convertIndex += 1
                     End Select
