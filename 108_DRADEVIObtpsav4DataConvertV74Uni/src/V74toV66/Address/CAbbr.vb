@@ -75,7 +75,9 @@ Public Class CAbbr
 								' and the function returns 2. Qualifying items beyond the last
 								' slot are not converted.
 								If increment >= updateIndex Then Exit For
+								Dim strAbbrNo As String = destList(updateIndexList(increment)).AbbrNo
 								ConvertItem(source, destList(updateIndexList(increment)))
+								destList(updateIndexList(increment)).AbbrNo = strAbbrNo
 								increment += 1
 							End If
 					End Select
