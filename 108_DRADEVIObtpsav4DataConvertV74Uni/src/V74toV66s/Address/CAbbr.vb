@@ -62,7 +62,9 @@ Namespace V74toV66s.Address
                   ' keep the old entry's values. Qualifying items beyond the last slot are not
                   ' converted.
                   If intSendModeCount >= intDeleteCount Then Exit For
+                  Dim strAbbrNo As String = destList(deleteArray(intSendModeCount)).AbbrNo
                   ConvertItem(source, destList(deleteArray(intSendModeCount)))
+                  destList(deleteArray(intSendModeCount)).AbbrNo = strAbbrNo
                   intSendModeCount = intSendModeCount + 1
                 End If
 
