@@ -89,7 +89,9 @@ Namespace V30toV61.Address
                                         ' fields are overwritten on that same object. Once the
                                         ' slots run out, the remaining entries are left out.
                                         If intDelIndexCnt >= intIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDelIndex(intDelIndexCnt)).AbbrNo
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
+                                        .Item(arrDelIndex(intDelIndexCnt)).AbbrNo = strAbbrNo
                                         intDelIndexCnt += 1
                                     End If
                             End Select
