@@ -111,7 +111,9 @@ Namespace V31toV53.Address
                                         ' dest is not Nothing. Once the free slots run out, the
                                         ' remaining sources are left out.
                                         If intIndex >= intMoveCount Then Exit For
+                                        Dim strAbbrNo As String = destList(arrSelectDelete(intIndex)).AbbrNo
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
+                                        destList(arrSelectDelete(intIndex)).AbbrNo = strAbbrNo
                                         intIndex = intIndex + 1
                                     End If
                             End Select
