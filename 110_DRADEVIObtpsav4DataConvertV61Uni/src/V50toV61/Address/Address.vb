@@ -80,7 +80,9 @@ Namespace V50toV61.Address
                                         ' Slots are filled in the order found. Once the free slots
                                         ' run out, the remaining eligible entries are left out.
                                         If intMoveCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
