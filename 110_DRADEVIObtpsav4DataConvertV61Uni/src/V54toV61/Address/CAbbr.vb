@@ -79,7 +79,9 @@ Public Class CAbbr
                                 ' free slots run out, the remaining entries are left out. Example:
                                 ' free slots {2, 4} and three qualifying entries write the first two.
                                 If idx >= j Then Exit For
+                                Dim strAbbrNo As String = destList.Item(key(idx)).AbbrNo
                                 ConvertItem(oldData, destList.Item(key(idx)))
+                                destList.Item(key(idx)).AbbrNo = strAbbrNo
                                 idx += 1
                             End If
                         Case Else
