@@ -119,7 +119,9 @@ Namespace V31toV511s.Address
                                         'アイテムを移し変える
                                         '-----------------------------------------------------------------
                                         If iCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndex(iCount)).AbbrNo
                                         ConvertItem(objSource, .Item(intIndex(iCount)))
+                                        .Item(intIndex(iCount)).AbbrNo = strAbbrNo
 
                                         iCount += 1
 
