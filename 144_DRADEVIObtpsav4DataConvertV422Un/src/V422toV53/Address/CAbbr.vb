@@ -88,7 +88,9 @@ Namespace V422toV53.Address
                                 ' place, and its EditFlag becomes the one mapped from the source.
                                 ' Items beyond the collected slots are not written.
                                 If intIndex >= IntCount Then Exit For
+                                Dim strAbbrNo As String = destList(arySearchIndex(intIndex)).AbbrNo
                                 ConvertItem(sourceAddress, destList(arySearchIndex(intIndex)))
+                                destList(arySearchIndex(intIndex)).AbbrNo = strAbbrNo
 
                                 intIndex += 1
                             End If
