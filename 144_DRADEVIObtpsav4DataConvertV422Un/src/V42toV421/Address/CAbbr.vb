@@ -132,7 +132,9 @@ Namespace V42toV421.Address
                                         ' not needed. intCount only advances after a write, so an
                                         ' entry skipped for its send mode leaves the slot for the
                                         ' next qualifying entry.
+                                        Dim strAbbrNo As String = .Item(intTargetEditIndex(intCount)).AbbrNo
                                         ConvertItem(wItem, .Item(intTargetEditIndex(intCount)))
+                                        .Item(intTargetEditIndex(intCount)).AbbrNo = strAbbrNo
                                         intCount += 1
                                     End If
 
