@@ -69,7 +69,9 @@ Public Class CAbbr
                                     ' slot's edit flag is replaced by the source's mapped flag.
                                     ' Items beyond the slots in arr are not written.
                                     If j >= arr.Length Then Exit For
+                                    Dim strAbbrNo As String = .Item(arr(j)).AbbrNo
                                     ConvertItem(itemDest, .Item(arr(j)))
+                                    .Item(arr(j)).AbbrNo = strAbbrNo
                                     j = j + 1
 
                                 End If
