@@ -102,7 +102,9 @@ Namespace V23toV20.Address
                                 If IsEnableSendMode(objV23Abbr) = True AndAlso intObjectCounter < intAlterCount Then
                                     ' The existing V20 item is updated in place. Any field that
                                     ' ConvertItem does not set keeps its earlier value.
+                                    Dim strAbbrNo As String = .Item(intAlteredIndex(intObjectCounter)).AbbrNo
                                     ConvertItem(objV23Abbr, .Item(intAlteredIndex(intObjectCounter)))
+                                    .Item(intAlteredIndex(intObjectCounter)).AbbrNo = strAbbrNo
                                     intObjectCounter = intObjectCounter + 1
                                 End If
 
