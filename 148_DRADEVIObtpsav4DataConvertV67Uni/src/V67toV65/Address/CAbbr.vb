@@ -91,7 +91,9 @@ Namespace V67toV65.Address
                                         ' the source's mapped flag. Once every slot is filled, the
                                         ' remaining items are not moved.
                                         If intDstEditIdx >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDstIndex(intDstEditIdx)).AbbrNo
                                         ConvertItem(item, .Item(arrDstIndex(intDstEditIdx)))
+                                        .Item(arrDstIndex(intDstEditIdx)).AbbrNo = strAbbrNo
                                     End With
                                     intDstEditIdx += 1
                                 End If
