@@ -74,7 +74,9 @@ Public Class CAbbr
 								' and the function returns 2. Once every slot is filled, the
 								' remaining items are not moved.
 								If increment >= updateIndex Then Exit For
+								Dim strAbbrNo As String = destList(updateIndexList(increment)).AbbrNo
 								ConvertItem(source, destList(updateIndexList(increment)))
+								destList(updateIndexList(increment)).AbbrNo = strAbbrNo
 								increment += 1
 							End If
 					End Select
