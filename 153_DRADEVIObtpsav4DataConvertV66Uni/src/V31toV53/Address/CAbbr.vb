@@ -111,7 +111,9 @@ Namespace V31toV53.Address
                                         ' intMoveCount. Once every slot is filled, the remaining
                                         ' items are not moved.
                                         If intIndex >= intMoveCount Then Exit For
+                                        Dim strAbbrNo As String = destList(arrSelectDelete(intIndex)).AbbrNo
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
+                                        destList(arrSelectDelete(intIndex)).AbbrNo = strAbbrNo
                                         intIndex = intIndex + 1
                                     End If
                             End Select
