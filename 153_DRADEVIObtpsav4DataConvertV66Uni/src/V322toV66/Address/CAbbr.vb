@@ -75,7 +75,9 @@ Namespace V322toV66.Address
                                         ' it in place. This also replaces the slot's EditFlag with
                                         ' the mapped source flag.
                                         If intRet >= l Then Exit For
+                                        Dim strAbbrNo As String = .Item(cnvList(intRet)).AbbrNo
                                         ConvertItem(srcItem, .Item(cnvList(intRet)))
+                                        .Item(cnvList(intRet)).AbbrNo = strAbbrNo
                                         intRet += 1
                                     End If
                             End Select
