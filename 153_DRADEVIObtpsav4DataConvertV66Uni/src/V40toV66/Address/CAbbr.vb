@@ -61,7 +61,9 @@ Public Class CAbbr
                                     ' it rather than adding an entry. The returned reference is
                                     ' not needed here.
                                     If intCount >= intListCount Then Exit For
+                                    Dim strAbbrNo As String = .Item(list(intCount)).AbbrNo
                                     ConvertItem(source, .Item(list(intCount)))
+                                    .Item(list(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                             Case Else
