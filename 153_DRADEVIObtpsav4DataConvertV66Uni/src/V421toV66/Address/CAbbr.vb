@@ -76,7 +76,9 @@ Namespace V421toV66.Address
 										' ConvertItem fills it in place and the entry keeps its
 										' position. The return value is not needed.
 										If cnt >= intCountOutput Then Exit For
+										Dim strAbbrNo As String = .Item(intArray(cnt)).AbbrNo
 										ConvertItem(item, .Item(intArray(cnt)))
+										.Item(intArray(cnt)).AbbrNo = strAbbrNo
 										cnt += 1
 									End If
 							End Select
