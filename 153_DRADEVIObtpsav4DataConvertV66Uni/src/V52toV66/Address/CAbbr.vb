@@ -98,7 +98,9 @@ Public Class CAbbr
                                     ' source entry. Once every slot is filled, the remaining items
                                     ' are not moved.
                                     If intRewriteCount >= intEditedCount Then Exit For
+                                    Dim strAbbrNo As String = .Item(arrEditedList(intRewriteCount)).AbbrNo
                                     ConvertItem(cItem, .Item(arrEditedList(intRewriteCount)))
+                                    .Item(arrEditedList(intRewriteCount)).AbbrNo = strAbbrNo
                                     intRewriteCount += 1
                                 End If
                         End Select
