@@ -81,7 +81,9 @@ Namespace V54toV66.Address
                                     ' fields in place. The slot's flag is replaced by the source
                                     ' entry's mapped flag.
                                     If destCount >= intSetDefaultCount Then Exit For
+                                    Dim strAbbrNo As String = destList(defaultTargetArray(destCount)).AbbrNo
                                     ConvertItem(item, destList(defaultTargetArray(destCount)))
+                                    destList(defaultTargetArray(destCount)).AbbrNo = strAbbrNo
                                     destCount = destCount + 1
                                 End If
 
