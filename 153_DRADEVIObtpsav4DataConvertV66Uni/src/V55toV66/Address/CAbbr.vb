@@ -77,7 +77,9 @@ Namespace V55toV66.Address
                                     ' dest is not Nothing here, so the object already in the slot
                                     ' is filled in place. Properties that ConvertItem does not
                                     ' assign keep the slot's earlier values.
+                                    Dim strAbbrNo As String = destList(intIndex).AbbrNo
                                     CAbbr.ConvertItem(source, destList(intIndex))
+                                    destList(intIndex).AbbrNo = strAbbrNo
                                     intMoveCount += 1
                                 End If
                         End Select
