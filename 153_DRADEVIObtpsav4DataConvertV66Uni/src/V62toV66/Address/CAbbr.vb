@@ -74,7 +74,9 @@ Namespace V62toV66.Address
                                     ' which then follows the source flag instead of keeping Update
                                     ' or Delete.
                                     If retCount >= index Then Exit For
+                                    Dim strAbbrNo As String = .Item(updatedRecord(retCount)).AbbrNo
                                     ConvertItem(source, .Item(updatedRecord(retCount)))
+                                    .Item(updatedRecord(retCount)).AbbrNo = strAbbrNo
                                     retCount = retCount + 1
                                 End If
                             Case Else
