@@ -77,7 +77,9 @@ Namespace V64toV66.Address
                                     ' writes into the existing destList element instead of
                                     ' creating a new one.
                                     If insert >= max Then Exit For
+                                    Dim strAbbrNo As String = .Item(pickupIndexes(insert)).AbbrNo
                                     ConvertItem(Element, .Item(pickupIndexes(insert)))
+                                    .Item(pickupIndexes(insert)).AbbrNo = strAbbrNo
                                     insert += 1
                                 End If
                         End Select
