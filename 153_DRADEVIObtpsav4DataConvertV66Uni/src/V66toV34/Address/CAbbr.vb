@@ -82,7 +82,9 @@ Namespace V66toV34.Address
                                         ' never assigns, such as SendResultInfo, keep whatever the
                                         ' slot held before.
                                         If sourceArrayCnt >= Cnt Then Exit For
+                                        Dim strAbbrNo As String = .Item(indexArray(sourceArrayCnt)).AbbrNo
                                         CAbbr.ConvertItem(source, .Item(indexArray(sourceArrayCnt)))
+                                        .Item(indexArray(sourceArrayCnt)).AbbrNo = strAbbrNo
                                         sourceArrayCnt += 1
                                     End If
                             End Select
