@@ -79,7 +79,9 @@ Public Class CAbbr
                             End If
                             ' Once every slot is filled, the remaining items are not moved.
                             If convertIndex >= index Then Exit For
+                            Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
+                            destList(indexList(convertIndex)).AbbrNo = strAbbrNo
 
                             convertIndex += 1
                     End Select
