@@ -80,7 +80,9 @@ Public Class CAbbr
                         ' keep their previous values. Once every slot is filled, the remaining
                         ' items are not moved.
                         If intDestIndex >= intCount Then Exit For
+                        Dim strAbbrNo As String = DestList1.Item(aryIndex(intDestIndex)).AbbrNo
                         ConvertItem(Source1, DestList1.Item(aryIndex(intDestIndex)))
+                        DestList1.Item(aryIndex(intDestIndex)).AbbrNo = strAbbrNo
                         intDestIndex += 1
                     End If
 
