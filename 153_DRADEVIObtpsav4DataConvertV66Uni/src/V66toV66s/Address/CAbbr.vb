@@ -61,7 +61,9 @@ Namespace V66toV66s.Address
                   ' keep the old entry's values. Once every slot is filled, the remaining items
                   ' are not moved.
                   If intSendModeCount >= intDeleteCount Then Exit For
+                  Dim strAbbrNo As String = destList(deleteArray(intSendModeCount)).AbbrNo
                   ConvertItem(source, destList(deleteArray(intSendModeCount)))
+                  destList(deleteArray(intSendModeCount)).AbbrNo = strAbbrNo
                   intSendModeCount = intSendModeCount + 1
                 End If
 
