@@ -78,7 +78,9 @@ Namespace V421tov5211.Address
                                         ' fields that ConvertItem does not set keep their old
                                         ' values, and its EditFlag is taken from the source.
                                         If moveCount >= freeCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(freeIndexList(moveCount)).AbbrNo
                                         ConvertItem(source, .Item(freeIndexList(moveCount)))
+                                        .Item(freeIndexList(moveCount)).AbbrNo = strAbbrNo
                                         moveCount += 1
                                     End If
                             End Select
