@@ -85,7 +85,9 @@ Public Class CAbbr
                                     ' since intMoveCount indexes arrIndex directly. The
                                     ' slot object is written in place, and fields ConvertItem does
                                     ' not copy keep the slot's previous values.
+                                    Dim strAbbrNo As String = .Item(arrIndex(intMoveCount)).AbbrNo
                                     ConvertItem(itr, .Item(arrIndex(intMoveCount)))
+                                    .Item(arrIndex(intMoveCount)).AbbrNo = strAbbrNo
                                     intMoveCount += 1
                                 End If
                         End Select
