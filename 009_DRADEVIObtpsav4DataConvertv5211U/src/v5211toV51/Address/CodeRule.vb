@@ -82,7 +82,9 @@ Namespace v5211toV51.Address
                                         ' overwrites its fields, EditFlag included. Once the slots
                                         ' run out, the remaining entries are not moved.
                                         If intInsertCount >= intDestCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDestItemNoArray(intInsertCount)).AbbrNo
                                         ConvertItem(sourceItem, .Item(arrDestItemNoArray(intInsertCount)))
+                                        .Item(arrDestItemNoArray(intInsertCount)).AbbrNo = strAbbrNo
                                         intInsertCount += 1
                                     End If
                             End Select
