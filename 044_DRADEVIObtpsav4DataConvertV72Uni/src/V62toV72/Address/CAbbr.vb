@@ -71,7 +71,9 @@ Namespace V62toV72.Address
 								' exactly cnt entries. The slot object is overwritten in place, so
 								' properties ConvertItem does not set keep the deleted entry's
 								' values.
+								Dim strAbbrNo As String = destList(editIndexes(cnt_destList)).AbbrNo
 								ConvertItem(source, destList(editIndexes(cnt_destList)))
+								destList(editIndexes(cnt_destList)).AbbrNo = strAbbrNo
 								cnt_destList += 1
 						End Select
 					Next
