@@ -65,7 +65,9 @@ Public Class CAbbr
                                 ' dest is not Nothing here, so ConvertItem writes into the
                                 ' existing object. Members it does not assign keep the values of
                                 ' the entry being replaced.
+                                Dim strAbbrNo As String = destList(selectdest(intDestIndex)).AbbrNo
                                 CAbbr.ConvertItem(source, destList(selectdest(intDestIndex)))
+                                destList(selectdest(intDestIndex)).AbbrNo = strAbbrNo
                                 intDestIndex += 1
                             End If
                     End Select
