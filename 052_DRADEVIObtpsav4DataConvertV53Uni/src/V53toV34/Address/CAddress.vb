@@ -98,7 +98,9 @@ Namespace V53toV34.Address
                                     ' the Nth Unknown or Delete slot. The number of matching items
                                     ' must not exceed j, because intUpdateCount indexes
                                     ' aryTempList directly.
+                                    Dim strAbbrNo As String = destList(aryTempList(intUpdateCount)).AbbrNo
                                     ConvertItem(source, destList(aryTempList(intUpdateCount)))            '個別の情報を上書き
+                                    destList(aryTempList(intUpdateCount)).AbbrNo = strAbbrNo
 
                                     ' The return value counts only items that passed the send-mode
                                     ' check, so it can be smaller than the number of New, Edit and
