@@ -83,10 +83,11 @@ Namespace V63toV71.Address
                                     If IsEnableSendMode(source) = True Then
                                         ' ConvertItem writes into the free slot's existing object
                                         ' in place. The entry therefore keeps that slot's position
-                                        ' in destList, but its AbbrNo is overwritten with the
-                                        ' source AbbrNo, and members ConvertItem does not assign
-                                        ' keep the slot's earlier values.
+                                        ' in destList and its AbbrNo, and members ConvertItem does
+                                        ' not assign keep the slot's earlier values.
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
