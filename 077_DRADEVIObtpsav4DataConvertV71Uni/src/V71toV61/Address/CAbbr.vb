@@ -85,7 +85,9 @@ Public Class CAbbr
 								Dim item As DataObjectV61.Device.Address.CAbbr = destList(intArr(intIndexSource))
 								' The existing item is overwritten field by field, EditFlag
 								' included.
+								Dim strAbbrNo As String = item.AbbrNo
 								ConvertItem(source, item)
+								item.AbbrNo = strAbbrNo
 								destList(intArr(intIndexSource)) = item
 								intIndexSource = intIndexSource + 1
 							End If
