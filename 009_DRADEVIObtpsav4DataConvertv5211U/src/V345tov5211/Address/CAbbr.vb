@@ -93,7 +93,9 @@ Namespace V345tov5211.Address
                                 If IsEnableSendMode(targetBase) Then
                                     '変換が可能な送信モードである場合
                                     '宛先変換関連で実装　2009-04-24
+                                    Dim strAbbrNo As String = destList(iSourceIndex(iSourceIndexCount)).AbbrNo
                                     ConvertItem(targetBase, destList(iSourceIndex(iSourceIndexCount)))
+                                    destList(iSourceIndex(iSourceIndexCount)).AbbrNo = strAbbrNo
                                     '宛先変換関連で実装　2009-04-24
                                     iSourceIndexCount += 1
                                 End If
