@@ -101,7 +101,9 @@ Namespace V40tov5211.Address
                                     If IsEnableSendMode(item) Then
                                         If t >= size Then Exit For
                                         '引き渡し先の送信先種別に合ったものに変換
+                                        Dim strAbbrNo As String = destList(intV5EditNo(t)).AbbrNo
                                         ConvertItem(item, destList(intV5EditNo(t)))
+                                        destList(intV5EditNo(t)).AbbrNo = strAbbrNo
                                         '合計数カウントアップ
                                         t += 1
                                     End If
