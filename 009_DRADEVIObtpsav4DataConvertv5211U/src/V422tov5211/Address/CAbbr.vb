@@ -83,7 +83,9 @@ Namespace V422tov5211.Address
                                     ' The slot is filled in place and keeps any field ConvertItem
                                     ' does not set.
                                     If cnt >= cntTarget Then Exit For
+                                    Dim strAbbrNo As String = destList.Item(targetsIdx(cnt)).AbbrNo
                                     ConvertItem(source, destList.Item(targetsIdx(cnt)))
+                                    destList.Item(targetsIdx(cnt)).AbbrNo = strAbbrNo
                                     cnt += 1
                                 End If
 
