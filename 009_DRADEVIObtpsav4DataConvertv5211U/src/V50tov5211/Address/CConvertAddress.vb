@@ -91,7 +91,9 @@ Namespace V50tov5211.Address
                                             ' first qualifying entry fills index 2 and the second
                                             ' fills index 4.
                                             If retRegCount >= intEditItemIdx Then Exit For
+                                            Dim strAbbrNo As String = destList.Item(arrEditItemList(retRegCount)).AbbrNo
                                             Call ConvertItem(source, destList.Item(arrEditItemList(retRegCount)))
+                                            destList.Item(arrEditItemList(retRegCount)).AbbrNo = strAbbrNo
                                             retRegCount += 1
                                         End If
                                     Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
