@@ -77,7 +77,9 @@ Namespace V511stov5211.Address
 									' The existing slot object is written in place, so its
 									' EditFlag is replaced by the flag converted from the source
 									' entry.
+									Dim strAbbrNo As String = destWork(aryTargetIndex(intCntIndex)).AbbrNo
 									ConvertItem(item, destWork(aryTargetIndex(intCntIndex)))
+									destWork(aryTargetIndex(intCntIndex)).AbbrNo = strAbbrNo
 									intCntIndex += 1
 								End If
 
