@@ -91,7 +91,9 @@ Namespace V52toV345.Address
                                         ' it in place instead of creating one. Fields that
                                         ' ConvertItem does not assign keep the values of the entry
                                         ' that was in that slot before.
+                                        Dim strAbbrNo As String = .Item(destIndexList(destRangeIndex)).AbbrNo
                                         ConvertItem(value, .Item(destIndexList(destRangeIndex)))
+                                        .Item(destIndexList(destRangeIndex)).AbbrNo = strAbbrNo
                                         destRangeIndex = destRangeIndex + 1
                                     End If
                             End Select
