@@ -87,7 +87,9 @@ Namespace V52toV401.Address
                                         If intMoveCount >= intIndexCount Then
                                             Exit For
                                         End If
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         CAbbr.ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
