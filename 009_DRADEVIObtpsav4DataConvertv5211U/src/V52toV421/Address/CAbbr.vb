@@ -89,7 +89,9 @@ Public Class CAbbr
                                     ' values. Once the slots run out, the remaining qualifying
                                     ' sources are not moved.
                                     If intEditAbbrPos >= intEditAbbrCount Then Exit For
+                                    Dim strAbbrNo As String = .Item(intEditAbbrIndex(intEditAbbrPos)).AbbrNo
                                     ConvertItem(source, .Item(intEditAbbrIndex(intEditAbbrPos)))
+                                    .Item(intEditAbbrIndex(intEditAbbrPos)).AbbrNo = strAbbrNo
                                     intEditAbbrPos = intEditAbbrPos + 1
                                 End If
                             Case Else
