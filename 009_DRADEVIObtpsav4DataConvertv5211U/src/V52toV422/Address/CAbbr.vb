@@ -92,7 +92,9 @@ Namespace V52toV422.Address
                                         ' slots run out, the remaining source entries are not
                                         ' moved.
                                         If intMoveIndex >= intListCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(anArrayNumber(intMoveIndex)).AbbrNo
                                         ConvertItem(abbr, .Item(anArrayNumber(intMoveIndex)))
+                                        .Item(anArrayNumber(intMoveIndex)).AbbrNo = strAbbrNo
 
                                         ' This counts the slots filled and is what the method
                                         ' returns. With slots {2, 4} both filled it returns 2, not
