@@ -85,7 +85,9 @@ Namespace V52toV512s.Address
                                         ' source entries are not moved. The
                                         ' slot's existing object is overwritten in place.
                                         If intDestIndex >= j Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndex(intDestIndex)).AbbrNo
                                         ConvertItem(sourceAddr, .Item(intIndex(intDestIndex)))
+                                        .Item(intIndex(intDestIndex)).AbbrNo = strAbbrNo
                                         intDestIndex = intDestIndex + 1
                                     End If
                             End Select
