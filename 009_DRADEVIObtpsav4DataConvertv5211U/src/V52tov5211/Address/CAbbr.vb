@@ -80,7 +80,9 @@ Namespace V52tov5211.Address
                                         ' Nothing, so ConvertItem fills it in place and any field
                                         ' it does not copy keeps its old value.
                                         If lngMoveIndex >= lngIndex2 Then Exit For
+                                        Dim strAbbrNo As String = .Item(editFlagList(lngMoveIndex)).AbbrNo
                                         ConvertItem(source, .Item(editFlagList(lngMoveIndex)))
+                                        .Item(editFlagList(lngMoveIndex)).AbbrNo = strAbbrNo
                                         lngMoveIndex = lngMoveIndex + 1
                                     End If
                             End Select
