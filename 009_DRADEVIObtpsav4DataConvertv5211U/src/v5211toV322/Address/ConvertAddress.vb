@@ -84,7 +84,9 @@ Namespace v5211toV322.Address
                                     ' list. Once the slots run out, the remaining entries are not
                                     ' moved.
                                     If intFinishCnt >= intChgCount Then Exit For
+                                    Dim strAbbrNo As String = .Item(objChgList(intFinishCnt)).AbbrNo
                                     ConvertItem(v5211CAbbr, .Item(objChgList(intFinishCnt)))
+                                    .Item(objChgList(intFinishCnt)).AbbrNo = strAbbrNo
                                     intFinishCnt += 1
                             End Select
                         Next
