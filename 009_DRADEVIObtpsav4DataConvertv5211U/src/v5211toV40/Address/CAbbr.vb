@@ -85,7 +85,9 @@ Namespace v5211toV40.Address
 									' kept. Once the recorded slots run out, the remaining
 									' sources are not moved.
 									If arrayIndex >= actualCount Then Exit For
+									Dim strAbbrNo As String = destList.Item(arr(arrayIndex)).AbbrNo
 									ConvertItem(source, destList.Item(arr(arrayIndex)))
+									destList.Item(arr(arrayIndex)).AbbrNo = strAbbrNo
 									arrayIndex = arrayIndex + 1
 								End If
 						End Select
