@@ -67,7 +67,9 @@ Public Class CAbbr
                                 ' The slot is not Nothing, so its existing object is overwritten
                                 ' field by field, EditFlag included, instead of being replaced.
                                 If intSouIndex >= intCount Then Exit For
+                                Dim strAbbrNo As String = destList.Item(intEditIndex(intSouIndex)).AbbrNo
                                 ConvertItem(source, destList.Item(intEditIndex(intSouIndex)))
+                                destList.Item(intEditIndex(intSouIndex)).AbbrNo = strAbbrNo
                                 intSouIndex = intSouIndex + 1
                             End If
                         ' Sources flagged Add or Remove are never moved into a slot.
