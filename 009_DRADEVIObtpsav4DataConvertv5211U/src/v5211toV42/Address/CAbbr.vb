@@ -72,7 +72,9 @@ Public Class CAbbr
                         'ChangeListがある場合のみコピー実行
                         If IsEnableSendMode(item) Then
                             If intSetCount >= intCount Then Exit For
+                            Dim strAbbrNo As String = destList.Item(intTarget(intSetCount)).AbbrNo
                             ConvertItem(item, destList.Item(intTarget(intSetCount)))
+                            destList.Item(intTarget(intSetCount)).AbbrNo = strAbbrNo
                             intSetCount += 1
                         End If
                 End Select
