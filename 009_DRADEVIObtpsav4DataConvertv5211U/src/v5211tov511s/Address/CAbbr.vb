@@ -76,7 +76,9 @@ Public Class CAbbr
                                 ' intCountCandidate free slots run out, the remaining sources are
                                 ' not moved.
                                 If intCountIndex >= intCountCandidate Then Exit For
+                                Dim strAbbrNo As String = destList(arrIndex(intCountIndex)).AbbrNo
                                 ConvertItem(source, destList(arrIndex(intCountIndex)))
+                                destList(arrIndex(intCountIndex)).AbbrNo = strAbbrNo
                                 intCountIndex += 1
                             End If
                     End Select
