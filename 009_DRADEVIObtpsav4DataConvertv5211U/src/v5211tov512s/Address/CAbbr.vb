@@ -75,7 +75,9 @@ Namespace v5211tov512s.Address
                                     ' keep the old slot's values. Once the free slots run out,
                                     ' the remaining entries are not moved.
                                     If pos >= moveCount Then Exit For
+                                    Dim strAbbrNo As String = destList(moveIndexList(pos)).AbbrNo
                                     CAbbr.ConvertItem(s, destList(moveIndexList(pos)))
+                                    destList(moveIndexList(pos)).AbbrNo = strAbbrNo
                                     ' pos advances only for entries actually written, so it is
                                     ' both the index of the next free slot and the count returned.
                                     pos += 1
