@@ -86,7 +86,9 @@ Public Class CAbbr
                                     ' EditFlag, which then follows the source flag instead of
                                     ' Delete or Update. Qualifying source entries beyond
                                     ' intCount are not moved, as no slot remains for them.
+                                    Dim strAbbrNo As String = destList.Item(intIndex(count)).AbbrNo
                                     ConvertItem(original, destList.Item(intIndex(count)))
+                                    destList.Item(intIndex(count)).AbbrNo = strAbbrNo
                                     count = count + 1
                                 End If
                         End Select
