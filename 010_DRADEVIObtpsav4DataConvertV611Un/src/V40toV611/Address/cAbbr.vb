@@ -78,7 +78,9 @@ Namespace V40toV611.Address
                                         ' slot's delete or modify flag is replaced by the source
                                         ' entry's mapped EditFlag.
                                         If indexLen >= intCurrentIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(indexList(indexLen)).AbbrNo
                                         ConvertItem(item, .Item(indexList(indexLen)))
+                                        .Item(indexList(indexLen)).AbbrNo = strAbbrNo
                                         indexLen += 1
                                     End If
                             End Select
