@@ -67,7 +67,9 @@ Public Class CAbbr
                             ' The slot's EditFlag was already read above, so it is not Nothing and
                             ' ConvertItem overwrites its fields in place. Fields ConvertItem does
                             ' not set keep the slot's previous values.
+                            Dim strAbbrNo As String = destList(indexList(setCount)).AbbrNo
                             ConvertItem(item, destList(indexList(setCount)))
+                            destList(indexList(setCount)).AbbrNo = strAbbrNo
                             setCount += 1
                         End If
                     Case Else
