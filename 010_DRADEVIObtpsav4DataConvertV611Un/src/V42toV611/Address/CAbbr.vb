@@ -94,9 +94,11 @@ Namespace V42toV611.Address
                                     If (True = IsEnableSendMode(it)) AndAlso intChangeCount < intMapIndex Then
                                         ' The slot is not Nothing, so it is updated in place.
                                         ' Fields ConvertItem does not set keep the slot's former
-                                        ' values, while AbbrNo and EditFlag are taken from the
-                                        ' source entry.
+                                        ' values, and so does AbbrNo, while EditFlag is taken from
+                                        ' the source entry.
+                                        Dim strAbbrNo As String = .Item(intIndexMapList(intChangeCount)).AbbrNo
                                         ConvertItem(it, .Item(intIndexMapList(intChangeCount)))
+                                        .Item(intIndexMapList(intChangeCount)).AbbrNo = strAbbrNo
                                         intChangeCount += 1
                                     End If
                                 Case Else
