@@ -91,7 +91,9 @@ Namespace V512stoV611.Address
 
 										' The slot already holds an object, so ConvertItem fills
 										' that object instead of creating a new one.
+										Dim strAbbrNo As String = .Item(iArray(intCnt)).AbbrNo
 										Call CAbbr.ConvertItem(item, .Item(iArray(intCnt)))
+										.Item(iArray(intCnt)).AbbrNo = strAbbrNo
 										intCnt += 1
 									End If
 							End Select
