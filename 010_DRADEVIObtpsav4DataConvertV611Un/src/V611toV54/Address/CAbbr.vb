@@ -83,7 +83,9 @@ Public Class CAbbr
                             ' The existing destination object is passed in, so its fields are
                             ' overwritten in place rather than replaced. Eligible entries beyond
                             ' the free slots are not moved.
+                            Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
+                            destList(indexList(convertIndex)).AbbrNo = strAbbrNo
 
                             convertIndex += 1
                     End Select
