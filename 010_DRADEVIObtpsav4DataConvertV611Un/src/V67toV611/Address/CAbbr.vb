@@ -73,7 +73,9 @@ Namespace V67toV611.Address
                                  DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If index < jj AndAlso IsEnableSendMode(item) Then
                                     ' 書き込む
+                                    Dim strAbbrNo As String = destList(arrNo(index)).AbbrNo
                                     ConvertItem(item, destList(arrNo(index)))
+                                    destList(arrNo(index)).AbbrNo = strAbbrNo
                                     index = index + 1
                                 End If
                         End Select
