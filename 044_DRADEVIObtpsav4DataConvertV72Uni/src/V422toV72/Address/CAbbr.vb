@@ -84,7 +84,9 @@ Namespace V422toV72.Address
                                     If IsEnableSendMode(s) Then
                                         ' The slot already holds an item, so its fields are
                                         ' overwritten in place and the return value is not needed.
+                                        Dim strAbbrNo As String = .Item(arrEditIndex(count)).AbbrNo
                                         ConvertItem(s, .Item(arrEditIndex(count)))
+                                        .Item(arrEditIndex(count)).AbbrNo = strAbbrNo
                                         count += 1
                                     End If
                             End Select
