@@ -83,7 +83,9 @@ Namespace V512stoV72.Address
                                     ' Each qualifying source takes the next slot. If there are
                                     ' more qualifying sources than slots found, arIndex(intIndex)
                                     ' goes past the end and throws IndexOutOfRangeException.
+                                    Dim strAbbrNo As String = destList(arIndex(intIndex)).AbbrNo
                                     ConvertItem(aSource, destList(arIndex(intIndex)))
+                                    destList(arIndex(intIndex)).AbbrNo = strAbbrNo
                                     intIndex = intIndex + 1
                                 End If
                         End Select
