@@ -80,7 +80,9 @@ Namespace V52toV72.Address
                                         ' its fields in place. This includes EditFlag, which then
                                         ' follows the source entry rather than the slot's old
                                         ' Modify or Delete flag.
+                                        Dim strAbbrNo As String = .Item(destIndexList(numDestListIndex)).AbbrNo
                                         Call ConvertItem(org, .Item(destIndexList(numDestListIndex)))
+                                        .Item(destIndexList(numDestListIndex)).AbbrNo = strAbbrNo
                                         numDestListIndex += 1
                                     End If
 
