@@ -81,7 +81,9 @@ Namespace V55toV72.Address
                                         ' The existing slot object is passed in, so ConvertItem
                                         ' overwrites its fields in place instead of allocating a
                                         ' new entry.
+                                        Dim strAbbrNo As String = .Item(arrListIndex(intValidCount)).AbbrNo
                                         ConvertItem(item, .Item(arrListIndex(intValidCount)))
+                                        .Item(arrListIndex(intValidCount)).AbbrNo = strAbbrNo
                                         ' The count of written entries also selects the next free
                                         ' slot in arrListIndex.
                                         intValidCount += 1
