@@ -75,7 +75,9 @@ Namespace V613toV72.Address
                                 If IsEnableSendMode(item) = True Then
                                     ' ConvertItem writes into the existing object at this slot.
                                     ' Its return value is not needed because dest is not Nothing.
+                                    Dim strAbbrNo As String = .Item(intIndexes(retCnt)).AbbrNo
                                     ConvertItem(item, .Item(intIndexes(retCnt)))
+                                    .Item(intIndexes(retCnt)).AbbrNo = strAbbrNo
                                     retCnt += 1
                                 End If
 
