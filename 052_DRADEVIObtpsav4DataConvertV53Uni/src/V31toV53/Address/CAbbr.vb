@@ -114,7 +114,9 @@ Namespace V31toV53.Address
                                         ' free slots, the index runs past arrSelectDelete and
                                         ' throws IndexOutOfRangeException after the earlier slots
                                         ' were already overwritten.
+                                        Dim strAbbrNo As String = destList(arrSelectDelete(intIndex)).AbbrNo
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
+                                        destList(arrSelectDelete(intIndex)).AbbrNo = strAbbrNo
                                         intIndex = intIndex + 1
                                     End If
                             End Select
