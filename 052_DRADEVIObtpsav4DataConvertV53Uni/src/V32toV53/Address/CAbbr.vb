@@ -83,7 +83,9 @@ Namespace V32toV53.Address
 										' first and second qualifying entries. The slot's existing
 										' object is filled in place, and its EditFlag is replaced
 										' by the source's mapped flag.
+										Dim strAbbrNo As String = .Item(intRemoveItemArray(intIndex)).AbbrNo
 										CAbbr.ConvertItem(xmlItem, .Item(intRemoveItemArray(intIndex)))
+										.Item(intRemoveItemArray(intIndex)).AbbrNo = strAbbrNo
 										intIndex += 1
 									End If
 							End Select
