@@ -64,7 +64,9 @@ Namespace V53toV421.Address
                                 ' This is the same send-mode filter as CreateCollection, so
                                 ' entries dropped there are not written here either.
                                 If IsEnableSendMode(source) = True Then
+                                    Dim strAbbrNo As String = destList(intTargetIndex(intCount)).AbbrNo
                                     ConvertItem(source, destList(intTargetIndex(intCount)))
+                                    destList(intTargetIndex(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                             Case V53.Device.Common.CEnumDefine.EEditFlag.Deleted
