@@ -64,7 +64,9 @@ Namespace V53tov511s.Address
                 If (IsEnableSendMode(data)) Then
                   ' Qualifying source items overwrite the collected slots in order, so their count
                   ' must not exceed j, or doubts(k) runs past the end of the array.
+                  Dim strAbbrNo As String = destList(doubts(k)).AbbrNo
                   ConvertItem(data, destList(doubts(k)))
+                  destList(doubts(k)).AbbrNo = strAbbrNo
                   k += 1
                 End If
             End Select
