@@ -67,7 +67,9 @@ Namespace V30toV71.Address
                                         ' source's mapped flag. Eligible sources take slots in
                                         ' order. Once every collected slot is used, the remaining
                                         ' sources are not written.
+                                        Dim strAbbrNo As String = .Item(intEditIndex(intRtn)).AbbrNo
                                         ConvertItem(source, .Item(intEditIndex(intRtn)))
+                                        .Item(intEditIndex(intRtn)).AbbrNo = strAbbrNo
                                         intRtn += 1
                                     End If
                             End Select
