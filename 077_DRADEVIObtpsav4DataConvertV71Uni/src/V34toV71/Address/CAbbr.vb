@@ -70,7 +70,9 @@ Namespace V34toV71.Address
                                 ' This is the same send-mode filter as CreateCollection, so group
                                 ' entries never take a slot.
                                 If IsEnableSendMode(source) AndAlso intCollectionIndex < intAryIndex Then
+                                    Dim strAbbrNo As String = destList.Item(aryFreeIndex(intCollectionIndex)).AbbrNo
                                     CAbbr.ConvertItem(source, destList.Item(aryFreeIndex(intCollectionIndex)))
+                                    destList.Item(aryFreeIndex(intCollectionIndex)).AbbrNo = strAbbrNo
                                     intCollectionIndex += 1
                                 End If
                         End Select
