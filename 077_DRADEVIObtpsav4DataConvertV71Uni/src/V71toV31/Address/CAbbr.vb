@@ -87,7 +87,9 @@ Namespace V71toV31.Address
 								If IsEnableSendMode(disItem) Then
 									' Updates the existing object's fields in place. Fields that
 									' ConvertItem does not set keep their old values.
+									Dim strAbbrNo As String = destList(deleteOrEidtOldEntities(successCount)).AbbrNo
 									ConvertItem(disItem, destList(deleteOrEidtOldEntities(successCount)))
+									destList(deleteOrEidtOldEntities(successCount)).AbbrNo = strAbbrNo
 									successCount += 1
 								End If
 
