@@ -82,7 +82,9 @@ Public Class CAbbr
                             ' The existing destination object is passed in, so its fields are
                             ' overwritten in place rather than replaced. convertIndex is valid
                             ' only while the eligible entries do not outnumber the free slots.
+                            Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
+                            destList(indexList(convertIndex)).AbbrNo = strAbbrNo
 
                             convertIndex += 1
                     End Select
