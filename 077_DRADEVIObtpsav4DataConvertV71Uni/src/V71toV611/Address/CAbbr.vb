@@ -73,7 +73,9 @@ Namespace V71toV611.Address
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) Then
                                     ' 書き込む
+                                    Dim strAbbrNo As String = destList(arrNo(index)).AbbrNo
                                     ConvertItem(item, destList(arrNo(index)))
+                                    destList(arrNo(index)).AbbrNo = strAbbrNo
                                     index = index + 1
                                 End If
                         End Select
