@@ -92,7 +92,9 @@ Namespace V71toV65.Address
                                         ' the source's mapped flag. There must be at least as many
                                         ' recorded slots as qualifying source items, or
                                         ' arrDstIndex is read past its end.
+                                        Dim strAbbrNo As String = .Item(arrDstIndex(intDstEditIdx)).AbbrNo
                                         ConvertItem(item, .Item(arrDstIndex(intDstEditIdx)))
+                                        .Item(arrDstIndex(intDstEditIdx)).AbbrNo = strAbbrNo
                                     End With
                                     intDstEditIdx += 1
                                 End If
