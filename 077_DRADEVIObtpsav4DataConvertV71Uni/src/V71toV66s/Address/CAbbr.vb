@@ -63,7 +63,9 @@ Namespace V71toV66s.Address
                   ' more entry indexes past deleteArray and throws IndexOutOfRangeException. The
                   ' slot object is updated in place, so fields ConvertItem does not assign keep
                   ' the old entry's values.
+                  Dim strAbbrNo As String = destList(deleteArray(intSendModeCount)).AbbrNo
                   ConvertItem(source, destList(deleteArray(intSendModeCount)))
+                  destList(deleteArray(intSendModeCount)).AbbrNo = strAbbrNo
                   intSendModeCount = intSendModeCount + 1
                 End If
 
