@@ -68,7 +68,9 @@ Namespace V322toV54.Address
                                     ' destination entry is overwritten in place, so it keeps
                                     ' its position in destList.
                                     If intCount >= intPatternCount Then Exit For
+                                    Dim strAbbrNo As String = destList(intPatternIndex(intCount)).AbbrNo
                                     ConvertItem(source, destList(intPatternIndex(intCount)))
+                                    destList(intPatternIndex(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                         End Select
