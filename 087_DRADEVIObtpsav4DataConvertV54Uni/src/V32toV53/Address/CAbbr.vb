@@ -83,7 +83,9 @@ Namespace V32toV53.Address
                                     ' converted source flag, so a slot that was Deleted can come
                                     ' out as Added or Edited.
                                     If intTargetDestItemCounter >= intTargetItemCounter Then Exit For
+                                    Dim strAbbrNo As String = destList(intTargetItems(intTargetDestItemCounter)).AbbrNo
                                     ConvertItem(source, destList(intTargetItems(intTargetDestItemCounter)))
+                                    destList(intTargetItems(intTargetDestItemCounter)).AbbrNo = strAbbrNo
                                     intTargetDestItemCounter = intTargetDestItemCounter + 1
                                 End If
                         End Select
