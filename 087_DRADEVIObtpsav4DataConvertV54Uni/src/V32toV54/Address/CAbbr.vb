@@ -83,8 +83,10 @@ Namespace V32toV54.Address
 									' The dest item is not Nothing here, so ConvertItem fills that
 									' existing object instead of creating a new one.
 									If destUpdateListCount >= intUpdateListCount Then Exit For
+									Dim strAbbrNo As String = dest(intUpdateList(destUpdateListCount)).AbbrNo
 									ConvertItem(source, dest(intUpdateList( _
 									destUpdateListCount)))
+									dest(intUpdateList(destUpdateListCount)).AbbrNo = strAbbrNo
 									destUpdateListCount += 1
 								End If
 							Case Else
