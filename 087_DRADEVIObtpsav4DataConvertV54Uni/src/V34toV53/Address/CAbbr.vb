@@ -85,7 +85,9 @@ Public Class CAbbr
                                 ' ConvertItem fills the instance held at that slot, and slots are
                                 ' used in the order the source entries appear.
                                 If intBlnFindIndex >= intChgNum Then Exit For
+                                Dim strAbbrNo As String = destList(blnFind(intBlnFindIndex)).AbbrNo
                                 ConvertItem(abbr, destList(blnFind(intBlnFindIndex)))
+                                destList(blnFind(intBlnFindIndex)).AbbrNo = strAbbrNo
                                 intBlnFindIndex += 1
                             End If
                     End Select
