@@ -84,7 +84,9 @@ Namespace V34toV54.Address
 										' overwrites it in place. Its Add or Delete flag is
 										' replaced by the flag mapped from the source entry.
 										If iCount >= intLoopIndex Then Exit For
+										Dim strAbbrNo As String = .Item(pendingIndex(iCount)).AbbrNo
 										ConvertItem(sourceItem, .Item(pendingIndex(iCount)))
+										.Item(pendingIndex(iCount)).AbbrNo = strAbbrNo
 										iCount += 1
 									End If
 							End Select
