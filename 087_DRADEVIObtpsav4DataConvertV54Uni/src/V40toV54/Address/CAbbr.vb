@@ -161,7 +161,9 @@ Public Class CAbbr
                                 ' it rather than creating a new one. reset has only Cont elements,
                                 ' so the move stops once they are used.
                                 If ConvertedIndex >= Cont Then Exit For
+                                Dim strAbbrNo As String = destList(reset(ConvertedIndex)).AbbrNo
                                 ConvertItem(bbr, destList(reset(ConvertedIndex)))
+                                destList(reset(ConvertedIndex)).AbbrNo = strAbbrNo
                                 ConvertedIndex += 1
                             End If
                         Case Else
