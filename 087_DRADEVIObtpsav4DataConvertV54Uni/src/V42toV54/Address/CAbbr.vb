@@ -75,8 +75,10 @@ Public Class CAbbr
                                 ' The existing destination object is updated in place, so fields
                                 ' not assigned by ConvertItem keep their current values.
                                 If intCnt >= intArrayCnt Then Exit For
+                                Dim strAbbrNo As String = destList(intReplaceId(intCnt)).AbbrNo
                                 ConvertItem(sourceItem, _
                                             destList(intReplaceId(intCnt)))
+                                destList(intReplaceId(intCnt)).AbbrNo = strAbbrNo
                                 intCnt += 1
                             End If
                     End Select
