@@ -82,7 +82,9 @@ Public Class CAbbr
                                     ' object and it keeps its position in destList. intCountEdit
                                     ' advances only after a slot was actually written.
                                     If intCountEdit >= intMaxEditCount Then Exit For
+                                    Dim strAbbrNo As String = .Item(intEditAbbrIndex(intCountEdit)).AbbrNo
                                     ConvertItem(sourceItem, .Item(intEditAbbrIndex(intCountEdit)))
+                                    .Item(intEditAbbrIndex(intCountEdit)).AbbrNo = strAbbrNo
                                     intCountEdit = (intCountEdit + 1)
                                 End If
 
