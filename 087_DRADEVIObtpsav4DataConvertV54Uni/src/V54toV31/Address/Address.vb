@@ -92,7 +92,9 @@ Namespace V54toV31.Address
                                 If IsEnableSendMode(source) Then
                                     ' 送信モードが"英翻訳"のアドレス帳を書き換える
                                     If intCounter >= intCount Then Exit For
+                                    Dim strAbbrNo As String = destList(intIndex(intCounter)).AbbrNo
                                     ConvertItem(source, destList(intIndex(intCounter)))
+                                    destList(intIndex(intCounter)).AbbrNo = strAbbrNo
                                     intCounter = intCounter + 1
                                 End If
                         End Select
