@@ -85,7 +85,9 @@ Namespace V50tov51.Address
                                     ' using a slot, so slots fill in source order. With {5, 8},
                                     ' the first two eligible entries go to 5 and then 8.
                                     If IsEnableSendMode(_aCAbbr) AndAlso intMoveCount < intCount Then
+                                        Dim strAbbrNo As String = .Item(intTargetIndex(intMoveCount)).AbbrNo
                                         ConvertItem(_aCAbbr, .Item(intTargetIndex(intMoveCount)))
+                                        .Item(intTargetIndex(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
