@@ -98,7 +98,9 @@ Namespace v51toV401.Address
 
                                         ''V401:eFAX_IP_PHONE・・・Fax、VoIP Fax・・・・FaxIPFaxModeへ
                                         ''V401:eIFAX・・・ ・・・IFaxModeへ
+                                        Dim strAbbrNo As String = destList.Item(intDestIndex(iSourceIndex)).AbbrNo
                                         ConvertItem(sourceItem, destList.Item(intDestIndex(iSourceIndex)))
+                                        destList.Item(intDestIndex(iSourceIndex)).AbbrNo = strAbbrNo
                                         ' This counter is both the slot cursor and the return
                                         ' value. Qualifying source entries must not outnumber the
                                         ' collected slots, because intDestIndex(iSourceIndex) is
