@@ -72,7 +72,9 @@ Public Class CAbbr
                             If IsEnableSendMode(source) = True Then
                                 ' The existing slot object is updated in place. Fields that
                                 ' ConvertItem does not set keep the slot's previous values.
+                                Dim strAbbrNo As String = destList(existIndexList(convCount)).AbbrNo
                                 ConvertItem(source, destList(existIndexList(convCount)))
+                                destList(existIndexList(convCount)).AbbrNo = strAbbrNo
                                 convCount += 1
 
                             End If
