@@ -140,8 +140,7 @@ Namespace V42toV69.UserAuth
                     End If
                 End If
 
-                ' Without a source AuthCounter, dest keeps its counter, and the refer level and
-                ' refer group settings below are not set either.
+                ' Without a source AuthCounter, dest keeps its counter.
                 If Not source.AuthCounter Is Nothing Then
                     ' A new counter replaces any existing one, so earlier counts are not merged.
                     .AuthCounter = New v4_Device.UserAuth.Parameter.CAuthCounter
@@ -180,24 +179,24 @@ Namespace V42toV69.UserAuth
                         Next
 
                     End With
-
-                    '参照レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '参照グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Source groups are not read. The new AuthUserSetting gets 20 groups
-                        ' numbered "1" to "20" appended.
-                        For intIndex As Integer = 1 To 20
-                            Dim item As New v4_Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            item.ReferGroupNo = intIndex.ToString
-                            .ReferGroupList.Add(item)
-                        Next
-                    End With
                 End If
+
+                '参照レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '参照グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Source groups are not read. The new AuthUserSetting gets 20 groups
+                    ' numbered "1" to "20" appended.
+                    For intIndex As Integer = 1 To 20
+                        Dim item As New v4_Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        item.ReferGroupNo = intIndex.ToString
+                        .ReferGroupList.Add(item)
+                    Next
+                End With
 
                 '編集フラグ
                 .EditFlag = UnityToUnity.V42toV69.Common.CCommon.GetEditFlag(source.EditFlag)
