@@ -157,25 +157,24 @@ Namespace V50toV53.UserAuth
                         Next
                     End With
 
-                    '前の処理でユーザ情報の値が入ってしまうため値を初期化　「00005789」のfix *合わせて、コピーでも値が入ってしまうのを戻す
-
-                    With (.AuthUserSetting.ReferLicence.ReferLevelSetting)
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With (.AuthUserSetting.ReferLicence.ReferGroupSetting)
-                        ' Adds twenty groups numbered "1" to "20" with default settings. This only
-                        ' happens inside the AuthCounter branch, so a record without counters gets
-                        ' neither these groups nor the refer level copied above.
-                        For referID = 1 To 20
-                            Dim g As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            g.ReferGroupNo = referID.ToString()
-                            .ReferGroupList.Add(g)
-                        Next
-
-                    End With
                 End If
+
+                '前の処理でユーザ情報の値が入ってしまうため値を初期化　「00005789」のfix *合わせて、コピーでも値が入ってしまうのを戻す
+
+                With (.AuthUserSetting.ReferLicence.ReferLevelSetting)
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With (.AuthUserSetting.ReferLicence.ReferGroupSetting)
+                    ' Adds twenty groups numbered "1" to "20" with default settings.
+                    For referID = 1 To 20
+                        Dim g As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        g.ReferGroupNo = referID.ToString()
+                        .ReferGroupList.Add(g)
+                    Next
+
+                End With
 
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
