@@ -120,8 +120,7 @@ Namespace V521toV53.UserAuth
                         End If
                     End With
                 End If
-                ' Without a source counter, dest's existing AuthCounter is kept and the refer
-                ' settings below are not touched.
+                ' Without a source counter, dest's existing AuthCounter is kept.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DestParam.CAuthCounter()
                     With .AuthCounter
@@ -160,23 +159,23 @@ Namespace V521toV53.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    'Refer設定をV52相当に合わせる
-                    ' V52固定で設定するため、oAppOptionは見ない
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' Groups are added with numbers "1" to "20" as strings. Only ReferGroupNo is
-                    ' set; every other field of a group keeps its default.
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        For nPageCount = 1 To 20
-                            Dim sUserReferLicenceGroup As New DestParam.CUserReferLicenceGroup
-                            sUserReferLicenceGroup.ReferGroupNo = nPageCount.ToString()
-                            .ReferGroupList.Add(sUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                'Refer設定をV52相当に合わせる
+                ' V52固定で設定するため、oAppOptionは見ない
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' Groups are added with numbers "1" to "20" as strings. Only ReferGroupNo is
+                ' set; every other field of a group keeps its default.
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    For nPageCount = 1 To 20
+                        Dim sUserReferLicenceGroup As New DestParam.CUserReferLicenceGroup
+                        sUserReferLicenceGroup.ReferGroupNo = nPageCount.ToString()
+                        .ReferGroupList.Add(sUserReferLicenceGroup)
+                    Next
+                End With
                 ' The flag is translated through CCommon.GetEditFlag rather than copied as is.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
