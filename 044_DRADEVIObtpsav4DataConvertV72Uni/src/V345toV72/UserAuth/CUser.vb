@@ -156,30 +156,28 @@ Namespace V345toV72.UserAuth
                         Next ii
 
                     End With
-
-                    ' Aries6/7 同時処理相当部分
-                    ' AuthPrintで扱うWORKにArries6のAuthUserSettingの情報を取得する
-                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' 不定の情報を作成しておく
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        ' Adds 20 placeholder groups numbered "1" to "20" as strings. They do not
-                        ' pile up over repeated conversions only because AuthUserSetting was
-                        ' recreated above.
-                        For ii As Integer = 1 To 20
-                            Dim item As New v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            item.ReferGroupNo = ii.ToString()
-                            .ReferGroupList.Add(item)
-                        Next
-
-                    End With
-
-
                 End If
+
+                ' Aries6/7 同時処理相当部分
+                ' AuthPrintで扱うWORKにArries6のAuthUserSettingの情報を取得する
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' 不定の情報を作成しておく
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    ' Adds 20 placeholder groups numbered "1" to "20" as strings. They do not
+                    ' pile up over repeated conversions only because AuthUserSetting was
+                    ' recreated above.
+                    For ii As Integer = 1 To 20
+                        Dim item As New v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        item.ReferGroupNo = ii.ToString()
+                        .ReferGroupList.Add(item)
+                    Next
+
+                End With
 
                 ' The old edit flag is mapped to the new enum so that MoveCollection and later
                 ' steps can tell which records changed.
