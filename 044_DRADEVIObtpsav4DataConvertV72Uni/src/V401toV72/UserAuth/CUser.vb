@@ -122,8 +122,7 @@ Namespace V401toV72.UserAuth
                 '2014/06/19 Rチーム・課題管理表No.30対応
                 'ユーザー認証機能カウンタ
                 If Not source.AuthCounter Is Nothing Then
-                    ' If the source has no counter, dest keeps its existing AuthCounter. The refer
-                    ' licence settings below are also skipped in that case.
+                    ' If the source has no counter, dest keeps its existing AuthCounter.
                     .AuthCounter = New CAuthCounter
                     With .AuthCounter
                         .AuthNo = source.AuthCounter.AuthNo
@@ -162,27 +161,24 @@ Namespace V401toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(j), Nothing))
                         Next
                     End With
-
-                    '2015/03/05 Rチーム・課題管理表No.125対応
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Refer level is copied only when the source has an AuthCounter, because
-                        ' it sits inside that If block.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim ogroup As CUserReferLicenceGroup
-                        ' Adds groups numbered "1" to "20". Only the numbers are set. They go into
-                        ' the AuthUserSetting rebuilt at the top of this method.
-                        For j As Integer = 1 To 20
-                            ogroup = New CUserReferLicenceGroup()
-                            ogroup.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(ogroup)
-                        Next
-                    End With
-
                 End If
+
+                '2015/03/05 Rチーム・課題管理表No.125対応
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim ogroup As CUserReferLicenceGroup
+                    ' Adds groups numbered "1" to "20". Only the numbers are set. They go into
+                    ' the AuthUserSetting rebuilt at the top of this method.
+                    For j As Integer = 1 To 20
+                        ogroup = New CUserReferLicenceGroup()
+                        ogroup.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(ogroup)
+                    Next
+                End With
                 'EditFlag
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
