@@ -161,24 +161,24 @@ Namespace V41toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCount), Nothing))
                         Next
                     End With
-
-                    ' Refer level is changed from Order to Specify
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' Add Refer group list
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referLicenceGroup As CUserReferLicenceGroup
-                        ' Twenty groups are appended, numbered with the strings "1" through "20".
-                        For i As Integer = 1 To 20
-                            referLicenceGroup = New CUserReferLicenceGroup
-                            referLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                ' Refer level is changed from Order to Specify
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' Add Refer group list
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referLicenceGroup As CUserReferLicenceGroup
+                    ' Twenty groups are appended, numbered with the strings "1" through "20".
+                    For i As Integer = 1 To 20
+                        referLicenceGroup = New CUserReferLicenceGroup
+                        referLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referLicenceGroup)
+                    Next
+                End With
                 ' The edit flag is set last for both new and reused entries, so a reused entry
                 ' takes the flag of its source.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
