@@ -159,26 +159,24 @@ Namespace V421toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(counter), Nothing))
                         Next
                     End With
-
-                    ' Refer levels and groups are set only when the source has an AuthCounter.
-                    ' Without one, the new AuthUserSetting keeps its own defaults for them.
-                    With .AuthUserSetting.ReferLicence
-                        With .ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        With .ReferGroupSetting
-                            ' Adds twenty groups numbered "1" to "20". They go into the freshly
-                            ' created AuthUserSetting, so no group is listed twice.
-                            For g As Int32 = 1 To 20
-                                Dim license As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                                license.ReferGroupNo = g.ToString()
-                                .ReferGroupList.Add(license)
-                            Next
-                        End With
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence
+                    With .ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+
+                    With .ReferGroupSetting
+                        ' Adds twenty groups numbered "1" to "20". They go into the freshly
+                        ' created AuthUserSetting, so no group is listed twice.
+                        For g As Int32 = 1 To 20
+                            Dim license As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                            license.ReferGroupNo = g.ToString()
+                            .ReferGroupList.Add(license)
+                        Next
+                    End With
+                End With
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
