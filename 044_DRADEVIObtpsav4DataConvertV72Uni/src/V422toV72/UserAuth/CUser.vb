@@ -111,8 +111,7 @@ Public Class CUser
                 End If
             End With
 
-            ' With no source counter, the counters and refer licence settings of dest are left as
-            ' they were.
+            ' With no source counter, the counters of dest are left as they were.
             If source.AuthCounter IsNot Nothing Then
                 .AuthCounter = New bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CAuthCounter
                 With .AuthCounter
@@ -152,22 +151,21 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(ConvertList), Nothing))
                     Next
                 End With
-                ' The refer level is copied only when a counter is present, because it sits inside
-                ' the counter check.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' This appends 20 refer groups numbered "1" to "20" to the freshly built
-                    ' AuthUserSetting. Their other settings are not taken from the source.
-                    For i As Integer = 1 To 20
-                        Dim ReferLicence As New bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ReferLicence.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(ReferLicence)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' This appends 20 refer groups numbered "1" to "20" to the freshly built
+                ' AuthUserSetting. Their other settings are not taken from the source.
+                For i As Integer = 1 To 20
+                    Dim ReferLicence As New bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ReferLicence.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(ReferLicence)
+                Next
+            End With
             ' The V422 edit flag is translated to its V72 counterpart rather than copied.
             .EditFlag = bt.psa.v4.DataConvertV72.UnityToUnity.V422toV72.Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
