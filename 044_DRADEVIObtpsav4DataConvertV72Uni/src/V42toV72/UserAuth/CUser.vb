@@ -136,25 +136,22 @@ Namespace V42toV72.UserAuth
                         Next
 
                     End With
-
-                    ' Refer licence settings are copied only when the source has an AuthCounter.
-                    ' Otherwise they keep whatever the new AuthUserSetting starts with.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups "1" to "20" are appended with default settings. No group values
-                        ' are read from the source.
-                        For i As Integer = 1 To 20
-                            Dim groupSetting As New CUserReferLicenceGroup()
-                            groupSetting.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(groupSetting)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups "1" to "20" are appended with default settings. No group values
+                    ' are read from the source.
+                    For i As Integer = 1 To 20
+                        Dim groupSetting As New CUserReferLicenceGroup()
+                        groupSetting.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(groupSetting)
+                    Next
+                End With
 
                 ' The edit flag goes through CCommon.GetEditFlag because the V42 and V72 EEditFlag
                 ' types are separate.
