@@ -166,25 +166,23 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index)))
                     Next
                 End With
-
-                ' The refer level and refer groups are set only when the source has counters.
-                ' Without counters they keep the defaults of the new setting.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim intRef As CUserReferLicenceGroup
-                    ' Groups "1" through "20" are appended to the setting created above, always 20
-                    ' entries as strings.
-                    For i As Integer = 1 To 20
-                        intRef = New CUserReferLicenceGroup
-                        intRef.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(intRef)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim intRef As CUserReferLicenceGroup
+                ' Groups "1" through "20" are appended to the setting created above, always 20
+                ' entries as strings.
+                For i As Integer = 1 To 20
+                    intRef = New CUserReferLicenceGroup
+                    intRef.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(intRef)
+                Next
+            End With
 
             ' The V50 edit flag is mapped to the V72 flag through CCommon.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
