@@ -170,29 +170,26 @@ Namespace V511stoV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intLoop1), Nothing))
                         Next
                     End With
-
-                    ' The refer level and refer groups are filled in only when the source has an
-                    ' AuthCounter. Without one, the new AuthUserSetting keeps its defaults for
-                    ' these settings.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    Dim intLoop2 As Integer
-                    Dim oReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20", stored as strings. Only
-                        ' ReferGroupNo is set, so each group's other values stay at their defaults
-                        ' rather than being taken from the source.
-                        For intLoop2 = 1 To 20
-                            Dim sReferGroupNo As String
-                            sReferGroupNo = intLoop2.ToString
-                            oReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oReferLicenceGroup.ReferGroupNo = sReferGroupNo
-                            .ReferGroupList.Add(oReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                Dim intLoop2 As Integer
+                Dim oReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20", stored as strings. Only
+                    ' ReferGroupNo is set, so each group's other values stay at their defaults
+                    ' rather than being taken from the source.
+                    For intLoop2 = 1 To 20
+                        Dim sReferGroupNo As String
+                        sReferGroupNo = intLoop2.ToString
+                        oReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oReferLicenceGroup.ReferGroupNo = sReferGroupNo
+                        .ReferGroupList.Add(oReferLicenceGroup)
+                    Next
+                End With
                 ' GetEditFlag maps the old edit flag onto the new enumeration, so MoveCollection
                 ' and later saving logic see the matching state.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
