@@ -132,24 +132,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCount), Nothing))
                     Next
                 End With
-
-                ' The reference level and group settings are set only when the source has an
-                ' AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Twenty groups numbered "1" to "20" are appended to ReferGroupList. Only the
-                    ' numbers are set here, and no group setting is read from the source.
-                    For intCount As Integer = 1 To 20
-                        Dim oLicenceGroupList As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oLicenceGroupList.ReferGroupNo = intCount.ToString()
-                        .ReferGroupList.Add(oLicenceGroupList)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Twenty groups numbered "1" to "20" are appended to ReferGroupList. Only the
+                ' numbers are set here, and no group setting is read from the source.
+                For intCount As Integer = 1 To 20
+                    Dim oLicenceGroupList As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oLicenceGroupList.ReferGroupNo = intCount.ToString()
+                    .ReferGroupList.Add(oLicenceGroupList)
+                Next
+            End With
             ' The edit flag is mapped between the two models by CCommon.GetEditFlag, not copied.
             .EditFlag = V512stoV72.Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
