@@ -110,8 +110,6 @@ Public Class CUser
                 End With
             End If
 
-            ' The refer level and refer groups below are filled only when the source has a counter
-            ' block.
             If source.AuthCounter IsNot Nothing Then
                 .AuthCounter = New CAuthCounter
                 With .AuthCounter
@@ -146,21 +144,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim CUserReferLicenceGroupItem As CUserReferLicenceGroup
-                    ' Appends twenty groups numbered "1" to "20" as strings, with default
-                    ' settings.
-                    For index As Integer = 1 To 20
-                        CUserReferLicenceGroupItem = New CUserReferLicenceGroup()
-                        CUserReferLicenceGroupItem.ReferGroupNo = index.ToString()
-                        .ReferGroupList.Add(CUserReferLicenceGroupItem)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim CUserReferLicenceGroupItem As CUserReferLicenceGroup
+                ' Appends twenty groups numbered "1" to "20" as strings, with default
+                ' settings.
+                For index As Integer = 1 To 20
+                    CUserReferLicenceGroupItem = New CUserReferLicenceGroup()
+                    CUserReferLicenceGroupItem.ReferGroupNo = index.ToString()
+                    .ReferGroupList.Add(CUserReferLicenceGroupItem)
+                Next
+            End With
             ' Edit states are mapped between the two formats so that later moves can still pick
             ' out Create, Update and Delete entries.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
