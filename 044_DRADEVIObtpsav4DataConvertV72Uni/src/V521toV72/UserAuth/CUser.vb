@@ -107,22 +107,22 @@ Namespace V521toV72.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 						Next
 					End With
-					' Reference level settings are only copied when the source has counters.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim CurrentReferGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						' Appends twenty groups numbered "1" to "20". No group data from the
-						' source is carried over.
-						For i As Integer = 1 To 20
-							CurrentReferGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							CurrentReferGroup.ReferGroupNo = i.ToString
-							.ReferGroupList.Add(CurrentReferGroup)
-						Next
-					End With
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim CurrentReferGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					' Appends twenty groups numbered "1" to "20". No group data from the
+					' source is carried over.
+					For i As Integer = 1 To 20
+						CurrentReferGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						CurrentReferGroup.ReferGroupNo = i.ToString
+						.ReferGroupList.Add(CurrentReferGroup)
+					Next
+				End With
 				' The edit flag is mapped between the two formats by CCommon.GetEditFlag rather
 				' than copied directly.
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
