@@ -151,23 +151,23 @@ Namespace V52toV72.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' 参照権限の作成
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends twenty refer groups numbered "1" to "20" as strings. No group
-                        ' settings are taken from the source.
-                        Dim referLicenceList As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup = Nothing
-                        For index As Integer = 1 To 20
-                            referLicenceList = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicenceList.ReferGroupNo = index.ToString
-                            .ReferGroupList.Add(referLicenceList)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' 参照権限の作成
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends twenty refer groups numbered "1" to "20" as strings. No group
+                    ' settings are taken from the source.
+                    Dim referLicenceList As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup = Nothing
+                    For index As Integer = 1 To 20
+                        referLicenceList = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicenceList.ReferGroupNo = index.ToString
+                        .ReferGroupList.Add(referLicenceList)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two enum types through GetEditFlag rather
                 ' than copied.
