@@ -137,28 +137,28 @@ Namespace V53toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(Idx), Nothing))
                         Next
                     End With
-
-                    '''''''''''''''''''''''''''''''''''''''''
-                    '参照ライセンス
-                    '''''''''''''''''''''''''''''''''''''''''
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oReferGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds groups numbered "1" to "20" as strings. Only the numbers are set,
-                        ' and no group data comes from the source. The setting is new from the
-                        ' call above, so the list ends up with exactly 20 entries.
-                        For Idx As Integer = 1 To 20
-                            oReferGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oReferGroup.ReferGroupNo = Idx.ToString
-                            .ReferGroupList.Add(oReferGroup)
-                        Next
-                    End With
                 End If
+
+                '''''''''''''''''''''''''''''''''''''''''
+                '参照ライセンス
+                '''''''''''''''''''''''''''''''''''''''''
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oReferGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds groups numbered "1" to "20" as strings. Only the numbers are set,
+                    ' and no group data comes from the source. The setting is new from the
+                    ' call above, so the list ends up with exactly 20 entries.
+                    For Idx As Integer = 1 To 20
+                        oReferGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oReferGroup.ReferGroupNo = Idx.ToString
+                        .ReferGroupList.Add(oReferGroup)
+                    Next
+                End With
 
                 '''''''''''''''''''''''''''''''''''''''''
                 'その他
