@@ -141,32 +141,29 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCounter), Nothing))
                     Next
                 End With
-
-                '----------------------------------
-                '   利用レベル
-                '----------------------------------
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' This block sits inside the AuthCounter check, so the refer level and group
-                    ' list are set only when source.AuthCounter exists.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '----------------------------------
-                '   グループ利用レベル
-                '----------------------------------
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 groups numbered "1" to "20" with default settings. The list is
-                    ' not cleared first, so entries already present remain.
-                    For Index As Integer = 1 To 20
-                        Dim referGroupLicense As New DT.UserAuth.Parameter.CUserReferLicenceGroup
-                        referGroupLicense.ReferGroupNo = Index.ToString
-
-                        .ReferGroupList.Add(referGroupLicense)
-                    Next
-                End With
-
             End If
+
+            '----------------------------------
+            '   利用レベル
+            '----------------------------------
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '----------------------------------
+            '   グループ利用レベル
+            '----------------------------------
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 groups numbered "1" to "20" with default settings. The list is
+                ' not cleared first, so entries already present remain.
+                For Index As Integer = 1 To 20
+                    Dim referGroupLicense As New DT.UserAuth.Parameter.CUserReferLicenceGroup
+                    referGroupLicense.ReferGroupNo = Index.ToString
+
+                    .ReferGroupList.Add(referGroupLicense)
+                Next
+            End With
 
             ' Maps the V54 edit flag onto the V72 enum through the shared helper.
             .EditFlag = comConv.CCommon.GetEditFlag(source.EditFlag)
