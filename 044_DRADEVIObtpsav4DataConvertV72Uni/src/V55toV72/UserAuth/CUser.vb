@@ -157,27 +157,25 @@ Namespace V55toV72.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intLoopIndex), Nothing))
 						Next
 					End With
-
-					'ReferLevelSettingをコピーする
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					'ReferGroupSettingを準備する
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' This appends 20 groups numbered "1" to "20" with only ReferGroupNo set;
-						' no group data is taken from the source. Like the ReferLevel copy above,
-						' it runs only when the source has an AuthCounter.
-						For lngIdx As Integer = 1 To CUser.ConstMaxReferLevelGroupCount
-							Dim referLicenceGroup As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-							referLicenceGroup.ReferGroupNo = lngIdx.ToString() '初期化110302
-
-							.ReferGroupList.Add(referLicenceGroup)
-						Next
-					End With
-
 				End If
+
+				'ReferLevelSettingをコピーする
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				'ReferGroupSettingを準備する
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' This appends 20 groups numbered "1" to "20" with only ReferGroupNo set;
+					' no group data is taken from the source.
+					For lngIdx As Integer = 1 To CUser.ConstMaxReferLevelGroupCount
+						Dim referLicenceGroup As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+						referLicenceGroup.ReferGroupNo = lngIdx.ToString() '初期化110302
+
+						.ReferGroupList.Add(referLicenceGroup)
+					Next
+				End With
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
 			End With
