@@ -178,26 +178,24 @@ Namespace V60toV72.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(indexSize), Nothing))
                         Next
                     End With
-
-                    ' The refer level and refer group settings are filled only when the source has
-                    ' a counter. Without one, they stay as the fresh setting object created them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups numbered "1" through "20" as strings. Because
-                        ' AuthUserSetting was just recreated, the list receives exactly these 20
-                        ' entries. Calling this again on the same setting object would append
-                        ' another 20.
-                        For i As Integer = 1 To 20
-                            Dim obj As New V72.Parameter.CUserReferLicenceGroup
-                            obj.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(obj)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups numbered "1" through "20" as strings. Because
+                    ' AuthUserSetting was just recreated, the list receives exactly these 20
+                    ' entries. Calling this again on the same setting object would append
+                    ' another 20.
+                    For i As Integer = 1 To 20
+                        Dim obj As New V72.Parameter.CUserReferLicenceGroup
+                        obj.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(obj)
+                    Next
+                End With
                 ' The V60 edit flag is mapped to its V72 form rather than copied directly.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
