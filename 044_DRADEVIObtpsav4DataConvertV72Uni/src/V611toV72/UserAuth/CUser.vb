@@ -103,8 +103,7 @@ Namespace V611toV72.UserAuth
                     End With
                 End If
 
-                ' Counters and reference permissions are written only when the source has counter
-                ' data.
+                ' Counters are written only when the source has counter data.
                 If source.AuthCounter IsNot Nothing Then
                     .AuthCounter = New DataObjectV72.Device.UserAuth.Parameter.CAuthCounter
 
@@ -139,25 +138,25 @@ Namespace V611toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    'ReferLicence
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim wk As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 groups numbered "1" to "20" to the existing ReferGroupList. Only
-                        ' the group number is set on each one.
-                        Dim i As Integer = 1
-                        Do
-                            wk = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            wk.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(wk)
-                            i += 1
-                        Loop Until (i > 20)
-                    End With
                 End If
+
+                'ReferLicence
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim wk As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 groups numbered "1" to "20" to the existing ReferGroupList. Only
+                    ' the group number is set on each one.
+                    Dim i As Integer = 1
+                    Do
+                        wk = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        wk.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(wk)
+                        i += 1
+                    Loop Until (i > 20)
+                End With
 
                 ' The edit flag is mapped through the common converter rather than copied
                 ' directly, because the two formats use different enum types.
