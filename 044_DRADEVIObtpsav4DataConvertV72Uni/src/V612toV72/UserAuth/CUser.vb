@@ -132,24 +132,25 @@ Namespace V612toV72.UserAuth
             Next
 
           End With
-          '2017/07/28 差分：V70.0.1で作成した場合、差分えくすぽ取り込みでユーザー詳細の参照ユーザー権限が表示されない問題対応
-          '参照ユーザー権限
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            ' Adds groups numbered "1" to "20" to the viewing-group list. Source group entries are
-            ' not copied.
-            For i As Integer = 1 To 20
-              Dim oUserReferLicenceGroup As New CUserReferLicenceGroup()
-              oUserReferLicenceGroup.ReferGroupNo = i.ToString
-              .ReferGroupList.Add(oUserReferLicenceGroup)
-            Next
-          End With
-          '2017/07/28 差分：V70.0.1で作成した場合、差分えくすぽ取り込みでユーザー詳細の参照ユーザー権限が表示されない問題対応
         End If
+
+        '2017/07/28 差分：V70.0.1で作成した場合、差分えくすぽ取り込みでユーザー詳細の参照ユーザー権限が表示されない問題対応
+        '参照ユーザー権限
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          ' Adds groups numbered "1" to "20" to the viewing-group list. Source group entries are
+          ' not copied.
+          For i As Integer = 1 To 20
+            Dim oUserReferLicenceGroup As New CUserReferLicenceGroup()
+            oUserReferLicenceGroup.ReferGroupNo = i.ToString
+            .ReferGroupList.Add(oUserReferLicenceGroup)
+          Next
+        End With
+        '2017/07/28 差分：V70.0.1で作成した場合、差分えくすぽ取り込みでユーザー詳細の参照ユーザー権限が表示されない問題対応
 
         ' Maps the older edit flag to the newer one, so MoveCollection can later select records by
         ' flag.
