@@ -189,26 +189,24 @@ Namespace V613toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-                    '参照権限ライセンス
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and group settings are set only when the source has an
-                        ' AuthCounter. Without one, they stay as the new AuthUserSetting created
-                        ' them.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    '個別グループ制限
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups numbered "1" to "20" as strings, with no other field set.
-                        ' Group entries from the source are not copied, and the list is not
-                        ' cleared first.
-                        For i As Integer = 1 To 20
-                            Dim item As New Parameter.CUserReferLicenceGroup()
-                            item.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(item)
-                        Next
-                    End With
                 End If
+
+                '参照権限ライセンス
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                '個別グループ制限
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups numbered "1" to "20" as strings, with no other field set.
+                    ' Group entries from the source are not copied, and the list is not
+                    ' cleared first.
+                    For i As Integer = 1 To 20
+                        Dim item As New Parameter.CUserReferLicenceGroup()
+                        item.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(item)
+                    Next
+                End With
 
                 '変更フラグ
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV72.UnityToUnity.V613toV72.Common.CCommon.GetEditFlag(
