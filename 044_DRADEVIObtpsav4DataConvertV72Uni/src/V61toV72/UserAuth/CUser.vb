@@ -180,28 +180,26 @@ Namespace V61toV72.UserAuth
                         Next
 
                     End With
-
-                    ' 権限利用設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level is copied here rather than in ConvertAuthUserSetting,
-                        ' and only when the source has an AuthCounter.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' ユーザー参照グループ最大数：20
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oRefGroup As CUserReferLicenceGroup
-                        ' This adds 20 groups numbered "1" to "20" as strings to the
-                        ' AuthUserSetting created at the top of this method. Groups from an
-                        ' earlier call on the same dest go away with the replaced setting.
-                        For iCount As Integer = 1 To 20
-                            oRefGroup = New CUserReferLicenceGroup
-                            oRefGroup.ReferGroupNo = iCount.ToString
-                            .ReferGroupList.Add(oRefGroup)
-                        Next
-                    End With
                 End If
+
+                ' 権限利用設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' ユーザー参照グループ最大数：20
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oRefGroup As CUserReferLicenceGroup
+                    ' This adds 20 groups numbered "1" to "20" as strings to the
+                    ' AuthUserSetting created at the top of this method. Groups from an
+                    ' earlier call on the same dest go away with the replaced setting.
+                    For iCount As Integer = 1 To 20
+                        oRefGroup = New CUserReferLicenceGroup
+                        oRefGroup.ReferGroupNo = iCount.ToString
+                        .ReferGroupList.Add(oRefGroup)
+                    Next
+                End With
 
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
