@@ -195,26 +195,25 @@ Public Class CUser
 					Next
 
 				End With
-				' The refer level and group settings are written only when the source has an
-				' AuthCounter.
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					Dim group As mcd.Device.UserAuth.Parameter.CUserReferLicenceGroup
-					Dim cnt As Integer = 1
-					' Appends 20 groups numbered "1" to "20" to the new setting object's list.
-					Do
-						group = New mcd.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						group.ReferGroupNo = cnt.ToString
-						.ReferGroupList.Add(group)
-						cnt += 1
-					Loop Until (cnt > 20)
-
-				End With
            End If
+
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				Dim group As mcd.Device.UserAuth.Parameter.CUserReferLicenceGroup
+				Dim cnt As Integer = 1
+				' Appends 20 groups numbered "1" to "20" to the new setting object's list.
+				Do
+					group = New mcd.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					group.ReferGroupNo = cnt.ToString
+					.ReferGroupList.Add(group)
+					cnt += 1
+				Loop Until (cnt > 20)
+
+			End With
 
 		.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
 		.IsExecuteCounterClear = source.IsExecuteCounterClear
