@@ -175,24 +175,23 @@ Public Class CUser
                         Next
 
                     End With
-
-                    '参照権　追加に伴い、デフォルト値を適用、追加された項目のみ破棄
-                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' Appends groups numbered "1" to "20" with default values. The source's own
-                    ' group entries are not carried over.
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim targetReferLicenceGroup As CUserReferLicenceGroup
-                        For intCount As Integer = 1 To 20
-                            targetReferLicenceGroup = New CUserReferLicenceGroup
-                            targetReferLicenceGroup.ReferGroupNo = intCount.ToString()
-                            .ReferGroupList.Add(targetReferLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                '参照権　追加に伴い、デフォルト値を適用、追加された項目のみ破棄
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' Appends groups numbered "1" to "20" with default values. The source's own
+                ' group entries are not carried over.
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim targetReferLicenceGroup As CUserReferLicenceGroup
+                    For intCount As Integer = 1 To 20
+                        targetReferLicenceGroup = New CUserReferLicenceGroup
+                        targetReferLicenceGroup.ReferGroupNo = intCount.ToString()
+                        .ReferGroupList.Add(targetReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped into the newer enum rather than copied directly.
                 .EditFlag = DataConvertV72.UnityToUnity.V63toV72.Common.CCommon.GetEditFlag(source.EditFlag)
