@@ -155,21 +155,21 @@ Namespace V64toV72.UserAuth
                                 .TotalSizeCounterList.Add(UserAuth.CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                             Next
                         End With
-
-                        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                            Dim objRefLicenceGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            For i As Integer = 1 To 20
-                                objRefLicenceGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                                objRefLicenceGroup.ReferGroupNo = i.ToString()
-                                .ReferGroupList.Add(objRefLicenceGroup)
-                            Next
-                        End With
                     End If
+
+                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+
+                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                        Dim objRefLicenceGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        For i As Integer = 1 To 20
+                            objRefLicenceGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                            objRefLicenceGroup.ReferGroupNo = i.ToString()
+                            .ReferGroupList.Add(objRefLicenceGroup)
+                        Next
+                    End With
                     .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                     .IsExecuteCounterClear = source.IsExecuteCounterClear
                 End With
