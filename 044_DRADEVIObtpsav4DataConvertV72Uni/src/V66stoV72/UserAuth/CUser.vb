@@ -182,29 +182,26 @@ Namespace V66stoV72.UserAuth
                         Next
 
                     End With
-
-                    ' The refer level and refer groups are set only when the source has an
-                    ' AuthCounter, because this code sits inside that If.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        Dim i As Integer
-                        Dim referGroupObject As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        ' Appends groups numbered "1" through "20" with default settings. No group
-                        ' data is read from the source.
-                        For i = 1 To 20
-                            referGroupObject = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroupObject.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referGroupObject)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    Dim i As Integer
+                    Dim referGroupObject As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    ' Appends groups numbered "1" through "20" with default settings. No group
+                    ' data is read from the source.
+                    For i = 1 To 20
+                        referGroupObject = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroupObject.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referGroupObject)
+                    Next
+                End With
 
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
 
