@@ -157,27 +157,27 @@ Namespace V66toV72.UserAuth
                         Next
 
                     End With
-
-                    'ReferLevelSetting設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ReferGroupSetting作成
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim rlg As bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds groups 1 to 20 with only their numbers set, as strings; the other
-                        ' group fields keep the values of a new object.
-                        For groupno As Integer = 1 To 20
-                            rlg = New bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            rlg.ReferGroupNo = groupno.ToString()
-                            .ReferGroupList.Add(rlg)
-                        Next
-
-                    End With
                 End If
+
+                'ReferLevelSetting設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ReferGroupSetting作成
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim rlg As bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds groups 1 to 20 with only their numbers set, as strings; the other
+                    ' group fields keep the values of a new object.
+                    For groupno As Integer = 1 To 20
+                        rlg = New bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        rlg.ReferGroupNo = groupno.ToString()
+                        .ReferGroupList.Add(rlg)
+                    Next
+
+                End With
 
                 ' The edit flag is mapped between the two enum types rather than copied, since the
                 ' old and new flags are distinct types.
