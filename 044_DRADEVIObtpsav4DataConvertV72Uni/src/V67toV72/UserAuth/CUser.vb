@@ -133,27 +133,26 @@ Public Class CUser
             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(cntAuthCt), Nothing))
           Next
         End With
-
-        'NEW UserReferLevelSetting
-        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-        End With
-
-        'NEW UserReferGroupSetting
-        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-          Dim objReferGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-          ' Twenty groups numbered "1" to "20" are created, each with only its number set, and no
-          ' group data is taken from the source. They are added to the setting created above, not
-          ' to one left from a reused dest.
-          For cntRefer As Integer = 1 To 20
-            objReferGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-            objReferGroup.ReferGroupNo = cntRefer.ToString
-            .ReferGroupList.Add(objReferGroup)
-          Next
-        End With
-
       End If
+
+      'NEW UserReferLevelSetting
+      With .AuthUserSetting.ReferLicence.ReferLevelSetting
+        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+      End With
+
+      'NEW UserReferGroupSetting
+      With .AuthUserSetting.ReferLicence.ReferGroupSetting
+        Dim objReferGroup As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+        ' Twenty groups numbered "1" to "20" are created, each with only its number set, and no
+        ' group data is taken from the source. They are added to the setting created above, not
+        ' to one left from a reused dest.
+        For cntRefer As Integer = 1 To 20
+          objReferGroup = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+          objReferGroup.ReferGroupNo = cntRefer.ToString
+          .ReferGroupList.Add(objReferGroup)
+        Next
+      End With
       .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
       .IsExecuteCounterClear = source.IsExecuteCounterClear
     End With
