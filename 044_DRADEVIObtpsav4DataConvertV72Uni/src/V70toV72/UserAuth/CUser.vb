@@ -151,29 +151,27 @@ Namespace V70toV72.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next i
                     End With
-
-                    ' レベル制限設定のコピー
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The level and group settings are set only when the source has an auth
-                        ' counter.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' グループ設定のコピー
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim tmpItem As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty group entries numbered "1" to "20" are appended each time this
-                        ' runs. They carry only the group number.
-                        For i As Integer = 1 To 20
-                            tmpItem = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            With tmpItem
-                                .ReferGroupNo = i.ToString
-                            End With
-                            .ReferGroupList.Add(tmpItem)
-                        Next i
-                    End With
                 End If
+
+                ' レベル制限設定のコピー
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' グループ設定のコピー
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim tmpItem As DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty group entries numbered "1" to "20" are appended each time this
+                    ' runs. They carry only the group number.
+                    For i As Integer = 1 To 20
+                        tmpItem = New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        With tmpItem
+                            .ReferGroupNo = i.ToString
+                        End With
+                        .ReferGroupList.Add(tmpItem)
+                    Next i
+                End With
 
                 ' The V70 edit flag goes through the common helper rather than being assigned
                 ' directly, so the V72 flag comes from that mapping.
