@@ -121,8 +121,7 @@ Namespace V71toV72.UserAuth
 					End With
 				End If
 
-				' The counters, refer level and refer groups below are set only when the source
-				' has an AuthCounter.
+				' The counters below are set only when the source has an AuthCounter.
 				If source.AuthCounter IsNot Nothing Then
 					.AuthCounter = New v4.DataObjectV72.Device.UserAuth.Parameter.CAuthCounter
 					With .AuthCounter
@@ -158,20 +157,21 @@ Namespace V71toV72.UserAuth
 							.TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intLoop), Nothing))
 						Next
 					End With
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Adds 20 refer groups numbered "1" to "20", each created with default
-						' settings; no group settings are taken from the source.
-						For intIndex As Integer = 1 To 20
-							Dim referLicenceGroup As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							referLicenceGroup.ReferGroupNo = (intIndex).ToString
-							.ReferGroupList.Add(referLicenceGroup)
-						Next
-					End With
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Adds 20 refer groups numbered "1" to "20", each created with default
+					' settings; no group settings are taken from the source.
+					For intIndex As Integer = 1 To 20
+						Dim referLicenceGroup As New DataObjectV72.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						referLicenceGroup.ReferGroupNo = (intIndex).ToString
+						.ReferGroupList.Add(referLicenceGroup)
+					Next
+				End With
 
 				' The edit flag is mapped to its version 72 value rather than copied directly.
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
