@@ -105,8 +105,8 @@ Namespace V72toV30.UserAuth
 				' AuthUserSetting replaced, not merged.
 				.AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
 
-				' The counter lists and the refer settings below are written only when the source
-				' has a counter. Otherwise dest.AuthCounter is left as it was.
+				' The counter lists below are written only when the source has a counter.
+				' Otherwise dest.AuthCounter is left as it was.
 				If source.AuthCounter IsNot Nothing Then
 					.AuthCounter = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthCounter
 					With .AuthCounter
@@ -135,23 +135,23 @@ Namespace V72toV30.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
 						Next
 					End With
-
-					'2013/03/05 参照権限動作対応
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					'参照グループ追加・追加対象の参照権限グループを作成
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Appends twenty groups, numbered "1" to "20" as strings, to the setting
-						' built at the top of this method.
-						For i As Integer = 1 To 20
-							Dim tmpRefer As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							tmpRefer.ReferGroupNo = i.ToString
-							.ReferGroupList.Add(tmpRefer)
-						Next
-					End With
 				End If
+
+				'2013/03/05 参照権限動作対応
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				'参照グループ追加・追加対象の参照権限グループを作成
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Appends twenty groups, numbered "1" to "20" as strings, to the setting
+					' built at the top of this method.
+					For i As Integer = 1 To 20
+						Dim tmpRefer As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						tmpRefer.ReferGroupNo = i.ToString
+						.ReferGroupList.Add(tmpRefer)
+					Next
+				End With
 
 				' The edit flag is mapped from the V72 enum to the V30 enum rather than copied.
 				.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
