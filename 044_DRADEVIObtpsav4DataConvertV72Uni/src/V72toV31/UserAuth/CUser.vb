@@ -190,29 +190,25 @@ Namespace V72toV31.UserAuth
                             Next
 
                         End With
-
-                        'Refer Licence
-                        With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                            ' The refer licence settings are set only when the source has an
-                            ' AuthCounter. Without one, they keep the values from
-                            ' ConvertAuthUserSetting.
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                            Dim i As Integer
-                            Dim oItem As v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' Refer groups "1" through "20" are appended on every call.
-                            ' ReferGroupNo is stored as a string.
-                            For i = 1 To 20
-                                oItem = New v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                oItem.ReferGroupNo = i.ToString
-                                .ReferGroupList.Add(oItem)
-                            Next
-                        End With
-
                     End If
+
+                    'Refer Licence
+                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+
+                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                        Dim i As Integer
+                        Dim oItem As v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ' Refer groups "1" through "20" are appended on every call.
+                        ' ReferGroupNo is stored as a string.
+                        For i = 1 To 20
+                            oItem = New v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            oItem.ReferGroupNo = i.ToString
+                            .ReferGroupList.Add(oItem)
+                        Next
+                    End With
 
                     ' The destination flag is replaced by the mapped source flag. In
                     ' MoveCollection this overwrites the ADD or UPDATEDADD flag that selected the
