@@ -178,27 +178,24 @@ Namespace V72toV32.UserAuth
             Next
 
           End With
-
-          '参照権限設定
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            ' This is reached only when the source has counters, so without them the reference
-            ' level is not copied.
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-
-          '使用可能参照権限グループ
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            Dim refer As UnityObj32.Device.UserAuth.Parameter.CUserReferLicenceGroup
-            ' This appends groups numbered "1" to "20" to whatever list the setting already holds.
-            For termNo As Integer = 1 To 20
-              refer = New UnityObj32.Device.UserAuth.Parameter.CUserReferLicenceGroup
-              refer.ReferGroupNo = termNo.ToString
-              .ReferGroupList.Add(refer)
-            Next
-          End With
-
         End If
+
+        '参照権限設定
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        '使用可能参照権限グループ
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          Dim refer As UnityObj32.Device.UserAuth.Parameter.CUserReferLicenceGroup
+          ' This appends groups numbered "1" to "20" to whatever list the setting already holds.
+          For termNo As Integer = 1 To 20
+            refer = New UnityObj32.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            refer.ReferGroupNo = termNo.ToString
+            .ReferGroupList.Add(refer)
+          Next
+        End With
         '--内部編集情報
         .EditFlag = CCommon.GetEditFlag(source.EditFlag)
         .IsExecuteCounterClear = source.IsExecuteCounterClear
