@@ -198,27 +198,25 @@ Public Class CUser
 
         End With
 
-
-        'アカウント認証参照権限機能
-        '参照権限レベル
-        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-        End With
-        '参照権限グループ
-        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-          ' Twenty groups numbered "1" to "20" are added with default values instead of being
-          ' copied from the source. The ReferLicence settings are filled only when the source has
-          ' an AuthCounter.
-          For i As Integer = 1 To 20
-            Dim newGroup As New CUserReferLicenceGroup
-            newGroup.ReferGroupNo = i.ToString()
-            .ReferGroupList.Add(newGroup)
-          Next
-
-        End With
-
       End If
+
+      'アカウント認証参照権限機能
+      '参照権限レベル
+      With .AuthUserSetting.ReferLicence.ReferLevelSetting
+        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+      End With
+      '参照権限グループ
+      With .AuthUserSetting.ReferLicence.ReferGroupSetting
+        ' Twenty groups numbered "1" to "20" are added with default values instead of being
+        ' copied from the source.
+        For i As Integer = 1 To 20
+          Dim newGroup As New CUserReferLicenceGroup
+          newGroup.ReferGroupNo = i.ToString()
+          .ReferGroupList.Add(newGroup)
+        Next
+
+      End With
 
       ' The edit flag is mapped to the older enum instead of being copied directly.
       .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
