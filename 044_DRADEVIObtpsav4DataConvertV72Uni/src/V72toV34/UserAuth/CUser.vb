@@ -131,26 +131,24 @@ Namespace V72toV34.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' The refer-level setting is copied and the refer groups are added only when
-                    ' source has an AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referLicenceGroup As DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds twenty groups numbered "1" through "20" as strings, with every
-                        ' other group field left at its default. They are appended to the list
-                        ' already present on the new AuthUserSetting.
-                        For i As Integer = 1 To 20
-                            referLicenceGroup = New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicenceGroup.ReferGroupNo = i.ToString()
-
-                            .ReferGroupList.Add(referLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referLicenceGroup As DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds twenty groups numbered "1" through "20" as strings, with every
+                    ' other group field left at its default. They are appended to the list
+                    ' already present on the new AuthUserSetting.
+                    For i As Integer = 1 To 20
+                        referLicenceGroup = New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicenceGroup.ReferGroupNo = i.ToString()
+
+                        .ReferGroupList.Add(referLicenceGroup)
+                    Next
+                End With
                 ' The edit flag goes through CCommon.GetEditFlag rather than a direct copy,
                 ' because the two models use separate EEditFlag enums.
                 .EditFlag = DataConvertV72.UnityToUnity.V72toV34.Common.CCommon.GetEditFlag(source.EditFlag)
