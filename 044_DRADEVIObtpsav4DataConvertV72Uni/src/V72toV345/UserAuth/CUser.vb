@@ -138,26 +138,23 @@ Namespace V72toV345.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(index), Nothing))
                         Next
                     End With
-
-                    ' V3.4.5
-
-                    Dim UserReferLevelSetting As V345.Device.UserAuth.Parameter.CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Reference level settings and the group list are filled only inside this
-                    ' block. A source without an AuthCounter leaves them as the new setting object
-                    ' holds them.
-                    UserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    UserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    Dim UserReferGroupSetting As V345.Device.UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim UserReferLicenceGroup As V345.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Appends groups numbered "1" to "20", as strings, to the group list of the
-                    ' setting created above.
-                    For i As Integer = 1 To 20
-                        UserReferLicenceGroup = New V345.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        UserReferLicenceGroup.ReferGroupNo = i.ToString()
-                        UserReferGroupSetting.ReferGroupList.Add(UserReferLicenceGroup)
-                    Next
-                    UserReferGroupSetting = Nothing
                 End If
+
+                ' V3.4.5
+
+                Dim UserReferLevelSetting As V345.Device.UserAuth.Parameter.CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
+                UserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                UserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                Dim UserReferGroupSetting As V345.Device.UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim UserReferLicenceGroup As V345.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Appends groups numbered "1" to "20", as strings, to the group list of the
+                ' setting created above.
+                For i As Integer = 1 To 20
+                    UserReferLicenceGroup = New V345.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    UserReferLicenceGroup.ReferGroupNo = i.ToString()
+                    UserReferGroupSetting.ReferGroupList.Add(UserReferLicenceGroup)
+                Next
+                UserReferGroupSetting = Nothing
 
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
 
