@@ -240,32 +240,29 @@ Namespace V72toV40.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' 生成
-                    ' 2012/09/21 権限グループを追加
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-
-                        ' The level and group settings are filled only inside the AuthCounter
-                        ' check, so a source without counters leaves them as the newly created
-                        ' AuthUserSetting has them.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        ' Twenty groups numbered "1" to "20" are appended to the list; only
-                        ' ReferGroupNo is set, and nothing is read from the source groups.
-                        For iCnt As Integer = 1 To 20
-
-                            Dim oLicense As New DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oLicense.ReferGroupNo = iCnt.ToString
-                            .ReferGroupList.Add(oLicense)
-                        Next
-
-                    End With
                 End If
+
+                ' 生成
+                ' 2012/09/21 権限グループを追加
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    ' Twenty groups numbered "1" to "20" are appended to the list; only
+                    ' ReferGroupNo is set, and nothing is read from the source groups.
+                    For iCnt As Integer = 1 To 20
+
+                        Dim oLicense As New DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oLicense.ReferGroupNo = iCnt.ToString
+                        .ReferGroupList.Add(oLicense)
+                    Next
+
+                End With
 
                 ' ----------------------------------------------------------------
                 '   EditFlag
