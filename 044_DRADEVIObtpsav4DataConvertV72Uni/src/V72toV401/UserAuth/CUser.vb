@@ -178,26 +178,24 @@ Public Class CUser
 
                 '追加項目
                 Dim intIndex As Integer
-                ' The refer licence settings are copied only when the source has an AuthCounter.
-                ' Without one, the new setting keeps its defaults.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim ReferLicenceGroup As CUserReferLicenceGroup
-                    'ReferGroupの数が不明なため、20固定
-                    For intIndex = 1 To 20
-                        ' Each group carries only its number, "1" to "20". Nothing else is taken
-                        ' from the source groups.
-                        ReferLicenceGroup = New CUserReferLicenceGroup
-                        ReferLicenceGroup.ReferGroupNo = intIndex.ToString
-                        .ReferGroupList.Add(ReferLicenceGroup)
-                    Next
-                End With
-                '追加項目
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim ReferLicenceGroup As CUserReferLicenceGroup
+                'ReferGroupの数が不明なため、20固定
+                For intIndex = 1 To 20
+                    ' Each group carries only its number, "1" to "20". Nothing else is taken
+                    ' from the source groups.
+                    ReferLicenceGroup = New CUserReferLicenceGroup
+                    ReferLicenceGroup.ReferGroupNo = intIndex.ToString
+                    .ReferGroupList.Add(ReferLicenceGroup)
+                Next
+            End With
+            '追加項目
 
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
 
