@@ -145,22 +145,21 @@ Namespace V72toV41.UserAuth
                         Next
 
                     End With
-                    ' Refer level and refer groups are set only when source.AuthCounter is
-                    ' present, because this block sits inside that check.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups are appended, numbered "1" to "20". Only the number is
-                        ' set. No group data is taken from the source.
-                        For i As Integer = 1 To 20
-                            Dim ReferGroup As New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ReferGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(ReferGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups are appended, numbered "1" to "20". Only the number is
+                    ' set. No group data is taken from the source.
+                    For i As Integer = 1 To 20
+                        Dim ReferGroup As New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ReferGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(ReferGroup)
+                    Next
+                End With
                 ' The edit flag is mapped between the two formats by the shared helper rather than
                 ' copied.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV72.UnityToUnity.V72toV41.Common.CCommon.GetEditFlag(source.EditFlag)
