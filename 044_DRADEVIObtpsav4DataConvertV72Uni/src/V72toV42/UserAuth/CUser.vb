@@ -145,27 +145,25 @@ Namespace V72toV42.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), New DataObjectV42.Device.UserAuth.Parameter.CSizeCounter))
                         Next
                     End With
-                    ' The refer level and the fixed refer groups are set only when the source has
-                    ' an AuthCounter. A source without counters leaves them as the new setting
-                    ' object holds them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        '参照権限設定
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        'ブースタ機能
-                        Dim item As DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups numbered "1" to "20" are always added, whatever refer
-                        ' groups the source has. They go into the setting created on this call, so
-                        ' groups from an earlier conversion of the same dest are not carried over.
-                        For count As Integer = 1 To 20
-                            item = New DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            item.ReferGroupNo = count.ToString
-                            .ReferGroupList.Add(item)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    '参照権限設定
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    'ブースタ機能
+                    Dim item As DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups numbered "1" to "20" are always added, whatever refer
+                    ' groups the source has. They go into the setting created on this call, so
+                    ' groups from an earlier conversion of the same dest are not carried over.
+                    For count As Integer = 1 To 20
+                        item = New DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        item.ReferGroupNo = count.ToString
+                        .ReferGroupList.Add(item)
+                    Next
+                End With
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
