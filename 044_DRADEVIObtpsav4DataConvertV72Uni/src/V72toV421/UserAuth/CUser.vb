@@ -192,29 +192,25 @@ Namespace V72toV421.UserAuth
                         Next
 
                     End With
-
-                    '代行ログイン設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This block runs only when source.AuthCounter exists. Without it, the
-                        ' proxy-login level and groups keep whatever ConvertAuthUserSetting left,
-                        ' which never touches ReferLicence.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'グループ代行ログイン
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups numbered "1" to "20" are appended with only their number set. No
-                        ' group data is read from the source, and any entries already in
-                        ' ReferGroupList stay ahead of them.
-                        For i As Integer = 1 To 20
-                            Dim oGroupSetting As New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oGroupSetting.ReferGroupNo = CStr(i)
-                            .ReferGroupList.Add(oGroupSetting)
-                        Next
-                    End With
-
                 End If
+
+                '代行ログイン設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'グループ代行ログイン
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups numbered "1" to "20" are appended with only their number set. No
+                    ' group data is read from the source, and any entries already in
+                    ' ReferGroupList stay ahead of them.
+                    For i As Integer = 1 To 20
+                        Dim oGroupSetting As New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oGroupSetting.ReferGroupNo = CStr(i)
+                        .ReferGroupList.Add(oGroupSetting)
+                    Next
+                End With
 
                 '編集区分 
                 .EditFlag = DataConvertV72.UnityToUnity.V72toV421.Common.CCommon.GetEditFlag(source.EditFlag)
