@@ -150,27 +150,26 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' ADD START 2014/01/22 MAP-C連携総合設定参照レベル対応
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                    ' Adds 20 group entries numbered "1" to "20" as strings, with no values taken
-                    ' from the source. Because AuthUserSetting was replaced at the top, entries
-                    ' from an earlier call on the same destination do not pile up here.
-                    For intLoopIndex = 1 To 20
-                        Dim oUserReferLicenceGroup As New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oUserReferLicenceGroup.ReferGroupNo = intLoopIndex.ToString
-                        .ReferGroupList.Add(oUserReferLicenceGroup)
-                    Next
-                End With
-
-                ' 2014/01/22 MAP-C連携総合設定参照レベル対応
-
             End If
+
+            ' ADD START 2014/01/22 MAP-C連携総合設定参照レベル対応
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                ' Adds 20 group entries numbered "1" to "20" as strings, with no values taken
+                ' from the source. Because AuthUserSetting was replaced at the top, entries
+                ' from an earlier call on the same destination do not pile up here.
+                For intLoopIndex = 1 To 20
+                    Dim oUserReferLicenceGroup As New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oUserReferLicenceGroup.ReferGroupNo = intLoopIndex.ToString
+                    .ReferGroupList.Add(oUserReferLicenceGroup)
+                Next
+            End With
+
+            ' 2014/01/22 MAP-C連携総合設定参照レベル対応
             ' MOD START 2016/05/17 KMWV19A1-10 ユーザー削除対応
             .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV72.UnityToUnity.V72toV422.Common.CCommon.GetEditFlag(source.EditFlag)
             ' MOD END 2016/05/17 KMWV19A1-10 ユーザー削除対応
