@@ -145,24 +145,23 @@ Public Class CUser
                     Next
                 End With
 
-
-                'ライセンスを参照したかフラグ
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Groups are not copied from the source. Twenty default entries numbered "1"
-                    ' to "20" are appended to the new setting's list.
-                    For i As Integer = 1 To 20
-                        Dim oSubItem As New DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oSubItem.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(oSubItem)
-                    Next
-                End With
-
             End If
+
+            'ライセンスを参照したかフラグ
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Groups are not copied from the source. Twenty default entries numbered "1"
+                ' to "20" are appended to the new setting's list.
+                For i As Integer = 1 To 20
+                    Dim oSubItem As New DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oSubItem.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(oSubItem)
+                Next
+            End With
 
             ' The edit flag is mapped between the two formats, not copied as a raw value.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
