@@ -171,26 +171,24 @@ Public Class CUser
                 For ix = 0 To source.AuthCounter.TotalSizeCounterList.Count - 1
                     auth.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(ix), Nothing))
                 Next
-
-                ' Refer level and refer groups are filled in only when the source has counters.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' 初期値の設定
-                    Dim referLicence As V51Param.CUserReferLicenceGroup
-                    ' Twenty refer groups numbered "1" to "20" are added with default values; no
-                    ' group settings are taken from the source.
-                    For i As Integer = 1 To 20
-                        referLicence = New V51Param.CUserReferLicenceGroup()
-                        referLicence.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(referLicence)
-                    Next
-                End With
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' 初期値の設定
+                Dim referLicence As V51Param.CUserReferLicenceGroup
+                ' Twenty refer groups numbered "1" to "20" are added with default values; no
+                ' group settings are taken from the source.
+                For i As Integer = 1 To 20
+                    referLicence = New V51Param.CUserReferLicenceGroup()
+                    referLicence.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(referLicence)
+                Next
+            End With
 
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
