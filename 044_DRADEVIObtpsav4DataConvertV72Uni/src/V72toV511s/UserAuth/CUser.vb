@@ -166,26 +166,25 @@ Namespace V72toV511s.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(j), itemSize))
                         Next j
                     End With
-
-                    '----------EL OEM
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    Dim k As Integer = 0
-                    Dim groupItem As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        k = 0
-                        ' Appends groups numbered "1" to "20". No group data is read from the
-                        ' source.
-                        For k = 1 To 20
-                            groupItem = New DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            groupItem.ReferGroupNo = k.ToString()
-                            .ReferGroupList.Add(groupItem)
-                        Next k
-                    End With
-
                 End If
+
+                '----------EL OEM
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                Dim k As Integer = 0
+                Dim groupItem As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    k = 0
+                    ' Appends groups numbered "1" to "20". No group data is read from the
+                    ' source.
+                    For k = 1 To 20
+                        groupItem = New DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        groupItem.ReferGroupNo = k.ToString()
+                        .ReferGroupList.Add(groupItem)
+                    Next k
+                End With
                 ' Maps the source edit flag onto the target enum.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
