@@ -208,28 +208,26 @@ Namespace V72toV512s.UserAuth
                                 .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCount), Nothing))
                             Next
                         End With
-
-                        ' Refer level and refer groups are filled only when the source has an
-                        ' AuthCounter, because this code sits inside that branch.
-                        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                        End With
-
-                        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                            Dim referLicenecGroup As DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                            ' Adds 20 new groups numbered "1" to "20" as strings. No group data is
-                            ' taken from the source.
-                            For intReferGroupNo As Integer = 1 To 20
-                                referLicenecGroup = New DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                referLicenecGroup.ReferGroupNo = intReferGroupNo.ToString
-                                .ReferGroupList.Add(referLicenecGroup)
-                            Next
-
-                        End With
                     End If
+
+                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                    End With
+
+                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                        Dim referLicenecGroup As DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                        ' Adds 20 new groups numbered "1" to "20" as strings. No group data is
+                        ' taken from the source.
+                        For intReferGroupNo As Integer = 1 To 20
+                            referLicenecGroup = New DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            referLicenecGroup.ReferGroupNo = intReferGroupNo.ToString
+                            .ReferGroupList.Add(referLicenecGroup)
+                        Next
+
+                    End With
                     ' The edit flag is mapped for every converted user, whether or not counters or
                     ' card data were present.
                     .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
