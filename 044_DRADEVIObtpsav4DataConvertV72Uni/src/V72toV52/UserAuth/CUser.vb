@@ -101,8 +101,7 @@ Namespace V72toV52.UserAuth
 				End If
 
 				' All counter lists are rebuilt from scratch, so earlier dest counters are
-				' dropped. If source has no AuthCounter, dest keeps its old counters and the refer
-				' level and group settings below are also left unset.
+				' dropped. If source has no AuthCounter, dest keeps its old counters.
 				If Not source.AuthCounter Is Nothing Then
 					.AuthCounter = New DataObjectV52.Device.UserAuth.Parameter.CAuthCounter
 					With .AuthCounter
@@ -135,27 +134,27 @@ Namespace V72toV52.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(index), Nothing))
 						Next
 					End With
-
-					' 参照可能レベルの情報をV52に設定する
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					' 参照可能グループの情報をV52に設定する
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-						' Every call appends groups "1" to "20" as strings, whatever groups the
-						' source has.
-						Dim referLicenceGroup As DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup = Nothing
-						For i As Integer = 1 To 20
-							referLicenceGroup = New DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							With referLicenceGroup
-								.ReferGroupNo = i.ToString		' 参照可能グループ番号
-							End With
-							.ReferGroupList.Add(referLicenceGroup)
-						Next
-					End With
 				End If
+
+				' 参照可能レベルの情報をV52に設定する
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				' 参照可能グループの情報をV52に設定する
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+					' Every call appends groups "1" to "20" as strings, whatever groups the
+					' source has.
+					Dim referLicenceGroup As DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup = Nothing
+					For i As Integer = 1 To 20
+						referLicenceGroup = New DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						With referLicenceGroup
+							.ReferGroupNo = i.ToString		' 参照可能グループ番号
+						End With
+						.ReferGroupList.Add(referLicenceGroup)
+					Next
+				End With
 
 				.EditFlag = UnityToUnity.V72toV52.Common.CCommon.GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
