@@ -149,22 +149,21 @@ Namespace V72toV53.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(cur), Nothing))
                         Next
                     End With
-                    ' The refer level and refer group settings are filled only when the source has
-                    ' an AuthCounter.
-                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings. No group data is
-                        ' taken from the source.
-                        For i As Integer = 1 To 20
-                            Dim group As New V53Data.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            group.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(group)
-                        Next
-                    End With
                 End If
+
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings. No group data is
+                    ' taken from the source.
+                    For i As Integer = 1 To 20
+                        Dim group As New V53Data.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        group.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(group)
+                    Next
+                End With
 
                 ' The edit flag enums differ between the two data formats, so the value is mapped
                 ' through GetEditFlag instead of being assigned directly.
