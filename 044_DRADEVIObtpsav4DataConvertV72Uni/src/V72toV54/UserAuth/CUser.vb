@@ -138,24 +138,23 @@ Namespace V72toV54.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' Refer level is copied only when the source has an AuthCounter. Records
-                    ' without counters keep the defaults of the new setting object.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Appends 20 refer groups numbered "1" to "20" as strings. No group data
-                        ' comes from the source.
-                        For i As Integer = 1 To 20
-                            oGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oGroup.ReferGroupNo = CStr(i)
-                            .ReferGroupList.Add(oGroup)
-                        Next
-                    End With
-                    '/* 2008/01/31 Append End   For SRM */
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Appends 20 refer groups numbered "1" to "20" as strings. No group data
+                    ' comes from the source.
+                    For i As Integer = 1 To 20
+                        oGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oGroup.ReferGroupNo = CStr(i)
+                        .ReferGroupList.Add(oGroup)
+                    Next
+                End With
+                '/* 2008/01/31 Append End   For SRM */
                 ' The two formats use different edit-flag enums, so the value goes through
                 ' CCommon.GetEditFlag instead of a direct assignment.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
