@@ -196,31 +196,27 @@ Namespace V72toV55.UserAuth
               Next
 
             End With
-
-            'ログインユーザー閲覧権限設定情報
-            'G3
-            With .AuthUserSetting.ReferLicence.ReferLevelSetting
-              ' This and the group list below run only when source has an AuthCounter. Without
-              ' one, the refer settings stay as ConvertAuthUserSetting left them, and it copies
-              ' none.
-              .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-              .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            End With
-
-            With .AuthUserSetting.ReferLicence.ReferGroupSetting
-              Dim CUserReferLicenceGroupRW As CUserReferLicenceGroup
-              ' Appends 20 groups numbered "1" to "20" with only the number set. No group data is
-              ' taken from source.
-              For index As Integer = 1 To 20
-
-                CUserReferLicenceGroupRW = New CUserReferLicenceGroup
-                CUserReferLicenceGroupRW.ReferGroupNo = index.ToString()
-                .ReferGroupList.Add(CUserReferLicenceGroupRW)
-
-              Next
-            End With
-
           End If
+
+          'ログインユーザー閲覧権限設定情報
+          'G3
+          With .AuthUserSetting.ReferLicence.ReferLevelSetting
+            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+          End With
+
+          With .AuthUserSetting.ReferLicence.ReferGroupSetting
+            Dim CUserReferLicenceGroupRW As CUserReferLicenceGroup
+            ' Appends 20 groups numbered "1" to "20" with only the number set. No group data is
+            ' taken from source.
+            For index As Integer = 1 To 20
+
+              CUserReferLicenceGroupRW = New CUserReferLicenceGroup
+              CUserReferLicenceGroupRW.ReferGroupNo = index.ToString()
+              .ReferGroupList.Add(CUserReferLicenceGroupRW)
+
+            Next
+          End With
 
           .EditFlag = CCommon.GetEditFlag(source.EditFlag)
           .IsExecuteCounterClear = source.IsExecuteCounterClear
