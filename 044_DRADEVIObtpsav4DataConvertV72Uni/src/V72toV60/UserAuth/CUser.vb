@@ -173,27 +173,26 @@ Namespace V72toV60.UserAuth
                         Next
 
                     End With
-                'ここから
-                    '参照権限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The reference permissions are only set when source.AuthCounter is not
-                        ' Nothing. Otherwise the setting built above keeps its own values.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim refGroup As DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 groups numbered by the strings "1" to "20". Only ReferGroupNo is
-                        ' set, and no group settings are taken from source.
-                        For intCount As Integer = 1 To 20
-                            refGroup = New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refGroup.ReferGroupNo = intCount.ToString
-                            .ReferGroupList.Add(refGroup)
-                        Next
-                    End With
-                'ここまでを追加
                 End If
+
+                'ここから
+                '参照権限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim refGroup As DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 groups numbered by the strings "1" to "20". Only ReferGroupNo is
+                    ' set, and no group settings are taken from source.
+                    For intCount As Integer = 1 To 20
+                        refGroup = New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refGroup.ReferGroupNo = intCount.ToString
+                        .ReferGroupList.Add(refGroup)
+                    Next
+                End With
+                'ここまでを追加
 
                 'Object共通項目
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
