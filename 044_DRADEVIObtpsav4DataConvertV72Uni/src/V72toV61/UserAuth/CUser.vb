@@ -164,23 +164,23 @@ Namespace V72toV61.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' --- 2013.02.15 Valid Panel Disp V61 -------------------------- //
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups are added with ReferGroupNo "1" to "20" as strings.
-                        ' Nothing else from the source's group settings is copied.
-                        For i As Integer = 1 To 20
-                            Dim objRefer As New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            objRefer.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(objRefer)
-                        Next
-                    End With
-                    ' -------------------------------------------------------------- //
                 End If
+
+                ' --- 2013.02.15 Valid Panel Disp V61 -------------------------- //
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups are added with ReferGroupNo "1" to "20" as strings.
+                    ' Nothing else from the source's group settings is copied.
+                    For i As Integer = 1 To 20
+                        Dim objRefer As New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        objRefer.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(objRefer)
+                    Next
+                End With
+                ' -------------------------------------------------------------- //
                 ' The edit flag is mapped to the V61 set by GetEditFlag, not copied as is.
                 .EditFlag = GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
