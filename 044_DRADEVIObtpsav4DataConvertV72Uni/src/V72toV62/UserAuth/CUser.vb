@@ -188,27 +188,27 @@ Namespace V72toV62.UserAuth
                         Next
 
                     End With
-
-                    ' 参照ライセンス設定情報
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' Adds 20 groups numbered "1" to "20" that carry no data from the source. They
-                    ' go onto the AuthUserSetting created above, not onto one left over from an
-                    ' earlier conversion.
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim colReferLicGrp As V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim intCnt As Integer = 1
-                        Do
-                            colReferLicGrp = New V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            colReferLicGrp.ReferGroupNo = intCnt.ToString()
-                            .ReferGroupList.Add(colReferLicGrp)
-                            intCnt = intCnt + 1
-                        Loop Until intCnt > 20
-                    End With
                 End If
+
+                ' 参照ライセンス設定情報
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' Adds 20 groups numbered "1" to "20" that carry no data from the source. They
+                ' go onto the AuthUserSetting created above, not onto one left over from an
+                ' earlier conversion.
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim colReferLicGrp As V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim intCnt As Integer = 1
+                    Do
+                        colReferLicGrp = New V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        colReferLicGrp.ReferGroupNo = intCnt.ToString()
+                        .ReferGroupList.Add(colReferLicGrp)
+                        intCnt = intCnt + 1
+                    Loop Until intCnt > 20
+                End With
                 ' The edit flag is mapped through CCommon.GetEditFlag rather than copied, since
                 ' the two versions use separate enum types.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
