@@ -144,27 +144,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(idx), Nothing))
                     Next
                 End With
-
-                '閲覧ライセンス設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level and refer group settings are set only when the source has an
-                    ' AuthCounter.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '閲覧ライセンスグループ設定
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oReferGroup As CUserReferLicenceGroup
-                    ' Appends 20 groups numbered "1" to "20" with no values taken from the source.
-                    ' They go after whatever the new setting's list already holds.
-                    For ii As Integer = 1 To 20
-                        oReferGroup = New CUserReferLicenceGroup()
-                        oReferGroup.ReferGroupNo = ii.ToString()
-                        .ReferGroupList.Add(oReferGroup)
-                    Next
-                End With
             End If
+
+            '閲覧ライセンス設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '閲覧ライセンスグループ設定
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oReferGroup As CUserReferLicenceGroup
+                ' Appends 20 groups numbered "1" to "20" with no values taken from the source.
+                ' They go after whatever the new setting's list already holds.
+                For ii As Integer = 1 To 20
+                    oReferGroup = New CUserReferLicenceGroup()
+                    oReferGroup.ReferGroupNo = ii.ToString()
+                    .ReferGroupList.Add(oReferGroup)
+                Next
+            End With
 
             ' The dest flag is overwritten with the mapped source flag, so a reused Modified or
             ' Delete entry takes on the source's state.
