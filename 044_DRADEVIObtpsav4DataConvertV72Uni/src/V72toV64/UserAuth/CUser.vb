@@ -99,8 +99,7 @@ Public Class CUser
                 End With
             End If
 
-            ' The counters, refer level and group list below are set only when the source has an
-            ' AuthCounter.
+            ' The counters below are set only when the source has an AuthCounter.
             If Not source.AuthCounter Is Nothing Then
                 ' AuthCounter が拡張になったケースでの変換処理
                 .AuthCounter = New CAuthCounter
@@ -131,26 +130,26 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intCounter), Nothing))
                     Next
                 End With
-
-                'UpperLimit
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    'Level
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'GroupList
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim item As CUserReferLicenceGroup
-                    ' Appends 20 groups numbered "1" through "20" to the list of the fresh
-                    ' setting.
-                    For i As Integer = 1 To 20
-                        item = New CUserReferLicenceGroup()
-                        item.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(item)
-                    Next
-                End With
             End If
+
+            'UpperLimit
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                'Level
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'GroupList
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim item As CUserReferLicenceGroup
+                ' Appends 20 groups numbered "1" through "20" to the list of the fresh
+                ' setting.
+                For i As Integer = 1 To 20
+                    item = New CUserReferLicenceGroup()
+                    item.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(item)
+                Next
+            End With
             ' These two are copied whether or not the source has an AuthCounter.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
