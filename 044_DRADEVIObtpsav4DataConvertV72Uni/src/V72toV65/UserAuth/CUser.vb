@@ -90,8 +90,7 @@ Namespace V72toV65.UserAuth
                     End With
                 End If
 
-                ' When the source has no counter, dest.AuthCounter and the refer settings below
-                ' are left untouched.
+                ' When the source has no counter, dest.AuthCounter is left untouched.
                 If source.AuthCounter IsNot Nothing Then
                     ' A new counter object with freshly built lists replaces any counters a reused
                     ' dest held. Each source list must be non-Nothing.
@@ -126,26 +125,26 @@ Namespace V72toV65.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    '閲覧レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    '閲覧グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Only group numbers are set; nothing is read from the source's group
-                        ' list. The groups are added to the setting created by this call, so
-                        ' converting into the same dest again does not append to an earlier list.
-                        Dim imethod As DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        For i As Integer = 1 To 20 '※先頭no=1
-                            imethod = New DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' Numbers are stored as text, "1" to "20".
-                            imethod.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(imethod)
-                        Next
-                    End With
                 End If
+
+                '閲覧レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                '閲覧グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Only group numbers are set; nothing is read from the source's group
+                    ' list. The groups are added to the setting created by this call, so
+                    ' converting into the same dest again does not append to an earlier list.
+                    Dim imethod As DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    For i As Integer = 1 To 20 '※先頭no=1
+                        imethod = New DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ' Numbers are stored as text, "1" to "20".
+                        imethod.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(imethod)
+                    Next
+                End With
 
                 ' The flag is mapped between the two models' enums by CCommon rather than copied.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
