@@ -152,25 +152,24 @@ Public Class CUser
                         Next
                         '-------- 2018.06.15 --------
                     End With
-
-                    ' The refer level and groups are set only when the source has an AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim tmp As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        ' Appends groups numbered "1" to "20" as strings. No group values are
-                        ' taken from the source.
-                        For i As Integer = 1 To 20    ' max 20.
-                            tmp = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            tmp.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(tmp)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim tmp As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    ' Appends groups numbered "1" to "20" as strings. No group values are
+                    ' taken from the source.
+                    For i As Integer = 1 To 20    ' max 20.
+                        tmp = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        tmp.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(tmp)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two formats by CCommon rather than copied.
                 .EditFlag = DataConvertV72.UnityToUnity.V72toV66.Common.CCommon.GetEditFlag(source.EditFlag)
