@@ -188,26 +188,25 @@ Namespace V72toV66s.UserAuth
                         Next
 
                     End With
-                    ' Refer level and refer groups are set only inside this branch, so they stay
-                    ' as the new CAuthUserSetting holds them when the source has no AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        'V741でAppSheduleを追加の際に、参照可能グループは20件から40件に変更された。
-                        'ただ、OSが必要としているのは以前の20件のままなので、そのまま出すと、OSのミスロジックで厄介なことになる。
-                        '仕方ないので、変換時に詰める。
-                        For lIndex As Integer = 1 To 20
-
-                            ' Each group carries only its number, "1" to "20"; nothing from the
-                            ' source group list is copied.
-                            Dim ReferGroup As New DRADEVIO.bt.psa.v4.DataObjectV66s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ReferGroup.ReferGroupNo = lIndex.ToString()
-                            .ReferGroupList.Add(ReferGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    'V741でAppSheduleを追加の際に、参照可能グループは20件から40件に変更された。
+                    'ただ、OSが必要としているのは以前の20件のままなので、そのまま出すと、OSのミスロジックで厄介なことになる。
+                    '仕方ないので、変換時に詰める。
+                    For lIndex As Integer = 1 To 20
+
+                        ' Each group carries only its number, "1" to "20"; nothing from the
+                        ' source group list is copied.
+                        Dim ReferGroup As New DRADEVIO.bt.psa.v4.DataObjectV66s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ReferGroup.ReferGroupNo = lIndex.ToString()
+                        .ReferGroupList.Add(ReferGroup)
+                    Next
+                End With
 
 
                 ' The edit flag is mapped through CCommon to the older format's enum rather than
