@@ -141,27 +141,25 @@ Namespace V72toV67.UserAuth
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCount2), Nothing))
                     Next
                 End With
-
-                ' The refer level and refer groups are filled only when the source has an
-                ' AuthCounter.
-                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oUserReferLicenceGroup As DestParameter.CUserReferLicenceGroup
-                    ''DIRECTORYは20個決め打ちなのでNo1～20まで
-                    For intNo As Integer = 1 To 20
-                        oUserReferLicenceGroup = New DestParameter.CUserReferLicenceGroup
-                        oUserReferLicenceGroup.ReferGroupNo = intNo.ToString()
-
-                        ' The groups are appended to the list on the newly built setting from the
-                        ' call above.
-                        .ReferGroupList.Add(oUserReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oUserReferLicenceGroup As DestParameter.CUserReferLicenceGroup
+                ''DIRECTORYは20個決め打ちなのでNo1～20まで
+                For intNo As Integer = 1 To 20
+                    oUserReferLicenceGroup = New DestParameter.CUserReferLicenceGroup
+                    oUserReferLicenceGroup.ReferGroupNo = intNo.ToString()
+
+                    ' The groups are appended to the list on the newly built setting from the
+                    ' call above.
+                    .ReferGroupList.Add(oUserReferLicenceGroup)
+                Next
+            End With
             ''EditFlag/IsExecCounterClear
             dest.EditFlag = DRADEVIO.bt.psa.v4.DataConvertV72.UnityToUnity.V72toV67.Common.CCommon.GetEditFlag(source.EditFlag)
             dest.IsExecuteCounterClear = source.IsExecuteCounterClear
