@@ -201,28 +201,28 @@ Namespace V72toV71.UserAuth
                         End While
 
                     End With
-
-                    '閲覧ユーザーでないか確認
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Refer settings are written into the settings object built at the top of
-                        ' this method. Any values from a reused slot were already dropped there.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'V3.0.0-56でGUI側で表示していない項目（閲覧グループNo）はV3.0.0-57のモビリティにあわせ0～20の21件表示項目に修正
-                    Dim oGroup As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds 20 groups numbered "1" to "20" as strings. They go onto the
-                        ' settings object created at the top of this method, so a reused slot gets
-                        ' them once, not on top of its earlier list.
-                        For iCount As Integer = 1 To 20
-                            oGroup = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oGroup.ReferGroupNo = iCount.ToString
-                            .ReferGroupList.Add(oGroup)
-                        Next
-                    End With
                 End If
+
+                '閲覧ユーザーでないか確認
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' Refer settings are written into the settings object built at the top of
+                    ' this method. Any values from a reused slot were already dropped there.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'V3.0.0-56でGUI側で表示していない項目（閲覧グループNo）はV3.0.0-57のモビリティにあわせ0～20の21件表示項目に修正
+                Dim oGroup As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds 20 groups numbered "1" to "20" as strings. They go onto the
+                    ' settings object created at the top of this method, so a reused slot gets
+                    ' them once, not on top of its earlier list.
+                    For iCount As Integer = 1 To 20
+                        oGroup = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oGroup.ReferGroupNo = iCount.ToString
+                        .ReferGroupList.Add(oGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped to its counterpart in the older version, not copied as a
                 ' raw value.
