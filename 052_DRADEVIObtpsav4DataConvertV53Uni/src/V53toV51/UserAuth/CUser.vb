@@ -160,32 +160,30 @@ Namespace V53toV51.UserAuth
 						Next
 
 					End With
+				End If
 
-					' Reference settings are written only when the source has an AuthCounter.
-					With .AuthUserSetting.ReferLicence
-						'レベル参照設定
-						With .ReferLevelSetting
-							.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-							.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-						End With
-
-						'グループ参照設定
-						With .ReferGroupSetting
-							Dim referGroup As DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-							' Group numbers "1" to "20" are added as new entries. No group
-							' settings are taken from the source.
-							For intLoop As Integer = 1 To 20
-								referGroup = New DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-								referGroup.ReferGroupNo = intLoop.ToString()
-
-								.ReferGroupList.Add(referGroup)
-							Next
-						End With
-
+				With .AuthUserSetting.ReferLicence
+					'レベル参照設定
+					With .ReferLevelSetting
+						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
 					End With
 
-				End If
+					'グループ参照設定
+					With .ReferGroupSetting
+						Dim referGroup As DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+						' Group numbers "1" to "20" are added as new entries. No group
+						' settings are taken from the source.
+						For intLoop As Integer = 1 To 20
+							referGroup = New DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+							referGroup.ReferGroupNo = intLoop.ToString()
+
+							.ReferGroupList.Add(referGroup)
+						Next
+					End With
+
+				End With
 
 				' The flag is mapped through GetEditFlag rather than copied.
 				.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
