@@ -136,25 +136,23 @@ Namespace V53toV52.UserAuth
                                 .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                             Next
                         End With
-                        ' The refer level and group list are filled only when the source has an
-                        ' AuthCounter. Otherwise they stay as the new AuthUserSetting created
-                        ' them.
-                        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-                        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                            Dim i As Integer
-                            Dim oCollection As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' This appends 20 entries numbered "1" to "20". Each entry carries
-                            ' only its number.
-                            For i = 1 To 20
-                                oCollection = New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                oCollection.ReferGroupNo = i.ToString
-                                .ReferGroupList.Add(oCollection)
-                            Next
-                        End With
                     End If
+
+                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                        Dim i As Integer
+                        Dim oCollection As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ' This appends 20 entries numbered "1" to "20". Each entry carries
+                        ' only its number.
+                        For i = 1 To 20
+                            oCollection = New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            oCollection.ReferGroupNo = i.ToString
+                            .ReferGroupList.Add(oCollection)
+                        Next
+                    End With
                     ' The flag is mapped rather than assigned, because the V53 and V52 edit flags
                     ' are separate enum types.
                     .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
