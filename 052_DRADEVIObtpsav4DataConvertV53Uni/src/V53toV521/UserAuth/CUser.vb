@@ -141,8 +141,7 @@ Namespace V53toV521.UserAuth
                     End With
                 End If
 
-                ' The counter lists and the refer-level and refer-group settings are all written
-                ' only when the source has an AuthCounter.
+                ' The counter lists are written only when the source has an AuthCounter.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DataObjectV521.Device.UserAuth.Parameter.CAuthCounter
 
@@ -175,26 +174,26 @@ Namespace V53toV521.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    ' Only the level and its enabled flag are carried over. The refer groups below
-                    ' get no values from the source.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim userReferLicenceGroup As DataObjectV521.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        ' Adds twenty groups numbered "1" to "20" as strings. No other group data
-                        ' is set.
-                        For i = 1 To 20
-                            userReferLicenceGroup = New DataObjectV521.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userReferLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(userReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                ' Only the level and its enabled flag are carried over. The refer groups below
+                ' get no values from the source.
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim userReferLicenceGroup As DataObjectV521.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    ' Adds twenty groups numbered "1" to "20" as strings. No other group data
+                    ' is set.
+                    For i = 1 To 20
+                        userReferLicenceGroup = New DataObjectV521.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userReferLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(userReferLicenceGroup)
+                    Next
+                End With
 
                 ' The flag is mapped through CCommon.GetEditFlag and is not copied as-is.
                 ' MoveCollection later selects items by this value.
