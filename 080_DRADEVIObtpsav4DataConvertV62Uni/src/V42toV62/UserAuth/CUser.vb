@@ -228,28 +228,26 @@ Namespace V42toV62.UserAuth
                         Next
 
                     End With
-
-                    'Update 2013/11/08 Start
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer groups are set only when the source has
-                        ' counters; a user without AuthCounter gets neither.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends twenty groups numbered "1" to "20" as strings, holding only the
-                        ' number. Nothing is taken from the source's group list.
-                        For intLp = 1 To 20
-                            objReferAdd = New OutDataV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                            objReferAdd.ReferGroupNo = intLp.ToString
-                            .ReferGroupList.Add(objReferAdd)
-                        Next
-                    End With
-                    'Update 2013/11/08 End
                 End If
+
+                'Update 2013/11/08 Start
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends twenty groups numbered "1" to "20" as strings, holding only the
+                    ' number. Nothing is taken from the source's group list.
+                    For intLp = 1 To 20
+                        objReferAdd = New OutDataV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                        objReferAdd.ReferGroupNo = intLp.ToString
+                        .ReferGroupList.Add(objReferAdd)
+                    Next
+                End With
+                'Update 2013/11/08 End
 
                 '------------------------------------------------------------------------------------------
                 .EditFlag = ConvC.CCommon.GetEditFlag(source.EditFlag)
