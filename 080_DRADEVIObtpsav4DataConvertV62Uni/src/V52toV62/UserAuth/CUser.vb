@@ -221,31 +221,28 @@ Namespace V52toV62.UserAuth
 
                     End With
 
-
-                    ' AuthUserSetting
-                    '*****ReferGroupList
-                    'ReferLevel
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer settings are set only inside the AuthCounter check. A source
-                        ' without an AuthCounter leaves the refer level and refer groups as the
-                        ' new AuthUserSetting holds them.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    'ReferGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' The source's refer groups are not copied. Instead, 20 new groups
-                        ' numbered "1" to "20" are appended to the list of the AuthUserSetting
-                        ' created above, with their other fields left at constructor defaults.
-                        For nCurrentCount = 1 To 20
-                            ReferLicence = New V62.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            ' ReferGroupNo holds text, so the loop counter is turned into "1",
-                            ' "2", up to "20".
-                            ReferLicence.ReferGroupNo = nCurrentCount.ToString()
-                            .ReferGroupList.Add(ReferLicence)
-                        Next
-                    End With
                 End If
+
+                ' AuthUserSetting
+                '*****ReferGroupList
+                'ReferLevel
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                'ReferGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' The source's refer groups are not copied. Instead, 20 new groups
+                    ' numbered "1" to "20" are appended to the list of the AuthUserSetting
+                    ' created above, with their other fields left at constructor defaults.
+                    For nCurrentCount = 1 To 20
+                        ReferLicence = New V62.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        ' ReferGroupNo holds text, so the loop counter is turned into "1",
+                        ' "2", up to "20".
+                        ReferLicence.ReferGroupNo = nCurrentCount.ToString()
+                        .ReferGroupList.Add(ReferLicence)
+                    Next
+                End With
 
                 ' EditFlag
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
