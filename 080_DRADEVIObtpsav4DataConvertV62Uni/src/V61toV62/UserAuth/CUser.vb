@@ -129,8 +129,7 @@ Namespace V61toV62.UserAuth
                         End If
                     End With
                 End If
-                ' Without a source AuthCounter, the destination counters and the refer level and
-                ' group settings below are all left untouched.
+                ' Without a source AuthCounter, the destination counters are left untouched.
                 If Not source.AuthCounter Is Nothing Then
                     'AuthCounter参照
                     .AuthCounter = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CAuthCounter()
@@ -166,27 +165,25 @@ Namespace V61toV62.UserAuth
                         Next
 
                     End With
-
-                    'AuthUserSetting参照
-                    With .AuthUserSetting
-                        ' The refer level comes from source AuthUserSetting, even though it is set
-                        ' only inside the AuthCounter branch.
-                        With .ReferLicence.ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-                        With .ReferLicence.ReferGroupSetting
-                            Dim idx As Integer
-                            ' Refer groups are not copied from source. Groups numbered 1 to 20 are
-                            ' appended, with the number stored as text, e.g. idx 7 gives "7".
-                            For idx = 1 To 20
-                                Dim iReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                iReferGroup.ReferGroupNo = idx.ToString
-                                .ReferGroupList.Add(iReferGroup)
-                            Next
-                        End With
-                    End With
                 End If
+
+                'AuthUserSetting参照
+                With .AuthUserSetting
+                    With .ReferLicence.ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+                    With .ReferLicence.ReferGroupSetting
+                        Dim idx As Integer
+                        ' Refer groups are not copied from source. Groups numbered 1 to 20 are
+                        ' appended, with the number stored as text, e.g. idx 7 gives "7".
+                        For idx = 1 To 20
+                            Dim iReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            iReferGroup.ReferGroupNo = idx.ToString
+                            .ReferGroupList.Add(iReferGroup)
+                        Next
+                    End With
+                End With
 
                 '2008.08.25 unity 4次改造 start
                 'EditFlagの変換
