@@ -145,25 +145,22 @@ Namespace V34toV40.UserAuth
 						Next
 
 					End With
-
-					' The refer level and the 20 default groups are set only when the source has
-					' an AuthCounter.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim intIndex As Integer
-						' Group numbers are the strings "1" to "20". They are appended to the
-						' group list.
-						For intIndex = 1 To 20
-							Dim ref As New DestParameter.CUserReferLicenceGroup()
-							ref.ReferGroupNo = intIndex.ToString()
-							.ReferGroupList.Add(ref)
-						Next
-					End With
-
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim intIndex As Integer
+					' Group numbers are the strings "1" to "20". They are appended to the
+					' group list.
+					For intIndex = 1 To 20
+						Dim ref As New DestParameter.CUserReferLicenceGroup()
+						ref.ReferGroupNo = intIndex.ToString()
+						.ReferGroupList.Add(ref)
+					Next
+				End With
 				' The two versions use separate enum types, so the flag is mapped by the shared
 				' helper.
 				.EditFlag = ConvertCommon.CCommon.GetEditFlag(source.EditFlag)
