@@ -132,8 +132,7 @@ Namespace V42toV61.UserAuth
                     End With
                 End If
 
-                ' Counters, refer level and refer groups are carried over only when the source has
-                ' an AuthCounter.
+                ' Counters are carried over only when the source has an AuthCounter.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DataObjectV61.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -164,26 +163,27 @@ Namespace V42toV61.UserAuth
                         Next
 
                     End With
-                    ' This writes into the AuthUserSetting built above, so it must run after
-                    ' ConvertAuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' The loop runs for j = 1 through 20 and adds twenty groups numbered "1"
-                        ' to "20". None of them takes any value from the source.
-                        j = 1
-                        Do
-                            refergroup = New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refergroup.ReferGroupNo = j.ToString
-                            .ReferGroupList.Add(refergroup)
-                            j = j + 1
-                        Loop Until j > 20
-
-                    End With
                 End If
+
+                ' This writes into the AuthUserSetting built above, so it must run after
+                ' ConvertAuthUserSetting.
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' The loop runs for j = 1 through 20 and adds twenty groups numbered "1"
+                    ' to "20". None of them takes any value from the source.
+                    j = 1
+                    Do
+                        refergroup = New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refergroup.ReferGroupNo = j.ToString
+                        .ReferGroupList.Add(refergroup)
+                        j = j + 1
+                    Loop Until j > 20
+
+                End With
 
                 ' The edit flag is mapped through GetEditFlag, and MoveCollection relies on this
                 ' flag.
