@@ -174,30 +174,27 @@ Namespace V60toV61.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' The refer level is copied only when the source has counters. Without
-                    ' counters it keeps the values of the fresh setting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim itemGroup As DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        ' Adds groups "1" to "20" with only the number set. Nothing is taken from
-                        ' the source groups, and the list belongs to the setting created at the
-                        ' top of this method.
-                        For intCount As Integer = 1 To 20
-                            itemGroup = New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            itemGroup.ReferGroupNo = intCount.ToString
-                            .ReferGroupList.Add(itemGroup)
-                        Next
-
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim itemGroup As DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    ' Adds groups "1" to "20" with only the number set. Nothing is taken from
+                    ' the source groups, and the list belongs to the setting created at the
+                    ' top of this method.
+                    For intCount As Integer = 1 To 20
+                        itemGroup = New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        itemGroup.ReferGroupNo = intCount.ToString
+                        .ReferGroupList.Add(itemGroup)
+                    Next
+
+                End With
 
                 ' Maps the V60 edit flag onto the V61 enum so MoveCollection and later steps read
                 ' it in the new model.
