@@ -164,25 +164,26 @@ Namespace V42toV67.UserAuth
                         Next
 
                     End With
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    End With
-
-                    Dim oUserReferLicenceGroup As CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups with ReferGroupNo "1" to "20". No other group field is
-                        ' taken from the source.
-                        For i As Integer = 1 To 20
-                            oUserReferLicenceGroup = New CUserReferLicenceGroup
-
-                            oUserReferLicenceGroup.ReferGroupNo = i.ToString
-
-                            .ReferGroupList.Add(oUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                End With
+
+                Dim oUserReferLicenceGroup As CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups with ReferGroupNo "1" to "20". No other group field is
+                    ' taken from the source.
+                    For i As Integer = 1 To 20
+                        oUserReferLicenceGroup = New CUserReferLicenceGroup
+
+                        oUserReferLicenceGroup.ReferGroupNo = i.ToString
+
+                        .ReferGroupList.Add(oUserReferLicenceGroup)
+                    Next
+                End With
                 ' The V42 and V67 edit flags are separate enum types, so the value is mapped
                 ' through CCommon.GetEditFlag rather than assigned.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
