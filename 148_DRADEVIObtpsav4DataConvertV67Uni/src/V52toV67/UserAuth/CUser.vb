@@ -156,27 +156,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' This block and the refer group setup below run only when the source has an
-                ' AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim referGroup As CUserReferLicenceGroup
-                    Dim cnt As Integer
-
-                    ' Adds 20 groups numbered "1" to "20" with default values. No group data is
-                    ' taken from the source.
-                    For cnt = 1 To 20
-                        referGroup = New CUserReferLicenceGroup()
-                        referGroup.ReferGroupNo = cnt.ToString()
-                        .ReferGroupList.Add(referGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim referGroup As CUserReferLicenceGroup
+                Dim cnt As Integer
+
+                ' Adds 20 groups numbered "1" to "20" with default values. No group data is
+                ' taken from the source.
+                For cnt = 1 To 20
+                    referGroup = New CUserReferLicenceGroup()
+                    referGroup.ReferGroupNo = cnt.ToString()
+                    .ReferGroupList.Add(referGroup)
+                Next
+            End With
 
             ' The V52 edit flag is mapped to the V67 enum through CCommon.GetEditFlag rather than
             ' assigned directly.
