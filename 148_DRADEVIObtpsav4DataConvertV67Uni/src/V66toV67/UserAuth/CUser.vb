@@ -167,24 +167,22 @@ Namespace V66toV67.UserAuth
                         Next
 
                     End With
-
-                    '参照レベルの設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer groups are written only inside this branch, so
-                        ' a user with no AuthCounter in the source gets neither.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        'グループについては参照グループはならないのでXCountではなく20
-                        For i = 1 To 20
-                            objReferLicenceGroup = New DataObjectV67.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            objReferLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(objReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                '参照レベルの設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    'グループについては参照グループはならないのでXCountではなく20
+                    For i = 1 To 20
+                        objReferLicenceGroup = New DataObjectV67.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        objReferLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(objReferLicenceGroup)
+                    Next
+                End With
 
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
 
