@@ -163,28 +163,25 @@ Public Class CUser
 
                 End With
                 Dim intRef As Integer = 0
-                ' The refer level and refer groups are set only when the source has an
-                ' AuthCounter. A user without one gets none of these values from the source.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                Dim referLictGroupDest As CUserReferLicenceGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 groups numbered "1" to "20" as strings. No group data is taken
-                    ' from the source.
-                    For intRef = 1 To 20
-
-                        referLictGroupDest = New CUserReferLicenceGroup
-
-                        referLictGroupDest.ReferGroupNo = intRef.ToString()
-                        .ReferGroupList.Add(referLictGroupDest)
-                    Next
-                End With
-
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            Dim referLictGroupDest As CUserReferLicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 groups numbered "1" to "20" as strings. No group data is taken
+                ' from the source.
+                For intRef = 1 To 20
+
+                    referLictGroupDest = New CUserReferLicenceGroup
+
+                    referLictGroupDest.ReferGroupNo = intRef.ToString()
+                    .ReferGroupList.Add(referLictGroupDest)
+                Next
+            End With
             ' The V401 edit flag is mapped to the V66 flag so that MoveCollection and later steps
             ' can tell added or changed users.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
