@@ -143,24 +143,24 @@ Namespace V41toV66.UserAuth
 
 
                     End With
-
-                    '説明書参照レベルの設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '説明書参照グループの設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' This adds 20 groups numbered "1" through "20" as strings. No other group
-                        ' fields are set, and nothing is taken from the source.
-                        For j = 1 To 20
-                            objGroup = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            objGroup.ReferGroupNo = j.ToString
-                            .ReferGroupList.Add(objGroup)
-                        Next
-                    End With
                 End If
+
+                '説明書参照レベルの設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '説明書参照グループの設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' This adds 20 groups numbered "1" through "20" as strings. No other group
+                    ' fields are set, and nothing is taken from the source.
+                    For j = 1 To 20
+                        objGroup = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        objGroup.ReferGroupNo = j.ToString
+                        .ReferGroupList.Add(objGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two formats' enums rather than copied.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
