@@ -165,23 +165,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(iLoop), Nothing))
                     Next iLoop
                 End With
-                ' The refer level and refer groups are set only when the source has an
-                ' AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim referLicence As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Appends groups numbered "1" through "20" as text, each carrying only its
-                    ' number.
-                    For iLoop2 = 1 To 20 Step 1
-                        referLicence = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        referLicence.ReferGroupNo = iLoop2.ToString
-                        .ReferGroupList.Add(referLicence)
-                    Next iLoop2
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim referLicence As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Appends groups numbered "1" through "20" as text, each carrying only its
+                ' number.
+                For iLoop2 = 1 To 20 Step 1
+                    referLicence = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    referLicence.ReferGroupNo = iLoop2.ToString
+                    .ReferGroupList.Add(referLicence)
+                Next iLoop2
+            End With
 
             ' The edit flag is mapped between the two formats' enums by CCommon rather than copied
             ' directly.
