@@ -139,23 +139,21 @@ Namespace V422toV66.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' The reference level and the reference groups are filled only when the source
-                    ' has an AuthCounter. Without one, the new AuthUserSetting keeps whatever its
-                    ' constructor gives.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds 20 groups numbered "1" to "20". Only the number is set; nothing is
-                        ' taken from the source groups.
-                        For j = 1 To 20
-                            Dim ReferGroupList As New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            ReferGroupList.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(ReferGroupList)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds 20 groups numbered "1" to "20". Only the number is set; nothing is
+                    ' taken from the source groups.
+                    For j = 1 To 20
+                        Dim ReferGroupList As New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        ReferGroupList.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(ReferGroupList)
+                    Next
+                End With
                 ' The source edit flag is translated by the common mapper rather than copied,
                 ' because the two versions have separate flag enums.
                 .EditFlag = UnityToUnity.V422toV66.Common.CCommon.GetEditFlag(source.EditFlag)
