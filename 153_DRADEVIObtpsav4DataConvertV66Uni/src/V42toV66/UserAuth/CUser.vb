@@ -216,24 +216,22 @@ Public Class CUser
                             ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(cnt), authRefer))
                     Next
                 End With
-
-                ' The refer level and the refer groups are set only when the source has an
-                ' AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    'Change 2013/05/16 使用制限設定以外のレベル管理に対応
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                '-- 2013/05/15 インデックスを初期化
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends groups numbered "1" to "20", as strings, to the setting built above.
-                    For icnt = 1 To 20
-                        referGroup = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        referGroup.ReferGroupNo = icnt.ToString
-                        .ReferGroupList.Add(referGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                'Change 2013/05/16 使用制限設定以外のレベル管理に対応
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            '-- 2013/05/15 インデックスを初期化
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends groups numbered "1" to "20", as strings, to the setting built above.
+                For icnt = 1 To 20
+                    referGroup = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    referGroup.ReferGroupNo = icnt.ToString
+                    .ReferGroupList.Add(referGroup)
+                Next
+            End With
 
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
