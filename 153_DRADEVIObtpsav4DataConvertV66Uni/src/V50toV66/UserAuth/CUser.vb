@@ -175,24 +175,24 @@ Namespace V50toV66.UserAuth
 						Next
 
 					End With
-
-					'制限ライセンス グループレベル設定
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					'【ユーザー認証】・【ローカル認証】対応　グループ設定は1～20まで
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						'1～20までのグループ設定オブジェクトを作成
-						For iCount = 1 To 20
-							'制限ライセンス グループ設定
-							userReferLicenceGroup = New v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							userReferLicenceGroup.ReferGroupNo = iCount.ToString
-							.ReferGroupList.Add(userReferLicenceGroup)
-						Next
-					End With
 				End If
+
+				'制限ライセンス グループレベル設定
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				'【ユーザー認証】・【ローカル認証】対応　グループ設定は1～20まで
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					'1～20までのグループ設定オブジェクトを作成
+					For iCount = 1 To 20
+						'制限ライセンス グループ設定
+						userReferLicenceGroup = New v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						userReferLicenceGroup.ReferGroupNo = iCount.ToString
+						.ReferGroupList.Add(userReferLicenceGroup)
+					Next
+				End With
 
 				' The edit flag is mapped through CCommon instead of being copied, because V50 and
 				' V66 use separate enum types.
