@@ -203,29 +203,28 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(counter), Nothing))
                     Next counter
                 End With
-
-                ' アクセスレベル設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The source has no group access data, so only the level and its enable flag
-                    ' are copied.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' グループアクセス権の設定は元データに存在しないため、
-                ' すべてfalseのアイテムを追加していく。
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Twenty entries numbered "1" through "20" are appended with default values.
-                    ' Because AuthUserSetting was just recreated, repeated conversion of the same
-                    ' dest does not pile up duplicates.
-                    For groupNum = 1 To 20
-                        newReferLicenceGroup = New v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        newReferLicenceGroup.ReferGroupNo = groupNum.ToString()
-                        .ReferGroupList.Add(newReferLicenceGroup)
-                    Next
-                End With
-
             End If
+
+            ' アクセスレベル設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' The source has no group access data, so only the level and its enable flag
+                ' are copied.
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' グループアクセス権の設定は元データに存在しないため、
+            ' すべてfalseのアイテムを追加していく。
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Twenty entries numbered "1" through "20" are appended with default values.
+                ' Because AuthUserSetting was just recreated, repeated conversion of the same
+                ' dest does not pile up duplicates.
+                For groupNum = 1 To 20
+                    newReferLicenceGroup = New v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    newReferLicenceGroup.ReferGroupNo = groupNum.ToString()
+                    .ReferGroupList.Add(newReferLicenceGroup)
+                Next
+            End With
 
             ' 共通基底
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
