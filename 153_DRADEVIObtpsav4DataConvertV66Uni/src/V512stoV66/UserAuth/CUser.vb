@@ -139,25 +139,23 @@ Namespace V512stoV66.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                         Next index
                     End With
-
-                    ' The refer level and refer groups are set only when the source has counters;
-                    ' without them the new setting keeps its defaults.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim groupListSetting As DeviceV66.UserAuth.Parameter.CUserReferGroupSetting
-                    Dim groupSetting As DeviceV66.UserAuth.Parameter.CUserReferLicenceGroup
-                    Dim nIndex As Integer
-                    groupListSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds twenty refer groups numbered "1" to "20" to the setting created above.
-                    For nIndex = 1 To 20
-                        groupSetting = New DeviceV66.UserAuth.Parameter.CUserReferLicenceGroup
-                        groupSetting.ReferGroupNo = nIndex.ToString
-                        groupListSetting.ReferGroupList.Add(groupSetting)
-                    Next nIndex
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim groupListSetting As DeviceV66.UserAuth.Parameter.CUserReferGroupSetting
+                Dim groupSetting As DeviceV66.UserAuth.Parameter.CUserReferLicenceGroup
+                Dim nIndex As Integer
+                groupListSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds twenty refer groups numbered "1" to "20" to the setting created above.
+                For nIndex = 1 To 20
+                    groupSetting = New DeviceV66.UserAuth.Parameter.CUserReferLicenceGroup
+                    groupSetting.ReferGroupNo = nIndex.ToString
+                    groupListSetting.ReferGroupList.Add(groupSetting)
+                Next nIndex
 
                 .EditFlag = UnityToUnity.V512stoV66.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
