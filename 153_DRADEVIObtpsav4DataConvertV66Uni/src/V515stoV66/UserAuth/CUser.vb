@@ -166,27 +166,24 @@ Namespace V515stoV66.UserAuth
                         Next
 
                     End With
-
-                    ' The refer level and refer groups are set only when the source has an
-                    ' AuthCounter; without one they stay as the new AuthUserSetting creates them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings. Only the group number
-                        ' is set; every other group field keeps its default.
-                        For intLicenceCounter = 1 To 20
-                            oGroupLimit = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oGroupLimit.ReferGroupNo = intLicenceCounter.ToString()
-                            .ReferGroupList.Add(oGroupLimit)
-                        Next
-
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings. Only the group number
+                    ' is set; every other group field keeps its default.
+                    For intLicenceCounter = 1 To 20
+                        oGroupLimit = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oGroupLimit.ReferGroupNo = intLicenceCounter.ToString()
+                        .ReferGroupList.Add(oGroupLimit)
+                    Next
+
+                End With
 
                 ' The source flag is mapped through CCommon.GetEditFlag and is not cast directly,
                 ' because the two versions use separate enum types.
