@@ -159,22 +159,23 @@ Namespace V51toV66.UserAuth
                                 (ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' ReferLicence.ReferLevelSetting
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' ReferLicence.ReferGroupSetting
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups 1 to 20 are added with only their number set. Nothing from the
-                        ' source groups is carried over.
-                        For j = 1 To 20
-                            item = New Global.DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            item.ReferGroupNo = j.ToString
-                            .ReferGroupList.Add(item)
-                        Next
-                    End With
                 End If
+
+                ' ReferLicence.ReferLevelSetting
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' ReferLicence.ReferGroupSetting
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups 1 to 20 are added with only their number set. Nothing from the
+                    ' source groups is carried over.
+                    For j = 1 To 20
+                        item = New Global.DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        item.ReferGroupNo = j.ToString
+                        .ReferGroupList.Add(item)
+                    Next
+                End With
                 ' The V51 edit flag is mapped to the V66 enum. MoveCollection relies on this flag
                 ' when it picks slots in a later pass.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
