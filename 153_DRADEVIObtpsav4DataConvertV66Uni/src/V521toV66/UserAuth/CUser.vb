@@ -159,26 +159,25 @@ Namespace V521toV66.UserAuth
 							' 2014/08/11 MI-3210 Code Add End
 
 						End With
-
-						'IsEnableReferLevel、ReferLevel はDefaultを設定する必要があるため個別設定 mod start
-						With .AuthUserSetting.ReferLicence.ReferLevelSetting
-							' The refer settings are set only when the source has an AuthCounter.
-							.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-							.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-						End With
-						With .AuthUserSetting.ReferLicence.ReferGroupSetting
-							Dim intloop As Integer
-							' Appends groups numbered "1" through "20" as strings. The list
-							' belongs to the AuthUserSetting created for this call, so groups from
-							' earlier calls are not kept.
-							For intloop = 1 To 20
-								Dim tmp As New CUserReferLicenceGroup
-								tmp.ReferGroupNo = intloop.ToString
-								.ReferGroupList.Add(tmp)
-							Next
-						End With
-						'IsEnableReferLevel、ReferLevel はDefaultを設定する必要があるため個別設定 mod end
 					End If
+
+					'IsEnableReferLevel、ReferLevel はDefaultを設定する必要があるため個別設定 mod start
+					With .AuthUserSetting.ReferLicence.ReferLevelSetting
+						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+					End With
+					With .AuthUserSetting.ReferLicence.ReferGroupSetting
+						Dim intloop As Integer
+						' Appends groups numbered "1" through "20" as strings. The list
+						' belongs to the AuthUserSetting created for this call, so groups from
+						' earlier calls are not kept.
+						For intloop = 1 To 20
+							Dim tmp As New CUserReferLicenceGroup
+							tmp.ReferGroupNo = intloop.ToString
+							.ReferGroupList.Add(tmp)
+						Next
+					End With
+					'IsEnableReferLevel、ReferLevel はDefaultを設定する必要があるため個別設定 mod end
 
 					' The V521 edit flag is mapped to its V66 value rather than copied.
 					.EditFlag = v4.DataConvertV66.UnityToUnity.V521toV66.Common.CCommon.GetEditFlag(source.EditFlag)
