@@ -177,28 +177,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                     Next
                 End With
-
-                '-- ReferLicence.ReferLevelSetting
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer-level and refer-group settings sit inside the AuthCounter check,
-                    ' so they are set only when the source has counters.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '-- ReferLicence.ReferGroupSetting
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Groups are not read from the source. Twenty entries numbered "1" to "20" are
-                    ' appended to the setting created earlier in this call.
-                    For i = 1 To 20
-                        AuthReferLicence = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        AuthReferLicence.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(AuthReferLicence)
-                    Next i
-
-                End With
-
             End If
+
+            '-- ReferLicence.ReferLevelSetting
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '-- ReferLicence.ReferGroupSetting
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Groups are not read from the source. Twenty entries numbered "1" to "20" are
+                ' appended to the setting created earlier in this call.
+                For i = 1 To 20
+                    AuthReferLicence = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    AuthReferLicence.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(AuthReferLicence)
+                Next i
+
+            End With
 
             '-- EditFlag
             .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV66.UnityToUnity.V52toV66.Common.CCommon.GetEditFlag(source.EditFlag)
