@@ -147,8 +147,8 @@ Namespace V53toV66.UserAuth
                 End If
 
 
-                ' Counters, refer level and refer groups are all set only when the source has
-                ' counter data; otherwise dest keeps its own.
+                ' Counters are set only when the source has counter data; otherwise dest keeps its
+                ' own.
                 If source.AuthCounter IsNot Nothing Then
 
                     .AuthCounter = New DataObjectV66.Device.UserAuth.Parameter.CAuthCounter()
@@ -186,23 +186,22 @@ Namespace V53toV66.UserAuth
                         Next
                     End With
 
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups "1" to "20" with default settings only; no group settings
-                        ' are taken from the source.
-                        For i = 1 To 20
-                            destReferLicenceGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            destReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(destReferLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups "1" to "20" with default settings only; no group settings
+                    ' are taken from the source.
+                    For i = 1 To 20
+                        destReferLicenceGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        destReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(destReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is set after the content so the entry's state reflects the
                 ' converted data.
