@@ -150,27 +150,27 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                     Next
                 End With
-
-                '################################
-                '参照権コピーIDの参照権範囲の設定
-                '################################
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '###########################
-                'グループ番号の生成（1～20）
-                '###########################
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Group numbers are stored as the strings "1" through "20".
-                    For i As Integer = 1 To 20
-                        Dim RefLicenceGroup As New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        RefLicenceGroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(RefLicenceGroup)
-                    Next i
-                End With
             End If
+
+            '################################
+            '参照権コピーIDの参照権範囲の設定
+            '################################
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '###########################
+            'グループ番号の生成（1～20）
+            '###########################
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Group numbers are stored as the strings "1" through "20".
+                For i As Integer = 1 To 20
+                    Dim RefLicenceGroup As New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    RefLicenceGroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(RefLicenceGroup)
+                Next i
+            End With
 
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
