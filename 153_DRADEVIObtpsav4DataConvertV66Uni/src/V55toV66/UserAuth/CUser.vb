@@ -104,8 +104,7 @@ Public Class CUser
                 End With
             End If
 
-            ' With no source counter, the destination's AuthCounter and refer settings stay as
-            ' they were.
+            ' With no source counter, the destination's AuthCounter stays as it was.
             If source.AuthCounter IsNot Nothing Then
                 .AuthCounter = New DataObjectV66.Device.UserAuth.Parameter.CAuthCounter
                 With .AuthCounter
@@ -136,24 +135,22 @@ Public Class CUser
                     Next
 
                 End With
-
-                ' Refer settings are copied only inside the counter branch, so they depend on the
-                ' source having an AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 refer groups numbered "1" to "20" as strings. Only the number is
-                    ' set; nothing is taken from the source groups.
-                    For i = 1 To 20
-                        oGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oGroup.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(oGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 refer groups numbered "1" to "20" as strings. Only the number is
+                ' set; nothing is taken from the source groups.
+                For i = 1 To 20
+                    oGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oGroup.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(oGroup)
+                Next
+            End With
             ' Edit flags belong to enums of different versions, so they are translated rather than
             ' assigned directly.
             .EditFlag = DataConvertV66.UnityToUnity.V55toV66.Common.CCommon.GetEditFlag(source.EditFlag)
