@@ -155,30 +155,28 @@ Public Class CUser
                         .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(Loop1), Nothing))
                     Next
                 End With
-
-                ' [ReferLicence]
-                ' [ReferLevelSetting]
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' These refer-licence steps sit inside the AuthCounter check, so they run only
-                    ' when source.AuthCounter is not Nothing.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' [ReferGroupSetting]
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim Loop2 As Integer
-                    Dim ReferLicenceGroup As v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    ' Adds twenty groups numbered "1" to "20" as strings. Only the number is set;
-                    ' nothing is taken from the source groups.
-                    For Loop2 = 1 To 20
-                        ReferLicenceGroup = New v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ReferLicenceGroup.ReferGroupNo = Loop2.ToString
-                        .ReferGroupList.Add(ReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            ' [ReferLicence]
+            ' [ReferLevelSetting]
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' [ReferGroupSetting]
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim Loop2 As Integer
+                Dim ReferLicenceGroup As v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                ' Adds twenty groups numbered "1" to "20" as strings. Only the number is set;
+                ' nothing is taken from the source groups.
+                For Loop2 = 1 To 20
+                    ReferLicenceGroup = New v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ReferLicenceGroup.ReferGroupNo = Loop2.ToString
+                    .ReferGroupList.Add(ReferLicenceGroup)
+                Next
+            End With
 
             ' Goes through CCommon.GetEditFlag because the V60 and V66 EEditFlag enums are
             ' separate types.
