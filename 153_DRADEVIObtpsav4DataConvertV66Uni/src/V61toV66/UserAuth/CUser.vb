@@ -149,22 +149,21 @@ Namespace V61toV66.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' This runs only when source.AuthCounter exists, even though it copies from
-                    ' AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups numbered "1" to "20" as strings. The source's group
-                        ' memberships are not copied.
-                        For intCount = 1 To 20            'MAX = 20
-                            userReferGroup = New CUserReferLicenceGroup
-                            userReferGroup.ReferGroupNo = intCount.ToString
-                            .ReferGroupList.Add(userReferGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups numbered "1" to "20" as strings. The source's group
+                    ' memberships are not copied.
+                    For intCount = 1 To 20            'MAX = 20
+                        userReferGroup = New CUserReferLicenceGroup
+                        userReferGroup.ReferGroupNo = intCount.ToString
+                        .ReferGroupList.Add(userReferGroup)
+                    Next
+                End With
                 ' The V61 edit flag is mapped to its V66 value through GetEditFlag.
                 .EditFlag = DataConvertV66.UnityToUnity.V61toV66.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
