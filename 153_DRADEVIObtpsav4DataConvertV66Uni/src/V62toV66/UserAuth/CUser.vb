@@ -193,26 +193,26 @@ Namespace V62toV66.UserAuth
 						End With
 
 					End With
-
-					'ReferLevelSetting
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					'ReferGroupSetting
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-						'最大数分不足項目の追加をする(V66のReferGroupは20である。)
-						For index = 1 To 20
-							' Only ReferGroupNo is set, as the text "1" to "20". The source group
-							' entries themselves are not copied.
-							CountList = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							CountList.ReferGroupNo = index.ToString
-							.ReferGroupList.Add(CountList)
-						Next
-					End With
 				End If
+
+				'ReferLevelSetting
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				'ReferGroupSetting
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+					'最大数分不足項目の追加をする(V66のReferGroupは20である。)
+					For index = 1 To 20
+						' Only ReferGroupNo is set, as the text "1" to "20". The source group
+						' entries themselves are not copied.
+						CountList = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						CountList.ReferGroupNo = index.ToString
+						.ReferGroupList.Add(CountList)
+					Next
+				End With
 
 				' The edit flag is mapped between the two formats, not copied as the raw value.
 				.EditFlag = UnityToUnity.V62toV66.Common.CCommon.GetEditFlag(source.EditFlag)
