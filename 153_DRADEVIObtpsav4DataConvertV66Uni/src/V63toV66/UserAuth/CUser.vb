@@ -177,24 +177,24 @@ Namespace V63toV66.UserAuth
                         Next
 
                     End With
-
-                    'ユーザー利用制限ライセンス参照・レベル設定参照を設定する
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups numbered "1" to "20" are appended as strings on every
-                        ' call; nothing is read from the source, and the list is not cleared
-                        ' first.
-                        For j = 1 To 20
-                            refLicGrp = New CUserReferLicenceGroup
-                            refLicGrp.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(refLicGrp)
-                        Next
-                    End With
                 End If
+
+                'ユーザー利用制限ライセンス参照・レベル設定参照を設定する
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups numbered "1" to "20" are appended as strings on every
+                    ' call; nothing is read from the source, and the list is not cleared
+                    ' first.
+                    For j = 1 To 20
+                        refLicGrp = New CUserReferLicenceGroup
+                        refLicGrp.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(refLicGrp)
+                    Next
+                End With
 
                 ' The two versions use separate EEditFlag enums, so the flag goes through
                 ' GetEditFlag instead of a direct copy.
