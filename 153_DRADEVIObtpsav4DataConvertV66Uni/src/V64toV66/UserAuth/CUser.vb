@@ -135,8 +135,7 @@ Namespace V64toV66.UserAuth
                     End With
                 End If
 
-                ' Without a source counter, the target keeps its own counters and gets no refer
-                ' level or group defaults.
+                ' Without a source counter, the target keeps its own counters.
                 If Not source.AuthCounter Is Nothing Then
                     ' This is a new counter object, so counters are replaced rather than merged
                     ' into an existing target.
@@ -173,28 +172,26 @@ Namespace V64toV66.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                         Next
                     End With
-
-                    ' ----- Start UserReference Level -----No.19 Add 2011/11/02
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level is copied only inside the counter branch, so it depends
-                        ' on the source having an AuthCounter.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' ----- End UserReference Level -----No.19 Add 2011/11/02
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Set value
-                        For i = 1 To 20
-
-                            ' Twenty default groups are appended, numbered by the strings "1" to
-                            ' "20". Existing entries in ReferGroupList are kept ahead of them.
-                            insValue = New v66Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            insValue.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(insValue)
-                        Next
-                    End With
                 End If
+
+                ' ----- Start UserReference Level -----No.19 Add 2011/11/02
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' ----- End UserReference Level -----No.19 Add 2011/11/02
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Set value
+                    For i = 1 To 20
+
+                        ' Twenty default groups are appended, numbered by the strings "1" to
+                        ' "20". Existing entries in ReferGroupList are kept ahead of them.
+                        insValue = New v66Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        insValue.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(insValue)
+                    Next
+                End With
 
                 ' The edit flag is set last, after all the data has been filled in.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
