@@ -187,27 +187,25 @@ Namespace V65toV66.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(l), Nothing))
                         Next
                     End With
-                    ' The reference level and the 20 reference groups below are set only when the
-                    ' source has an AuthCounter. Without one, they keep whatever the new
-                    ' AuthUserSetting starts with.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oUserLicenseGroup As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim i As Integer
-                        ' Only the group numbers "1" to "20" are written, as strings, and no group
-                        ' setting is read from the source. Each call appends 20 entries to
-                        ' ReferGroupList.
-                        For i = 1 To 20
-                            oUserLicenseGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oUserLicenseGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(oUserLicenseGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oUserLicenseGroup As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim i As Integer
+                    ' Only the group numbers "1" to "20" are written, as strings, and no group
+                    ' setting is read from the source. Each call appends 20 entries to
+                    ' ReferGroupList.
+                    For i = 1 To 20
+                        oUserLicenseGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oUserLicenseGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(oUserLicenseGroup)
+                    Next
+                End With
 
                 ' The edit flag goes through GetEditFlag rather than being copied, because the V65
                 ' and V66 EEditFlag are different enum types.
