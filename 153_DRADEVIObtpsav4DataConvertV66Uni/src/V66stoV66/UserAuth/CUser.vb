@@ -183,23 +183,22 @@ Namespace V66stoV66.UserAuth
                                 CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' Refer level and groups are set only when the source has an AuthCounter.
-                    ' Without one, they keep the values of the freshly built AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel 'IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel 'ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referGroupLicence As DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 group entries numbered "1" to "20" as strings. The source group
-                        ' list is not read, so only the group numbers are set.
-                        For i = 1 To 20
-                            referGroupLicence = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroupLicence.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referGroupLicence)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel 'IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel 'ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referGroupLicence As DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 group entries numbered "1" to "20" as strings. The source group
+                    ' list is not read, so only the group numbers are set.
+                    For i = 1 To 20
+                        referGroupLicence = New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroupLicence.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referGroupLicence)
+                    Next
+                End With
                 ' The flag is always overwritten from the source through CCommon.GetEditFlag, also
                 ' on existing rows reached from MoveCollection.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
