@@ -127,24 +127,22 @@ Namespace V66toV60.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                         Next
                     End With
-                    ' The refer level and refer groups are set only when the source has an
-                    ' AuthCounter. Without one they keep the defaults of the fresh
-                    ' AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds group numbers "1" to "20" as strings. No group data is taken from
-                        ' the source.
-                        For index = 1 To 20
-                            referLicenceGroupItem = New CUserReferLicenceGroup
-                            referLicenceGroupItem.ReferGroupNo = index.ToString
-                            .ReferGroupList.Add(referLicenceGroupItem)
-                        Next index
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds group numbers "1" to "20" as strings. No group data is taken from
+                    ' the source.
+                    For index = 1 To 20
+                        referLicenceGroupItem = New CUserReferLicenceGroup
+                        referLicenceGroupItem.ReferGroupNo = index.ToString
+                        .ReferGroupList.Add(referLicenceGroupItem)
+                    Next index
+                End With
 
                 '共通
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV66.UnityToUnity.V66toV60.Common.CCommon.GetEditFlag(source.EditFlag)
