@@ -182,28 +182,27 @@ Namespace V66toV61.UserAuth
                         Next
 
                     End With
-
-                    'ReferLevel設定
-                    '----------------------------------------------------------------------------
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '-- ReferGroupNo設定
-                    '----------------------------------------------------------------------------
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim refGrp As KMDataV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim referIndex As Integer
-                        For referIndex = 1 To 20
-                            refGrp = New KMDataV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refGrp.ReferGroupNo = referIndex.ToString()
-                            .ReferGroupList.Add(refGrp)
-                        Next
-
-                    End With
-
                 End If
+
+                'ReferLevel設定
+                '----------------------------------------------------------------------------
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '-- ReferGroupNo設定
+                '----------------------------------------------------------------------------
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim refGrp As KMDataV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim referIndex As Integer
+                    For referIndex = 1 To 20
+                        refGrp = New KMDataV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refGrp.ReferGroupNo = referIndex.ToString()
+                        .ReferGroupList.Add(refGrp)
+                    Next
+
+                End With
 
                 ' The flag is mapped through GetEditFlag rather than copied, because the two
                 ' formats use separate enumerations.
