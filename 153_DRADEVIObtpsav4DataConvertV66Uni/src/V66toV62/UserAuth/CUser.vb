@@ -105,8 +105,6 @@ Namespace V66toV62.UserAuth
                 'AuthCounterを生成する。
                 If source.AuthCounter IsNot Nothing Then
                     Dim intCnt As Integer
-                    Dim intDefaultCount As Integer
-                    Dim referLicence As CUserReferLicenceGroup
 
                     ' The counter lists are rebuilt from scratch, so existing counters on dest are
                     ' discarded.
@@ -136,23 +134,23 @@ Namespace V66toV62.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCnt), Nothing))
                         Next
                     End With
-
-                    ' Refer level settings are copied only when the source has an AuthCounter.
-                    ' Otherwise they keep the defaults of the fresh AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" through "20" as strings. Only the group
-                        ' number is set, and no group settings are copied from the source.
-                        For intDefaultCount = 1 To 20
-                            referLicence = New CUserReferLicenceGroup
-                            referLicence.ReferGroupNo = intDefaultCount.ToString
-                            .ReferGroupList.Add(referLicence)
-                        Next
-                    End With
                 End If
+
+                Dim intDefaultCount As Integer
+                Dim referLicence As CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" through "20" as strings. Only the group
+                    ' number is set, and no group settings are copied from the source.
+                    For intDefaultCount = 1 To 20
+                        referLicence = New CUserReferLicenceGroup
+                        referLicence.ReferGroupNo = intDefaultCount.ToString
+                        .ReferGroupList.Add(referLicence)
+                    Next
+                End With
                 ' Edit flags are separate enums in the two formats, so they are mapped rather than
                 ' assigned.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
