@@ -184,25 +184,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                     Next
                 End With
-
-                ' The refer level is copied only inside the AuthCounter branch. When
-                ' source.AuthCounter is Nothing, the new AuthUserSetting keeps its defaults.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' 利用可能者グループ一覧
-                    For referGroupNo = 1 To 20
-                        objReferLicenceGroup = New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        objReferLicenceGroup.ReferGroupNo = referGroupNo.ToString()
-                        .ReferGroupList.Add(objReferLicenceGroup)
-                    Next
-                End With
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' 利用可能者グループ一覧
+                For referGroupNo = 1 To 20
+                    objReferLicenceGroup = New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    objReferLicenceGroup.ReferGroupNo = referGroupNo.ToString()
+                    .ReferGroupList.Add(objReferLicenceGroup)
+                Next
+            End With
             ' The flag goes through CCommon.GetEditFlag because the V66 and V63 flags are separate
             ' enum types.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
