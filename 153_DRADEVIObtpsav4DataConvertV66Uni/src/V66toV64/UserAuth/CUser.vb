@@ -163,23 +163,22 @@ Namespace V66toV64.UserAuth
                             .TotalSizeCounterList.Add(UserAuth.CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' Adds groups numbered "1" to "20" with only their number set; no group data
-                    ' is taken from source. Because AuthUserSetting was just replaced, these go
-                    ' into the new setting's list and are not appended to an earlier one.
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        For intNo = 1 To 20 Step 1
-                            dataItemReferGroupList = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            dataItemReferGroupList.ReferGroupNo = intNo.ToString
-                            .ReferGroupList.Add(dataItemReferGroupList)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' Adds groups numbered "1" to "20" with only their number set; no group data
+                ' is taken from source. Because AuthUserSetting was just replaced, these go
+                ' into the new setting's list and are not appended to an earlier one.
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    For intNo = 1 To 20 Step 1
+                        dataItemReferGroupList = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        dataItemReferGroupList.ReferGroupNo = intNo.ToString
+                        .ReferGroupList.Add(dataItemReferGroupList)
+                    Next
+                End With
 
                 ' The flag is mapped through GetEditFlag rather than assigned, because the V66 and
                 ' V64 edit flags are different enum types.
