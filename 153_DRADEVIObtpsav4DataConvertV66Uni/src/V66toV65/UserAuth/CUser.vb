@@ -167,27 +167,24 @@ Namespace V66toV65.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(j), Nothing))
                         Next
                     End With
-
-                    ' Refer level and refer groups are filled only when the source has an
-                    ' AuthCounter; otherwise they stay as the new setting object left them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim referGroup As CLicenceV65.Parameter.CUserReferLicenceGroup
-                    ' Sourceのグループリストは存在しないため、Max20件作成
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups are numbered "1" to "20" as strings and appended to the setting
-                        ' created above, not to any list held before this call.
-                        For i As Integer = 1 To 20
-                            referGroup = New CLicenceV65.Parameter.CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(referGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim referGroup As CLicenceV65.Parameter.CUserReferLicenceGroup
+                ' Sourceのグループリストは存在しないため、Max20件作成
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups are numbered "1" to "20" as strings and appended to the setting
+                    ' created above, not to any list held before this call.
+                    For i As Integer = 1 To 20
+                        referGroup = New CLicenceV65.Parameter.CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(referGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped through GetEditFlag rather than copied, because the two
                 ' versions use separate enum types.
