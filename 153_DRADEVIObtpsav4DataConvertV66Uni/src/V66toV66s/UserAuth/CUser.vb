@@ -222,27 +222,27 @@ Namespace V66toV66s.UserAuth
                         Next
 
                     End With
-
-                    ' Copy ReferLevelSetting.
-                    With userInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This reads through source.AuthUserSetting.ReferLicence, so that chain
-                        ' must not be Nothing.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-
-                    ' Initialize.
-                    With userInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups are appended, numbered "1" to "20" as strings. No source
-                        ' group data is read, so each group carries only its number.
-                        For i = 1 To 20
-                            userReferLicenceGroup = New DestParam.CUserReferLicenceGroup
-                            userReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(userReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                ' Copy ReferLevelSetting.
+                With userInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' This reads through source.AuthUserSetting.ReferLicence, so that chain
+                    ' must not be Nothing.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+
+                ' Initialize.
+                With userInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups are appended, numbered "1" to "20" as strings. No source
+                    ' group data is read, so each group carries only its number.
+                    For i = 1 To 20
+                        userReferLicenceGroup = New DestParam.CUserReferLicenceGroup
+                        userReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(userReferLicenceGroup)
+                    Next
+                End With
 
                 ' Set data.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
