@@ -81,7 +81,9 @@ Namespace V512stoV53.Address
 
                                     If IsEnableSendMode(orgItem) AndAlso intSourceIndex < intTargetCount Then
                                         '並び順はコレクション順に複製します
+                                        Dim strAbbrNo As String = destList(intTarget(intSourceIndex)).AbbrNo
                                         ConvertItem(orgItem, destList(intTarget(intSourceIndex)))
+                                        destList(intTarget(intSourceIndex)).AbbrNo = strAbbrNo
                                         intSourceIndex += 1
                                     End If
                             End Select
