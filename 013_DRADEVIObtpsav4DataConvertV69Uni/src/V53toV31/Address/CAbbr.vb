@@ -91,7 +91,9 @@ Namespace V53toV31.Address
                                 If Not IsEnableSendMode(source) = True OrElse intAll >= intInvalidMin Then Continue For
                                 ' ConvertItem writes into the existing slot object, so fields it
                                 ' does not assign keep the slot's previous values.
+                                Dim strAbbrNo As String = destList(intAllInvalid(intAll)).AbbrNo
                                 ConvertItem(source, destList(intAllInvalid(intAll)))
+                                destList(intAllInvalid(intAll)).AbbrNo = strAbbrNo
                                 intAll += 1
                         End Select
                     Next
