@@ -65,7 +65,9 @@ Namespace V53tov512s.Address
 							Select Case source.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(source) AndAlso intMoveCount < intDelCount Then
+										Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
 										ConvertItem(source, .Item(intIndexList(intMoveCount)))
+										.Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
 										intMoveCount += 1
 									End If
 							End Select
