@@ -76,7 +76,9 @@ Namespace V69toV40.Address
 									' Free slots are filled in the order they were found. For
 									' example, free slots 3 and 7 take the first and second
 									' accepted source entries.
+									Dim strAbbrNo As String = destList(intArrayIndex(intMoveCount)).AbbrNo
 									ConvertItem(sourceAbbr, destList(intArrayIndex(intMoveCount)))
+									destList(intArrayIndex(intMoveCount)).AbbrNo = strAbbrNo
 									intMoveCount += 1
 								End If
 
