@@ -53,7 +53,9 @@ Public Class CAbbr
                                     ' The n-th qualifying entry goes to the n-th free slot. Fields
                                     ' that ConvertItem does not set keep the slot's previous
                                     ' values, since no defaults are applied here.
+                                    Dim strAbbrNo As String = .Item(intIndexList(intIndex)).AbbrNo
                                     ConvertItem(item, .Item(intIndexList(intIndex)))
+                                    .Item(intIndexList(intIndex)).AbbrNo = strAbbrNo
                                     intIndex += 1
                                 End If
                         End Select
