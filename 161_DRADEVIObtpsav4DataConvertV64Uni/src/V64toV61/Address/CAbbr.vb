@@ -85,8 +85,10 @@ Public Class CAbbr
 								If intIndexSource >= intCount Then Exit For
 								Dim item As DataObjectV61.Device.Address.CAbbr = destList(intArr(intIndexSource))
 								' The existing item is overwritten field by field, EditFlag
-								' included.
+								' included, but keeps its AbbrNo.
+								Dim strAbbrNo As String = item.AbbrNo
 								ConvertItem(source, item)
+								item.AbbrNo = strAbbrNo
 								destList(intArr(intIndexSource)) = item
 								intIndexSource = intIndexSource + 1
 							End If
