@@ -90,7 +90,9 @@ Namespace V30toV69.Address
                                         ' fields are overwritten on that same object. If more
                                         ' entries qualify than slots were found, the entries
                                         ' beyond the last slot are not moved.
+                                        Dim strAbbrNo As String = .Item(arrDelIndex(intDelIndexCnt)).AbbrNo
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
+                                        .Item(arrDelIndex(intDelIndexCnt)).AbbrNo = strAbbrNo
                                         intDelIndexCnt += 1
                                     End If
                             End Select
