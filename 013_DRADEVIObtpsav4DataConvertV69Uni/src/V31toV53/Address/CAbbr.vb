@@ -112,7 +112,9 @@ Namespace V31toV53.Address
                                         ' dest is not Nothing. intIndex is checked against
                                         ' intMoveCount. If there are more qualifying sources than
                                         ' free slots, the remaining sources are not moved.
+                                        Dim strAbbrNo As String = destList(arrSelectDelete(intIndex)).AbbrNo
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
+                                        destList(arrSelectDelete(intIndex)).AbbrNo = strAbbrNo
                                         intIndex = intIndex + 1
                                     End If
                             End Select
