@@ -85,7 +85,9 @@ Namespace V31toV69.Address
                                 If IsEnableSendMode(item) = True AndAlso intCount < intMax Then
                                     ' The existing destination object is overwritten in place. Its
                                     ' EditFlag becomes the mapped flag of the source entry.
+                                    Dim strAbbrNo As String = destList(intDest(intCount)).AbbrNo
                                     ConvertItem(item, destList(intDest(intCount)))
+                                    destList(intDest(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                         End Select
