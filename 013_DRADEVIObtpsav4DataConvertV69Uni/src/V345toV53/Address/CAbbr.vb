@@ -82,7 +82,9 @@ Namespace V345toV53.Address
                                     ' A non-Nothing dest is filled in place, so the existing entry
                                     ' in destList takes the new values. Fields that ConvertItem
                                     ' does not assign keep what the slot held before.
+                                    Dim strAbbrNo As String = destList.Item(tmpArrayIndex(indexDestList)).AbbrNo
                                     ConvertItem(item, destList.Item(tmpArrayIndex(indexDestList)))
+                                    destList.Item(tmpArrayIndex(indexDestList)).AbbrNo = strAbbrNo
                                     indexDestList += 1
                                 End If
                         End Select
