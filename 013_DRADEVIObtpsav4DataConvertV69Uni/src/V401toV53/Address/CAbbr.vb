@@ -75,7 +75,9 @@ Public Class CAbbr
 								If (IsEnableSendMode(Item)) AndAlso (intArrayIndex < intCheckArrayIndex) Then
 									' The existing slot object is filled in place, because
 									' ConvertItem only creates an object when given Nothing.
+									Dim strAbbrNo As String = .Item(intCheckArray(intArrayIndex)).AbbrNo
 									ConvertItem(Item, .Item(intCheckArray(intArrayIndex)))
+									.Item(intCheckArray(intArrayIndex)).AbbrNo = strAbbrNo
 									intArrayIndex = intArrayIndex + 1
 								End If
 
