@@ -79,7 +79,9 @@ Namespace V401toV69.Address
                                         ' recorded slot. Eligible source entries beyond the
                                         ' recorded slots are not moved. The slot object is not
                                         ' Nothing, so its fields are overwritten in place.
+                                        Dim strAbbrNo As String = .Item(addIndex(moveCount)).AbbrNo
                                         ConvertItem(sourceSubItem, .Item(addIndex(moveCount)))
+                                        .Item(addIndex(moveCount)).AbbrNo = strAbbrNo
                                         moveCount = moveCount + 1
                                     End If
                             End Select
