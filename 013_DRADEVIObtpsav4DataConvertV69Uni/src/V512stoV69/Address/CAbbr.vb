@@ -60,7 +60,9 @@ Namespace V512stoV69.Address
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place and the entry keeps its position in the
                                         ' target list.
+                                        Dim strAbbrNo As String = .Item(skipList(intCurrentIndex)).AbbrNo
                                         CAbbr.ConvertItem(src, .Item(skipList(intCurrentIndex)))
+                                        .Item(skipList(intCurrentIndex)).AbbrNo = strAbbrNo
                                         intCurrentIndex = intCurrentIndex + 1
                                     End If
                             End Select
