@@ -75,7 +75,9 @@ Public Class CAbbr
 
                 ' The slot already holds an object, so ConvertItem writes into it instead of
                 ' creating a new one.
+                Dim strAbbrNo As String = destList.Item(intDestIndexes(intDestCount)).AbbrNo
                 Call ConvertItem(item, destList.Item(intDestIndexes(intDestCount)))
+                destList.Item(intDestIndexes(intDestCount)).AbbrNo = strAbbrNo
                 ' Each written entry uses up the next slot. Qualifying entries beyond the
                 ' intCount slots are not moved.
                 intDestCount += 1
