@@ -75,7 +75,9 @@ Public Class CAbbr
                                 If IsEnableSendMode(source) AndAlso iUseIndex < BackupTargetCount Then
                                     ' The existing object is passed in, so ConvertItem overwrites
                                     ' its fields in place rather than creating a new entry.
+                                    Dim strAbbrNo As String = .Item(BackupTargetIndexList(iUseIndex)).AbbrNo
                                     ConvertItem(source, .Item(BackupTargetIndexList(iUseIndex)))
+                                    .Item(BackupTargetIndexList(iUseIndex)).AbbrNo = strAbbrNo
                                     iUseIndex += 1
                                 End If
                             Case Else
