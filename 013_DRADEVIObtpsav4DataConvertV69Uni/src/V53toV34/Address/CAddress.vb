@@ -97,7 +97,9 @@ Namespace V53toV34.Address
                                     ' order, so the Nth matching New, Edit or Move item overwrites
                                     ' the Nth Unknown or Delete slot. Matching items beyond the j
                                     ' slots are not moved.
+                                    Dim strAbbrNo As String = destList(aryTempList(intUpdateCount)).AbbrNo
                                     ConvertItem(source, destList(aryTempList(intUpdateCount)))            '個別の情報を上書き
+                                    destList(aryTempList(intUpdateCount)).AbbrNo = strAbbrNo
 
                                     ' The return value counts only items that passed the send-mode
                                     ' check, so it can be smaller than the number of New, Edit and
