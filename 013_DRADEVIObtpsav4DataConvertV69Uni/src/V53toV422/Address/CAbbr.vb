@@ -67,7 +67,9 @@ Public Class CAbbr
                                     ' The slot object is overwritten in place. Fields that
                                     ' ConvertItem does not set keep their earlier values, and the
                                     ' slot's edit flag is replaced by the source's mapped flag.
+                                    Dim strAbbrNo As String = .Item(arr(j)).AbbrNo
                                     ConvertItem(itemDest, .Item(arr(j)))
+                                    .Item(arr(j)).AbbrNo = strAbbrNo
                                     j = j + 1
 
                                 End If
