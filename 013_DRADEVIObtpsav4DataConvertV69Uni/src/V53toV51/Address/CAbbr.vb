@@ -76,7 +76,9 @@ Namespace V53toV51.Address
                                         ' assign keep the slot's old values, and the slot's
                                         ' EditFlag is replaced by the source flag run through
                                         ' GetEditFlag.
+                                        Dim strAbbrNo As String = destList.Item(arrIndex(cnt)).AbbrNo
                                         ConvertItem(moveAbbrE, destList.Item(arrIndex(cnt)))
+                                        destList.Item(arrIndex(cnt)).AbbrNo = strAbbrNo
                                         cnt += 1
                                     End If
 
