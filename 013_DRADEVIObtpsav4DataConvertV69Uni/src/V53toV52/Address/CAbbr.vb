@@ -88,9 +88,11 @@ Namespace V53toV52.Address
                                     ' Each moved entry goes into the next collected slot, in
                                     ' order. Eligible sources beyond the slots are not
                                     ' moved.
+                                    Dim strAbbrNo As String = destList(enableProgConIndexList(moveCount)).AbbrNo
                                     ConvertItem(Source, _
                                                 destList( _
                                                    enableProgConIndexList(moveCount)))
+                                    destList(enableProgConIndexList(moveCount)).AbbrNo = strAbbrNo
 
                                     ' Only entries actually written are counted, so the return
                                     ' value is the number of slots used.
