@@ -64,7 +64,9 @@ Namespace V53tov511s.Address
                 If (IsEnableSendMode(data)) AndAlso (k < j) Then
                   ' Qualifying source items overwrite the collected slots in order; those beyond
                   ' the j slots are not moved.
+                  Dim strAbbrNo As String = destList(doubts(k)).AbbrNo
                   ConvertItem(data, destList(doubts(k)))
+                  destList(doubts(k)).AbbrNo = strAbbrNo
                   k += 1
                 End If
             End Select
