@@ -79,7 +79,9 @@ Public Class CAbbr
                                 ' Qualifying source entries fill the free slots in order. Those
                                 ' beyond the free slots are not moved. Example: free slots {2, 4}
                                 ' and three qualifying entries leave the third.
+                                Dim strAbbrNo As String = destList.Item(key(idx)).AbbrNo
                                 ConvertItem(oldData, destList.Item(key(idx)))
+                                destList.Item(key(idx)).AbbrNo = strAbbrNo
                                 idx += 1
                             End If
                         Case Else
