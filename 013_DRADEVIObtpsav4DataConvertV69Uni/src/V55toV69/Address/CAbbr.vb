@@ -73,7 +73,9 @@ Namespace V55toV69.Address
                                     ' Qualifying sources beyond the free slots are not moved. The slot's
                                     ' existing object is filled in place, so fields ConvertItem
                                     ' does not set keep their old values.
+                                    Dim strAbbrNo As String = destList(intArrayTarget(intCountMove)).AbbrNo
                                     ConvertItem(src, destList(intArrayTarget(intCountMove)))
+                                    destList(intArrayTarget(intCountMove)).AbbrNo = strAbbrNo
                                     intCountMove = intCountMove + 1
                                 End If
                         End Select
