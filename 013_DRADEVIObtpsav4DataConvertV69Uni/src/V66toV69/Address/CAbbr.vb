@@ -63,7 +63,9 @@ Public Class CAbbr
                             If movedCount >= iCnt Then Exit For
                             ' Converts into the existing slot object. This overwrites its fields
                             ' and its EditFlag, so the slot no longer reads as New_ or Delete.
+                            Dim strAbbrNo As String = destList(targetIndex(movedCount)).AbbrNo
                             ConvertItem(item, destList(targetIndex(movedCount)))
+                            destList(targetIndex(movedCount)).AbbrNo = strAbbrNo
                             movedCount = movedCount + 1
                         End If
                     End If
