@@ -87,7 +87,9 @@ Namespace V69toV31.Address
 								If IsEnableSendMode(disItem) AndAlso successCount < deleteOrEidtOldEntitiesCount Then
 									' Updates the existing object's fields in place. Fields that
 									' ConvertItem does not set keep their old values.
+									Dim strAbbrNo As String = destList(deleteOrEidtOldEntities(successCount)).AbbrNo
 									ConvertItem(disItem, destList(deleteOrEidtOldEntities(successCount)))
+									destList(deleteOrEidtOldEntities(successCount)).AbbrNo = strAbbrNo
 									successCount += 1
 								End If
 
