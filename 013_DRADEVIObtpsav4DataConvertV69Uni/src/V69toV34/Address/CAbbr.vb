@@ -97,7 +97,9 @@ Namespace V69toV34.Address
                                     If bResult = True AndAlso i3410 < intCount Then
                                         ' The existing destination entry is filled in place and
                                         ' keeps its position in destList.
+                                        Dim strAbbrNo As String = .Item(array(i3410)).AbbrNo
                                         ConvertItem(obj69, .Item(array(i3410)))
+                                        .Item(array(i3410)).AbbrNo = strAbbrNo
                                         i3410 += 1
                                     End If
 
