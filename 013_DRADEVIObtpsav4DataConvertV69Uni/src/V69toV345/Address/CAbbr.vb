@@ -83,7 +83,9 @@ Namespace V69toV345.Address
                                     ' Count 5, start 1, items 2 and 4 free gives indexArray {2,
                                     ' 4}. The first two eligible sources overwrite items 2 and 4,
                                     ' and count returns 2.
+                                    Dim strAbbrNo As String = destList.Item(indexArray(count)).AbbrNo
                                     ConvertItem(source, destList.Item(indexArray(count)))
+                                    destList.Item(indexArray(count)).AbbrNo = strAbbrNo
                                     count = count + 1
                                 End If
                         End Select
