@@ -84,7 +84,9 @@ Public Class CAbbr
                                 ' Each written entry takes the next collected slot in order, so
                                 ' the third one written goes to the position held in DataIndex(2).
                                 ' The target is filled in place because it is not Nothing.
+                                Dim strAbbrNo As String = .Item(DataIndex(index)).AbbrNo
                                 ConvertItem(src, .Item(DataIndex(index)))
+                                .Item(DataIndex(index)).AbbrNo = strAbbrNo
                             End With
                             index += 1
 
