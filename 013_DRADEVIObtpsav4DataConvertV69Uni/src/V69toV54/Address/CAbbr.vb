@@ -82,7 +82,9 @@ Public Class CAbbr
                             ' The existing destination object is passed in, so its fields are
                             ' overwritten in place rather than replaced. Eligible entries beyond
                             ' the free slots are skipped above.
+                            Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
+                            destList(indexList(convertIndex)).AbbrNo = strAbbrNo
 
                             convertIndex += 1
                     End Select
