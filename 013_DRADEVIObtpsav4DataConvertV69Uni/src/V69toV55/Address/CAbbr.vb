@@ -59,7 +59,9 @@ Public Class CAbbr
                     ' Sources filtered out here do not use up a slot, so the next accepted source
                     ' takes the same slot.
                     If IsEnableSendMode(source) AndAlso idx < count Then
+                        Dim strAbbrNo As String = destList.Item(keys(idx)).AbbrNo
                         ConvertItem(source, destList.Item(keys(idx)))
+                        destList.Item(keys(idx)).AbbrNo = strAbbrNo
                         idx += 1
                     End If
             End Select
