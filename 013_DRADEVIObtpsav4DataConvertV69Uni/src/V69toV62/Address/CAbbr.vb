@@ -86,7 +86,9 @@ Public Class CAbbr
                                 ' The slot object is updated in place. Its EditFlag becomes the
                                 ' mapped flag of the source entry, and members ConvertItem does
                                 ' not assign keep the slot's old values.
+                                Dim strAbbrNo As String = destList(newIndex(fileCount)).AbbrNo
                                 ConvertItem(abbr, destList(newIndex(fileCount)))
+                                destList(newIndex(fileCount)).AbbrNo = strAbbrNo
                                 fileCount += 1
                             End If
                             Exit Select
