@@ -91,7 +91,9 @@ Namespace V69toV65.Address
                                         ' instead of creating a new one, and its edit flag becomes
                                         ' the source's mapped flag. Qualifying source items
                                         ' beyond the recorded slots are not moved.
+                                        Dim strAbbrNo As String = .Item(arrDstIndex(intDstEditIdx)).AbbrNo
                                         ConvertItem(item, .Item(arrDstIndex(intDstEditIdx)))
+                                        .Item(arrDstIndex(intDstEditIdx)).AbbrNo = strAbbrNo
                                     End With
                                     intDstEditIdx += 1
                                 End If
