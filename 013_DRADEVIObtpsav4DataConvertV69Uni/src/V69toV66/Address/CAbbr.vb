@@ -76,7 +76,9 @@ Public Class CAbbr
 								' must not outnumber the collected slots. Continuing the example,
 								' two eligible sources go to slots 6 and 8 and the function
 								' returns 2.
+								Dim strAbbrNo As String = destList(updateIndexList(increment)).AbbrNo
 								ConvertItem(source, destList(updateIndexList(increment)))
+								destList(updateIndexList(increment)).AbbrNo = strAbbrNo
 								increment += 1
 							End If
 					End Select
