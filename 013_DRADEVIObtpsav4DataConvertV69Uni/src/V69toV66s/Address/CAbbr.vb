@@ -62,7 +62,9 @@ Namespace V69toV66s.Address
                   ' Qualifying source entries beyond the free slots are not moved. The
                   ' slot object is updated in place, so fields ConvertItem does not assign keep
                   ' the old entry's values.
+                  Dim strAbbrNo As String = destList(deleteArray(intSendModeCount)).AbbrNo
                   ConvertItem(source, destList(deleteArray(intSendModeCount)))
+                  destList(deleteArray(intSendModeCount)).AbbrNo = strAbbrNo
                   intSendModeCount = intSendModeCount + 1
                 End If
 
