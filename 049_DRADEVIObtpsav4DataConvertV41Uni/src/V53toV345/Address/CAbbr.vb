@@ -84,7 +84,9 @@ Namespace V53toV345.Address
                                 If IsEnableSendMode(source) Then
                                     ' ConvertItem writes into the existing destList entry rather
                                     ' than adding one, so the collection keeps its length.
+                                    Dim strAbbrNo As String = destList.Item(intArray(intItemCnt)).AbbrNo
                                     ConvertItem(source, destList.Item(intArray(intItemCnt)))
+                                    destList.Item(intArray(intItemCnt)).AbbrNo = strAbbrNo
                                     intItemCnt += 1
                                 End If
                         End Select
