@@ -74,7 +74,9 @@ Namespace V30toV70.Address
                                 ' The slot object is not Nothing, so ConvertItem writes into it in
                                 ' place. Its EditFlag is replaced by the mapped source flag, so
                                 ' the slot no longer carries SendParam afterwards.
+                                Dim strAbbrNo As String = destList(editFlagPositionList(editFlagPositionIndex)).AbbrNo
                                 ConvertItem(source, destList(editFlagPositionList(editFlagPositionIndex)))
+                                destList(editFlagPositionList(editFlagPositionIndex)).AbbrNo = strAbbrNo
                                 editFlagPositionIndex = editFlagPositionIndex + 1
                             End If
                         Case Else
