@@ -87,7 +87,9 @@ Namespace V41toV70.Address
                                         ' Each qualifying source takes the next collected slot;
                                         ' sources beyond the slots are not moved.
                                         If intDelIndex >= intMatchCnt Then Exit For
+                                        Dim strAbbrNo As String = .Item(iMatchList(intDelIndex)).AbbrNo
                                         ConvertItem(source, .Item(iMatchList(intDelIndex)))
+                                        .Item(iMatchList(intDelIndex)).AbbrNo = strAbbrNo
                                         intDelIndex += 1
                                     End If
                             End Select
