@@ -88,7 +88,9 @@ Namespace V30toV62.Address
                                         ' fields are overwritten on that same object. Entries
                                         ' beyond the slots found are not moved.
                                         If intDelIndexCnt >= intIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDelIndex(intDelIndexCnt)).AbbrNo
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
+                                        .Item(arrDelIndex(intDelIndexCnt)).AbbrNo = strAbbrNo
                                         intDelIndexCnt += 1
                                     End If
                             End Select
