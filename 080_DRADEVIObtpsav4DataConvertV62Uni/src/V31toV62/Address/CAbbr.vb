@@ -84,7 +84,9 @@ Namespace V31toV62.Address
                                     ' The existing destination object is overwritten in place. Its
                                     ' EditFlag becomes the mapped flag of the source entry.
                                     If intCount >= intMax Then Exit For
+                                    Dim strAbbrNo As String = destList(intDest(intCount)).AbbrNo
                                     ConvertItem(item, destList(intDest(intCount)))
+                                    destList(intDest(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                         End Select
