@@ -68,7 +68,9 @@ Public Class CAbbr
                             DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ' The existing slot object is updated in place. Fields that
                             ' ConvertItem does not set keep the slot's previous values.
+                            Dim strAbbrNo As String = destList(existIndexList(convCount)).AbbrNo
                             ConvertItem(source, destList(existIndexList(convCount)))
+                            destList(existIndexList(convCount)).AbbrNo = strAbbrNo
                             convCount += 1
                     End Select
                 Next
