@@ -79,7 +79,9 @@ Namespace V401toV613.Address
                                         ' are not moved. The slot object is not Nothing, so its
                                         ' fields are overwritten in place.
                                         If moveCount >= listIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(addIndex(moveCount)).AbbrNo
                                         ConvertItem(sourceSubItem, .Item(addIndex(moveCount)))
+                                        .Item(addIndex(moveCount)).AbbrNo = strAbbrNo
                                         moveCount = moveCount + 1
                                     End If
                             End Select
