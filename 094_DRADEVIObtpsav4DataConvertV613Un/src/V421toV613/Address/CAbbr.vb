@@ -69,7 +69,9 @@ Public Class CAbbr
                                     ' The slot is not Nothing, so ConvertItem fills the existing
                                     ' object, and members it does not set keep their old values.
                                     If intDestIndex >= j Then Exit For
+                                    Dim strAbbrNo As String = .Item(indexs(intDestIndex)).AbbrNo
                                     ConvertItem(source, .Item(indexs(intDestIndex)))
+                                    .Item(indexs(intDestIndex)).AbbrNo = strAbbrNo
                                     intDestIndex += 1
                                 End If
                         End Select
