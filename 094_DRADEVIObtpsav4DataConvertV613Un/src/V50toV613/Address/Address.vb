@@ -80,7 +80,9 @@ Namespace V50toV613.Address
                                         ' Slots are filled in the order found. Eligible source
                                         ' entries beyond the free slots are not moved.
                                         If intMoveCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
