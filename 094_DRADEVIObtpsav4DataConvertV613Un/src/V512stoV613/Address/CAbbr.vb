@@ -60,7 +60,9 @@ Namespace V512stoV613.Address
                                         ' it in place and the entry keeps its position in the
                                         ' target list.
                                         If intCurrentIndex >= skipIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(skipList(intCurrentIndex)).AbbrNo
                                         CAbbr.ConvertItem(src, .Item(skipList(intCurrentIndex)))
+                                        .Item(skipList(intCurrentIndex)).AbbrNo = strAbbrNo
                                         intCurrentIndex = intCurrentIndex + 1
                                     End If
                             End Select
