@@ -76,7 +76,9 @@ Public Class CAbbr
                 ' The slot already holds an object, so ConvertItem writes into it instead of
                 ' creating a new one.
                 If intDestCount >= intCount Then Exit For
+                Dim strAbbrNo As String = destList.Item(intDestIndexes(intDestCount)).AbbrNo
                 Call ConvertItem(item, destList.Item(intDestIndexes(intDestCount)))
+                destList.Item(intDestIndexes(intDestCount)).AbbrNo = strAbbrNo
                 ' Each written entry uses up the next slot. The source must have no more
                 ' qualifying entries than intCount.
                 intDestCount += 1
