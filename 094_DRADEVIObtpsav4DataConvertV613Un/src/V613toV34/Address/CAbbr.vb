@@ -96,7 +96,9 @@ Namespace V613toV34.Address
                                         ' The existing destination entry is filled in place and
                                         ' keeps its position in destList.
                                         If i3410 >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(array(i3410)).AbbrNo
                                         ConvertItem(obj69, .Item(array(i3410)))
+                                        .Item(array(i3410)).AbbrNo = strAbbrNo
                                         i3410 += 1
                                     End If
 
