@@ -92,7 +92,9 @@ Namespace V613toV65.Address
                                         ' the source's mapped flag. Qualifying source items beyond
                                         ' the recorded slots are not moved.
                                         If intDstEditIdx >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDstIndex(intDstEditIdx)).AbbrNo
                                         ConvertItem(item, .Item(arrDstIndex(intDstEditIdx)))
+                                        .Item(arrDstIndex(intDstEditIdx)).AbbrNo = strAbbrNo
                                     End With
                                     intDstEditIdx += 1
                                 End If
