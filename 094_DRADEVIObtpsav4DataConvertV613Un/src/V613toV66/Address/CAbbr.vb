@@ -77,7 +77,9 @@ Public Class CAbbr
 								' two eligible sources go to slots 6 and 8 and the function
 								' returns 2.
 								If increment >= updateIndex Then Exit For
+								Dim strAbbrNo As String = destList(updateIndexList(increment)).AbbrNo
 								ConvertItem(source, destList(updateIndexList(increment)))
+								destList(updateIndexList(increment)).AbbrNo = strAbbrNo
 								increment += 1
 							End If
 					End Select
