@@ -62,7 +62,9 @@ Namespace V613toV66s.Address
                   ' The slot object is updated in place, so fields ConvertItem does
                   ' not assign keep the old entry's values.
                   If intSendModeCount >= intDeleteCount Then Exit For
+                  Dim strAbbrNo As String = destList(deleteArray(intSendModeCount)).AbbrNo
                   ConvertItem(source, destList(deleteArray(intSendModeCount)))
+                  destList(deleteArray(intSendModeCount)).AbbrNo = strAbbrNo
                   intSendModeCount = intSendModeCount + 1
                 End If
 
