@@ -69,7 +69,9 @@ Namespace V42toV53.Address
 									If IsEnableSendMode(eachDestType) = True Then
 										' The flagged object is updated in place. Fields that
 										' ConvertItem does not assign keep their old values.
+										Dim strAbbrNo As String = .Item(intEditSum(intSumCnt)).AbbrNo
 										ConvertItem(eachDestType, .Item(intEditSum(intSumCnt)))
+										.Item(intEditSum(intSumCnt)).AbbrNo = strAbbrNo
 										intSumCnt = intSumCnt + 1
 									End If
 							End Select
