@@ -90,7 +90,9 @@ Namespace V30toV64.Address
                                         ' fields are overwritten on that same object. Once every
                                         ' slot is used, the remaining entries are not moved.
                                         If intDelIndexCnt >= intIndex Then Exit For
+                                        Dim strAbbrNo As String = .Item(arrDelIndex(intDelIndexCnt)).AbbrNo
                                         ConvertItem(item, .Item(arrDelIndex(intDelIndexCnt)))
+                                        .Item(arrDelIndex(intDelIndexCnt)).AbbrNo = strAbbrNo
                                         intDelIndexCnt += 1
                                     End If
                             End Select
