@@ -112,7 +112,9 @@ Namespace V31toV53.Address
                                         ' dest is not Nothing. Once intIndex reaches intMoveCount,
                                         ' the remaining qualifying sources are not written.
                                         If intIndex >= intMoveCount Then Exit For
+                                        Dim strAbbrNo As String = destList(arrSelectDelete(intIndex)).AbbrNo
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
+                                        destList(arrSelectDelete(intIndex)).AbbrNo = strAbbrNo
                                         intIndex = intIndex + 1
                                     End If
                             End Select
