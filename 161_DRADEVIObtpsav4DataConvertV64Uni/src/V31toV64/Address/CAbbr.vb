@@ -87,7 +87,9 @@ Namespace V31toV64.Address
                                     ' EditFlag becomes the mapped flag of the source entry. Once
                                     ' every slot is used, the remaining entries are not moved.
                                     If intCount >= intMax Then Exit For
+                                    Dim strAbbrNo As String = destList(intDest(intCount)).AbbrNo
                                     ConvertItem(item, destList(intDest(intCount)))
+                                    destList(intDest(intCount)).AbbrNo = strAbbrNo
                                     intCount += 1
                                 End If
                         End Select
