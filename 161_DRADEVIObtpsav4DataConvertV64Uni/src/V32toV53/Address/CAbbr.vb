@@ -84,7 +84,9 @@ Namespace V32toV53.Address
 										' object is filled in place, and its EditFlag is replaced
 										' by the source's mapped flag.
 										If intIndex >= intDeleteCount Then Exit For
+										Dim strAbbrNo As String = .Item(intRemoveItemArray(intIndex)).AbbrNo
 										CAbbr.ConvertItem(xmlItem, .Item(intRemoveItemArray(intIndex)))
+										.Item(intRemoveItemArray(intIndex)).AbbrNo = strAbbrNo
 										intIndex += 1
 									End If
 							End Select
