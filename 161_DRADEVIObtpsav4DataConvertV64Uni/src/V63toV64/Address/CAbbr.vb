@@ -83,12 +83,13 @@ Namespace V63toV64.Address
                                     If IsEnableSendMode(source) = True Then
                                         ' ConvertItem writes into the free slot's existing object
                                         ' in place. The entry therefore keeps that slot's position
-                                        ' in destList, but its AbbrNo is overwritten with the
-                                        ' source AbbrNo, and members ConvertItem does not assign
-                                        ' keep the slot's earlier values. Once every free slot is
+                                        ' in destList and its AbbrNo, and members ConvertItem does
+                                        ' not assign keep the slot's earlier values. Once every free slot is
                                         ' used, the remaining entries are not moved.
                                         If intMoveCount >= intCount Then Exit For
+                                        Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
+                                        .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
                                         intMoveCount += 1
                                     End If
                             End Select
