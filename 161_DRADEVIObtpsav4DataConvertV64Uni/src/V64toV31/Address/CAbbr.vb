@@ -88,7 +88,9 @@ Namespace V64toV31.Address
 									' Updates the existing object's fields in place. Fields that
 									' ConvertItem does not set keep their old values.
 									If successCount >= deleteOrEidtOldEntitiesCount Then Exit For
+									Dim strAbbrNo As String = destList(deleteOrEidtOldEntities(successCount)).AbbrNo
 									ConvertItem(disItem, destList(deleteOrEidtOldEntities(successCount)))
+									destList(deleteOrEidtOldEntities(successCount)).AbbrNo = strAbbrNo
 									successCount += 1
 								End If
 
