@@ -84,7 +84,9 @@ Namespace V64toV345.Address
                                     ' 4}. The first two eligible sources overwrite items 2 and 4,
                                     ' and count returns 2.
                                     If count >= indexArrayLength Then Exit For
+                                    Dim strAbbrNo As String = destList.Item(indexArray(count)).AbbrNo
                                     ConvertItem(source, destList.Item(indexArray(count)))
+                                    destList.Item(indexArray(count)).AbbrNo = strAbbrNo
                                     count = count + 1
                                 End If
                         End Select
