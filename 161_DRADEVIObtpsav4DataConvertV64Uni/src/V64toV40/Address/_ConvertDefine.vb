@@ -77,7 +77,9 @@ Namespace V64toV40.Address
 									' example, free slots 3 and 7 take the first and second
 									' accepted source entries.
 									If intMoveCount >= intStartNoIndex Then Exit For
+									Dim strAbbrNo As String = destList(intArrayIndex(intMoveCount)).AbbrNo
 									ConvertItem(sourceAbbr, destList(intArrayIndex(intMoveCount)))
+									destList(intArrayIndex(intMoveCount)).AbbrNo = strAbbrNo
 									intMoveCount += 1
 								End If
 
