@@ -85,7 +85,9 @@ Public Class CAbbr
                                 ' the third one written goes to the position held in DataIndex(2).
                                 ' The target is filled in place because it is not Nothing.
                                 If index >= destIndex Then Exit For
+                                Dim strAbbrNo As String = .Item(DataIndex(index)).AbbrNo
                                 ConvertItem(src, .Item(DataIndex(index)))
+                                .Item(DataIndex(index)).AbbrNo = strAbbrNo
                             End With
                             index += 1
 
