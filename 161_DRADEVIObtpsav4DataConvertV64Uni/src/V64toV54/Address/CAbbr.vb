@@ -83,7 +83,9 @@ Public Class CAbbr
                             ' overwritten in place rather than replaced. Eligible entries beyond
                             ' the free slots are not written.
                             If convertIndex >= index Then Exit For
+                            Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
+                            destList(indexList(convertIndex)).AbbrNo = strAbbrNo
 
                             convertIndex += 1
                     End Select
