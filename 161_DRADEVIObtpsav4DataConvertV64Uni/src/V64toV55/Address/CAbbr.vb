@@ -60,7 +60,9 @@ Public Class CAbbr
                     ' takes the same slot.
                     If IsEnableSendMode(source) Then
                         If idx >= count Then Exit For
+                        Dim strAbbrNo As String = destList.Item(keys(idx)).AbbrNo
                         ConvertItem(source, destList.Item(keys(idx)))
+                        destList.Item(keys(idx)).AbbrNo = strAbbrNo
                         idx += 1
                     End If
             End Select
