@@ -87,7 +87,9 @@ Public Class CAbbr
                                 ' mapped flag of the source entry, and members ConvertItem does
                                 ' not assign keep the slot's old values.
                                 If fileCount >= addCount Then Exit For
+                                Dim strAbbrNo As String = destList(newIndex(fileCount)).AbbrNo
                                 ConvertItem(abbr, destList(newIndex(fileCount)))
+                                destList(newIndex(fileCount)).AbbrNo = strAbbrNo
                                 fileCount += 1
                             End If
                             Exit Select
