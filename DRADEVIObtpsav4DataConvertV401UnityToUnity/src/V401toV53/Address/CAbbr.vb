@@ -76,7 +76,9 @@ Public Class CAbbr
 								If (IsEnableSendMode(Item)) Then
 									' The existing slot object is filled in place, because
 									' ConvertItem only creates an object when given Nothing.
+									Dim strAbbrNo As String = .Item(intCheckArray(intArrayIndex)).AbbrNo
 									ConvertItem(Item, .Item(intCheckArray(intArrayIndex)))
+									.Item(intCheckArray(intArrayIndex)).AbbrNo = strAbbrNo
 									intArrayIndex = intArrayIndex + 1
 								End If
 
