@@ -178,26 +178,25 @@ Public Class CUser
                     Next
 
                 End With
-
-                ' This block and the group list below run only when the source has an AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    'M2-1860：権限台帳読込みで実行すると権限にチェックが入っていない
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                End With
-
-                ' Appends 20 groups numbered "1" to "20" as strings. No group data is read from
-                ' the source.
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim i As Integer
-                    For i = 1 To 20
-                        Dim aUserReferLicenceGroup As New DataObjectV611.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        aUserReferLicenceGroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(aUserReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                'M2-1860：権限台帳読込みで実行すると権限にチェックが入っていない
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+            End With
+
+            ' Appends 20 groups numbered "1" to "20" as strings. No group data is read from
+            ' the source.
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim i As Integer
+                For i = 1 To 20
+                    Dim aUserReferLicenceGroup As New DataObjectV611.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    aUserReferLicenceGroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(aUserReferLicenceGroup)
+                Next
+            End With
 
             ' The flag is mapped through the common mapper rather than copied, because v52 and
             ' v611 use different flag enums.
