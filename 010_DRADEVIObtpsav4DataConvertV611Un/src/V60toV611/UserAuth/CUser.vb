@@ -163,26 +163,24 @@ Namespace V60toV611.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(idx), Nothing))
                         Next
                     End With
-
-                    ' These refer-licence settings are written only when the source has an
-                    ' AuthCounter. Without one they keep the defaults of the new CAuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds 20 groups numbered "1" to "20" with default contents. Source group
-                        ' settings are not copied, and the groups are appended after any entries
-                        ' ReferGroupList already holds.
-                        For type = 1 To 20
-                            ReferLicence = New CUserReferLicenceGroup
-                            ReferLicence.ReferGroupNo = type.ToString
-                            .ReferGroupList.Add(ReferLicence)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds 20 groups numbered "1" to "20" with default contents. Source group
+                    ' settings are not copied, and the groups are appended after any entries
+                    ' ReferGroupList already holds.
+                    For type = 1 To 20
+                        ReferLicence = New CUserReferLicenceGroup
+                        ReferLicence.ReferGroupNo = type.ToString
+                        .ReferGroupList.Add(ReferLicence)
+                    Next
+                End With
+
 
                 '更新情報
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
