@@ -98,8 +98,7 @@ Namespace V611toV67.UserAuth
                         End Select
                     End With
                 End If
-                ' Counters, the refer level and the refer group list are set only when the source
-                ' has an AuthCounter.
+                ' Counters are set only when the source has an AuthCounter.
                 If source.AuthCounter IsNot Nothing Then
                     Dim dblCount As Integer
                     .AuthCounter = New DataObjectV67.Device.UserAuth.Parameter.CAuthCounter
@@ -135,22 +134,22 @@ Namespace V611toV67.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(dblCount), Nothing))
                         Next
                     End With
-
-                    Dim dblCount2 As Integer
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Exactly 20 groups are appended, numbered "1" to "20" as strings. Only
-                        ' the numbers are set; nothing per group is taken from the source.
-                        For dblCount2 = 1 To 20
-                            Dim oLicence As New DataObjectV67.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oLicence.ReferGroupNo = dblCount2.ToString
-                            .ReferGroupList.Add(oLicence)
-                        Next
-                    End With
                 End If
+
+                Dim dblCount2 As Integer
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Exactly 20 groups are appended, numbered "1" to "20" as strings. Only
+                    ' the numbers are set; nothing per group is taken from the source.
+                    For dblCount2 = 1 To 20
+                        Dim oLicence As New DataObjectV67.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oLicence.ReferGroupNo = dblCount2.ToString
+                        .ReferGroupList.Add(oLicence)
+                    Next
+                End With
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
