@@ -195,25 +195,23 @@ Namespace V345toV612.UserAuth
                             )
                         Next
                     End With
-
-                    ' Refer level and refer groups are set only when the source has a counter
-                    ' record. Without one, they keep whatever the new setting object starts with.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim oReferLicenceGroup As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups numbered "1" through "20" as strings, with only the group
-                        ' number set.
-                        For intLoop As Integer = 1 To 20
-                            oReferLicenceGroup = New CUserReferLicenceGroup
-                            oReferLicenceGroup.ReferGroupNo = intLoop.ToString
-                            .ReferGroupList.Add(oReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim oReferLicenceGroup As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups numbered "1" through "20" as strings, with only the group
+                    ' number set.
+                    For intLoop As Integer = 1 To 20
+                        oReferLicenceGroup = New CUserReferLicenceGroup
+                        oReferLicenceGroup.ReferGroupNo = intLoop.ToString
+                        .ReferGroupList.Add(oReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped through the shared helper because the two versions use
                 ' separate flag enumerations.
