@@ -132,8 +132,7 @@ Namespace V41toV612.UserAuth
                         End If
                     End With
                 End If
-                ' The counters, the refer-level copy and the 20 refer groups below are all applied
-                ' only when the source has an AuthCounter.
+                ' Counters are set only when the source has an AuthCounter.
                 If Not source.AuthCounter Is Nothing Then
                     ' A new counter object is built, so counters already on an existing dest are
                     ' replaced rather than merged.
@@ -164,23 +163,23 @@ Namespace V41toV612.UserAuth
                         Next
 
                     End With
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups "1" to "20" are appended to the refer group list of the freshly
-                        ' converted AuthUserSetting, each with CUserReferLicenceGroup's initial
-                        ' permissions.
-                        For j = 1 To 20
-                            oReferLice = New CUserReferLicenceGroup
-                            oReferLice.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(oReferLice)
-                        Next
-
-                    End With
                 End If
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups "1" to "20" are appended to the refer group list of the freshly
+                    ' converted AuthUserSetting, each with CUserReferLicenceGroup's initial
+                    ' permissions.
+                    For j = 1 To 20
+                        oReferLice = New CUserReferLicenceGroup
+                        oReferLice.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(oReferLice)
+                    Next
+
+                End With
                 ' The source edit flag goes through CCommon.GetEditFlag so that it becomes a
                 ' destination flag value.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
