@@ -191,23 +191,23 @@ Public Class CUser
                         )
                     Next
                 End With
-
-                ' リファー権限設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' This appends 20 groups numbered "1" to "20" as strings. No group permissions
-                    ' are taken from the source.
-                    For j = 1 To 20
-                        pDestRefer = New DRADEVIO.bt.psa.v4.DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        pDestRefer.ReferGroupNo = j.ToString
-                        .ReferGroupList.Add(pDestRefer)
-                    Next
-                End With
             End If
+
+            ' リファー権限設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' This appends 20 groups numbered "1" to "20" as strings. No group permissions
+                ' are taken from the source.
+                For j = 1 To 20
+                    pDestRefer = New DRADEVIO.bt.psa.v4.DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    pDestRefer.ReferGroupNo = j.ToString
+                    .ReferGroupList.Add(pDestRefer)
+                Next
+            End With
 
             ' 編集状態
             .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV612.UnityToUnity.V421toV612.Common.CCommon.GetEditFlag(source.EditFlag)
