@@ -169,27 +169,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                '参照権限設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Reference level settings are written only when the source has an auth
-                    ' counter.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' Twenty groups numbered "1" to "20" are appended with default values. No group
-                ' data comes from the source.
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' 参照権限グループのリスト設定（1-20）
-                    For j = 1 To 20
-                        oReferLicenceGroup = New V612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oReferLicenceGroup.ReferGroupNo = j.ToString()
-                        .ReferGroupList.Add(oReferLicenceGroup)
-                    Next
-                End With
-
             End If
+
+            '参照権限設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' Twenty groups numbered "1" to "20" are appended with default values. No group
+            ' data comes from the source.
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' 参照権限グループのリスト設定（1-20）
+                For j = 1 To 20
+                    oReferLicenceGroup = New V612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oReferLicenceGroup.ReferGroupNo = j.ToString()
+                    .ReferGroupList.Add(oReferLicenceGroup)
+                Next
+            End With
+
 
 
             .EditFlag = UnityToUnity.V422toV612.Common.CCommon.GetEditFlag(source.EditFlag)
