@@ -161,27 +161,25 @@ Namespace V42toV612.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    '閲覧権限上限レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and the refer groups are only set when the source has an
-                        ' AuthCounter; otherwise they keep their constructor defaults.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '閲覧権限グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referGrp As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups numbered "1" to "20" are always appended, whatever the
-                        ' source holds; no group data is taken from the source.
-                        For idx As Integer = 1 To 20
-                            referGrp = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGrp.ReferGroupNo = idx.ToString()
-                            .ReferGroupList.Add(referGrp)
-                        Next
-                    End With
                 End If
+
+                '閲覧権限上限レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '閲覧権限グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referGrp As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups numbered "1" to "20" are always appended, whatever the
+                    ' source holds; no group data is taken from the source.
+                    For idx As Integer = 1 To 20
+                        referGrp = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGrp.ReferGroupNo = idx.ToString()
+                        .ReferGroupList.Add(referGrp)
+                    Next
+                End With
 
                 ' The V42 edit flag is mapped to the V612 enum by GetEditFlag rather than cast. In
                 ' MoveCollection this overwrites the Delete/Move flag of the reused slot.
