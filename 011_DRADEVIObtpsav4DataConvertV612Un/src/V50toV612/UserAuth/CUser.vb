@@ -185,22 +185,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intLoop), Nothing))
                     Next
                 End With
-                ' リファレンスレベル＆グループのデフォルト値格納
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                ' リファレンスグループのデフォルト値格納
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 groups numbered "1" to "20" with no other values; nothing is
-                    ' taken from the source's group list.
-                    For intRefLoop = 1 To CONSTLENREFERGROUP
-                        oReferGroup = New CUserReferLicenceGroup
-                        oReferGroup.ReferGroupNo = intRefLoop.ToString()
-                        .ReferGroupList.Add(oReferGroup)
-                    Next
-                End With
             End If
+            ' リファレンスレベル＆グループのデフォルト値格納
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            ' リファレンスグループのデフォルト値格納
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 groups numbered "1" to "20" with no other values; nothing is
+                ' taken from the source's group list.
+                For intRefLoop = 1 To CONSTLENREFERGROUP
+                    oReferGroup = New CUserReferLicenceGroup
+                    oReferGroup.ReferGroupNo = intRefLoop.ToString()
+                    .ReferGroupList.Add(oReferGroup)
+                Next
+            End With
 
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
