@@ -195,26 +195,24 @@ Public Class CUser
 					Next
 
 				End With
-
-				'参照権限
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					' Refer level and group settings are filled only when the source has counter
-					' data.
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				'参照権限(group)
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					' Adds groups numbered "1" through "20" as strings, with their other fields
-					' left at defaults.
-					For j = 1 To 20
-						Dim referGroup As New CUserReferLicenceGroup
-						referGroup.ReferGroupNo = j.ToString
-						.ReferGroupList.Add(referGroup)
-					Next
-				End With
 			End If
+
+			'参照権限
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			'参照権限(group)
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				' Adds groups numbered "1" through "20" as strings, with their other fields
+				' left at defaults.
+				For j = 1 To 20
+					Dim referGroup As New CUserReferLicenceGroup
+					referGroup.ReferGroupNo = j.ToString
+					.ReferGroupList.Add(referGroup)
+				Next
+			End With
 
 			' The older edit flag is mapped to the newer enum, since the two versions use separate
 			' types.
