@@ -106,9 +106,8 @@ Namespace V52toV612.UserAuth
                         End If
                     End With
                 End If
-                ' The counters, refer level and refer groups are set only when the source has an
-                ' AuthCounter. Without one, the destination keeps whatever AuthCounter it already
-                ' had.
+                ' Counters are set only when the source has an AuthCounter. Without one, the
+                ' destination keeps whatever AuthCounter it already had.
                 If Not sourceItem.AuthCounter Is Nothing Then
                     .AuthCounter = New DataObjectV612.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -139,26 +138,26 @@ Namespace V52toV612.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(sourceItem.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    ' ConvertAuthUserSetting does not copy ReferLicence, so the refer level is
-                    ' taken from the source here.
-                    With destItem.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = sourceItem.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = sourceItem.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' Adds twenty refer groups numbered "1" to "20" as strings. They go into the
-                    ' AuthUserSetting created above, so converting into the same dest again does
-                    ' not pile up groups from earlier runs.
-                    With destItem.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        For iCount = 1 To 20
-                            licenceGroupInfo = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            licenceGroupInfo.ReferGroupNo = iCount.ToString()
-                            .ReferGroupList.Add(licenceGroupInfo)
-                        Next
-                    End With
-
                 End If
+
+                ' ConvertAuthUserSetting does not copy ReferLicence, so the refer level is
+                ' taken from the source here.
+                With destItem.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = sourceItem.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = sourceItem.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' Adds twenty refer groups numbered "1" to "20" as strings. They go into the
+                ' AuthUserSetting created above, so converting into the same dest again does
+                ' not pile up groups from earlier runs.
+                With destItem.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    For iCount = 1 To 20
+                        licenceGroupInfo = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        licenceGroupInfo.ReferGroupNo = iCount.ToString()
+                        .ReferGroupList.Add(licenceGroupInfo)
+                    Next
+                End With
+
 
 
                 ' Edit flags are mapped through GetEditFlag rather than assigned, because the two
