@@ -182,26 +182,24 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(index), Nothing))
                     Next
                 End With
-
-                '閲覧ライセンスの設定
-                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level is copied only when the source has a counter, because this
-                    ' block sits inside the AuthCounter check.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '追加分のデフォルト値設定
-                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds 20 default refer groups numbered "1" to "20" as strings. These groups
-                    ' have no counterpart in the source format.
-                    For number As Integer = 1 To 20
-                        Dim refLicenceGroup As New CUserReferLicenceGroup
-                        refLicenceGroup.ReferGroupNo = number.ToString
-                        .ReferGroupList.Add(refLicenceGroup)
-                    Next
-                End With
             End If
+
+            '閲覧ライセンスの設定
+            With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '追加分のデフォルト値設定
+            With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds 20 default refer groups numbered "1" to "20" as strings. These groups
+                ' have no counterpart in the source format.
+                For number As Integer = 1 To 20
+                    Dim refLicenceGroup As New CUserReferLicenceGroup
+                    refLicenceGroup.ReferGroupNo = number.ToString
+                    .ReferGroupList.Add(refLicenceGroup)
+                Next
+            End With
 
             ' The source edit flag is mapped to the destination enum. It is not copied as a raw
             ' value.
