@@ -160,26 +160,24 @@ Public Class CUser
                     Next
 
                 End With
-
-                'ユーザレベル認証Setting
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level and group lists are set only when the source has an auth
-                    ' counter.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends twenty groups numbered "1" to "20" as strings. No group data is
-                    ' taken from the source.
-                    For j = 1 To 20
-                        Referlicence = New V612UserReferLicenceGroup
-                        Referlicence.ReferGroupNo = j.ToString()
-
-                        .ReferGroupList.Add(Referlicence)
-                    Next
-                End With
             End If
+
+            'ユーザレベル認証Setting
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends twenty groups numbered "1" to "20" as strings. No group data is
+                ' taken from the source.
+                For j = 1 To 20
+                    Referlicence = New V612UserReferLicenceGroup
+                    Referlicence.ReferGroupNo = j.ToString()
+
+                    .ReferGroupList.Add(Referlicence)
+                Next
+            End With
 
             ' The edit flag is mapped through CCommon rather than copied, because the two versions
             ' use separate enum types.
