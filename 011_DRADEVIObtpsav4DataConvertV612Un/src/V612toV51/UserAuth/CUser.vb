@@ -116,8 +116,6 @@ Namespace V612toV51.UserAuth
                         End If
                     End With
                 End If
-                ' The refer level and refer group settings below are also set only when the source
-                ' has an AuthCounter.
                 If source.AuthCounter IsNot Nothing Then
                     .AuthCounter = New DataObjectV51.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -153,30 +151,30 @@ Namespace V612toV51.UserAuth
                         Next
 
                     End With
-                    '------------------------------------------------------>
-                    'ReferLevel情報
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ReferGroup情報
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        Dim intLoop As Integer = 0
-
-
-                        Dim ugItem As DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty refer groups numbered "1" to "20" are added as text. No group
-                        ' data comes from the source.
-                        For intLoop = 1 To 20
-                            ugItem = New DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ugItem.ReferGroupNo = intLoop.ToString
-                            .ReferGroupList.Add(ugItem)
-                        Next
-
-                    End With
                 End If
+                '------------------------------------------------------>
+                'ReferLevel情報
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ReferGroup情報
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    Dim intLoop As Integer = 0
+
+
+                    Dim ugItem As DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty refer groups numbered "1" to "20" are added as text. No group
+                    ' data comes from the source.
+                    For intLoop = 1 To 20
+                        ugItem = New DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ugItem.ReferGroupNo = intLoop.ToString
+                        .ReferGroupList.Add(ugItem)
+                    Next
+
+                End With
                 'EditFlag
                 .EditFlag = v4.DataConvertV612.UnityToUnity.V612toV51.Common.CCommon.GetEditFlag(source.EditFlag)
 
