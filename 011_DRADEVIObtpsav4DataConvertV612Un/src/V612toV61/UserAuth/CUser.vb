@@ -115,8 +115,7 @@ Namespace V612toV61.UserAuth
                     End With
                 End If
 
-                ' The counter block, refer level and refer groups below are set only when source
-                ' has an AuthCounter.
+                ' Counters are set only when source has an AuthCounter.
                 If Not source.AuthCounter Is Nothing Then
                     Dim i As Integer = 0
                     ' A new counter object and new lists are built each time, so counters already
@@ -151,27 +150,27 @@ Namespace V612toV61.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    'レベルだけ
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'グループ20個
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim wkGroup As V61Parameter.CUserReferLicenceGroup = Nothing
-                        ' Adds 20 groups numbered "1" to "20" to the list already on the new
-                        ' AuthUserSetting. These are added on top of any entries that list holds.
-                        For i = 1 To 20
-                            wkGroup = New V61Parameter.CUserReferLicenceGroup
-                            wkGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(wkGroup)
-                        Next
-                    End With
-
-
                 End If
+
+                'レベルだけ
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'グループ20個
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim wkGroup As V61Parameter.CUserReferLicenceGroup = Nothing
+                    ' Adds 20 groups numbered "1" to "20" to the list already on the new
+                    ' AuthUserSetting. These are added on top of any entries that list holds.
+                    For i = 1 To 20
+                        wkGroup = New V61Parameter.CUserReferLicenceGroup
+                        wkGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(wkGroup)
+                    Next
+                End With
+
+
 
                 ' The edit flag goes through CCommon.GetEditFlag instead of being copied directly.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
