@@ -157,26 +157,23 @@ Namespace V61toV612.UserAuth
                         Next
 
                     End With
-
-                    ' The refer level is carried over only inside the AuthCounter branch. A user
-                    ' with no counter keeps the defaults of the new setting object.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        ' Group entries are not copied from the source. Twenty entries numbered
-                        ' "1" to "20" are added as strings, and only when source.AuthCounter is
-                        ' present.
-                        For i = 1 To 20 Step 1
-                            Dim referGroup As New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    ' Group entries are not copied from the source. Twenty entries numbered
+                    ' "1" to "20" are added as strings.
+                    For i = 1 To 20 Step 1
+                        Dim referGroup As New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referGroup)
+                    Next
+                End With
 
                 ' This overwrites the flag on an existing dest, including the added or updated
                 ' flag that MoveCollection selected it by.
