@@ -129,24 +129,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), CType(Nothing, DataObjectV612.Device.UserAuth.Parameter.CSizeCounter)))
                     Next
                 End With
-
-                ' The refer level is copied only inside the AuthCounter branch, so a source
-                ' without counters leaves the level at the new object's defaults.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds 20 groups numbered "1" to "20" as strings; no group data is taken from
-                    ' the source.
-                    For j = 1 To 20
-                        Dim List As New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        List.ReferGroupNo = CStr(j)
-                        .ReferGroupList.Add(List)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds 20 groups numbered "1" to "20" as strings; no group data is taken from
+                ' the source.
+                For j = 1 To 20
+                    Dim List As New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    List.ReferGroupNo = CStr(j)
+                    .ReferGroupList.Add(List)
+                Next
+            End With
             ' Edit flags are two separate enums, so they are mapped rather than assigned.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
