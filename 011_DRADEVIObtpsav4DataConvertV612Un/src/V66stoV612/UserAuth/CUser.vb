@@ -109,8 +109,6 @@ Namespace V66stoV612.UserAuth
 
                 '廃止
                 If Not (source.AuthCounter Is Nothing) Then
-                    ' The counters and the refer licence settings below are only set when the
-                    ' source has an AuthCounter.
                     .AuthCounter = New CAuthCounter
                     With .AuthCounter
                         Dim index As Integer
@@ -138,24 +136,23 @@ Namespace V66stoV612.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                         Next
                     End With
-
-                    ' Refer level settings are copied only inside the AuthCounter branch.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim k As Integer
-                        Dim UserRefer As CUserReferLicenceGroup
-                        ' Adds 20 default refer groups numbered "1" to "20" to the new
-                        ' AuthUserSetting. The source group list is not copied.
-                        For k = sizeMin To sizeMax
-                            UserRefer = New CUserReferLicenceGroup
-                            UserRefer.ReferGroupNo = k.ToString
-                            .ReferGroupList.Add(UserRefer)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim k As Integer
+                    Dim UserRefer As CUserReferLicenceGroup
+                    ' Adds 20 default refer groups numbered "1" to "20" to the new
+                    ' AuthUserSetting. The source group list is not copied.
+                    For k = sizeMin To sizeMax
+                        UserRefer = New CUserReferLicenceGroup
+                        UserRefer.ReferGroupNo = k.ToString
+                        .ReferGroupList.Add(UserRefer)
+                    Next
+                End With
                 '共通項目
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
