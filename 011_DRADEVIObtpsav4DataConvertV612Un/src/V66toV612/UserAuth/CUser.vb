@@ -160,29 +160,29 @@ Namespace V66toV612.UserAuth
                         Next i
 
                     End With
-
-                    '----------------------------------
-                    ' Condition.ReferLevelSetting
-                    '----------------------------------
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '----------------------------------
-                    ' Condition.ReferGroupSetting
-                    '----------------------------------
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim ReferLicenceGroup As CUserReferLicenceGroup
-                        ' The source group list is not read. Twenty groups numbered "1" to "20"
-                        ' are appended with their default settings.
-                        For i As Integer = 1 To 20
-                            ReferLicenceGroup = New CUserReferLicenceGroup
-                            ReferLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(ReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                '----------------------------------
+                ' Condition.ReferLevelSetting
+                '----------------------------------
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '----------------------------------
+                ' Condition.ReferGroupSetting
+                '----------------------------------
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim ReferLicenceGroup As CUserReferLicenceGroup
+                    ' The source group list is not read. Twenty groups numbered "1" to "20"
+                    ' are appended with their default settings.
+                    For i As Integer = 1 To 20
+                        ReferLicenceGroup = New CUserReferLicenceGroup
+                        ReferLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(ReferLicenceGroup)
+                    Next
+                End With
 #End Region
                 ' The edit flag is mapped between the two enum types, not copied as a number.
                 .EditFlag = DataConvertV612.UnityToUnity.V66toV612.Common.CCommon.GetEditFlag(source.EditFlag)
