@@ -139,7 +139,7 @@ Public Class CUser
             End If
 
             ' Counters are rebuilt from scratch, so earlier counter entries in dest do not
-            ' survive. The refer level and refer groups are set only inside this branch.
+            ' survive.
             If source.AuthCounter IsNot Nothing Then
 
                 .AuthCounter = New DataObjectV612.Device.UserAuth.Parameter.CAuthCounter
@@ -175,24 +175,24 @@ Public Class CUser
                     Next
 
                 End With
-
-                'ReferLevel
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'ReferGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds 20 groups numbered "1" to "20" as text; no group settings are taken
-                    ' from source.
-                    For j = 1 To 20
-                        GroupObj = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        GroupObj.ReferGroupNo = j.ToString
-                        .ReferGroupList.Add(GroupObj)
-                    Next
-                End With
             End If
+
+            'ReferLevel
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'ReferGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds 20 groups numbered "1" to "20" as text; no group settings are taken
+                ' from source.
+                For j = 1 To 20
+                    GroupObj = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    GroupObj.ReferGroupNo = j.ToString
+                    .ReferGroupList.Add(GroupObj)
+                Next
+            End With
 
             ' The edit flag is mapped between the two enum types rather than copied.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
