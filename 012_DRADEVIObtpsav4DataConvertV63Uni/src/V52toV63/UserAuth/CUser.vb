@@ -165,27 +165,27 @@ Public Class CUser
                     .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCnt), Nothing))
                 Next
             End With
-
-            ' 参照レベル
-            With aClassMine.AuthUserSetting.ReferLicence.ReferLevelSetting
-                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                ' ※参照レベル追加対応
-                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            End With
-
-            ' 参照グループ
-            With aClassMine.AuthUserSetting.ReferLicence.ReferGroupSetting
-                Dim intCnt As Integer
-                ' Twenty groups numbered "1" to "20" are appended whatever the source holds.
-                ' Because AuthUserSetting is replaced on every call, groups from an earlier
-                ' conversion of the same dest are not carried into this one.
-                For intCnt = 1 To 20
-                    Dim aReferGroupElement As New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    aReferGroupElement.ReferGroupNo = intCnt.ToString
-                    .ReferGroupList.Add(aReferGroupElement)
-                Next
-            End With
         End If
+
+        ' 参照レベル
+        With aClassMine.AuthUserSetting.ReferLicence.ReferLevelSetting
+            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            ' ※参照レベル追加対応
+            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        ' 参照グループ
+        With aClassMine.AuthUserSetting.ReferLicence.ReferGroupSetting
+            Dim intCnt As Integer
+            ' Twenty groups numbered "1" to "20" are appended whatever the source holds.
+            ' Because AuthUserSetting is replaced on every call, groups from an earlier
+            ' conversion of the same dest are not carried into this one.
+            For intCnt = 1 To 20
+                Dim aReferGroupElement As New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                aReferGroupElement.ReferGroupNo = intCnt.ToString
+                .ReferGroupList.Add(aReferGroupElement)
+            Next
+        End With
 
         ' The edit flag is set last, after all data fields have been written.
         aClassMine.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
