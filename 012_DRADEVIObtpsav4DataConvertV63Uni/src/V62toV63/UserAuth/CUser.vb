@@ -177,29 +177,27 @@ Namespace V62toV63.UserAuth
                         Next
 
                     End With
-
-
-                    ' Refer level and refer groups are set only when the source has an
-                    ' AuthCounter. Without one, they keep the defaults of the new AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim intGroupNo As Integer
-                        ' Appends 20 groups numbered "1" to "20". Only the number is set, and
-                        ' nothing is taken from the source groups.
-                        For intGroupNo = 1 To 20
-                            ' Created inside the loop so each group is a separate object. A single
-                            ' instance would be added 20 times.
-                            Dim structReferGroupList As New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                            structReferGroupList.ReferGroupNo = intGroupNo.ToString
-                            .ReferGroupList.Add(structReferGroupList)
-                        Next
-                    End With
                 End If
+
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim intGroupNo As Integer
+                    ' Appends 20 groups numbered "1" to "20". Only the number is set, and
+                    ' nothing is taken from the source groups.
+                    For intGroupNo = 1 To 20
+                        ' Created inside the loop so each group is a separate object. A single
+                        ' instance would be added 20 times.
+                        Dim structReferGroupList As New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                        structReferGroupList.ReferGroupNo = intGroupNo.ToString
+                        .ReferGroupList.Add(structReferGroupList)
+                    Next
+                End With
                 ' Edit flags differ between versions, so they are mapped rather than copied.
                 .EditFlag = V62toV63.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
