@@ -145,24 +145,22 @@ Namespace V345toV53.UserAuth
                         Next
 
                     End With
-
-                    ' Refer level and refer groups are set only inside the AuthCounter branch. A
-                    ' source without counters leaves them as the new setting object holds them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim addItem As v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Appends twenty groups numbered "1" to "20" as strings. No source group
-                        ' data is carried over.
-                        For cnt As Integer = 1 To 20
-                            addItem = New v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            addItem.ReferGroupNo = cnt.ToString
-                            .ReferGroupList.Add(addItem)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim addItem As v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Appends twenty groups numbered "1" to "20" as strings. No source group
+                    ' data is carried over.
+                    For cnt As Integer = 1 To 20
+                        addItem = New v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        addItem.ReferGroupNo = cnt.ToString
+                        .ReferGroupList.Add(addItem)
+                    Next
+                End With
                 ' The flag is mapped through CCommon.GetEditFlag because source and destination
                 ' use separate EEditFlag enums.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
