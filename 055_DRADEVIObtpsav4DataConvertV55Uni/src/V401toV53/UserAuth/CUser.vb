@@ -184,28 +184,26 @@ Public Class CUser
                         Call .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(iRow), Nothing))
                     Next
                 End With
-
-                ' The refer level is copied only when the source has a counter. Without one, the
-                ' new setting keeps its defaults.
-                With .AuthUserSetting
-                    .ReferLicence.ReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLicence.ReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'ReferLicenceGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim dummyLicence As CUserReferLicenceGroup
-                    ' This adds groups "1" through "20" with only the number set. Nothing from the
-                    ' source group list is copied. The list belongs to the setting built at the
-                    ' top of this call.
-                    For intIndex = 1 To 20
-                        dummyLicence = New CUserReferLicenceGroup
-                        dummyLicence.ReferGroupNo = intIndex.ToString
-                        .ReferGroupList.Add(dummyLicence)
-                    Next
-                End With
-
             End If
+
+            With .AuthUserSetting
+                .ReferLicence.ReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLicence.ReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'ReferLicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim dummyLicence As CUserReferLicenceGroup
+                ' This adds groups "1" through "20" with only the number set. Nothing from the
+                ' source group list is copied. The list belongs to the setting built at the
+                ' top of this call.
+                For intIndex = 1 To 20
+                    dummyLicence = New CUserReferLicenceGroup
+                    dummyLicence.ReferGroupNo = intIndex.ToString
+                    .ReferGroupList.Add(dummyLicence)
+                Next
+            End With
+
 
             ' The edit flag and counter-clear flag are set whether or not the branches above ran.
             .EditFlag = v4.DataConvertV55.UnityToUnity.V401toV53.Common.CCommon.GetEditFlag(source.EditFlag)
