@@ -177,26 +177,26 @@ Namespace V41toV53.UserAuth
 						Next
 
 					End With
-
-					' V5.3で追加された参照項目
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim ReferGroup As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-						' Twenty refer groups are appended, numbered with the strings "1" to "20".
-						' They have no other values set.
-						For iGroupNo As Integer = 1 To 20
-							ReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							ReferGroup.ReferGroupNo = iGroupNo.ToString
-							.ReferGroupList.Add(ReferGroup)
-						Next
-					End With
-
 				End If
+
+				' V5.3で追加された参照項目
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim ReferGroup As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+					' Twenty refer groups are appended, numbered with the strings "1" to "20".
+					' They have no other values set.
+					For iGroupNo As Integer = 1 To 20
+						ReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						ReferGroup.ReferGroupNo = iGroupNo.ToString
+						.ReferGroupList.Add(ReferGroup)
+					Next
+				End With
+
 
 				' The edit flag is mapped from the older enum to the newer one, so MoveCollection
 				' can later find these entries.
