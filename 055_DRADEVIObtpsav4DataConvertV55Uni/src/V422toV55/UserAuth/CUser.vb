@@ -126,21 +126,19 @@ Namespace V422toV55.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next i
                     End With
-                    ' These refer settings sit inside the AuthCounter check. A source without
-                    ' counters leaves the defaults of the new AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" through "20" as strings.
-                        For k = 1 To 20
-                            j = New DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            j.ReferGroupNo = k.ToString()
-                            .ReferGroupList.Add(j)
-                        Next
-                    End With
                 End If
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" through "20" as strings.
+                    For k = 1 To 20
+                        j = New DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        j.ReferGroupNo = k.ToString()
+                        .ReferGroupList.Add(j)
+                    Next
+                End With
                 ' Maps the old edit-flag enum onto the new one.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
