@@ -142,23 +142,21 @@ Namespace V42toV53.UserAuth
               .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
             Next
           End With
-          ' The reference level is copied only when the source has an AuthCounter; otherwise the
-          ' new setting's defaults remain.
-          With oTemp.AuthUserSetting.ReferLicence.ReferLevelSetting
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-          With oTemp.AuthUserSetting.ReferLicence.ReferGroupSetting
-            Dim oReferGroup As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-            ' Appends twenty groups with ReferGroupNo "1" to "20". No group permissions are taken
-            ' from the source.
-            For i As Integer = 1 To 20
-              oReferGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-              oReferGroup.ReferGroupNo = i.ToString
-              .ReferGroupList.Add(oReferGroup)
-            Next i
-          End With
         End If
+        With oTemp.AuthUserSetting.ReferLicence.ReferLevelSetting
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+        With oTemp.AuthUserSetting.ReferLicence.ReferGroupSetting
+          Dim oReferGroup As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+          ' Appends twenty groups with ReferGroupNo "1" to "20". No group permissions are taken
+          ' from the source.
+          For i As Integer = 1 To 20
+            oReferGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            oReferGroup.ReferGroupNo = i.ToString
+            .ReferGroupList.Add(oReferGroup)
+          Next i
+        End With
         ' Edit flags are mapped between the two formats by CCommon.GetEditFlag rather than copied.
         .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V42toV53.Common.CCommon.GetEditFlag(source.EditFlag)
         .IsExecuteCounterClear = source.IsExecuteCounterClear
