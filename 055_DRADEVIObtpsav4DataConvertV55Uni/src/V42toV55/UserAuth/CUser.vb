@@ -176,24 +176,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intMaxCount), Nothing))
                     Next
                 End With
-
-                ' Reference level and groups are filled only when the source has an AuthCounter,
-                ' so a record without counters gets neither.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 groups numbered "1" to "20" as strings; no group content is taken
-                    ' from the source.
-                    For intCommonGroupNo = 1 To 20
-                        oCommonGroup = New V4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oCommonGroup.ReferGroupNo = intCommonGroupNo.ToString
-                        .ReferGroupList.Add(oCommonGroup)
-                    Next
-                End With
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 groups numbered "1" to "20" as strings; no group content is taken
+                ' from the source.
+                For intCommonGroupNo = 1 To 20
+                    oCommonGroup = New V4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oCommonGroup.ReferGroupNo = intCommonGroupNo.ToString
+                    .ReferGroupList.Add(oCommonGroup)
+                Next
+            End With
+
 
             ' Edit flags are mapped between the two enum types rather than cast.
             .EditFlag = V4.DataConvertV55.UnityToUnity.V42toV55.Common.CCommon.GetEditFlag(source.EditFlag)
