@@ -163,28 +163,28 @@ Public Class CUser
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intCnt), Nothing))
                         Next
                     End With
-
-                    '9.3.	ユーザー毎の閲覧設定の格納
-                    '・ReferLevelの設定作成
-                    '・ReferGroupを規定値数(=20)だけ作成し、設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim ReferLicenceGroup As CUserReferLicenceGroup
-                        Dim intLoopCnt As Integer
-
-                        ' Adds 20 groups numbered "1" to "20" as strings. They are appended to
-                        ' whatever list the new setting starts with.
-                        For intLoopCnt = 1 To 20
-                            ReferLicenceGroup = New CUserReferLicenceGroup
-                            ReferLicenceGroup.ReferGroupNo = intLoopCnt.ToString
-                            .ReferGroupList.Add(ReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                '9.3.	ユーザー毎の閲覧設定の格納
+                '・ReferLevelの設定作成
+                '・ReferGroupを規定値数(=20)だけ作成し、設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim ReferLicenceGroup As CUserReferLicenceGroup
+                    Dim intLoopCnt As Integer
+
+                    ' Adds 20 groups numbered "1" to "20" as strings. They are appended to
+                    ' whatever list the new setting starts with.
+                    For intLoopCnt = 1 To 20
+                        ReferLicenceGroup = New CUserReferLicenceGroup
+                        ReferLicenceGroup.ReferGroupNo = intLoopCnt.ToString
+                        .ReferGroupList.Add(ReferLicenceGroup)
+                    Next
+                End With
 
                 ' Edit flags are mapped between the two formats' enums, not copied as raw values.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
