@@ -232,27 +232,24 @@ Public Class CUser
 
 
             '-認証ユーザー設定--------------------------------
-
-            '-参照権限設定--------------------
-            With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                ' This sits inside the counter branch, so reference-level settings are carried
-                ' over only when the source has counter information. Otherwise they keep the
-                ' defaults of the newly built setting.
-                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            End With
-
-            With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                ' Appends 20 groups numbered "1" to "20" as strings. Only the group number is set,
-                ' and nothing is read from the source groups.
-                For intLoopCount = 1 To 20
-                    tmp_auth_refer_group = New CUserReferLicenceGroup
-                    tmp_auth_refer_group.ReferGroupNo = intLoopCount.ToString
-                    .ReferGroupList.Add(tmp_auth_refer_group)
-                Next
-            End With
-
         End If
+
+        '-参照権限設定--------------------
+        With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+            ' Appends 20 groups numbered "1" to "20" as strings. Only the group number is set,
+            ' and nothing is read from the source groups.
+            For intLoopCount = 1 To 20
+                tmp_auth_refer_group = New CUserReferLicenceGroup
+                tmp_auth_refer_group.ReferGroupNo = intLoopCount.ToString
+                .ReferGroupList.Add(tmp_auth_refer_group)
+            Next
+        End With
+
 
 
         '-認証ユーザー--------------------------------
