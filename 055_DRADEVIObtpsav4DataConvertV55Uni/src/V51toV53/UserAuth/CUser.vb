@@ -189,27 +189,25 @@ Namespace V51toV53.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' ReferLevel
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer groups are set only inside this branch. A
-                        ' source without AuthCounter leaves them at the new setting's defaults.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' ReferGroup
-                    Dim refGroup As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' The 20 groups are numbered with the text "1" through "20". No group
-                        ' details are taken from the source.
-                        For j = 1 To 20 ' Fixed 20 items
-                            refGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refGroup.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(refGroup)
-                        Next
-                    End With
                 End If
+
+                ' ReferLevel
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' ReferGroup
+                Dim refGroup As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' The 20 groups are numbered with the text "1" through "20". No group
+                    ' details are taken from the source.
+                    For j = 1 To 20 ' Fixed 20 items
+                        refGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refGroup.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(refGroup)
+                    Next
+                End With
 
                 ' EditFlag
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
