@@ -176,26 +176,24 @@ Namespace V521toV55.UserAuth
                                     source.AuthCounter.TotalSizeCounterList(intIndex), Nothing))
                         Next
                     End With
-                    '-- UserReferLevel --
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer groups are set only when the source has an
-                        ' AuthCounter, because ConvertAuthUserSetting does not copy ReferLicence.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    '-- ReferGroupSetting --
-                    Dim intReferGroupID As Integer
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Group numbers 1 to 20 are appended as the strings "1" to "20", and none
-                        ' of the source's group settings are read.
-                        For intReferGroupID = 1 To 20
-                            Dim item As DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            item = New DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            item.ReferGroupNo = intReferGroupID.ToString
-                            .ReferGroupList.Add(item)
-                        Next intReferGroupID
-                    End With
                 End If
+                '-- UserReferLevel --
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                '-- ReferGroupSetting --
+                Dim intReferGroupID As Integer
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Group numbers 1 to 20 are appended as the strings "1" to "20", and none
+                    ' of the source's group settings are read.
+                    For intReferGroupID = 1 To 20
+                        Dim item As DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        item = New DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        item.ReferGroupNo = intReferGroupID.ToString
+                        .ReferGroupList.Add(item)
+                    Next intReferGroupID
+                End With
                 ' The edit flag is translated through CCommon rather than copied, since the two
                 ' formats may encode it differently.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
