@@ -147,9 +147,8 @@ Namespace V52toV53.UserAuth
                     End With
                 End If
 
-                ' Counters, refer level and refer groups are all set only when the source has an
-                ' AuthCounter. Without one, a new dest keeps its defaults and a reused row keeps
-                ' its earlier counter values.
+                ' Counters are set only when the source has an AuthCounter. Without one, a new
+                ' dest keeps its defaults and a reused row keeps its earlier counter values.
                 If source.AuthCounter IsNot Nothing Then
                     'カウンタ情報
                     .AuthCounter = New DataObjectV53.Device.UserAuth.Parameter.CAuthCounter
@@ -192,33 +191,33 @@ Namespace V52toV53.UserAuth
                         Next
 
                     End With
-                    ' Refer level settings are written onto the AuthUserSetting created above, not
-                    ' onto the source.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        'LevelSettingを設定
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim referGrpLicence As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        '20グループに拡張
-                        Dim groupCount = 1
-                        ' Do...Loop While runs the body before testing, so starting at 1 it adds
-                        ' exactly 20 groups numbered "1" to "20". Each group carries only its
-                        ' number and no source group data. They are appended to whatever the list
-                        ' holds after construction.
-                        Do
-                            referGrpLicence = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGrpLicence.ReferGroupNo = (groupCount).ToString
-
-                            .ReferGroupList.Add(referGrpLicence)
-
-                            groupCount += 1
-                        Loop While groupCount <= 20
-                    End With
                 End If
+                ' Refer level settings are written onto the AuthUserSetting created above, not
+                ' onto the source.
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    'LevelSettingを設定
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim referGrpLicence As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    '20グループに拡張
+                    Dim groupCount = 1
+                    ' Do...Loop While runs the body before testing, so starting at 1 it adds
+                    ' exactly 20 groups numbered "1" to "20". Each group carries only its
+                    ' number and no source group data. They are appended to whatever the list
+                    ' holds after construction.
+                    Do
+                        referGrpLicence = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGrpLicence.ReferGroupNo = (groupCount).ToString
+
+                        .ReferGroupList.Add(referGrpLicence)
+
+                        groupCount += 1
+                    Loop While groupCount <= 20
+                End With
 
                 ' The edit flag goes through GetEditFlag instead of being assigned directly,
                 ' because the V5.2 and V5.3 flag types are different enums.
