@@ -167,28 +167,26 @@ Namespace V52toV55.UserAuth
               .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
             Next
           End With
-          '参照権限
-          'デフォルト　無効、Level0
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            ' Refer level and refer groups are set only when the source has an AuthCounter.
-            ' Otherwise the rebuilt AuthUserSetting keeps its defaults.
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-
-          'デフォルト  無効　番号なし
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            ' Adds groups numbered "1" to "20" as strings, with their other fields left at
-            ' default. No group data is taken from the source.
-            For j = 1 To 20
-              ReferLicenceGroup = New V55.Device.UserAuth.Parameter.CUserReferLicenceGroup
-              ReferLicenceGroup.ReferGroupNo = j.ToString
-              .ReferGroupList.Add(ReferLicenceGroup)
-            Next
-          End With
-
-
         End If
+        '参照権限
+        'デフォルト　無効、Level0
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        'デフォルト  無効　番号なし
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          ' Adds groups numbered "1" to "20" as strings, with their other fields left at
+          ' default. No group data is taken from the source.
+          For j = 1 To 20
+            ReferLicenceGroup = New V55.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            ReferLicenceGroup.ReferGroupNo = j.ToString
+            .ReferGroupList.Add(ReferLicenceGroup)
+          Next
+        End With
+
+
 
         ' V52 and V55 use separate edit flag enums, so the value is mapped through GetEditFlag
         ' rather than assigned.
