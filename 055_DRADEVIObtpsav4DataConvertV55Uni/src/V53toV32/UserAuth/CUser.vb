@@ -134,26 +134,24 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intTmpIndex), Nothing))
                     Next
                 End With
-                '参照権限レベルは6項目固定のため初期値として設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Refer level and group settings are filled only when the source has an
-                    ' AuthCounter. Without one they stay as ConvertAuthUserSetting left them.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                '(2012.02.09) STEP3の場合でも、Group無制限指定の場合に、Noが空で返ってくるので、ここで対処。
-                '参照権限グループは20項目固定のため初期値として設定
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oTmp As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' This adds 20 groups numbered "1" to "20" and takes no other values from the
-                    ' source, because group numbers may come back empty when groups are unlimited.
-                    For i As Integer = 1 To 20
-                        oTmp = New DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oTmp.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(oTmp)
-                    Next
-                End With
             End If
+            '参照権限レベルは6項目固定のため初期値として設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            '(2012.02.09) STEP3の場合でも、Group無制限指定の場合に、Noが空で返ってくるので、ここで対処。
+            '参照権限グループは20項目固定のため初期値として設定
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oTmp As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' This adds 20 groups numbered "1" to "20" and takes no other values from the
+                ' source, because group numbers may come back empty when groups are unlimited.
+                For i As Integer = 1 To 20
+                    oTmp = New DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oTmp.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(oTmp)
+                Next
+            End With
             '更新フラグ
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
             'カウンタクリア実行判定
