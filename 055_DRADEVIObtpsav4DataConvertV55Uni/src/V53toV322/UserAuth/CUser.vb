@@ -138,25 +138,25 @@ Public Class CUser
 					Next i
 
 				End With	
-
-				'V30時代にコンバートロジック誤り(個別でなく共通を参照している)で保持していないロジックにしていた
-				'当面は保持していないロジックで出力
-				With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-					 .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					 .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-					Dim Index As Integer
-					' Appends 20 groups numbered "1" to "20" as strings; only the group number is
-					' set on each.
-					For Index = 1 To 20
-						Dim ReferGroupData As New DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						ReferGroupData.ReferGroupNo = Index.ToString
-						.ReferGroupList.Add(ReferGroupData)
-					Next
-				End With
 			End If
+
+			'V30時代にコンバートロジック誤り(個別でなく共通を参照している)で保持していないロジックにしていた
+			'当面は保持していないロジックで出力
+			With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+				 .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				 .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+				Dim Index As Integer
+				' Appends 20 groups numbered "1" to "20" as strings; only the group number is
+				' set on each.
+				For Index = 1 To 20
+					Dim ReferGroupData As New DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					ReferGroupData.ReferGroupNo = Index.ToString
+					.ReferGroupList.Add(ReferGroupData)
+				Next
+			End With
 			
 			.EditFlag  = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V53toV322.Common.CCommon.GetEditFlag(source.EditFlag)
 			.IsExecuteCounterClear = source.IsExecuteCounterClear
