@@ -91,10 +91,6 @@ Namespace V53toV34.UserAuth
                         End If
                     End With
                 End If
-                ' The counter lists and the refer licence settings below are written only when
-                ' source has an AuthCounter. Without one, dest keeps the AuthCounter it already
-                ' had, and the rebuilt AuthUserSetting gets no refer level or refer groups from
-                ' this method.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DataObjectV34.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -146,25 +142,25 @@ Namespace V53toV34.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intLpCnt), Nothing))
                         Next
                     End With
-
-                    '----- ReferLevelの処理を追加 -----
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '----- ReferGroupListの処理を追加 -----
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim group As DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Source refer groups are not copied. Exactly 20 groups numbered "1" to
-                        ' "20" are appended, and only ReferGroupNo is set on them.
-                        For i As Integer = 1 To 20
-                            group = New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            group.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(group)
-                        Next i
-                    End With
                 End If
+
+                '----- ReferLevelの処理を追加 -----
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '----- ReferGroupListの処理を追加 -----
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim group As DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Source refer groups are not copied. Exactly 20 groups numbered "1" to
+                    ' "20" are appended, and only ReferGroupNo is set on them.
+                    For i As Integer = 1 To 20
+                        group = New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        group.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(group)
+                    Next i
+                End With
 
                 ' The V53 and V34 edit flags are separate enum types, so the value is mapped
                 ' through CCommon.GetEditFlag rather than assigned directly.
