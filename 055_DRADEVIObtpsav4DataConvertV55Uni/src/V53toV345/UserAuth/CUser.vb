@@ -196,31 +196,29 @@ Namespace V53toV345.UserAuth
                         Next i
 
                     End With
-
-                    '閲覧固有権限追加項目 2014/09/08
-                    '-閲覧グループ_機能ごとの閲覧可能項目設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The viewing-rights settings are copied only when the source has an
-                        ' AuthCounter, because this code sits inside that check.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '-閲覧グループ_詳細設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim UnityAuthUserReferLicenceGroupData As DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Groups numbered "1" to "20" are appended. Only the group number is set,
-                        ' and no group data is taken from the source.
-                        For i = 1 To 20
-                            UnityAuthUserReferLicenceGroupData = New DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                            UnityAuthUserReferLicenceGroupData.ReferGroupNo = i.ToString
-
-                            .ReferGroupList.Add(UnityAuthUserReferLicenceGroupData)
-                        Next
-                    End With
-
                 End If
+
+                '閲覧固有権限追加項目 2014/09/08
+                '-閲覧グループ_機能ごとの閲覧可能項目設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '-閲覧グループ_詳細設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim UnityAuthUserReferLicenceGroupData As DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Groups numbered "1" to "20" are appended. Only the group number is set,
+                    ' and no group data is taken from the source.
+                    For i = 1 To 20
+                        UnityAuthUserReferLicenceGroupData = New DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                        UnityAuthUserReferLicenceGroupData.ReferGroupNo = i.ToString
+
+                        .ReferGroupList.Add(UnityAuthUserReferLicenceGroupData)
+                    Next
+                End With
+
 
                 ' The edit flag is mapped through the shared V53-to-V345 mapping, not copied as a
                 ' raw value.
