@@ -167,27 +167,25 @@ Namespace V53toV41.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intIndex), Nothing))
 						Next
 					End With
-
-					'PredefineにないReferGroupListを追加
-					'Copy時にGroupListがない (15件の時PSA5件表示 の対応)
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' The refer level and groups are set only when the source has an
-						' AuthCounter.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-						' Groups "1" to "20" are appended to the list held by the fresh
-						' AuthUserSetting.
-						For intEachRef As Integer = 1 To 20
-							Dim id As New DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							id.ReferGroupNo = intEachRef.ToString()
-							.ReferGroupList.Add(id)
-						Next
-					End With
 				End If
+
+				'PredefineにないReferGroupListを追加
+				'Copy時にGroupListがない (15件の時PSA5件表示 の対応)
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+					' Groups "1" to "20" are appended to the list held by the fresh
+					' AuthUserSetting.
+					For intEachRef As Integer = 1 To 20
+						Dim id As New DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						id.ReferGroupNo = intEachRef.ToString()
+						.ReferGroupList.Add(id)
+					Next
+				End With
 
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
