@@ -173,30 +173,30 @@ Namespace V53toV42.UserAuth
                         oDestCounter.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                     Next
                     oDestCounter = Nothing
-
-                    ' AuthUserSetting.ReferLicence.ReferLevelSetting
-                    Dim oReferLevel As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLevelSetting
-                    oReferLevel = .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    oReferLevel.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    oReferLevel.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    oReferLevel = Nothing
-
-                    ' AuthUserSetting.ReferLicence.ReferGroupSettingList.ReferGroupList
-                    Dim oReferGroup As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferGroupSetting
-                    Dim oReferGroupList As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    Dim intGroupNo As Integer
-
-                    oReferGroup = .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                    ' Entries numbered "1" to "20" are appended as text. No group data is taken
-                    ' from the source.
-                    For intGroupNo = 1 To 20
-                        oReferGroupList = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oReferGroupList.ReferGroupNo = intGroupNo.ToString
-                        oReferGroup.ReferGroupList.Add(oReferGroupList)
-                    Next
-                    oReferGroup = Nothing
                 End If
+
+                ' AuthUserSetting.ReferLicence.ReferLevelSetting
+                Dim oReferLevel As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLevelSetting
+                oReferLevel = .AuthUserSetting.ReferLicence.ReferLevelSetting
+                oReferLevel.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                oReferLevel.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                oReferLevel = Nothing
+
+                ' AuthUserSetting.ReferLicence.ReferGroupSettingList.ReferGroupList
+                Dim oReferGroup As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferGroupSetting
+                Dim oReferGroupList As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                Dim intGroupNo As Integer
+
+                oReferGroup = .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                ' Entries numbered "1" to "20" are appended as text. No group data is taken
+                ' from the source.
+                For intGroupNo = 1 To 20
+                    oReferGroupList = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oReferGroupList.ReferGroupNo = intGroupNo.ToString
+                    oReferGroup.ReferGroupList.Add(oReferGroupList)
+                Next
+                oReferGroup = Nothing
 
                 ' The destination entry takes the source's edit flag here, so a reused slot that
                 ' was marked Update or Delete carries the source record's flag afterwards.
