@@ -162,27 +162,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                'AuthFunctionLimit
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Access-level values are copied only when the source has counters, because
-                    ' they sit inside the same check.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim l As DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Adds twenty group entries numbered "1" to "20" as text. Source group
-                    ' settings are not carried over.
-                    For j = 1 To 20
-                        l = New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        l.ReferGroupNo = CStr(j)
-                        .ReferGroupList.Add(l)
-                    Next
-                End With
-                'AuthFunctionLimit End ----------------------------------------------------------
             End If
+
+            'AuthFunctionLimit
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim l As DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Adds twenty group entries numbered "1" to "20" as text. Source group
+                ' settings are not carried over.
+                For j = 1 To 20
+                    l = New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    l.ReferGroupNo = CStr(j)
+                    .ReferGroupList.Add(l)
+                Next
+            End With
+            'AuthFunctionLimit End ----------------------------------------------------------
 
             ' The flag is mapped between the two formats, because MoveCollection selects slots and
             ' users by this flag.
