@@ -147,26 +147,24 @@ Namespace V53toV52.UserAuth
                     For indexCnt = 0 To source.AuthCounter.TotalSizeCounterList.Count - 1
                         destCounter.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(indexCnt), Nothing))
                     Next
-
-                    ' Refer level and refer groups are only set when the source has counters.
-                    ' Without counters they stay at the defaults of the new setting object.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referGroup As DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim intGroupCnt As Integer
-                        ' This appends groups numbered "1" to "20" with default values. No group
-                        ' settings are read from the source.
-                        For intGroupCnt = 1 To 20
-                            referGroup = New DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = intGroupCnt.ToString
-                            .ReferGroupList.Add(referGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referGroup As DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim intGroupCnt As Integer
+                    ' This appends groups numbered "1" to "20" with default values. No group
+                    ' settings are read from the source.
+                    For intGroupCnt = 1 To 20
+                        referGroup = New DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = intGroupCnt.ToString
+                        .ReferGroupList.Add(referGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped to the older enum rather than cast, since the two enums
                 ' belong to different data versions.
