@@ -154,32 +154,30 @@ Public Class CUser
                     Next
 
                 End With
-
-                ' The reference licence copy sits inside the AuthCounter check, so it runs only
-                ' when the source has counters.
-                With .AuthUserSetting.ReferLicence
-
-                    With .ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-
-                    ' v5.3から追加された項目は、デフォルトでセットする
-                    With .ReferGroupSetting
-                        ' Twenty group entries are appended, numbered "1" to "20" as strings, with
-                        ' all other fields left at the object's defaults.
-                        For intLoop = 1 To 20
-
-                            objTemp = New DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            objTemp.ReferGroupNo = intLoop.ToString
-                            .ReferGroupList.Add(objTemp)
-
-                        Next
-                    End With
-
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence
+
+                With .ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+
+                ' v5.3から追加された項目は、デフォルトでセットする
+                With .ReferGroupSetting
+                    ' Twenty group entries are appended, numbered "1" to "20" as strings, with
+                    ' all other fields left at the object's defaults.
+                    For intLoop = 1 To 20
+
+                        objTemp = New DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        objTemp.ReferGroupNo = intLoop.ToString
+                        .ReferGroupList.Add(objTemp)
+
+                    Next
+                End With
+
+            End With
             ' The two formats use separate EditFlag enums, so the flag is mapped by the common
             ' helper, not assigned directly.
             .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V53toV521.Common.CCommon.GetEditFlag(source.EditFlag)
