@@ -192,33 +192,31 @@ Namespace V53toV55.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' 閲覧権限グループに対するグループの有効/無効設定を追加 ***STR
-                    Dim oNewDest As psaUserAuth_V55.CUserReferLicenceGroup
-
-                    ' 閲覧権限設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The viewing-permission level and the twenty groups are set only inside
-                        ' the counter branch, so a source without AuthCounter gets neither.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups numbered "1" to "20", with the number stored as text and
-                        ' each group keeping its constructor defaults. Entries are added without
-                        ' checking for groups that are already there.
-                        For spail = 1 To 20
-
-                            oNewDest = New psaUserAuth_V55.CUserReferLicenceGroup()
-                            oNewDest.ReferGroupNo = spail.ToString()
-
-                            .ReferGroupList.Add(oNewDest)
-
-                        Next
-                    End With
-
-                    ' 閲覧権限設定 *** EDN
                 End If
+
+                ' 閲覧権限グループに対するグループの有効/無効設定を追加 ***STR
+                Dim oNewDest As psaUserAuth_V55.CUserReferLicenceGroup
+
+                ' 閲覧権限設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups numbered "1" to "20", with the number stored as text and
+                    ' each group keeping its constructor defaults. Entries are added without
+                    ' checking for groups that are already there.
+                    For spail = 1 To 20
+
+                        oNewDest = New psaUserAuth_V55.CUserReferLicenceGroup()
+                        oNewDest.ReferGroupNo = spail.ToString()
+
+                        .ReferGroupList.Add(oNewDest)
+
+                    Next
+                End With
+
+                ' 閲覧権限設定 *** EDN
 
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V53toV55.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
