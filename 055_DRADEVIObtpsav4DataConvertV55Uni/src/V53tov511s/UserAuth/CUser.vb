@@ -142,23 +142,21 @@ Namespace V53tov511s.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intIdx), Nothing))
 						Next
 					End With
-					' The refer level settings are copied only when the source has an
-					' authentication counter.
-					With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim Id As Integer = 0
-						' Appends twenty refer groups numbered "1" to "20" to whatever list the
-						' settings already hold.
-						For Id = 1 To 20
-							Dim ref As New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							ref.ReferGroupNo = Id.ToString
-							.ReferGroupList.Add(ref)
-						Next
-					End With
 				End If
+				With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim Id As Integer = 0
+					' Appends twenty refer groups numbered "1" to "20" to whatever list the
+					' settings already hold.
+					For Id = 1 To 20
+						Dim ref As New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						ref.ReferGroupNo = Id.ToString
+						.ReferGroupList.Add(ref)
+					Next
+				End With
 
 				' The edit flag is mapped between the two data versions rather than copied,
 				' because the two versions use different enumerations.
