@@ -154,28 +154,26 @@ Namespace V53tov512s.UserAuth
 						Next
 
 					End With
-
-
-					' Refer level and refer group settings are written only when
-					' source.AuthCounter is present.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim ReferGroup As DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-						' This appends twenty groups numbered "1" to "20", setting only the
-						' number.
-						For j = 1 To 20
-							ReferGroup = New DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							ReferGroup.ReferGroupNo = j.ToString
-							.ReferGroupList.Add(ReferGroup)
-						Next
-					End With
-
 				End If
+
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim ReferGroup As DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+					' This appends twenty groups numbered "1" to "20", setting only the
+					' number.
+					For j = 1 To 20
+						ReferGroup = New DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						ReferGroup.ReferGroupNo = j.ToString
+						.ReferGroupList.Add(ReferGroup)
+					Next
+				End With
+
 
 				.EditFlag = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V53tov512s.Common.CCommon.GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
