@@ -179,29 +179,27 @@ Namespace V54toV55.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(nCount), Nothing))
                         Next
                     End With
-
-                    '	Re-Refer Licence Action Item
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and the refer groups below are set only when the source
-                        ' has an AuthCounter.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '	Re Refer Group for 20 items
-                    Dim objGroupSetting As v4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups numbered "1" to "20" are appended with only their number
-                        ' set. Nothing else is taken from the source groups.
-                        For i As Integer = 1 To 20
-                            objGroupSetting = New v4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            objGroupSetting.ReferGroupNo = i.ToString()
-
-                            '	Add Item
-                            .ReferGroupList.Add(objGroupSetting)
-                        Next
-                    End With
                 End If
+
+                '	Re-Refer Licence Action Item
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '	Re Refer Group for 20 items
+                Dim objGroupSetting As v4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups numbered "1" to "20" are appended with only their number
+                    ' set. Nothing else is taken from the source groups.
+                    For i As Integer = 1 To 20
+                        objGroupSetting = New v4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        objGroupSetting.ReferGroupNo = i.ToString()
+
+                        '	Add Item
+                        .ReferGroupList.Add(objGroupSetting)
+                    Next
+                End With
 
                 ' The V5.4 and V5.5 edit flag enums are separate types, so the value is mapped
                 ' through CCommon.
