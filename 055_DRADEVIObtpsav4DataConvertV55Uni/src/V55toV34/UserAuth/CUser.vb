@@ -191,24 +191,22 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next i
                 End With
-                ' The refer level is copied only when source.AuthCounter is present, since this
-                ' block sits inside that check.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Twenty groups are added, numbered "1" to "20". Only the group number is set,
-                    ' and no group data is taken from the source.
-                    For idx As Integer = 1 To 20
-                        '//インスタンスを作成
-                        Dim oUser As New DV34Param.CUserReferLicenceGroup()
-                        '// 値を設定
-                        oUser.ReferGroupNo = idx.ToString
-                        .ReferGroupList.Add(oUser)
-                    Next
-                End With
             End If
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Twenty groups are added, numbered "1" to "20". Only the group number is set,
+                ' and no group data is taken from the source.
+                For idx As Integer = 1 To 20
+                    '//インスタンスを作成
+                    Dim oUser As New DV34Param.CUserReferLicenceGroup()
+                    '// 値を設定
+                    oUser.ReferGroupNo = idx.ToString
+                    .ReferGroupList.Add(oUser)
+                Next
+            End With
 
             '//編集フラグ
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
