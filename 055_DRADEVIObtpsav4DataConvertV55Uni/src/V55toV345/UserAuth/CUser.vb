@@ -172,34 +172,32 @@ Namespace V55toV345.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    '新モデル（Uiは方向なし）の項目をデフォルト値で設定しないと
-                    '旧モデル（方向あり）に、項目が反映されない！
-                    '2015.06.15
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level is copied only when the source has an AuthCounter,
-                        ' because this block sits inside that check.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'New-----------------------------------------------------------------------
-                    'UIの表示を反映
-                    '2012.01.18 ReferGroupSetting
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        'ReferGroup Add
-                        For refer = 1 To 20
-                            ' Each call appends 20 groups numbered "1" to "20" that carry only
-                            ' their number. They are added to whatever the list already holds.
-                            oCUserReferLicenceGroup = New CUserReferLicenceGroup
-                            With oCUserReferLicenceGroup
-                                .ReferGroupNo = refer.ToString
-                            End With
-                            Call .ReferGroupList.Add(oCUserReferLicenceGroup)
-                        Next refer
-                    End With
-                    'New-----------------------------------------------------------------------
                 End If
+
+                '新モデル（Uiは方向なし）の項目をデフォルト値で設定しないと
+                '旧モデル（方向あり）に、項目が反映されない！
+                '2015.06.15
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'New-----------------------------------------------------------------------
+                'UIの表示を反映
+                '2012.01.18 ReferGroupSetting
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    'ReferGroup Add
+                    For refer = 1 To 20
+                        ' Each call appends 20 groups numbered "1" to "20" that carry only
+                        ' their number. They are added to whatever the list already holds.
+                        oCUserReferLicenceGroup = New CUserReferLicenceGroup
+                        With oCUserReferLicenceGroup
+                            .ReferGroupNo = refer.ToString
+                        End With
+                        Call .ReferGroupList.Add(oCUserReferLicenceGroup)
+                    Next refer
+                End With
+                'New-----------------------------------------------------------------------
 
                 '   EditFlag
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
