@@ -177,29 +177,29 @@ Public Class CUser
                     Next
 
                 End With
-
-                ' ユーザー認証ログイン後の参照権限設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' json(4.0/5.0以降)
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' 参照グループ設定(4.0)
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' 4.0(json/xml)
-                    '-------------------------------------------------------
-                    Dim tmpReferGroup As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' The twenty groups are numbered "1" to "20" as strings. Only the numbers are
-                    ' set; no group settings come from the source.
-                    For intGroupNo = 1 To 20
-                        tmpReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        tmpReferGroup.ReferGroupNo = intGroupNo.ToString
-                        .ReferGroupList.Add(tmpReferGroup)
-                    Next
-
-                End With
             End If
+
+            ' ユーザー認証ログイン後の参照権限設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' json(4.0/5.0以降)
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' 参照グループ設定(4.0)
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' 4.0(json/xml)
+                '-------------------------------------------------------
+                Dim tmpReferGroup As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' The twenty groups are numbered "1" to "20" as strings. Only the numbers are
+                ' set; no group settings come from the source.
+                For intGroupNo = 1 To 20
+                    tmpReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    tmpReferGroup.ReferGroupNo = intGroupNo.ToString
+                    .ReferGroupList.Add(tmpReferGroup)
+                Next
+
+            End With
 
 			'5.0での追加
 			.EditFlag = GetEditFlag(source.EditFlag)
