@@ -169,24 +169,22 @@ Skip1:
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' The ReferLicence level and the 20 refer groups are set only when the source
-                    ' has an AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups numbered "1" to "20" that carry only their number. No
-                        ' source group data is copied.
-                        For k = 1 To 20
-                            userRefLicenceGroup = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userRefLicenceGroup.ReferGroupNo = k.ToString
-                            .ReferGroupList.Add(userRefLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups numbered "1" to "20" that carry only their number. No
+                    ' source group data is copied.
+                    For k = 1 To 20
+                        userRefLicenceGroup = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userRefLicenceGroup.ReferGroupNo = k.ToString
+                        .ReferGroupList.Add(userRefLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two enum types by CCommon, not copied as a
                 ' number.
