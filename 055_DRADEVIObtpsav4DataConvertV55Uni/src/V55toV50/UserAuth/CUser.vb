@@ -135,8 +135,8 @@ Public Class CUser
             End If
             'AuhtCounter
             If source.AuthCounter IsNot Nothing Then
-                ' The counters and the refer licence settings below are built only when source has
-                ' an AuthCounter. Otherwise dest keeps what it had.
+                ' The counters are built only when source has an AuthCounter. Otherwise dest keeps
+                ' what it had.
                 .AuthCounter = New DataObjectV50.Device.UserAuth.Parameter.CAuthCounter
                 With .AuthCounter
                     .AuthNo = source.AuthCounter.AuthNo
@@ -170,21 +170,21 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-                'ReferLicence
-                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                    'Level
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                    'Group
-                    For j = 1 To 20
-                        group = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        group.ReferGroupNo = j.ToString
-                        .ReferGroupList.Add(group)
-                    Next
-                End With
             End If
+            'ReferLicence
+            With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                'Level
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                'Group
+                For j = 1 To 20
+                    group = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    group.ReferGroupNo = j.ToString
+                    .ReferGroupList.Add(group)
+                Next
+            End With
             ' The edit flag is mapped through the shared helper and not copied directly, because
             ' the V5.5 and V5.0 enums are separate types.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
