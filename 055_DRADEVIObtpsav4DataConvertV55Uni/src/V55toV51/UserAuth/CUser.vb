@@ -146,27 +146,26 @@ Public Class CUser
         Next
 
       End With
-
-      ' Refer level settings are copied only when the source has an AuthCounter.
-      With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-      End With
-
-      With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-        Dim referGroupNo As Integer = 1
-
-        Dim referGroup As V51.Parameter.CUserReferLicenceGroup
-        ' Adds groups numbered "1" through "20" as strings; no group data is taken from the
-        ' source.
-        Do
-          referGroup = New V51.Parameter.CUserReferLicenceGroup()
-          referGroup.ReferGroupNo = referGroupNo.ToString
-          .ReferGroupList.Add(referGroup)
-          referGroupNo = referGroupNo + 1
-        Loop Until referGroupNo > 20
-      End With
     End If
+
+    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+      .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+      .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+    End With
+
+    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+      Dim referGroupNo As Integer = 1
+
+      Dim referGroup As V51.Parameter.CUserReferLicenceGroup
+      ' Adds groups numbered "1" through "20" as strings; no group data is taken from the
+      ' source.
+      Do
+        referGroup = New V51.Parameter.CUserReferLicenceGroup()
+        referGroup.ReferGroupNo = referGroupNo.ToString
+        .ReferGroupList.Add(referGroup)
+        referGroupNo = referGroupNo + 1
+      Loop Until referGroupNo > 20
+    End With
 
     With dest
 
