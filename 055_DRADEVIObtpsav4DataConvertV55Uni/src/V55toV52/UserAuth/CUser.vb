@@ -128,8 +128,6 @@ Public Class CUser
                 End With
             End If
 
-            ' Without a source AuthCounter, dest keeps its existing counters and refer-licence
-            ' settings.
             If Not source.AuthCounter Is Nothing Then
                 ' A new counter object replaces any existing one, so the five lists are rebuilt in
                 ' source order rather than merged; an empty source list gives an empty list.
@@ -160,24 +158,21 @@ Public Class CUser
                     Next
 
                 End With
-
-                'CUserInfo.AuthUserSetting.ReferLicenceでセットしてくれないため、強制的にかく
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Twenty groups numbered "1" to "20" are appended, each carrying only its
-                    ' number; no group data is taken from the source. This block and the
-                    ' refer-level copy run only when the source has an AuthCounter.
-                    For intRefGroupNo = 1 To 20
-                        objUserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        objUserReferLicenceGroup.ReferGroupNo = intRefGroupNo.ToString
-                        .ReferGroupList.Add(objUserReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            'CUserInfo.AuthUserSetting.ReferLicenceでセットしてくれないため、強制的にかく
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                For intRefGroupNo = 1 To 20
+                    objUserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    objUserReferLicenceGroup.ReferGroupNo = intRefGroupNo.ToString
+                    .ReferGroupList.Add(objUserReferLicenceGroup)
+                Next
+            End With
 
             ' Mapped rather than assigned, because the flag enum of the older format is a
             ' different type.
