@@ -179,26 +179,23 @@ Namespace V55toV521.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' The refer level and group list are set only when the source has an
-                    ' AuthCounter. Without one, they keep whatever the new setting object starts
-                    ' with.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    'UI設定値は 1～20
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty empty groups are created, numbered "1" to "20" as strings. Group
-                        ' contents from the source are not copied. They go into the setting object
-                        ' built above, so repeated calls do not append to an older list.
-                        For j = 1 To 20
-                            oReferLicenceGroup = New CUserReferLicenceGroup
-                            oReferLicenceGroup.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(oReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                'UI設定値は 1～20
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty empty groups are created, numbered "1" to "20" as strings. Group
+                    ' contents from the source are not copied. They go into the setting object
+                    ' built above, so repeated calls do not append to an older list.
+                    For j = 1 To 20
+                        oReferLicenceGroup = New CUserReferLicenceGroup
+                        oReferLicenceGroup.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(oReferLicenceGroup)
+                    Next
+                End With
 
                 ' The V55 and V521 formats use different enum types, so the flag is mapped rather
                 ' than assigned.
