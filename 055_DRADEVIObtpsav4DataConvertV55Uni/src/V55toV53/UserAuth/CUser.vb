@@ -182,32 +182,32 @@ Namespace V55toV53.UserAuth
                         Next i
 
                     End With
-
-                    'iRidium#11799
-                    'ユーザー参照権を日本仕様に変える
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        ' This appends twenty groups with ReferGroupNo "1" through "20" to the
-                        ' group list of the setting built above. Only the number is set on each
-                        ' group, and source group data is not read.
-                        index = 1
-                        Do
-                            userReferLicenceGroupList = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            userReferLicenceGroupList.ReferGroupNo = index.ToString()
-                            ' Add appends to the list and does not clear it first. Running this
-                            ' again on the same setting adds another twenty entries.
-                            .ReferGroupList.Add(userReferLicenceGroupList)
-                            index += 1
-                        Loop While (index <= 20)
-
-                    End With
-
                 End If
+
+                'iRidium#11799
+                'ユーザー参照権を日本仕様に変える
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    ' This appends twenty groups with ReferGroupNo "1" through "20" to the
+                    ' group list of the setting built above. Only the number is set on each
+                    ' group, and source group data is not read.
+                    index = 1
+                    Do
+                        userReferLicenceGroupList = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        userReferLicenceGroupList.ReferGroupNo = index.ToString()
+                        ' Add appends to the list and does not clear it first. Running this
+                        ' again on the same setting adds another twenty entries.
+                        .ReferGroupList.Add(userReferLicenceGroupList)
+                        index += 1
+                    Loop While (index <= 20)
+
+                End With
+
 
                 ' The edit flag goes through the common mapping rather than being copied directly,
                 ' because the two formats use separate enum types.
