@@ -178,24 +178,24 @@ Public Class CUser
 					Next
 
 				End With
-
-				'参照権限の変換(レベルと選択グループ)
-				With .AuthUserSetting.ReferLicence
-					.ReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					Dim intLoop As Integer
-					Dim oReferLicenceGroup As KOMPara.CUserReferLicenceGroup
-
-					' Adds 20 groups numbered "1" to "20"; no group selection is taken from the
-					' source.
-					For intLoop = 1 To 20
-						oReferLicenceGroup = New KOMPara.CUserReferLicenceGroup()
-						oReferLicenceGroup.ReferGroupNo = intLoop.ToString()
-						.ReferGroupSetting.ReferGroupList.Add(oReferLicenceGroup)
-					Next
-
-				End With
 			End If
+
+			'参照権限の変換(レベルと選択グループ)
+			With .AuthUserSetting.ReferLicence
+				.ReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				Dim intLoop As Integer
+				Dim oReferLicenceGroup As KOMPara.CUserReferLicenceGroup
+
+				' Adds 20 groups numbered "1" to "20"; no group selection is taken from the
+				' source.
+				For intLoop = 1 To 20
+					oReferLicenceGroup = New KOMPara.CUserReferLicenceGroup()
+					oReferLicenceGroup.ReferGroupNo = intLoop.ToString()
+					.ReferGroupSetting.ReferGroupList.Add(oReferLicenceGroup)
+				Next
+
+			End With
 			' The edit flag goes through CCommon.GetEditFlag rather than a direct copy.
 			.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 			.IsExecuteCounterClear = source.IsExecuteCounterClear
