@@ -152,24 +152,22 @@ Namespace V55tov511s.UserAuth
 						Next
 
 					End With
-
-					' Refer level and refer group settings are only copied when source.AuthCounter
-					' is present.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Adds groups "1" through "20" as strings, one per call.
-						For Num As Integer = 1 To 20
-							Dim ReferGroup As New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							ReferGroup.ReferGroupNo = Num.ToString
-							.ReferGroupList.Add(ReferGroup)
-						Next
-					End With
-
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Adds groups "1" through "20" as strings, one per call.
+					For Num As Integer = 1 To 20
+						Dim ReferGroup As New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						ReferGroup.ReferGroupNo = Num.ToString
+						.ReferGroupList.Add(ReferGroup)
+					Next
+				End With
+
 
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 
