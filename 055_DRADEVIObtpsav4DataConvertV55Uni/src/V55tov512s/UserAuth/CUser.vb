@@ -167,28 +167,26 @@ Public Class CUser
                             )
                     Next
                 End With
-
-                'auth user
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The level settings and the group list below are filled only when the source
-                    ' has an AuthCounter.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'groupsetting
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim i As Integer
-                    Dim l_CUserReferLicenceGroup As CUserReferLicenceGroup
-                    ' Twenty groups numbered "1" to "20" are appended to the list. No per-group
-                    ' values are taken from the source.
-                    For i = 1 To 20
-                        l_CUserReferLicenceGroup = New CUserReferLicenceGroup
-                        l_CUserReferLicenceGroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(l_CUserReferLicenceGroup)
-                    Next i
-                End With
             End If
+
+            'auth user
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'groupsetting
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim i As Integer
+                Dim l_CUserReferLicenceGroup As CUserReferLicenceGroup
+                ' Twenty groups numbered "1" to "20" are appended to the list. No per-group
+                ' values are taken from the source.
+                For i = 1 To 20
+                    l_CUserReferLicenceGroup = New CUserReferLicenceGroup
+                    l_CUserReferLicenceGroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(l_CUserReferLicenceGroup)
+                Next i
+            End With
             ' The edit flag is mapped between the two models instead of being copied directly.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
