@@ -154,26 +154,24 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' These refer-licence settings are only filled inside the AuthCounter check. A
-                ' source without counters leaves them at their dest values.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim referlicencegroup As DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Appends 20 groups numbered "1" through "20" as strings. Only ReferGroupNo is
-                    ' set on each.
-                    For groupNo As Integer = 1 To 20
-                        referlicencegroup = New DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        referlicencegroup.ReferGroupNo = groupNo.ToString
-
-                        .ReferGroupList.Add(referlicencegroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim referlicencegroup As DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Appends 20 groups numbered "1" through "20" as strings. Only ReferGroupNo is
+                ' set on each.
+                For groupNo As Integer = 1 To 20
+                    referlicencegroup = New DataObjectV65.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    referlicencegroup.ReferGroupNo = groupNo.ToString
+
+                    .ReferGroupList.Add(referlicencegroup)
+                Next
+            End With
 
             ' The edit flag is mapped between versions by CCommon.GetEditFlag rather than copied.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
