@@ -142,28 +142,26 @@ Namespace V65toV62.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(lngLicenceGroupLoopCnt), Nothing))
                         Next
                     End With
-                    '
-                    'ユーザー参照権限設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and group list are set only when the source has
-                        ' counters.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        Dim group As DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        ' Adds twenty groups whose numbers are the strings "1" to "20". Only the
-                        ' group number is set, and the source group settings are not read.
-                        For i = 1 To 20
-                            group = New DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            group.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(group)
-                        Next
-                    End With
                 End If
+                '
+                'ユーザー参照権限設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    Dim group As DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    ' Adds twenty groups whose numbers are the strings "1" to "20". Only the
+                    ' group number is set, and the source group settings are not read.
+                    For i = 1 To 20
+                        group = New DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        group.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(group)
+                    Next
+                End With
 
                 ' The edit flag goes through GetEditFlag because the V65 and V62 flag enums are
                 ' separate types. A reused slot therefore takes the source flag in place of its
