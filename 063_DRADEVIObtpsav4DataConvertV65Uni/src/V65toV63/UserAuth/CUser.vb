@@ -172,27 +172,25 @@ Namespace V65toV63.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    'プレAuthUserSetting変換時にReferLevelを設定する
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer groups are set only when the source has an
-                        ' AuthCounter, because they sit inside that check.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'プレAuthUserSetting変換時にReferGroupSettingを設定する
-                    Dim wk As V63.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups numbered "1" to "20" are appended as new entries. Nothing is
-                        ' copied from the source's group list.
-                        For index As Integer = 1 To 20
-                            wk = New V63.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            wk.ReferGroupNo = index.ToString()
-                            .ReferGroupList.Add(wk)
-                        Next
-                    End With
                 End If
+
+                'プレAuthUserSetting変換時にReferLevelを設定する
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'プレAuthUserSetting変換時にReferGroupSettingを設定する
+                Dim wk As V63.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups numbered "1" to "20" are appended as new entries. Nothing is
+                    ' copied from the source's group list.
+                    For index As Integer = 1 To 20
+                        wk = New V63.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        wk.ReferGroupNo = index.ToString()
+                        .ReferGroupList.Add(wk)
+                    Next
+                End With
 
                 ' EditFlag is mapped through CCommon because the V65 and V63 enums are separate
                 ' types.
