@@ -198,34 +198,34 @@ Public Class CUser
                     Next
                     ''MFPサイズマスク対応
                 End With
-
-                '閲覧権限が使用可能?
-                '閲覧権限設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' This reads source.AuthUserSetting.ReferLicence, so the source must carry
-                    ' ReferLicence and ReferLevelSetting whenever it has an AuthCounter.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-
-                '閲覧ライセンス設定
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                    ' Groups are not copied from the source. Twenty new groups numbered "1" to
-                    ' "20", with default settings, are appended to the list already present on the
-                    ' new AuthUserSetting.
-                    For iGroup = 1 To 20        '1繰り返し Start To Last
-
-                        oReferLicenceGroup = New bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oReferLicenceGroup.ReferGroupNo = iGroup.ToString
-                        .ReferGroupList.Add(oReferLicenceGroup)
-
-                    Next
-
-                End With
-
             End If
+
+            '閲覧権限が使用可能?
+            '閲覧権限設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' This reads source.AuthUserSetting.ReferLicence, so the source must carry
+                ' ReferLicence and ReferLevelSetting.
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+
+            '閲覧ライセンス設定
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                ' Groups are not copied from the source. Twenty new groups numbered "1" to
+                ' "20", with default settings, are appended to the list already present on the
+                ' new AuthUserSetting.
+                For iGroup = 1 To 20        '1繰り返し Start To Last
+
+                    oReferLicenceGroup = New bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oReferLicenceGroup.ReferGroupNo = iGroup.ToString
+                    .ReferGroupList.Add(oReferLicenceGroup)
+
+                Next
+
+            End With
+
 
             ' The edit flag is mapped between the two formats' enumerations rather than assigned
             ' directly.
