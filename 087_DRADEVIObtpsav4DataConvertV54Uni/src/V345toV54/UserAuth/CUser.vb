@@ -130,24 +130,21 @@ Namespace V345toV54.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' Refer level settings and refer groups are set only inside this branch, so a
-                    ' source without AuthCounter leaves them at the defaults of the newly built
-                    ' setting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim newItem As CUserReferLicenceGroup
-                        ' Adds 20 groups numbered "1" to "20" to the setting built earlier in this
-                        ' call.
-                        For cnt As Integer = 1 To 20
-                            newItem = New CUserReferLicenceGroup
-                            newItem.ReferGroupNo = cnt.ToString()
-                            .ReferGroupList.Add(newItem)
-                        Next
-                    End With
                 End If
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim newItem As CUserReferLicenceGroup
+                    ' Adds 20 groups numbered "1" to "20" to the setting built earlier in this
+                    ' call.
+                    For cnt As Integer = 1 To 20
+                        newItem = New CUserReferLicenceGroup
+                        newItem.ReferGroupNo = cnt.ToString()
+                        .ReferGroupList.Add(newItem)
+                    Next
+                End With
                 ' The older edit flag is mapped to the newer enum through CCommon.GetEditFlag.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
