@@ -126,31 +126,31 @@ Public Class CUser
                         Call .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(idx), Nothing))
                     Next
                 End With
-
-                'ユーザー認証の権限設定 
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                End With
-
-                'グループ 
-                '^^^ 2012/03/05 cor start 作成時と更新時が同じ件数だ。件はデバイスの性能違いを吸収するため
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                    Dim dwCount As Integer
-                    Dim objGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    For dwCount = 1 To 20
-                        objGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        objGroup.ReferGroupNo = dwCount.ToString()
-                        .ReferGroupList.Add(objGroup)
-                    Next
-
-                End With
-                '^^^ 2012/03/05 cor end
             End If
+
+            'ユーザー認証の権限設定 
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+            End With
+
+            'グループ 
+            '^^^ 2012/03/05 cor start 作成時と更新時が同じ件数だ。件はデバイスの性能違いを吸収するため
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                Dim dwCount As Integer
+                Dim objGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                For dwCount = 1 To 20
+                    objGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    objGroup.ReferGroupNo = dwCount.ToString()
+                    .ReferGroupList.Add(objGroup)
+                Next
+
+            End With
+            '^^^ 2012/03/05 cor end
 
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
