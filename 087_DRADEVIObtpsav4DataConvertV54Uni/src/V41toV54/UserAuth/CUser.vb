@@ -162,24 +162,23 @@ Public Class CUser
 						.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 					Next
 				End With
-
-				' 参照権限 - 履歴表示権限設定
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				' 参照権限 - 上限グループ設定
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					' Adds 20 reference groups numbered "1" to "20" as strings. This runs only
-					' when the source has an AuthCounter.
-					For j = 1 To 20
-						objLicenceGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						objLicenceGroup.ReferGroupNo = j.ToString()
-						.ReferGroupList.Add(objLicenceGroup)
-					Next
-				End With
 			End If
+
+			' 参照権限 - 履歴表示権限設定
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			' 参照権限 - 上限グループ設定
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				' Adds 20 reference groups numbered "1" to "20" as strings.
+				For j = 1 To 20
+					objLicenceGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					objLicenceGroup.ReferGroupNo = j.ToString()
+					.ReferGroupList.Add(objLicenceGroup)
+				Next
+			End With
 			' The edit flag is mapped between the two enum sets by CCommon.GetEditFlag rather than
 			' cast directly.
 			.EditFlag = CCommon.GetEditFlag(source.EditFlag)
