@@ -137,27 +137,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intLoop), Nothing))
                     Next
                 End With
-
-                ' Refer level and group settings are set only when the source has an AuthCounter.
-                ' Without one they keep the defaults of the freshly built AuthUserSetting.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    'V45-017
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    'V45-018 - #468
-                    Dim destItem As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Twenty groups numbered "1" to "20" are appended, each holding only its
-                    ' number. No group data is taken from the source.
-                    For intLoop = 1 To 20
-                        destItem = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        destItem.ReferGroupNo = intLoop.ToString
-                        .ReferGroupList.Add(destItem)
-                    Next
-                End With
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                'V45-017
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                'V45-018 - #468
+                Dim destItem As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Twenty groups numbered "1" to "20" are appended, each holding only its
+                ' number. No group data is taken from the source.
+                For intLoop = 1 To 20
+                    destItem = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    destItem.ReferGroupNo = intLoop.ToString
+                    .ReferGroupList.Add(destItem)
+                Next
+            End With
+
 
             ' The old edit flag is mapped to the new enumeration rather than copied.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
