@@ -136,23 +136,23 @@ Namespace V42toV54.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    '--NEW ITEM START--
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds 20 group entries with ReferGroupNo "1" through "20". No group data
-                        ' is taken from the source for them.
-                        For j = 1 To 20
-                            Dim referGroupNumber As New CUserReferLicenceGroup()
-                            referGroupNumber.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(referGroupNumber)
-                        Next
-
-                    End With
-
                 End If
+                '--NEW ITEM START--
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds 20 group entries with ReferGroupNo "1" through "20". No group data
+                    ' is taken from the source for them.
+                    For j = 1 To 20
+                        Dim referGroupNumber As New CUserReferLicenceGroup()
+                        referGroupNumber.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(referGroupNumber)
+                    Next
+
+                End With
+
                 '--NEW ITEM END--
 
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
