@@ -133,24 +133,22 @@ Namespace V50toV54.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' Refer licence settings are only filled when the source has a counter, so a
-                    ' user without one keeps the defaults of the new setting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings to the list of the
-                        ' setting created above.
-                        For intGroupNo = 1 To 20 Step 1
-                            UserReferLicenceGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            UserReferLicenceGroup.ReferGroupNo = intGroupNo.ToString
-                            .ReferGroupList.Add(UserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings to the list of the
+                    ' setting created above.
+                    For intGroupNo = 1 To 20 Step 1
+                        UserReferLicenceGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        UserReferLicenceGroup.ReferGroupNo = intGroupNo.ToString
+                        .ReferGroupList.Add(UserReferLicenceGroup)
+                    Next
+                End With
 
 
                 ' Edit flags belong to different enum types in the two models and are mapped
