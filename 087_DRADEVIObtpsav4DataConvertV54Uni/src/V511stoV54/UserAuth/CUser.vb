@@ -150,26 +150,26 @@ Namespace V511stoV54.UserAuth
                         Next
 
                     End With
-
-                    'Refer Level
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'Refer Group
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds twenty groups numbered "1" to "20" as strings. No group data is
-                        ' read from the source.
-                        For i = 1 To 20
-                            Dim oReferGroup As New CUserReferLicenceGroup()
-                            oReferGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(oReferGroup)
-                        Next
-
-                    End With
-
                 End If
+
+                'Refer Level
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'Refer Group
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds twenty groups numbered "1" to "20" as strings. No group data is
+                    ' read from the source.
+                    For i = 1 To 20
+                        Dim oReferGroup As New CUserReferLicenceGroup()
+                        oReferGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(oReferGroup)
+                    Next
+
+                End With
+
 
                 ' The edit flag is mapped between the two format enums instead of being assigned
                 ' directly.
