@@ -152,24 +152,23 @@ Public Class CUser
                     Next
 
                 End With
-
-                Dim ReferGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                ' Refer level and refer groups are set only when the source has a counter object.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds groups numbered "1" to "20". Because AuthUserSetting was replaced
-                    ' above, repeated conversion into the same dest does not pile up groups from
-                    ' earlier calls.
-                    For i As Integer = 1 To 20
-                        ReferGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        ReferGroup.ReferGroupNo = i.ToString() '採番
-                        .ReferGroupList.Add(ReferGroup)
-                    Next
-                End With
             End If
+
+            Dim ReferGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds groups numbered "1" to "20". Because AuthUserSetting was replaced
+                ' above, repeated conversion into the same dest does not pile up groups from
+                ' earlier calls.
+                For i As Integer = 1 To 20
+                    ReferGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    ReferGroup.ReferGroupNo = i.ToString() '採番
+                    .ReferGroupList.Add(ReferGroup)
+                Next
+            End With
 
             ' The edit flag is mapped to the new format's values, not copied.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
