@@ -146,25 +146,23 @@ Namespace V51toV54.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    ' Refer level and refer groups are set only when the source has an
-                    ' AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim CUserReferLicenceGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups numbered "1" to "20" are appended, whatever the source
-                        ' held.
-                        For i As Integer = 1 To 20
-                            CUserReferLicenceGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            CUserReferLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(CUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim CUserReferLicenceGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups numbered "1" to "20" are appended, whatever the source
+                    ' held.
+                    For i As Integer = 1 To 20
+                        CUserReferLicenceGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        CUserReferLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(CUserReferLicenceGroup)
+                    Next
+                End With
 
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
