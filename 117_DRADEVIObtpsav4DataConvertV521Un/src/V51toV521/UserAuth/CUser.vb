@@ -113,8 +113,6 @@ Namespace V51toV521.UserAuth
                     End With
                 End If
 
-                ' Without a source counter, dest.AuthCounter and the refer-licence settings below
-                ' are left unchanged.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New v521.Device.UserAuth.Parameter.CAuthCounter
 
@@ -152,24 +150,22 @@ Namespace V51toV521.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intLoop), Nothing))
                         Next
                     End With
-
-                    ' Refer level is copied only inside this counter branch, so a user without
-                    ' counters gets no refer level from the source.
-                    Dim dest_CUserReferLevelSetting As v521.Device.UserAuth.Parameter.CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    dest_CUserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    dest_CUserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    Dim dest_CUserReferGroupSetting As v521.Device.UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds groups numbered "1" through "20" as strings; no refer-group data is
-                    ' read from the source, so every converted user gets the same group list.
-                    For loop1 As Integer = 1 To 20
-                        Dim newItem As New v521.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        newItem.ReferGroupNo = loop1.ToString()
-
-                        dest_CUserReferGroupSetting.ReferGroupList.Add(newItem)
-
-                    Next loop1
                 End If
+
+                Dim dest_CUserReferLevelSetting As v521.Device.UserAuth.Parameter.CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
+                dest_CUserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                dest_CUserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                Dim dest_CUserReferGroupSetting As v521.Device.UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds groups numbered "1" through "20" as strings; no refer-group data is
+                ' read from the source, so every converted user gets the same group list.
+                For loop1 As Integer = 1 To 20
+                    Dim newItem As New v521.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    newItem.ReferGroupNo = loop1.ToString()
+
+                    dest_CUserReferGroupSetting.ReferGroupList.Add(newItem)
+
+                Next loop1
 
                 ' Mapped rather than cast, because the two models define separate EEditFlag enums.
                 .EditFlag = v4.DataConvertV521.UnityToUnity.V51toV521.Common.CCommon.GetEditFlag(source.EditFlag)
