@@ -164,26 +164,23 @@ Namespace V521toV53.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    ' The refer level and refer groups are set only when the source has an
-                    ' AuthCounter. Otherwise they keep whatever the new CAuthUserSetting starts
-                    ' with.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim group As Integer
-                        ' This appends 20 groups numbered "1" to "20". Only ReferGroupNo is set,
-                        ' and no group data comes from the source.
-                        For group = 1 To 20
-                            Dim ugp As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ugp.ReferGroupNo = group.ToString
-                            .ReferGroupList.Add(ugp)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim group As Integer
+                    ' This appends 20 groups numbered "1" to "20". Only ReferGroupNo is set,
+                    ' and no group data comes from the source.
+                    For group = 1 To 20
+                        Dim ugp As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ugp.ReferGroupNo = group.ToString
+                        .ReferGroupList.Add(ugp)
+                    Next
+                End With
 
                 ' The edit flag is mapped through CCommon.GetEditFlag, not copied directly.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV521.UnityToUnity.V521toV53.Common.CCommon.GetEditFlag(source.EditFlag)
