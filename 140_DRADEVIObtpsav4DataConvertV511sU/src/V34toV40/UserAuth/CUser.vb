@@ -133,10 +133,9 @@ Namespace V34toV40.UserAuth
 				' a reused dest are dropped. The ReferLicence writes below act on this new object.
 				.AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing)
 
-				' The counters, refer level and refer groups are written only when the source has
-				' an AuthCounter; otherwise dest keeps its existing AuthCounter. When it is
-				' present, all five source counter lists must be non-Nothing, since their Count is
-				' read.
+				' Counters are set only when the source has an AuthCounter; otherwise dest keeps
+				' its existing AuthCounter. When it is present, all five source counter lists must
+				' be non-Nothing, since their Count is read.
 				If Not source.AuthCounter Is Nothing Then
 
 					' Total
@@ -177,26 +176,26 @@ Namespace V34toV40.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intCount), Nothing))
 						Next
 					End With
-
-
-					' ReferLevelSetting
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					' ReferLicenceGroup
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Group numbers are generated as the strings "1" to "20" rather than read
-						' from the source. They are appended to whatever ReferGroupList the new
-						' setting already holds.
-						For intGroupCount = 1 To 20
-							objReferLicencelist = New DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							objReferLicencelist.ReferGroupNo = intGroupCount.ToString
-							.ReferGroupList.Add(objReferLicencelist)
-						Next
-					End With
 				End If
+
+
+				' ReferLevelSetting
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				' ReferLicenceGroup
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Group numbers are generated as the strings "1" to "20" rather than read
+					' from the source. They are appended to whatever ReferGroupList the new
+					' setting already holds.
+					For intGroupCount = 1 To 20
+						objReferLicencelist = New DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						objReferLicencelist.ReferGroupNo = intGroupCount.ToString
+						.ReferGroupList.Add(objReferLicencelist)
+					Next
+				End With
 
 				' EditFlag and IsExecuteCounterClear are set even when the source has no
 				' AuthCounter.
