@@ -144,29 +144,27 @@ Namespace V42tov51.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intIndex), Nothing))
                         Next intIndex
                     End With
-
-                    ' The refer level and group steps run only when the source has counters.
-                    ' Otherwise they keep the defaults of the new setting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        ' Adds groups numbered "1" through "20" as strings. Only the number is
-                        ' set; other group values stay at their defaults. The setting was newly
-                        ' built above, so groups from an earlier pass over the same dest are not
-                        ' carried over.
-                        For i = 1 To 20
-                            Dim referLicenseGroup As DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicenseGroup = New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicenseGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referLicenseGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    ' Adds groups numbered "1" through "20" as strings. Only the number is
+                    ' set; other group values stay at their defaults. The setting was newly
+                    ' built above, so groups from an earlier pass over the same dest are not
+                    ' carried over.
+                    For i = 1 To 20
+                        Dim referLicenseGroup As DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicenseGroup = New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicenseGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referLicenseGroup)
+                    Next
+                End With
+
                 ' The 4.2 edit flag is mapped through CCommon rather than assigned, because the
                 ' two enumerations are separate types.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV51.UnityToUnity.V42tov51.Common.CCommon.GetEditFlag(source.EditFlag)
