@@ -100,8 +100,6 @@ Namespace V401toV53.UserAuth
                         End If
                     End With
                 End If
-                ' When the source has no AuthCounter, dest keeps its existing counter, and the
-                ' refer level and refer groups below are not set either.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DataObjectV53.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -136,21 +134,21 @@ Namespace V401toV53.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends refer groups "1" to "20" with only their numbers set; no group
-                        ' permissions are taken from the source.
-                        For j As Integer = 1 To 20
-                            userReferLicence = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userReferLicence.ReferGroupNo = j.ToString
-
-                            .ReferGroupList.Add(userReferLicence)
-                        Next
-                    End With
                 End If
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends refer groups "1" to "20" with only their numbers set; no group
+                    ' permissions are taken from the source.
+                    For j As Integer = 1 To 20
+                        userReferLicence = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userReferLicence.ReferGroupNo = j.ToString
+
+                        .ReferGroupList.Add(userReferLicence)
+                    Next
+                End With
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
