@@ -189,24 +189,24 @@ Namespace V53toV40.UserAuth
                         Next
 
                     End With
-
-                    '2014/10/28 TSS20141027111700,TSS20141027111100 --- Start
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings. Source group settings
-                        ' are not copied.
-                        For i As Integer = 1 To 20
-                            Dim _target As New DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            _target.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(_target)
-                        Next
-                    End With
-                    '2014/10/28 TSS20141027111700,TSS20141027111100 --- End
                 End If
+
+                '2014/10/28 TSS20141027111700,TSS20141027111100 --- Start
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings. Source group settings
+                    ' are not copied.
+                    For i As Integer = 1 To 20
+                        Dim _target As New DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        _target.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(_target)
+                    Next
+                End With
+                '2014/10/28 TSS20141027111700,TSS20141027111100 --- End
 
                 ' The V53 edit flag is mapped to its V40 value by the shared common helper.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V53toV40.Common.CCommon.GetEditFlag(source.EditFlag)
