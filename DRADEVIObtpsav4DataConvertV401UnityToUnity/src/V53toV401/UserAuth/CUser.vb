@@ -153,28 +153,28 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intIndex), Nothing))
                     Next
                 End With
-
-                ' ---- ReferLicence ----
-                ' ReferLevelSetting
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' ReferGroupSetting
-                Dim refer As v401.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Twenty refer groups are added, numbered "1" to "20" as strings, whatever the
-                    ' source holds.
-                    For LoopCount As Integer = 1 To 20
-                        refer = New v401.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        refer.ReferGroupNo = LoopCount.ToString()
-                        .ReferGroupList.Add(refer)
-                    Next
-                End With
-                ' ---- ReferLicence ----
-
             End If
+
+            ' ---- ReferLicence ----
+            ' ReferLevelSetting
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' ReferGroupSetting
+            Dim refer As v401.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Twenty refer groups are added, numbered "1" to "20" as strings, whatever the
+                ' source holds.
+                For LoopCount As Integer = 1 To 20
+                    refer = New v401.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    refer.ReferGroupNo = LoopCount.ToString()
+                    .ReferGroupList.Add(refer)
+                Next
+            End With
+            ' ---- ReferLicence ----
+
 
             ' The source flag is carried over so that later steps can tell which entries were
             ' edited.
