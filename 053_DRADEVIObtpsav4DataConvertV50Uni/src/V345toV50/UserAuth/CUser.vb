@@ -212,24 +212,22 @@ Namespace V345toV50.UserAuth
 
                     End With
 
-                    ' The refer level and refer groups are set only when the source has counters.
-                    ' Without counters they stay as the rebuilt AuthUserSetting has them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' This appends 20 groups, numbered "1" to "20" as strings, each with
-                        ' default settings.
-                        For intCount = 1 To 20
-                            objUserReferLicenceGroup = New CUserReferLicenceGroup
-                            objUserReferLicenceGroup.ReferGroupNo = intCount.ToString
-                            .ReferGroupList.Add(objUserReferLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' This appends 20 groups, numbered "1" to "20" as strings, each with
+                    ' default settings.
+                    For intCount = 1 To 20
+                        objUserReferLicenceGroup = New CUserReferLicenceGroup
+                        objUserReferLicenceGroup.ReferGroupNo = intCount.ToString
+                        .ReferGroupList.Add(objUserReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two formats' enums, not copied directly.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V345toV50.Common.CCommon.GetEditFlag(source.EditFlag)
