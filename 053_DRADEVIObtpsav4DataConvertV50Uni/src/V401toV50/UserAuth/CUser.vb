@@ -154,29 +154,27 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intIndex), Nothing))
                     Next
                 End With
-
-                '#### â{ç›å¿ê›íË
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer settings are filled only when the source has an AuthCounter,
-                    ' because they sit inside that branch.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim intGroupIndex As Integer
-                    Dim cReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    ' Adds groups numbered "1" to "20", as text, to the setting created above. No
-                    ' group data is taken from the source.
-                    For intGroupIndex = 1 To 20
-                        cReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        cReferLicenceGroup.ReferGroupNo = intGroupIndex.ToString
-                        .ReferGroupList.Add(cReferLicenceGroup)
-                    Next
-                End With
-                '################################################################
             End If
+
+            '#### â{ç›å¿ê›íË
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim intGroupIndex As Integer
+                Dim cReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                ' Adds groups numbered "1" to "20", as text, to the setting created above. No
+                ' group data is taken from the source.
+                For intGroupIndex = 1 To 20
+                    cReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    cReferLicenceGroup.ReferGroupNo = intGroupIndex.ToString
+                    .ReferGroupList.Add(cReferLicenceGroup)
+                Next
+            End With
+            '################################################################
 
             ' Maps the older edit flag enum onto the newer one, so the converted user carries the
             ' source's edit state.
