@@ -104,8 +104,6 @@ Namespace V41toV50.UserAuth
                     End With
                 End If
 
-                ' Counters, refer level and refer groups are set only when the source has an
-                ' AuthCounter. Otherwise they stay as the new AuthUserSetting leaves them.
                 If source.AuthCounter IsNot Nothing Then
 
                     .AuthCounter = New DataObjectV50.Device.UserAuth.Parameter.CAuthCounter()
@@ -145,24 +143,24 @@ Namespace V41toV50.UserAuth
                         Next
                     End With
 
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim vUserReferLicenceGroup As DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 default groups numbered "1" to "20" as strings. None of the
-                        ' source's group settings are carried over.
-                        For groupIdx As Integer = 1 To 20
-                            vUserReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            vUserReferLicenceGroup.ReferGroupNo = groupIdx.ToString
-                            .ReferGroupList.Add(vUserReferLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim vUserReferLicenceGroup As DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 default groups numbered "1" to "20" as strings. None of the
+                    ' source's group settings are carried over.
+                    For groupIdx As Integer = 1 To 20
+                        vUserReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        vUserReferLicenceGroup.ReferGroupNo = groupIdx.ToString
+                        .ReferGroupList.Add(vUserReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two formats by Common.CCommon.GetEditFlag,
                 ' not copied as a raw value.
