@@ -149,26 +149,25 @@ Namespace V421toV50.UserAuth
                         Next
 
                     End With
-
-                    'V4.2.1 Javaの場合は、デフォルト値が、レファレンスの設定の指定がある場合は設定しない。
-                    '           管理者グループの指定をしてしまう。
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends one group entry for each number from 1 to 20, stored as the text
-                        ' "1" to "20". Only the group number is set on each entry. This block runs
-                        ' only when the source has a counter block.
-                        For LoopCount As Integer = 1 To 20
-                            Dim referLicenceGroupUnity As New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicenceGroupUnity.ReferGroupNo = LoopCount.ToString
-                            .ReferGroupList.Add(referLicenceGroupUnity)
-                        Next
-                    End With
                 End If
+
+                'V4.2.1 Javaの場合は、デフォルト値が、レファレンスの設定の指定がある場合は設定しない。
+                '           管理者グループの指定をしてしまう。
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends one group entry for each number from 1 to 20, stored as the text
+                    ' "1" to "20". Only the group number is set on each entry.
+                    For LoopCount As Integer = 1 To 20
+                        Dim referLicenceGroupUnity As New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicenceGroupUnity.ReferGroupNo = LoopCount.ToString
+                        .ReferGroupList.Add(referLicenceGroupUnity)
+                    Next
+                End With
 
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
