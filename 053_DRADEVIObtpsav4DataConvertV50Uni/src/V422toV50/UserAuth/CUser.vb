@@ -183,23 +183,21 @@ Public Class CUser
 
 				End With
 
-				' Refer-level values and the 20 refer groups are set only when the source has an
-				' AuthCounter.
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					' Adds groups numbered "1" to "20" to the list's existing contents.
-					For intAuthNo = 1 To 20
-						UserReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						UserReferLicenceGroup.ReferGroupNo = intAuthNo.ToString
-						.ReferGroupList.Add(UserReferLicenceGroup)
-					Next
-				End With
-
 			End If
+
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				' Adds groups numbered "1" to "20" to the list's existing contents.
+				For intAuthNo = 1 To 20
+					UserReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					UserReferLicenceGroup.ReferGroupNo = intAuthNo.ToString
+					.ReferGroupList.Add(UserReferLicenceGroup)
+				Next
+			End With
 
 			' The old edit flag is mapped to the new enum, so the item's add/edit/remove state
 			' carries over.
