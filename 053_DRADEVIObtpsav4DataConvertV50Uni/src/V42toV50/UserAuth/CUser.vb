@@ -190,22 +190,20 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intCount), Nothing))
                     Next
                 End With
-
-                ' Refer level and refer groups are set only inside this AuthCounter check. When
-                ' source.AuthCounter is Nothing they keep whatever the new AuthUserSetting holds.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    '存在しないグループの追加
-                    For intReferGroupNo = 1 To 20
-                        oReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        oReferLicenceGroup.ReferGroupNo = intReferGroupNo.ToString()
-                        .ReferGroupList.Add(oReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                '存在しないグループの追加
+                For intReferGroupNo = 1 To 20
+                    oReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    oReferLicenceGroup.ReferGroupNo = intReferGroupNo.ToString()
+                    .ReferGroupList.Add(oReferLicenceGroup)
+                Next
+            End With
 
             ' The V42 and V50 edit flags are separate enumerations, so the value is mapped rather
             ' than copied.
