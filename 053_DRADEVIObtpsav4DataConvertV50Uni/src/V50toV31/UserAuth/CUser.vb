@@ -182,22 +182,23 @@ Namespace V50toV31.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intIndex), Nothing))
                         Next
                     End With
-                    ' 利用制限レベル設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' 利用制限グループ設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        '1-20
-                        For i As Integer = 1 To 20
-                            Dim userReferLicenceGroupData As New V31Parameter.CUserReferLicenceGroup
-                            userReferLicenceGroupData.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(userReferLicenceGroupData)
-                        Next
-                    End With
 
                 End If
+
+                ' 利用制限レベル設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' 利用制限グループ設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    '1-20
+                    For i As Integer = 1 To 20
+                        Dim userReferLicenceGroupData As New V31Parameter.CUserReferLicenceGroup
+                        userReferLicenceGroupData.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(userReferLicenceGroupData)
+                    Next
+                End With
 
                 ' The V50 edit flag is mapped to its V31 value so that MoveCollection and later
                 ' steps see V31 flag values.
