@@ -159,8 +159,7 @@ Namespace V50toV32.UserAuth
                         End With
                     End If
 
-                    ' When the source has no AuthCounter, dest keeps its own counters, and the
-                    ' ReferLicence settings below stay as the new AuthUserSetting created them.
+                    ' When the source has no AuthCounter, dest keeps its own counters.
                     If Not source.AuthCounter Is Nothing Then
                         ' Each counter list is created fresh, so counters already in dest are
                         ' discarded rather than added to. The source counter lists must not be
@@ -192,25 +191,26 @@ Namespace V50toV32.UserAuth
                                 .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                             Next
                         End With
-                        'V32ではReferLicenceを参照可能な台数はデフォルトで20台まで
-                        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                            ' The source ReferLicence and its ReferLevelSetting must not be
-                            ' Nothing.
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                            ' Twenty groups numbered "1" to "20" are appended whatever the source
-                            ' holds, because source groups are not copied.
-                            For iRefNo = 1 To 20
-                                referLicenceGroup = New DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                referLicenceGroup.ReferGroupNo = iRefNo.ToString()
-                                .ReferGroupList.Add(referLicenceGroup)
-                            Next
-                        End With
 
                     End If
+
+                    'V32ではReferLicenceを参照可能な台数はデフォルトで20台まで
+                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                        ' The source ReferLicence and its ReferLevelSetting must not be
+                        ' Nothing.
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+
+                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                        ' Twenty groups numbered "1" to "20" are appended whatever the source
+                        ' holds, because source groups are not copied.
+                        For iRefNo = 1 To 20
+                            referLicenceGroup = New DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            referLicenceGroup.ReferGroupNo = iRefNo.ToString()
+                            .ReferGroupList.Add(referLicenceGroup)
+                        Next
+                    End With
 
                     '共通情報変換
                     .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
