@@ -200,25 +200,23 @@ Namespace V50toV322.UserAuth
                         Next
                     End With
 
-                    ' Refer level is copied only inside the AuthCounter branch. A source without
-                    ' AuthCounter leaves it at the new setting's values.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        Dim obReferGroup As dsUserV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        For i = 1 To 20
-                            obReferGroup = New dsUserV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            obReferGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(obReferGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    Dim obReferGroup As dsUserV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    For i = 1 To 20
+                        obReferGroup = New dsUserV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        obReferGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(obReferGroup)
+                    Next
+                End With
 
                 ' Set after the data, so the edit flag on dest reflects the source record.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
