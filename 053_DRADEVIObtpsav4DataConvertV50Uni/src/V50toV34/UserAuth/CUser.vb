@@ -147,25 +147,25 @@ Public Class CUser
 						.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 					Next i
 				End With
-
-				' 合算認証の設定をコピー
-				' レベル設定
-				With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-				' グループ設定
-				With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-					' Always appends 20 groups numbered "1" to "20". No group data is read from
-					' the source.
-					For i As Integer = 1 To 20
-						Dim rg As New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						rg.ReferGroupNo = i.ToString()
-
-						.ReferGroupList.Add(rg)
-					Next
-				End With
 			End If
+
+			' 合算認証の設定をコピー
+			' レベル設定
+			With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+			' グループ設定
+			With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+				' Always appends 20 groups numbered "1" to "20". No group data is read from
+				' the source.
+				For i As Integer = 1 To 20
+					Dim rg As New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					rg.ReferGroupNo = i.ToString()
+
+					.ReferGroupList.Add(rg)
+				Next
+			End With
 
 			' The edit flag is mapped to the older format's enum through GetEditFlag.
 			.EditFlag = DataConvertV50.UnityToUnity.V50toV34.Common.CCommon.GetEditFlag(source.EditFlag)
