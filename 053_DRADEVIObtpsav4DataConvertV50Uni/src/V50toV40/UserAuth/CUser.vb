@@ -158,27 +158,26 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' 内部保持用閲覧権限設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim rlg As bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    Dim i As Integer
-
-                    ' Groups "1" to "20" are appended with only their number set; no group data is
-                    ' read from the source. This block and the refer level copy run only when
-                    ' source.AuthCounter is present.
-                    For i = 1 To 20
-                        rlg = New bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        rlg.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(rlg)
-                    Next
-                End With
             End If
+
+            ' 内部保持用閲覧権限設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim rlg As bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                Dim i As Integer
+
+                ' Groups "1" to "20" are appended with only their number set; no group data is
+                ' read from the source.
+                For i = 1 To 20
+                    rlg = New bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    rlg.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(rlg)
+                Next
+            End With
 
             .EditFlag = bt.psa.v4.DataConvertV50.UnityToUnity.V50toV40.Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
