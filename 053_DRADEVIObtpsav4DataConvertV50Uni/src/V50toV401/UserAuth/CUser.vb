@@ -129,8 +129,6 @@ Namespace V50toV401.UserAuth
                     End With
                 End If
 
-                ' The counters, refer level and refer groups are all set only when the source has
-                ' an AuthCounter. Without it, these keep the values from the new setting object.
                 If source.AuthCounter Is Nothing = False Then
                     .AuthCounter = New BizDeviceV401.UserAuth.Parameter.CAuthCounter()
                     With .AuthCounter
@@ -161,24 +159,24 @@ Namespace V50toV401.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(counter), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' This appends 20 refer groups numbered "1" to "20", with default settings
-                        ' apart from the number. No group settings are copied from the source.
-                        For i As Integer = 1 To 20
-
-                            Dim itemGroup As New BizDeviceV401.UserAuth.Parameter.CUserReferLicenceGroup()
-                            itemGroup.ReferGroupNo = i.ToString()
-
-                            .ReferGroupList.Add(itemGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' This appends 20 refer groups numbered "1" to "20", with default settings
+                    ' apart from the number. No group settings are copied from the source.
+                    For i As Integer = 1 To 20
+
+                        Dim itemGroup As New BizDeviceV401.UserAuth.Parameter.CUserReferLicenceGroup()
+                        itemGroup.ReferGroupNo = i.ToString()
+
+                        .ReferGroupList.Add(itemGroup)
+                    Next
+                End With
 
                 ' The edit flag is set last and always taken from the source. A written-over
                 ' Deleted or Invalid slot therefore takes on the source item's state.
