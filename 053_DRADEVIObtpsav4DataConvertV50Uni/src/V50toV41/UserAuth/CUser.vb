@@ -133,23 +133,22 @@ Namespace V50toV41.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 						Next
 					End With
-					' Refer level and refer groups are filled only when the source has an
-					' AuthCounter.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim rgnCount As Integer
-						Dim tmpRgn As DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						' Appends 20 groups numbered "1" to "20", one per call.
-						For rgnCount = 1 To 20
-							tmpRgn = New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							tmpRgn.ReferGroupNo = rgnCount.ToString
-							.ReferGroupList.Add(tmpRgn)
-						Next
-					End With
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim rgnCount As Integer
+					Dim tmpRgn As DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					' Appends 20 groups numbered "1" to "20", one per call.
+					For rgnCount = 1 To 20
+						tmpRgn = New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						tmpRgn.ReferGroupNo = rgnCount.ToString
+						.ReferGroupList.Add(tmpRgn)
+					Next
+				End With
 				' The edit flag is mapped between the two enum types by CCommon.GetEditFlag.
 				.EditFlag = bt.psa.v4.DataConvertV50.UnityToUnity.V50toV41.Common.CCommon.GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
