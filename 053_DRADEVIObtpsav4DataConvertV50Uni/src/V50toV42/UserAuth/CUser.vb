@@ -154,23 +154,23 @@ Public Class CUser
 
                 End With
 
-                '閲覧レベル設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                '閲覧グループ設定
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Groups numbered "1" to "20" are appended to the rebuilt setting. They do not
-                    ' come from the source.
-                    For j As Integer = 1 To 20
-                        Dim Dense As New DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dense.ReferGroupNo = j.ToString()
-                        .ReferGroupList.Add(Dense)
-                    Next
-                End With
-
             End If
+
+            '閲覧レベル設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            '閲覧グループ設定
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Groups numbered "1" to "20" are appended to the rebuilt setting. They do not
+                ' come from the source.
+                For j As Integer = 1 To 20
+                    Dim Dense As New DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dense.ReferGroupNo = j.ToString()
+                    .ReferGroupList.Add(Dense)
+                Next
+            End With
 
             ' The edit flag is mapped between the two formats' enums rather than copied.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
