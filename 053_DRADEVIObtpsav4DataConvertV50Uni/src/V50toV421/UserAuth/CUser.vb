@@ -151,6 +151,7 @@ Namespace V50toV421.UserAuth
                         End If
                     End With
                 End If
+                Dim intIndex As Integer
                 '*****************
                 ' 認証使用量情報
                 '*****************
@@ -159,7 +160,6 @@ Namespace V50toV421.UserAuth
                     ' reused dest are dropped, not appended to. The source counter lists must not
                     ' be Nothing, because their Count is read.
                     .AuthCounter = New DataObjectV421.Device.UserAuth.Parameter.CAuthCounter
-                    Dim intIndex As Integer
 
                     'ユーザーカウンタ
                     With .AuthCounter
@@ -196,27 +196,27 @@ Namespace V50toV421.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intIndex), Nothing))
                         Next
                     End With
-
-                    'V502追加項目設定処理
-                    'ログインユーザー参照権限レベル情報
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ログインユーザー参照権限グループ情報
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' This appends groups "1" to "20" with only the number set. They go into
-                        ' the setting object created at the start of this method, so converting
-                        ' into the same dest again does not stack groups from earlier runs.
-                        For intIndex = 1 To 20
-                            Dim oRefer As New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oRefer.ReferGroupNo = intIndex.ToString
-                            'SourceデータにないのでV502追加項目はDefaultのまま
-                            .ReferGroupList.Add(oRefer)
-                        Next
-                    End With
                 End If
+
+                'V502追加項目設定処理
+                'ログインユーザー参照権限レベル情報
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ログインユーザー参照権限グループ情報
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' This appends groups "1" to "20" with only the number set. They go into
+                    ' the setting object created at the start of this method, so converting
+                    ' into the same dest again does not stack groups from earlier runs.
+                    For intIndex = 1 To 20
+                        Dim oRefer As New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oRefer.ReferGroupNo = intIndex.ToString
+                        'SourceデータにないのでV502追加項目はDefaultのまま
+                        .ReferGroupList.Add(oRefer)
+                    Next
+                End With
 
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
 
