@@ -165,19 +165,20 @@ Namespace V50toV422.UserAuth
                         Next
 
                     End With
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty refer groups are added, numbered as the strings "1" to "20".
-                        For idx = 1 To 20
-                            refLvGr = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refLvGr.ReferGroupNo = idx.ToString()
-                            .ReferGroupList.Add(refLvGr)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty refer groups are added, numbered as the strings "1" to "20".
+                    For idx = 1 To 20
+                        refLvGr = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refLvGr.ReferGroupNo = idx.ToString()
+                        .ReferGroupList.Add(refLvGr)
+                    Next
+                End With
                 ' The edit flag is mapped from the source flag rather than copied, so the two enum
                 ' types are never assigned to each other directly.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V50toV422.Common.CCommon.GetEditFlag(source.EditFlag)
