@@ -146,27 +146,26 @@ Namespace V50toV511s.UserAuth
                         Next
                         '総枚数カウンタ
                     End With
-                    ' The refer level is copied only when the source has a counter, because this
-                    ' sits inside that block; otherwise the new setting keeps its defaults.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ユーザー情報参照グループ情報
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim index As Integer = 0
-
-                        Dim userReferLicenceGroup As DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty refer groups are appended, numbered "1" through "20" as strings.
-                        For index = 1 To 20
-                            userReferLicenceGroup = New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userReferLicenceGroup.ReferGroupNo = index.ToString
-                            .ReferGroupList.Add(userReferLicenceGroup)
-                        Next
-                    End With
 
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ユーザー情報参照グループ情報
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim index As Integer = 0
+
+                    Dim userReferLicenceGroup As DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty refer groups are appended, numbered "1" through "20" as strings.
+                    For index = 1 To 20
+                        userReferLicenceGroup = New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userReferLicenceGroup.ReferGroupNo = index.ToString
+                        .ReferGroupList.Add(userReferLicenceGroup)
+                    Next
+                End With
                 ' The edit flag is mapped between the two enum versions by the shared helper
                 ' rather than cast.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
