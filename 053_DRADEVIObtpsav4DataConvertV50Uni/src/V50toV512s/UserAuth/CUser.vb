@@ -274,26 +274,24 @@ Namespace V50toV512s.UserAuth
 							ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(idx), Nothing))
 						Next
 					End With
-
-					' Refer licence setting for 5.12s.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' This refer licence block sits inside the counter check, so it is applied
-						' only when the source has an AuthCounter.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim no As Integer
-						Dim referlicencegroup As DRADEVIO.bt.psa.v4.DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						' Twenty groups numbered "1" to "20" are added with default values. They
-						' are appended to whatever list the new AuthUserSetting already holds.
-						For no = 1 To 20
-							referlicencegroup = New DRADEVIO.bt.psa.v4.DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-							referlicencegroup.ReferGroupNo = no.ToString
-							.ReferGroupList.Add(referlicencegroup)
-						Next
-					End With
 				End If
+
+				' Refer licence setting for 5.12s.
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim no As Integer
+					Dim referlicencegroup As DRADEVIO.bt.psa.v4.DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					' Twenty groups numbered "1" to "20" are added with default values. They
+					' are appended to whatever list the new AuthUserSetting already holds.
+					For no = 1 To 20
+						referlicencegroup = New DRADEVIO.bt.psa.v4.DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+						referlicencegroup.ReferGroupNo = no.ToString
+						.ReferGroupList.Add(referlicencegroup)
+					Next
+				End With
 
 				' The old edit flag is mapped to its new equivalent by the shared helper rather
 				' than copied directly.
