@@ -216,27 +216,27 @@ Namespace V511stoV50.UserAuth
                         Next
                     End With
 
-
-                    '-------------------------------------------------------------------------------
-                    ' 参照権限(function definition)
-                    '-------------------------------------------------------------------------------
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        ' Group entries "1" to "20" are added with only their number set. No group
-                        ' data is taken from the source.
-                        For i = 1 To 20
-
-                            userCompetence = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userCompetence.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(userCompetence)
-
-                        Next i
-                    End With
                 End If
+
+                '-------------------------------------------------------------------------------
+                ' 参照権限(function definition)
+                '-------------------------------------------------------------------------------
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    ' Group entries "1" to "20" are added with only their number set. No group
+                    ' data is taken from the source.
+                    For i = 1 To 20
+
+                        userCompetence = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userCompetence.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(userCompetence)
+
+                    Next i
+                End With
 
 
                 ' The flag goes through CCommon.GetEditFlag because the two versions use separate
