@@ -161,28 +161,25 @@ Namespace V42toV70.UserAuth
                         Next
                     End With
 
-                    '累計設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer groups are set only when the V42 item has an
-                        ' AuthCounter. Without one they keep whatever the new AuthUserSetting
-                        ' holds.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '累計権限グループ設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim unitGroup As DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 groups numbered "1" to "20" as strings. Nothing is read from V42
-                        ' for them, so every other group field keeps its default.
-                        For i As Integer = 1 To 20
-                            unitGroup = New DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            unitGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(unitGroup)
-                        Next
-                    End With
-
                 End If
+
+                '累計設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '累計権限グループ設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim unitGroup As DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 groups numbered "1" to "20" as strings. Nothing is read from V42
+                    ' for them, so every other group field keeps its default.
+                    For i As Integer = 1 To 20
+                        unitGroup = New DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        unitGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(unitGroup)
+                    Next
+                End With
 
                 ' The V42 edit flag is mapped to the V70 enum through CCommon.GetEditFlag.
                 .EditFlag = DataConvertV70.UnityToUnity.V42toV70.Common.CCommon.GetEditFlag(source.EditFlag)
