@@ -160,24 +160,22 @@ Namespace V52toV70.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(myIndex), Nothing))
                         Next
                     End With
-
-                    ' The refer level and the refer group list are set only when the source has an
-                    ' AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups "1" through "20" to the newly created AuthUserSetting,
-                        ' whatever groups the source had.
-                        For i As Integer = 1 To 20
-                            Dim CUserReferLicenceGroup As New V4After.Parameter.CUserReferLicenceGroup
-                            CUserReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(CUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups "1" through "20" to the newly created AuthUserSetting,
+                    ' whatever groups the source had.
+                    For i As Integer = 1 To 20
+                        Dim CUserReferLicenceGroup As New V4After.Parameter.CUserReferLicenceGroup
+                        CUserReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(CUserReferLicenceGroup)
+                    Next
+                End With
 
                 '認証ユーザの編集フラグを設定
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
