@@ -165,28 +165,27 @@ Namespace V67toV70.UserAuth
                         Next counterIndex
 
                     End With
-                    '' Out of memory during job patch processing
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and refer group steps run only when the source has an
-                        ' AuthCounter.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' End Sub
-
-                    ' Out of memory during job patch processing
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends twenty groups carrying only their numbers "1" to "20" as
-                        ' strings. The list is not cleared first.
-                        For i As Integer = 1 To 20     'Add Group data from 1 to 20.
-                            ' Add one record
-                            Dim ReferGroup As New DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ReferGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(ReferGroup)
-                        Next i
-                    End With
-                    ' End Sub
                 End If
+
+                '' Out of memory during job patch processing
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' End Sub
+
+                ' Out of memory during job patch processing
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends twenty groups carrying only their numbers "1" to "20" as
+                    ' strings. The list is not cleared first.
+                    For i As Integer = 1 To 20     'Add Group data from 1 to 20.
+                        ' Add one record
+                        Dim ReferGroup As New DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ReferGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(ReferGroup)
+                    Next i
+                End With
+                ' End Sub
 
                 ' The edit flag is mapped through GetEditFlag, not assigned directly, because the
                 ' V67 and V70 flags are separate enum types.
