@@ -214,28 +214,26 @@ Namespace V70toV421.UserAuth
 						Next
 					End With
 
-					'ユーザー参照権限　(V70->V421)
-					' この形式で存在するデータをコピー
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' This sits inside the AuthCounter check, so refer settings are copied
-						' only when the source has counters.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					' 強制20コ
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim ref As DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						' Twenty entries numbered "1" to "20" are added with default fields. Group
-						' settings from the source are not carried over.
-						For cnt As Integer = 1 To 20
-							ref = New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							ref.ReferGroupNo = cnt.ToString
-							.ReferGroupList.Add(ref)
-						Next
-					End With
-
 
 				End If
+
+				'ユーザー参照権限　(V70->V421)
+				' この形式で存在するデータをコピー
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				' 強制20コ
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim ref As DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					' Twenty entries numbered "1" to "20" are added with default fields. Group
+					' settings from the source are not carried over.
+					For cnt As Integer = 1 To 20
+						ref = New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						ref.ReferGroupNo = cnt.ToString
+						.ReferGroupList.Add(ref)
+					Next
+				End With
 
 				' The V70 flag is translated into the V421 enum rather than copied.
 				.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
