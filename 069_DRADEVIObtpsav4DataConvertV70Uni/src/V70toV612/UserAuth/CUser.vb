@@ -158,28 +158,25 @@ Namespace V70toV612.UserAuth
                         Next i
 
                     End With
-
-                    ' SAVE relation data to dest object
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level is copied only inside this block, so a source with no
-                        ' AuthCounter leaves the refer level at the defaults of the new setting
-                        ' object.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oUserReferLicenceGroup As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 groups with ReferGroupNo "1" to "20" as strings. No group data
-                        ' is read from the source, and the groups are appended to the existing
-                        ' ReferGroupList.
-                        For k As Integer = 1 To 20
-                            oUserReferLicenceGroup = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            oUserReferLicenceGroup.ReferGroupNo = k.ToString()
-                            .ReferGroupList.Add(oUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                ' SAVE relation data to dest object
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oUserReferLicenceGroup As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 groups with ReferGroupNo "1" to "20" as strings. No group data
+                    ' is read from the source, and the groups are appended to the existing
+                    ' ReferGroupList.
+                    For k As Integer = 1 To 20
+                        oUserReferLicenceGroup = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        oUserReferLicenceGroup.ReferGroupNo = k.ToString()
+                        .ReferGroupList.Add(oUserReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag enums differ between the two data objects, so the value is mapped
                 ' instead of assigned.
