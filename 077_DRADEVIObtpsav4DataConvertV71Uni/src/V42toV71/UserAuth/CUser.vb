@@ -177,29 +177,26 @@ Public Class CUser
                     Next
                 End With
 
-                ' This block and the group list below run only when source.AuthCounter is present.
-                ' Without a counter, the refer-licence settings keep the defaults of the fresh
-                ' AuthUserSetting.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oTemp As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Adds twenty groups numbered "1" to "20" as strings. No group data is read
-                    ' from the source. The groups go after whatever the fresh list already holds.
-                    For n As Integer = 1 To 20
-
-                        'Create new item
-
-                        oTemp = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oTemp.ReferGroupNo = n.ToString()
-                        .ReferGroupList.Add(oTemp)
-                    Next n
-                End With
-
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oTemp As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Adds twenty groups numbered "1" to "20" as strings. No group data is read
+                ' from the source. The groups go after whatever the fresh list already holds.
+                For n As Integer = 1 To 20
+
+                    'Create new item
+
+                    oTemp = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oTemp.ReferGroupNo = n.ToString()
+                    .ReferGroupList.Add(oTemp)
+                Next n
+            End With
 
 
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
