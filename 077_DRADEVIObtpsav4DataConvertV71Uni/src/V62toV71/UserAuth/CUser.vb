@@ -188,23 +188,22 @@ Public Class CUser
             Next i
 
             wrkAuthCounter = Nothing
-
-            ' Refer level and refer groups are set only when the source has counters.
-            wrkUserReferLevelSetting = wrkUserInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
-            wrkUserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            wrkUserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            wrkUserReferLevelSetting = Nothing
-
-            wrkUserReferGroupSetting = wrkUserInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
-            ' Appends groups numbered "1" to "20" to the existing list rather than replacing it.
-            ' Converting into the same dest twice adds them twice.
-            For j = 1 To 20
-                register = New V71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                register.ReferGroupNo = j.ToString
-                wrkUserReferGroupSetting.ReferGroupList.Add(register)
-            Next
-            wrkUserReferGroupSetting = Nothing
         End If
+
+        wrkUserReferLevelSetting = wrkUserInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
+        wrkUserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+        wrkUserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        wrkUserReferLevelSetting = Nothing
+
+        wrkUserReferGroupSetting = wrkUserInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
+        ' Appends groups numbered "1" to "20" to the existing list rather than replacing it.
+        ' Converting into the same dest twice adds them twice.
+        For j = 1 To 20
+            register = New V71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            register.ReferGroupNo = j.ToString
+            wrkUserReferGroupSetting.ReferGroupList.Add(register)
+        Next
+        wrkUserReferGroupSetting = Nothing
 
         ' The edit flag is mapped through CCommon.GetEditFlag rather than copied.
         wrkUserInfo.EditFlag = CCommon.GetEditFlag(source.EditFlag)
