@@ -154,24 +154,22 @@ Namespace V63toV71.UserAuth
 						Next
 
 					End With
-
-					' Refer level and the 20 refer groups are filled only when the source has an
-					' AuthCounter. Without one, they are left as the new setting created them.
-					With objDestUserInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With objDestUserInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Groups are numbered "1" to "20" as strings and appended to the existing
-						' list, not replacing it.
-						For destGroupNo = 1 To 20
-							objDestReferGroup = New DestUserAuth.Parameter.CUserReferLicenceGroup
-							objDestReferGroup.ReferGroupNo = destGroupNo.ToString
-
-							.ReferGroupList.Add(objDestReferGroup)
-						Next
-					End With
 				End If
+
+				With objDestUserInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With objDestUserInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Groups are numbered "1" to "20" as strings and appended to the existing
+					' list, not replacing it.
+					For destGroupNo = 1 To 20
+						objDestReferGroup = New DestUserAuth.Parameter.CUserReferLicenceGroup
+						objDestReferGroup.ReferGroupNo = destGroupNo.ToString
+
+						.ReferGroupList.Add(objDestReferGroup)
+					Next
+				End With
 				With objDestUserInfo
 					' The edit flag is mapped between the two enum versions, not copied as a raw
 					' value.
