@@ -178,27 +178,25 @@ Public Class CUser
                         Next
 
                     End With
-
-                    ' Refer level and refer groups are set only inside this block, so a source
-                    ' without AuthCounter leaves them as the new AuthUserSetting has them.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'Target user to device setting
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim refLicGroup As DataMDD711.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        ' This appends twenty groups numbered "1" to "20" as strings. No group
-                        ' content is read from the source.
-                        For iCnt As Integer = 1 To 20
-                            refLicGroup = New DataMDD711.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refLicGroup.ReferGroupNo = iCnt.ToString()
-                            .ReferGroupList.Add(refLicGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'Target user to device setting
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim refLicGroup As DataMDD711.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    ' This appends twenty groups numbered "1" to "20" as strings. No group
+                    ' content is read from the source.
+                    For iCnt As Integer = 1 To 20
+                        refLicGroup = New DataMDD711.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refLicGroup.ReferGroupNo = iCnt.ToString()
+                        .ReferGroupList.Add(refLicGroup)
+                    Next
+                End With
 
                 ' The two versions use separate EditFlag enums, so the value is mapped rather than
                 ' assigned.
