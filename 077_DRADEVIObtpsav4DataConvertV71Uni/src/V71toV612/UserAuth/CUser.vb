@@ -102,8 +102,7 @@ Namespace V71toV612.UserAuth
                         End If
                     End With
                 End If
-                ' When the source has no counter, dest keeps its existing counter and the refer
-                ' settings below are also skipped.
+                ' When the source has no counter, dest keeps its existing counter.
                 If source.AuthCounter IsNot Nothing Then
                     .AuthCounter = New DRADEVIO.bt.psa.v4.DataObjectV612.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -156,25 +155,23 @@ Namespace V71toV612.UserAuth
                         '----------------------------------------------------------
 
                     End With
-
-                    ' The refer level is copied only when the source has an AuthCounter, since
-                    ' this block sits inside that check. The dot here refers to dest, not to the
-                    ' counter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends twenty groups numbered "1" to "20". No group values are taken
-                        ' from the source.
-                        For intPos As Integer = 1 To 20 Step 1
-                            Dim tmpReferLicenceGroup As New DRADEVIO.bt.psa.v4.DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            tmpReferLicenceGroup.ReferGroupNo = intPos.ToString
-                            .ReferGroupList.Add(tmpReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                ' The dot here refers to dest, not to the counter.
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends twenty groups numbered "1" to "20". No group values are taken
+                    ' from the source.
+                    For intPos As Integer = 1 To 20 Step 1
+                        Dim tmpReferLicenceGroup As New DRADEVIO.bt.psa.v4.DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        tmpReferLicenceGroup.ReferGroupNo = intPos.ToString
+                        .ReferGroupList.Add(tmpReferLicenceGroup)
+                    Next
+                End With
 
                 '<< 2014.07.29 IC2.1 IC2.3取り込み>>
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
