@@ -159,28 +159,26 @@ Namespace V71toV613.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    '閲覧権限設定
-                    '１．閲覧権限レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level settings are copied only when the source has an
-                        ' AuthCounter, because this block sits inside that check.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    '２．グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' クリアせず初期値を格納しておく
-                        Dim wCollection As DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups numbered "1" to "20" are added with default values. The
-                        ' source group settings are not copied.
-                        For i As Integer = 1 To 20
-                            wCollection = New DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            wCollection.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(wCollection)
-                        Next
-                    End With
                 End If
+
+                '閲覧権限設定
+                '１．閲覧権限レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                '２．グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' クリアせず初期値を格納しておく
+                    Dim wCollection As DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups numbered "1" to "20" are added with default values. The
+                    ' source group settings are not copied.
+                    For i As Integer = 1 To 20
+                        wCollection = New DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        wCollection.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(wCollection)
+                    Next
+                End With
 
                 '差分情報
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
