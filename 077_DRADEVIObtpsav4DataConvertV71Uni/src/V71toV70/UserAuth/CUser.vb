@@ -194,24 +194,23 @@ Namespace V71toV70.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intIndex), Nothing))
                         Next
                     End With
-                    ' The refer level and refer group settings are written only inside this
-                    ' counter branch.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim intIndex As Integer = 0
-                        Dim objReferGroup As DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' This appends twenty groups numbered "1" to "20" as strings. No group
-                        ' data is taken from the source.
-                        For intIndex = 1 To 20 Step 1
-                            objReferGroup = New DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            objReferGroup.ReferGroupNo = intIndex.ToString
-                            .ReferGroupList.Add(objReferGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim intIndex As Integer = 0
+                    Dim objReferGroup As DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' This appends twenty groups numbered "1" to "20" as strings. No group
+                    ' data is taken from the source.
+                    For intIndex = 1 To 20 Step 1
+                        objReferGroup = New DataObjectV70.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        objReferGroup.ReferGroupNo = intIndex.ToString
+                        .ReferGroupList.Add(objReferGroup)
+                    Next
+                End With
                 ' The edit flag is mapped rather than copied, because the two versions use
                 ' separate enum types.
                 .EditFlag = GetEditFlag(source.EditFlag)
