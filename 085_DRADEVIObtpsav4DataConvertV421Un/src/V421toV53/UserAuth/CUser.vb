@@ -247,26 +247,24 @@ Public Class CUser
 
             'オブジェクト解放
             destChildAuthCounter = Nothing
-
-            'Authentication.UserInfo.AuthUserSetting.ReferLicence
-            With destData.AuthUserSetting.ReferLicence.ReferLevelSetting
-                ' Refer-level settings are copied only when the source has an AuthCounter, because
-                ' this block sits inside that check.
-                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            End With
-
-            With destData.AuthUserSetting.ReferLicence.ReferGroupSetting
-                Dim destChildUserReferLicenceGroup As Parameter.CUserReferLicenceGroup
-                ' Twenty groups are appended, numbered "1" through "20". Only the group number is
-                ' set, and nothing is taken from the source groups.
-                For li = 1 To 20
-                    destChildUserReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    destChildUserReferLicenceGroup.ReferGroupNo = li.ToString
-                    .ReferGroupList.Add(destChildUserReferLicenceGroup)
-                Next
-            End With
         End If
+
+        'Authentication.UserInfo.AuthUserSetting.ReferLicence
+        With destData.AuthUserSetting.ReferLicence.ReferLevelSetting
+            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        With destData.AuthUserSetting.ReferLicence.ReferGroupSetting
+            Dim destChildUserReferLicenceGroup As Parameter.CUserReferLicenceGroup
+            ' Twenty groups are appended, numbered "1" through "20". Only the group number is
+            ' set, and nothing is taken from the source groups.
+            For li = 1 To 20
+                destChildUserReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                destChildUserReferLicenceGroup.ReferGroupNo = li.ToString
+                .ReferGroupList.Add(destChildUserReferLicenceGroup)
+            Next
+        End With
 
         ' The edit flag is mapped from the source so that changed records can be written back to
         ' the device. It is set after all content has been copied.
