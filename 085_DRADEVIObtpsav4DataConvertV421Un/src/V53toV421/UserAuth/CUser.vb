@@ -171,26 +171,25 @@ Public Class CUser
                     Next
 
                 End With
-                ' The refer level and refer groups are filled only when the source has an
-                ' AuthCounter. Without one, the new settings keep their defaults.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oGroup As DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    Dim i As Integer
-                    ' Twenty groups are appended, numbered "1" to "20", whatever the source groups
-                    ' are.
-                    For i = 1 To 20
-                        oGroup = New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oGroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(oGroup)
-                    Next
-
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oGroup As DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                Dim i As Integer
+                ' Twenty groups are appended, numbered "1" to "20", whatever the source groups
+                ' are.
+                For i = 1 To 20
+                    oGroup = New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oGroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(oGroup)
+                Next
+
+            End With
             ' The edit flag is mapped through GetEditFlag, not copied, because the two versions
             ' use separate enum types.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
