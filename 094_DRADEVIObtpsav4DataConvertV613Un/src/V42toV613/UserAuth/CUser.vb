@@ -139,9 +139,7 @@ Namespace V42toV613.UserAuth
                     End If
                 End If
 
-                ' The refer-licence values further down sit inside this block, so they are set
-                ' only when the source has an AuthCounter. All five source counter lists must be
-                ' non-Nothing.
+                ' All five source counter lists must be non-Nothing.
                 If (source.AuthCounter IsNot Nothing) Then
                     '20121022 15度対応
                     dest.AuthCounter = New DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CAuthCounter
@@ -177,27 +175,27 @@ Namespace V42toV613.UserAuth
                             .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    '主機能制限(20101019追加) ---------------------------------------
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' These values are written into the setting created at the top of this
-                        ' method, not into any setting dest held before.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' The loop tests at the end, so it adds exactly 20 groups numbered "1" to
-                        ' "20". Only ReferGroupNo is set on them.
-                        Dim referNo As Integer = 1
-                        Do
-                            outLicenceGroup = New CUserReferLicenceGroup
-                            outLicenceGroup.ReferGroupNo = referNo.ToString
-                            .ReferGroupList.Add(outLicenceGroup)    '20120308 no#75441
-
-                            referNo = referNo + 1
-                        Loop While referNo <= 20
-                    End With
                 End If
+
+                '主機能制限(20101019追加) ---------------------------------------
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' These values are written into the setting created at the top of this
+                    ' method, not into any setting dest held before.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' The loop tests at the end, so it adds exactly 20 groups numbered "1" to
+                    ' "20". Only ReferGroupNo is set on them.
+                    Dim referNo As Integer = 1
+                    Do
+                        outLicenceGroup = New CUserReferLicenceGroup
+                        outLicenceGroup.ReferGroupNo = referNo.ToString
+                        .ReferGroupList.Add(outLicenceGroup)    '20120308 no#75441
+
+                        referNo = referNo + 1
+                    Loop While referNo <= 20
+                End With
                 ' The edit flag is translated even when the source has no AuthCounter.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
 
