@@ -119,8 +119,6 @@ Namespace V521toV613.UserAuth
 
                 End If
 
-                ' Counters, refer level and refer groups are all set only when the source has an
-                ' AuthCounter. Without one, they stay as the new setting object has them.
                 If source.AuthCounter IsNot Nothing Then
 
                     .AuthCounter = New DataObjectV613.Device.UserAuth.Parameter.CAuthCounter
@@ -158,27 +156,27 @@ Namespace V521toV613.UserAuth
                         Next
 
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'Monochrome対応 ReferGroupは常に 1-20
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups "1" through "20", twenty entries in all, no matter which
-                        ' groups the source had. The source refer groups are not copied.
-                        intOverCount = 1
-                        Do
-                            referGroup = New CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = intOverCount.ToString
-                            .ReferGroupList.Add(referGroup)
-                            intOverCount += 1
-                        Loop While (intOverCount <= 20)
-                    End With
                 Else
 
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'Monochrome対応 ReferGroupは常に 1-20
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups "1" through "20", twenty entries in all, no matter which
+                    ' groups the source had. The source refer groups are not copied.
+                    intOverCount = 1
+                    Do
+                        referGroup = New CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = intOverCount.ToString
+                        .ReferGroupList.Add(referGroup)
+                        intOverCount += 1
+                    Loop While (intOverCount <= 20)
+                End With
                 ' Edit flags differ between the two formats and are mapped rather than copied.
                 .EditFlag = DataConvertV613.UnityToUnity.V521toV613.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
