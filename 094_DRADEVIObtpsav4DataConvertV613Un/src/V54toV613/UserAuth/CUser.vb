@@ -158,26 +158,24 @@ Namespace V54toV613.UserAuth
                                         )
                         Next
                     End With
-
-                    ' Refer level is copied only when the source has an AuthCounter, because it
-                    ' sits inside that block.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting  '2.5で追加
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '2014.05.13 キーカウンター対応
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting  '2.5以降で追加
-                        Dim ReferLicenceGroup As DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty refer groups numbered "1" to "20" are added with default
-                        ' settings. Nothing is read from the source groups.
-                        For index As Integer = 1 To 20
-                            ReferLicenceGroup = New DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ReferLicenceGroup.ReferGroupNo = index.ToString
-                            .ReferGroupList.Add(ReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting  '2.5で追加
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '2014.05.13 キーカウンター対応
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting  '2.5以降で追加
+                    Dim ReferLicenceGroup As DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty refer groups numbered "1" to "20" are added with default
+                    ' settings. Nothing is read from the source groups.
+                    For index As Integer = 1 To 20
+                        ReferLicenceGroup = New DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ReferLicenceGroup.ReferGroupNo = index.ToString
+                        .ReferGroupList.Add(ReferLicenceGroup)
+                    Next
+                End With
 
                 ' The source flag belongs to the older data format, so it is mapped through
                 ' GetEditFlag rather than assigned directly.
