@@ -108,8 +108,6 @@ Namespace V613toV64.UserAuth
                         End If
                     End With
                 End If
-                ' When the source has no counters, the refer level and refer groups below are also
-                ' left unset.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New V64Parameter.CAuthCounter()
                     With .AuthCounter
@@ -139,20 +137,21 @@ Namespace V613toV64.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' The groups are not copied from the source. Twenty default groups
-                        ' numbered "1" to "20" are added instead.
-                        For iStart = 1 To 20
-                            referLicence = New V64Parameter.CUserReferLicenceGroup()
-                            referLicence.ReferGroupNo = iStart.ToString
-                            .ReferGroupList.Add(referLicence)
-                        Next iStart
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' The groups are not copied from the source. Twenty default groups
+                    ' numbered "1" to "20" are added instead.
+                    For iStart = 1 To 20
+                        referLicence = New V64Parameter.CUserReferLicenceGroup()
+                        referLicence.ReferGroupNo = iStart.ToString
+                        .ReferGroupList.Add(referLicence)
+                    Next iStart
+                End With
                 ' Edit flags are mapped between the two formats, not copied as raw values.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
