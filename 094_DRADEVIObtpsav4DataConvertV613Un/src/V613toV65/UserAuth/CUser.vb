@@ -225,37 +225,35 @@ Namespace V613toV65.UserAuth
 
                     End With
 
-                    '=====================================
-                    '利用可能権限レベルの設定
-                    '=====================================
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-
-                        ' Refer level and groups are set only inside the AuthCounter block. When
-                        ' source.AuthCounter is Nothing they stay as the new AuthUserSetting was
-                        ' created. source.AuthUserSetting.ReferLicence must be set here.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    End With
-                    '=====================================
-                    '参照可能グループ設定
-                    '=====================================
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        Dim referGroup As V65.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim i As Integer
-                        ' This adds groups numbered "1" to "20" as strings. It does not read the
-                        ' source groups and does not clear the list first, so entries already in
-                        ' ReferGroupList stay ahead of these.
-                        For i = 1 To 20
-                            referGroup = New V65.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referGroup)
-                        Next
-
-                    End With
-
                 End If
+
+                '=====================================
+                '利用可能権限レベルの設定
+                '=====================================
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+
+                    ' source.AuthUserSetting.ReferLicence must be set here.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                End With
+                '=====================================
+                '参照可能グループ設定
+                '=====================================
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    Dim referGroup As V65.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim i As Integer
+                    ' This adds groups numbered "1" to "20" as strings. It does not read the
+                    ' source groups and does not clear the list first, so entries already in
+                    ' ReferGroupList stay ahead of these.
+                    For i = 1 To 20
+                        referGroup = New V65.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referGroup)
+                    Next
+
+                End With
 
                 '=====================================
                 '対象レコードの編集状態を示すフラグ
