@@ -166,33 +166,30 @@ Namespace V613toV66.UserAuth
                         Next
                     End With
 
-                    ' 参照制限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and group settings are set only when the source has an
-                        ' AuthCounter. Without one, they keep the values of the new setting object
-                        ' built above.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oCUserReferLicenceGroup As V66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim intCount As Integer = 1
-                        ' This appends twenty groups numbered "1" to "20" without reading the
-                        ' source's group list. The test runs after the body, so intCount values 1
-                        ' through 20 each produce one entry.
-                        Do
-                            oCUserReferLicenceGroup = New V66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' 参照グループNo.
-                            oCUserReferLicenceGroup.ReferGroupNo = intCount.ToString
-                            ' ユーザーが所属している参照グループリストに追加する
-                            .ReferGroupList.Add(oCUserReferLicenceGroup)
-
-                            intCount += 1
-                        Loop While intCount <= 20
-                    End With
-
                 End If
+
+                ' 参照制限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oCUserReferLicenceGroup As V66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim intCount As Integer = 1
+                    ' This appends twenty groups numbered "1" to "20" without reading the
+                    ' source's group list. The test runs after the body, so intCount values 1
+                    ' through 20 each produce one entry.
+                    Do
+                        oCUserReferLicenceGroup = New V66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ' 参照グループNo.
+                        oCUserReferLicenceGroup.ReferGroupNo = intCount.ToString
+                        ' ユーザーが所属している参照グループリストに追加する
+                        .ReferGroupList.Add(oCUserReferLicenceGroup)
+
+                        intCount += 1
+                    Loop While intCount <= 20
+                End With
 
                 ' EditFlag is mapped through CCommon rather than assigned, because V613 and V66
                 ' declare separate EEditFlag enum types.
