@@ -174,8 +174,7 @@ Namespace V613toV66s.UserAuth
 
 
                 ' When the source has no AuthCounter, the destination counters are left as they
-                ' were. The refer level and refer groups below are also skipped in that case,
-                ' because they sit inside this check.
+                ' were.
                 If source.AuthCounter IsNot Nothing Then
 
                     ' Initialize.
@@ -222,27 +221,27 @@ Namespace V613toV66s.UserAuth
                         Next
 
                     End With
-
-                    ' Copy ReferLevelSetting.
-                    With userInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This reads through source.AuthUserSetting.ReferLicence, so that chain
-                        ' must not be Nothing.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-
-                    ' Initialize.
-                    With userInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups are appended, numbered "1" to "20" as strings. No source
-                        ' group data is read, so each group carries only its number.
-                        For i = 1 To 20
-                            userReferLicenceGroup = New DestParam.CUserReferLicenceGroup
-                            userReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(userReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                ' Copy ReferLevelSetting.
+                With userInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' This reads through source.AuthUserSetting.ReferLicence, so that chain
+                    ' must not be Nothing.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+
+                ' Initialize.
+                With userInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups are appended, numbered "1" to "20" as strings. No source
+                    ' group data is read, so each group carries only its number.
+                    For i = 1 To 20
+                        userReferLicenceGroup = New DestParam.CUserReferLicenceGroup
+                        userReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(userReferLicenceGroup)
+                    Next
+                End With
 
                 ' Set data.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
