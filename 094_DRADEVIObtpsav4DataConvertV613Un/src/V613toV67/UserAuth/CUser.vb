@@ -101,8 +101,6 @@ Public Class CUser
                 End With
             End If
 
-            ' The refer level and refer group settings below are set only when the source has
-            ' counters.
             If Not source.AuthCounter Is Nothing Then
                 ' A new counter object replaces any counter already on dest, and each counter list
                 ' is rebuilt from the source.
@@ -140,25 +138,25 @@ Public Class CUser
 
                 End With
 
-                'ユーザが持つグループ準拠付与閲覧権限は20固定とする
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                    ' Adds groups numbered "1" to "20" as strings. Only the group number is set;
-                    ' nothing is copied from the source groups.
-                    For I = 1 To 20
-                        oDestReferLicenceGroup = New Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oDestReferLicenceGroup.ReferGroupNo = I.ToString
-
-                        .ReferGroupList.Add(oDestReferLicenceGroup)
-                    Next
-                End With
-
             End If
+
+            'ユーザが持つグループ準拠付与閲覧権限は20固定とする
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                ' Adds groups numbered "1" to "20" as strings. Only the group number is set;
+                ' nothing is copied from the source groups.
+                For I = 1 To 20
+                    oDestReferLicenceGroup = New Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oDestReferLicenceGroup.ReferGroupNo = I.ToString
+
+                    .ReferGroupList.Add(oDestReferLicenceGroup)
+                Next
+            End With
 
             ' GetEditFlag maps the V613 edit flag to its V67 value.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
