@@ -176,26 +176,24 @@ Namespace V61toV613.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 						Next
 					End With
-
-					' The reference level and groups are set only when the source has counters;
-					' otherwise the new settings keep their constructor defaults.
-					With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-
-						' Adds 20 groups numbered "1" to "20" that carry only their number; no
-						' group data is read from the source.
-						For c = 1 To 20
-							oRL = New DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							oRL.ReferGroupNo = c.ToString
-							.ReferGroupList.Add(oRL)
-						Next
-					End With
 				End If
+
+				With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+
+					' Adds 20 groups numbered "1" to "20" that carry only their number; no
+					' group data is read from the source.
+					For c = 1 To 20
+						oRL = New DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						oRL.ReferGroupNo = c.ToString
+						.ReferGroupList.Add(oRL)
+					Next
+				End With
 
 				'デバイス依存しない共通項目
 				.EditFlag = CCommonV61.GetEditFlag(source.EditFlag)
