@@ -151,26 +151,26 @@ Namespace V64toV613.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    'init new member
-                    With .AuthUserSetting.ReferLicence
-                        ' This block runs only when the source has an AuthCounter. It also reads
-                        ' source.AuthUserSetting.ReferLicence, which must then be set.
-                        objReferLevelSetting = .ReferLevelSetting
-                        objReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        objReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                        objReferGroupSetting = .ReferGroupSetting
-
-                        ' Appends groups "1" to "20" as strings. The list is not cleared, so a
-                        ' dest that already holds groups gets 20 more.
-                        For intReferGroupNo = 1 To 20
-                            objReferLicenceGroup = New OVDS.Parameter.CUserReferLicenceGroup
-                            objReferLicenceGroup.ReferGroupNo = intReferGroupNo.ToString
-                            objReferGroupSetting.ReferGroupList.Add(objReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                'init new member
+                With .AuthUserSetting.ReferLicence
+                    ' This block reads source.AuthUserSetting.ReferLicence, which must be
+                    ' set.
+                    objReferLevelSetting = .ReferLevelSetting
+                    objReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    objReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                    objReferGroupSetting = .ReferGroupSetting
+
+                    ' Appends groups "1" to "20" as strings. The list is not cleared, so a
+                    ' dest that already holds groups gets 20 more.
+                    For intReferGroupNo = 1 To 20
+                        objReferLicenceGroup = New OVDS.Parameter.CUserReferLicenceGroup
+                        objReferLicenceGroup.ReferGroupNo = intReferGroupNo.ToString
+                        objReferGroupSetting.ReferGroupList.Add(objReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is translated between the two formats' enums by
                 ' CCommon.GetEditFlag rather than copied.
