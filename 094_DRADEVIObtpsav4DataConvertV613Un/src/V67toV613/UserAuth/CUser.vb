@@ -152,25 +152,23 @@ Namespace V67toV613.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(I), Nothing))
                         Next
                     End With
-
-                    ' Runs only when the source has an AuthCounter. Otherwise the new
-                    ' AuthUserSetting keeps its default refer level.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting '20080715 reference licence
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' Twenty groups numbered "1" to "20" (as strings) are appended. No group data
-                    ' is read from the source.
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referGroup As CUserReferLicenceGroup
-                        For intIndex As Integer = 1 To 20
-                            referGroup = New CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = intIndex.ToString
-                            .ReferGroupList.Add(referGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting '20080715 reference licence
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' Twenty groups numbered "1" to "20" (as strings) are appended. No group data
+                ' is read from the source.
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referGroup As CUserReferLicenceGroup
+                    For intIndex As Integer = 1 To 20
+                        referGroup = New CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = intIndex.ToString
+                        .ReferGroupList.Add(referGroup)
+                    Next
+                End With
 
                 ' The V67 and V613 edit-flag enums are separate types, so the value is mapped, not
                 ' assigned.
