@@ -154,24 +154,24 @@ Public Class CUser
 					Next
 
 				End With
-
-				'Level閲覧制限を設定
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				'閲覧制限Group設定
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					' Always appends groups "1" to "20" without reading any source group data.
-					' Anything the new setting's list already holds stays ahead of them.
-					For i = 1 To 20
-						Dim item As New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						item.ReferGroupNo = i.ToString
-						.ReferGroupList.Add(item)
-					Next
-				End With
 			End If
+
+			'Level閲覧制限を設定
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			'閲覧制限Group設定
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				' Always appends groups "1" to "20" without reading any source group data.
+				' Anything the new setting's list already holds stays ahead of them.
+				For i = 1 To 20
+					Dim item As New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					item.ReferGroupNo = i.ToString
+					.ReferGroupList.Add(item)
+				Next
+			End With
 
 			.EditFlag = v4.DataConvertV60.UnityToUnity.V401toV60.Common.CCommon.GetEditFlag(source.EditFlag)
 			.IsExecuteCounterClear = source.IsExecuteCounterClear
