@@ -160,27 +160,24 @@ Namespace V421toV60.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCnt), Nothing))
                         Next
                     End With
-
-                    'ReferLevelSetting
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Refer level and refer groups are filled only when the source has an
-                        ' AuthCounter. Without one, they stay as the new settings object left
-                        ' them.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ReferGroupSetting
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups are added, numbered "1" to "20" as strings, to the
-                        ' settings object created by ConvertAuthUserSetting above.
-                        For intCnt As Integer = 1 To 20
-                            Dim item As New CUserReferLicenceGroup()
-                            item.ReferGroupNo = intCnt.ToString
-                            .ReferGroupList.Add(item)
-                        Next
-                    End With
                 End If
+
+                'ReferLevelSetting
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ReferGroupSetting
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups are added, numbered "1" to "20" as strings, to the
+                    ' settings object created by ConvertAuthUserSetting above.
+                    For intCnt As Integer = 1 To 20
+                        Dim item As New CUserReferLicenceGroup()
+                        item.ReferGroupNo = intCnt.ToString
+                        .ReferGroupList.Add(item)
+                    Next
+                End With
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
