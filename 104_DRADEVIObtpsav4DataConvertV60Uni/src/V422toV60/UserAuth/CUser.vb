@@ -137,25 +137,23 @@ Namespace V422toV60.UserAuth
                     Next
 
                 End With
-
-                ' Ver4.2.1からVer.6.9 の項番15-5変更の中で、Excelの初期値を入れる事となった
-                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level and the default groups are filled only when the source has
-                    ' an AuthCounter, because this sits inside that check.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds 20 default reference groups numbered "1" to "20" as text. They are
-                    ' appended, not merged with any existing entries.
-                    For i As Integer = 1 To 20
-                        Dim x As New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        x.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(x)
-                    Next
-
-                End With
             End If
+
+            ' Ver4.2.1からVer.6.9 の項番15-5変更の中で、Excelの初期値を入れる事となった
+            With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds 20 default reference groups numbered "1" to "20" as text. They are
+                ' appended, not merged with any existing entries.
+                For i As Integer = 1 To 20
+                    Dim x As New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    x.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(x)
+                Next
+
+            End With
 
             ' The edit flag is translated from the V422 enum to the V60 enum, not copied as a raw
             ' value.
