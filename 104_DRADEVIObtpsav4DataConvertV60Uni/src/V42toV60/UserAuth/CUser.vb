@@ -156,8 +156,7 @@ Namespace V42toV60.UserAuth
                     End With
                 End If
 
-                ' The counter is replaced only when the source has one. The refer level and refer
-                ' group steps also sit in this branch, so they run only for users with a counter.
+                ' The counter is replaced only when the source has one.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New V60.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -196,28 +195,28 @@ Namespace V42toV60.UserAuth
 
                     End With
 
-                    '閲覧制限レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim userREferLicenceGroup As V60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    '閲覧制限グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        Dim intIdx As Integer
-                        ' Adds 20 refer group entries numbered "1" to "20" as strings; nothing is
-                        ' read from the source for them.
-                        For intIdx = 1 To 20
-                            userREferLicenceGroup = New V60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userREferLicenceGroup.ReferGroupNo = intIdx.ToString()
-                            .ReferGroupList.Add(userREferLicenceGroup)
-                        Next
-
-                    End With
-
                 End If
+
+                '閲覧制限レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim userREferLicenceGroup As V60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                '閲覧制限グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    Dim intIdx As Integer
+                    ' Adds 20 refer group entries numbered "1" to "20" as strings; nothing is
+                    ' read from the source for them.
+                    For intIdx = 1 To 20
+                        userREferLicenceGroup = New V60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userREferLicenceGroup.ReferGroupNo = intIdx.ToString()
+                        .ReferGroupList.Add(userREferLicenceGroup)
+                    Next
+
+                End With
 
                 '======================================================================================================================
                 '定型的に代入するもの
