@@ -131,23 +131,24 @@ Namespace V50toV60.UserAuth
                         Next
 
                     End With
-                    ' ReferLevelSetting
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim index As Integer
-                        ' Appends groups numbered "1" to "20" as strings, carrying only the group
-                        ' number and no other data from the source.
-                        For index = 1 To 20
-                            Dim list As New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            list.ReferGroupNo = index.ToString
-                            .ReferGroupList.Add(list)
-                        Next index
-                    End With
                 End If
+
+                ' ReferLevelSetting
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim index As Integer
+                    ' Appends groups numbered "1" to "20" as strings, carrying only the group
+                    ' number and no other data from the source.
+                    For index = 1 To 20
+                        Dim list As New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        list.ReferGroupNo = index.ToString
+                        .ReferGroupList.Add(list)
+                    Next index
+                End With
                 ' The edit flag is mapped through the common converter rather than copied, because
                 ' the two versions use separate enum types.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV60.UnityToUnity.V50toV60.Common.CCommon.GetEditFlag(source.EditFlag)
