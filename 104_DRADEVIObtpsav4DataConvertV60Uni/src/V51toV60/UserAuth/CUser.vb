@@ -117,8 +117,6 @@ Public Class CUser
 
             End If
 
-            ' Counters, refer level and refer groups are filled only when the source has an
-            ' AuthCounter. Without one, they keep the defaults of the new objects.
             If Not source.AuthCounter Is Nothing Then
                 .AuthCounter = New CAuthCounter
                 With .AuthCounter
@@ -156,23 +154,23 @@ Public Class CUser
                     Next
 
                 End With
-
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Groups 1 to 20 are added with only their number set, as the strings "1" to
-                    ' "20". Nothing from the source groups is copied.
-                    For i As Integer = 1 To 20
-                        Dim Referlicence As New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Referlicence.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(Referlicence)
-                    Next
-
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Groups 1 to 20 are added with only their number set, as the strings "1" to
+                ' "20". Nothing from the source groups is copied.
+                For i As Integer = 1 To 20
+                    Dim Referlicence As New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Referlicence.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(Referlicence)
+                Next
+
+            End With
 
             'Set Info to the new ID as V60;
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
