@@ -137,25 +137,23 @@ ByVal intStartIndex As Integer, ByVal oAppOption As v2.Plugin.InterfaceDefine.Ap
                         Next
                     End With
 
-                    ' Refer level and the refer group list are set only when the source has an
-                    ' AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    Dim referGroupInfo As DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings; no group data is
-                        ' taken from the source.
-                        For index As Integer = 1 To 20
-                            referGroupInfo = New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroupInfo.ReferGroupNo = index.ToString()
-                            .ReferGroupList.Add(referGroupInfo)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                Dim referGroupInfo As DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings; no group data is
+                    ' taken from the source.
+                    For index As Integer = 1 To 20
+                        referGroupInfo = New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroupInfo.ReferGroupNo = index.ToString()
+                        .ReferGroupList.Add(referGroupInfo)
+                    Next
+                End With
 
                 ' The edit-flag enums differ between versions, so the value is mapped rather than
                 ' assigned.
