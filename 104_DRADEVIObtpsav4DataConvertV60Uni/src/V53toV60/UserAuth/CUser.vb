@@ -149,24 +149,24 @@ Namespace V53toV60.UserAuth
                         Next
 
                     End With
-
-                    ''参照ユーザー認証
-                    ''参照レベル認証
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ''参照グループ認証
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim refGroup As DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        'Collection作成
-                        For Index As Integer = 1 To 20
-                            refGroup = New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            refGroup.ReferGroupNo = Index.ToString()
-                            .ReferGroupList.Add(refGroup)
-                        Next
-                    End With
                 End If
+
+                ''参照ユーザー認証
+                ''参照レベル認証
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ''参照グループ認証
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim refGroup As DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    'Collection作成
+                    For Index As Integer = 1 To 20
+                        refGroup = New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        refGroup.ReferGroupNo = Index.ToString()
+                        .ReferGroupList.Add(refGroup)
+                    Next
+                End With
 
                 ' Source and destination use separate edit flag enumerations, so the value is
                 ' mapped rather than assigned.
