@@ -103,8 +103,6 @@ Namespace V55toV60.UserAuth
                         End If
                     End With
                 End If
-                ' Reference level and group settings are filled only inside this block, so a
-                ' source with no AuthCounter leaves them as the new AuthUserSetting has them.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -135,24 +133,24 @@ Namespace V55toV60.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim objUserReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Always appends 20 groups numbered "1" to "20" with only the group number
-                        ' set. No group settings are taken from the source.
-                        For intIndex As Integer = 1 To 20
-                            objUserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                            objUserReferLicenceGroup.ReferGroupNo = intIndex.ToString
-                            .ReferGroupList.Add(objUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim objUserReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Always appends 20 groups numbered "1" to "20" with only the group number
+                    ' set. No group settings are taken from the source.
+                    For intIndex As Integer = 1 To 20
+                        objUserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                        objUserReferLicenceGroup.ReferGroupNo = intIndex.ToString
+                        .ReferGroupList.Add(objUserReferLicenceGroup)
+                    Next
+                End With
                 ' Edit flags are mapped through GetEditFlag because the V55 and V60 flag
                 ' enumerations are separate types.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
