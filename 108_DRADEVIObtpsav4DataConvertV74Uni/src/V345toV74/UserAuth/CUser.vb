@@ -203,24 +203,23 @@ Namespace V345toV74.UserAuth
 
           End With
 
-          ' Refer level and refer groups are set only when the source has an AuthCounter.
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            Dim cGroup As V74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-            ' Adds reference groups numbered "1" to "20" with no other data. No group data is
-            ' taken from the source.
-            For i As Integer = 1 To 20
-              cGroup = New V74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-              cGroup.ReferGroupNo = i.ToString
-              .ReferGroupList.Add(cGroup)
-            Next
-          End With
-
         End If
+
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          Dim cGroup As V74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+          ' Adds reference groups numbered "1" to "20" with no other data. No group data is
+          ' taken from the source.
+          For i As Integer = 1 To 20
+            cGroup = New V74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            cGroup.ReferGroupNo = i.ToString
+            .ReferGroupList.Add(cGroup)
+          Next
+        End With
 
         ' The edit flag is mapped between the two enum sets rather than cast.
         .EditFlag = DataConvertV74.UnityToUnity.V345toV74.Common.CCommon.GetEditFlag(source.EditFlag)
