@@ -124,13 +124,12 @@ Public Class CUser
                 End With
             End If
 
+            Dim i As Integer = 0
             If Not source.AuthCounter Is Nothing Then
 
                 ' A new counter object replaces any the dest held. Each counter list is rebuilt
                 ' from the source in source order.
                 .AuthCounter = New DataObjectV74.Device.UserAuth.Parameter.CAuthCounter()
-
-                Dim i As Integer = 0
 
                 With .AuthCounter
                     .AuthNo = source.AuthCounter.AuthNo
@@ -164,28 +163,26 @@ Public Class CUser
                     Next
                 End With
 
-                ' #3_127 Start
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Refer level and refer groups are set only when the source has counters,
-                    ' because this sits inside the AuthCounter check. The source's ReferLicence
-                    ' must be set.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds twenty groups numbered "1" to "20" as text, appended to whatever the
-                    ' new setting object already holds. Only the number is set; other fields keep
-                    ' their defaults.
-                    For i = 1 To 20
-                        Dim ReferGrp As New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ReferGrp.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(ReferGrp)
-                    Next
-                End With
-                ' #3_127 End
-
             End If
+
+            ' #3_127 Start
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' The source's ReferLicence must be set.
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds twenty groups numbered "1" to "20" as text, appended to whatever the
+                ' new setting object already holds. Only the number is set; other fields keep
+                ' their defaults.
+                For i = 1 To 20
+                    Dim ReferGrp As New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ReferGrp.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(ReferGrp)
+                Next
+            End With
+            ' #3_127 End
 
             '2011/02/23 #3_22 bug fix start
             .EditFlag = GetEditFlag(source.EditFlag)
