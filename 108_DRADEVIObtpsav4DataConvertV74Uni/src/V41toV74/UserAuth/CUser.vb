@@ -214,26 +214,24 @@ Public Class CUser
 
                 End With
 
-                'refer level
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Refer level and refer group setup run only when source.AuthCounter is
-                    ' present.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oReferLicenceGroup As V74.Parameter.CUserReferLicenceGroup
-                    ' Appends twenty groups numbered "1" to "20" as strings, each with default
-                    ' values from its constructor.
-                    For intIndex As Integer = 1 To 20
-                        oReferLicenceGroup = New V74.Parameter.CUserReferLicenceGroup()
-                        oReferLicenceGroup.ReferGroupNo = intIndex.ToString()
-                        .ReferGroupList.Add(oReferLicenceGroup)
-                    Next
-                End With
-
             End If
+
+            'refer level
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oReferLicenceGroup As V74.Parameter.CUserReferLicenceGroup
+                ' Appends twenty groups numbered "1" to "20" as strings, each with default
+                ' values from its constructor.
+                For intIndex As Integer = 1 To 20
+                    oReferLicenceGroup = New V74.Parameter.CUserReferLicenceGroup()
+                    oReferLicenceGroup.ReferGroupNo = intIndex.ToString()
+                    .ReferGroupList.Add(oReferLicenceGroup)
+                Next
+            End With
 
             '編集フラグ
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
