@@ -117,9 +117,7 @@ Public Class CUser
                 End With
             End If
 
-            ' Counters are rebuilt as fresh collections rather than merged. The refer-licence
-            ' settings below are also applied only inside this branch, so a source without
-            ' AuthCounter leaves them at the new setting's defaults.
+            ' Counters are rebuilt as fresh collections rather than merged.
             If Not source.AuthCounter Is Nothing Then
                 .AuthCounter = New DataObjectV74.Device.UserAuth.Parameter.CAuthCounter
                 With .AuthCounter
@@ -169,24 +167,24 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' 20デフォルト設定
-                    Dim referLicence As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Adds 20 default refer groups numbered "1" through "20" as strings. No source
-                    ' group data is copied.
-                    For rIndex As Integer = 1 To 20
-                        referLicence = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        referLicence.ReferGroupNo = rIndex.ToString()
-                        .ReferGroupList.Add(referLicence)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' 20デフォルト設定
+                Dim referLicence As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Adds 20 default refer groups numbered "1" through "20" as strings. No source
+                ' group data is copied.
+                For rIndex As Integer = 1 To 20
+                    referLicence = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    referLicence.ReferGroupNo = rIndex.ToString()
+                    .ReferGroupList.Add(referLicence)
+                Next
+            End With
 
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
