@@ -205,27 +205,26 @@ Namespace V422toV74.UserAuth
 
                         End With
 
-                        ' 2012-06-25 CF変換対応 -->
-                        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                            ' These values go into the ReferLicence of the setting built above, so
-                            ' they also depend on that step running first.
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        ' Runs only when the source has a counter block. It adds 20 groups whose
-                        ' numbers are the strings "1" to "20", without copying any group data from
-                        ' the source.
-                        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                            For intLoopcnt As Integer = 1 To 20
-                                Dim dispLicenceGroup As New DestParameter.CUserReferLicenceGroup
-                                dispLicenceGroup.ReferGroupNo = intLoopcnt.ToString
-                                .ReferGroupList.Add(dispLicenceGroup)
-                            Next
-                        End With
-                        ' 2012-06-25 CF変換対応 <--
-
                     End If
+
+                    ' 2012-06-25 CF変換対応 -->
+                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                        ' These values go into the ReferLicence of the setting built above, so
+                        ' they also depend on that step running first.
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+
+                    ' Adds 20 groups whose numbers are the strings "1" to "20", without
+                    ' copying any group data from the source.
+                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                        For intLoopcnt As Integer = 1 To 20
+                            Dim dispLicenceGroup As New DestParameter.CUserReferLicenceGroup
+                            dispLicenceGroup.ReferGroupNo = intLoopcnt.ToString
+                            .ReferGroupList.Add(dispLicenceGroup)
+                        Next
+                    End With
+                    ' 2012-06-25 CF変換対応 <--
 
 
                     ' The old and new formats use separate edit-flag enums, so the flag is
