@@ -122,26 +122,24 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(myCount), Nothing))
                     Next
                 End With
-
-                ' Refer settings are copied only when the source has an AuthCounter; otherwise the
-                ' new AuthUserSetting keeps its initial values.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim RefGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Appends twenty groups numbered "1" to "20" whatever the source holds. The
-                    ' setting was just replaced by a new object, so repeated conversion does not
-                    ' stack groups.
-                    For intGroup As Integer = 1 To 20
-                        RefGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        RefGroup.ReferGroupNo = intGroup.ToString
-                        .ReferGroupList.Add(RefGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim RefGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Appends twenty groups numbered "1" to "20" whatever the source holds. The
+                ' setting was just replaced by a new object, so repeated conversion does not
+                ' stack groups.
+                For intGroup As Integer = 1 To 20
+                    RefGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    RefGroup.ReferGroupNo = intGroup.ToString
+                    .ReferGroupList.Add(RefGroup)
+                Next
+            End With
             ' Maps the V42 edit flag onto the V74 enum; MoveCollection relies on these flags when
             ' pairing items.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
