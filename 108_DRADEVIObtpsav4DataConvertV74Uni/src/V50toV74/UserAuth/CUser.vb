@@ -190,40 +190,38 @@ Namespace V50toV74.UserAuth
                     End With
 
 
-                    '閲覧可能レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-
-                        ' The refer level and refer group settings sit inside the AuthCounter
-                        ' check, so a source without counters carries neither over.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    End With
-
-                    'Begin CHG 20080306 外部DB 主従設定時にエラー
-                    '閲覧可能グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        Dim AuthReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                        'Begin CHG 20080407 外部DB　初期ユーザーが登録されない対応
-                        ' -> ログインユーザーに10件しか設定情報が付加されていないため、全20件登録する。
-                        For i As Integer = CInt(CEnumDefine.EReferGroupIndex.Group1) To CInt(CEnumDefine.EReferGroupIndex.Group20)
-
-                            ' One new group is appended per index from Group1 through Group20.
-                            ' Only the group number is set, as the enum's integer value in text,
-                            ' and no group settings come from the source.
-                            AuthReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            AuthReferLicenceGroup.ReferGroupNo = i.ToString
-
-                            .ReferGroupList.Add(AuthReferLicenceGroup)
-                        Next
-                        'End CHG 20080407 外部DB　初期ユーザーが登録されない対応
-
-                    End With
-                    ' End  CHG 20080306 外部DB 主従設定時にエラー
-
                 End If
+
+                '閲覧可能レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                End With
+
+                'Begin CHG 20080306 外部DB 主従設定時にエラー
+                '閲覧可能グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    Dim AuthReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                    'Begin CHG 20080407 外部DB　初期ユーザーが登録されない対応
+                    ' -> ログインユーザーに10件しか設定情報が付加されていないため、全20件登録する。
+                    For i As Integer = CInt(CEnumDefine.EReferGroupIndex.Group1) To CInt(CEnumDefine.EReferGroupIndex.Group20)
+
+                        ' One new group is appended per index from Group1 through Group20.
+                        ' Only the group number is set, as the enum's integer value in text,
+                        ' and no group settings come from the source.
+                        AuthReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        AuthReferLicenceGroup.ReferGroupNo = i.ToString
+
+                        .ReferGroupList.Add(AuthReferLicenceGroup)
+                    Next
+                    'End CHG 20080407 外部DB　初期ユーザーが登録されない対応
+
+                End With
+                ' End  CHG 20080306 外部DB 主従設定時にエラー
 
 
             End With
