@@ -164,24 +164,24 @@ Public Class CUser
             Next
 
             count = Nothing
-
-            'ReferLevelSetting
-            With dest2.AuthUserSetting.ReferLicence.ReferLevelSetting
-                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            End With
-
-            'ReferGroupList
-            With dest2.AuthUserSetting.ReferLicence.ReferGroupSetting
-                ' Twenty groups numbered "1" to "20" are appended to whatever list the destination
-                ' setting already holds.
-                For k = 1 To 20
-                    usergroup = New CUserReferLicenceGroup()
-                    usergroup.ReferGroupNo = k.ToString()
-                    .ReferGroupList.Add(usergroup)
-                Next
-            End With
         End If
+
+        'ReferLevelSetting
+        With dest2.AuthUserSetting.ReferLicence.ReferLevelSetting
+            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        'ReferGroupList
+        With dest2.AuthUserSetting.ReferLicence.ReferGroupSetting
+            ' Twenty groups numbered "1" to "20" are appended to whatever list the destination
+            ' setting already holds.
+            For k = 1 To 20
+                usergroup = New CUserReferLicenceGroup()
+                usergroup.ReferGroupNo = k.ToString()
+                .ReferGroupList.Add(usergroup)
+            Next
+        End With
 
 
         'CAuthUserInfo
