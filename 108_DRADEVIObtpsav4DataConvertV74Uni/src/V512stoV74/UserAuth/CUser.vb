@@ -139,26 +139,24 @@ Namespace V512stoV74.UserAuth
               .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
             Next
           End With
-
-          ' The refer level is copied only inside the AuthCounter branch. When source.AuthCounter
-          ' is Nothing, the refer licence keeps the defaults of the new AuthUserSetting.
-          .AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel = _
-                          source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-          .AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel = _
-                          source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-          Dim l As Integer = 0
-
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            ' Appends refer groups numbered "1" through "20" as strings. Each call adds all
-            ' twenty.
-            For l = 1 To 20 Step 1
-              Dim referGroup As New V74.Parameter.CUserReferLicenceGroup
-              referGroup.ReferGroupNo = l.ToString
-              .ReferGroupList.Add(referGroup)
-            Next
-          End With
         End If
+
+        .AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel = _
+                        source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+        .AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel = _
+                        source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+        Dim l As Integer = 0
+
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          ' Appends refer groups numbered "1" through "20" as strings. Each call adds all
+          ' twenty.
+          For l = 1 To 20 Step 1
+            Dim referGroup As New V74.Parameter.CUserReferLicenceGroup
+            referGroup.ReferGroupNo = l.ToString
+            .ReferGroupList.Add(referGroup)
+          Next
+        End With
 
         ' The edit flag is mapped between the two formats rather than copied directly.
         .EditFlag = DataConvertV74.UnityToUnity.V512stoV74.Common.CCommon.GetEditFlag(source.EditFlag)
