@@ -158,26 +158,23 @@ SKIPNODE:
                             .TotalSizeCounterList.Add(ConvertSizeCounter(wkCounter.TotalSizeCounterList(index), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting
-                        With .ReferLicence
-                            ' The refer level and the refer group list are filled only when the
-                            ' source has a counter. Otherwise they stay as the new AuthUserSetting
-                            ' has them.
-                            .ReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-                        With .ReferLicence.ReferGroupSetting
-                            ' Groups are appended with ReferGroupNo "1" to "20" as strings, and
-                            ' nothing else is set on them.
-                            For groupIdx = 1 To MAX_REFER_GROUP_INDEX
-                                wkReferGroup = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                wkReferGroup.ReferGroupNo = groupIdx.ToString()
-                                .ReferGroupList.Add(wkReferGroup)
-                            Next
-                        End With
-                    End With
                 End If
+
+                With .AuthUserSetting
+                    With .ReferLicence
+                        .ReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+                    With .ReferLicence.ReferGroupSetting
+                        ' Groups are appended with ReferGroupNo "1" to "20" as strings, and
+                        ' nothing else is set on them.
+                        For groupIdx = 1 To MAX_REFER_GROUP_INDEX
+                            wkReferGroup = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            wkReferGroup.ReferGroupNo = groupIdx.ToString()
+                            .ReferGroupList.Add(wkReferGroup)
+                        Next
+                    End With
+                End With
 
                 ' The edit flag and the counter-clear request are copied whether or not the source
                 ' has auth data or counters.
