@@ -138,24 +138,23 @@ Namespace V51toV74.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' The refer level and the refer group list are only set when the source has
-                    ' counters.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim itemCount As Integer
-                        ' Adds 20 refer groups numbered "1" to "20". These are added to whatever
-                        ' the new setting's list already holds.
-                        For itemCount = 1 To 20
-                            Dim item As New V74Auth.Parameter.CUserReferLicenceGroup
-                            item.ReferGroupNo = itemCount.ToString
-                            .ReferGroupList.Add(item)
-                        Next
-
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim itemCount As Integer
+                    ' Adds 20 refer groups numbered "1" to "20". These are added to whatever
+                    ' the new setting's list already holds.
+                    For itemCount = 1 To 20
+                        Dim item As New V74Auth.Parameter.CUserReferLicenceGroup
+                        item.ReferGroupNo = itemCount.ToString
+                        .ReferGroupList.Add(item)
+                    Next
+
+                End With
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
