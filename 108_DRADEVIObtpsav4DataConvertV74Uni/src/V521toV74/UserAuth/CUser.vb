@@ -186,26 +186,24 @@ Namespace V521toV74.UserAuth
 
                         End With
 
-                        ' The refer level and refer group settings are set only inside this block,
-                        ' so a source without AuthCounter gets neither.
-                        With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                            Dim destReferGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' Twenty refer groups are added with numbers "1" to "20" as strings
-                            ' and no values from the source, appended to whatever ReferGroupList
-                            ' already holds.
-                            For i As Integer = 1 To 20
-                                destReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                destReferGroup.ReferGroupNo = i.ToString()
-                                .ReferGroupList.Add(destReferGroup)
-                            Next
-                        End With
-
                     End If
+
+                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                    End With
+
+                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                        Dim destReferGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ' Twenty refer groups are added with numbers "1" to "20" as strings
+                        ' and no values from the source, appended to whatever ReferGroupList
+                        ' already holds.
+                        For i As Integer = 1 To 20
+                            destReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                            destReferGroup.ReferGroupNo = i.ToString()
+                            .ReferGroupList.Add(destReferGroup)
+                        Next
+                    End With
 
                     ' The edit flag is converted from the source enum type to the target enum
                     ' type, so a reused entry takes the source's flag.
