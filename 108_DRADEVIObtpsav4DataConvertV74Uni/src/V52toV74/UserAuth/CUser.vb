@@ -143,27 +143,24 @@ Namespace V52toV74.UserAuth
                         Next
                     End With
 
-                    ' The refer level and group settings are only filled when the source has a
-                    ' counter block. Without one, they keep the defaults of the new
-                    ' AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        'ReferGroupListは20件固定で返すようにする
-                        Dim referUserLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Group numbers are the strings "1" through "20", appended regardless of
-                        ' the source's groups.
-                        For intIndex As Integer = 1 To 20
-                            referUserLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referUserLicenceGroup.ReferGroupNo = intIndex.ToString
-                            .ReferGroupList.Add(referUserLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    'ReferGroupListは20件固定で返すようにする
+                    Dim referUserLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Group numbers are the strings "1" through "20", appended regardless of
+                    ' the source's groups.
+                    For intIndex As Integer = 1 To 20
+                        referUserLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referUserLicenceGroup.ReferGroupNo = intIndex.ToString
+                        .ReferGroupList.Add(referUserLicenceGroup)
+                    Next
+                End With
                 ' The flag is mapped by GetEditFlag rather than copied, since V5.2 and V7.4 use
                 ' separate enum types.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V52toV74.Common.CCommon.GetEditFlag(source.EditFlag)
