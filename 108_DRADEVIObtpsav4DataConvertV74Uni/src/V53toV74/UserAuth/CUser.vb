@@ -107,8 +107,6 @@ Public Class CUser
                     End If
                 End With
             End If
-            ' Refer level and refer groups are copied only when the source has a counter. Without
-            ' one they keep the defaults of the freshly built setting.
             If source.AuthCounter IsNot Nothing Then
                 ' A new counter replaces any existing one, so converting into a used dest does not
                 ' stack counters. Every source counter list must be non-Nothing.
@@ -138,24 +136,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                     Next
                 End With
-                'ReferLevel
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Only the refer level itself is copied. Source refer groups are not read.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                'ReferGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim objGroup As DestParameter.CUserReferLicenceGroup
-                    ' Appends 20 groups numbered "1" to "20" as strings, with all other group
-                    ' fields left at their defaults.
-                    For intGroupNo As Integer = 1 To 20
-                        objGroup = New DestParameter.CUserReferLicenceGroup
-                        objGroup.ReferGroupNo = intGroupNo.ToString
-                        .ReferGroupList.Add(objGroup)
-                    Next
-                End With
             End If
+
+            'ReferLevel
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' Only the refer level itself is copied. Source refer groups are not read.
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            'ReferGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim objGroup As DestParameter.CUserReferLicenceGroup
+                ' Appends 20 groups numbered "1" to "20" as strings, with all other group
+                ' fields left at their defaults.
+                For intGroupNo As Integer = 1 To 20
+                    objGroup = New DestParameter.CUserReferLicenceGroup
+                    objGroup.ReferGroupNo = intGroupNo.ToString
+                    .ReferGroupList.Add(objGroup)
+                Next
+            End With
             ' The source flag is mapped to the destination flag type, not copied as is.
             .EditFlag = v4.DataConvertV74.UnityToUnity.V53toV74.Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
