@@ -140,21 +140,22 @@ Namespace V54toV74.UserAuth
                         Next
 
                     End With
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups numbered "1" to "20" as strings. Nothing from the source
-                        ' group setting is copied, so each group gets only its number.
-                        For intLoop As Integer = 1 To 20
-                            Dim group As New bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            group.ReferGroupNo = intLoop.ToString()
-                            .ReferGroupList.Add(group)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups numbered "1" to "20" as strings. Nothing from the source
+                    ' group setting is copied, so each group gets only its number.
+                    For intLoop As Integer = 1 To 20
+                        Dim group As New bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        group.ReferGroupNo = intLoop.ToString()
+                        .ReferGroupList.Add(group)
+                    Next
+                End With
 
                 ' Maps the old-format edit flag to the new enum.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
