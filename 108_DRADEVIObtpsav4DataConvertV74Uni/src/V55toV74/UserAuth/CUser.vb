@@ -165,25 +165,25 @@ Namespace V55toV74.UserAuth
 
                     End With
 
-                    'リファーレベル設定 (AuthUserSettingに値が入らないここで行う)
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    'リファーグループ設定 (AuthUserSettingに値が入らないここで行う)
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim noti As Integer
-                        Dim ref As Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' This appends groups numbered "1" to "20", as strings, to the existing
-                        ' list without clearing it first.
-                        For noti = 1 To 20
-                            ref = New Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ref.ReferGroupNo = noti.ToString
-                            .ReferGroupList.Add(ref)
-                        Next
-                    End With
-
                 End If
+
+                'リファーレベル設定 (AuthUserSettingに値が入らないここで行う)
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                'リファーグループ設定 (AuthUserSettingに値が入らないここで行う)
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim noti As Integer
+                    Dim ref As Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' This appends groups numbered "1" to "20", as strings, to the existing
+                    ' list without clearing it first.
+                    For noti = 1 To 20
+                        ref = New Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ref.ReferGroupNo = noti.ToString
+                        .ReferGroupList.Add(ref)
+                    Next
+                End With
 
                 '制御
                 .EditFlag = GetEditFlag(source.EditFlag)
