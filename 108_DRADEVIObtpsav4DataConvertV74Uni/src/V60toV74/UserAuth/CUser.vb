@@ -224,24 +224,24 @@ Public Class CUser
             Next
 
             oAuthCounter = Nothing
-
-            ' ユーザー権限付与設定
-            oUserReferLevelSetting = oDatOut.AuthUserSetting.ReferLicence.ReferLevelSetting
-            oUserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            oUserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-            oUserReferLevelSetting = Nothing
-
-            ' ユーザー権限付与設定
-            oUserReferGroupSetting = oDatOut.AuthUserSetting.ReferLicence.ReferGroupSetting
-            For intGroupNo = 1 To 20
-
-                oUserReferLicenceGroup = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                oUserReferLicenceGroup.ReferGroupNo = intGroupNo.ToString
-                oUserReferGroupSetting.ReferGroupList.Add(oUserReferLicenceGroup)
-
-            Next
-            oUserReferGroupSetting = Nothing
         End If
+
+        ' ユーザー権限付与設定
+        oUserReferLevelSetting = oDatOut.AuthUserSetting.ReferLicence.ReferLevelSetting
+        oUserReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+        oUserReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        oUserReferLevelSetting = Nothing
+
+        ' ユーザー権限付与設定
+        oUserReferGroupSetting = oDatOut.AuthUserSetting.ReferLicence.ReferGroupSetting
+        For intGroupNo = 1 To 20
+
+            oUserReferLicenceGroup = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            oUserReferLicenceGroup.ReferGroupNo = intGroupNo.ToString
+            oUserReferGroupSetting.ReferGroupList.Add(oUserReferLicenceGroup)
+
+        Next
+        oUserReferGroupSetting = Nothing
 
         ' The V6.0 edit flag is mapped to its V6.9 value rather than copied directly.
         oDatOut.EditFlag = CCommon.GetEditFlag(source.EditFlag)
