@@ -167,28 +167,26 @@ Namespace V611toV74.UserAuth
 
                     End With
 
-                    ' UserReferLevelSetting
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This block and the group list below run only when the source has an
-                        ' AuthCounter.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' UserReferLevelSetting
-
-                    ' UserReferGroupSetting
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds 20 groups numbered "1" to "20" as strings, and sets only the group
-                        ' number on each.
-                        For count As Integer = 1 To 20 Step 1
-                            Dim group As New Parameter.CUserReferLicenceGroup()
-                            group.ReferGroupNo = count.ToString()
-                            .ReferGroupList.Add(group)
-                        Next
-                    End With
-                    ' UserReferGroupSetting
-
                 End If
+
+                ' UserReferLevelSetting
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' UserReferLevelSetting
+
+                ' UserReferGroupSetting
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds 20 groups numbered "1" to "20" as strings, and sets only the group
+                    ' number on each.
+                    For count As Integer = 1 To 20 Step 1
+                        Dim group As New Parameter.CUserReferLicenceGroup()
+                        group.ReferGroupNo = count.ToString()
+                        .ReferGroupList.Add(group)
+                    Next
+                End With
+                ' UserReferGroupSetting
                 ' The V611 edit flag is mapped to the V74 enum, so MoveCollection can later pick
                 ' entries by it.
                 .EditFlag = DataConvertV74.UnityToUnity.V611toV74.Common.CCommon.GetEditFlag(source.EditFlag)
