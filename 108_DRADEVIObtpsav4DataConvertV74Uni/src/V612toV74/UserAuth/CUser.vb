@@ -126,25 +126,24 @@ Namespace V612toV74.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(len), Nothing))
                         Next
                     End With
-
-                    ' ユーザー参照権設定
-                    Dim referLevelSetting As DataObjectV74.Device.UserAuth.Parameter.CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    referLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    referLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    Dim referGroupSetting As DataObjectV74.Device.UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 groups numbered "1" to "20" as strings. No rights are copied from
-                    ' the source groups.
-                    For i As Integer = 1 To 20
-                        Dim group As New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        group.ReferGroupNo = i.ToString
-                        referGroupSetting.ReferGroupList.Add(group)
-                    Next
-
-                    ' This clears only the local reference. The groups stay in the setting.
-                    referGroupSetting = Nothing
-
                 End If
+
+                ' ユーザー参照権設定
+                Dim referLevelSetting As DataObjectV74.Device.UserAuth.Parameter.CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
+                referLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                referLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                Dim referGroupSetting As DataObjectV74.Device.UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 groups numbered "1" to "20" as strings. No rights are copied from
+                ' the source groups.
+                For i As Integer = 1 To 20
+                    Dim group As New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    group.ReferGroupNo = i.ToString
+                    referGroupSetting.ReferGroupList.Add(group)
+                Next
+
+                ' This clears only the local reference. The groups stay in the setting.
+                referGroupSetting = Nothing
                 ' The edit flag overwrites the one on dest. In MoveCollection this means a slot
                 ' flagged Add or Update takes the mapped source flag.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
