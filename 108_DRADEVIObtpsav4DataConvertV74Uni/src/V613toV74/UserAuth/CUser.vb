@@ -173,28 +173,25 @@ Namespace V613toV74.UserAuth
                         Next
 
                     End With
-
-                    '2014.01.22 オプションアプリケーションの権限レベル追加
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Refer level and the group list below are set only when source has an
-                        ' AuthCounter. Otherwise they keep the defaults of the setting created at
-                        ' the start of this method.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    '2014.04.09 オプションアプリケーションの所属グループ追加
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim _ReferLic As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty entries numbered "1" to "20" are appended with only their number
-                        ' set, and no source group data is read. They go onto the setting created
-                        ' at the start of this method.
-                        For i As Integer = 1 To 20
-                            _ReferLic = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            _ReferLic.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(_ReferLic)
-                        Next
-                    End With
                 End If
+
+                '2014.01.22 オプションアプリケーションの権限レベル追加
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                '2014.04.09 オプションアプリケーションの所属グループ追加
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim _ReferLic As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty entries numbered "1" to "20" are appended with only their number
+                    ' set, and no source group data is read. They go onto the setting created
+                    ' at the start of this method.
+                    For i As Integer = 1 To 20
+                        _ReferLic = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        _ReferLic.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(_ReferLic)
+                    Next
+                End With
 
                 ' The edit state is mapped between format versions through CCommon.GetEditFlag
                 ' rather than copied directly.
