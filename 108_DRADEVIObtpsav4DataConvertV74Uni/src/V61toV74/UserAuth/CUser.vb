@@ -187,27 +187,25 @@ Public Class CUser
 						.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(collectionLoop), Nothing))
 					Next
 				End With
-
-				' 　■他社ライセンス参照設定
-				''V6.1.11.0 以降変更　グループ１９、２０追加
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					' The licence reference level is only carried over when the source has counter
-					' data, because this block sits inside that check.
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					'各グループリストを生成後AddにてCollection格納
-					Dim Group As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-					' Twenty groups numbered "1" to "20" are appended with only their number set.
-					' No group values come from the source.
-					For i As Integer = 1 To 20
-						Group = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						Group.ReferGroupNo = i.ToString
-						.ReferGroupList.Add(Group)
-					Next
-				End With
 			End If
+
+			' 　■他社ライセンス参照設定
+			''V6.1.11.0 以降変更　グループ１９、２０追加
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				'各グループリストを生成後AddにてCollection格納
+				Dim Group As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+				' Twenty groups numbered "1" to "20" are appended with only their number set.
+				' No group values come from the source.
+				For i As Integer = 1 To 20
+					Group = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					Group.ReferGroupNo = i.ToString
+					.ReferGroupList.Add(Group)
+				Next
+			End With
 
 			.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 
