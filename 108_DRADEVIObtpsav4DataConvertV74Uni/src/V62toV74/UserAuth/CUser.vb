@@ -163,24 +163,23 @@ Namespace V62toV74.UserAuth
 																 Nothing))
 						Next
 					End With
-					' The refer level and refer groups are set only when the source has an
-					' AuthCounter.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim referLicenceGroup As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						' Groups are numbered "1" to "20" as strings, and nothing else in them is
-						' taken from the source.
-						For index As Int32 = 1 To 20
-							referLicenceGroup = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							referLicenceGroup.ReferGroupNo = index.ToString
-							.ReferGroupList.Add(referLicenceGroup)
-						Next
-					End With
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim referLicenceGroup As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					' Groups are numbered "1" to "20" as strings, and nothing else in them is
+					' taken from the source.
+					For index As Int32 = 1 To 20
+						referLicenceGroup = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						referLicenceGroup.ReferGroupNo = index.ToString
+						.ReferGroupList.Add(referLicenceGroup)
+					Next
+				End With
 				
 				' The V62 edit flag is mapped to its V74 counterpart.
 				.EditFlag = DataConvertV74.UnityToUnity.V62toV74.Common.CCommon.GetEditFlag(source.EditFlag)
