@@ -155,30 +155,28 @@ Namespace V63toV74.UserAuth
 
                     End With
 
-                    ' 20150204 Add for AMS Start -->
-                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer-licence settings are filled only when the source has an
-                        ' AuthCounter, because this block sits inside that check.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '閲覧グループ設定用初期セット処理
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        Dim oUserReferLicenceGroup As CUserInfoV74.Parameter.CUserReferLicenceGroup
-                        ' Adds twenty refer groups numbered "1" to "20" as strings to the new
-                        ' setting's group list.
-                        For i As Integer = 1 To 20
-                            oUserReferLicenceGroup = New CUserInfoV74.Parameter.CUserReferLicenceGroup
-                            oUserReferLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(oUserReferLicenceGroup)
-                        Next
-
-                    End With
-                    ' 20150204 Add for AMS End -->
-
                 End If
+
+                ' 20150204 Add for AMS Start -->
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '閲覧グループ設定用初期セット処理
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    Dim oUserReferLicenceGroup As CUserInfoV74.Parameter.CUserReferLicenceGroup
+                    ' Adds twenty refer groups numbered "1" to "20" as strings to the new
+                    ' setting's group list.
+                    For i As Integer = 1 To 20
+                        oUserReferLicenceGroup = New CUserInfoV74.Parameter.CUserReferLicenceGroup
+                        oUserReferLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(oUserReferLicenceGroup)
+                    Next
+
+                End With
+                ' 20150204 Add for AMS End -->
 
                 ' The edit flag is converted between enum versions, not copied directly.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
