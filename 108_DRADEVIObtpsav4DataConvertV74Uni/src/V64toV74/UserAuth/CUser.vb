@@ -173,28 +173,26 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                '使用可能レベルに関する制限
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level and refer groups are set only inside the AuthCounter branch,
-                    ' so a source without counters gets neither.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '使用可能グループに関する制限
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    '使用可能グループ（グループ情報）
-                    Dim objReferGroupList As CUserReferLicenceGroup
-                    ' Groups numbered "1" through "20" are appended as strings. They are not read
-                    ' from the source.
-                    For i As Integer = 1 To 20
-                        objReferGroupList = New CUserReferLicenceGroup()
-                        objReferGroupList.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(objReferGroupList)
-                    Next
-                End With
             End If
+
+            '使用可能レベルに関する制限
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '使用可能グループに関する制限
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                '使用可能グループ（グループ情報）
+                Dim objReferGroupList As CUserReferLicenceGroup
+                ' Groups numbered "1" through "20" are appended as strings. They are not read
+                ' from the source.
+                For i As Integer = 1 To 20
+                    objReferGroupList = New CUserReferLicenceGroup()
+                    objReferGroupList.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(objReferGroupList)
+                Next
+            End With
 
             ' This overwrites the Add/Edit flag that selected the entry in MoveCollection with the
             ' source user's own flag.
