@@ -104,10 +104,9 @@ Namespace V65toV74.UserAuth
                     End With
                 End If
 
-                ' Everything in this block runs only when source.AuthCounter is set, including the
-                ' ReferLevel copy and the ReferGroup list. Otherwise dest keeps its previous
-                ' AuthCounter. All five source counter lists must be non-Nothing here, or the
-                ' loops throw.
+                ' This block runs only when source.AuthCounter is set. Otherwise dest keeps its
+                ' previous AuthCounter. All five source counter lists must be non-Nothing here, or
+                ' the loops throw.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New v69.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -150,34 +149,34 @@ Namespace V65toV74.UserAuth
                             '2011/12/07 UReq-780 Chg End   -------------------------------------------
                         Next
                     End With
-
-                    'UnityToUnity-03-002
-                    ' eve-CR047 Add start -------------------------------------------
-                    'ReferLevel制限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        '保護オブジェクトの操作権限拡張の有効／無効state
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        '保護オブジェクトの操作権限上限状態state
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' eve-CR047 Add end   -------------------------------------------
-                    ' eve-391 Add Start --------------------------------------
-
-                    'ReferGroup制限
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referLicencegroup As v69.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds groups "1" through "20" with only ReferGroupNo set; no group data
-                        ' is read from source. Because AuthUserSetting was replaced above, the
-                        ' groups go into that new object's list, not into one that dest held
-                        ' before.
-                        For i As Integer = 1 To 20
-                            referLicencegroup = New v69.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicencegroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referLicencegroup)
-                        Next
-                    End With
-                    ' eve-391 Add end   --------------------------------------
                 End If
+
+                'UnityToUnity-03-002
+                ' eve-CR047 Add start -------------------------------------------
+                'ReferLevel制限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    '保護オブジェクトの操作権限拡張の有効／無効state
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    '保護オブジェクトの操作権限上限状態state
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' eve-CR047 Add end   -------------------------------------------
+                ' eve-391 Add Start --------------------------------------
+
+                'ReferGroup制限
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referLicencegroup As v69.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds groups "1" through "20" with only ReferGroupNo set; no group data
+                    ' is read from source. Because AuthUserSetting was replaced above, the
+                    ' groups go into that new object's list, not into one that dest held
+                    ' before.
+                    For i As Integer = 1 To 20
+                        referLicencegroup = New v69.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicencegroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referLicencegroup)
+                    Next
+                End With
+                ' eve-391 Add end   --------------------------------------
 
                 ' The flag is written after all data fields, and MoveCollection has already chosen
                 ' its slots by the previous flag.
