@@ -106,8 +106,7 @@ Namespace V66stoV74.UserAuth
                     End With
                 End If
 
-                ' Without a source counter, dest keeps its existing counter and the refer licence
-                ' settings are not copied.
+                ' Without a source counter, dest keeps its existing counter.
                 If Not (source.AuthCounter Is Nothing) Then
                     ' Each counter list is rebuilt in source order, so a reused dest loses its old
                     ' entries. The source lists must not be null.
@@ -143,26 +142,26 @@ Namespace V66stoV74.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    '機能制限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Only the refer level comes from the source. The refer groups are not
-                        ' copied: twenty groups carrying just the numbers "1" to "20" are added
-                        ' instead.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim tmpCollection As CUserReferLicenceGroup
-                        ' Groups are appended. Because AuthUserSetting was created fresh for this
-                        ' call, a reused dest does not gain a second set.
-                        For i = 1 To 20 Step 1
-                            tmpCollection = New CUserReferLicenceGroup()
-                            tmpCollection.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(tmpCollection)
-                        Next
-                    End With
                 End If
+
+                '機能制限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' Only the refer level comes from the source. The refer groups are not
+                    ' copied: twenty groups carrying just the numbers "1" to "20" are added
+                    ' instead.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim tmpCollection As CUserReferLicenceGroup
+                    ' Groups are appended. Because AuthUserSetting was created fresh for this
+                    ' call, a reused dest does not gain a second set.
+                    For i = 1 To 20 Step 1
+                        tmpCollection = New CUserReferLicenceGroup()
+                        tmpCollection.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(tmpCollection)
+                    Next
+                End With
 
                 ' The edit flag is translated to the V74 value, not copied.
                 .EditFlag = UnityToUnity.V66stoV74.Common.CCommon.GetEditFlag(source.EditFlag)
