@@ -166,33 +166,32 @@ Namespace V66toV74.UserAuth
 							.TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 						Next
 					End With 'AuthCounter
-
-					''' 集約リミット設定時、REFERレベル初期値の設定 ''' 
-					' ADD 2011/01/28 本体FeliCa機能追加(障害管理票No.392)
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' ReferLicence is not copied in ConvertAuthUserSetting, so the refer level
-						' is taken from the source here. This block runs only when the source has
-						' an AuthCounter.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With '.AuthUserSetting.ReferLicence.ReferLevelSetting
-					' ADD 2011/01/28 本体FeliCa機能追加(障害管理票No.392)
-
-					''' 個別リミット設定時、REFERグループ設定の初期化 ''' 
-					' ADD 2011/01/05 REFERレベルUI対応(障害管理票No.376)
-					' MOD 2011/03/03 集約個別対応
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim referGroup As DestParameter.CUserReferLicenceGroup
-						Dim referGroupNo As Integer = 1
-						Do
-							referGroup = New DestParameter.CUserReferLicenceGroup()
-							referGroup.ReferGroupNo = referGroupNo.ToString()
-							.ReferGroupList.Add(referGroup)
-							referGroupNo += 1
-						Loop Until referGroupNo > 20
-					End With '.AuthUserSetting.ReferLicence.ReferGroupSetting
-					' ADD 2011/01/05 REFERレベルUI対応(障害管理票No.376)
 				End If
+
+				''' 集約リミット設定時、REFERレベル初期値の設定 ''' 
+				' ADD 2011/01/28 本体FeliCa機能追加(障害管理票No.392)
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					' ReferLicence is not copied in ConvertAuthUserSetting, so the refer level
+					' is taken from the source here.
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With '.AuthUserSetting.ReferLicence.ReferLevelSetting
+				' ADD 2011/01/28 本体FeliCa機能追加(障害管理票No.392)
+
+				''' 個別リミット設定時、REFERグループ設定の初期化 ''' 
+				' ADD 2011/01/05 REFERレベルUI対応(障害管理票No.376)
+				' MOD 2011/03/03 集約個別対応
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim referGroup As DestParameter.CUserReferLicenceGroup
+					Dim referGroupNo As Integer = 1
+					Do
+						referGroup = New DestParameter.CUserReferLicenceGroup()
+						referGroup.ReferGroupNo = referGroupNo.ToString()
+						.ReferGroupList.Add(referGroup)
+						referGroupNo += 1
+					Loop Until referGroupNo > 20
+				End With '.AuthUserSetting.ReferLicence.ReferGroupSetting
+				' ADD 2011/01/05 REFERレベルUI対応(障害管理票No.376)
 
 				.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
