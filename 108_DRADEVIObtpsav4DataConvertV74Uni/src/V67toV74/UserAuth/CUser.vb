@@ -124,7 +124,7 @@ Public Class CUser
                 End With
             End If
             ' A new AuthCounter replaces any existing one on dest. When the source has none, dest
-            ' keeps its old counter and the refer settings below are not copied.
+            ' keeps its old counter.
             If Not (source.AuthCounter Is Nothing) Then
                 .AuthCounter = New DataObjectV74.Device.UserAuth.Parameter.CAuthCounter
                 With .AuthCounter
@@ -163,32 +163,32 @@ Public Class CUser
                     Next i
 
                 End With
-
-                ' Bug 34278 - [Push Config] Not display the "User Management" in AdminSetting >> Add the user property 'Plus the User who do not have authority of referring of General Setting screen.
-
-                'ReferLevelSetting
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' These refer settings go onto the AuthUserSetting created at the start of
-                    ' this method.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'ReferGroupSetting
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim objReferGroupItem As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Adds 20 groups numbered "1" to "20" as strings. No group data is read from
-                    ' the source, only the numbering.
-                    Dim j As Integer = 1
-                    While j <= 20
-                        objReferGroupItem = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        objReferGroupItem.ReferGroupNo = j.ToString()
-                        .ReferGroupList.Add(objReferGroupItem)
-                        j = j + 1
-                    End While
-
-                End With
             End If
+
+            ' Bug 34278 - [Push Config] Not display the "User Management" in AdminSetting >> Add the user property 'Plus the User who do not have authority of referring of General Setting screen.
+
+            'ReferLevelSetting
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' These refer settings go onto the AuthUserSetting created at the start of
+                ' this method.
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'ReferGroupSetting
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim objReferGroupItem As DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Adds 20 groups numbered "1" to "20" as strings. No group data is read from
+                ' the source, only the numbering.
+                Dim j As Integer = 1
+                While j <= 20
+                    objReferGroupItem = New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    objReferGroupItem.ReferGroupNo = j.ToString()
+                    .ReferGroupList.Add(objReferGroupItem)
+                    j = j + 1
+                End While
+
+            End With
             ' The V67 edit flag is mapped through the shared GetEditFlag rather than cast
             ' directly.
             .EditFlag = DataConvertV74.UnityToUnity.V67toV74.Common.CCommon.GetEditFlag(source.EditFlag)
