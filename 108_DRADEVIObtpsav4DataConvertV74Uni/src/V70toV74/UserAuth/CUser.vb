@@ -196,32 +196,30 @@ Namespace V70toV74.UserAuth
 
                     End With
 
-                    ' Refer-level and group settings are handled only when the source has a
-                    ' counter. Otherwise the new setting object keeps its own initial values.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                        ' Adds 20 groups numbered "1" to "20" as strings. Each group holds only
-                        ' its number, and they are appended to whatever list the new setting
-                        ' object already holds.
-                        For icntGroupIndex As Integer = 1 To 20
-
-                            Dim ReferLicenceGroup As New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                            ReferLicenceGroup.ReferGroupNo = icntGroupIndex.ToString
-
-                            .ReferGroupList.Add(ReferLicenceGroup)
-
-                        Next
-
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+                    ' Adds 20 groups numbered "1" to "20" as strings. Each group holds only
+                    ' its number, and they are appended to whatever list the new setting
+                    ' object already holds.
+                    For icntGroupIndex As Integer = 1 To 20
+
+                        Dim ReferLicenceGroup As New DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                        ReferLicenceGroup.ReferGroupNo = icntGroupIndex.ToString
+
+                        .ReferGroupList.Add(ReferLicenceGroup)
+
+                    Next
+
+                End With
 
                 ' Edit flags differ between the two formats, so they are mapped rather than
                 ' assigned directly.
