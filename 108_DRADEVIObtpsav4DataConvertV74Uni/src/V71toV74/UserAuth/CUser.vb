@@ -217,27 +217,25 @@ Namespace V71toV74.UserAuth
                         Next
 
                     End With
-
-                    '-------------------------
-                    '&H40ユーザ関連機能(閲覧ライセンス)(FW7間非対応)
-                    '-------------------------
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Refer-level settings are copied only when source.AuthCounter exists. A
-                        ' user without counters keeps the defaults of the new setting object.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    Dim objGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup = Nothing
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups numbered "1" to "20" are appended with default contents.
-                        ' No group data is read from the source.
-                        For i As Integer = 1 To 20
-                            objGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            objGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(objGroup)
-                        Next
-                    End With
                 End If
+
+                '-------------------------
+                '&H40ユーザ関連機能(閲覧ライセンス)(FW7間非対応)
+                '-------------------------
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                Dim objGroup As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup = Nothing
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups numbered "1" to "20" are appended with default contents.
+                    ' No group data is read from the source.
+                    For i As Integer = 1 To 20
+                        objGroup = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        objGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(objGroup)
+                    Next
+                End With
 
                 ' The edit flag is set last, after every field has been written. In MoveCollection
                 ' the reused slot therefore takes the source's flag in place of its edit/delete
