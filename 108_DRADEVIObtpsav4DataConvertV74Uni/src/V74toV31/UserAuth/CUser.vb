@@ -199,27 +199,25 @@ Namespace V74toV31.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    'ご利用可能レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer level and the refer groups are set only when
-                        ' source.AuthCounter is present, because they sit inside that block.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ご利用制限グループ設定（ V3.10 対応 ）
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referLicenceGroup As v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups numbered "1" to "20" are appended to the setting created
-                        ' at the top of this method, with no other data taken from the source.
-                        For i As Integer = 1 To 20
-                            referLicenceGroup = New v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(referLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                'ご利用可能レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ご利用制限グループ設定（ V3.10 対応 ）
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referLicenceGroup As v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups numbered "1" to "20" are appended to the setting created
+                    ' at the top of this method, with no other data taken from the source.
+                    For i As Integer = 1 To 20
+                        referLicenceGroup = New v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(referLicenceGroup)
+                    Next
+                End With
                 ' The edit flag is mapped after all other fields, so it applies to the finished
                 ' entry.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V74toV31.Common.CCommon.GetEditFlag(source.EditFlag)
