@@ -163,25 +163,23 @@ Namespace V74toV34.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
 						Next
 					End With
-
-					' Refer level and groups are set only inside this branch, so a source without
-					' AuthCounter leaves them at the fresh setting's defaults.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim intGroupNo As Integer
-						' Appends 20 entries numbered "1" to "20". Only the number is set; nothing
-						' is taken from the source groups.
-						For intGroupNo = 1 To 20
-							Dim convertReferLicenceGroup As New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							convertReferLicenceGroup.ReferGroupNo = intGroupNo.ToString
-							.ReferGroupList.Add(convertReferLicenceGroup)
-						Next
-					End With
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim intGroupNo As Integer
+					' Appends 20 entries numbered "1" to "20". Only the number is set; nothing
+					' is taken from the source groups.
+					For intGroupNo = 1 To 20
+						Dim convertReferLicenceGroup As New DataObjectV34.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						convertReferLicenceGroup.ReferGroupNo = intGroupNo.ToString
+						.ReferGroupList.Add(convertReferLicenceGroup)
+					Next
+				End With
 
 
 				' Flags are mapped through GetEditFlag rather than cast, because the two models
