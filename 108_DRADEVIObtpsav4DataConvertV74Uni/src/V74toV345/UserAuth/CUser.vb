@@ -175,21 +175,22 @@ Namespace V74toV345.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                         Next
                     End With
-                    'ユーザー情報　AuthUserSetting　> ReferLicence > ReferLevelSetting に　IsEnableReferLevel と ReferLevel が追加された.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty group entries numbered "1" to "20" as strings are appended on
-                        ' each call.
-                        For i As Integer = 1 To 20
-                            Dim oReferLicenceGroup As New DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(oReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                'ユーザー情報　AuthUserSetting　> ReferLicence > ReferLevelSetting に　IsEnableReferLevel と ReferLevel が追加された.
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty group entries numbered "1" to "20" as strings are appended on
+                    ' each call.
+                    For i As Integer = 1 To 20
+                        Dim oReferLicenceGroup As New DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(oReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two enum sets instead of being cast, since
                 ' they are separate types.
