@@ -192,25 +192,23 @@ Namespace V74toV401.UserAuth
 
                     End With
 
-                    ' PSAの機能に読み込み元機では設定できない項目の値を読込んだの値を仮置きする
-                    Dim userReferLevelSetting As CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level is copied only when the source has counters, because this
-                    ' code sits inside the counter check.
-                    userReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    userReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                    Dim userReferGroupSetting As CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim userReferLicenceGroup As CUserReferLicenceGroup
-                    ' This appends twenty groups numbered "1" to "20". The setting was created
-                    ' fresh at the top of ConvertItem, so repeated conversion of the same dest
-                    ' does not stack entries from earlier runs.
-                    For i As Integer = 1 To 20
-                        userReferLicenceGroup = New CUserReferLicenceGroup
-                        userReferLicenceGroup.ReferGroupNo = i.ToString
-                        userReferGroupSetting.ReferGroupList.Add(userReferLicenceGroup)
-                    Next
-
                 End If
+
+                ' PSAの機能に読み込み元機では設定できない項目の値を読込んだの値を仮置きする
+                Dim userReferLevelSetting As CUserReferLevelSetting = .AuthUserSetting.ReferLicence.ReferLevelSetting
+                userReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                userReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+                Dim userReferGroupSetting As CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim userReferLicenceGroup As CUserReferLicenceGroup
+                ' This appends twenty groups numbered "1" to "20". The setting was created
+                ' fresh at the top of ConvertItem, so repeated conversion of the same dest
+                ' does not stack entries from earlier runs.
+                For i As Integer = 1 To 20
+                    userReferLicenceGroup = New CUserReferLicenceGroup
+                    userReferLicenceGroup.ReferGroupNo = i.ToString
+                    userReferGroupSetting.ReferGroupList.Add(userReferLicenceGroup)
+                Next
 
                 ' The V74 edit flag is mapped to the V401 enum through the shared helper, not by
                 ' value.
