@@ -102,8 +102,6 @@ Namespace V74toV41.UserAuth
                         End If
                     End With
                 End If
-                ' Everything up to the matching End If, including the refer level and the 20 refer
-                ' groups, runs only when the source has a counter object.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New DataObjectV41.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -145,26 +143,26 @@ Namespace V74toV41.UserAuth
                               source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next i
                     End With
-
-                    '【参照レベル対応】（2006.07.xx）↓↓↓↓↓
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Read from the source setting directly, because the converted setting
-                        ' built above does not carry the refer level.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = _
-                            source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups "1" to "20" with default contents; the group numbers are
-                        ' stored as strings.
-                        For i As Integer = 1 To 20
-                            Dim oReferLicenceGroup As New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(oReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                '【参照レベル対応】（2006.07.xx）↓↓↓↓↓
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' Read from the source setting directly, because the converted setting
+                    ' built above does not carry the refer level.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = _
+                        source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups "1" to "20" with default contents; the group numbers are
+                    ' stored as strings.
+                    For i As Integer = 1 To 20
+                        Dim oReferLicenceGroup As New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(oReferLicenceGroup)
+                    Next
+                End With
                 '【参照レベル対応】（2006.07.xx）↑↑↑↑↑
 
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
