@@ -170,27 +170,25 @@ Public Class CUser
 
                 End With
 
-                'CUserReferLevelSetting
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer settings are set only when source.AuthCounter is present, because
-                    ' they sit inside that block.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'ReferGroupSetting
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    'IsReferGroupSettingsがFalseでも、20アイテム追加しておく
-                    For i As Integer = 1 To 20
-                        ' Group numbers are the strings "1" to "20". They are appended to whatever
-                        ' ReferGroupList holds on the new AuthUserSetting.
-                        Dim ReferLicenceGroup As New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ReferLicenceGroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(ReferLicenceGroup)
-                    Next
-                End With
-
             End If
+
+            'CUserReferLevelSetting
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'ReferGroupSetting
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                'IsReferGroupSettingsがFalseでも、20アイテム追加しておく
+                For i As Integer = 1 To 20
+                    ' Group numbers are the strings "1" to "20". They are appended to whatever
+                    ' ReferGroupList holds on the new AuthUserSetting.
+                    Dim ReferLicenceGroup As New DataObjectV421.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ReferLicenceGroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(ReferLicenceGroup)
+                Next
+            End With
 
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
