@@ -155,26 +155,24 @@ Namespace V74toV422.UserAuth
 						Next
 
 					End With
-
-					'5.0追加情報
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' Refer level and the refer groups are filled in only when the source has
-						' an auth counter.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim referLicenceGroupVal As DstUserAuthDefine.CUserReferLicenceGroup
-						' Groups are numbered "1" to "20" as strings and take no other data from
-						' the source.
-						For i As Integer = 1 To 20
-							referLicenceGroupVal = New DstUserAuthDefine.CUserReferLicenceGroup
-							referLicenceGroupVal.ReferGroupNo = i.ToString()
-							.ReferGroupList.Add(referLicenceGroupVal)
-						Next
-					End With
 				End If
+
+				'5.0追加情報
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim referLicenceGroupVal As DstUserAuthDefine.CUserReferLicenceGroup
+					' Groups are numbered "1" to "20" as strings and take no other data from
+					' the source.
+					For i As Integer = 1 To 20
+						referLicenceGroupVal = New DstUserAuthDefine.CUserReferLicenceGroup
+						referLicenceGroupVal.ReferGroupNo = i.ToString()
+						.ReferGroupList.Add(referLicenceGroupVal)
+					Next
+				End With
 
 				.EditFlag = GetEditFlag(source.EditFlag)
 				.IsExecuteCounterClear = source.IsExecuteCounterClear
