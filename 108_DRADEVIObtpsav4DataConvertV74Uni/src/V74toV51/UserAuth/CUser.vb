@@ -168,29 +168,27 @@ Namespace V74toV51.UserAuth
 						Next j
 					End With
 
-					'---set of Refer Level / Refer Group
-
-					'---set refer level
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' Refer settings are copied only when the source has an AuthCounter.
-						' Otherwise they stay as the new setting object created them.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					'---set refer group (20 numbers)
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Adds groups numbered "1" to "20" as strings. Apart from the number, each
-						' group keeps its defaults.
-						For i As Integer = 1 To 20
-							Dim refgroup As New device_v51.UserAuth.Parameter.CUserReferLicenceGroup
-							refgroup.ReferGroupNo = i.ToString()
-							.ReferGroupList.Add(refgroup)
-						Next
-
-					End With
-
 				End If
+
+				'---set of Refer Level / Refer Group
+
+				'---set refer level
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				'---set refer group (20 numbers)
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Adds groups numbered "1" to "20" as strings. Apart from the number, each
+					' group keeps its defaults.
+					For i As Integer = 1 To 20
+						Dim refgroup As New device_v51.UserAuth.Parameter.CUserReferLicenceGroup
+						refgroup.ReferGroupNo = i.ToString()
+						.ReferGroupList.Add(refgroup)
+					Next
+
+				End With
 
 				' Edit flags belong to different enums in each version, so they are mapped rather
 				' than cast.
