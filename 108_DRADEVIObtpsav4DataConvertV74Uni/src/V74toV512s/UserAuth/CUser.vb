@@ -182,32 +182,31 @@ Namespace V74toV512s.UserAuth
                         Next
 
                     End With
-                    '*******************************************************************************************************************
-                    '2008.02 Start
-                    '・【GA用】
-                    '　新仕様（No148)で追加
-                    '　ライセンス管理
-                    '*******************************************************************************************************************
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The licence settings are copied only when the source has an AuthCounter,
-                        ' because this block sits inside that check.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim objReferLicenceGroup As DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups are added, numbered "1" to "20" as strings. They carry
-                        ' only their number, and no group settings are read from the source.
-                        For i As Integer = 1 To 20
-                            objReferLicenceGroup = New DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            objReferLicenceGroup.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(objReferLicenceGroup)
-                        Next
-                    End With
-                    '*************************
-                    '2008.02 End
-                    '*************************
                 End If
+
+                '*******************************************************************************************************************
+                '2008.02 Start
+                '・【GA用】
+                '　新仕様（No148)で追加
+                '　ライセンス管理
+                '*******************************************************************************************************************
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim objReferLicenceGroup As DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups are added, numbered "1" to "20" as strings. They carry
+                    ' only their number, and no group settings are read from the source.
+                    For i As Integer = 1 To 20
+                        objReferLicenceGroup = New DataObjectV512s.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        objReferLicenceGroup.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(objReferLicenceGroup)
+                    Next
+                End With
+                '*************************
+                '2008.02 End
+                '*************************
 
                 ' The edit flag is translated between the two formats' enumerations rather than
                 ' copied directly.
