@@ -172,26 +172,25 @@ Namespace V74toV515s.UserAuth
                         For intIndex = 0 To intCount
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intIndex), Nothing))
                         Next
-
-                        'NowSetting -> ↓Default値を補完するproc……暫定的に作った
-                        With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
-
-                        With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                            Dim oReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' Appends 20 groups numbered "1" to "20". Only the group number is set
-                            ' on each.
-                            For index As Integer = 1 To 20
-                                oReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                                oReferLicenceGroup.ReferGroupNo = index.ToString
-                                .ReferGroupList.Add(oReferLicenceGroup)
-                            Next
-                        End With
-
                     End With
                 End If
+
+                'NowSetting -> ↓Default値を補完するproc……暫定的に作った
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Appends 20 groups numbered "1" to "20". Only the group number is set
+                    ' on each.
+                    For index As Integer = 1 To 20
+                        oReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oReferLicenceGroup.ReferGroupNo = index.ToString
+                        .ReferGroupList.Add(oReferLicenceGroup)
+                    Next
+                End With
                 ' The source edit flag has a different enum type, so it is mapped through
                 ' GetEditFlag rather than assigned directly.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V74toV515s.Common.CCommon.GetEditFlag(source.EditFlag)
