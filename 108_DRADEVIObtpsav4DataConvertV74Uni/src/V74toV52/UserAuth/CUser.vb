@@ -89,8 +89,6 @@ Namespace V74toV52.UserAuth
                     End With
                 End If
 
-                ' Counters, refer level and refer groups are set only when the source has an
-                ' AuthCounter.
                 If source.AuthCounter IsNot Nothing Then
                     .AuthCounter = New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CAuthCounter
                     With .AuthCounter
@@ -120,22 +118,22 @@ Namespace V74toV52.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends twenty groups numbered "1" to "20". Only ReferGroupNo is set,
-                        ' and no source group data is copied.
-                        For i As Integer = 1 To 20
-                            Dim oRefGrp As New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oRefGrp.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(oRefGrp)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends twenty groups numbered "1" to "20". Only ReferGroupNo is set,
+                    ' and no source group data is copied.
+                    For i As Integer = 1 To 20
+                        Dim oRefGrp As New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oRefGrp.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(oRefGrp)
+                    Next
+                End With
 
                 ' The edit flag goes through GetEditFlag instead of a direct cast, because the two
                 ' formats use separate enums.
