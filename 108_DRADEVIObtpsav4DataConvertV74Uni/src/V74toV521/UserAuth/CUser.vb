@@ -148,25 +148,23 @@ Namespace V74toV521.UserAuth
 					End With
 
 
-					' The refer level and refer groups are set only when the source has an
-					' AuthCounter.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim objCUserReferLicenceGroup As CUserReferLicenceGroup
-						' Adds 20 groups numbered "1" to "20" as strings. Apart from the number,
-						' no group settings are taken from the source.
-						For i As Integer = 1 To 20
-							objCUserReferLicenceGroup = New CUserReferLicenceGroup
-							objCUserReferLicenceGroup.ReferGroupNo = i.ToString
-							.ReferGroupList.Add(objCUserReferLicenceGroup)
-						Next
-					End With
-
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim objCUserReferLicenceGroup As CUserReferLicenceGroup
+					' Adds 20 groups numbered "1" to "20" as strings. Apart from the number,
+					' no group settings are taken from the source.
+					For i As Integer = 1 To 20
+						objCUserReferLicenceGroup = New CUserReferLicenceGroup
+						objCUserReferLicenceGroup.ReferGroupNo = i.ToString
+						.ReferGroupList.Add(objCUserReferLicenceGroup)
+					Next
+				End With
 
 				' The edit flag is mapped by CCommon.GetEditFlag rather than copied directly.
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
