@@ -183,27 +183,25 @@ Namespace V74toV53.UserAuth
                         Next
                     End With
 
-                    ' The refer level is copied only when the source has an AuthCounter. Without
-                    ' one, it keeps the value from the new setting object.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Since Version4.0
-                        Dim ReferLicenceGroup As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty groups numbered "1" to "20" are added. They carry only their
-                        ' number, and no group settings are taken from the source.
-                        For i As Integer = 1 To 20
-                            ReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(ReferLicenceGroup)
-                        Next
-                    End With
-
 
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Since Version4.0
+                    Dim ReferLicenceGroup As DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty groups numbered "1" to "20" are added. They carry only their
+                    ' number, and no group settings are taken from the source.
+                    For i As Integer = 1 To 20
+                        ReferLicenceGroup = New DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(ReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two enum types instead of being assigned
                 ' directly.
