@@ -149,28 +149,25 @@ Namespace V74toV54.UserAuth
                         Next
                     End With
 
-                    ' Referライセンスレベル(R-V4.5:EkA024)
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The refer licence level and groups are set only when the source has
-                        ' counters. Otherwise they keep whatever the freshly created user setting
-                        ' holds.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' Referライセンスグループ(R-V4.5:HKA005)
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups numbered "1" to "20" without copying any group data from the
-                        ' source. Because the user setting was recreated above, repeated
-                        ' conversions into the same dest do not stack these entries.
-                        For i As Integer = 1 To 20
-                            Dim items As New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            items.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(items)
-                        Next
-                    End With
-
                 End If
+
+                ' Referライセンスレベル(R-V4.5:EkA024)
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' Referライセンスグループ(R-V4.5:HKA005)
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups numbered "1" to "20" without copying any group data from the
+                    ' source. Because the user setting was recreated above, repeated
+                    ' conversions into the same dest do not stack these entries.
+                    For i As Integer = 1 To 20
+                        Dim items As New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        items.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(items)
+                    Next
+                End With
 
                 ' 編集フラグ(V-Project:1.6, R-V5:2.42, 遠隔操作:2.42)
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
