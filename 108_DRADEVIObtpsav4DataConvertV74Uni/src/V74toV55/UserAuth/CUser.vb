@@ -103,8 +103,6 @@ Namespace V74toV55.UserAuth
 					End With
 				End If
 
-				' The refer level and default refer groups are set only when the source has usage
-				' counters.
 				If source.AuthCounter IsNot Nothing Then
 					.AuthCounter = New DataObjectV55.Device.UserAuth.Parameter.CAuthCounter()
 					With .AuthCounter
@@ -144,24 +142,25 @@ Namespace V74toV55.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intCntCnt), Nothing))
 						Next
 					End With
-					'IsEnableReferLevel
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					'ReferGroupSetting
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim refLic As DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						' Appends 20 default refer groups numbered "1" to "20" as strings.
-						For count_i As Integer = 1 To 20 Step +1
-							refLic = New DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-							refLic.ReferGroupNo = count_i.ToString()
-							.ReferGroupList.Add(refLic)
-						Next
-					End With
 
 				End If
+
+				'IsEnableReferLevel
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				'ReferGroupSetting
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim refLic As DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					' Appends 20 default refer groups numbered "1" to "20" as strings.
+					For count_i As Integer = 1 To 20 Step +1
+						refLic = New DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+						refLic.ReferGroupNo = count_i.ToString()
+						.ReferGroupList.Add(refLic)
+					Next
+				End With
 				' The edit flag is mapped between the two format versions rather than copied
 				' directly.
 				.EditFlag = UnityToUnity.V74toV55.Common.CCommon.GetEditFlag(source.EditFlag)
