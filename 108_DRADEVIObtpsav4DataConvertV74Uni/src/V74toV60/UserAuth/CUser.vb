@@ -182,24 +182,24 @@ Namespace V74toV60.UserAuth
                         Next
                     End With
 
-                    '-----------------------    ReferLicence
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oNewGroup As DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 groups numbered "1" to "20". Only the number is set; nothing is
-                        ' taken from the source groups.
-                        For intNo As Integer = 1 To 20
-                            oNewGroup = New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oNewGroup.ReferGroupNo = (intNo).ToString
-                            .ReferGroupList.Add(oNewGroup)
-                        Next
-                    End With
-
                 End If
+
+                '-----------------------    ReferLicence
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oNewGroup As DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 groups numbered "1" to "20". Only the number is set; nothing is
+                    ' taken from the source groups.
+                    For intNo As Integer = 1 To 20
+                        oNewGroup = New DataObjectV60.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oNewGroup.ReferGroupNo = (intNo).ToString
+                        .ReferGroupList.Add(oNewGroup)
+                    Next
+                End With
 
                 '----------------------- others
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
