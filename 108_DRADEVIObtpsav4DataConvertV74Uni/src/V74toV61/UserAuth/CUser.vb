@@ -163,24 +163,24 @@ Public Class CUser
                     Next
 
                 End With
-
-                '#17380  カウンター設定(V6.1)の公開
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'V7.4.0.0 (#31158)
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends groups numbered "1" to "20" as strings. Only ReferGroupNo is set,
-                    ' and no group settings are read from the source.
-                    For groupNo As Integer = 1 To 20
-                        Dim oCUserReferLicenceGroup As New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oCUserReferLicenceGroup.ReferGroupNo = groupNo.ToString
-                        .ReferGroupList.Add(oCUserReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            '#17380  カウンター設定(V6.1)の公開
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'V7.4.0.0 (#31158)
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends groups numbered "1" to "20" as strings. Only ReferGroupNo is set,
+                ' and no group settings are read from the source.
+                For groupNo As Integer = 1 To 20
+                    Dim oCUserReferLicenceGroup As New DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oCUserReferLicenceGroup.ReferGroupNo = groupNo.ToString
+                    .ReferGroupList.Add(oCUserReferLicenceGroup)
+                Next
+            End With
 
             ' The V74 flag is mapped to a V61 flag through CCommon.GetEditFlag rather than copied.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
