@@ -184,36 +184,36 @@ END_PROC:
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
                     Next
                 End With
-
-                '' 20230417_1 TASKBB-311 参照レベル設定
-                '--------------------------
-                ' 参照レベル設定
-                '--------------------------
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' 参照レベルを使用する
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    ' 参照レベル
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '--------------------------
-                ' 参照グループ設定
-                '--------------------------
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    '№１～２０の参照グループのインスタンスを作成する
-                    For intIndex As Integer = 1 To 20
-                        ' 参照グループデータ
-                        Dim oGroupList As New CUserReferLicenceGroup
-                        ' Only the group number, "1" through "20", is set; the other fields come
-                        ' from the CUserReferLicenceGroup constructor, not from the source.
-                        oGroupList.ReferGroupNo = intIndex.ToString()
-                        ' 保有ライセンスリストに追加
-                        .ReferGroupList.Add(oGroupList)
-                    Next
-                End With
-
-                '' 20230417_1 TASKBB-311
             End If
+
+            '' 20230417_1 TASKBB-311 参照レベル設定
+            '--------------------------
+            ' 参照レベル設定
+            '--------------------------
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' 参照レベルを使用する
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                ' 参照レベル
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '--------------------------
+            ' 参照グループ設定
+            '--------------------------
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                '№１～２０の参照グループのインスタンスを作成する
+                For intIndex As Integer = 1 To 20
+                    ' 参照グループデータ
+                    Dim oGroupList As New CUserReferLicenceGroup
+                    ' Only the group number, "1" through "20", is set; the other fields come
+                    ' from the CUserReferLicenceGroup constructor, not from the source.
+                    oGroupList.ReferGroupNo = intIndex.ToString()
+                    ' 保有ライセンスリストに追加
+                    .ReferGroupList.Add(oGroupList)
+                Next
+            End With
+
+            '' 20230417_1 TASKBB-311
 
             '--------------------------
             ' 編集フラグ設定
