@@ -143,29 +143,29 @@ Namespace V74toV612.UserAuth
           End With
 
 
-          ' V1ライセンス参照レベル
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-          End With
-
-          ' V3ライセンス参照グループ
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-
-            Dim groupObj As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-            ' Adds twenty group entries numbered "1" to "20" as strings. No group data is read
-            ' from source.
-            For Index As Integer = 1 To 20
-
-              groupObj = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
-              groupObj.ReferGroupNo = Index.ToString
-              .ReferGroupList.Add(groupObj)
-
-            Next
-
-          End With
-
         End If
+
+        ' V1ライセンス参照レベル
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+        End With
+
+        ' V3ライセンス参照グループ
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+
+          Dim groupObj As DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+          ' Adds twenty group entries numbered "1" to "20" as strings. No group data is read
+          ' from source.
+          For Index As Integer = 1 To 20
+
+            groupObj = New DataObjectV612.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            groupObj.ReferGroupNo = Index.ToString
+            .ReferGroupList.Add(groupObj)
+
+          Next
+
+        End With
         ' The edit flag is mapped to the V612 enum rather than copied, because the two enums are
         ' different types.
         .EditFlag = _
