@@ -109,8 +109,8 @@ Namespace V74toV613.UserAuth
                     End With
                 End If
 
+                Dim i As Integer
                 If Not source.AuthCounter Is Nothing Then
-                    Dim i As Integer
 
                     ' When the source has no counter, dest keeps whatever AuthCounter it already
                     ' had; when it does, a fresh counter replaces it.
@@ -145,25 +145,22 @@ Namespace V74toV613.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    ' The reference level and group settings are written only inside the counter
-                    ' branch, so a source without AuthCounter leaves them at the defaults of the
-                    ' new setting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings; no group setting is
-                        ' read from the source.
-                        For i = 1 To 20
-                            Dim refLicence As New DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            refLicence.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(refLicence)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings; no group setting is
+                    ' read from the source.
+                    For i = 1 To 20
+                        Dim refLicence As New DataObjectV613.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        refLicence.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(refLicence)
+                    Next
+                End With
 
                 ' The edit flag is mapped through CCommon and then cast to the older enum, so
                 ' callers see the converted flag and not the source value.
