@@ -161,26 +161,23 @@ Namespace V74toV62.UserAuth
                         Next
                     End With
 
-                    ' Refer level and refer groups are set only when the source has an
-                    ' AuthCounter; without one they keep the values of the newly built
-                    ' AuthUserSetting.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim setting As V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Adds 20 refer groups numbered "1" to "20" as strings, with no other
-                        ' fields taken from the source.
-                        For i As Integer = 1 To 20
-                            setting = New V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            setting.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(setting)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim setting As V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Adds 20 refer groups numbered "1" to "20" as strings, with no other
+                    ' fields taken from the source.
+                    For i As Integer = 1 To 20
+                        setting = New V62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        setting.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(setting)
+                    Next
+                End With
 
                 ' The edit flag is mapped to the V62 enum rather than cast, since the two versions
                 ' define separate enums.
