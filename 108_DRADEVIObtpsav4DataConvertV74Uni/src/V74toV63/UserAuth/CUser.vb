@@ -200,30 +200,27 @@ Namespace V74toV63.UserAuth
 
                     End With
 
-                    ' 抑止レベルの設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' The restriction level, like the groups below, is copied only for users
-                        ' with an auth counter. Other users keep the defaults of the new setting.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' 抑止グループの設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim intLicenseCount As Integer = 0
-                        ' Twenty restriction groups are always added, numbered "1" to "20" as
-                        ' strings, with default settings. The source groups are not copied, and
-                        ' this runs only when the source has an auth counter.
-                        For intLicenseCount = 1 To 20
-                            Dim oDestReferLicenceGroup As DestParameter.CUserReferLicenceGroup = New DestParameter.CUserReferLicenceGroup()
-                            oDestReferLicenceGroup.ReferGroupNo = intLicenseCount.ToString()
-                            .ReferGroupList.Add(oDestReferLicenceGroup)
-
-                        Next
-
-                    End With
-
                 End If
+
+                ' 抑止レベルの設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' 抑止グループの設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim intLicenseCount As Integer = 0
+                    ' Twenty restriction groups are always added, numbered "1" to "20" as
+                    ' strings, with default settings. The source groups are not copied.
+                    For intLicenseCount = 1 To 20
+                        Dim oDestReferLicenceGroup As DestParameter.CUserReferLicenceGroup = New DestParameter.CUserReferLicenceGroup()
+                        oDestReferLicenceGroup.ReferGroupNo = intLicenseCount.ToString()
+                        .ReferGroupList.Add(oDestReferLicenceGroup)
+
+                    Next
+
+                End With
 
                 ' 編集フラグの設定
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
