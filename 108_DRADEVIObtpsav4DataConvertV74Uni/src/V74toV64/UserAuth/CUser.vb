@@ -152,31 +152,29 @@ Namespace V74toV64.UserAuth
                         Next i
                     End With
 
-                    '■ReferLevel系
-                    With .AuthUserSetting.ReferLicence
+                End If
 
-                        '▼ReferLevel系
-                        With .ReferLevelSetting
-                            ' The refer level is copied only when the source has an AuthCounter,
-                            ' because this block sits inside that check.
-                            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                        End With
+                '■ReferLevel系
+                With .AuthUserSetting.ReferLicence
 
-                        '▼ReferGroupNo(1～20)系
-                        With .ReferGroupSetting
-                            ' Twenty default groups are appended, numbered "1" to "20" as strings,
-                            ' whatever groups the source had.
-                            For i As Integer = 1 To 20
-                                Dim obj As New CUserReferLicenceGroup
-                                obj.ReferGroupNo = i.ToString
-                                .ReferGroupList.Add(obj)
-                            Next
-                        End With
-
+                    '▼ReferLevel系
+                    With .ReferLevelSetting
+                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
                     End With
 
-                End If
+                    '▼ReferGroupNo(1～20)系
+                    With .ReferGroupSetting
+                        ' Twenty default groups are appended, numbered "1" to "20" as strings,
+                        ' whatever groups the source had.
+                        For i As Integer = 1 To 20
+                            Dim obj As New CUserReferLicenceGroup
+                            obj.ReferGroupNo = i.ToString
+                            .ReferGroupList.Add(obj)
+                        Next
+                    End With
+
+                End With
 
                 ' The edit flag is mapped between the two enum types rather than cast.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
