@@ -142,25 +142,25 @@ Public Class CUser
                     Next
 
                 End With
-
-                'Refer Level, LicenceGroup
-                ' Refer Level
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                ' LicenceGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim referlicencegroup As CUserReferLicenceGroup
-                    ' This adds groups numbered "1" to "20" with no values taken from the source.
-                    ' The source licence groups are not read.
-                    For i As Integer = 1 To 20
-                        referlicencegroup = New CUserReferLicenceGroup
-                        referlicencegroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(referlicencegroup)
-                    Next
-                End With
             End If
+
+            'Refer Level, LicenceGroup
+            ' Refer Level
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            ' LicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim referlicencegroup As CUserReferLicenceGroup
+                ' This adds groups numbered "1" to "20" with no values taken from the source.
+                ' The source licence groups are not read.
+                For i As Integer = 1 To 20
+                    referlicencegroup = New CUserReferLicenceGroup
+                    referlicencegroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(referlicencegroup)
+                Next
+            End With
 
             .EditFlag = GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
