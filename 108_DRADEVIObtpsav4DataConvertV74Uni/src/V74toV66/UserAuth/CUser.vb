@@ -164,25 +164,25 @@ Namespace V74toV66.UserAuth
                         Next
                     End With
 
-                    'ユーザー参照レベルの設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    'ユーザー参照グループ使用設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referLicenceGroup As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Twenty refer groups are added with ReferGroupNo "1" to "20". No group
-                        ' data is read from the source.
-                        For iIndex As Integer = 1 To 20
-                            referLicenceGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            referLicenceGroup.ReferGroupNo = iIndex.ToString()
-                            .ReferGroupList.Add(referLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                'ユーザー参照レベルの設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                'ユーザー参照グループ使用設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referLicenceGroup As DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Twenty refer groups are added with ReferGroupNo "1" to "20". No group
+                    ' data is read from the source.
+                    For iIndex As Integer = 1 To 20
+                        referLicenceGroup = New DataObjectV66.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        referLicenceGroup.ReferGroupNo = iIndex.ToString()
+                        .ReferGroupList.Add(referLicenceGroup)
+                    Next
+                End With
                 ' The edit flag is mapped through CCommon.GetEditFlag, not assigned directly.
                 .EditFlag = UnityToUnity.V74toV66.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
