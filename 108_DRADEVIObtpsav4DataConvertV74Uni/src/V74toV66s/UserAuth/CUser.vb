@@ -194,22 +194,22 @@ Namespace V74toV66s.UserAuth
 
                     End With
 
-                    ' 参照権限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups "1" to "20" are appended each time. The source's group list is
-                        ' never read.
-                        For i As Integer = 1 To 20
-                            Dim group As New DataObjectV66s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            group.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(group)
-                        Next
-                    End With
-
                 End If
+
+                ' 参照権限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups "1" to "20" are appended each time. The source's group list is
+                    ' never read.
+                    For i As Integer = 1 To 20
+                        Dim group As New DataObjectV66s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        group.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(group)
+                    Next
+                End With
 
 
                 'オブジェクト間相違処理フラグ
