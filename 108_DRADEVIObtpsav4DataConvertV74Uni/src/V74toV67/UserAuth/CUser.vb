@@ -141,23 +141,23 @@ Public Class CUser
                         .TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next i
                 End With
-                ' Refer level and refer groups are set only when the source has counters.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                '20件固定のCollectionに空オブジェクト
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim oReferLicence As V67.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Groups are numbered "1" to "20" as strings and carry no other data from the
-                    ' source.
-                    For i As Integer = 1 To 20
-                        oReferLicence = New V67.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oReferLicence.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(oReferLicence)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            '20件固定のCollectionに空オブジェクト
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim oReferLicence As V67.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Groups are numbered "1" to "20" as strings and carry no other data from the
+                ' source.
+                For i As Integer = 1 To 20
+                    oReferLicence = New V67.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oReferLicence.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(oReferLicence)
+                Next
+            End With
 
             ' The V74 flag is mapped to its V67 equivalent so MoveCollection and later processing
             ' see the older format's values.
