@@ -134,8 +134,8 @@ Public Class CUser
                 End With
             End If
 
-            ' Counters, refer level and group entries are set only when the source has an
-            ' AuthCounter. Without one, dest keeps its previous AuthCounter.
+            ' Counters are set only when the source has an AuthCounter. Without one, dest
+            ' keeps its previous AuthCounter.
             If Not source.AuthCounter Is Nothing Then
                 ' A new counter object and new lists are built each time, so old counts on a
                 ' reused dest are discarded. Every source counter list must be non-null.
@@ -167,29 +167,29 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intCounter), Nothing))
                     Next
                 End With
-
-                'V45-V74 レベル編集フォーマット対応
-
-                'レベル設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                'グループ設定
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    '群数分のデータを追加
-                    Dim inWork As nDO.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Appends 20 groups numbered "1" to "20". Only the number is set; no group
-                    ' data is taken from the source.
-                    For intLoop As Integer = 1 To 20
-                        inWork = New nDO.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        inWork.ReferGroupNo = intLoop.ToString
-                        .ReferGroupList.Add(inWork)
-
-                    Next
-
-                End With
             End If
+
+            'V45-V74 レベル編集フォーマット対応
+
+            'レベル設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            'グループ設定
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                '群数分のデータを追加
+                Dim inWork As nDO.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Appends 20 groups numbered "1" to "20". Only the number is set; no group
+                ' data is taken from the source.
+                For intLoop As Integer = 1 To 20
+                    inWork = New nDO.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    inWork.ReferGroupNo = intLoop.ToString
+                    .ReferGroupList.Add(inWork)
+
+                Next
+
+            End With
             ' The edit flag is mapped between the two enum sets rather than cast.
             .EditFlag = nConvComm.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
