@@ -193,33 +193,31 @@ Public Class CUser
 
                 End With
 
-                '参照権限(機能制限設定)
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' Refer level settings are copied only inside the counter check, so a source
-                    ' without counters leaves them as the new setting object holds them.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '参照権限(機能制限グループ設定)
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim objReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    ' Groups 1 to 20 are appended as new entries holding only their number, and
-                    ' group settings from the source are not copied. The setting object is new per
-                    ' call, so this runs once per conversion.
-                    For i As Integer = 1 To 20 Step 1
-
-                        objReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        objReferLicenceGroup.ReferGroupNo = i.ToString
-
-                        .ReferGroupList.Add(objReferLicenceGroup)
-
-                    Next
-
-                End With
-
             End If
+
+            '参照権限(機能制限設定)
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '参照権限(機能制限グループ設定)
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim objReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                ' Groups 1 to 20 are appended as new entries holding only their number, and
+                ' group settings from the source are not copied. The setting object is new per
+                ' call, so this runs once per conversion.
+                For i As Integer = 1 To 20 Step 1
+
+                    objReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    objReferLicenceGroup.ReferGroupNo = i.ToString
+
+                    .ReferGroupList.Add(objReferLicenceGroup)
+
+                Next
+
+            End With
             ' The edit flag is mapped through CCommon because the two versions use separate enum
             ' types.
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
