@@ -181,25 +181,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                     Next
                 End With
-
-                'レベル未設定の場合 
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'グループ権限(1～20)
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds twenty groups numbered "1" to "20" as strings, with only the number
-                    ' set. The list belongs to the setting object rebuilt above.
-                    For i = 1 To 20
-                        userReferLicenceGroup = New DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        userReferLicenceGroup.ReferGroupNo = i.ToString()
-
-                        .ReferGroupList.Add(userReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            'レベル未設定の場合 
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'グループ権限(1～20)
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds twenty groups numbered "1" to "20" as strings, with only the number
+                ' set. The list belongs to the setting object rebuilt above.
+                For i = 1 To 20
+                    userReferLicenceGroup = New DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    userReferLicenceGroup.ReferGroupNo = i.ToString()
+
+                    .ReferGroupList.Add(userReferLicenceGroup)
+                Next
+            End With
 
             ' The edit flag is mapped by the shared helper rather than copied, since the two
             ' formats use separate enums.
