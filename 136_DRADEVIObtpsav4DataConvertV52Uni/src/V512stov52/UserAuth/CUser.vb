@@ -176,31 +176,29 @@ Namespace V512stov52.UserAuth
 
 					End With
 
-					'CUser.AuthCounterのパラメータをコピー完了
-
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' Refer level and refer groups are set only when source.AuthCounter is
-						' present, because this block sits inside that check.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim referGeoupNo As Integer
-						' Groups "1" to "20" are appended carrying only their number. No group
-						' settings are taken from source.
-						For referGeoupNo = 1 To 20
-
-							Dim referLicenceGroup As New CUserReferLicenceGroup
-
-							referLicenceGroup.ReferGroupNo = referGeoupNo.ToString
-
-							'Listに追加
-							.ReferGroupList.Add(referLicenceGroup)
-						Next
-					End With
-
 				End If
+
+				'CUser.AuthCounterのパラメータをコピー完了
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim referGeoupNo As Integer
+					' Groups "1" to "20" are appended carrying only their number. No group
+					' settings are taken from source.
+					For referGeoupNo = 1 To 20
+
+						Dim referLicenceGroup As New CUserReferLicenceGroup
+
+						referLicenceGroup.ReferGroupNo = referGeoupNo.ToString
+
+						'Listに追加
+						.ReferGroupList.Add(referLicenceGroup)
+					Next
+				End With
 
 				' The edit flag is mapped between versions, not copied as a raw value.
 				.EditFlag = UnityToUnity.V512stov52.Common.CCommon.GetEditFlag(source.EditFlag)
