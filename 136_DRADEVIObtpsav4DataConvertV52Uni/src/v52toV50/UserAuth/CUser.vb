@@ -147,25 +147,23 @@ Namespace v52toV50.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intCount), Nothing))
                         Next
                     End With
-
-                    ' The refer licence steps sit inside the AuthCounter check, so they run only
-                    ' when the source has an AuthCounter.
-                    Dim intIndex As Integer
-                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim oReferGroup As DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Appends 20 groups numbered "1" to "20" as strings. Only the numbers are
-                        ' set; no group settings are read from the source.
-                        For intIndex = 1 To 20
-                            oReferGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oReferGroup.ReferGroupNo = intIndex.ToString
-                            .ReferGroupList.Add(oReferGroup)
-                        Next
-                    End With
                 End If
+
+                Dim intIndex As Integer
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim oReferGroup As DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Appends 20 groups numbered "1" to "20" as strings. Only the numbers are
+                    ' set; no group settings are read from the source.
+                    For intIndex = 1 To 20
+                        oReferGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oReferGroup.ReferGroupNo = intIndex.ToString
+                        .ReferGroupList.Add(oReferGroup)
+                    Next
+                End With
 
 
                 ' Edit flags belong to each format version, so the value is mapped through CCommon
