@@ -102,8 +102,8 @@ Namespace V322toV40.UserAuth
                 ' dest setting survives.
                 .AuthUserSetting = CUser.ConvertAuthUserSetting(source.AuthUserSetting, Nothing)
 
-                ' Without a source counter, the destination's counter and refer settings are left
-                ' as they were, while the user setting above is still replaced.
+                ' Without a source counter, the destination's counter is left as it was, while
+                ' the user setting above is still replaced.
                 If Not source.AuthCounter Is Nothing Then
                     .AuthCounter = New CAuthCounter
                     With .AuthCounter
@@ -139,27 +139,27 @@ Namespace V322toV40.UserAuth
                         Next
 
                     End With
-
-                    ' Refer level is copied onto the freshly built user setting.
-                    ' source.AuthUserSetting and its ReferLicence must not be Nothing.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        Dim ReferGroupNo As CUserReferLicenceGroup
-                        ' Adds 20 refer groups numbered "1" to "20" as strings. No group data is
-                        ' taken from the source.
-                        For i = 1 To 20
-                            ReferGroupNo = New CUserReferLicenceGroup()
-                            ReferGroupNo.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(ReferGroupNo)
-                        Next
-
-                    End With
                 End If
+
+                ' Refer level is copied onto the freshly built user setting.
+                ' source.AuthUserSetting and its ReferLicence must not be Nothing.
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    Dim ReferGroupNo As CUserReferLicenceGroup
+                    ' Adds 20 refer groups numbered "1" to "20" as strings. No group data is
+                    ' taken from the source.
+                    For i = 1 To 20
+                        ReferGroupNo = New CUserReferLicenceGroup()
+                        ReferGroupNo.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(ReferGroupNo)
+                    Next
+
+                End With
 
                 ' The edit flag goes through CCommon because the v3.22 and v4.0 enums are
                 ' different types.
