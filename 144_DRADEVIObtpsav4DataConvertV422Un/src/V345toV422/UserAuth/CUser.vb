@@ -95,8 +95,8 @@ Namespace V345toV422.UserAuth
                         End If
                     End With
                 End If
-                ' Counters, view level and view groups are converted only when the source has an
-                ' AuthCounter. Without one, dest.AuthCounter is left untouched.
+                ' Counters are converted only when the source has an AuthCounter. Without one,
+                ' dest.AuthCounter is left untouched.
                 If Not source.AuthCounter Is Nothing Then
                     'カウント情報
                     .AuthCounter = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CAuthCounter
@@ -133,26 +133,26 @@ Namespace V345toV422.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(Count), Nothing))
                         Next
                     End With
-                    '閲覧権限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' These view settings are read from the source's AuthUserSetting. They run
-                        ' only inside the AuthCounter branch.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    '閲覧権限_閲覧グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim i As Integer
-                        Dim GroupCount As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        ' Appends fixed groups "1" to "20", with the number stored as text. Group
-                        ' entries from the source are not carried over.
-                        For i = 1 To 20
-                            GroupCount = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            GroupCount.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(GroupCount)
-                        Next
-                    End With
                 End If
+
+                '閲覧権限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' These view settings are read from the source's AuthUserSetting.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                '閲覧権限_閲覧グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim i As Integer
+                    Dim GroupCount As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    ' Appends fixed groups "1" to "20", with the number stored as text. Group
+                    ' entries from the source are not carried over.
+                    For i = 1 To 20
+                        GroupCount = New DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        GroupCount.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(GroupCount)
+                    Next
+                End With
                 ' The edit state is mapped through CCommon.GetEditFlag rather than copied as a
                 ' number, because the V345 and V422 enums are separate types.
                 .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V345toV422.Common.CCommon.GetEditFlag(source.EditFlag)
