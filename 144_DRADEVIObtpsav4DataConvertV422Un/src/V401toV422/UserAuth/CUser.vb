@@ -179,33 +179,30 @@ Namespace V401toV422.UserAuth
                         Next
 
                     End With
-
-                    'ReferLevelの場合[既存データから]
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' Refer level and refer groups are set only when the source has an
-                        ' AuthCounter. Users without one keep the defaults of the new
-                        ' AuthUserSetting.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '新規追加
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim referGroup As DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        'ここでアイテムを20件にする
-                        referGroupListNo = 1
-                        Do
-                            ' Do...Loop While runs the body before testing, so exactly 20 groups
-                            ' numbered "1" to "20" are added as strings. They are appended to the
-                            ' list of the AuthUserSetting created above. Only the number is set,
-                            ' and nothing is taken from the source groups.
-                            referGroup = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            referGroup.ReferGroupNo = referGroupListNo.ToString
-                            .ReferGroupList.Add(referGroup)
-                            referGroupListNo += 1
-                        Loop While referGroupListNo <= 20
-                    End With
                 End If
+
+                'ReferLevelの場合[既存データから]
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '新規追加
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim referGroup As DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    'ここでアイテムを20件にする
+                    referGroupListNo = 1
+                    Do
+                        ' Do...Loop While runs the body before testing, so exactly 20 groups
+                        ' numbered "1" to "20" are added as strings. They are appended to the
+                        ' list of the AuthUserSetting created above. Only the number is set,
+                        ' and nothing is taken from the source groups.
+                        referGroup = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referGroup.ReferGroupNo = referGroupListNo.ToString
+                        .ReferGroupList.Add(referGroup)
+                        referGroupListNo += 1
+                    Loop While referGroupListNo <= 20
+                End With
 
                 ' The V401 edit flag is mapped to the V422 enum through GetEditFlag.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
