@@ -196,27 +196,25 @@ Namespace V41toV422.UserAuth
                         Next
 
                     End With
-
-                    ' The refer level and refer group settings are set only inside this block, so
-                    ' they keep the new object's defaults when the source has no AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        '参照レベルリスト
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        '参照グループリスト
-                        For intIndex = 1 To intMaxGroupCount Step 1
-                            destReferLicenceGroup = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ' Adds intMaxGroupCount groups, numbered "1" to "20", without reading
-                            ' the source group list. They go into the AuthUserSetting created
-                            ' above, not into one left from an earlier conversion.
-                            destReferLicenceGroup.ReferGroupNo = intIndex.ToString()
-                            .ReferGroupList.Add(destReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    '参照レベルリスト
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    '参照グループリスト
+                    For intIndex = 1 To intMaxGroupCount Step 1
+                        destReferLicenceGroup = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ' Adds intMaxGroupCount groups, numbered "1" to "20", without reading
+                        ' the source group list. They go into the AuthUserSetting created
+                        ' above, not into one left from an earlier conversion.
+                        destReferLicenceGroup.ReferGroupNo = intIndex.ToString()
+                        .ReferGroupList.Add(destReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two versions' enums by CCommon.GetEditFlag
                 ' rather than copied directly.
