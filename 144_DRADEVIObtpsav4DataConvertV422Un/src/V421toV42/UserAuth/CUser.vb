@@ -171,30 +171,28 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                'UserReferLicence
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level, like the refer groups below, is set only when the source
-                    ' has an AuthCounter.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-
-                'UserReferGroup
-                Dim intIndex As Integer
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Groups "1" through "20" are added as plain numbered entries. No group data
-                    ' is taken from the source.
-                    For intIndex = 1 To 20
-                        Dim referGroup As New DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        referGroup.ReferGroupNo = intIndex.ToString
-                        ' The list belongs to the AuthUserSetting just built by
-                        ' ConvertAuthUserSetting, so a reused dest does not collect duplicates.
-                        .ReferGroupList.Add(referGroup)
-                    Next
-                End With
             End If
+
+            'UserReferLicence
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+
+            'UserReferGroup
+            Dim intIndex As Integer
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Groups "1" through "20" are added as plain numbered entries. No group data
+                ' is taken from the source.
+                For intIndex = 1 To 20
+                    Dim referGroup As New DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    referGroup.ReferGroupNo = intIndex.ToString
+                    ' The list belongs to the AuthUserSetting just built by
+                    ' ConvertAuthUserSetting, so a reused dest does not collect duplicates.
+                    .ReferGroupList.Add(referGroup)
+                Next
+            End With
             ' The flag is mapped through GetEditFlag because the source and destination flags are
             ' different enum types.
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
