@@ -148,8 +148,7 @@ Namespace V422toV42.UserAuth
                     End With
                 End If
 
-                ' Without a source counter, dest keeps its AuthCounter and the refer licence
-                ' settings keep the new setting's defaults.
+                ' Without a source counter, dest keeps its AuthCounter.
                 If source.AuthCounter IsNot Nothing Then
 
                     ' A new counter object replaces any on dest, so counts are never added to old
@@ -191,26 +190,26 @@ Namespace V422toV42.UserAuth
 
                     End With
 
-                    '2016.03.31 V4.2 No.7 
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty groups numbered "1" to "20" are appended to the new setting's
-                        ' list. Only the group number is set, and nothing of the source's groups
-                        ' is copied.
-                        Dim index As Integer = 1
-                        Dim grouplist As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Do While index <= 20
-                            grouplist = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            grouplist.ReferGroupNo = index.ToString()
-                            .ReferGroupList.Add(grouplist)
-                            index += 1
-                        Loop
-                    End With
-
                 End If
+
+                '2016.03.31 V4.2 No.7 
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups numbered "1" to "20" are appended to the new setting's
+                    ' list. Only the group number is set, and nothing of the source's groups
+                    ' is copied.
+                    Dim index As Integer = 1
+                    Dim grouplist As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Do While index <= 20
+                        grouplist = New DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        grouplist.ReferGroupNo = index.ToString()
+                        .ReferGroupList.Add(grouplist)
+                        index += 1
+                    Loop
+                End With
 
                 ' The edit flag goes through CCommon.GetEditFlag because source and dest use
                 ' separate enum types.
