@@ -144,9 +144,6 @@ Public Class CUser
 
             End If
 
-            ' The reference-rights block below also sits inside this check. A source without
-            ' AuthCounter leaves ReferLevelSetting and ReferGroupList as the new CAuthUserSetting
-            ' from the top of this method holds them.
             If Not (source.AuthCounter Is Nothing) Then
                 ' A new counter object replaces any existing one and all five lists are rebuilt,
                 ' so counts are never added to earlier values.
@@ -202,30 +199,30 @@ Public Class CUser
                             (source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                 Next
                 authCounter = Nothing
-
-                '参照権限の参照レベル(参照する/参照しない)
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '参照権限の参照するグループ
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    'ReferGroupList 
-                    'ユーザー情報上で1~20までのライセンスID、グループIDは存在する
-                    'ユーザー情報では1~IM250(50)までの参照グループが定義されているので、
-                    'それ以外(IM250以降のグループ)は0として登録する(IM470との差異)
-                    For k = 1 To 20
-                        ' The source's own group list is not read. Every converted user gets
-                        ' exactly 20 entries numbered "1" to "20", with all other fields left as a
-                        ' new CUserReferLicenceGroup holds them. They are added to the setting
-                        ' object built at the top of this method.
-                        sourceItem = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        sourceItem.ReferGroupNo = k.ToString
-                        .ReferGroupList.Add(sourceItem)
-                    Next
-                End With
             End If
+
+            '参照権限の参照レベル(参照する/参照しない)
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '参照権限の参照するグループ
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                'ReferGroupList 
+                'ユーザー情報上で1~20までのライセンスID、グループIDは存在する
+                'ユーザー情報では1~IM250(50)までの参照グループが定義されているので、
+                'それ以外(IM250以降のグループ)は0として登録する(IM470との差異)
+                For k = 1 To 20
+                    ' The source's own group list is not read. Every converted user gets
+                    ' exactly 20 entries numbered "1" to "20", with all other fields left as a
+                    ' new CUserReferLicenceGroup holds them. They are added to the setting
+                    ' object built at the top of this method.
+                    sourceItem = New DataObjectV422.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    sourceItem.ReferGroupNo = k.ToString
+                    .ReferGroupList.Add(sourceItem)
+                Next
+            End With
 
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
