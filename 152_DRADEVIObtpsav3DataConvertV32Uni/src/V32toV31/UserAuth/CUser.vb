@@ -173,27 +173,24 @@ Namespace V32toV31.UserAuth
 
                     End With
 
-                    ' ConvertAuthUserSetting does not copy ReferLicence, so the refer level is
-                    ' taken from the source here. This runs only when source.AuthCounter is
-                    ' present.
-                    With objV31UserInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    ' Twenty groups numbered "1" to "20" are appended to ReferGroupList on every
-                    ' call that reaches this branch. Each group carries only its number.
-                    With objV31UserInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        intSizeCounter = 1
-                        Do
-                            objCommonReferLicenceGroup = New V31Parameter.CUserReferLicenceGroup
-                            objCommonReferLicenceGroup.ReferGroupNo = intSizeCounter.ToString
-                            .ReferGroupList.Add(objCommonReferLicenceGroup)
-                            intSizeCounter += 1
-                        Loop Until intSizeCounter > 20
-                    End With
-
                 End If
+
+                With objV31UserInfo.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                ' Twenty groups numbered "1" to "20" are appended to ReferGroupList on every
+                ' call that reaches this branch. Each group carries only its number.
+                With objV31UserInfo.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    intSizeCounter = 1
+                    Do
+                        objCommonReferLicenceGroup = New V31Parameter.CUserReferLicenceGroup
+                        objCommonReferLicenceGroup.ReferGroupNo = intSizeCounter.ToString
+                        .ReferGroupList.Add(objCommonReferLicenceGroup)
+                        intSizeCounter += 1
+                    Loop Until intSizeCounter > 20
+                End With
 
                 ' The edit flag goes through CCommon.GetEditFlag rather than being assigned
                 ' directly.
