@@ -186,26 +186,24 @@ Namespace V345toV64.UserAuth
                     Next
 
                 End With
-
-                ' ﾕｰｻﾞｰオンリー参照許可グループ
-                With destTmp.AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' The refer level and the refer groups are set only when the source has
-                    ' counter data.
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' 参照許可
-                With destTmp.AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds groups numbered "1" to "20" as strings; no group permission is taken
-                    ' from the source.
-                    For intCnt = 1 To 20 Step 1
-                        Dim oCReferLicenceGroup As CDI69.Device.UserAuth.Parameter.CUserReferLicenceGroup = New CDI69.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oCReferLicenceGroup.ReferGroupNo = intCnt.ToString
-                        .ReferGroupList.Add(oCReferLicenceGroup)
-                    Next intCnt
-                End With
             End If
+
+            ' ﾕｰｻﾞｰオンリー参照許可グループ
+            With destTmp.AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' 参照許可
+            With destTmp.AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds groups numbered "1" to "20" as strings; no group permission is taken
+                ' from the source.
+                For intCnt = 1 To 20 Step 1
+                    Dim oCReferLicenceGroup As CDI69.Device.UserAuth.Parameter.CUserReferLicenceGroup = New CDI69.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oCReferLicenceGroup.ReferGroupNo = intCnt.ToString
+                    .ReferGroupList.Add(oCReferLicenceGroup)
+                Next intCnt
+            End With
 
             ' This is set last, after all the data, and the flag is mapped to its V64 value.
             destTmp.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
