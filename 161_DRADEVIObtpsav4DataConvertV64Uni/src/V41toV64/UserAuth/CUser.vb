@@ -179,28 +179,25 @@ Namespace V41toV64.UserAuth
                         Next
 
                     End With
-
-                    '' 閲覧レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This and the refer groups below sit inside the counter block, so a
-                        ' source with no AuthCounter leaves the refer level and groups at their
-                        ' defaults.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '' 閲覧グループ
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups numbered "1" to "20" as strings; which groups the source
-                        ' user belonged to is not carried over.
-                        For j = 1 To 20
-                            rg = New CUserReferLicenceGroup()
-                            rg.ReferGroupNo = j.ToString()
-
-                            .ReferGroupList.Add(rg)
-                        Next
-                    End With
                 End If
+
+                '' 閲覧レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '' 閲覧グループ
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups numbered "1" to "20" as strings; which groups the source
+                    ' user belonged to is not carried over.
+                    For j = 1 To 20
+                        rg = New CUserReferLicenceGroup()
+                        rg.ReferGroupNo = j.ToString()
+
+                        .ReferGroupList.Add(rg)
+                    Next
+                End With
 
                 '' 状態フラグ
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
