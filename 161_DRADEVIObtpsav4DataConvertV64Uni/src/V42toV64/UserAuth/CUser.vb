@@ -169,27 +169,25 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(userCount), Nothing))
                     Next
                 End With
-
-                ' This sits inside the counter branch. A source without AuthCounter leaves the
-                ' reference level and groups at the defaults of the new AuthUserSetting.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    ' 閲覧許可情報.閲覧許可レベル情報.閲覧許可レベル設定の設定状態
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    ' 閲覧許可情報.閲覧許可レベル情報.閲覧許可レベルの設定情報(0～5)
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' 閲覧許可情報.閲覧許可グループ情報リスト（グループ1～20）
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends twenty groups numbered "1" to "20". Only the group number is set;
-                    ' nothing is taken from the source groups.
-                    For referGroupIndex = 1 To 20
-                        licenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        licenceGroup.ReferGroupNo = referGroupIndex.ToString
-                        .ReferGroupList.Add(licenceGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                ' 閲覧許可情報.閲覧許可レベル情報.閲覧許可レベル設定の設定状態
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                ' 閲覧許可情報.閲覧許可レベル情報.閲覧許可レベルの設定情報(0～5)
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' 閲覧許可情報.閲覧許可グループ情報リスト（グループ1～20）
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends twenty groups numbered "1" to "20". Only the group number is set;
+                ' nothing is taken from the source groups.
+                For referGroupIndex = 1 To 20
+                    licenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    licenceGroup.ReferGroupNo = referGroupIndex.ToString
+                    .ReferGroupList.Add(licenceGroup)
+                Next
+            End With
 
             ' 編集状態
             .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV64.UnityToUnity.V42toV64.Common.CCommon.GetEditFlag(source.EditFlag)
