@@ -96,8 +96,6 @@ Namespace V50toV30.UserAuth
                 ' settings dest held before are dropped.
                 .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
                 ' When the source has no counter block, dest.AuthCounter keeps its earlier value.
-                ' The refer-level and refer-group settings below are then left as
-                ' ConvertAuthUserSetting built them.
                 If Not (source.AuthCounter Is Nothing) Then
                     dest.AuthCounter = New v3.DataObjectV30.Device.UserAuth.Parameter.CAuthCounter()
                     With .AuthCounter
@@ -128,23 +126,23 @@ Namespace V50toV30.UserAuth
                         Next
                     End With
 
-                    'ユーザー・レベル参照グループNo設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 groups numbered "1" to "20" as strings to the group list of
-                        ' the new AuthUserSetting. Nothing is copied from the source groups.
-                        For i = 1 To INTERNAL_USER_LEVEL_REFERGROUP_ITEMCOUNT
-                            referLevelGroup = New v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            referLevelGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(referLevelGroup)
-                        Next
-                    End With
-
                 End If
+
+                'ユーザー・レベル参照グループNo設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 groups numbered "1" to "20" as strings to the group list of
+                    ' the new AuthUserSetting. Nothing is copied from the source groups.
+                    For i = 1 To INTERNAL_USER_LEVEL_REFERGROUP_ITEMCOUNT
+                        referLevelGroup = New v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        referLevelGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(referLevelGroup)
+                    Next
+                End With
 
                 .EditFlag = v4.DataConvertV64.UnityToUnity.V50toV30.Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
