@@ -156,8 +156,6 @@ Public Class CUser
                 End With
             End If
 
-            ' Counters, refer level and refer groups are set only when the source has an
-            ' AuthCounter. Without one, they keep the values of the new AuthUserSetting.
             If source.AuthCounter IsNot Nothing Then
                 ' A new counter object replaces any existing one. Each source counter list is read
                 ' through Count, so none of them may be Nothing.
@@ -192,26 +190,26 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' The refer level is taken from the source, while the refer groups below are not.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-                End With
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim UserReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Appends 20 default groups numbered "1" to "20" as strings; no source group
-                    ' data is used.
-                    For i = 1 To 20
-                        UserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        UserReferLicenceGroup.ReferGroupNo = i.ToString()
-                        .ReferGroupList.Add(UserReferLicenceGroup)
-                    Next
-                End With
             End If
+
+            ' The refer level is taken from the source, while the refer groups below are not.
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+            End With
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim UserReferLicenceGroup As DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Appends 20 default groups numbered "1" to "20" as strings; no source group
+                ' data is used.
+                For i = 1 To 20
+                    UserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    UserReferLicenceGroup.ReferGroupNo = i.ToString()
+                    .ReferGroupList.Add(UserReferLicenceGroup)
+                Next
+            End With
 
 
             ' The V52 edit flag is mapped to its V64 value by CCommon.GetEditFlag.
