@@ -146,26 +146,26 @@ Public Class CUser
                 For i = 0 To source.AuthCounter.TotalSizeCounterList.Count - 1
                     authCounter.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                 Next
-
-                ' IsEnableReferLevel
-                ' ReferLevel
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    '1.権限
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                '2.グループ
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' This appends 20 groups numbered "1" to "20" as strings. No group data is
-                    ' taken from the source.
-                    For intIndex = 1 To 20 Step 1
-                        Dim oReferGroup As New V30.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oReferGroup.ReferGroupNo = intIndex.ToString()
-                        .ReferGroupList.Add(oReferGroup)
-                    Next
-                End With
             End If
+
+            ' IsEnableReferLevel
+            ' ReferLevel
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                '1.権限
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            '2.グループ
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' This appends 20 groups numbered "1" to "20" as strings. No group data is
+                ' taken from the source.
+                For intIndex = 1 To 20 Step 1
+                    Dim oReferGroup As New V30.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oReferGroup.ReferGroupNo = intIndex.ToString()
+                    .ReferGroupList.Add(oReferGroup)
+                Next
+            End With
 
             ' The edit flag is mapped between the two enum types rather than copied.
             .EditFlag = DRADEVIO.bt.psa.v4.DataConvertV64.UnityToUnity.V53toV30.Common.CCommon.GetEditFlag(source.EditFlag)
