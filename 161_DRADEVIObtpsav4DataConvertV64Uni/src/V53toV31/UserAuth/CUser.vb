@@ -166,24 +166,22 @@ Namespace V53toV31.UserAuth
                         Next
 
                     End With
-
-                    ' The refer level is carried over only when source has an AuthCounter. Without
-                    ' one, the fresh AuthUserSetting keeps its own refer level values.
-                    With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Twenty refer groups numbered "1" to "20" are appended, with the group
-                        ' number stored as a string.
-                        For i As Integer = 1 To 20
-                            Dim oLicence As New DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oLicence.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(oLicence)
-                        Next
-                    End With
                 End If
+
+                With dest.AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With dest.AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty refer groups numbered "1" to "20" are appended, with the group
+                    ' number stored as a string.
+                    For i As Integer = 1 To 20
+                        Dim oLicence As New DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oLicence.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(oLicence)
+                    Next
+                End With
 
                 ' The edit flag is translated into the v3.1.0 enumeration so the entry keeps its
                 ' add or modify marking.
