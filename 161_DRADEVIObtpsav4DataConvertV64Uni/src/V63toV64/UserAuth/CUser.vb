@@ -120,22 +120,21 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-                ' The refer level and refer groups are set only when the source has an
-                ' AuthCounter.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Appends 20 groups numbered "1" to "20" as strings. Only the number is set;
-                    ' nothing else is taken from the source groups.
-                    For groupNo = 1 To 20
-                        referGroup = New DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        referGroup.ReferGroupNo = groupNo.ToString()
-                        .ReferGroupList.Add(referGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Appends 20 groups numbered "1" to "20" as strings. Only the number is set;
+                ' nothing else is taken from the source groups.
+                For groupNo = 1 To 20
+                    referGroup = New DataObjectV64.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    referGroup.ReferGroupNo = groupNo.ToString()
+                    .ReferGroupList.Add(referGroup)
+                Next
+            End With
             ' The edit flag enums are separate types per version, so the value is mapped rather
             ' than assigned.
             .EditFlag = DataConvertV64.UnityToUnity.V63toV64.Common.CCommon.GetEditFlag(source.EditFlag)
