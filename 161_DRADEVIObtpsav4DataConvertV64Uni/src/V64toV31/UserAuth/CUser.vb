@@ -189,26 +189,24 @@ Namespace V64toV31.UserAuth
                         Next
                     End With
 
-                    '参照可能ライセンスの設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This sits inside the AuthCounter check, so a source without counters
-                        ' leaves the refer level and the group list unset by this method.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Adds groups numbered "1" to "20" with only ReferGroupNo set. The source
-                        ' group list is not read, and the entries are appended to whatever the
-                        ' list already holds.
-                        For i = 1 To 20
-                            oCUserReferLicenceGroup = New DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            oCUserReferLicenceGroup.ReferGroupNo = i.ToString()
-                            .ReferGroupList.Add(oCUserReferLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                '参照可能ライセンスの設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Adds groups numbered "1" to "20" with only ReferGroupNo set. The source
+                    ' group list is not read, and the entries are appended to whatever the
+                    ' list already holds.
+                    For i = 1 To 20
+                        oCUserReferLicenceGroup = New DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        oCUserReferLicenceGroup.ReferGroupNo = i.ToString()
+                        .ReferGroupList.Add(oCUserReferLicenceGroup)
+                    Next
+                End With
 
             End With
             '共通項目変換
