@@ -113,8 +113,8 @@ Public Class CUser
                 End With
             End If
 
-            ' Counters, the refer level and the refer groups are all set only when the source has
-            ' an AuthCounter. Without one, dest keeps its previous AuthCounter.
+            ' Counters are set only when the source has an AuthCounter. Without one, dest keeps
+            ' its previous AuthCounter.
             If Not source.AuthCounter Is Nothing Then
                 ' v32新規オブジェクト作成
                 .AuthCounter = New v3.DataObjectV32.Device.UserAuth.Parameter.CAuthCounter
@@ -178,24 +178,24 @@ Public Class CUser
 
                 End With
 
-
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim i As Integer
-                    ' Appends 20 refer groups numbered "1" to "20" as strings. Only ReferGroupNo
-                    ' is set; no other group data is taken from the source.
-                    For i = 1 To 20
-                        Dim DummyGroup As New v3.DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        DummyGroup.ReferGroupNo = i.ToString
-                        .ReferGroupList.Add(DummyGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim i As Integer
+                ' Appends 20 refer groups numbered "1" to "20" as strings. Only ReferGroupNo
+                ' is set; no other group data is taken from the source.
+                For i = 1 To 20
+                    Dim DummyGroup As New v3.DataObjectV32.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    DummyGroup.ReferGroupNo = i.ToString
+                    .ReferGroupList.Add(DummyGroup)
+                Next
+            End With
 
             ' 編集フラグ（V32インターフェース用）
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
