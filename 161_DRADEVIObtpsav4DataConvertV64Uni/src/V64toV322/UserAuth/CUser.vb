@@ -146,27 +146,27 @@ Namespace V64toV322.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    '5574_v3.1新規
-                    '---start---
-                    '参照権限情報 旧参照レベル機能有効/無効と参照レベル値を設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '参照許可グループNo設定 V231DBをみて設定する項目 ★V231DB内以外はDefault値を設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends 20 group entries numbered "1" to "20", stored as strings,
-                        ' whatever the source groups are.
-                        For i = 1 To 20
-                            Dim setting As New DataObjectV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            setting.ReferGroupNo = i.ToString 'V231DB内の数値をそのまま設定
-                            .ReferGroupList.Add(setting)
-                        Next
-                    End With
-                    '----end----
                 End If
+
+                '5574_v3.1新規
+                '---start---
+                '参照権限情報 旧参照レベル機能有効/無効と参照レベル値を設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '参照許可グループNo設定 V231DBをみて設定する項目 ★V231DB内以外はDefault値を設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends 20 group entries numbered "1" to "20", stored as strings,
+                    ' whatever the source groups are.
+                    For i = 1 To 20
+                        Dim setting As New DataObjectV322.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        setting.ReferGroupNo = i.ToString 'V231DB内の数値をそのまま設定
+                        .ReferGroupList.Add(setting)
+                    Next
+                End With
+                '----end----
 
                 ' The edit flag is mapped through the shared helper rather than copied directly.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
