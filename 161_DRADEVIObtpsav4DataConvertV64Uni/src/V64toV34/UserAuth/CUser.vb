@@ -163,27 +163,27 @@ Namespace V64toV34.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-                    'V036追加項目対応
-
-                    Dim i1 As Integer
-
-                    '使用可能レベル
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    'グループ設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Level and group settings are set only when the source has usage
-                        ' counters. Twenty groups numbered "1" to "20" as strings are added, with
-                        ' other fields left as constructed.
-                        For i1 = 1 To 20
-                            Dim pReferLicenceGroup As New V34.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            pReferLicenceGroup.ReferGroupNo = i1.ToString()
-                            .ReferGroupList.Add(pReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                'V036追加項目対応
+
+                Dim i1 As Integer
+
+                '使用可能レベル
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                'グループ設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Twenty groups numbered "1" to "20" as strings are added, with other
+                    ' fields left as constructed.
+                    For i1 = 1 To 20
+                        Dim pReferLicenceGroup As New V34.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        pReferLicenceGroup.ReferGroupNo = i1.ToString()
+                        .ReferGroupList.Add(pReferLicenceGroup)
+                    Next
+                End With
 
                 ' The two generations use separate enum types, so the flag is mapped by
                 ' CCommon.GetEditFlag.
