@@ -152,24 +152,22 @@ SKIP_DATA:
                         Next i
 
                     End With
-
-                    ' The refer level and refer groups are set only when the source has a counter
-                    ' object.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Groups "1" to "20" are always added with only their number set. None of
-                        ' the source's group settings are carried over.
-                        For cnt_i = 1 To 20
-                            userReferLicenceGroup = New DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            userReferLicenceGroup.ReferGroupNo = cnt_i.ToString()
-                            .ReferGroupList.Add(userReferLicenceGroup)
-                        Next cnt_i
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Groups "1" to "20" are always added with only their number set. None of
+                    ' the source's group settings are carried over.
+                    For cnt_i = 1 To 20
+                        userReferLicenceGroup = New DataObjectV345.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        userReferLicenceGroup.ReferGroupNo = cnt_i.ToString()
+                        .ReferGroupList.Add(userReferLicenceGroup)
+                    Next cnt_i
+                End With
 
                 ' The edit flag is mapped between the two enum types rather than cast.
                 .EditFlag = CCommon.GetEditFlag(source.EditFlag)
