@@ -150,24 +150,23 @@ Public Class CUser
 						.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(idx), Nothing))
 					Next
 				End With
-
-				' Refer level and refer groups are set only when the source has counters.
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					Dim referLicenceGroup As V40UserAuth.Parameter.CUserReferLicenceGroup
-					' Adds twenty groups numbered "1" through "20" as strings; nothing else from
-					' the source group settings is carried over.
-					For i As Integer = 1 To 20
-						referLicenceGroup = New V40UserAuth.Parameter.CUserReferLicenceGroup()
-						referLicenceGroup.ReferGroupNo = CStr(i)
-						.ReferGroupList.Add(referLicenceGroup)
-					Next
-				End With
 			End If
+
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				Dim referLicenceGroup As V40UserAuth.Parameter.CUserReferLicenceGroup
+				' Adds twenty groups numbered "1" through "20" as strings; nothing else from
+				' the source group settings is carried over.
+				For i As Integer = 1 To 20
+					referLicenceGroup = New V40UserAuth.Parameter.CUserReferLicenceGroup()
+					referLicenceGroup.ReferGroupNo = CStr(i)
+					.ReferGroupList.Add(referLicenceGroup)
+				Next
+			End With
 			' Runs whether or not counters were present.
 			.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 			.IsExecuteCounterClear = source.IsExecuteCounterClear
