@@ -160,30 +160,28 @@ Namespace V64toV401.UserAuth
 						Next i
 					End With
 
-					'ReferLevelSetting（参照レベル設定）
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' The refer level and refer groups are set only when the source has an
-						' AuthCounter.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim i As Integer
-
-						' Groups "1" to "20" are appended, not replaced, to the list held by the
-						' new setting.
-						For i = 1 To 20
-							Dim newReferGroupNo As DestDevice.UserAuth.Parameter.CUserReferLicenceGroup = New DestDevice.UserAuth.Parameter.CUserReferLicenceGroup
-							newReferGroupNo.ReferGroupNo = i.ToString
-
-							'20個上記でデータを作成したら,それをList化してAdd
-							.ReferGroupList.Add(newReferGroupNo)
-						Next i
-					End With
-
 
 				End If
+
+				'ReferLevelSetting（参照レベル設定）
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim i As Integer
+
+					' Groups "1" to "20" are appended, not replaced, to the list held by the
+					' new setting.
+					For i = 1 To 20
+						Dim newReferGroupNo As DestDevice.UserAuth.Parameter.CUserReferLicenceGroup = New DestDevice.UserAuth.Parameter.CUserReferLicenceGroup
+						newReferGroupNo.ReferGroupNo = i.ToString
+
+						'20個上記でデータを作成したら,それをList化してAdd
+						.ReferGroupList.Add(newReferGroupNo)
+					Next i
+				End With
 
 
 				' The edit flag is mapped through GetEditFlag, not copied directly.
