@@ -157,26 +157,25 @@ Public Class CUser
                 Next
             End With
 
-            ' The reference level and group list are filled only when the source has counters.
-            With rvItem.AuthUserSetting.ReferLicence.ReferLevelSetting
-                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-            End With
-
-            With rvItem.AuthUserSetting.ReferLicence.ReferGroupSetting
-
-                ' Appends reference groups numbered "1" to "20", for example ReferGroupNo "7" for
-                ' the seventh.
-                For intIndex = 1 To 20
-                    Dim tmpReferGroup As New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    tmpReferGroup.ReferGroupNo = intIndex.ToString
-                    .ReferGroupList.Add(tmpReferGroup)
-                Next
-
-            End With
-
         End If
+
+        With rvItem.AuthUserSetting.ReferLicence.ReferLevelSetting
+            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+        End With
+
+        With rvItem.AuthUserSetting.ReferLicence.ReferGroupSetting
+
+            ' Appends reference groups numbered "1" to "20", for example ReferGroupNo "7" for
+            ' the seventh.
+            For intIndex = 1 To 20
+                Dim tmpReferGroup As New DataObjectV41.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                tmpReferGroup.ReferGroupNo = intIndex.ToString
+                .ReferGroupList.Add(tmpReferGroup)
+            Next
+
+        End With
 
         ' The edit flag is mapped to the target's enum through the shared helper, not copied
         ' directly.
