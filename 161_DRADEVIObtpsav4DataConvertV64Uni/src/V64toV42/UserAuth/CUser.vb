@@ -154,26 +154,26 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(intLoop), Nothing))
                     Next
                 End With
-
-                'ユーザー閲覧権限設定レベル設定
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With   '詳細項目連携
-
-                'ユーザー閲覧権限設定Group設定
-                Dim authGroup As DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Twenty default groups numbered "1" to "20" are appended to the
-                    ' AuthUserSetting created in this call. Their other values are not taken from
-                    ' the source.
-                    For gIndex As Integer = 1 To 20
-                        authGroup = New DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        authGroup.ReferGroupNo = gIndex.ToString
-                        .ReferGroupList.Add(authGroup)
-                    Next
-                End With
             End If
+
+            'ユーザー閲覧権限設定レベル設定
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With   '詳細項目連携
+
+            'ユーザー閲覧権限設定Group設定
+            Dim authGroup As DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Twenty default groups numbered "1" to "20" are appended to the
+                ' AuthUserSetting created in this call. Their other values are not taken from
+                ' the source.
+                For gIndex As Integer = 1 To 20
+                    authGroup = New DataObjectV42.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    authGroup.ReferGroupNo = gIndex.ToString
+                    .ReferGroupList.Add(authGroup)
+                Next
+            End With
 
             '共通データコピー
             .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
