@@ -178,26 +178,24 @@ Public Class CUser
                     Next
 
                 End With
-
-                ' The reference level and group list are set only when the source has an
-                ' AuthCounter, because this code sits inside that check.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                Dim oSubList As DstParam.CUserReferLicenceGroup
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Reference groups are always numbered "1" through "20" as strings. No
-                    ' per-group values come from the source, and groups are only appended to the
-                    ' list of the setting created above.
-                    For intEditFlag As Integer = 1 To 20
-                        oSubList = New DstParam.CUserReferLicenceGroup
-                        oSubList.ReferGroupNo = intEditFlag.ToString
-                        .ReferGroupList.Add(oSubList)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            Dim oSubList As DstParam.CUserReferLicenceGroup
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Reference groups are always numbered "1" through "20" as strings. No
+                ' per-group values come from the source, and groups are only appended to the
+                ' list of the setting created above.
+                For intEditFlag As Integer = 1 To 20
+                    oSubList = New DstParam.CUserReferLicenceGroup
+                    oSubList.ReferGroupNo = intEditFlag.ToString
+                    .ReferGroupList.Add(oSubList)
+                Next
+            End With
 
             ' The source and destination EditFlag enums are separate types, so the value goes
             ' through CCommon.GetEditFlag instead of being copied directly.
