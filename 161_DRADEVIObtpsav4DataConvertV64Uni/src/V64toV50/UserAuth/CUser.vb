@@ -147,24 +147,22 @@ Namespace V64toV50.UserAuth
 
                     End With
 
-                    ' Refer level settings are copied only inside the AuthCounter branch, so a
-                    ' source without AuthCounter leaves them at the dest defaults.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        Dim ReferLicenceGroup As DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        Dim index As Integer
-                        For index = 1 To 20
-                            ReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            ReferLicenceGroup.ReferGroupNo = index.ToString()
-                            .ReferGroupList.Add(ReferLicenceGroup)
-                        Next
-                    End With
-
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    Dim ReferLicenceGroup As DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    Dim index As Integer
+                    For index = 1 To 20
+                        ReferLicenceGroup = New DataObjectV50.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        ReferLicenceGroup.ReferGroupNo = index.ToString()
+                        .ReferGroupList.Add(ReferLicenceGroup)
+                    Next
+                End With
                 ' The edit flag is mapped between the two enum types, not copied by value.
                 .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
