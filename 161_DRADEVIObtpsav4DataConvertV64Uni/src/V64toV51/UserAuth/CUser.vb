@@ -172,27 +172,24 @@ Namespace V64toV51.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(m), Nothing))
 						Next
 					End With
-
-					'.AuthUserSetting.ReferLicence.ReferLevelSetting
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						' The refer level and refer groups are set only when the source has an
-						' AuthCounter. Without one, they keep whatever the new CAuthUserSetting
-						' holds.
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						Dim intIndex As Integer
-
-						' This appends groups "1" to "20" to the new setting's list, holding only
-						' their numbers; no group data is read from the source.
-						For intIndex = 1 To 20
-							Dim objGroup As New v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							objGroup.ReferGroupNo = intIndex.ToString()
-							.ReferGroupList.Add(objGroup)
-						Next
-					End With
 				End If
+
+				'.AuthUserSetting.ReferLicence.ReferLevelSetting
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					Dim intIndex As Integer
+
+					' This appends groups "1" to "20" to the new setting's list, holding only
+					' their numbers; no group data is read from the source.
+					For intIndex = 1 To 20
+						Dim objGroup As New v4.DataObjectV51.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						objGroup.ReferGroupNo = intIndex.ToString()
+						.ReferGroupList.Add(objGroup)
+					Next
+				End With
 
 				'EditFlag
 				.EditFlag = v4.DataConvertV64.UnityToUnity.V64toV51.Common.CCommon.GetEditFlag(source.EditFlag)
