@@ -105,8 +105,6 @@ Namespace V64toV511s.UserAuth
 
         'AuthCounter
         If Not source.AuthCounter Is Nothing Then
-          ' The refer level and refer group settings below sit inside this check, so a user
-          ' without an AuthCounter gets neither.
           .AuthCounter = New DataObjectV511s.Device.UserAuth.Parameter.CAuthCounter
           With .AuthCounter
             .AuthNo = source.AuthCounter.AuthNo
@@ -141,29 +139,30 @@ Namespace V64toV511s.UserAuth
               .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
             Next
           End With
-          'ReferLicence
-          'AuthUserSetting -- Add -- 2011.10.04
-          With .AuthUserSetting.ReferLicence.ReferLevelSetting
-            'ReferLevel
-            .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-            .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-
-          End With
-          '2011.10.02 Add： リファレンス設定　反映されていない
-          'ReferGroup
-          With .AuthUserSetting.ReferLicence.ReferGroupSetting
-            ' Adds groups numbered "1" to "20" as text, with no other data taken from the source.
-            ' The list belongs to the AuthUserSetting built at the start, so calling this again
-            ' does not add to an earlier list.
-            For nReferLicence As Integer = 1 To 20
-              Dim ReferLicence As New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-              ReferLicence.ReferGroupNo = nReferLicence.ToString
-              .ReferGroupList.Add(ReferLicence)
-
-            Next
-          End With
         End If
+
+        'ReferLicence
+        'AuthUserSetting -- Add -- 2011.10.04
+        With .AuthUserSetting.ReferLicence.ReferLevelSetting
+          'ReferLevel
+          .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+          .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+
+        End With
+        '2011.10.02 Add： リファレンス設定　反映されていない
+        'ReferGroup
+        With .AuthUserSetting.ReferLicence.ReferGroupSetting
+          ' Adds groups numbered "1" to "20" as text, with no other data taken from the source.
+          ' The list belongs to the AuthUserSetting built at the start, so calling this again
+          ' does not add to an earlier list.
+          For nReferLicence As Integer = 1 To 20
+            Dim ReferLicence As New DataObjectV511s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+            ReferLicence.ReferGroupNo = nReferLicence.ToString
+            .ReferGroupList.Add(ReferLicence)
+
+          Next
+        End With
 
         .EditFlag = UnityToUnity.V64toV511s.Common.CCommon.GetEditFlag(source.EditFlag)
         .IsExecuteCounterClear = source.IsExecuteCounterClear
