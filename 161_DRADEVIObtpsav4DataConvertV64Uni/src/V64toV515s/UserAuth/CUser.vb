@@ -132,25 +132,25 @@ Namespace V64toV515s.UserAuth
                         Next
                     End With '.AuthCounter
 
-                    '-----------------------------------------------------------------------------------------
-                    'ユーザー参照設定
-                    '-----------------------------------------------------------------------------------------
-                    ' レベル設定
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With 'ReferLevelSetting
-
-                    ' グループ設定
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        For i As Integer = 1 To 20
-                            Dim newRefer As New DataObjectV515s.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            newRefer.ReferGroupNo = i.ToString
-                            .ReferGroupList.Add(newRefer)
-                        Next
-                    End With 'ReferGroupSetting
-
                 End If
+
+                '-----------------------------------------------------------------------------------------
+                'ユーザー参照設定
+                '-----------------------------------------------------------------------------------------
+                ' レベル設定
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With 'ReferLevelSetting
+
+                ' グループ設定
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    For i As Integer = 1 To 20
+                        Dim newRefer As New DataObjectV515s.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        newRefer.ReferGroupNo = i.ToString
+                        .ReferGroupList.Add(newRefer)
+                    Next
+                End With 'ReferGroupSetting
 
                 ' The edit flag is mapped to the older enum by GetEditFlag, not copied as a raw
                 ' value.
