@@ -144,22 +144,21 @@ Namespace V64toV52.UserAuth
 							.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(count), Nothing))
 						Next
 					End With
-					' The refer level is copied only when the source has an AuthCounter, because
-					' it sits inside that check.
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Appends refer groups numbered "1" to "20" as strings, with no group data
-						' taken from the source.
-						For cnt As Integer = 1 To 20
-							Dim referGroup As New v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
-							referGroup.ReferGroupNo = cnt.ToString
-							.ReferGroupList.Add(referGroup)
-						Next
-					End With
 				End If
+
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Appends refer groups numbered "1" to "20" as strings, with no group data
+					' taken from the source.
+					For cnt As Integer = 1 To 20
+						Dim referGroup As New v4.DataObjectV52.Device.UserAuth.Parameter.CUserReferLicenceGroup
+						referGroup.ReferGroupNo = cnt.ToString
+						.ReferGroupList.Add(referGroup)
+					Next
+				End With
 
 				' The edit flag goes through CCommon because the V64 and V52 flags are different
 				' enum types.
