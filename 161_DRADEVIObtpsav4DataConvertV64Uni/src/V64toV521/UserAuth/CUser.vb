@@ -206,20 +206,21 @@ Namespace V64toV521.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                         Next
                     End With
-                    ' User Refer Level
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    ' User Refer Group
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        For j = 1 To 20
-                            info = New CUserReferLicenceGroup
-                            info.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(info)
-                        Next
-                    End With
                 End If
+
+                ' User Refer Level
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                ' User Refer Group
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    For j = 1 To 20
+                        info = New CUserReferLicenceGroup
+                        info.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(info)
+                    Next
+                End With
                 '
                 ' Convert EditFlag and IsExecuteCountercrear
                 '
