@@ -151,25 +151,23 @@ Namespace V64toV53.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    ' The refer level and the default refer groups are set only when the source
-                    ' has an AuthCounter.
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-                    'ReferGroupSetされていない場合、Group01～20デフォルト値設定(通常ありえない)
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        ' Appends groups "1" to "20"; the numbers are written without leading
-                        ' zeros. Each call adds another 20 entries to whatever the list already
-                        ' holds.
-                        For intDefaultGroupCount = 1 To 20
-                            objDefaultUserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                            objDefaultUserReferLicenceGroup.ReferGroupNo = intDefaultGroupCount.ToString
-                            .ReferGroupList.Add(objDefaultUserReferLicenceGroup)
-                        Next
-                    End With
                 End If
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+                'ReferGroupSetされていない場合、Group01～20デフォルト値設定(通常ありえない)
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends groups "1" to "20"; the numbers are written without leading
+                    ' zeros. Each call adds another 20 entries to whatever the list already
+                    ' holds.
+                    For intDefaultGroupCount = 1 To 20
+                        objDefaultUserReferLicenceGroup = New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        objDefaultUserReferLicenceGroup.ReferGroupNo = intDefaultGroupCount.ToString
+                        .ReferGroupList.Add(objDefaultUserReferLicenceGroup)
+                    Next
+                End With
 
                 ' The edit flag is mapped between the two enum definitions and not copied as a raw
                 ' value.
