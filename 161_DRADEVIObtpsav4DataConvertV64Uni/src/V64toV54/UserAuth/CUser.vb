@@ -136,8 +136,6 @@ Public Class CUser
                 End With
             End If
 
-            ' The level and group limits further down are also inside this block, so they are set
-            ' only when the source has a counter.
             If Not (source.AuthCounter Is Nothing) Then
                 ' 使用枚数カウンタ
                 .AuthCounter = New DataObjectV54.Device.UserAuth.Parameter.CAuthCounter()
@@ -175,26 +173,26 @@ Public Class CUser
                     Next
 
                 End With
-
-                'レベル制限
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                'グループ制限
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim uReferLicenseGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
-
-                    ' Groups "1" to "20" are added whatever the source holds. They are appended to
-                    ' the list of the setting created above.
-                    For intLoopCount = 1 To 20
-                        uReferLicenseGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                        uReferLicenseGroup.ReferGroupNo = intLoopCount.ToString
-                        .ReferGroupList.Add(uReferLicenseGroup)
-                    Next
-                End With
             End If
+
+            'レベル制限
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            'グループ制限
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim uReferLicenseGroup As DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup
+
+                ' Groups "1" to "20" are added whatever the source holds. They are appended to
+                ' the list of the setting created above.
+                For intLoopCount = 1 To 20
+                    uReferLicenseGroup = New DataObjectV54.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                    uReferLicenseGroup.ReferGroupNo = intLoopCount.ToString
+                    .ReferGroupList.Add(uReferLicenseGroup)
+                Next
+            End With
 
             ' 書込み用パラメータ
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
