@@ -143,10 +143,8 @@ Namespace V64toV55.UserAuth
                 End If
 
 
-                ' The counters, the reference level and the reference groups are set only when the
-                ' source has an auth counter.
+                Dim j As Integer
                 If Not source.AuthCounter Is Nothing Then
-                    Dim j As Integer
                     .AuthCounter = New v4.DataObjectV55.Device.UserAuth.Parameter.CAuthCounter()
                     With .AuthCounter
                         .AuthNo = source.AuthCounter.AuthNo
@@ -185,27 +183,27 @@ Namespace V64toV55.UserAuth
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(i), Nothing))
                         Next
                     End With
-
-                    '参照レベル制限
-                    With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                        ' This writes into the AuthUserSetting built above. The source's
-                        ' ReferLicence and ReferLevelSetting must be present.
-                        .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                        .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                    End With
-
-                    '参照グループ制限
-                    With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                        '20個参照グループリストを作成
-                        For j = 1 To 20 Step 1
-                            ' Twenty groups are added, numbered "1" to "20" as strings. They are
-                            ' appended to whatever list the new setting starts with.
-                            Dim refgroup As New v4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
-                            refgroup.ReferGroupNo = j.ToString()
-                            .ReferGroupList.Add(refgroup)
-                        Next
-                    End With
                 End If
+
+                '参照レベル制限
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    ' This writes into the AuthUserSetting built above. The source's
+                    ' ReferLicence and ReferLevelSetting must be present.
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                '参照グループ制限
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    '20個参照グループリストを作成
+                    For j = 1 To 20 Step 1
+                        ' Twenty groups are added, numbered "1" to "20" as strings. They are
+                        ' appended to whatever list the new setting starts with.
+                        Dim refgroup As New v4.DataObjectV55.Device.UserAuth.Parameter.CUserReferLicenceGroup()
+                        refgroup.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(refgroup)
+                    Next
+                End With
 
                 ' Edit flags belong to different enum types in the two formats, so they are mapped
                 ' rather than assigned.
