@@ -168,25 +168,25 @@ Namespace V64toV60.UserAuth
 						Next
 
 					End With
-
-					' ユーザー認証 ユーザ別 References/閲覧可能ユーザ 機能追加 V64→V60 2013.11.14 start
-					With .AuthUserSetting.ReferLicence.ReferLevelSetting
-						.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-						.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-					End With
-					Dim objUserReferLicenceGroup As DatObj60Param.CUserReferLicenceGroup
-					Dim index As Integer
-					With .AuthUserSetting.ReferLicence.ReferGroupSetting
-						' Twenty groups numbered "1" to "20" are appended with only their numbers
-						' set. No group data comes from the source.
-						For index = 1 To 20
-							objUserReferLicenceGroup = New DatObj60Param.CUserReferLicenceGroup
-							objUserReferLicenceGroup.ReferGroupNo = index.ToString()
-							.ReferGroupList.Add(objUserReferLicenceGroup)
-						Next
-					End With
-					' end
 				End If
+
+				' ユーザー認証 ユーザ別 References/閲覧可能ユーザ 機能追加 V64→V60 2013.11.14 start
+				With .AuthUserSetting.ReferLicence.ReferLevelSetting
+					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+				End With
+				Dim objUserReferLicenceGroup As DatObj60Param.CUserReferLicenceGroup
+				Dim index As Integer
+				With .AuthUserSetting.ReferLicence.ReferGroupSetting
+					' Twenty groups numbered "1" to "20" are appended with only their numbers
+					' set. No group data comes from the source.
+					For index = 1 To 20
+						objUserReferLicenceGroup = New DatObj60Param.CUserReferLicenceGroup
+						objUserReferLicenceGroup.ReferGroupNo = index.ToString()
+						.ReferGroupList.Add(objUserReferLicenceGroup)
+					Next
+				End With
+				' end
 
 				' The edit flag is mapped between the two formats' enums rather than copied.
 				.EditFlag = CCommon.GetEditFlag(source.EditFlag)
