@@ -157,26 +157,23 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' Refer level and refer group settings are written only inside the AuthCounter
-                ' check. A source without counters leaves them at the values of the new setting
-                ' object.
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    Dim objReferGroup As DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                    ' Twenty groups numbered "1" to "20" are appended with only their number set.
-                    ' No group data is read from the source. Because the setting was rebuilt
-                    ' above, they go into the new object's list.
-                    For intIndex = 1 To 20
-                        objReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        objReferGroup.ReferGroupNo = intIndex.ToString
-                        .ReferGroupList.Add(objReferGroup)
-                    Next
-                End With
             End If
+
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim objReferGroup As DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                ' Twenty groups numbered "1" to "20" are appended with only their number set.
+                ' No group data is read from the source. Because the setting was rebuilt
+                ' above, they go into the new object's list.
+                For intIndex = 1 To 20
+                    objReferGroup = New DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    objReferGroup.ReferGroupNo = intIndex.ToString
+                    .ReferGroupList.Add(objReferGroup)
+                Next
+            End With
 
             ' V64 and V61 define separate EEditFlag enums, so the flag is mapped through CCommon
             ' rather than assigned directly.
