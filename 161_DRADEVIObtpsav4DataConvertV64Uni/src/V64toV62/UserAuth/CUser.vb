@@ -118,25 +118,23 @@ Public Class CUser
 						.TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(index), Nothing))
 					Next
 				End With
-
-				' The refer level and group settings are written only when the source carries an
-				' AuthCounter.
-				With .AuthUserSetting.ReferLicence.ReferLevelSetting
-					.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-					.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-				End With
-
-
-				With .AuthUserSetting.ReferLicence.ReferGroupSetting
-					' Groups "1" to "20" are appended with only their numbers set; no group data
-					' is taken from the source.
-					For intCount = 1 To 20
-						destlicenceGroup = New DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
-						destlicenceGroup.ReferGroupNo = intCount.ToString
-						.ReferGroupList.Add(destlicenceGroup)
-					Next
-				End With
 			End If
+
+			With .AuthUserSetting.ReferLicence.ReferLevelSetting
+				.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+				.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+			End With
+
+
+			With .AuthUserSetting.ReferLicence.ReferGroupSetting
+				' Groups "1" to "20" are appended with only their numbers set; no group data
+				' is taken from the source.
+				For intCount = 1 To 20
+					destlicenceGroup = New DataObjectV62.Device.UserAuth.Parameter.CUserReferLicenceGroup
+					destlicenceGroup.ReferGroupNo = intCount.ToString
+					.ReferGroupList.Add(destlicenceGroup)
+				Next
+			End With
 
 
 			' The edit flag is mapped between the two formats' enums rather than copied.
