@@ -178,24 +178,24 @@ Public Class CUser
                         .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
                     Next
                 End With
-
-                ' [ReferLevelSetting]
-                With .AuthUserSetting.ReferLicence.ReferLevelSetting
-                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
-                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
-                End With
-
-                ' [ReferGroupSetting]
-                With .AuthUserSetting.ReferLicence.ReferGroupSetting
-                    ' Adds 20 groups numbered "1" to "20" as strings. Only the number is set;
-                    ' nothing from the source groups is carried over.
-                    For j = 1 To 20
-                        oGroup = New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
-                        oGroup.ReferGroupNo = j.ToString()
-                        .ReferGroupList.Add(oGroup)
-                    Next
-                End With
             End If
+
+            ' [ReferLevelSetting]
+            With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+            End With
+
+            ' [ReferGroupSetting]
+            With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                ' Adds 20 groups numbered "1" to "20" as strings. Only the number is set;
+                ' nothing from the source groups is carried over.
+                For j = 1 To 20
+                    oGroup = New DataObjectV63.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                    oGroup.ReferGroupNo = j.ToString()
+                    .ReferGroupList.Add(oGroup)
+                Next
+            End With
 
             ' [EditFlag]
             .EditFlag = CCommon.GetEditFlag(source.EditFlag)
