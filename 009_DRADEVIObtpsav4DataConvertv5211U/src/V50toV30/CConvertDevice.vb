@@ -76,8 +76,6 @@ Public Class CConvertDevice
             Throw
         End Try
 
-        Return v30DeviceData
-
     End Function
 
 End Class

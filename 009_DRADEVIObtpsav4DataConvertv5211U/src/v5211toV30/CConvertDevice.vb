@@ -87,7 +87,6 @@ Namespace v5211toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return _NewCDeviceData
 
         End Function
     End Class

@@ -87,7 +87,6 @@ Namespace V612toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return _DeviceDataV30
         End Function
 
 

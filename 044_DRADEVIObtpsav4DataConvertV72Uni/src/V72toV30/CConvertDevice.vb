@@ -70,7 +70,6 @@ Namespace V72toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return rtn
         End Function
     End Class
 End Namespace

@@ -62,7 +62,6 @@ Public Class CConvertDevice
         Catch ex As Exception
             Throw
         End Try
-        Return ConvertDeviceDataV40
     End Function
 End Class
 End Namespace

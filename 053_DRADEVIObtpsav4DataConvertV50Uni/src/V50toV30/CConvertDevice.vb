@@ -98,7 +98,6 @@ Public Class CConvertDevice
         Catch ex As Exception
             Throw
         End Try
-        Return objDeviceData
     End Function
 
 

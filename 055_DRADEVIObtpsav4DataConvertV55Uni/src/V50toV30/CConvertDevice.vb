@@ -54,7 +54,6 @@ Namespace V50toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return objDeviceData
         End Function
     End Class
 End Namespace

@@ -67,7 +67,6 @@ Namespace V50toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return e
         End Function
 
     End Class

@@ -55,7 +55,6 @@ Namespace V50toV30
 				Throw
 			End Try
 
-			Return ReturnValue
 		End Function
 
 	End Class

@@ -63,7 +63,6 @@ Public Class CConvertDevice
         Catch ex As Exception
             Throw
         End Try
-        Return _DeviceDataV30
     End Function
 
 

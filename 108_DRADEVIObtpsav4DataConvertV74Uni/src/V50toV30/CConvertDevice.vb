@@ -53,8 +53,6 @@ Namespace V50toV30
                 Throw
             End Try
 
-            Return DeviceData
-
         End Function
 
     End Class

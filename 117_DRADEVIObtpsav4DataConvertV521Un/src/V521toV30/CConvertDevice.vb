@@ -84,7 +84,6 @@ Namespace V521toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return _DeviceDataV30
         End Function
     End Class
 End Namespace

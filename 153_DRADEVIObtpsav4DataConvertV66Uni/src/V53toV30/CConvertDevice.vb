@@ -71,7 +71,6 @@ Namespace V53toV30
             Catch ex As Exception
                 Throw
             End Try
-            Return new_data_v30
         End Function
 
     End Class
