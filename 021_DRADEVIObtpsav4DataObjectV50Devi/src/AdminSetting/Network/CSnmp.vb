@@ -1021,9 +1021,8 @@ Namespace AdminSetting.Network
           Return ii
         End If
       Next
-      ' The result is 0 both when the first user matches and when no user matches, so 0 alone
-      ' cannot tell a miss from a hit.
-      Return 0
+      ' The result is -1 when no user matches, like IndexOf.
+      Return -1
     End Function
 
     Public Function IsSetPassword() As Boolean
