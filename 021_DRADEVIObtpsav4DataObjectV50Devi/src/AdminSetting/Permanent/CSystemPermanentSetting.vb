@@ -93,7 +93,7 @@ Public Class CSystemPermanentSetting
         With objInfo
             If Not Me.DeviceNameAddrSetting.Equals(.DeviceNameAddrSetting) Then Return False
             If Not Me.KeyMode.Equals(.KeyMode) Then Return False
-            If Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then Return False
+            If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then Return False
         End With
 
         Return True
