@@ -366,6 +366,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV50
                 Case "Others5"
                     Return CEnumDefine.MarketAreaType2.Others5
                 Case Else
+                    Return CEnumDefine.MarketAreaType2.NorthAmerica
             End Select
         End Function
 
