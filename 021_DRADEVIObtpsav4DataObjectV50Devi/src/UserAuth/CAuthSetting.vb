@@ -642,7 +642,9 @@ Namespace UserAuth
               Me.AuthMode.MiddleServerUse.Equals("On") = False Then
                 If Me.TrackMode.TrackType.Equals("AccountPassword") = True OrElse _
                     Me.TrackMode.TrackType.Equals("OnWithUserAuthentication") Then
-                    If target.AuthMode.AuthType.Equals("None") = False Then
+                    If target.AuthMode.AuthType.Equals("None") = False And _
+                      target.AuthMode.AuthType.Equals("MiddleServer") = False And _
+                      target.AuthMode.MiddleServerUse.Equals("On") = False Then
                         If target.TrackMode.TrackType.Equals("AccountPassword") OrElse _
                             target.TrackMode.TrackType.Equals("OnWithUserAuthentication") Then
 
