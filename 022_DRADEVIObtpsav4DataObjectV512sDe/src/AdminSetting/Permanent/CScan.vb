@@ -446,7 +446,7 @@ Namespace AdminSetting.Permanent
             result.Append(Me.CompressMono + vbTab)
             result.Append(Me.CompressJpeg + vbTab)
             result.Append(Me.CompactPdfQuality + vbTab)
-            result.Append(Me.ScanToUsb.Enable + vbTab)
+            result.Append(Me.ScanToUsb.Enable)
             Return result.ToString
         End Function
 
