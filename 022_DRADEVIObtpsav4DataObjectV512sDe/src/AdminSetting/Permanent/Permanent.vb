@@ -310,17 +310,17 @@ Namespace AdminSetting.Permanent
                     Return AuthDataTypeEnum.Felica
                 ElseIf Me.IsMifare Then
                     Return AuthDataTypeEnum.Mifare
-                ElseIf Me.CardAuthSetting.IsHid Then
+                ElseIf Me.IsHid Then
                     Return AuthDataTypeEnum.Hid
-                ElseIf Me.CardAuthSetting.IsMifarePid Then
+                ElseIf Me.IsMifarePid Then
                     Return AuthDataTypeEnum.MifarePid
-                ElseIf Me.CardAuthSetting.IsLegicPid Then
+                ElseIf Me.IsLegicPid Then
                     Return AuthDataTypeEnum.LegicPid
-                ElseIf Me.CardAuthSetting.IsSsfc Then
+                ElseIf Me.IsSsfc Then
                     Return AuthDataTypeEnum.Ssfc
-                ElseIf Me.CardAuthSetting.IsFcfGeneral Then
+                ElseIf Me.IsFcfGeneral Then
                     Return AuthDataTypeEnum.FcfGeneral
-                ElseIf Me.CardAuthSetting.IsFcfCampus Then
+                ElseIf Me.IsFcfCampus Then
                     Return AuthDataTypeEnum.FcfCampus
                 ElseIf Me.IsHidIClass Then
                     Return AuthDataTypeEnum.HidIClass
