@@ -533,7 +533,8 @@ Namespace UserAuth
                 If AuthMode.AuthType.Equals("None") = False And _
                 AuthMode.AuthType.Equals("MiddleServer") = False Then
                     If TrackMode.TrackType.Equals("AccountPassword") = True OrElse TrackMode.TrackType.Equals("OnWithUserAuthentication") = True Then
-                        If target.AuthMode.AuthType.Equals("None") = False Then
+                        If target.AuthMode.AuthType.Equals("None") = False And _
+                        target.AuthMode.AuthType.Equals("MiddleServer") = False Then
                             If target.TrackMode.TrackType.Equals("AccountPassword") = True OrElse target.TrackMode.TrackType.Equals("OnWithUserAuthentication") = True Then
                                 Return True
                             End If
