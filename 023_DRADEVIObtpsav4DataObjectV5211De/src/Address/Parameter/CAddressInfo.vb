@@ -525,6 +525,10 @@ Namespace Address.Parameter
                     Return False
                 End If
 
+                If Me.CertificationData.Equals(.CertificationData) = False Then
+                    Return False
+                End If
+
             End With
 
             Return True
@@ -554,6 +558,10 @@ Namespace Address.Parameter
             Me.myIconID = "1"
             Me.myPhotoEditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
             Me.myWebDavMode.SetDefault()
+            Me.mySmimeData = SmimeData_NoExist
+            Me.myPhotoData = ""
+            Me.myPhotoSize = "0"
+            Me.myCertificationData = ""
 
         End Sub
 
