@@ -81,8 +81,8 @@ Namespace Address.Parameter
         Public Sub New()
             ' Initialize value
             myEncipherLevel = EncipherLevel_None
-            ' OpenPassword and AuthorizeSetting are set only here. SetDefault resets EncipherLevel
-            ' alone, so a reset keeps an existing open password and authorize setting.
+            ' SetDefault resets EncipherLevel, OpenPassword and AuthorizeSetting to these same
+            ' initial values.
             myOpenPassword = ""
             myAuthorizeSetting = New CAuthorizeSetting()
         End Sub
@@ -143,6 +143,8 @@ Namespace Address.Parameter
 
             'EncipherLevel is the default value
             myEncipherLevel = EncipherLevel_None
+            myOpenPassword = ""
+            myAuthorizeSetting = New CAuthorizeSetting()
 
         End Sub
 
