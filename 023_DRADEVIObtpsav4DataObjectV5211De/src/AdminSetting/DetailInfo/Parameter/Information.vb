@@ -626,7 +626,7 @@ Namespace AdminSetting.DetailInfo.Parameter
         ''' </summary>
         ''' <returns>SsdType(Enum)</returns>
         Public Function GetSsdType() As SsdTypeEnum
-            Dim ret As SsdTypeEnum
+            Dim ret As SsdTypeEnum = SsdTypeEnum.SsdNothing
             ' Nothing and "" both give SsdNothing.
             If Me.m_SsdType Is Nothing OrElse m_SsdType.Length = 0 Then
                 ret = SsdTypeEnum.SsdNothing
