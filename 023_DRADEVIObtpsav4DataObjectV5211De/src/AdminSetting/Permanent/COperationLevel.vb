@@ -78,14 +78,14 @@ Namespace AdminSetting.Permanent
         ''' <param name="objInfo"></param>
 		Public Overloads Function Equals(ByVal objInfo As COperationLevel) As Boolean
 
-            ' The magnification and address locks are compared through their Boolean views, so
-            ' empty text and "False" match, and calling this can rewrite those empty fields to
-            ' "False". The other strings are compared as raw text, so "" and "Off" differ. Throws
+            ' The magnification lock is compared through its Boolean view, so empty text and
+            ' "False" match, and calling this can rewrite that empty field to "False". The other
+            ' strings are compared as raw text, so "" and "Off" differ. Throws
             ' if objInfo is Nothing or a compared string on this object is Nothing.
             With objInfo
                 If Not Me.ProtectCopyProgramList.Equals(.ProtectCopyProgramList) Then Return False
                 If Not Me.IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If Not String.Equals(Me.AddressLock, .AddressLock) Then Return False
                 If Not Me.DirectEditAddressLock.Equals(.DirectEditAddressLock) Then Return False
                 ' IsAuthDataRegisterLock always reads False, so this line never returns False.
                 If Not Me.IsAuthDataRegisterLock.Equals(.IsAuthDataRegisterLock) Then Return False
