@@ -375,8 +375,8 @@ Namespace UserAuth.Parameter
         ''' <returns>Copied object.</returns>
         ''' <remarks></remarks>
         Public Function Copy() As CAuthMode
-            ' myEnable and myValiChk are not copied. On the copy, IsEnable reads False and
-            ' IsValidChk reads False, whatever the source held.
+            ' myEnable and myValiChk are copied as their stored text, so IsEnable and IsValidChk
+            ' read the same on the copy as on the source.
             Dim objInfo As New CAuthMode
 
             With objInfo
@@ -398,6 +398,8 @@ Namespace UserAuth.Parameter
                 .CashExpirationDateSetting = Me.CashExpirationDateSetting
                 .CashExpirationDate = Me.CashExpirationDate
                 .ClickInfoOverwrite = Me.ClickInfoOverwrite
+                .myEnable = Me.myEnable
+                .myValiChk = Me.myValiChk
             End With
             Return objInfo
         End Function
@@ -409,7 +411,7 @@ Namespace UserAuth.Parameter
         ''' <returns>Result of comparison</returns>
         ''' <remarks></remarks>
         Public Function Equals(ByVal objInfo As CAuthMode) As Boolean
-            ' ExtServerAllocation, myEnable and myValiChk are not compared. ListOn and PublicUser
+            ' myEnable and myValiChk are not compared. ListOn and PublicUser
             ' are compared through their Boolean views, so "True" and "true" are equal. Text that
             ' CBool cannot convert throws InvalidCastException. All other fields are compared
             ' exactly, including case, and a Nothing field on this side throws
@@ -420,6 +422,7 @@ Namespace UserAuth.Parameter
                 If (Me.CountRemoteManagement.Equals(.CountRemoteManagement) = False) Then Return False
                 If (Me.IsListOn.Equals(.IsListOn) = False) Then Return False
                 If (Me.AssignedAuthUser.Equals(.AssignedAuthUser) = False) Then Return False
+                If (Me.ExtServerAllocation.Equals(.ExtServerAllocation) = False) Then Return False
                 If (Me.IsPublicUser.Equals(.IsPublicUser) = False) Then Return False
                 If (Me.PublicUserDefaultLogin.Equals(.PublicUserDefaultLogin) = False) Then Return False
                 If (Me.AuthenticationCash.Equals(.AuthenticationCash) = False) Then Return False
@@ -675,9 +678,9 @@ Namespace UserAuth.Parameter
                 If (myCashExpirationDateSetting Is Nothing OrElse myCashExpirationDateSetting.Length = 0) = True Then
                     Return (False)
                 End If
-                ' Only "True" in any case reads as set. "1" and every other text read as not set,
-                ' despite the property's own summary.
-                If (myCashExpirationDateSetting.ToUpper.Equals(True.ToString.ToUpper)) Then
+                ' Only "True" in any case or "1" reads as set, as the property's own summary
+                ' states. Every other text reads as not set.
+                If (myCashExpirationDateSetting.ToUpper.Equals(True.ToString.ToUpper)) OrElse myCashExpirationDateSetting.Equals("1") Then
                     Return (True)
                 Else
                     Return (False)
