@@ -98,10 +98,10 @@ Namespace UserAuth.Parameter
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property IsLimitOn() As Boolean
+        <XmlIgnore()> Public Property IsLimitOn() As Boolean
             Get
-                ' This property has no XmlIgnore, so XmlSerializer also writes it as its own
-                ' element. Serializing reads this getter, which throws InvalidCastException unless
+                ' This property has XmlIgnore, so XmlSerializer does not write it as its own
+                ' element. This getter throws InvalidCastException unless
                 ' LimitOn is Boolean or numeric text.
                 Return CType(Me.myLimitOn, Boolean)
             End Get
