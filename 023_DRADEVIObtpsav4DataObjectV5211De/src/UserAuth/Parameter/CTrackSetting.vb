@@ -233,8 +233,9 @@ Namespace UserAuth.Parameter
                 .TrackInfo = Me.TrackInfo
                 .EnableTrackPassword = Me.EnableTrackPassword
                 .TrackPassword = Me.TrackPassword
-                ' BoxNumberLimit, FunctionLimit and both custom patterns go through their own Copy
+                ' ColorSend, BoxNumberLimit, FunctionLimit and both custom patterns go through their own Copy
                 ' methods, so the new object holds separate instances of them.
+                .ColorSend = Me.ColorSend.Copy
                 .BoxNumberLimit = Me.BoxNumberLimit.Copy
                 .AccountStop = Me.AccountStop
                 .NumberOfBox = Me.NumberOfBox
