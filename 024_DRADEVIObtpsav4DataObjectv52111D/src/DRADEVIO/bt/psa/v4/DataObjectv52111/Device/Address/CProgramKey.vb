@@ -679,9 +679,11 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectv52111.Device.Address
             m_PackageDataName.Add("JobName")
             m_PackageDataName.Add("ColorInfoAuto")
             m_PackageDataName.Add("ColorInfoMode")
+            m_PackageDataName.Add("AutoExpo")
             m_PackageDataName.Add("Brightness")
             m_PackageDataName.Add("Density")
             m_PackageDataName.Add("MonochromeDensity")
+            m_PackageDataName.Add("BackGroundDensity")
 
             m_PackageDataName.Add("DuplexMode")
             m_PackageDataName.Add("CoverAndDuplex")
@@ -918,9 +920,9 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectv52111.Device.Address
                      "ScanConfiguration.OriginalImage.Type", _
                      "ScanConfiguration.OriginalSize.AutoInfo", _
                      "ScanConfiguration.OriginalSize.SizeCode", _
-                     "ScanConfiguration.OriginalSize.FeedDirection", _
                      "ScanConfiguration.OriginalSize.Dimension.X", _
                      "ScanConfiguration.OriginalSize.Dimension.Y", _
+                     "ScanConfiguration.OriginalSize.FeedDirection", _
                      "ScanConfiguration.SpecialOriginModeType", _
                      "ScanConfiguration.Resolution.Type", _
                      "ScanConfiguration.FileFormat", _
