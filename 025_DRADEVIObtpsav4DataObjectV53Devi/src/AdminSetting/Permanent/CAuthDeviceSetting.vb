@@ -212,6 +212,9 @@ Namespace AdminSetting.Permanent
                 If (Not (PrinterJobStoreMode.Equals(.PrinterJobStoreMode))) Then
                     Return False
                 End If
+                If (Not (LoadAuthDeviceName.Equals(.LoadAuthDeviceName))) Then
+                    Return False
+                End If
             End With
 
             Return True
