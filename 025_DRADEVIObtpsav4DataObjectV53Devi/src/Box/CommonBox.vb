@@ -375,9 +375,9 @@ Namespace Box
         ''' <remarks></remarks>
         Public Function Copy() As CBoxInfo
 
-            ' EditFlag is not copied, so every copy starts as NotRegistered. IsEntry, IsEdited and
-            ' IsExist on a copy return False whatever the source held, and this applies to the
-            ' results of ItemByBoxId, ItemByOwner, ItemByTrackID and the list Copy methods.
+            ' EditFlag is copied with the other fields, so IsEntry, IsEdited, IsError and IsExist
+            ' on a copy give the same answers as on the source, and this applies to the results
+            ' of ItemByBoxId, ItemByOwner, ItemByTrackID and the list Copy methods.
             Dim result As New CBoxInfo
 
             With result
@@ -397,6 +397,7 @@ Namespace Box
                 .ServerName = Me.ServerName
                 .TrackID = Me.TrackID
                 .GenFormatAutoCnv = Me.GenFormatAutoCnv
+                .EditFlag = Me.EditFlag
             End With
 
             Return result
@@ -850,7 +851,7 @@ Namespace Box
             Dim i As Integer
             For i = 0 To Me.Count - 1
                 ' Each element is copied, so the new list shares no CBoxInfo with this one. The
-                ' copies come back with EditFlag NotRegistered.
+                ' copies keep the EditFlag of their source elements.
                 result.Add(Me.Item(i).Copy())
             Next
             Return result
@@ -1043,7 +1044,7 @@ Namespace Box
             Dim i As Integer
             For i = 0 To Me.Count - 1
                 ' Each element is copied, so the new list shares no CBoxInfo with this one and
-                ' every copy has EditFlag NotRegistered.
+                ' every copy keeps the EditFlag of its source element.
                 result.Add(Me.Item(i).Copy())
             Next
             Return result
@@ -1126,7 +1127,7 @@ Namespace Box
             Dim i As Integer
             For i = 0 To Me.Count - 1
                 ' Each element is copied, so the new list shares no CBoxInfo with this one and
-                ' every copy has EditFlag NotRegistered.
+                ' every copy keeps the EditFlag of its source element.
                 result.Add(Me.Item(i).Copy())
             Next
             Return result
