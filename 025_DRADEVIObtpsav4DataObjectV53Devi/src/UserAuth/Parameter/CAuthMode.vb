@@ -62,8 +62,7 @@ Namespace UserAuth.Parameter
         Private myCounterManagement As String
         Private myCounterLimit As String
         ''' <summary>
-        ''' Copied by Copy but not compared by Equals, so two objects that differ only here are
-        ''' equal.
+        ''' Copied by Copy and compared by Equals.
         ''' </summary>
         Private myExtServerAllocation As String
         ''' <summary>
@@ -781,7 +780,7 @@ Namespace UserAuth.Parameter
         ''' ListOn, PublicUser and BoxAdmin are compared through their Boolean views, so "1" and
         ''' "True" match, and text CBool cannot parse throws InvalidCastException. All other strings
         ''' are compared as raw, case-sensitive text, so empty and "Off" differ.
-        ''' ExtServerAllocation, myEnable and myValiChk are not compared. objInfo must not be
+        ''' myEnable and myValiChk are not compared. objInfo must not be
         ''' Nothing, and every compared member of this instance must be set.
         ''' </summary>
         Public Function Equals(ByVal objInfo As CAuthMode) As Boolean
@@ -792,6 +791,7 @@ Namespace UserAuth.Parameter
                 If Not Me.CountRemoteManagement.Equals(.CountRemoteManagement) Then Return False
                 If Not Me.IsListOn.Equals(.IsListOn) Then Return False
                 If Not Me.AssignedAuthUser.Equals(.AssignedAuthUser) Then Return False
+                If Not String.Equals(Me.ExtServerAllocation, .ExtServerAllocation) Then Return False
                 If Not Me.IsPublicUser.Equals(.IsPublicUser) Then Return False
                 If Not Me.PublicUserDefaultLogin.Equals(.PublicUserDefaultLogin) Then Return False
                 If Not Me.IsBoxAdmin.Equals(.IsBoxAdmin) Then Return False
