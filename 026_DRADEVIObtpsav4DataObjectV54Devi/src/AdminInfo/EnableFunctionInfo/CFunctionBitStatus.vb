@@ -61,8 +61,7 @@ Namespace AdminInfo.EnableFunctionInfo
                 Return myFunctionCode
             End Get
             Set(ByVal Value As String)
-                ' The bit list is rebuilt on every assignment, so it follows the last non-empty
-                ' code.
+                ' The bit list is rebuilt on every assignment, so it follows the current code.
                 myFunctionCode = Value
                 SetFuncBit(Value)
             End Set
@@ -111,8 +110,9 @@ Namespace AdminInfo.EnableFunctionInfo
         Private Sub SetFuncBit(ByVal sSource As String)
 
 
-            ' A Nothing or empty value returns before Clear, so the previous bit list stays in
-            ' place.
+            ' A Nothing or empty value returns after the list is cleared, so no bit reads as
+            ' set.
+            If myFuncBitList IsNot Nothing Then myFuncBitList.Clear()
             If sSource Is Nothing Then Return
             If sSource.Length = 0 Then Return
 
