@@ -129,7 +129,7 @@ Namespace AdminSetting.Network
                     Return i
                 End If
             Next
-            Return Nothing ' Nothingを返す場合にパフォーマンス的には問題あり
+            Return -1 ' 見つからない場合は-1を返す
         End Function
 
 
