@@ -455,6 +455,7 @@ Namespace AdminSetting.Permanent
         ''' <remarks></remarks>
         Public Function IsHidIClass() As Boolean
             If Me.IsCard() = False Then Return False
+            If Me.CardAuthSetting Is Nothing = True Then Return False
             If Me.CardAuthSetting.CardType Is Nothing = True OrElse "".Equals(Me.CardAuthSetting.CardType) = True Then Return False
             If CardType_HidIClass.Equals(Me.CardAuthSetting.CardType) Then
                 Return True
