@@ -341,7 +341,11 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
 
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then
+                If IsAddressLockMode(Me.AddressLock) OrElse IsAddressLockMode(.AddressLock) Then
+                    If Not String.Equals(Me.AddressLock, .AddressLock) Then
+                        Return False
+                    End If
+                ElseIf Not Me.IsAddressLock.Equals(.IsAddressLock) Then
                     Return False
                 End If
 
@@ -389,6 +393,13 @@ Namespace AdminSetting.Permanent
             End With
 
             Return True
+        End Function
+
+        '============================================
+        '機能：アドレス設定変更の制限の設定値か判定する
+        '============================================
+        Private Shared Function IsAddressLockMode(ByVal value As String) As Boolean
+            Return value = AddressLock_Allow OrElse value = AddressLock_FixedAdmin OrElse value = AddressLock_PriorityUser
         End Function
 
 #End Region
@@ -488,6 +499,9 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CBool(False)
                 End If
+                If IsAddressLockMode(myAddressLock) Then
+                    Return myAddressLock <> AddressLock_Allow
+                End If
                 Return CBool(myAddressLock)
             End Get
             Set(ByVal value As Boolean)
@@ -504,6 +518,9 @@ Namespace AdminSetting.Permanent
             Get
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CBool(False)
+                End If
+                If IsAddressLockMode(myAddressLock) Then
+                    Return myAddressLock = AddressLock_Allow
                 End If
                 Return (Not CBool(myAddressLock))
             End Get
