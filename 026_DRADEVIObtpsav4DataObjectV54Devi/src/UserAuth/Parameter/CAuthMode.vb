@@ -378,6 +378,7 @@ Namespace UserAuth.Parameter
                 If Me.CountRemoteManagement.Equals(.CountRemoteManagement) = False Then Return False
                 If Me.IsListOn.Equals(.IsListOn) = False Then Return False
                 If Me.AssignedAuthUser.Equals(.AssignedAuthUser) = False Then Return False
+                If Me.ExtServerAllocation.Equals(.ExtServerAllocation) = False Then Return False
                 If Me.IsPublicUser.Equals(.IsPublicUser) = False Then Return False
                 If Me.PublicUserDefaultLogin.Equals(.PublicUserDefaultLogin) = False Then Return False
                 If Me.IsBoxAdmin.Equals(.IsBoxAdmin) = False Then Return False
