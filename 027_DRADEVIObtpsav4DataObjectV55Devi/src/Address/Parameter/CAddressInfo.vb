@@ -311,6 +311,7 @@ Namespace Address.Parameter
                 .PhotoSize = PhotoSize
                 .PhotoEditFlag = PhotoEditFlag
                 .WebDavMode = WebDavMode.Copy
+                .CertificationData = CertificationData
             End With
             Return obj
         End Function
