@@ -280,8 +280,9 @@ Namespace V69toV41.Address
                             .IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
                             .Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
                             ' Line3 and Line4 exist only from V69 on and become "None". For any
-                            ' other value CommLine is not copied, so dest keeps what it had. The
-                            ' source CommLine must not be Nothing, since Equals is called on it.
+                            ' other value CommLine follows from the IsAutoInfo and Line copied
+                            ' above. The source CommLine must not be Nothing, since Equals is
+                            ' called on it.
                             If source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line3") OrElse source.FaxConfiguration.FaxCommonMode.CommLine.CommLine.Equals("Line4") Then
                                 ' V69以降新機能で対応なし
                                 .CommLine = "None"
