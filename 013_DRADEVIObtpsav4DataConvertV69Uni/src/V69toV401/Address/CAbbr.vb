@@ -282,8 +282,7 @@ Namespace V69toV401.Address
             commLine.IsAutoInfo = source.FaxConfiguration.FaxCommonMode.CommLine.IsAutoInfo
             commLine.Line = source.FaxConfiguration.FaxCommonMode.CommLine.Line
             ' The source Line must be non-null, since Equals on Nothing throws. When neither
-            ' test matches, commLine.CommLine
-            ' keeps the value dest already held, because it is never copied from source.
+            ' test matches, commLine.CommLine follows from the IsAutoInfo and Line copied above.
             If source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line3") OrElse _
                 source.FaxConfiguration.FaxCommonMode.CommLine.Line.Equals("Line4") = True Then
                 commLine.CommLine = "None"
