@@ -64,7 +64,7 @@ Public Class CTrack
         ' Only rows flagged AddNew or Empty from intStartIndex onward receive data. Rows already
         ' holding data are never overwritten.
         With destList
-            '開始インデックスが最終行より前の場合
+            '開始インデックスが最終行以前の場合
             If intStartIndex <= .Count - 1 Then
                 '移送先コレクションのデータなしの行リストを取得
                 For i = intStartIndex To .Count - 1
