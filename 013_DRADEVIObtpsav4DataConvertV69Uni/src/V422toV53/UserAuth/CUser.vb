@@ -75,7 +75,7 @@ Namespace V422toV53.UserAuth
             ' last index of destList.
             Dim destIF As DataObjectV53.Device.UserAuth.CUserInfoCollection = destList
 
-            '開始位置が最後より前の時、変換
+            '開始位置が最後以前の時、変換
             If intStartIndex <= destIF.Count - 1 Then
                 For s = intStartIndex To destIF.Count - 1
                     Select Case destIF(s).EditFlag
