@@ -47,7 +47,7 @@ Namespace V32toV69.UserAuth
 
             'タスクリストへの書き込み
             With destList
-                '最後のレコードになったら処理を抜ける
+                '最後のレコードを過ぎたら処理を抜ける
                 If intStartIndex <= .Count - 1 Then
 
                     'u00 新規、属性変更（新規）の行を抽出
