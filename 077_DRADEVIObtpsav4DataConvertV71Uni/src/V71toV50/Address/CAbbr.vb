@@ -57,9 +57,9 @@ Namespace V71toV50.Address
 
             Dim convertCnt As Integer = 0
 
-            ' Nothing is moved when intStartIndex is at or past the last dest position, for
-            ' example 4 when dest holds 5 items; the result is then 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved when intStartIndex is past the last dest position, for
+            ' example 5 when dest holds 5 items; the result is then 0.
+            If intStartIndex <= destList.Count - 1 Then
 
                 'Index value before start index should not be changed. 
 
@@ -94,7 +94,7 @@ Namespace V71toV50.Address
 
                                     ' Entries rejected by send mode use no slot, so the next
                                     ' accepted entry takes the same dest position.
-                                    If (CAbbr.IsEnableSendMode(source1)) Then
+                                    If (CAbbr.IsEnableSendMode(source1)) AndAlso (convertCnt < deleteCnt) Then
 
                                         ' The dest item is updated in place through the ByRef
                                         ' argument; no item is added or removed from destList.
