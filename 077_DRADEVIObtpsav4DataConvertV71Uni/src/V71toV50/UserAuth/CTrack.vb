@@ -64,8 +64,8 @@ Public Class CTrack
         ' Only rows flagged AddNew or Empty from intStartIndex onward receive data. Rows already
         ' holding data are never overwritten.
         With destList
-            '開始インデックスが最終行より前の場合
-            If intStartIndex < .Count - 1 Then
+            '開始インデックスが最終行以前の場合
+            If intStartIndex <= .Count - 1 Then
                 '移送先コレクションのデータなしの行リストを取得
                 For i = intStartIndex To .Count - 1
                     ' The first pass only collects the row numbers of empty rows. The second pass
@@ -93,9 +93,8 @@ Public Class CTrack
                     For Each vSourceData In sourceList
 
                         ' Only source items flagged Add, Update or Delete use up an empty row.
-                        ' Other items are skipped and do not advance the counter. There must be at
-                        ' least as many empty rows as such items, because iDumyRows is indexed by
-                        ' the count of items placed.
+                        ' Other items are skipped and do not advance the counter. Such items beyond
+                        ' the last empty row are not written.
                         Select Case vSourceData.EditFlag
 
                             'データあり要素の場合
@@ -105,6 +104,7 @@ Public Class CTrack
                                     DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 '移送先コレクションの該当インデックスのデータなし要素にデータセット
+                                If iSourIndex >= iDumyRowMax Then Exit For
                                 ConvertItem(vSourceData, .Item(iDumyRows(iSourIndex)), oAppOption, IsMonochrome)
                                 '移送元リストカウンタを1カウントアップ
                                 iSourIndex = iSourIndex + 1
