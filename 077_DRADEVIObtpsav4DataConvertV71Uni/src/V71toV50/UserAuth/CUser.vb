@@ -31,10 +31,10 @@ Namespace V71toV50.UserAuth
             Dim intDestCount As Integer = 0
 
             With destList
-                ' The slots are filled only when intStartIndex is below the last index. With Count
-                ' 10 and start 3, indexes 3 to 9 are scanned. With start 9 or more, nothing is
+                ' The slots are filled only when intStartIndex is at or below the last index. With Count
+                ' 10 and start 3, indexes 3 to 9 are scanned. With start 10 or more, nothing is
                 ' filled and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For indexNo As Integer = intStartIndex To (.Count - 1)
                         ' Only slots flagged Added or Edited in dest are reused as targets. Their
                         ' positions are kept in scan order.
@@ -47,8 +47,8 @@ Namespace V71toV50.UserAuth
                     Next
 
                     If intAddableItems > 0 Then
-                        ' Source items are paired in order with the collected slots. The number of
-                        ' items flagged EMPTY, Added or NoDelete must not exceed intAddableItems,
+                        ' Source items are paired in order with the collected slots. Items
+                        ' flagged EMPTY, Added or NoDelete beyond intAddableItems are not written,
                         ' since each one takes the next slot index.
                         For Each item As DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
@@ -57,6 +57,7 @@ Namespace V71toV50.UserAuth
                                     , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' ConvertItem fills the slot object in place, so its return
                                     ' value is not needed here.
+                                    If intDestCount >= intAddableItems Then Exit For
                                     ConvertItem(item, .Item(arrAddableItems(intDestCount)), oAppOption)
                                     intDestCount += 1
                             End Select
