@@ -52,9 +52,9 @@ Namespace V71toV51.Address
 
             'インデックス番号でチェックを行う
             'その後、配列数作成
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 ' Nothing is changed and 0 is returned unless intStartIndex is below
-                ' destList.Count - 1. A start at the last index or beyond leaves the list
+                ' destList.Count. A start beyond the last index leaves the list
                 ' untouched.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -75,9 +75,9 @@ Namespace V71toV51.Address
                         ' Delete count.
                         Select Case sourceItem.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                If IsEnableSendMode(sourceItem) = True Then
-                                    ' There must be no more qualifying source items than collected
-                                    ' slots, since each one takes the next slot index. ConvertItem
+                                If IsEnableSendMode(sourceItem) = True AndAlso intMoveCount < intConvertCount Then
+                                    ' Qualifying source items beyond the collected slots are not
+                                    ' moved, since each one takes the next slot index. ConvertItem
                                     ' rewrites the slot's fields and its EditFlag from the source
                                     ' item, so the slot's Edited or Add flag is replaced.
                                     ConvertItem(sourceItem, destList(intConvertIndexList(intMoveCount)))
