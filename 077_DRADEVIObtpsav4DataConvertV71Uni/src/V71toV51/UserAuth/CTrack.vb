@@ -47,7 +47,7 @@ Namespace V71toV51.UserAuth
             intCurrentItem = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case EEditFlag.Registered, EEditFlag.Deleted
@@ -60,6 +60,7 @@ Namespace V71toV51.UserAuth
                         For Each source As DataObjectV71.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intCurrentItem >= intCount Then Exit For
                                     ConvertItem(source, .Item(arrDestIndex(intCurrentItem)), oAppOption, IsMonochrome)
                                     intCurrentItem = intCurrentItem + 1
                             End Select
