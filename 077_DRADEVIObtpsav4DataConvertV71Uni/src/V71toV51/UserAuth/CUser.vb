@@ -39,10 +39,10 @@ Namespace V71toV51.UserAuth
 			Dim intAryCount As Integer = 0
 			Dim intAry() As Integer = Nothing
 			With destList
-				' Nothing is done unless at least two destination items lie at or after
-				' intStartIndex. With Count = 5, a start of 3 scans items 3 and 4, while a start
-				' of 4 returns 0.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is done unless at least one destination item lies at or after
+				' intStartIndex. With Count = 5, a start of 4 scans item 4, while a start
+				' of 5 returns 0.
+				If intStartIndex <= .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						' Only existing EDIT or DEL entries are reused as targets; other
 						' destination entries stay untouched.
@@ -63,9 +63,9 @@ Namespace V71toV51.UserAuth
 								Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Source and destination are paired by position, not by
 									' AuthNo: the Nth flagged source item overwrites the Nth EDIT
-									' or DEL slot found from intStartIndex. The number of flagged
-									' source items must not exceed the slots found, or intAry is
-									' indexed past its end.
+									' or DEL slot found from intStartIndex. Flagged source
+									' items beyond the slots found are not written.
+									If intAryCount >= n Then Exit For
 									ConvertItem(sourceItem, .Item(intAry(intAryCount)), oAppOption)
 									intAryCount = intAryCount + 1
 							End Select
