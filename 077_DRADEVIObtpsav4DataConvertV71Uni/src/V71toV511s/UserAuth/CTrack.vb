@@ -41,9 +41,9 @@ Public Class CTrack
 
         Dim index As Integer = 0
         With destList
-            ' Nothing is converted unless the start index is below the last position. With 5
-            ' items, a start of 4 or more skips the whole block and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is converted unless the start index is at or below the last position. With 5
+            ' items, a start of 5 or more skips the whole block and returns 0.
+            If intStartIndex <= .Count - 1 Then
                 For iLoop As Integer = intStartIndex To .Count - 1
                     Select Case .Item(iLoop).EditFlag
                         Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -60,8 +60,9 @@ Public Class CTrack
                         Select Case srcLocate.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The Nth source item flagged Add, Delete or SetValue overwrites
-                                ' the Nth collected slot. If there are more such source items than
-                                ' slots, the array lookup throws IndexOutOfRangeException.
+                                ' the Nth collected slot. Such source items beyond the last
+                                ' slot are not written.
+                                If index >= countUnit Then Exit For
                                 ConvertItem(srcLocate, .Item(aryEditLocUnit(index)))
                                 index += 1
                             Case Else
