@@ -28,9 +28,9 @@ Namespace V71toV511s.UserAuth
       Dim NewEditInfo() As Integer = Nothing
       ReDim_Count = 0
       Dim j As Integer = 0
-      ' Nothing is converted and 0 is returned unless intStartIndex is below the last index of
+      ' Nothing is converted and 0 is returned unless intStartIndex is at or below the last index of
       ' destList.
-      If intStartIndex < destList.Count - 1 Then
+      If intStartIndex <= destList.Count - 1 Then
         With destList
           ' Collects the indexes of dest slots flagged Normal or Deleted. Only these slots may
           ' receive a source user.
@@ -57,6 +57,7 @@ Namespace V71toV511s.UserAuth
               ' order, into the slots collected above and overwrite them in place. For example,
               ' with slots 5 to 9 and Normal or Deleted flags only at 6 and 8, two such source
               ' users go to slot 6 and then slot 8, and the method returns 2.
+              If j >= ReDim_Count Then Exit For
               ConvertItem(sourceItem, .Item(NewEditInfo(j)), oAppOption)
               j += 1
             Next
