@@ -50,9 +50,9 @@ Namespace V71toV512s.Address
             Dim currCount As Integer = 0
 
             With destList
-                ' Nothing is done unless intStartIndex is below the last index of destList. In
+                ' Nothing is done unless intStartIndex is at or below the last index of destList. In
                 ' that case the function returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     ' Slots are collected in ascending index order from intStartIndex on. Only
                     ' items flagged create or update are taken.
                     For intIndex As Integer = intStartIndex To .Count - 1
@@ -68,7 +68,7 @@ Namespace V71toV512s.Address
                     ' With no writable slot, the source list is not read at all.
                     If lnt > 0 Then
                         ' The nth qualifying source item is written into the nth collected slot.
-                        ' The number of qualifying source items must not exceed lnt, because paths
+                        ' Qualifying source items beyond lnt are not written, because paths
                         ' has no entry beyond lnt - 1.
                         For Each sourceItem As DO69.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
@@ -78,7 +78,7 @@ Namespace V71toV512s.Address
                                 Case DO69.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                        DO69.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                        DO69.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    If IsEnableSendMode(sourceItem) = True Then
+                                    If IsEnableSendMode(sourceItem) = True AndAlso currCount < lnt Then
                                         ' The slot item is not Nothing, since its EditFlag was
                                         ' read above. ConvertItem therefore fills it in place and
                                         ' creates no new object.
