@@ -45,7 +45,7 @@ Public Class CAbbr
         Dim intTmpCount As Integer = 0
 
         ' 移送を行うことによりAbbrNoを飛び飛びでなくしたいため、先に移送先の移送対象であるEditFlagを持つAbbrNoを収集する
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     ' Only Update and NoEdit entries are reusable slots. Entries with any other
@@ -68,7 +68,7 @@ Public Class CAbbr
                         Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
-                            If IsEnableSendMode(p_Abbr) Then
+                            If IsEnableSendMode(p_Abbr) AndAlso intPos < intTmpCount Then
 
                                 ' The slot is overwritten in place, including AbbrNo and EditFlag
                                 ' from the source. Fields ConvertItem does not assign keep the
