@@ -32,9 +32,9 @@ Namespace V71toV52.UserAuth
             intInputCount = 0
             intCopyIndex = 0
 
-            ' Slots are searched only when the start index lies before the last entry of destList.
+            ' Slots are searched only when the start index lies at or before the last entry of destList.
             ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex <= destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case V52.Common.CEnumDefine.EEditFlag.Appended _
@@ -58,6 +58,7 @@ Namespace V71toV52.UserAuth
                             , CEnumDefine.EEditFlag.Modified
                                 ' ConvertItem writes into the existing destination object, so
                                 ' destList entries are updated in place rather than replaced.
+                                If intCopyIndex >= intInputCount Then Exit For
                                 ConvertItem(oTrackInfo, destList(oIndexList(intCopyIndex)), oAppOption, IsMonochrome)
                                 intCopyIndex += 1
                         End Select
