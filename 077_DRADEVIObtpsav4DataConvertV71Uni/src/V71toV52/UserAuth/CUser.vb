@@ -43,9 +43,9 @@ Namespace V71toV52.UserAuth
 			Dim intCount As Integer = 0
 
 			With destList
-				' The block runs only when intStartIndex is below the last index, so a start index
-				' pointing at the last item merges nothing and returns 0.
-				If intStartIndex < .Count - 1 Then
+				' The block runs only when intStartIndex is at or below the last index, so a start index
+				' past the last item merges nothing and returns 0.
+				If intStartIndex <= .Count - 1 Then
 					' Collects the indexes of destination items flagged Add or Delete. These are
 					' the only slots that source data may overwrite.
 					For intCnt1 = intStartIndex To .Count - 1 Step 1
@@ -67,6 +67,7 @@ Namespace V71toV52.UserAuth
 								Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Writes into the existing destination object, so the
 									' converted values land in destList at that slot.
+									If intCount >= intCnt2 Then Exit For
 									ConvertItem(userInfo, .Item(arrNum(intCount)), oAppOption)
 									intCount = intCount + 1
 							End Select
