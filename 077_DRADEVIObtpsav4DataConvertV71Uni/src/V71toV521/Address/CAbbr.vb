@@ -48,9 +48,9 @@ Public Class CAbbr
         Dim index As Integer = 0
         Dim listIndex As Integer
 
-        ' Nothing is done unless intStartIndex is below the last index; with 5 entries only a
-        ' start of 0 to 3 proceeds, and 0 is returned otherwise.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is done unless intStartIndex is at or below the last index; with 5 entries only a
+        ' start of 0 to 4 proceeds, and 0 is returned otherwise.
+        If intStartIndex <= destList.Count - 1 Then
             ' Collects, in list order, the positions of entries flagged Update or Delete; only
             ' these slots can be overwritten.
             For listIndex = intStartIndex To (destList.Count - 1) Step 1
@@ -78,7 +78,7 @@ Public Class CAbbr
                            , DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' 存在しているデータの読み飛ばし
-                            If IsEnableSendMode(src) = False Then Continue For
+                            If IsEnableSendMode(src) = False OrElse index >= destIndex Then Continue For
 
                             With destList
                                 ' Each written entry takes the next collected slot in order, so
