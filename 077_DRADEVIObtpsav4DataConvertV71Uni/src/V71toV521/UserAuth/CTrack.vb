@@ -63,9 +63,9 @@ Namespace V71toV521.UserAuth
 
             With destList
 
-                ' Nothing is filled and 0 is returned unless intStartIndex is below the last row
-                ' index. For example, with 5 rows, a start of 4 does nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is filled and 0 is returned unless intStartIndex is at or below the last row
+                ' index. For example, with 5 rows, a start of 5 does nothing.
+                If intStartIndex <= .Count - 1 Then
 
                     ' ～Appendで終りの時→移し変え元のデータがない
 
@@ -104,9 +104,9 @@ Namespace V71toV521.UserAuth
                                      DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The n-th qualifying source row fills the n-th recorded
-                                    ' destination row in place. There must be at least as many
-                                    ' recorded rows as qualifying source rows, or oDestArray is
-                                    ' indexed past its end.
+                                    ' destination row in place. Qualifying source rows beyond the
+                                    ' last recorded row are not written.
+                                    If intCount >= oDestArrayIndex Then Exit For
                                     ConvertItem(oSource, destList(oDestArray(intCount)), oAppOption, IsMonochrome)
 
                                     '行インデックス
