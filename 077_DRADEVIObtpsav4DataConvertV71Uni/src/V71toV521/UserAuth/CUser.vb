@@ -56,9 +56,9 @@ Namespace V71toV521.UserAuth
             j = 0
             Dim intConvertSourceCount As Integer = 0
             With destList
-                ' Nothing is converted unless intStartIndex is before the last index. With 5
-                ' items, start 3 runs the update, but start 4 or more returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is converted unless intStartIndex is at or before the last index. With 5
+                ' items, start 4 runs the update, but start 5 or more returns 0.
+                If intStartIndex <= (.Count - 1) Then
 
                     'Create Add Item Array
                     For i = intStartIndex To .Count - 1
@@ -86,9 +86,10 @@ Namespace V71toV521.UserAuth
                                      EEditFlagV71.Registered, _
                                      EEditFlagV71.Modified
                                     ' Each non-deleted source item takes the next reusable slot in
-                                    ' order. The list must hold at least as many slots as such
-                                    ' source items, or intAddItem runs out of range. The return
+                                    ' order. Such source items beyond the last slot are not
+                                    ' written. The return
                                     ' value is discarded, so the slot object itself is updated.
+                                    If intConvertSourceCount >= j Then Exit For
                                     ConvertItem(sourceItem, .Item(intAddItem(intConvertSourceCount)), oAppOption)
                                     intConvertSourceCount = intConvertSourceCount + 1
                                 ' Deleted source items use no slot and are not counted. With
