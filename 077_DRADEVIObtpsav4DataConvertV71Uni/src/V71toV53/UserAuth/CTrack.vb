@@ -31,9 +31,9 @@ Namespace V71toV53.UserAuth
 
             Dim j As Integer = 0
             Dim _destlist As DataObjectV53.Device.UserAuth.CTrackInfoCollection = destList
-            ' The scan runs only when intStartIndex is below the last index of the destination
+            ' The scan runs only when intStartIndex is at or below the last index of the destination
             ' list. Otherwise nothing is written and 0 is returned.
-            If intStartIndex < _destlist.Count - 1 Then
+            If intStartIndex <= _destlist.Count - 1 Then
                 '################################################################
                 'Get index from dest Collection by the same item with list
                 'After remove item from source collection can't matching by index
@@ -63,6 +63,7 @@ Namespace V71toV53.UserAuth
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Each kept source item uses up the next collected slot. j is both
                                 ' the slot cursor and the result.
+                                If j >= k Then Exit For
                                 ConvertItem(item, _destlist.Item(sameIndexList(j)), oAppOption, IsMonochrome)
                                 j += 1
                             Case Else
