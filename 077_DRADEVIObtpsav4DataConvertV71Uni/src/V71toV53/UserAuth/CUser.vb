@@ -36,9 +36,9 @@ Namespace V71toV53.UserAuth
             Dim intIndex As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below Count - 1; otherwise nothing is converted
+                ' Runs only when intStartIndex is at most Count - 1; otherwise nothing is converted
                 ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -56,9 +56,10 @@ Namespace V71toV53.UserAuth
                             Select Case Item.EditFlag
                                 ' Entries are paired in order: the nth source entry flagged Add,
                                 ' Edit or Verification overwrites the destination entry at the nth
-                                ' map position, so the number of such source entries must not
-                                ' exceed intTargetCount.
+                                ' map position, and such source entries beyond
+                                ' intTargetCount are not written.
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intIndex >= intTargetCount Then Exit For
                                     ConvertItem(Item, .Item(intTargetIndexMap(intIndex)), oAppOption)
                                     intIndex = intIndex + 1
                             End Select
