@@ -47,9 +47,9 @@ Public Class CAbbr
         Dim index As Integer = 0 ' コピー用のindexのListの要素数
         Dim convertIndex As Integer = 0 ' 実際にコピーするListの要素数　idの変換に使用 
 
-        ' This only runs when intStartIndex is below the last index of destList. Otherwise nothing
+        ' This only runs when intStartIndex is at or below the last index of destList. Otherwise nothing
         ' is copied and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex <= destList.Count - 1 Then
             For i As Integer = intStartIndex To (destList.Count - 1)
                 ' Entries marked Delete or NoUse count as free slots to reuse. For example, with 5
                 ' entries, intStartIndex 1 and entries 2 and 4 marked Delete, indexList becomes
@@ -74,14 +74,14 @@ Public Class CAbbr
                              DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' 送信機能が無効の場合はスキップ
-                            If Not IsEnableSendMode(sourceItem) Then
+                            If Not IsEnableSendMode(sourceItem) OrElse convertIndex >= index Then
                                 ' A skipped entry does not use up a slot, so convertIndex does not
                                 ' advance.
                                 Continue For
                             End If
                             ' The existing destination object is passed in, so its fields are
-                            ' overwritten in place rather than replaced. convertIndex is valid
-                            ' only while the eligible entries do not outnumber the free slots.
+                            ' overwritten in place rather than replaced. Eligible entries beyond
+                            ' the free slots are skipped above.
                             Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
                             destList(indexList(convertIndex)).AbbrNo = strAbbrNo
