@@ -156,14 +156,13 @@ Namespace V71toV54.UserAuth
             destColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
             destColorSend = Nothing
 
-            ' The five Enable* values come from the server setting's function limits. The
-            ' remaining flags below come from the public user's own limits.
+            ' All limits for the public user come from PublicUserSetting.
             destPublicFunctionLimit = destPublicUser.FunctionLimit
-            destPublicFunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-            destPublicFunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-            destPublicFunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-            destPublicFunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-            destPublicFunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+            destPublicFunctionLimit.EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+            destPublicFunctionLimit.EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+            destPublicFunctionLimit.EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+            destPublicFunctionLimit.EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+            destPublicFunctionLimit.EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
             destPublicFunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
             destPublicFunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
