@@ -26,9 +26,9 @@ Public Class CTrack
 
 
         With destList
-            ' The scan runs only when intStartIndex is below the last index. With Count 3, a start
-            ' of 0 or 1 scans, but a start of 2 returns 0 and nothing is written.
-            If intStartIndex < .Count - 1 Then
+            ' The scan runs only when intStartIndex is at or below the last index. With Count 3, a start
+            ' of 0 to 2 scans, but a start of 3 returns 0 and nothing is written.
+            If intStartIndex <= .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     ' This records the positions of destination items flagged eInsert or eNew,
                     ' from intStartIndex onward. For example, with a start of 2 and those flags at
@@ -43,13 +43,13 @@ Public Class CTrack
 
                 If DestIndex > 0 Then
                     ' Source items flagged eDelete, eUpdate or eNew are paired by order with the
-                    ' recorded positions. The number of such items must not exceed DestIndex, or
-                    ' IndexAry(intnum) is out of range.
+                    ' recorded positions. Such items beyond DestIndex are not written.
                     For Each item As DataObjectV71.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The return value is discarded because ConvertItem writes into
                                 ' the existing destination object in place.
+                                If intnum >= DestIndex Then Exit For
                                 CTrack.ConvertItem(item, .Item(IndexAry(intnum)), oAppOption, IsMonochrome)
                                 intnum = intnum + 1
                         End Select
