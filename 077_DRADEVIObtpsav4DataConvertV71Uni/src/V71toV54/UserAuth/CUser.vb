@@ -48,10 +48,10 @@ Public Class CUser
         Dim intIndexCount As Integer = 0
         Dim intCount As Integer = 0
         With destList
-            ' Nothing is written and 0 is returned unless intStartIndex is before the last entry.
-            ' For example, with 5 entries a start of 3 scans entries 3 and 4, but a start of 4
+            ' Nothing is written and 0 is returned unless intStartIndex is at or before the last entry.
+            ' For example, with 5 entries a start of 4 scans entry 4, but a start of 5
             ' scans none.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex <= (.Count - 1) Then
                 ' 次の登録項目が存在する場合は、更新前の箇所から探します
                 For intIndex As Integer = intStartIndex To .Count - 1
                     ' Only entries flagged Add or Delete become slots for writing. Edit-flagged
@@ -69,12 +69,13 @@ Public Class CUser
                 If intIndexCount > 0 Then
                     For Each userInfo As CUserInfo In sourceList
                         ' Source entries flagged Add, Edit or Delete fill the collected slots in
-                        ' order. Other entries use no slot. The number of such entries must not be
-                        ' more than the number of slots collected.
+                        ' order. Other entries use no slot. Such entries beyond the
+                        ' slots collected are not written.
                         Select Case userInfo.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is not needed because the slot's object is
                                 ' updated in place.
+                                If intCount >= intIndexCount Then Exit For
                                 ConvertItem(userInfo, .Item(destIndex(intCount)), oAppOption)
                                 intCount += 1
                             Case Else
