@@ -31,9 +31,9 @@ Namespace V71toV55.UserAuth
 			Dim intCount As Integer = 0
 
 			With destList
-				' When intStartIndex is the last index or beyond, no slot is collected and 0 is
+				' When intStartIndex is beyond the last index, no slot is collected and 0 is
 				' returned.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex <= (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 							Case 2, 4
@@ -53,6 +53,7 @@ Namespace V71toV55.UserAuth
 									' example, slots at indices 3 and 7 receive the first and
 									' second qualifying items, and source items flagged 2 or 4 use
 									' no slot.
+									If intCount >= intMapCount Then Exit For
 									ConvertItem(item, .Item(intMap(intCount)), oAppOption, IsMonochrome)
 									intCount = intCount + 1
 							End Select
