@@ -45,9 +45,9 @@ Namespace V71toV55.UserAuth
             Dim intEditUserCount1 As Integer = 0 'ユーザー登録数
 
             With destList
-                ' Runs only when the start index is below the last index of destList. Otherwise
+                ' Runs only when the start index is at or below the last index of destList. Otherwise
                 ' nothing is touched and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex <= .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
                             Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -74,6 +74,7 @@ Namespace V71toV55.UserAuth
                                      v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                      v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '追加データ処理
+                                    If intEditUserCount1 >= intCountOfEditUser Then Exit For
                                     ConvertItem(userAddNow, .Item(intIndexList(intEditUserCount1)), oAppOption)
 
                                     ' This counts the source users that were written, and it is
