@@ -79,6 +79,16 @@ Public Class V71ConvertTests
         users.Add(New V71.UserAuth.CUserInfo With {.EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended})
         Assert.Equal(1, V40toV71.UserAuth.CUser.MoveCollection(v40Users, users, 0, New CAppOption))
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+
+        ' Down to V5.3 too: one destination slot, the start on it, two V7.1 users.
+        Dim v71Users = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.UserCollection
+        For Each user As V71.UserAuth.CUserInfo In v71Users
+            user.EditFlag = V71.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim v53Users As New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfoCollection
+        v53Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V71toV53.UserAuth.CUser.MoveCollection(v71Users, v53Users, 0, New CAppOption))
+        Assert.Equal("alice", v53Users(0).AuthUserSetting.UserName)
     End Sub
 
     <Fact>
