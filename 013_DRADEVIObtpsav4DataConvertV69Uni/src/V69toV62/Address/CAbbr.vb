@@ -51,8 +51,8 @@ Public Class CAbbr
     ''' Reuses existing destination entries instead of appending. Slots from intStartIndex on whose
     ''' flag is AddOnce or Delete are overwritten, in ascending order, by source entries flagged
     ''' AddOnce, None or Update that pass the send-mode check. Returns how many slots were filled.
-    ''' Nothing is written unless intStartIndex is below the last index of destList, so a start on
-    ''' the last entry returns 0.
+    ''' Nothing is written unless intStartIndex is at or below the last index of destList, so a
+    ''' start on the last entry still considers that entry.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DataObjectV69.Device.Address.CAbbrCollection, ByRef destList As DataObjectV62.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
         Dim newIndex() As Integer = Nothing
