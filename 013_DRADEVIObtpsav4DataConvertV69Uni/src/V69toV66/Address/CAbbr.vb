@@ -73,7 +73,7 @@ Public Class CAbbr
 							' source does not use up a slot.
 							If IsEnableSendMode(source) AndAlso increment < updateIndex Then
 								' The array holds exactly updateIndex entries, so eligible sources
-								' must not outnumber the collected slots. Continuing the example,
+								' beyond the collected slots are skipped. Continuing the example,
 								' two eligible sources go to slots 6 and 8 and the function
 								' returns 2.
 								Dim strAbbrNo As String = destList(updateIndexList(increment)).AbbrNo
