@@ -122,8 +122,8 @@ Namespace V69toV66s.UserAuth
             ' Declare variable.
             Dim index As Integer
             Dim i As Integer
-            ' Example for MoveCollection: with Count 5 and intStartIndex 4, the check above fails,
-            ' nothing is converted and 0 is returned.
+            ' Example for MoveCollection: with Count 5 and intStartIndex 4, the check passes and
+            ' only the last item can be a target.
             Dim userReferLicenceGroup As DestParam.CUserReferLicenceGroup
             Dim userInfo As DestUser.CUserInfo
 
