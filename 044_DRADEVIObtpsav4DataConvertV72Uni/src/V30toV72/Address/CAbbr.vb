@@ -47,9 +47,9 @@ Namespace V30toV72.Address
 
 			Dim intDestIndex As Integer
 			With destList
-				' Runs only when intStartIndex is below the last destination index; otherwise
+				' Runs only when intStartIndex is at most the last destination index; otherwise
 				' nothing changes and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					' Collects, in ascending order, the indexes of destination entries flagged Add
 					' or Change. Only those slots are overwritten; every other entry keeps its
 					' values.
@@ -75,6 +75,7 @@ Namespace V30toV72.Address
 									If IsEnableSendMode(source) Then
 										' The existing destination object is updated in place, so
 										' it keeps its position in destList.
+										If intEditCount >= intCount Then Exit For
 										ConvertItem(source, .Item(intArray(intEditCount)))
 										intEditCount += 1
 									End If
