@@ -36,9 +36,9 @@ Namespace V30toV72.UserAuth
             Dim intCountDestUpdateIndex As Integer = 0
             Dim intIndexAdd As Integer = 0
 
-            ' Nothing is reused unless intStartIndex is below the last index of destList;
+            ' Nothing is reused unless intStartIndex is at most the last index of destList;
             ' otherwise the result is 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Dim eFlagStatus As DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag = destList.Item(i).EditFlag
                     ' Only records flagged Delete or NoChange are reusable slots, collected in
@@ -55,14 +55,13 @@ Namespace V30toV72.UserAuth
                 If intCountDestUpdateIndex > 0 Then
                     For Each sourceData As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                         ' Each source record flagged NoChange, Logic or Update takes the next free
-                        ' slot; records with any other flag are skipped and use no slot. There
-                        ' must be at least as many reusable slots as such records, otherwise
-                        ' destUpdateIndex is indexed past its end and an IndexOutOfRangeException
-                        ' is raised.
+                        ' slot; records with any other flag are skipped and use no slot. Once every
+                        ' reusable slot is filled, the remaining records are not moved.
                         Select Case sourceData.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intIndexAdd >= intCountDestUpdateIndex Then Exit For
                                 ConvertItem(sourceData, destList.Item(destUpdateIndex(intIndexAdd)))
                                 intIndexAdd = intIndexAdd + 1
                         End Select
