@@ -46,7 +46,7 @@ Namespace V30toV72.UserAuth
             With destList
 
                 '開始番号より、項目数の方が大きい場合に処理を行う
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     '追加分データが存在した場合のみ処理を行う
                     For intDestIndex = intStartIndex To .Count - 1
                         ' Origin and Delete entries are never collected, so their data stays as it
@@ -72,6 +72,7 @@ Namespace V30toV72.UserAuth
                                     ' The existing destination object is filled in place, so the
                                     ' collection entry keeps its identity. The return value can
                                     ' therefore be ignored.
+                                    If intDestCount >= intSubIndexCount Then Exit For
                                     ConvertItem(item, .Item(intSubIndex(intDestCount)), oAppOption)
                                     intDestCount = intDestCount + 1
                             End Select
