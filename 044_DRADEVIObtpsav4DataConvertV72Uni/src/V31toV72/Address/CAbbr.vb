@@ -34,9 +34,9 @@ Namespace V31toV72.Address
             Dim intReturn As Integer = 0
             Dim intIndexArray As Integer() = Nothing
             Dim intDetArray As Integer = 0
-            ' When intStartIndex is not below destList.Count - 1, nothing is touched and 0 is
+            ' When intStartIndex is not below destList.Count, nothing is touched and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Collects, in ascending order, the indices of destination entries marked Add or
                 ' Insert at or after intStartIndex. Only these slots are overwritten. Example: Add
                 ' at 3 and Insert at 6 give intIndexArray = {3, 6}.
@@ -64,6 +64,7 @@ Namespace V31toV72.Address
                                 If IsEnableSendMode(source) Then
                                     ' The slot is not Nothing here, so ConvertItem overwrites that
                                     ' entry's fields in place instead of creating a new entry.
+                                    If intReturn >= intDetArray Then Exit For
                                     ConvertItem(source, destList(intIndexArray(intReturn)))
                                     intReturn += 1
                                 End If
