@@ -19,9 +19,9 @@ Namespace V31toV72.UserAuth
             Dim intBufListCounter As Integer = 0
             Dim intCurrentEntryCounter As Integer = 0
             With destList
-                ' When intStartIndex is not below the last index of destList, nothing is written
+                ' When intStartIndex is past the last index of destList, nothing is written
                 ' and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To (.Count - 1)
                         ' Entries with EditFlag 2 or 4 are the slots that can be overwritten.
                         ' Their indexes are recorded in list order, so source entries fill them
@@ -43,6 +43,7 @@ Namespace V31toV72.UserAuth
                                 Case 0, 1, 3
                                     ' The existing destination entry is filled in place rather
                                     ' than replaced, so the collection keeps the same objects.
+                                    If intCurrentEntryCounter >= intBufListCounter Then Exit For
                                     CTrack.ConvertItem(sourceElement, .Item(dblBufListIndex(intCurrentEntryCounter)))
                                     intCurrentEntryCounter += 1
                             End Select
