@@ -40,7 +40,7 @@ Namespace V31toV72.UserAuth
 
 			With destList
 				'変更された要素を絞ってみる
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					' Records the positions of targets flagged SetResistration or Changed, in
 					' ascending order. Only these positions are later overwritten.
 					For iCount As Integer = intStartIndex To .Count - 1
@@ -64,6 +64,7 @@ Namespace V31toV72.UserAuth
 							Case 0, 1, 3
 								'モデルの作成
 								'コレクションへ追加
+								If numChangeCount >= numIndex Then Exit For
 								ConvertItem(sourceItem, .Item(arrAuthNo(numChangeCount)), oAppOption)
 								numChangeCount += 1
 						End Select
