@@ -99,9 +99,9 @@ Namespace V322toV72.Address
             ' 2, 4 and 5, returning 3.
             With destList
 
-                ' The comparison is strict: with intStartIndex equal to Count - 1 or higher,
+                ' The comparison is strict: with intStartIndex equal to Count or higher,
                 ' nothing is scanned or written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     For index = intStartIndex To .Count - 1
 
@@ -146,6 +146,7 @@ Namespace V322toV72.Address
                                     'collectionに格納する。
                                     If IsEnableSendMode(tmpItem) Then
                                         'Collectionの要素を上書きする
+                                        If dCount >= indexInAll Then Exit For
                                         ConvertItem(tmpItem, .Item(all(dCount)))
                                         ' The counter advances only when an item is written, so
                                         ' items with an excluded send mode consume no slot. Its
