@@ -41,9 +41,9 @@ Namespace V322toV72.UserAuth
 
             ' indexデータベース項目ごとのLoop
             With destList
-                ' Slots are only gathered when at least two records lie from intStartIndex onward.
+                ' Slots are only gathered when at least one record lies from intStartIndex onward.
                 ' Otherwise nothing is filled and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For intL As Integer = intStartIndex To (.Count - 1)
                         Select Case .Item(intL).EditFlag
                             Case EEditFlag.Appended, EEditFlag.Modified
@@ -62,8 +62,9 @@ Namespace V322toV72.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Source and destination are paired by order: the n-th
                                     ' Add/Update/NoChange source item fills the n-th Add/Update
-                                    ' slot in intD. If there are more such source items than
-                                    ' slots, intD(intProcRecord) runs past the array and throws.
+                                    ' slot in intD. Once every slot is filled, the remaining
+                                    ' source items are not moved.
+                                    If intProcRecord >= intStore Then Exit For
                                     ConvertItem(SourceItem, .Item(intD(intProcRecord)), IsMonochrome)
                                     intProcRecord += 1
                             End Select
