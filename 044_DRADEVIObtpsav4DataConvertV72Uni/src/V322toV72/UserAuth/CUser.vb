@@ -39,9 +39,9 @@ Namespace V322toV72.UserAuth
 
             With destList
 
-                ' When the start index is at or beyond the second-to-last entry, nothing is moved
+                ' When the start index is beyond the last entry, nothing is moved
                 ' and 0 is returned.
-                If intStartIndex >= .Count - 1 Then Return intProcCount
+                If intStartIndex >= .Count Then Return intProcCount
 
                 ' Only destination entries flagged Add or Update are targets. Their positions are
                 ' recorded in order, so the list of targets is built before any source item is
@@ -68,6 +68,7 @@ Namespace V322toV72.UserAuth
                             ' ConvertItem writes into the existing destination object, so the
                             ' collection entry itself changes. The return value is not needed
                             ' here.
+                            If intProcCount >= intEditCount Then Exit For
                             ConvertItem(tmpData, .Item(tmpIndexes(intProcCount)), oAppOption)
                             intProcCount += 1
                     End Select
