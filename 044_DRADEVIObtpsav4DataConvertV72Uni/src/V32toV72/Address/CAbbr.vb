@@ -52,10 +52,10 @@ Namespace V32toV72.Address
 
             ' Gets index of restore items in Destination List
             With destList
-                ' The move runs only when the start index is below the last destination index. For
-                ' example, with 5 destination items a start index of 4 or more returns 0 and
+                ' The move runs only when the start index is at most the last destination index. For
+                ' example, with 5 destination items a start index of 5 or more returns 0 and
                 ' leaves the list unchanged.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     ' Collects, in ascending order, the indexes of destination slots flagged Edit
                     ' or Add, from the start index on. These slots are overwritten below; nothing
                     ' is appended to the list.
@@ -90,6 +90,7 @@ Namespace V32toV72.Address
                                     If IsEnableSendMode(abbr) = True Then
                                         ' ConvertItem writes into the existing destination object,
                                         ' so the entry keeps its position in the list.
+                                        If iResult >= iTempCount Then Exit For
                                         ConvertItem(abbr, .Item(arrIndex(iResult)))
                                         iResult = iResult + 1
                                     End If
