@@ -41,8 +41,8 @@ Namespace V32toV72.UserAuth
 			Dim sourceData As v3.DataObjectV32.Device.UserAuth.CTrackInfo
 			With destList
 				' Only destination records from intStartIndex onward are scanned. If intStartIndex
-				' is at or beyond Count - 1, nothing is scanned and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				' is at or beyond Count, nothing is scanned and 0 is returned.
+				If intStartIndex < .Count Then
 					For intIndexTemp As Integer = intStartIndex To .Count - 1
 						Select Case .Item(intIndexTemp).EditFlag
 							Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -62,6 +62,7 @@ Namespace V32toV72.UserAuth
 								Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
 								  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
 								  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+									If intIndex >= intMoveIndexsCount Then Exit For
 									ConvertItem(sourceData, .Item(intMoveIndexs(intIndex)))
 									intIndex += 1
 							End Select
