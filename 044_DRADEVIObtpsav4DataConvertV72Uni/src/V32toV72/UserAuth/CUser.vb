@@ -35,7 +35,7 @@ Namespace V32toV72.UserAuth
 
             '******************************************************************** [コレクション]
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Only entries from intStartIndex onward that are marked Add or Edit are
                     ' collected as write targets. Entries with any other flag are skipped.
                     For intCnt As Integer = intStartIndex To .Count - 1
@@ -62,6 +62,7 @@ Namespace V32toV72.UserAuth
                                     ' Add/Edit destination entry. With Add/Edit entries at indices
                                     ' 2 and 4, the first qualifying source fills index 2 and the
                                     ' second fills index 4.
+                                    If intEditCnt >= intRegistCnt Then Exit For
                                     Call ConvertItem(tItemSource, .Item(intIndexList(intEditCnt)), oAppOption)
                                     intEditCnt += 1
                             End Select
