@@ -32,9 +32,9 @@ Public Class CAbbr
         Dim intDestLoop As Integer
         Dim intSetCount As Integer = 0
         
-        ' Returns 0 without touching destList when intStartIndex is at or past the last index. For
-        ' example, with Count = 5 and intStartIndex = 4, nothing is done.
-        If intStartIndex >= destList.Count - 1 Then
+        ' Returns 0 without touching destList when intStartIndex is past the last index. For
+        ' example, with Count = 5 and intStartIndex = 5, nothing is done.
+        If intStartIndex >= destList.Count Then
             Return intSetCount
         End If
         
@@ -72,6 +72,7 @@ Public Class CAbbr
                 ' The Nth qualifying source entry fills the Nth collected slot. The slot is not
                 ' Nothing, so ConvertItem fills that existing object rather than creating a new
                 ' one.
+                If intSetCount >= intEditAllIndex Then Exit For
                 ConvertItem(data, destList(intEditAllData(intSetCount)))
                 intSetCount += 1
             Next
