@@ -39,9 +39,9 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is moved unless the start index is before the last item, so a start index on
+            ' Nothing is moved unless the start index is at or before the last item, so a start index past
             ' the last item returns 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
 
                 ' Collects, in list order, the positions of destination items flagged Add or Edit;
                 ' only these slots are overwritten.
@@ -69,6 +69,7 @@ Public Class CTrack
 
                         Select Case sourceItem.EditFlag
                             Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intModCount >= intMod Then Exit For
                                 CTrack.ConvertItem(sourceItem, .Item(intArrayIndex(intModCount)), IsMonochrome)
                                 intModCount += 1
                         End Select
