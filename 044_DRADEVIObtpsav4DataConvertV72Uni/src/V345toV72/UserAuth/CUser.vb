@@ -37,9 +37,9 @@ Namespace V345toV72.UserAuth
 
             With destList
 
-                ' When intStartIndex is the last index or beyond, nothing is converted and 0 is
+                ' When intStartIndex is beyond the last index, nothing is converted and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     For ii = intStartIndex To .Count - 1
                         Select Case .Item(ii).EditFlag 'DestListのそれぞれのEditFlagを参照し、conversionの対象とする項目を決定
@@ -54,6 +54,7 @@ Namespace V345toV72.UserAuth
                         For Each source In sourceList
                             Select Case source.EditFlag 'SourceListの各項目が変わっていれば、お互いのproperty情報を反映させる
                                 Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intSourceCount >= intCount Then Exit For
                                     ConvertItem(source, .Item(intDestIndex(intSourceCount)), oAppOption)
                                     intSourceCount += 1
                             End Select
