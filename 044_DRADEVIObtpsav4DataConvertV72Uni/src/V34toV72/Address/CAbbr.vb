@@ -40,9 +40,9 @@ Namespace V34toV72.Address
             Dim arrIndexOldMode() As Integer = Nothing
             Dim arrIndex As Integer = 0
             Dim intIndexOfNewMode As Integer = 0
-            ' Nothing changes and 0 is returned unless at least two destination entries lie at or
+            ' Nothing changes and 0 is returned unless at least one destination entry lies at or
             ' after intStartIndex.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For intLoop As Integer = intStartIndex To destList.Count - 1
                     ' Only entries flagged EDIT_HAS_ADDRESS_MODEL_CHANGE or
                     ' EDIT_NO_ADDRESS_MODEL_CHANGE become slots. Other entries at or after
@@ -65,14 +65,15 @@ Namespace V34toV72.Address
                     ' and 2 is returned.
                     For Each source As DataObjectV34.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            ' The number of qualifying source entries must not exceed the length
-                            ' of arrIndexOldMode, or the next slot lookup falls past its end.
+                            ' Once every slot in arrIndexOldMode is filled, the remaining
+                            ' qualifying source entries are not moved.
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                                 If IsEnableSendMode(source) Then
                                     ' The slot's existing object is passed in, so it is filled in
                                     ' place instead of being replaced.
+                                    If intIndexOfNewMode >= arrIndex Then Exit For
                                     ConvertItem(source, destList(arrIndexOldMode(intIndexOfNewMode)))
                                     intIndexOfNewMode += 1
                                 End If
