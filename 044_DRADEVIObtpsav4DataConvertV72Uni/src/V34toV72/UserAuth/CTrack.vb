@@ -43,9 +43,9 @@ Namespace V34toV72.UserAuth
 
             MoveCollection = 0
 
-            ' Work happens only when intStartIndex is below the last index of destList. Otherwise
+            ' Work happens only when intStartIndex is at most the last index of destList. Otherwise
             ' 0 is returned and destList is left unchanged.
-            If intStartIndex >= destList.Count - 1 Then
+            If intStartIndex >= destList.Count Then
             Else
 
                 ' 修正すべき項目のインデックスを記録しておく配列
@@ -80,11 +80,12 @@ Namespace V34toV72.UserAuth
                             ' 変換してDestに1つずつ追加していく
                             Select Case srcItem.EditFlag
                                 ' Each source item marked New, Edited or Original overwrites the
-                                ' next recorded slot, in order. Their number must not exceed
-                                ' intCorrectItemCount, because arrDestIndex has exactly that many
-                                ' entries.
+                                ' next recorded slot, in order. Once all intCorrectItemCount
+                                ' recorded slots are filled, the remaining source items are not
+                                ' moved.
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' コピーする
+                                    If intDestCounter >= intCorrectItemCount Then Exit For
                                     ConvertItem(srcItem, .Item(arrDestIndex(intDestCounter)))
                                     ' This counts the overwritten slots and becomes the return
                                     ' value. NOP and Delete source items use no slot.
