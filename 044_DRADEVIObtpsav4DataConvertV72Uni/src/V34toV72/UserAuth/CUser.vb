@@ -34,7 +34,7 @@ Public Class CUser
         With destList
             ' Only entries from intStartIndex to the end of destList are scanned; earlier entries
             ' are left untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For destIdx = intStartIndex To .Count - 1
                     Select Case .Item(destIdx).EditFlag
                         Case V4Common.CEnumDefine.EEditFlag.Appended, V4Common.CEnumDefine.EEditFlag.Appended
@@ -55,6 +55,7 @@ Public Class CUser
                                 ' paired in order with the collected destination slots. The nth
                                 ' such record overwrites the nth Create/CreateOrModify entry in
                                 ' place, and records with other flags take no slot.
+                                If idx >= intUpdateCount Then Exit For
                                 ConvertItem(oSourceData, .Item(arryChangeIndexList(idx)), oAppOption)
                                 idx += 1
                         End Select
