@@ -55,7 +55,7 @@ Namespace V401toV72.Address
             ' order they appear, starting at intStartIndex.
             With destList
                 '開始行から最大レコード行まで検索し、未使用の行のインデックスを採番する
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For intIndex As Integer = intStartIndex To (.Count - 1)
                         If .Item(intIndex).EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended Or _
                                 .Item(intIndex).EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified Then
@@ -82,6 +82,7 @@ Namespace V401toV72.Address
                                     ' edit state.
                                     If IsEnableSendMode(source) Then
                                         ' コピー先へ値を格納する
+                                        If cntSource >= cntDest Then Exit For
                                         ConvertItem(source, .Item(aryIndex(cntSource)))
                                         'コピー先のカウントを加算する
                                         cntSource += 1
