@@ -31,9 +31,9 @@ Namespace V401toV72.UserAuth
             Dim Cnt As Integer = 0
             Dim n As Integer = 0
             With destList
-                ' Returns 0 and leaves destList untouched when intStartIndex is at or beyond the
-                ' last index, e.g. Count = 5 with intStartIndex = 4.
-                If intStartIndex >= .Count - 1 Then Return n
+                ' Returns 0 and leaves destList untouched when intStartIndex is beyond the
+                ' last index, e.g. Count = 5 with intStartIndex = 5.
+                If intStartIndex >= .Count Then Return n
                 Dim i As Integer
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -58,8 +58,9 @@ Namespace V401toV72.UserAuth
                                 ' Source and destination are paired by position: the nth source
                                 ' entry flagged Add, Edit or Not_Send fills the nth flagged
                                 ' destination slot. Both lists must list changed entries in the
-                                ' same order. If more source entries qualify than there are
-                                ' flagged slots, ArrEditFlag(n) throws IndexOutOfRangeException.
+                                ' same order. Once every flagged slot is filled, the remaining
+                                ' source entries are not moved.
+                                If n >= Cnt Then Exit For
                                 ConvertItem(info, .Item(ArrEditFlag(n)))
                                 n += 1
                                 ' Does not process nothing_flag
