@@ -50,7 +50,7 @@ Namespace V401toV72.UserAuth
             Dim cEditFlag As CEnumDefine.EEditFlag
 
             '2) に基づきdestListの項目がsourceList全項目数より大きい場合のみ処理を行う
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 'Add or Delete,Updateの項目数を求める
                 For lngRet = intStartIndex To destList.Count - 1
                     cEditFlag = destList.Item(lngRet).EditFlag
@@ -72,6 +72,7 @@ Namespace V401toV72.UserAuth
                     For Each cItem As DataObjectV401.Device.UserAuth.CUserInfo In sourceList
                         Select Case cItem.EditFlag
                             Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If j >= i Then Exit For
                                 ConvertItem(cItem, destList.Item(iFlag(j)), oAppOption)
                                 j = j + 1
                         End Select
