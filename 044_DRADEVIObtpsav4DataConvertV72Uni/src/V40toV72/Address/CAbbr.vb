@@ -53,7 +53,7 @@ Namespace V40toV72.Address
             Dim j As Integer = 0
             With destList
                 ' When this test fails, nothing is scanned or written and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -82,11 +82,11 @@ Namespace V40toV72.Address
                                     'send modeチェック trueなら移行対象
                                     If IsEnableSendMode(sourceAbbr) Then
                                         ' The j-th eligible source entry overwrites slot
-                                        ' lstIndex(j). The source must not hold more eligible
-                                        ' entries than intCount, because lstIndex has exactly
-                                        ' intCount elements. Example: with lstIndex {2, 4} and
-                                        ' three eligible entries, there is no index left for the
-                                        ' third.
+                                        ' lstIndex(j). Once all intCount slots are filled, the
+                                        ' remaining eligible entries are not moved. Example: with
+                                        ' lstIndex {2, 4} and three eligible entries, the third
+                                        ' is not moved.
+                                        If j >= intCount Then Exit For
                                         ConvertItem(sourceAbbr, .Item(lstIndex(j)))
                                         j += 1
                                     End If
