@@ -24,9 +24,9 @@ Namespace V40toV72.UserAuth
             Dim intSourceCount As Integer = 0
             Dim i As Integer
             With destList
-                ' Runs only when intStartIndex is at least two below Count; otherwise nothing is
+                ' Runs only when intStartIndex is below Count; otherwise nothing is
                 ' converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects, in order, the positions of destination entries flagged Modified or
                     ' Delete; these are the slots that get overwritten.
                     For i = intStartIndex To .Count - 1
@@ -44,6 +44,7 @@ Namespace V40toV72.UserAuth
                         For Each item As DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
                                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If intSourceCount >= intCounter Then Exit For
                                     ConvertItem(item, .Item(intDestIndex(intSourceCount)))
                                     intSourceCount += 1
                             End Select
