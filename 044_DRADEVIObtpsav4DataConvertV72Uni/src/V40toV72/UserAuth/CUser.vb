@@ -49,7 +49,7 @@ Namespace V40toV72.UserAuth
 
             With destList
                 'コレクションの数だけループ
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects, in ascending order, the destination indexes from intStartIndex
                     ' onward whose flag is Add or AddAndUpdate. These are the slots the source
                     ' records fill.
@@ -78,6 +78,7 @@ Namespace V40toV72.UserAuth
                                      CommonV40.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem writes into the existing destination object in
                                     ' place, so its return value is not needed here.
+                                    If intCopy >= m_intIndex Then Exit For
                                     ConvertItem(source, .Item(m_aryIndex(intCopy)), oAppOption)
                                     intCopy += 1
                             End Select
