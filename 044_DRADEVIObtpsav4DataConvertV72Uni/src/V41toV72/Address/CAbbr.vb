@@ -51,7 +51,7 @@ Namespace V41toV72.Address
 
             ' The scan covers intStartIndex through the last item. For example, with 5 items and a
             ' start of 2, indexes 2, 3 and 4 are examined.
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     ' Only Modified and Add dest items are slots. They are collected in ascending
                     ' order, so the n-th qualifying source item overwrites the n-th collected
@@ -78,9 +78,10 @@ Namespace V41toV72.Address
                                 ' paths carry the same entries.
                                 If IsEnableSendMode(source) Then
                                     ' Overwrites the existing V72 object in place, and properties
-                                    ' ConvertItem does not set keep their current values. There
-                                    ' must be at least as many collected slots as qualifying
-                                    ' source items, or arrayIndex is indexed past its end.
+                                    ' ConvertItem does not set keep their current values. Once
+                                    ' every collected slot is filled, the remaining source items
+                                    ' are not moved.
+                                    If intIndex >= intCount Then Exit For
                                     ConvertItem(source, destList.Item(arrayIndex(intIndex)))
                                     intIndex += 1
                                 End If
