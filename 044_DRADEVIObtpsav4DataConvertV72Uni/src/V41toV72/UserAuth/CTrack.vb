@@ -41,9 +41,9 @@ Public Class CTrack
         Dim intEditArray() As Integer = Nothing
         Dim intEditCount As Integer = 0
         Dim intEditIndex As Integer = 0
-        ' When intStartIndex is at or past the last destination index, nothing is matched and 0 is
+        ' When intStartIndex is past the last destination index, nothing is matched and 0 is
         ' returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             ' Only destination entries flagged Add or Update are taken as targets, in list order.
             For intCount As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(intCount).EditFlag
@@ -56,13 +56,14 @@ Public Class CTrack
             Next
             If intEditCount > 0 Then
                 ' Source entries flagged Add, Initialize or Update are paired one by one with the
-                ' collected targets. The number of such source entries must not exceed the number
-                ' of targets, or intEditArray is indexed past its end.
+                ' collected targets. Once every target is filled, the remaining source entries are
+                ' not moved.
                 For Each orgListItem As OriginTrackInfo In sourceList
                     Select Case orgListItem.EditFlag
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
                              DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If intEditIndex >= intEditCount Then Exit For
                             CTrack.ConvertItem(orgListItem, destList(intEditArray(intEditIndex)))
                             intEditIndex += 1
                     End Select
