@@ -47,10 +47,10 @@ Namespace V41toV72.UserAuth
             Dim intUpdateCount As Integer = 0
             Dim intIndexes() As Integer = Nothing
             With destList
-                ' Nothing is converted unless intStartIndex is below Count - 1, so with 5 entries
-                ' and a start index of 4 or more the method returns 0 and leaves destList
+                ' Nothing is converted unless intStartIndex is below Count, so with 5 entries
+                ' and a start index of 5 or more the method returns 0 and leaves destList
                 ' unchanged.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case CEnumDefine.EEditFlag.Modified,
@@ -65,14 +65,15 @@ Namespace V41toV72.UserAuth
                     'Update/Delete対象はある時
                     If intConvertCount > 0 Then
                         ' Source entries flagged None, Create or Update are written, in order,
-                        ' into the collected destination slots. Each one takes the next slot, so
-                        ' their number must not exceed the slots collected above. Source entries
-                        ' with other flags are skipped and take no slot.
+                        ' into the collected destination slots. Each one takes the next slot;
+                        ' once every slot is filled, the remaining source entries are not moved.
+                        ' Source entries with other flags are skipped and take no slot.
                         For Each source As SrcUserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case SrcCommon.CEnumDefine.EEditFlag.Registered,
                                     SrcCommon.CEnumDefine.EEditFlag.Appended,
                                     SrcCommon.CEnumDefine.EEditFlag.Modified
+                                    If intUpdateCount >= intConvertCount Then Exit For
                                     ConvertItem(source, .Item(intIndexes(intUpdateCount)), oAppOption)
                                     intUpdateCount += 1
                             End Select
