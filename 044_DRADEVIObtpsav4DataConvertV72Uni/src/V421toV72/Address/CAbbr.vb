@@ -35,7 +35,7 @@ Namespace V421toV72.Address
             Dim MoveCount As Integer = 0
             Dim IndexCount As Integer = 0
             'Get index which editflag is Add or Modefy
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case CType(destList.Item(i).EditFlag, V72.Device.Common.CEnumDefine.EEditFlag)
                         Case V72.Device.Common.CEnumDefine.EEditFlag.Appended, V72.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -61,9 +61,9 @@ Namespace V421toV72.Address
                                      V421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      V421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
-                                    ' The existing item is updated in place. Qualifying sources
-                                    ' must not outnumber the collected slots; one more raises
-                                    ' IndexOutOfRangeException.
+                                    ' The existing item is updated in place. Once every collected
+                                    ' slot is filled, the remaining sources are not moved.
+                                    If IndexCount >= MoveCount Then Exit For
                                     ConvertItem(source, destList(arrUpdateFlagIndex(IndexCount)))
                                     IndexCount += 1
                                 End If
