@@ -35,9 +35,9 @@ Namespace V421toV72.UserAuth
             Dim sourcePos As Integer = Nothing
             Dim iRecCnt As Integer = Nothing
             With destList
-                ' Only runs when intStartIndex is below Count - 1; otherwise nothing is
+                ' Only runs when intStartIndex is below Count; otherwise nothing is
                 ' overwritten and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     ' Collects, in ascending order, the positions from intStartIndex onward whose
                     ' flag is Add or Edit. Example: flags None, Add, Edit, None, Add with
                     ' intStartIndex 1 give EditIndex = {1, 2, 4}.
@@ -55,8 +55,8 @@ Namespace V421toV72.UserAuth
                     If iRecCnt > 0 Then
                         ' Source records flagged Move, None or Edit are written over the collected
                         ' positions in order, so the first such record fills EditIndex(0) and so
-                        ' on. There must be no more of them than collected positions, or
-                        ' EditIndex(sourcePos) runs past the end.
+                        ' on. Once every collected position is filled, the remaining records are
+                        ' not moved.
                         For Each sourceRecord As DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceRecord.EditFlag
                                 Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -64,6 +64,7 @@ Namespace V421toV72.UserAuth
                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination item is overwritten in place, so
                                     ' the return value is not needed here.
+                                    If sourcePos >= iRecCnt Then Exit For
                                     ConvertItem(sourceRecord, .Item(EditIndex(sourcePos)), IsMonochrome)
                                     sourcePos += 1
                             End Select
