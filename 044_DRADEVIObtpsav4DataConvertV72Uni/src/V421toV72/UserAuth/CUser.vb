@@ -40,9 +40,9 @@ Namespace V421toV72.UserAuth
             Dim intList() As Int32 = Nothing
             Dim i As Int32
             With destList
-                ' The block runs only when intStartIndex lies before the last item. Otherwise
+                ' The block runs only when intStartIndex is at or before the last item. Otherwise
                 ' nothing is written and 0 is returned.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex < .Count) Then
                     For i = intStartIndex To (.Count - 1)
                         Dim einfo As DataObjectV72.Device.Common.CEnumDefine.EEditFlag = .Item(i).EditFlag
                         Dim validEditFlag As Boolean = False
@@ -60,8 +60,8 @@ Namespace V421toV72.UserAuth
                         End If
                     Next
                     ' intList holds exactly intCount indices, and counter indexes it once per
-                    ' matching source item. The matching source items therefore must not outnumber
-                    ' the slots.
+                    ' matching source item. Once every slot is filled, the remaining matching
+                    ' source items are not moved.
                     If (intCount > 0) Then
                         Dim userInfo2 As DataObjectV421.Device.UserAuth.CUserInfo
                         For Each userInfo2 In sourceList
@@ -73,6 +73,7 @@ Namespace V421toV72.UserAuth
 
                                     ' The return value is not used. The slot object passed as dest
                                     ' is the one written to.
+                                    If counter >= intCount Then Exit For
                                     ConvertItem(userInfo2, .Item(intList(counter)), oAppOption)
                                     counter += 1
                             End Select
