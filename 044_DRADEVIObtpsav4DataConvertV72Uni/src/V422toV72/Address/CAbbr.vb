@@ -50,9 +50,9 @@ Namespace V422toV72.Address
             Dim i As Integer = 0
 
             With destList
-                ' Nothing is converted unless intStartIndex is before the last index; in that case
+                ' Nothing is converted unless intStartIndex is at or before the last index; in that case
                 ' the function returns 0 and destList is left as it was.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     '編集対象数を取得
                     For i = intStartIndex To .Count - 1
                         ' Collects, in list order, the positions from intStartIndex onward whose
@@ -78,12 +78,12 @@ Namespace V422toV72.Address
                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The n-th qualifying source item goes into the n-th collected
                                     ' slot. For example, slots 3 and 7 take the first and second
-                                    ' qualifying items. There must be no more qualifying source
-                                    ' items than slots, or arrEditIndex(count) is read past its
-                                    ' end.
+                                    ' qualifying items. Once every slot is filled, the remaining
+                                    ' source items are not moved.
                                     If IsEnableSendMode(s) Then
                                         ' The slot already holds an item, so its fields are
                                         ' overwritten in place and the return value is not needed.
+                                        If count >= comIdx Then Exit For
                                         Dim strAbbrNo As String = .Item(arrEditIndex(count)).AbbrNo
                                         ConvertItem(s, .Item(arrEditIndex(count)))
                                         .Item(arrEditIndex(count)).AbbrNo = strAbbrNo
