@@ -31,8 +31,8 @@ Namespace V422toV72.UserAuth
             Dim changedNumberList As Integer() = Nothing
             Dim changedNumberCnt As Integer = 0
             Dim sourceIndex As Integer = 0
-            ' When intStartIndex is not below Count - 1, nothing is touched and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' When intStartIndex is not below Count, nothing is touched and 0 is returned.
+            If intStartIndex < destList.Count Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
                         Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, _
@@ -51,6 +51,7 @@ Namespace V422toV72.UserAuth
                             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                                If sourceIndex >= changedNumberCnt Then Exit For
                                 ConvertItem(sourceItem, destList(changedNumberList(sourceIndex)), IsMonochrome)
                                 sourceIndex += 1
                         End Select
