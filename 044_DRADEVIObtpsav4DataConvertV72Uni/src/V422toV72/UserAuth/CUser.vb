@@ -40,10 +40,10 @@ Public Class CUser
         'データ取得
         '既存データの編集フラグがNOMALまたはADDの場合
         With destList
-            ' Slots are collected only while intStartIndex is below Count - 1. For example, with
-            ' Count = 5, a start index of 4 or more collects nothing, so nothing is overwritten
+            ' Slots are collected only while intStartIndex is below Count. For example, with
+            ' Count = 5, a start index of 5 or more collects nothing, so nothing is overwritten
             ' and the result is 0.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
                         Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -62,9 +62,10 @@ Public Class CUser
                             bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Each source item flagged ADD, NORMAL or MODIFY takes the next
                             ' collected slot in order, so the first qualifying item fills
-                            ' preEditFlg(0), the second preEditFlg(1) and so on. More qualifying
-                            ' items than collected slots raises an index-out-of-range exception.
+                            ' preEditFlg(0), the second preEditFlg(1) and so on. Once every
+                            ' collected slot is filled, the remaining items are not moved.
                             ' Items with other flags are skipped and use no slot.
+                            If getValidCount >= preEditCount Then Exit For
                             ConvertItem(_SourceData, destList(preEditFlg(getValidCount)), oAppOption)
                             getValidCount += 1
                     End Select
