@@ -34,9 +34,9 @@ Namespace V42toV72.Address
             Dim intIndex As Integer()
             Dim intArrayCount As Integer = 0
             Dim intSoutceIndex As Integer = 0
-            ' The comparison is strict. With four entries and intStartIndex 3, nothing is scanned
+            ' The comparison is strict. With four entries and intStartIndex 4, nothing is scanned
             ' and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.[Appended]
@@ -54,10 +54,11 @@ Namespace V42toV72.Address
                         Select Case entry.EditFlag
                             Case V42.Common.CEnumDefine.EEditFlag.Registered, V42.Common.CEnumDefine.EEditFlag.Registered, V42.Common.CEnumDefine.EEditFlag.Deleted
                                 If CAbbr.IsEnableSendMode(entry) = True Then
-                                    ' Each qualifying source entry needs a remaining slot. One
-                                    ' more than intArrayCount indexes past the array and throws.
-                                    ' Entries with other flags or unlistable send modes take no
-                                    ' slot.
+                                    ' Each qualifying source entry takes the next remaining slot.
+                                    ' Once all intArrayCount slots are filled, the remaining
+                                    ' entries are not moved. Entries with other flags or unlistable
+                                    ' send modes take no slot.
+                                    If intSoutceIndex >= intArrayCount Then Exit For
                                     CAbbr.ConvertItem(entry, destList(intIndex(intSoutceIndex)))
                                     intSoutceIndex = intSoutceIndex + 1
                                 End If
