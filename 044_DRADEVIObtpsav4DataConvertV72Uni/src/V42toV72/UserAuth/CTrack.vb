@@ -40,9 +40,9 @@ Namespace V42toV72.UserAuth
             Dim wkIndex As Integer = 0
             Dim i As Integer
             With destList
-                ' Slots are collected only when intStartIndex is below the last index, so a start
-                ' at or beyond the last entry merges nothing and returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Slots are collected only when intStartIndex is at most the last index, so a start
+                ' beyond the last entry merges nothing and returns 0.
+                If (intStartIndex < .Count) Then
                     For i = intStartIndex To (.Count - 1) Step 1
                         ' Only entries flagged Add or Update become target slots; all others keep
                         ' their current contents.
@@ -65,12 +65,12 @@ Namespace V42toV72.UserAuth
                 For Each item As CTrackInfo In sourceList
                     ' Source entries flagged Add, Update or NoUse fill the collected slots in
                     ' order: the first such entry goes to dest(0), the next to dest(1), and so on.
-                    ' There must be no more of them than collected slots, or dest(wkIndex) is out
-                    ' of range.
+                    ' Once every collected slot is filled, the remaining entries are not moved.
                     Select Case item.EditFlag
                         Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The existing destination entry is overwritten in place, so the
                             ' returned count is also the number of slots used.
+                            If wkIndex >= destIndex Then Exit For
                             ConvertItem(item, .Item(dest(wkIndex)), IsMonochrome)
                             wkIndex += 1
                         Case Else
