@@ -36,9 +36,9 @@ Namespace V42toV72.UserAuth
             Dim i As Integer
 
             With destList
-                ' Example: with 5 items, only start indexes 0 to 3 are scanned. A start index of 4
+                ' Example: with 5 items, only start indexes 0 to 4 are scanned. A start index of 5
                 ' or more leaves destList unchanged and returns 0.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex < destList.Count Then
                     For i = intStartIndex To destList.Count - 1
                         ' Only slots flagged Edit or EditDefault are reusable. Their indexes are
                         ' kept in ascending order in UpdateNo.
@@ -52,12 +52,13 @@ Namespace V42toV72.UserAuth
 
                     If UpdateNoCount > 0 Then
                         ' Qualifying source items fill the collected slots in order, so the third
-                        ' Add item goes into the third Edit slot. There must be at least as many
-                        ' slots as Add, AddDefault or None items, or UpdateNo is indexed past its
-                        ' end. Items with other flags are skipped and take no slot.
+                        ' Add item goes into the third Edit slot. Once every slot is filled, the
+                        ' remaining Add, AddDefault or None items are not moved. Items with other
+                        ' flags are skipped and take no slot.
                         For Each sourceItem As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If SourceCount >= UpdateNoCount Then Exit For
                                     ConvertItem(sourceItem, .Item(UpdateNo(SourceCount)), oAppOption)
                                     SourceCount = SourceCount + 1
                             End Select
