@@ -45,9 +45,9 @@ Public Class CAbbr
         Dim intSaveIndex() As Integer = Nothing
         Dim intIndexCount As Integer = 0
         Dim intConvCount As Integer = 0
-        ' The scan runs only when intStartIndex is below Count - 1. Otherwise nothing is converted
+        ' The scan runs only when intStartIndex is below Count. Otherwise nothing is converted
         ' and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -71,8 +71,9 @@ Public Class CAbbr
                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             If Not IsEnableSendMode(Abbr) Then Continue For
                             ' ConvertItem writes into the existing slot object and creates none.
-                            ' If more source entries qualify than there are slots,
-                            ' intSaveIndex(intConvCount) throws IndexOutOfRangeException.
+                            ' Once every slot is filled, the remaining source entries are not
+                            ' moved.
+                            If intConvCount >= intIndexCount Then Exit For
                             ConvertItem(Abbr, destList(intSaveIndex(intConvCount)))
                             intConvCount += 1
                     End Select
