@@ -52,8 +52,8 @@ Public Class CTrack
 
         With destList
             ' Only destination items from intStartIndex onward are scanned. If intStartIndex is
-            ' not below Count - 1, nothing is converted and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            ' not below Count, nothing is converted and 0 is returned.
+            If intStartIndex < .Count Then
 
                 For ii = intStartIndex To .Count - 1
                     ' Only items flagged NewEdited or EditFromShop are collected, in list order.
@@ -84,6 +84,7 @@ Public Class CTrack
                                 CEnumDefine.EEditFlag.Modified, _
                                 CEnumDefine.EEditFlag.Registered
 
+                                If jj >= arrayCount Then Exit For
                                 ConvertItem(SourceItem, .Item(arrayIndex(jj)), IsMonochrome)
                                 jj += 1
 
