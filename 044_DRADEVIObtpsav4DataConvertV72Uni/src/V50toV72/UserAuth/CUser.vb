@@ -54,9 +54,9 @@ Public Class CUser
 
         '変換済コレクションで処理を削ります
         With destList
-            ' Slots are searched only when intStartIndex lies before the last index. With Count 5,
-            ' a start of 4 or more finds no slots and returns 0.
-            If (intStartIndex < (.Count - 1)) Then
+            ' Slots are searched only when intStartIndex is at or before the last index. With Count 5,
+            ' a start of 5 or more finds no slots and returns 0.
+            If (intStartIndex < .Count) Then
                 'EditFlagが""か"INSERT"の場合
                 For index As Integer = intStartIndex To .Count - 1
 
@@ -80,9 +80,10 @@ Public Class CUser
                         Select Case item.EditFlag
                             Case V50Common.CEnumDefine.EEditFlag.Registered, V50Common.CEnumDefine.EEditFlag.NotRegistered, V50Common.CEnumDefine.EEditFlag.Appended
                                 ' The k-th matching source item is written into the k-th free
-                                ' slot. The number of matching source items must not exceed the
-                                ' number of free slots found. The dest object is changed in place,
+                                ' slot. Once every free slot is filled, the remaining matching
+                                ' source items are not moved. The dest object is changed in place,
                                 ' so the return value is not needed here.
+                                If intSourceCount >= intCount Then Exit For
                                 ConvertItem(item, .Item(intUnCreate(intSourceCount)), oAppOption, IsMonochrome)
                                 intSourceCount += 1
                         End Select
