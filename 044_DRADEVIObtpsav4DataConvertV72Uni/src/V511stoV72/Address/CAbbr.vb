@@ -37,8 +37,8 @@ Namespace V511stoV72.Address
       Dim intConvertCount As Integer = 0
       intConvertItemList = Nothing
 
-      ' When intStartIndex is not below destList.Count - 1, nothing is written and 0 is returned.
-      If intStartIndex < destList.Count - 1 Then
+      ' When intStartIndex is not below destList.Count, nothing is written and 0 is returned.
+      If intStartIndex < destList.Count Then
         For i As Integer = intStartIndex To destList.Count - 1
           Select Case destList(i).EditFlag
             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -59,6 +59,7 @@ Namespace V511stoV72.Address
                 If IsEnableSendMode(itemSource) Then
                   ' The target keeps its position in destList. Only the fields ConvertItem copies
                   ' are replaced, so every other field keeps its old value.
+                  If intConvertCount >= intCount Then Exit For
                   ConvertItem(itemSource, destList(intConvertItemList(intConvertCount)))
                   intConvertCount += 1
                 End If
