@@ -36,7 +36,7 @@ Namespace V511stoV72.UserAuth
                 ' Only items flagged Add or Edit from intStartIndex onward are reused as targets.
                 ' Their indexes are kept in order, so the nth eligible source item overwrites the
                 ' nth such slot.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -55,6 +55,7 @@ Namespace V511stoV72.UserAuth
                                 Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If j >= editCount Then Exit For
                                     ConvertItem(sourceItem, _
                                      destList.Item(editIndex(j)), _
                                      IsMonochrome)
