@@ -58,10 +58,10 @@ Namespace V511stoV72.UserAuth
 
 
             With destList
-                ' Nothing is converted unless intStartIndex is below Count - 1. For example, with
-                ' 5 destination items a start index of 3 scans items 3 and 4, but a start index of
-                ' 4 scans nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is converted unless intStartIndex is below Count. For example, with
+                ' 5 destination items a start index of 4 scans item 4, but a start index of
+                ' 5 scans nothing and returns 0.
+                If intStartIndex < .Count Then
                     For loop1 = intStartIndex To .Count - 1
                         Select Case .Item(loop1).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -82,6 +82,7 @@ Namespace V511stoV72.UserAuth
                                 DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                 DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                                    If consumerCount >= selectedCount Then Exit For
                                     ConvertItem(source, .Item(selectedIndex(consumerCount)), oAppOption)
                                     consumerCount += 1
 
