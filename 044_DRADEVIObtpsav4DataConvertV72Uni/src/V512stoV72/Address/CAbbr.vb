@@ -50,9 +50,9 @@ Namespace V512stoV72.Address
             Dim intEditCt As Integer
             intEditCt = 0
             Dim intCt As Integer
-            ' When intStartIndex is not below the last index of destList, nothing is written and 0
+            ' When intStartIndex is past the last index of destList, nothing is written and 0
             ' is returned.
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex < destList.Count Then
                 For intCt = intStartIndex To destList.Count - 1
                     Dim EditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
                     EditFlag = destList(intCt).EditFlag
@@ -80,9 +80,10 @@ Namespace V512stoV72.Address
                                 ' This is the same filter as CreateCollection, so a skipped entry
                                 ' does not use up a slot.
                                 If IsEnableSendMode(aSource) Then
-                                    ' Each qualifying source takes the next slot. If there are
-                                    ' more qualifying sources than slots found, arIndex(intIndex)
-                                    ' goes past the end and throws IndexOutOfRangeException.
+                                    ' Each qualifying source takes the next slot. Once every slot
+                                    ' found is filled, the remaining qualifying sources are not
+                                    ' moved.
+                                    If intIndex >= intEditCt Then Exit For
                                     Dim strAbbrNo As String = destList(arIndex(intIndex)).AbbrNo
                                     ConvertItem(aSource, destList(arIndex(intIndex)))
                                     destList(arIndex(intIndex)).AbbrNo = strAbbrNo
