@@ -26,9 +26,9 @@ Public Class CTrack
         Dim intCounter As Integer = 0
 
         With destList
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below the last index of
+            ' Nothing is moved, and 0 is returned, unless intStartIndex is at most the last index of
             ' destList.
-            If Not (intStartIndex >= (.Count - 1)) Then
+            If Not (intStartIndex >= .Count) Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -41,8 +41,8 @@ Public Class CTrack
                 Next
 
                 If 0 < idxCount Then
-                    ' Expects no more qualifying source items than collected slots;
-                    ' idx(intCounter) would otherwise run past the end of idx.
+                    ' Once every collected slot is filled, the remaining qualifying
+                    ' source items are not moved.
                     For Each item As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -50,6 +50,7 @@ Public Class CTrack
                                         DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The item is changed in place, so the entry already in destList
                                 ' receives the values and the return value is not needed.
+                                If intCounter >= idxCount Then Exit For
                                 ConvertItem(item, .Item(idx(intCounter)), IsMonochrome)
                                 intCounter = intCounter + 1
                             Case Else
