@@ -30,7 +30,7 @@ Public Class CUser
         Dim inti As Integer
         With destList
             '残りの領域に対して処理する
-            If CInt(intStartIndex) < (.Count - 1) Then
+            If CInt(intStartIndex) < .Count Then
                 For inti = CInt(intStartIndex) To .Count - 1
 
                     ' Only slots flagged Del_Add_Add or Set_Add_Add, from intStartIndex onward,
@@ -50,6 +50,7 @@ Public Class CUser
                             ' Source users flagged Non, Add or Chg fill the reused slots in order.
                             ' Other flags are skipped and take no slot.
                             Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intMoveCnt >= intAddedCnt Then Exit For
                                 ConvertItem(item, destList.Item(intMoveTo(intMoveCnt)), oAppOption)
                                 intMoveCnt += 1
                         End Select
