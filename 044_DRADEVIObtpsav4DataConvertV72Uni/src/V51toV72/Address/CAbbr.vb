@@ -54,10 +54,10 @@ Namespace V51toV72.Address
             Dim loopIndex As Integer = 0
 
             With destList
-                ' Runs only when intStartIndex is below Count - 1. With 5 entries, a start of 3
-                ' scans slots 3 and 4, while a start of 4 or more leaves the list untouched and
+                ' Runs only when intStartIndex is below Count. With 5 entries, a start of 4
+                ' scans slot 4, while a start of 5 or more leaves the list untouched and
                 ' returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex < .Count) Then
                     For loopIndex = intStartIndex To .Count - 1
                         Select Case .Item(loopIndex).EditFlag
                             Case CType(2, Device.Common.CEnumDefine.EEditFlag), CType(4, Device.Common.CEnumDefine.EEditFlag)
@@ -79,11 +79,10 @@ Namespace V51toV72.Address
                                      DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(abbr) = True Then
-                                        ' Slots are filled in source order. If there are more
-                                        ' qualifying source entries than free slots,
-                                        ' IndexArray(destIndexCount) runs past its end and throws
-                                        ' IndexOutOfRangeException, so the caller must know there
-                                        ' is room.
+                                        ' Slots are filled in source order. Once every free slot is
+                                        ' filled, the remaining qualifying source entries are not
+                                        ' moved.
+                                        If destIndexCount >= indexCount Then Exit For
                                         ConvertItem(abbr, .Item(IndexArray(destIndexCount)))
                                         destIndexCount += 1
                                     End If
