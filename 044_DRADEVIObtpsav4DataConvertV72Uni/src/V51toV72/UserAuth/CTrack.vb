@@ -50,13 +50,13 @@ Namespace V51toV72.UserAuth
             Dim move_index As Integer = 0
             Dim array_extend() As Integer = Nothing
             Dim i As Integer
-            ' Slots are searched only when intStartIndex is below Count - 1; otherwise nothing is
+            ' Slots are searched only when intStartIndex is below Count; otherwise nothing is
             ' written and 0 is returned. Only dest items from intStartIndex onward that are
             ' flagged AddUsed or Modified become targets, in index order.
             With destList
 
                 '' extend Collection
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To (.Count - 1)
                         ' extend
                         Select Case .Item(i).EditFlag
@@ -82,9 +82,9 @@ Namespace V51toV72.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered,
                                      DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                                    ' There must be no more qualifying source items than collected
-                                    ' slots. One more raises IndexOutOfRangeException after the
-                                    ' earlier items have already been written.
+                                    ' Once every collected slot is filled, the remaining qualifying
+                                    ' source items are not moved.
+                                    If move_index >= count_extend Then Exit For
                                     index_extend = array_extend(move_index)
                                     ' The return value is discarded because ConvertItem fills the
                                     ' existing dest object in place.
