@@ -44,9 +44,9 @@ Public Class CUser
         Dim intMoveCount As Integer = 0
 
         With destList
-            ' Requires the start index to lie before the last destination index. A start at or
+            ' Requires the start index to lie at or before the last destination index. A start
             ' past the last index leaves the list untouched and returns 0.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To (.Count - 1)
                     iEditFlag = .Item(i).EditFlag
                     ' Only Create and Update slots can take new data; other entries are kept as
@@ -60,13 +60,14 @@ Public Class CUser
 
                 If intCheckCount > 0 Then
                     ' Pairing is by order: the n-th flagged source item (Update, Create or Delete)
-                    ' overwrites the n-th slot found above. The source must therefore hold no more
-                    ' flagged items than slots were found.
+                    ' overwrites the n-th slot found above. Once every slot is filled, the remaining
+                    ' flagged items are not moved.
                     For Each objSourceItem As V51UserAuth.CUserInfo In sourceList
                         Select Case objSourceItem.EditFlag
                             Case V51EnumDefine.EEditFlag.Modified,
                                  V51EnumDefine.EEditFlag.Appended,
                                  V51EnumDefine.EEditFlag.Deleted
+                                If intMoveCount >= intCheckCount Then Exit For
                                 ConvertItem(objSourceItem, .Item(intIDList(intMoveCount)), oAppOption, IsMonochrome)
                                 intMoveCount += 1
                         End Select
