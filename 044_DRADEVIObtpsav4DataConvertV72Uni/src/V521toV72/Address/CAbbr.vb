@@ -53,9 +53,9 @@ Namespace V521toV72.Address
             Dim intSourceCountLp As Integer = 0
 
             With destList
-                ' Nothing happens, and 0 is returned, when intStartIndex is not below Count - 1.
-                ' For example, a start index of 4 with Count 5 does nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing happens, and 0 is returned, when intStartIndex is not below Count.
+                ' For example, a start index of 5 with Count 5 does nothing.
+                If intStartIndex < .Count Then
                     ' Collects, in ascending order, the positions at or after intStartIndex whose
                     ' EditFlag is eEdited or eNew. Only these positions are overwritten.
                     For i As Integer = intStartIndex To .Count - 1
@@ -75,10 +75,11 @@ Namespace V521toV72.Address
                             Select Case objTarget.EditFlag
                                 Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(objTarget) Then
-                                        ' There must be at least as many collected slots as
-                                        ' qualifying source entries, or indexing arrDestIndex
-                                        ' throws. The slot object is not Nothing, so it is filled
-                                        ' in place and keeps its position.
+                                        ' Once every collected slot is filled, the remaining
+                                        ' qualifying source entries are not moved. The slot object
+                                        ' is not Nothing, so it is filled in place and keeps its
+                                        ' position.
+                                        If intSourceCountLp >= intDestCountLp Then Exit For
                                         ConvertItem(objTarget, .Item(arrDestIndex(intSourceCountLp)))
                                         intSourceCountLp = intSourceCountLp + 1
                                     End If
