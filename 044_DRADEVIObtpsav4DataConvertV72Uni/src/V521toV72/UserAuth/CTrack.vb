@@ -28,9 +28,9 @@ Public Class CTrack
                                       As Integer
         Dim intChangeBaseIndex() As Integer = Nothing, intChangeBaseIndexCount As Integer = 0, intIndex As Integer = 0
         With destList
-            ' Nothing is converted unless intStartIndex is below the last index of destList. In
+            ' Nothing is converted unless intStartIndex is at most the last index of destList. In
             ' that case the function returns 0 and destList is untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 Dim intIdx As Integer
                 ' Collects, in order, the indexes of CHANGE and NEW entries from intStartIndex
                 ' onward. These are the only slots that source items are written into.
@@ -54,6 +54,7 @@ Public Class CTrack
                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object, so its return
                                 ' value is not needed here.
+                                If intIndex >= intChangeBaseIndexCount Then Exit For
                                 ConvertItem(SourceItem, .Item(intChangeBaseIndex(intIndex)), IsMonochrome)
                                 intIndex += 1
                             Case Else
