@@ -23,9 +23,9 @@ Namespace V521toV72.UserAuth
 			Dim i As Integer = 0
 			Dim j As Integer = 0
 
-			' Only runs when intStartIndex is below the last index. Starting exactly at the last
-			' entry, or beyond it, changes nothing and returns 0.
-			If intStartIndex < (destList.Count - 1) Then
+			' Only runs when intStartIndex is at most the last index. Starting beyond the last
+			' entry changes nothing and returns 0.
+			If intStartIndex < destList.Count Then
 				For index As Integer = intStartIndex To destList.Count - 1
 					Select Case destList(index).EditFlag
 						Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -36,15 +36,16 @@ Namespace V521toV72.UserAuth
 				Next
 				If i > 0 Then
 					' Source items marked none, add or change are written, in order, into the
-					' collected destination slots. Each item uses the next slot, so there must be
-					' at least as many such slots as such items. Deleted source items are skipped
-					' and use no slot.
+					' collected destination slots. Each item uses the next slot; once every slot
+					' is filled, the remaining items are not moved. Deleted source items are
+					' skipped and use no slot.
 					For Each child As DataObjectV521.Device.UserAuth.CUserInfo In sourceList
 						Select Case child.EditFlag
 							Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered,
 								DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The return value is ignored because the existing destination
 								' entry is filled in place.
+								If j >= i Then Exit For
 								ConvertItem(child, destList(indexList(j)), oAppOption, IsMonochrome)
 								j += 1
 						End Select
