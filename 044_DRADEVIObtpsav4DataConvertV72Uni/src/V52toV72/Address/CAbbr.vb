@@ -48,9 +48,9 @@ Namespace V52toV72.Address
             Dim i As Integer
 
             With destList
-                ' The slot search runs only when intStartIndex is below Count - 1. Otherwise
+                ' The slot search runs only when intStartIndex is below Count. Otherwise
                 ' nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Entries flagged Modify or Delete, from intStartIndex onward, are taken as
                     ' reusable slots in index order. Example: flags NoChange, Delete, Modify,
                     ' NoChange at indexes 3 to 6 with intStartIndex 3 give slots 4 and 5.
@@ -80,6 +80,7 @@ Namespace V52toV72.Address
                                         ' its fields in place. This includes EditFlag, which then
                                         ' follows the source entry rather than the slot's old
                                         ' Modify or Delete flag.
+                                        If numDestListIndex >= numMergeEndIndex Then Exit For
                                         Dim strAbbrNo As String = .Item(destIndexList(numDestListIndex)).AbbrNo
                                         Call ConvertItem(org, .Item(destIndexList(numDestListIndex)))
                                         .Item(destIndexList(numDestListIndex)).AbbrNo = strAbbrNo
