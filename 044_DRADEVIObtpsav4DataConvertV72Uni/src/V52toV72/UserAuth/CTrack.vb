@@ -34,9 +34,9 @@ Namespace V52toV72.UserAuth
             Dim arrayLocation() As Integer = Nothing
             With destList
 
-                ' Nothing is moved unless the start index is below the last index of destList. In
+                ' Nothing is moved unless the start index is at most the last index of destList. In
                 ' that case the function returns 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' This collects, in list order, the positions of destination items flagged Add
                     ' or Replace. These are the only slots that source items are written into.
                     For locationV52 = intStartIndex To .Count - 1
@@ -51,12 +51,13 @@ Namespace V52toV72.UserAuth
                         For Each item As DataObjectV52.Device.UserAuth.CTrackInfo In sourceList
                             Dim eSourceEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
                             ' Only source items flagged Add or lower, or flagged Remove, take a
-                            ' slot. The nth such item goes to the nth collected position. There
-                            ' must be no more of these items than collected positions, or
-                            ' arrayLocation is indexed past its end.
+                            ' slot. The nth such item goes to the nth collected position. Once
+                            ' every collected position is filled, the remaining items are not
+                            ' moved.
                             If eSourceEditFlag <= DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended OrElse eSourceEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                                 ' ConvertItem writes into the existing destination item, so its
                                 ' return value is not needed here.
+                                If intSourceCount >= locationV52Count Then Exit For
                                 ConvertItem(item, .Item(arrayLocation(intSourceCount)), IsMonochrome)
 
                                 intSourceCount += 1
