@@ -41,9 +41,9 @@ Namespace V52toV72.UserAuth
             Dim CounterAdd As Integer = 0
             Dim CounterDeside As Integer = 0
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below Count - 1.
-                ' For example, with Count 3 only start indexes 0 and 1 do any work.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is converted and 0 is returned unless intStartIndex is below Count.
+                ' For example, with Count 3 only start indexes 0 to 2 do any work.
+                If intStartIndex < .Count Then
                     ' Collects, in list order, the indexes of dest entries flagged Add or Modify.
                     ' Only these slots receive converted data.
                     For ListIndex As Integer = intStartIndex To .Count - 1
@@ -64,6 +64,7 @@ Namespace V52toV72.UserAuth
                                 Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' ConvertItem fills the existing dest entry in place, so the
                                     ' collection's count does not change here.
+                                    If CounterDeside >= CounterAdd Then Exit For
                                     ConvertItem(oItem, .Item(arrList(CounterDeside)), oAppOption, IsMonochrome)
                                     CounterDeside += 1
                             End Select
