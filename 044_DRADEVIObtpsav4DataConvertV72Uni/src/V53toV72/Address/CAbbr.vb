@@ -26,9 +26,9 @@ Namespace V53toV72.Address
             Dim intCount As Integer = 0
             Dim i, index As Integer
 
-            ' The copy runs only when intStartIndex is below the last index of destList. Otherwise
+            ' The copy runs only when intStartIndex is at most the last index of destList. Otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 With destList
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -41,8 +41,8 @@ Namespace V53toV72.Address
 
                     If intCount > 0 Then
                         ' Every source with a Read, Create or Update flag and an allowed send mode
-                        ' takes the next slot. There must be no more of them than slots in
-                        ' arrEvent, or arrEvent(index) goes out of range and throws.
+                        ' takes the next slot. Once every slot in arrEvent is filled, the remaining
+                        ' sources are not moved.
                         For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -50,6 +50,7 @@ Namespace V53toV72.Address
                                         ' The slot's item was read above, so it is not Nothing,
                                         ' and ConvertItem fills that object rather than creating a
                                         ' new one.
+                                        If index >= intCount Then Exit For
                                         ConvertItem(source, .Item(arrEvent(index)))
                                         index += 1
                                     End If
