@@ -41,9 +41,9 @@ Namespace V53toV72.UserAuth
 			Dim intTargets() As Integer = Nothing
 			Dim intTargetCnt As Integer = 0
 			Dim intConvertCnt As Integer = 0
-			' Returns 0 without scanning when intStartIndex is the last index or beyond, so a
-			' start on the final item never converts anything.
-			If intStartIndex >= (destList.Count - 1) Then
+			' Returns 0 without scanning when intStartIndex is beyond the last index, so a
+			' start past the final item never converts anything.
+			If intStartIndex >= destList.Count Then
 				Return intConvertCnt
 			End If
 			' Collects the slot indexes first, so the second loop can fill them in order.
@@ -66,6 +66,7 @@ Namespace V53toV72.UserAuth
 			For Each source As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
 				Select Case source.EditFlag
 					Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+						If intConvertCnt >= intTargetCnt Then Exit For
 						CTrack.ConvertItem(source, destList.Item(intTargets(intConvertCnt)), IsMonochrome)
 						intConvertCnt = intConvertCnt + 1
 				End Select
