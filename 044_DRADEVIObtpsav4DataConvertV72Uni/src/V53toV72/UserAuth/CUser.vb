@@ -22,7 +22,7 @@ Namespace V53toV72.UserAuth
         ''' <summary>
         ''' Writes source users into editable slots of destList at or after intStartIndex and
         ''' returns how many were written. Nothing is written and 0 is returned when intStartIndex
-        ''' is the last index of destList or beyond it.
+        ''' is beyond the last index of destList.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As CUserInfoCollection, ByRef destList As DataObjectV72.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption, ByVal IsMonochrome As Boolean) As Integer
             Dim intEditableIndex() As Integer = Nothing
@@ -32,7 +32,7 @@ Namespace V53toV72.UserAuth
             ' Collects, in order, the destination indexes whose flag is CREATED or UPDATED. For
             ' example, with flags NONE, CREATED, UPDATED, NONE and a start of 0, the slots are 1
             ' and 2.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For intDestCount As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intDestCount).EditFlag
                         Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -45,10 +45,12 @@ Namespace V53toV72.UserAuth
 
                 If intEditableCount > 0 Then
                     ' Qualifying sources fill the slots in order, so the first qualifying source
-                    ' goes to the first slot. There must be no more qualifying sources than slots.
+                    ' goes to the first slot. Once every slot is filled, the remaining qualifying
+                    ' sources are not moved.
                     For Each oSource As CUserInfo In sourceList
                         Select Case oSource.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intSourceCount >= intEditableCount Then Exit For
                                 ConvertItem(oSource, destList(intEditableIndex(intSourceCount)), oAppOption, IsMonochrome)
                                 intSourceCount += 1
                         End Select
