@@ -44,13 +44,13 @@ Namespace V54toV72.Address
                                               ByRef destList As DataObjectV72.Device.Address.CAbbrCollection, _
                                               intStartIndex As Integer) As Integer
             ' Writes source entries over existing destList items instead of adding new ones. When
-            ' intStartIndex is at or past destList.Count - 1, nothing is written and 0 is
+            ' intStartIndex is at or past destList.Count, nothing is written and 0 is
             ' returned.
             Dim intArrayTemp() As Integer = Nothing
             Dim intCnt = 0
             Dim intCntMove = 0
             '編集対象項目検索(編集・追加）
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Records the index of every Add or Edit item from intStartIndex onward. These are
                 ' the only slots that get overwritten.
                 For i = intStartIndex To destList.Count - 1
@@ -77,10 +77,10 @@ Namespace V54toV72.Address
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(oldItem) Then
-                                    ' The caller must supply at least as many Add or Edit slots as
-                                    ' there are qualifying source entries, because intArrayTemp
-                                    ' has no entry past intCnt - 1. The slot object is updated in
-                                    ' place.
+                                    ' Once every Add or Edit slot is filled, the remaining
+                                    ' qualifying source entries are not moved. The slot object
+                                    ' is updated in place.
+                                    If intCntMove >= intCnt Then Exit For
                                     ConvertItem(oldItem, destList(intArrayTemp(intCntMove)))
                                     intCntMove += 1
                                 End If
