@@ -47,7 +47,7 @@ Namespace V54toV72.UserAuth
             ' The nth source entry flagged None, Add or Mod overwrites the nth destination entry
             ' flagged Add or Mod, counting from intStartIndex. Source entries with any other flag
             ' are skipped and use up no destination slot.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For intLoopIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intLoopIndex).EditFlag
                         Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -66,6 +66,7 @@ Namespace V54toV72.UserAuth
                             DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing destination object is updated in place, so the
                                 ' return value is not needed here.
+                                If destListCnt >= AddCount Then Exit For
                                 ConvertItem(sourceItem, destList(iWork(destListCnt)), IsMonochrome)
                                 destListCnt = destListCnt + 1
                         End Select
