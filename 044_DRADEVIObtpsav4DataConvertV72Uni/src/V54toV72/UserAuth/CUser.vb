@@ -34,7 +34,7 @@ Public Class CUser
         Dim ArrayCount As Integer = 0
         Dim SourceCount As Integer = 0
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -54,6 +54,7 @@ Public Class CUser
                                 ' Each source record flagged Add, Update or Original takes the
                                 ' next collected slot in order. Source records with any other flag
                                 ' are skipped and use no slot.
+                                If SourceCount >= ArrayCount Then Exit For
                                 ConvertItem(Item, .Item(intIndex(SourceCount)), oAppOption, IsMonochrome)
                                 SourceCount += 1
                         End Select
