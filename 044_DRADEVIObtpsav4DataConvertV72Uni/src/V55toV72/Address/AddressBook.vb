@@ -55,7 +55,7 @@ Namespace V55toV72.Address
             Dim intCount As Integer = 0
 
             With destList
-                If (intStartIndex < destList.Count - 1) Then
+                If (intStartIndex < destList.Count) Then
                     For intCount = intStartIndex To destList.Count - 1
                         Select Case destList(intCount).EditFlag
                             Case V72Common.CEnumDefine.EEditFlag.Deleted, _
@@ -81,6 +81,7 @@ Namespace V55toV72.Address
                                         ' The existing slot object is passed in, so ConvertItem
                                         ' overwrites its fields in place instead of allocating a
                                         ' new entry.
+                                        If intValidCount >= intListCount Then Exit For
                                         Dim strAbbrNo As String = .Item(arrListIndex(intValidCount)).AbbrNo
                                         ConvertItem(item, .Item(arrListIndex(intValidCount)))
                                         .Item(arrListIndex(intValidCount)).AbbrNo = strAbbrNo
