@@ -25,7 +25,7 @@ Namespace V55toV72.UserAuth
 
         ''' <summary>
         ''' Writes qualifying source rows into existing destination slots and returns how many were
-        ''' written. Returns 0 and leaves destList untouched when intStartIndex is at or past the
+        ''' written. Returns 0 and leaves destList untouched when intStartIndex is past the
         ''' last slot, or when no slot from there on is marked SET or APPEND.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV55.Device.UserAuth.CTrackInfoCollection, ByRef destList As DataObjectV72.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer, ByVal IsMonochrome As Boolean) As Integer
@@ -36,7 +36,7 @@ Namespace V55toV72.UserAuth
 
             With destList
 
-                If intStartIndex >= .Count - 1 Then Exit Function
+                If intStartIndex >= .Count Then Exit Function
 
                 ' Records, in order, the indexes of slots marked SET or APPEND. Only these slots
                 ' receive converted rows.
@@ -54,12 +54,11 @@ Namespace V55toV72.UserAuth
                 '確認した1件目のindexアドレスをセット
                 Dim intCount As Integer = 0
                 ' Source rows marked SET, APPEND or TRANSACT fill the recorded slots one by one.
-                ' If there are more such rows than recorded slots, arrIndex is indexed past its
-                ' end and an IndexOutOfRangeException is thrown after earlier slots were already
-                ' overwritten.
+                ' Once every recorded slot is filled, the remaining rows are not moved.
                 For Each mSetrow As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                     Select Case mSetrow.EditFlag
                         Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If intCount >= intDestCount Then Exit For
                             ConvertItem(mSetrow, .Item(arrIndex(intCount)), IsMonochrome)
                             intCount += 1 'CountUP
                     End Select
