@@ -40,7 +40,7 @@ Namespace V55toV72.UserAuth
 			Dim intArrCopyIndexLength As Integer = 0
 			Dim intSourceListCounter As Integer = 0
 
-			If (intStartIndex < destList.Count - 1) Then
+			If (intStartIndex < destList.Count) Then
 				' Only slots from intStartIndex onward that are flagged Add or AddDelete are
 				' reused. Their indices are kept in ascending order in arrCopyIndex.
 				For loopIndex As Integer = intStartIndex To destList.Count - 1
@@ -63,8 +63,9 @@ Namespace V55toV72.UserAuth
 
 								' Source items flagged None, Update or Delete fill the collected
 								' slots one by one in list order; items with other flags take no
-								' slot. There must be no more such items than collected slots, or
-								' arrCopyIndex is indexed past its end.
+								' slot. Once every collected slot is filled, the remaining items
+								' are not moved.
+								If intSourceListCounter >= intArrCopyIndexLength Then Exit For
 								ConvertItem(targetItem, destList(arrCopyIndex(intSourceListCounter)), oAppOption, IsMonochrome)
 								intSourceListCounter += 1
 							Case Else
