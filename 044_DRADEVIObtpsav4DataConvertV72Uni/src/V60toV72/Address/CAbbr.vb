@@ -47,9 +47,9 @@ Namespace V60toV72.Address
 
             Dim i As Integer
             With destList
-                ' Nothing happens unless intStartIndex is before the last index. With Count 5, a
-                ' start of 3 scans positions 3 and 4, but a start of 4 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing happens unless intStartIndex is at or before the last index. With Count 5, a
+                ' start of 4 scans position 4, but a start of 5 or more returns 0.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -67,9 +67,8 @@ Namespace V60toV72.Address
 
                         ' Matching source entries fill the collected slots in order: the first
                         ' NewAdd, Move or UpDate entry with an accepted send mode goes to the
-                        ' first slot, and so on. More such entries than slots makes
-                        ' aNewIndexList(intAddCount) run past its end and throw
-                        ' IndexOutOfRangeException.
+                        ' first slot, and so on. Once every slot is filled, the remaining
+                        ' entries are not moved.
                         For Each source As DataObjectV60.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -81,6 +80,7 @@ Namespace V60toV72.Address
                                     If IsEnableSendMode(source) Then
                                         ' The slot is not Nothing, so ConvertItem overwrites that
                                         ' existing object in place, including its edit flag.
+                                        If intAddCount >= aNewIndexCount Then Exit For
                                         ConvertItem(source, destList.Item(aNewIndexList(intAddCount)))
                                         intAddCount += 1
                                     End If
