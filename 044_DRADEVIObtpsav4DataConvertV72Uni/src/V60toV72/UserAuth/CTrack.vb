@@ -38,8 +38,8 @@ Public Class CTrack
 
         destColl = destList
 
-        ' Returns 0 and copies nothing when intStartIndex is Count - 1 or more.
-        If intStartIndex >= destColl.Count - 1 Then
+        ' Returns 0 and copies nothing when intStartIndex is Count or more.
+        If intStartIndex >= destColl.Count Then
             Return intSourceIndex
         End If
 
@@ -66,6 +66,7 @@ Public Class CTrack
                            DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' ConvertItem overwrites the existing destination object in place, so the
                         ' caller's list changes even though the returned value is only a count.
+                        If intSourceIndex >= intEditedCount Then Exit For
                         ConvertItem(track, destColl(aryEditedRowIndex(intSourceIndex)), IsMonochrome)
 
                         ' The return value is the number of source records copied; in the example
