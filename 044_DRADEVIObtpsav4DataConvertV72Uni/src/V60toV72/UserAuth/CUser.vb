@@ -59,9 +59,9 @@ Namespace V60toV72.UserAuth
             Dim countList As Integer = 0            'コンバート先の件数
             Dim indexSource As Integer = 0          'コンバート元の呼び出し件数
 
-            ' Slots are collected only when the start index lies before the last destination
+            ' Slots are collected only when the start index is at or before the last destination
             ' entry. Otherwise nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 'コンバート先から、新規追加・編集対象のリストインデックスを取得する
                 For indexDest As Integer = intStartIndex To destList.Count - 1
                     ' Only destination slots flagged Add or Edit receive converted data. Their
@@ -84,6 +84,7 @@ Namespace V60toV72.UserAuth
                             ' flagged None, Delete or Edit take the next collected slot in order.
                             Case V60Enum.EEditFlag.Registered, V60Enum.EEditFlag.Deleted, V60Enum.EEditFlag.Modified
                                 '対象のインデックス位置にコンバート元からコンバートする
+                                If indexSource >= countList Then Exit For
                                 ConvertItem(sourceItem, destList.Item(IndexList(indexSource)), oAppOption, IsMonochrome)
                                 ' Counts source entries written so far. The returned value is this
                                 ' count, not a destination index.
