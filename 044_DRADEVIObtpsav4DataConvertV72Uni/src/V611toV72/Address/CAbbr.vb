@@ -56,7 +56,7 @@ Namespace V611toV72.Address
             Dim intNumber As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     Dim intLoop As Integer
                     '上書きか追加が必要な番号を取得
                     For intLoop = intStartIndex To .Count - 1
@@ -89,10 +89,11 @@ Namespace V611toV72.Address
                                     If (IsEnableSendMode(source) = True) Then
                                         ' Each qualifying source fills the next collected slot in
                                         ' order. In the example, the first goes to index 4 and the
-                                        ' second to 7. The number of qualifying sources must not
-                                        ' exceed intCount, or aryint(intNumber) is out of range.
+                                        ' second to 7. Once all intCount slots are filled, the
+                                        ' remaining qualifying sources are not moved.
                                         ' The slot is not Nothing, so ConvertItem updates that
                                         ' existing object instead of creating one.
+                                        If intNumber >= intCount Then Exit For
                                         ConvertItem(source, destList(aryint(intNumber)))
                                         intNumber += 1
                                     End If
