@@ -36,9 +36,9 @@ Namespace V611toV72.UserAuth
             Dim i As Integer
 
             With destList
-                ' Work is done only when at least two entries remain from intStartIndex to the end
+                ' Work is done only when at least one entry remains from intStartIndex to the end
                 ' of destList.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Collects, in list order, the indices of entries flagged Delete or Update
                         ' as the slots to overwrite. For example, if entries 3 and 5 carry those
@@ -66,6 +66,7 @@ Namespace V611toV72.UserAuth
                                     ' The n-th accepted source entry fills the n-th collected
                                     ' slot, so with slots {3, 5} the first accepted entry goes to
                                     ' index 3 and the second to index 5.
+                                    If sourceIndex >= editFlagIndex Then Exit For
                                     ConvertItem(source, destList.Item(destIndex(sourceIndex)), IsMonochrome)
 
                                     sourceIndex = sourceIndex + 1
