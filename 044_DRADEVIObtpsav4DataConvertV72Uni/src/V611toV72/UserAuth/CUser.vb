@@ -39,9 +39,9 @@ Namespace V611toV72.UserAuth
             Dim sourceItemListIndex As Integer = 0
 
             With destList
-                ' The pairing runs only when intStartIndex is below Count - 1. Otherwise nothing
+                ' The pairing runs only when intStartIndex is below Count. Otherwise nothing
                 ' is copied and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     'New or Edit項目のListを構築
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -61,6 +61,7 @@ Namespace V611toV72.UserAuth
                                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each call consumes the next stored dest index, which keeps
                                     ' the pairing in the same order on both sides.
+                                    If sourceItemListIndex >= sourceItemListCount Then Exit For
                                     ConvertItem(sourceItem, .Item(srcIndexList(sourceItemListIndex)), oAppOption, IsMonochrome)
                                     sourceItemListIndex += 1
                             End Select
