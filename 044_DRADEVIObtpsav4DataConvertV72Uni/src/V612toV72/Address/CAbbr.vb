@@ -47,9 +47,9 @@ Namespace V612toV72.Address
             Dim intCount As Integer = 0
             Dim intCurrentIndex As Integer = 0
             Dim i As Integer
-            ' Nothing is moved and 0 is returned when intStartIndex is not below Count - 1, which
+            ' Nothing is moved and 0 is returned when intStartIndex is not below Count, which
             ' includes an empty destination list.
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex < destList.Count) Then
                 For i = intStartIndex  To destList.Count - 1
                     Select Case (destList(i).EditFlag)
                         Case CEnumDefineV72.EEditFlag.Appended, CEnumDefineV72.EEditFlag.Modified
@@ -75,6 +75,7 @@ Namespace V612toV72.Address
                                     ' Passing an existing entry makes ConvertItem overwrite its
                                     ' fields instead of creating a new object, so the list keeps
                                     ' the same instances.
+                                    If intCurrentIndex >= intCount Then Exit For
                                     ConvertItem(source, destList(intArrInt(intCurrentIndex)))
                                     intCurrentIndex += 1
                                 End If
