@@ -44,10 +44,10 @@ Namespace V612toV72.UserAuth
             ' 編集フラグが「更新」「削除」のデータ位置を抽出する
             Dim i As Integer
             With destList
-                ' Scanning only runs when intStartIndex is before the last position. An empty
-                ' destList (Count - 1 = -1), or a start index at or past the last item, leaves
+                ' Scanning only runs when intStartIndex is at or before the last position. An empty
+                ' destList (Count - 1 = -1), or a start index past the last item, leaves
                 ' destList untouched and returns 0.
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex < .Count) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -70,11 +70,12 @@ Namespace V612toV72.UserAuth
                                     DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The i-th qualifying source item overwrites the i-th
-                                    ' extracted slot, pairing by order, not by TrackID. There must
-                                    ' be no more qualifying source items than extracted slots, or
-                                    ' tmpList(copyIndex) throws IndexOutOfRangeException. The
-                                    ' returned ConvertItem value is not needed because the
-                                    ' existing destination object is changed in place.
+                                    ' extracted slot, pairing by order, not by TrackID. Once
+                                    ' every extracted slot is filled, the remaining qualifying
+                                    ' source items are not moved. The returned ConvertItem value
+                                    ' is not needed because the existing destination object is
+                                    ' changed in place.
+                                    If copyIndex >= index Then Exit For
                                     ConvertItem(item, .Item(tmpList(copyIndex)), IsMonochrome)
                                     copyIndex += 1
                             End Select
