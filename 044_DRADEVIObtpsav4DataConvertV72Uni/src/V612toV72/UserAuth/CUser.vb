@@ -36,7 +36,7 @@ Namespace V612toV72.UserAuth
       With destList
 
         'edit flagが"変更(Edited)"または"追加(Added)"のユーザー情報が変換対象
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex < .Count Then
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
               Case CEnumDefine.EEditFlag.Added,
@@ -54,6 +54,7 @@ Namespace V612toV72.UserAuth
                 Case V612_Common.CEnumDefine.EEditFlag.NotRegistered,
                      V612_Common.CEnumDefine.EEditFlag.Appended,
                      V612_Common.CEnumDefine.EEditFlag.Modified
+                  If intToCheckIndex >= intToCheckCount Then Exit For
                   ConvertItem(oldItem, .Item(intToCheckItemArray(intToCheckIndex)), oAppOption, IsMonochrome)
                   intToCheckIndex += 1
               End Select
