@@ -44,10 +44,10 @@ Namespace V613toV72.Address
             With destList
 
 
-                ' Returns 0 and leaves destList untouched unless at least two entries lie between
-                ' intStartIndex and the end. For example, with 5 entries intStartIndex must be 3
+                ' Returns 0 and leaves destList untouched unless at least one entry lies between
+                ' intStartIndex and the end. For example, with 5 entries intStartIndex must be 4
                 ' or less.
-                If intStartIndex >= .Count - 1 Then Return retCnt
+                If intStartIndex >= .Count Then Return retCnt
 
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -65,9 +65,8 @@ Namespace V613toV72.Address
                     For Each item As DataObjectV613.Device.Address.CAbbr In sourceList
 
                         ' Source entries marked DEL_, or carrying any flag not listed, take no
-                        ' slot. Qualifying entries fill the recorded slots in source order, so the
-                        ' caller must not supply more qualifying entries than there are slots. One
-                        ' extra entry would index past the end of intIndexes and throw.
+                        ' slot. Qualifying entries fill the recorded slots in source order; once
+                        ' every slot is filled, the remaining qualifying entries are not moved.
                         Select Case item.EditFlag
                             Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered,
                                 DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended,
@@ -75,6 +74,7 @@ Namespace V613toV72.Address
                                 If IsEnableSendMode(item) = True Then
                                     ' ConvertItem writes into the existing object at this slot.
                                     ' Its return value is not needed because dest is not Nothing.
+                                    If retCnt >= j Then Exit For
                                     Dim strAbbrNo As String = .Item(intIndexes(retCnt)).AbbrNo
                                     ConvertItem(item, .Item(intIndexes(retCnt)))
                                     .Item(intIndexes(retCnt)).AbbrNo = strAbbrNo
