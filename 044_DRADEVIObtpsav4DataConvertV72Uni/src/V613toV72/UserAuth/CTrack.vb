@@ -42,9 +42,9 @@ Public Class CTrack
         Dim intMoveCount As Integer = 0
         Dim i As Integer
         With destList
-            ' When intStartIndex is at or past the last index, nothing is written and 0 is
+            ' When intStartIndex is past the last index, nothing is written and 0 is
             ' returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' check index whose editflag is add(2) or update(4)
                 i = intStartIndex
                 ' Collects, in ascending order, the indices of existing slots flagged Add or
@@ -75,6 +75,7 @@ Public Class CTrack
                                 ' The return value is ignored because ConvertItem writes into the
                                 ' existing slot object itself. No new object replaces it in
                                 ' destList.
+                                If intMoveCount >= intIndex Then Exit For
                                 ConvertItem(source, .Item(Index(intMoveCount)), IsMonochrome)
                                 intMoveCount += 1
                         End Select
