@@ -55,10 +55,10 @@ Namespace V613toV72.UserAuth
 
 
             With destList
-                ' Nothing is scanned or copied unless at least two destination entries lie at or
+                ' Nothing is scanned or copied unless at least one destination entry lies at or
                 ' after intStartIndex. In that case the result is 0 and destList is left
                 ' untouched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     '適用範囲内に変更データが存在するか
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
@@ -85,8 +85,9 @@ Namespace V613toV72.UserAuth
 
                                     ' The n-th changed, added or deleted source record is
                                     ' converted in place into the n-th collected destination slot.
-                                    ' The source must not hold more such records than there are
-                                    ' slots, or TargetIndex(retVal) throws.
+                                    ' Once every slot is filled, the remaining such records are
+                                    ' not moved.
+                                    If retVal >= idx Then Exit For
                                     ConvertItem(item, .Item(TargetIndex(retVal)), oAppOption, IsMonochrome)
                                     retVal += 1
 
