@@ -41,8 +41,8 @@ Namespace V61toV72.Address
 
             With destList
 
-                ' The move only runs when intStartIndex is below the last index of destList.
-                If (intStartIndex < .Count - 1) Then
+                ' The move only runs when intStartIndex is at most the last index of destList.
+                If (intStartIndex < .Count) Then
                     ' Collects, in ascending order, the indexes from intStartIndex onward whose
                     ' entry is flagged add or modify. Only these entries can receive source data.
                     For i = intStartIndex To .Count - 1
@@ -70,6 +70,7 @@ Namespace V61toV72.Address
                                     If IsEnableSendMode(src) Then
                                         ' Passing an existing entry makes ConvertItem fill it in
                                         ' place rather than create a new one.
+                                        If intCnt >= intCntEF Then Exit For
                                         ConvertItem(src, .Item(lstWhereEF(intCnt)))
                                         intCnt = intCnt + 1
                                     End If
