@@ -44,9 +44,9 @@ Namespace V61toV72.UserAuth
             Dim intAddCount As Integer = 0
             Dim idxMove As Integer = 0
 
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index. For
-            ' example, with 5 entries a start of 3 is scanned but a start of 4 is not.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned unless intStartIndex is at most the last index. For
+            ' example, with 5 entries a start of 4 is scanned but a start of 5 is not.
+            If intStartIndex < destList.Count Then
                 ' Collects, in list order, the indexes of entries flagged Add or Edit from
                 ' intStartIndex onward. These are the slots that source items are written into.
                 For i As Integer = intStartIndex To destList.Count - 1
@@ -75,6 +75,7 @@ Namespace V61toV72.UserAuth
                             DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The collected entry is passed as dest, so ConvertItem fills that
                                 ' entry rather than creating a new one.
+                                If idxMove >= intAddCount Then Exit For
                                 ConvertItem(itm, destList(intAddIndexList(idxMove)), IsMonochrome)
                                 idxMove = idxMove + 1
                         End Select
