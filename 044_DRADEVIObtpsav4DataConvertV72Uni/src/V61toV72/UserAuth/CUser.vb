@@ -49,9 +49,9 @@ Namespace V61toV72.UserAuth
             With destList
 
                 ' StartIndex～Lastまで(StartIndexが1ならば[0]は対象外)
-                If CInt(intStartIndex) < .Count - 1 Then
+                If CInt(intStartIndex) < .Count Then
                     ' Only positions from intStartIndex onward are scanned, so earlier destination
-                    ' items are never overwritten. This loop runs only when intStartIndex is below
+                    ' items are never overwritten. This loop runs only when intStartIndex is at most
                     ' the last index.
                     For intLoop = intStartIndex To .Count - 1 Step 1
                         With .Item(intLoop)
@@ -79,12 +79,13 @@ Namespace V61toV72.UserAuth
                             ' intEditIndex(n). Example: 5 destination items, intStartIndex 1,
                             ' items 2 and 4 flagged Add or Edit, so intEditIndex is {2, 4}. The
                             ' first two qualifying source items go to positions 2 and 4, and the
-                            ' method returns 2. A third qualifying item would index past the array
-                            ' and throw.
+                            ' method returns 2. A third qualifying item is not moved, as
+                            ' every slot is filled.
                             Select Case item.EditFlag
                                 Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' コピー実施
+                                    If intCount >= intEditCount Then Exit For
                                     ConvertItem(item, .Item(intEditIndex(intCount)), oAppOption, IsMonochrome)
                                     ' コピーした数をカウント
                                     intCount = intCount + 1
@@ -97,7 +98,7 @@ Namespace V61toV72.UserAuth
             End With
 
             ' This is the number of source items written into destList. It is zero when no slot
-            ' was flagged or the start index was not below the last index.
+            ' was flagged or the start index was past the last index.
             Return intCount
         End Function
 
