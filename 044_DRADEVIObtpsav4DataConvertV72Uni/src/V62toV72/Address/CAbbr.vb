@@ -43,7 +43,7 @@ Namespace V62toV72.Address
 			Dim cnt As Integer = 0
 			Dim cnt_destList As Integer = 0
 
-			If intStartIndex < destList.Count() - 1 Then
+			If intStartIndex < destList.Count() Then
 				For i As Integer = intStartIndex To destList.Count() - 1
 					Select Case destList(i).EditFlag
 						Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -66,11 +66,12 @@ Namespace V62toV72.Address
 								If ((Not (IsEnableSendMode(source)))) Then
 									Continue For
 								End If
-								' Each moved source takes the next freed slot in order. The number
-								' of eligible sources must not exceed cnt, since editIndexes has
-								' exactly cnt entries. The slot object is overwritten in place, so
+								' Each moved source takes the next freed slot in order. Once all
+								' cnt slots in editIndexes are filled, the remaining eligible
+								' sources are not moved. The slot object is overwritten in place, so
 								' properties ConvertItem does not set keep the deleted entry's
 								' values.
+								If cnt_destList >= cnt Then Exit For
 								Dim strAbbrNo As String = destList(editIndexes(cnt_destList)).AbbrNo
 								ConvertItem(source, destList(editIndexes(cnt_destList)))
 								destList(editIndexes(cnt_destList)).AbbrNo = strAbbrNo
