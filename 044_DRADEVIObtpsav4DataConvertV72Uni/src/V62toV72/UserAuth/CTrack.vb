@@ -46,7 +46,7 @@ Public Class CTrack
         Dim intEditIndexes As Integer() = Nothing
         Dim intEditIndexCount As Integer = 0
         Dim intEditCount As Integer = 0
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             '編集情報がある項目のIndexを取得
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
@@ -66,6 +66,7 @@ Public Class CTrack
                             ' row marked None, ReadOnly or Delete overwrites the n-th Add/Edit row
                             ' in place. For example, with Add/Edit rows at 3 and 5, the first two
                             ' such source rows refill rows 3 and 5.
+                            If intEditCount >= intEditIndexCount Then Exit For
                             ConvertItem(sourceInfo, destList.Item(intEditIndexes(intEditCount)), IsMonochrome)
                             intEditCount = intEditCount + 1
                     End Select
