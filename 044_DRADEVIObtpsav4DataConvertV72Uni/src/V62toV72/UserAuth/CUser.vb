@@ -73,7 +73,7 @@ Public Class CUser
 			'コントロール全件から、開始番号以降の
 			'EditFlag = (2 or 4) [変更され、転送が必要] のコントロール番号リストを作成する
 
-			If intStartIndex < (.Count - 1) Then
+			If intStartIndex < .Count Then
 				' Each hit grows the array by one, so conbtnList holds, in ascending order, the
 				' destination indexes from intStartIndex on whose EditFlag is 2 or 4.
 				For idx = intStartIndex To (.Count - 1)
@@ -97,6 +97,7 @@ Public Class CUser
 						Select Case CInt(sourceItem.EditFlag)
 						Case 0, 1, 3
 
+							If indexOfDest >= indexOfEdit Then Exit For
 							ConvertItem(sourceItem, .Item(conbtnList(indexOfDest)), oAppOption, IsMonochrome)
 							indexOfDest += 1
 						End Select
