@@ -40,9 +40,9 @@ Namespace V63toV72.Address
             Dim count As Integer = 0
 
 
-            ' Nothing is scanned and 0 is returned unless intStartIndex is below destList.Count -
-            ' 1. With 5 destination entries, a start index of 4 or more returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is scanned and 0 is returned unless intStartIndex is below destList.Count.
+            ' With 5 destination entries, a start index of 5 or more returns 0.
+            If intStartIndex < destList.Count Then
                 For cntIdx As Integer = intStartIndex To destList.Count - 1
                     ' Collects, in ascending order, the indexes of slots from intStartIndex to the
                     ' end that are already marked Update or Add. Slots with any other flag are
@@ -72,6 +72,7 @@ Namespace V63toV72.Address
                                 If IsEnableSendMode(source) Then
                                     ' A destination object is passed in, so ConvertItem writes
                                     ' into that slot instead of creating a new object.
+                                    If count >= updNum Then Exit For
                                     ConvertItem(source, destList(abbrNoEdit(count)))
                                     count = count + 1
                                 End If
