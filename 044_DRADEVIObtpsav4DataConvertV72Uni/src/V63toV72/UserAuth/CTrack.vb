@@ -48,7 +48,7 @@ Namespace V63toV72.UserAuth
 			Dim i As Integer
 
 			With destList
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					' Collect, in ascending order, the indexes of the destination items flagged
 					' eInsert or eUpdate at or after intStartIndex. Items with other flags are not
 					' overwritten.
@@ -71,10 +71,10 @@ Namespace V63toV72.UserAuth
 									 V63Common.CEnumDefine.EEditFlag.Modified
 									' The n-th source item with eNormal, eInsert or eUpdate is
 									' written into the n-th collected slot, so order is paired by
-									' position. If the source has more such items than there are
-									' slots, indexing past the end of arrIndex throws. The return
-									' value is ignored because the existing destination item is
-									' updated in place.
+									' position. Once every slot is filled, the remaining such items
+									' are not moved. The return value is ignored because the
+									' existing destination item is updated in place.
+									If intConvertNum >= intCheckNum Then Exit For
 									ConvertItem(item, .Item(arrIndex(intConvertNum)), IsMonochrome)
 									intConvertNum += 1
 								Case Else
