@@ -44,9 +44,9 @@ Public Class CUser
         Dim intIndex As Integer
 
         With destList
-            ' Slots are searched only when intStartIndex is below the last index. Otherwise
+            ' Slots are searched only when intStartIndex is at most the last index. Otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
 
                 ' Only destination entries from intStartIndex on that are flagged Add or Up become
                 ' write targets, taken in ascending index order.
@@ -73,6 +73,7 @@ Public Class CUser
                                 ' with any other flag are skipped. Example: slots 3 and 5, with
                                 ' sources A (Modify), B (another flag) and C (Delete), put A into
                                 ' 3 and C into 5, and the function returns 2.
+                                If intMoveCount >= intMoveIndexCount Then Exit For
                                 ConvertItem(target, .Item(intMoveIndexes(intMoveCount)), oAppOption, IsMonochrome)
                                 intMoveCount += 1
                         End Select
