@@ -53,7 +53,7 @@ Namespace V64toV72.Address
 			Dim intIndex As Integer
 
 			With destList
-				If intStartIndex < destList.Count - 1 Then
+				If intStartIndex < destList.Count Then
 					' collect indexes of added or unused rows
 					For intIndex = intStartIndex To destList.Count - 1
 						' Only Added or NotUsed rows are treated as free slots. Rows with any
@@ -77,6 +77,7 @@ Namespace V64toV72.Address
 										' The existing destination row is filled in place, so it
 										' stays the same object in destList. The slot list is used
 										' in the order it was collected.
+										If intMoveIndex >= intAddItemCnt Then Exit For
 										ConvertItem(tmpdata, .Item(intAddIndex(intMoveIndex)))
 										intMoveIndex = intMoveIndex + 1
 									End If 'IsEnableSendMode
