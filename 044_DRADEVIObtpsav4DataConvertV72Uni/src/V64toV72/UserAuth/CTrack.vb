@@ -25,9 +25,9 @@ Namespace V64toV72.UserAuth
             Dim arrIndex As Integer() = Nothing
             Dim i As Integer = 0
             Dim j As Integer = 0
-            ' Slots are only looked for when intStartIndex is below the last index; otherwise
+            ' Slots are only looked for when intStartIndex is at most the last index; otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For Index As Integer = intStartIndex To destList.Count - 1
                     ' Only slots flagged changed or deleted are reused; the scan runs from
                     ' intStartIndex through the end, inclusive.
@@ -49,6 +49,7 @@ Namespace V64toV72.UserAuth
                             Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The return value is not needed because ConvertItem fills the
                                 ' existing destination object in place.
+                                If j >= i Then Exit For
                                 ConvertItem(currentItem, destList(arrIndex(j)), IsMonochrome)
                                 j += 1
                         End Select
