@@ -48,7 +48,7 @@ Namespace V64toV72.UserAuth
             Dim intIndex As Integer = 0
             Dim intRet As Integer = 0
             With destList
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     ' 移行上書き可能なインデックスを取得する
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
@@ -69,6 +69,7 @@ Namespace V64toV72.UserAuth
                                      DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 移行する
+                                    If intRet >= dataCount Then Exit For
                                     CUser.ConvertItem(item, .Item(intNormalIndex(intRet)), oAppOption, IsMonochrome)
                                     intRet = intRet + 1
                             End Select
