@@ -37,7 +37,7 @@ Public Class CAbbr
 		' Search Add or Edit item 
 		With destList
 
-			If intStartIndex < (.Count - 1) Then
+			If intStartIndex < .Count Then
 				For i As Integer = intStartIndex To (.Count - 1)
 					Select Case (.Item(i).EditFlag)
 						Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -57,11 +57,11 @@ Public Class CAbbr
 							' skipped and does not use up a slot.
 							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
 								If (IsEnableSendMode(sourceItem)) Then
-									' Accepted source entries must not outnumber the slots found
-									' above, or intIndexList is indexed past its end. The slot was
-									' just read, so it is not Nothing and ConvertItem fills it in
-									' place. Its EditFlag is replaced by the one derived from the
-									' source.
+									' Once every slot found above is filled, the remaining accepted
+									' source entries are not moved. The slot was just read, so it is
+									' not Nothing and ConvertItem fills it in place. Its EditFlag is
+									' replaced by the one derived from the source.
+									If intAbbrCount >= intCount Then Exit For
 									ConvertItem(sourceItem, .Item(intIndexList(intAbbrCount)))
 									intAbbrCount += 1
 								End If
