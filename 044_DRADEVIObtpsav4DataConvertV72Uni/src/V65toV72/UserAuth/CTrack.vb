@@ -43,9 +43,9 @@ Namespace V65toV72.UserAuth
             Dim intUpdCnt As Integer = 0
 
             With destList
-                ' Nothing is changed and 0 is returned unless the start index lies before the last
+                ' Nothing is changed and 0 is returned unless the start index is at or before the last
                 ' destination item.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
 
                         ' Only destination items flagged Add or Update from the start index onward
@@ -75,6 +75,7 @@ Namespace V65toV72.UserAuth
                                     ' with the collected destination positions, so the Nth such
                                     ' source item overwrites the Nth flagged destination item in
                                     ' place rather than being appended.
+                                    If intUpdCnt >= intAddCnt Then Exit For
                                     ConvertItem(itemSorce, .Item(intIndex(intUpdCnt)), IsMonochrome)
 
                                     intUpdCnt = intUpdCnt + 1
