@@ -38,9 +38,9 @@ Namespace V65toV72.UserAuth
             Dim intCount As Integer = 0
             Dim intOutCount As Integer = 0
             With destList
-                ' Nothing is scanned unless intStartIndex is below Count - 1; otherwise the result
+                ' Nothing is scanned unless intStartIndex is below Count; otherwise the result
                 ' is 0.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects the positions of destination entries flagged Add or LocalTemp, from
                     ' intStartIndex to the end. For example, start 2 with flags Add, Change,
                     ' LocalTemp at 2 to 4 gives slots {2, 4}.
@@ -59,10 +59,10 @@ Namespace V65toV72.UserAuth
                             Select Case obj.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each qualifying source record overwrites the next collected
-                                    ' slot in place, in order. The number of source records
-                                    ' flagged No, Change or Delete must not exceed the slots
-                                    ' found, or arrIndex runs out of range. Source records flagged
-                                    ' Add are skipped and take no slot.
+                                    ' slot in place, in order. Once every slot found is filled, the
+                                    ' remaining records flagged No, Change or Delete are not moved.
+                                    ' Source records flagged Add are skipped and take no slot.
+                                    If intOutCount >= intCount Then Exit For
                                     ConvertItem(obj, .Item(arrIndex(intOutCount)), oAppOption, IsMonochrome)
                                     intOutCount = intOutCount + 1
                             End Select
