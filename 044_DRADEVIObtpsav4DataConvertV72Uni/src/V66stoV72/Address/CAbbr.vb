@@ -271,7 +271,7 @@ Namespace V66stoV72.Address
             Dim intLoop2 As Integer
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects, in ascending order, the indexes from intStartIndex onward whose
                     ' flag is Created or Updated; only these slots are overwritten. Example: flags
                     ' at indexes 3 to 6 of Normal, Created, Updated, Normal with intStartIndex 3
@@ -303,6 +303,7 @@ Namespace V66stoV72.Address
                                     V66sCommon.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(source) Then   'アドレス帳メタを返さない
+                                        If intDestConut >= intWorkCounter Then Exit For
                                         intLoop2 = arrInt(intDestConut)
                                         ' ConvertItem writes into the existing entry, so members
                                         ' it does not set keep their values in destList.
