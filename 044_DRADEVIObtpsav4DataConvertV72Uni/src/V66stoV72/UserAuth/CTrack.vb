@@ -40,7 +40,7 @@ Public Class CTrack
 
         With destList
 
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex < .Count) Then
                 For i = intStartIndex To .Count - 1
                     ' Only destination items flagged Add or Change receive data. Their indexes are
                     ' collected in order.
@@ -62,6 +62,7 @@ Public Class CTrack
                                 DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot is converted in place, so the destination item object
                                 ' stays the same one.
+                                If intSourceCount >= intChangeCount Then Exit For
                                 Call ConvertItem(sourceItem, .Item(intChangeArray(intSourceCount)), IsMonochrome)
                                 intSourceCount = intSourceCount + 1
                         End Select
