@@ -51,8 +51,8 @@ Namespace V66stoV72.UserAuth
             Dim listIndex As Integer = 0
             Dim i As Integer = 0
 
-            'コレクションの最後なら終了
-            If intStartIndex < destList.Count - 1 Then
+            'コレクションの最後を越えたら終了
+            If intStartIndex < destList.Count Then
 
                 ' 変換先のコレクションの編集をサーチして配列に積む
 
@@ -82,8 +82,9 @@ Namespace V66stoV72.UserAuth
                                  DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Pairing is by position: the n-th source item flagged Add, Edit
                                 ' or None updates the n-th collected index. Source items flagged
-                                ' Delete use no slot. There must be no more matching source items
-                                ' than collected indices.
+                                ' Delete use no slot. Once every collected index is filled, the
+                                ' remaining matching source items are not moved.
+                                If listIndex >= AuthEditCount Then Exit For
                                 ConvertItem(item, destList(listDestAuthNo(listIndex)), oAppOption, IsMonochrome)
                                 listIndex += 1
                         End Select
