@@ -34,7 +34,7 @@ Public Class CAbbr
         Dim selectdest() As Integer = Nothing
         Dim intCopyCount As Integer = 0
         Dim intDestIndex As Integer = 0
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             'Dest Index
             For i As Integer = intStartIndex To destList.Count - 1
                 'Item Replace
