@@ -59,7 +59,7 @@ Namespace V66toV72.UserAuth
             Dim wkDL As DataObjectV72.Device.UserAuth.CTrackInfoCollection = destList
 
             '移動可能なdestListのIndexをaryDestIndexに格納する
-            If intStartIndex < wkDL.Count - 1 Then
+            If intStartIndex < wkDL.Count Then
                 For intCnt As Integer = intStartIndex To wkDL.Count - 1
                     ' Only slots flagged Delete or None can be reused. Slots flagged Add, Update
                     ' or Readonly already hold data and are never overwritten.
@@ -81,9 +81,10 @@ Namespace V66toV72.UserAuth
                                  DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each Add, Update or Readonly source item fills the next reusable
-                                ' slot in order, so sourceList must not hold more of these than
-                                ' there are reusable slots. The slot's existing object is filled
+                                ' slot in order; once every reusable slot is filled, the remaining
+                                ' items are not moved. The slot's existing object is filled
                                 ' in place, so the return value is not needed.
+                                If intRetCount >= intCount Then Exit For
                                 ConvertItem(newA, wkDL(aryDestIndex(intRetCount)), IsMonochrome)
                                 intRetCount += 1
                         End Select
