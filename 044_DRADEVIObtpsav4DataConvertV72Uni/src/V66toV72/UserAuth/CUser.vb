@@ -43,9 +43,9 @@ Namespace V66toV72.UserAuth
             Dim FixedItemIndex As Integer = 0
             Dim j As Integer
             With destList
-                ' Nothing is converted, and 0 is returned, unless at least one item lies after
-                ' intStartIndex; an index on or past the last item skips all work.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is converted, and 0 is returned, unless an item lies at or after
+                ' intStartIndex; an index past the last item skips all work.
+                If intStartIndex < .Count Then
                     'Startindexより後ろの位置で変換を行わないIndex番号を取得する。
                     For j = intStartIndex To destList.Count - 1
                         ' Only items flagged None or Update from intStartIndex onward are reused
@@ -67,6 +67,7 @@ Namespace V66toV72.UserAuth
                             ' value is the number of slots overwritten, 2 in the example above.
                             Select Case source.EditFlag
                                 Case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If FixedItemIndex >= NoChangeListCount Then Exit For
                                     ConvertItem(source, (destList.Item(NoChangeIndex(FixedItemIndex))), oAppOption, IsMonochrome)
                                     FixedItemIndex += 1
                             End Select
