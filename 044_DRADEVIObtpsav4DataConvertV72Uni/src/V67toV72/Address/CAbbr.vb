@@ -38,10 +38,10 @@ Namespace V67toV72.Address
             Dim TargetCount As Integer = 0
             Dim ConvertCount As Integer = 0
             With destList
-                ' Runs only when at least two entries exist from intStartIndex onward; otherwise
-                ' nothing is written and 0 is returned. Example: with 5 entries, start index 3 is
-                ' processed but start index 4 is not.
-                If (intStartIndex < .Count - 1) Then
+                ' Runs only when at least one entry exists from intStartIndex onward; otherwise
+                ' nothing is written and 0 is returned. Example: with 5 entries, start index 4 is
+                ' processed but start index 5 is not.
+                If (intStartIndex < .Count) Then
                     ' ConvertListから開始インデックスまで
                     ' メインデータが追加の場合カウントアップ
                     For i As Integer = intStartIndex To .Count - 1
@@ -67,10 +67,9 @@ Namespace V67toV72.Address
                                 Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If (IsEnableSendMode(source) = True) Then
                                         ' Overwrites the existing dest entry in place rather than
-                                        ' adding one. There must be at least as many slots as
-                                        ' qualifying source entries; one more source entry makes
-                                        ' arr(ConvertCount) read past the end and throws
-                                        ' IndexOutOfRangeException.
+                                        ' adding one. Once every slot is filled, the remaining
+                                        ' qualifying source entries are not moved.
+                                        If ConvertCount >= TargetCount Then Exit For
                                         ConvertItem(source, .Item(arr(ConvertCount)))
                                         ConvertCount = ConvertCount + 1
                                     End If
