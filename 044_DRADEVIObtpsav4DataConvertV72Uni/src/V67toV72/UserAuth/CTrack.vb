@@ -41,9 +41,9 @@ Namespace V67toV72.UserAuth
 
             '操作詳細を取得
             With destList
-                ' When intStartIndex is not below Count - 1, nothing is moved and 0 is returned.
-                ' For example, with Count 5 and start 4 no entry is touched.
-                If intStartIndex < destList.Count - 1 Then
+                ' When intStartIndex is not below Count, nothing is moved and 0 is returned.
+                ' For example, with Count 5 and start 5 no entry is touched.
+                If intStartIndex < destList.Count Then
                     For intCount As Integer = intStartIndex To destList.Count - 1
                         ' Only destination entries flagged CREAT_NEW or MODIFY, from intStartIndex
                         ' onward, become overwrite targets, kept in index order. If entries 3 and
@@ -69,6 +69,7 @@ Namespace V67toV72.UserAuth
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so the list keeps its object references and the return value
                                     ' is not needed here.
+                                    If intSourceCount >= intAllArrayCount Then Exit For
                                     ConvertItem(data, destList(intAllArray(intSourceCount)), IsMonochrome)
                                     intSourceCount += 1
                             End Select
