@@ -32,9 +32,9 @@ Public Class CUser
     Dim iCountSelect As Integer = 0
     Dim intMovedCount As Integer = 0
 
-    ' Nothing is moved, and 0 is returned, when intStartIndex is at or past the last index of
+    ' Nothing is moved, and 0 is returned, when intStartIndex is past the last index of
     ' destList.
-    If intStartIndex < destList.Count - 1 Then
+    If intStartIndex < destList.Count Then
       For i As Integer = intStartIndex To destList.Count - 1
         ' Collects, in order, the slots from intStartIndex on that are Deleted or Empty. Only
         ' these slots can be overwritten.
@@ -49,11 +49,12 @@ Public Class CUser
         For Each sourceItem As DataObjectV67.Device.UserAuth.CUserInfo In sourceList
           Select Case sourceItem.EditFlag
             ' Only these three source flags are moved. Each one fills the next free slot in place,
-            ' so the slot object keeps its identity in destList. There must be no more such items
-            ' than free slots, or indexing arrSelectIndex throws.
+            ' so the slot object keeps its identity in destList. Once every free slot is filled,
+            ' the remaining such items are not moved.
             Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotEdited, _
             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, _
             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+              If intMovedCount >= iCountSelect Then Exit For
               ConvertItem(sourceItem, destList.Item(arrSelectIndex(intMovedCount)), oAppOption, IsMonochrome)
               intMovedCount += 1
             Case Else
