@@ -45,7 +45,7 @@ Namespace V70toV72.Address
             ' Set Flag
             Dim intEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             ' Set 'Enable' data list
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     intEditFlag = destList.Item(i).EditFlag
                     If intEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended _
@@ -75,6 +75,7 @@ Namespace V70toV72.Address
                             Else
                                 ' intMoveCount is both the number of entries moved so far and the
                                 ' position of the next free slot in SearchIndices.
+                                If intMoveCount >= SearchCount Then Exit For
                                 destElement = destList.Item(SearchIndices(intMoveCount))
                                 ' Set DestList
                                 ConvertItem(element, destElement)
