@@ -50,10 +50,10 @@ Public Class CTrack
         Dim cntVer As Integer
 
         With destList
-            ' The scan runs only when intStartIndex is below the last index. For example, with
-            ' Count = 5, a start of 3 scans items 3 and 4, while a start of 4 or more scans
+            ' The scan runs only when intStartIndex is at most the last index. For example, with
+            ' Count = 5, a start of 4 scans item 4, while a start of 5 or more scans
             ' nothing and the function returns 0.
-            If (intStartIndex < .Count - 1) = True Then
+            If (intStartIndex < .Count) = True Then
                 ' Records, in ascending order, the indices of destination entries flagged Change
                 ' or ChangeTemp. These are the slots the source items get written into. For
                 ' example, flags at 2 and 4 give aryAddFlag = {2, 4}.
@@ -69,8 +69,8 @@ Public Class CTrack
 
                 If (intAdd > 0) Then
                     ' Each source item flagged Origin, ReadOnly or Change takes the next collected
-                    ' slot, in order. Items with other flags are skipped and use no slot, so the
-                    ' collected slots must be at least as many as these items.
+                    ' slot, in order. Items with other flags are skipped and use no slot; once
+                    ' every collected slot is filled, the remaining items are not moved.
                     For Each wsrc As DataObjectV70.Device.UserAuth.CTrackInfo In sourceList
                         Select Case wsrc.EditFlag
                             Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered,
@@ -78,6 +78,7 @@ Public Class CTrack
                                 DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Writes into the existing destination object in place, so the
                                 ' return value is not needed.
+                                If intOrg >= intAdd Then Exit For
                                 ConvertItem(wsrc, .Item(aryAddFlag(intOrg)), IsMonochrome)
                                 intOrg += 1
                         End Select
