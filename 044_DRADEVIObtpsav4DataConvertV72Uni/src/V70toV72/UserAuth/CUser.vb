@@ -17,7 +17,7 @@ Namespace V70toV72.UserAuth
 
         ''' <summary>
         ''' Fills reusable slots of destList, starting at intStartIndex, with converted source
-        ''' entries and returns how many slots were written. A start index at or past the last
+        ''' entries and returns how many slots were written. A start index past the last
         ''' position (Count - 1) leaves the list untouched and returns 0.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV70.Device.UserAuth.CUserInfoCollection, _
@@ -30,7 +30,7 @@ Namespace V70toV72.UserAuth
             Dim intSubIndex As Integer = 0
             With destList
                 ' コレクションに空きがあるかチェック
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' 空きインデックスを取得
                     Dim i As Integer
                     ' A slot is reusable only if its flag is None or Modify. Entries with any
