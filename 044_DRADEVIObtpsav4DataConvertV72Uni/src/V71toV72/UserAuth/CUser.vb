@@ -43,8 +43,8 @@ Namespace V71toV72.UserAuth
 			Dim intTargetCount As Integer = 0
 
 			' Only entries from intStartIndex onward are candidates; nothing is touched when
-			' intStartIndex is not below the last index.
-			If (intStartIndex < destList.Count - 1) Then
+			' intStartIndex is past the last index.
+			If (intStartIndex < destList.Count) Then
 				For i As Integer = intStartIndex To destList.Count - 1
 					' Only slots flagged Create_New or Yet are collected as free targets, in
 					' ascending index order.
@@ -66,6 +66,7 @@ Namespace V71toV72.UserAuth
 								v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
 								' The returned value is ignored because the slot object itself is
 								' filled in.
+								If intTargetCount >= intAddCount Then Exit For
 								ConvertItem(item, destList(intIndexArray(intTargetCount)), oAppOption, IsMonochrome)
 								intTargetCount += 1
 								If (intTargetCount >= intAddCount) Then Exit For
