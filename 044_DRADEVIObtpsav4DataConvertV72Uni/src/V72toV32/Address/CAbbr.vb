@@ -50,9 +50,9 @@ Namespace V72toV32.Address
             Dim itemSource As v4.DataObjectV72.Device.Address.CAbbr
             Dim itemDest As v3.DataObjectV32.Device.Address.CAbbr
 
-            ' When intStartIndex >= Count - 1, so that fewer than two dest entries remain from
+            ' When intStartIndex >= Count, so that no dest entry remains from
             ' intStartIndex to the end, nothing is scanned and 0 is returned.
-            If intStartIndex < (destList.Count - 1) Then
+            If intStartIndex < destList.Count Then
                 ' Collects the target indexes in ascending order. Example: with start 3 and flags
                 ' Add, none, Edit, Add at 3..6, ConvertModeList becomes {3, 5, 6}.
                 For indexDest = intStartIndex To (destList.Count - 1)
@@ -67,8 +67,8 @@ Namespace V72toV32.Address
                 '更新対象の部品CD使用可否を移行
                 If converModeCnt > 0 Then
                     ' Pairing is purely positional: the n-th qualifying source entry overwrites
-                    ' destList(ConvertModeList(n)). There must be no more qualifying source
-                    ' entries than converModeCnt, otherwise the array index runs out of range.
+                    ' destList(ConvertModeList(n)). Once all converModeCnt slots are filled, the
+                    ' remaining qualifying source entries are not moved.
                     For Each itemSource In sourceList
                         Select Case itemSource.EditFlag
                             Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -76,6 +76,7 @@ Namespace V72toV32.Address
                                     ' dest is an existing entry here, so ConvertItem updates it in
                                     ' place. That includes its EditFlag, which becomes the one
                                     ' derived from the source.
+                                    If convertSuccessCnt >= converModeCnt Then Exit For
                                     ConvertItem(itemSource, destList(ConvertModeList(convertSuccessCnt)))
                                     convertSuccessCnt = convertSuccessCnt + 1
                                 End If
