@@ -21,9 +21,9 @@ Namespace V72toV322.UserAuth
             Dim intOverWriteCount As Integer = 0
             Dim intMoveCount As Integer = 0
             With destList
-                ' Runs only when intStartIndex is before the last index. A start at the last
-                ' index, or at or past Count, writes nothing and returns 0.
-                If intStartIndex < destList.Count - 1 Then
+                ' Runs only when intStartIndex is at or before the last index. A start at or
+                ' past Count writes nothing and returns 0.
+                If intStartIndex < destList.Count Then
                     'item overwrite
                     For ii As Integer = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(ii).EditFlag
