@@ -41,9 +41,9 @@ Namespace V72toV40.Address
 			' Counts the free slots found. It is also the next write position in intArrayIndex.
 			intStartNoIndex = 0	'Nextコレクション要素数
 			Dim intMoveCount As Integer = 0	'移行した数
-			' The scan runs only when intStartIndex is below the last index. With an empty or
-			' one-item destList, nothing is moved and 0 is returned.
-			If intStartIndex < destList.Count - 1 Then
+			' The scan runs only when intStartIndex is at most the last index. With an empty
+			' destList, nothing is moved and 0 is returned.
+			If intStartIndex < destList.Count Then
 
 				'開始インデックスが、現在のコレクション要素数より小さい場合
 				For i = intStartIndex To destList.Count - 1
@@ -76,6 +76,7 @@ Namespace V72toV40.Address
 									' Free slots are filled in the order they were found. For
 									' example, free slots 3 and 7 take the first and second
 									' accepted source entries.
+									If intMoveCount >= intStartNoIndex Then Exit For
 									Dim strAbbrNo As String = destList(intArrayIndex(intMoveCount)).AbbrNo
 									ConvertItem(sourceAbbr, destList(intArrayIndex(intMoveCount)))
 									destList(intArrayIndex(intMoveCount)).AbbrNo = strAbbrNo
