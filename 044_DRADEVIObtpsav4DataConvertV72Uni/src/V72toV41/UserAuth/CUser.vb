@@ -32,9 +32,9 @@ Namespace V72toV41.UserAuth
             Dim updateIndexes() As Integer = Nothing
             Dim updateCount As Integer = 0
             Dim sourceIndex As Integer = 0
-            ' Nothing is done unless intStartIndex is below the last index. Example: with Count 5,
-            ' a start of 4 or more returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is done unless intStartIndex is at most the last index. Example: with Count 5,
+            ' a start of 5 or more returns 0.
+            If intStartIndex < destList.Count Then
                 Dim destIndex As Integer
                 With destList
                     ' Collects the positions of existing entries flagged Modify or Delete, in
@@ -56,8 +56,8 @@ Namespace V72toV41.UserAuth
                     If updateCount > 0 Then
                         ' Source items are paired with the collected positions by order: the n-th
                         ' qualifying source item overwrites the entry at the n-th collected
-                        ' position. sourceList must not hold more qualifying items than positions
-                        ' collected.
+                        ' position. Once every collected position is filled, the remaining
+                        ' qualifying items are not moved.
                         For Each obj As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                             Select Case obj.EditFlag
                                 ' Source items flagged otherwise are skipped and consume no
@@ -65,6 +65,7 @@ Namespace V72toV41.UserAuth
                                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is ignored because the existing entry is
                                     ' updated in place.
+                                    If sourceIndex >= updateCount Then Exit For
                                     ConvertItem(obj, .Item(updateIndexes(sourceIndex)), oAppOption)
                                     sourceIndex += 1
                             End Select
