@@ -60,9 +60,9 @@ Namespace V72toV42.UserAuth
             Dim i As Integer
 
             With destList
-                ' When intStartIndex is the last index or beyond, nothing is scanned or written
+                ' When intStartIndex is beyond the last index, nothing is scanned or written
                 ' and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' 一旦変更フラグを確認して検索処理
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
