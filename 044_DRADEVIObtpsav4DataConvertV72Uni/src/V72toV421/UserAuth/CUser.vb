@@ -55,9 +55,9 @@ Namespace V72toV421.UserAuth
             Dim j As Integer
 
 
-            ' Work is done only when intStartIndex is below the last index of destList. Otherwise
+            ' Work is done only when intStartIndex is at most the last index of destList. Otherwise
             ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
 
                 'Src数取り直し
                 For j = intStartIndex To destList.Count - 1
@@ -77,8 +77,8 @@ Namespace V72toV421.UserAuth
                     ' Each eAdd, eReplace or eNone source entry takes the next collected slot in
                     ' order, and eDelete entries take none. For example, with slots at 3 and 5,
                     ' the source [eAdd, eDelete, eNone] writes into dest(3) and dest(5) and
-                    ' returns 2. More such entries than slots makes intIndex(intSrcNum) go out of
-                    ' range.
+                    ' returns 2. Once every slot is filled, the remaining such entries are not
+                    ' moved.
                     For Each key As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
 
                         'Destに積む
@@ -88,6 +88,7 @@ Namespace V72toV421.UserAuth
                                 ' The slot object is overwritten in place, so the return value is
                                 ' not needed. Its AuthUserSetting is replaced by a new object, and
                                 ' its EditFlag becomes the mapped source flag.
+                                If intSrcNum >= intIndexCount Then Exit For
                                 ConvertItem(key, destList(intIndex(intSrcNum)), oAppOption)
                                 intSrcNum = intSrcNum + 1
 
