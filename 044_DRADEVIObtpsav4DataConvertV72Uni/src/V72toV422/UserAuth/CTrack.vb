@@ -47,10 +47,10 @@ Namespace V72toV422.UserAuth
 
             With destList
 
-                ' With intStartIndex at or past the last index (Count - 1), Exit Function returns
+                ' With intStartIndex past the last index (Count - 1), Exit Function returns
                 ' the Integer default 0 and destList is left unchanged; for example, with Count 5
-                ' only start indexes 0 to 3 go on.
-                If intStartIndex >= .Count - 1 Then
+                ' only start indexes 0 to 4 go on.
+                If intStartIndex >= .Count Then
                     Exit Function
                 End If
 
