@@ -57,9 +57,9 @@ Namespace V72toV50.Address
 
             Dim convertCnt As Integer = 0
 
-            ' Nothing is moved when intStartIndex is at or past the last dest position, for
-            ' example 4 when dest holds 5 items; the result is then 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved when intStartIndex is past the last dest position, for
+            ' example 5 when dest holds 5 items; the result is then 0.
+            If intStartIndex < destList.Count Then
 
                 'Index value before start index should not be changed. 
 
@@ -98,6 +98,7 @@ Namespace V72toV50.Address
 
                                         ' The dest item is updated in place through the ByRef
                                         ' argument; no item is added or removed from destList.
+                                        If convertCnt >= deleteCnt Then Exit For
                                         CAbbr.ConvertItem(source1, destList.Item(deleteIndex(convertCnt)))
 
                                         convertCnt = convertCnt + 1
