@@ -29,9 +29,9 @@ Public Class CUser
         Dim intEditFlagConvertedCount As Integer = 0
 
         With destList
-            ' Returns 0 without touching the list when the start index is the last index or
-            ' beyond.
-            If intStartIndex >= (.Count - 1) Then
+            ' Returns 0 without touching the list when the start index is beyond the last
+            ' index.
+            If intStartIndex >= .Count Then
                 Return 0
             End If
 
@@ -60,6 +60,7 @@ Public Class CUser
                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, _
                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                            If intEditFlagConvertedCount >= intEditFlagTargetCount Then Exit For
                             ConvertItem(oItem, .Item(intEditFlagTarget(intEditFlagConvertedCount)), oAppOption)
                             intEditFlagConvertedCount += 1
                     End Select
