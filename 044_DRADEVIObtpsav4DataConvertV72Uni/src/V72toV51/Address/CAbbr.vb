@@ -52,9 +52,9 @@ Namespace V72toV51.Address
 
             'インデックス番号でチェックを行う
             'その後、配列数作成
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Nothing is changed and 0 is returned unless intStartIndex is below
-                ' destList.Count - 1. A start at the last index or beyond leaves the list
+                ' destList.Count. A start beyond the last index leaves the list
                 ' untouched.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
@@ -76,10 +76,11 @@ Namespace V72toV51.Address
                         Select Case sourceItem.EditFlag
                             Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(sourceItem) = True Then
-                                    ' There must be no more qualifying source items than collected
-                                    ' slots, since each one takes the next slot index. ConvertItem
+                                    ' Each qualifying source item takes the next slot index; once every
+                                    ' collected slot is filled, the remaining items are not moved. ConvertItem
                                     ' rewrites the slot's fields and its EditFlag from the source
                                     ' item, so the slot's Edited or Add flag is replaced.
+                                    If intMoveCount >= intConvertCount Then Exit For
                                     ConvertItem(sourceItem, destList(intConvertIndexList(intMoveCount)))
                                     ' Counts only the items actually written, and this count is
                                     ' the value returned.
