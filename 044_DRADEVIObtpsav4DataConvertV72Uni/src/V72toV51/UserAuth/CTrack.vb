@@ -53,8 +53,8 @@ Namespace V72toV51.UserAuth
       Dim arrCount As Integer = 0
       Dim itemCount As Integer = 0
 
-      ' Returns 0 and changes nothing when intStartIndex is at or past the last index of destList.
-      If intStartIndex >= destList.Count - 1 Then Return 0
+      ' Returns 0 and changes nothing when intStartIndex is past the last index of destList.
+      If intStartIndex >= destList.Count Then Return 0
 
       '変更位置を取得
       For index = intStartIndex To destList.Count - 1
