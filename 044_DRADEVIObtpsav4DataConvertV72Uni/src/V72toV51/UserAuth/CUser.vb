@@ -56,7 +56,7 @@ Public Class CUser
         With destList
             ' Free slots are looked for only from intStartIndex onward, so earlier destination
             ' entries are never overwritten.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
 
                 For idx = intStartIndex To .Count - 1
                     Select Case .Item(idx).EditFlag
