@@ -40,7 +40,7 @@ Public Class CAbbr
         Dim intCurIndex As Integer = 0
 
         ' Get list and index.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For cntSearch As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(cntSearch).EditFlag
                     Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -61,9 +61,10 @@ Public Class CAbbr
                              DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Skipped source entries use no slot, so slots are filled in source
-                            ' order. There must be no more qualifying source entries than
-                            ' collected slots, or aryIndexList is read past its end and throws.
+                            ' order. Once every collected slot is filled, the remaining qualifying
+                            ' source entries are not moved.
                             If True = IsEnableSendMode(objSource) Then
+                                If intCurIndex >= intCount Then Exit For
                                 ConvertItem(objSource, destList.Item(aryIndexList(intCurIndex)))
                                 intCurIndex += 1
                             End If
