@@ -45,7 +45,7 @@ Public Class CAbbr
         Dim intTmpCount As Integer = 0
 
         ' 移送を行うことによりAbbrNoを飛び飛びでなくしたいため、先に移送先の移送対象であるEditFlagを持つAbbrNoを収集する
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
                     ' Only Update and NoEdit entries are reusable slots. Entries with any other
@@ -75,6 +75,7 @@ Public Class CAbbr
                                 ' slot's earlier values. Example: with slots at positions 3 and 7
                                 ' and two eligible source entries, the first fills 3, the second
                                 ' fills 7, and 2 is returned.
+                                If intPos >= intTmpCount Then Exit For
                                 ConvertItem(p_Abbr, destList(strAbbrNoAry(intPos)))
                                 intPos += 1
                             End If
