@@ -48,9 +48,9 @@ Public Class CAbbr
         Dim index As Integer = 0
         Dim listIndex As Integer
 
-        ' Nothing is done unless intStartIndex is below the last index; with 5 entries only a
-        ' start of 0 to 3 proceeds, and 0 is returned otherwise.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is done unless intStartIndex is at most the last index; with 5 entries only a
+        ' start of 0 to 4 proceeds, and 0 is returned otherwise.
+        If intStartIndex < destList.Count Then
             ' Collects, in list order, the positions of entries flagged Update or Delete; only
             ' these slots can be overwritten.
             For listIndex = intStartIndex To (destList.Count - 1) Step 1
@@ -84,6 +84,7 @@ Public Class CAbbr
                                 ' Each written entry takes the next collected slot in order, so
                                 ' the third one written goes to the position held in DataIndex(2).
                                 ' The target is filled in place because it is not Nothing.
+                                If index >= destIndex Then Exit For
                                 Dim strAbbrNo As String = .Item(DataIndex(index)).AbbrNo
                                 ConvertItem(src, .Item(DataIndex(index)))
                                 .Item(DataIndex(index)).AbbrNo = strAbbrNo
