@@ -42,9 +42,9 @@ Namespace V72toV521.UserAuth
 
             With destList
 
-                ' Work happens only when intStartIndex is below the last index. Otherwise nothing
+                ' Work happens only when intStartIndex is at most the last index. Otherwise nothing
                 ' is written and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
 
                     For intLoopCounter = intStartIndex To (.Count - 1)
 
@@ -82,8 +82,9 @@ Namespace V72toV521.UserAuth
                                     ' Writes into the existing slot object in place, so the return
                                     ' value is not needed. Eligible sources fill the marked slots
                                     ' in order: the first eligible source goes to the first marked
-                                    ' slot, the second to the second, and so on. Callers must pass
-                                    ' no more eligible sources than there are marked slots.
+                                    ' slot, the second to the second, and so on. Once every marked slot
+                                    ' is filled, the remaining eligible sources are not moved.
+                                    If intSourceCount >= intModifiedCount Then Exit For
                                     ConvertItem(source, .Item(intDestIndex(intSourceCount)), oAppOption, IsMonochrome)
 
                                     intSourceCount += 1
