@@ -56,9 +56,9 @@ Namespace V72toV521.UserAuth
       Dim aryTarget() As Integer = Nothing
 
       With destList
-        ' Returns 0 without converting when intStartIndex is at or past the last index. With Count
-        ' = 1 and a start of 0 (0 >= 0), nothing is converted.
-        If (intStartIndex >= (.Count - 1)) Then
+        ' Returns 0 without converting when intStartIndex is past the last index. With Count
+        ' = 1 and a start of 1 (1 >= 1), nothing is converted.
+        If (intStartIndex >= .Count) Then
           GoTo FINALLY_MOVE
         End If
         'Get the index for the information defined as [NEW] or [MODIFY] 
@@ -81,6 +81,7 @@ Namespace V72toV521.UserAuth
         For Each objSource As SrcUser.CUserInfo In sourceList
           Select Case CType(objSource.EditFlag, SrcCommon.CEnumDefine.EEditFlag)
             Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
+              If intIndex >= intNewCnt Then Exit For
               ConvertItem(objSource, .Item(aryTarget(intIndex)), oAppOption)
               intIndex += 1
             Case Else
