@@ -53,7 +53,7 @@ Namespace V72toV53.Address
             With destList
 
                 ' 変換元アイテム数だけループ
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     '================================
                     ' Unity上書き対象アイテム
