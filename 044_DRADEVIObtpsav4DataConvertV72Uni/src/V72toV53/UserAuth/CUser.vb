@@ -36,9 +36,9 @@ Namespace V72toV53.UserAuth
 
             ' 該当being検索
             With destList
-                ' Slots are searched only when intStartIndex is below Count - 1. For example, with
-                ' Count = 5 the search runs for a start of 0 to 3, and a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Slots are searched only when intStartIndex is below Count. For example, with
+                ' Count = 5 the search runs for a start of 0 to 4, and a start of 5 returns 0.
+                If intStartIndex < .Count Then
                     ' destListのCount-1までFor回す
                     Dim cond As Integer = .Count - 1
                     For idx As Integer = intStartIndex To cond
@@ -66,6 +66,7 @@ Namespace V72toV53.UserAuth
                                 Case V72Data.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                      V72Data.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      V72Data.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If iCountResult >= iCountTarget Then Exit For
                                     ConvertItem(sourceItem, .Item(aryintTarget(iCountResult)), oAppOption)
                                     iCountResult += 1
                             End Select
