@@ -47,9 +47,9 @@ Public Class CAbbr
         Dim index As Integer = 0 ' コピー用のindexのListの要素数
         Dim convertIndex As Integer = 0 ' 実際にコピーするListの要素数　idの変換に使用 
 
-        ' This only runs when intStartIndex is below the last index of destList. Otherwise nothing
+        ' This only runs when intStartIndex is at most the last index of destList. Otherwise nothing
         ' is copied and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For i As Integer = intStartIndex To (destList.Count - 1)
                 ' Entries marked Delete or NoUse count as free slots to reuse. For example, with 5
                 ' entries, intStartIndex 1 and entries 2 and 4 marked Delete, indexList becomes
@@ -80,8 +80,9 @@ Public Class CAbbr
                                 Continue For
                             End If
                             ' The existing destination object is passed in, so its fields are
-                            ' overwritten in place rather than replaced. convertIndex is valid
-                            ' only while the eligible entries do not outnumber the free slots.
+                            ' overwritten in place rather than replaced. Once every free slot is
+                            ' filled, the remaining eligible entries are not moved.
+                            If convertIndex >= index Then Exit For
                             Dim strAbbrNo As String = destList(indexList(convertIndex)).AbbrNo
                             ConvertItem(sourceItem, destList(indexList(convertIndex)))
                             destList(indexList(convertIndex)).AbbrNo = strAbbrNo
