@@ -34,7 +34,7 @@ Namespace V72toV54.UserAuth
         ''' <summary>
         ''' Overwrites existing destination records in place instead of appending. Returns how many
         ''' destination slots were overwritten, which is 0 when no slot qualifies or when
-        ''' intStartIndex is not below Count - 1.
+        ''' intStartIndex is not below Count.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV72.Device.UserAuth.CUserInfoCollection, ByRef destList As DataObjectV54.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
             Dim indexList() As Integer = Nothing
@@ -42,9 +42,9 @@ Namespace V72toV54.UserAuth
             Dim position As Integer = 0
             Dim i As Integer
             With destList
-                ' The strict "< .Count - 1" means a start index on the last item does nothing, so
-                ' a single-item tail is never reused.
-                If intStartIndex < .Count - 1 Then
+                ' The test "< .Count" lets a start index on the last item scan that item, so
+                ' a single-item tail is reused too.
+                If intStartIndex < .Count Then
                     ' Only items flagged Update or Delete from intStartIndex on are taken as
                     ' reusable slots, and their indexes are kept in ascending order.
                     For i = intStartIndex To .Count - 1
@@ -69,6 +69,7 @@ Namespace V72toV54.UserAuth
                                         , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem writes into the existing destination object, so
                                     ' the collection keeps the same instance at that index.
+                                    If position >= indexCount Then Exit For
                                     CUser.ConvertItem(oUserInfo, .Item(indexList(position)), oAppOption)
                                     position = position + 1
                             End Select
