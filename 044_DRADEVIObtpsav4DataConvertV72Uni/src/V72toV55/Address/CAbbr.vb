@@ -30,9 +30,9 @@ Public Class CAbbr
         Dim count As Integer = 0
         Dim idx As Integer = 0
 
-        ' Nothing is written when the start index is the last index or beyond. For example, with
-        ' Count 5 a start of 4 returns 0.
-        If intStartIndex >= (destList.Count - 1) Then Return 0
+        ' Nothing is written when the start index is beyond the last index. For example, with
+        ' Count 5 a start of 5 returns 0.
+        If intStartIndex >= destList.Count Then Return 0
 
         ' Collects slot indices in list order, and keys grows by one per match. For example, flags
         ' Add, None, Delete from index 0 give keys = {0, 2}.
@@ -49,8 +49,8 @@ Public Class CAbbr
         If count <= 0 Then Return 0
 
 
-        ' The number of convertible Add, Update and Delete sources must not exceed the slots
-        ' collected. Otherwise keys(idx) throws IndexOutOfRangeException.
+        ' Once every collected slot is filled, the remaining convertible Add, Update
+        ' and Delete sources are not moved.
         For Each source As DataObjectV72.Device.Address.CAbbr In sourceList
             Select Case source.EditFlag
                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -59,6 +59,7 @@ Public Class CAbbr
                     ' Sources filtered out here do not use up a slot, so the next accepted source
                     ' takes the same slot.
                     If IsEnableSendMode(source) Then
+                        If idx >= count Then Exit For
                         Dim strAbbrNo As String = destList.Item(keys(idx)).AbbrNo
                         ConvertItem(source, destList.Item(keys(idx)))
                         destList.Item(keys(idx)).AbbrNo = strAbbrNo
