@@ -33,9 +33,9 @@ Namespace V72toV55.UserAuth
             Dim i As Integer
 
             With destList
-                ' Runs only when intStartIndex is below Count - 1, so a start at the last index or
-                ' a list of 0 or 1 items writes nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Runs only when intStartIndex is below Count, so a start past the last index or
+                ' an empty list writes nothing and returns 0.
+                If intStartIndex < .Count Then
                     'index項目の確認
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
@@ -55,9 +55,10 @@ Namespace V72toV55.UserAuth
                             Select Case (val.EditFlag)
                                 ' Pairing is by position: the n-th source item with Read, Update
                                 ' or Delete overwrites the n-th collected slot. Both lists must be
-                                ' in the same order, and there must be no more such source items
-                                ' than itemMax. Create sources are skipped.
+                                ' in the same order. Once all itemMax slots are filled, the remaining
+                                ' such source items are not moved. Create sources are skipped.
                                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If ctr >= itemMax Then Exit For
                                     Call CTrack.ConvertItem(val, destList(itemList(ctr)), oAppOption, IsMonochrome)
                                     ctr += 1
                                 Case Else
