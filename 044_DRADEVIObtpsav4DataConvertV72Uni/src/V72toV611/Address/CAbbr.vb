@@ -43,9 +43,9 @@ Namespace V72toV611.Address
             jj = 0
             Dim index As Integer = 0
 
-            ' Runs only when the start index is below the last slot, so a start index equal to the
+            ' Runs only when the start index is at most the last slot, so a start index past the
             ' last slot writes nothing and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' データ情報リストに書き込む
                 For ii = intStartIndex To destList.Count - 1
                     ' Slots flagged eDelete or eNone are treated as free. Their positions are
@@ -73,6 +73,7 @@ Namespace V72toV611.Address
                                  DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) Then
                                     ' 書き込む
+                                    If index >= jj Then Exit For
                                     Dim strAbbrNo As String = destList(arrNo(index)).AbbrNo
                                     ConvertItem(item, destList(arrNo(index)))
                                     destList(arrNo(index)).AbbrNo = strAbbrNo
