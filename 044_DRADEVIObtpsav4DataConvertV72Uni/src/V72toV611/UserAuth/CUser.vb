@@ -47,9 +47,9 @@ Public Class CUser
 
         'Index for update original list
         With destList
-            ' Slots are reused only when intStartIndex is below the last index of destList;
+            ' Slots are reused only when intStartIndex is at most the last index of destList;
             ' otherwise nothing is overwritten and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For intItemOfIndex1 = intStartIndex To .Count - 1
                     ' Only slots flagged NoCheck or Delete are collected as reusable, in ascending
                     ' index order.
