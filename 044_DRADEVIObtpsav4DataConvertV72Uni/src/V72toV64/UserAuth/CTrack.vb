@@ -31,9 +31,9 @@ Public Class CTrack
         Dim intEditPointProgress As Integer = 0
 
         With destList
-            ' Runs only when at least two destination entries lie from intStartIndex onward.
+            ' Runs only when at least one destination entry lies from intStartIndex onward.
             ' Otherwise nothing is overwritten and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' Records, in ascending order, the destination entries flagged DISP_EDIT or
                 ' NEED_DELETE. These are the slots that source edits may overwrite.
                 For inti As Integer = intStartIndex To .Count - 1
