@@ -24,7 +24,7 @@ Namespace V72toV65.UserAuth
             Dim i As Integer = 0
             ' Slots are looked for only from intStartIndex onward. If no slot is found, nothing is
             ' converted and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -38,13 +38,14 @@ Namespace V72toV65.UserAuth
 
             Dim moveCount As Integer = 0
             If moveToCount > 0 Then
-                ' Source items with any other flag are skipped and use up no slot. There must be
-                ' at least as many flagged source items as slots found, or indexing moveTo throws.
+                ' Source items with any other flag are skipped and use up no slot. Once every
+                ' slot found is filled, the remaining flagged source items are not moved.
                 For Each item As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                     Select Case item.EditFlag
                         Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            If moveCount >= moveToCount Then Exit For
                             ConvertItem(item, destList(moveTo(moveCount)), oAppOption)
                             moveCount = moveCount + 1
                     End Select
