@@ -31,9 +31,9 @@ Public Class CUser
         Dim objDst As DataObjectV66.Device.UserAuth.CUserInfoCollection
 
         objDst = destList
-        ' Nothing is written and 0 is returned when intStartIndex is the last index of destList or
-        ' beyond it.
-        If intStartIndex >= objDst.Count - 1 Then Return intCount2
+        ' Nothing is written and 0 is returned when intStartIndex is beyond the last index of
+        ' destList.
+        If intStartIndex >= objDst.Count Then Return intCount2
 
         ' Collects, in order, the indexes of destList entries flagged Delete or New; only these
         ' slots may be overwritten. Example: Count 6, start 1, such flags at 2 and 5 give aryIndex
