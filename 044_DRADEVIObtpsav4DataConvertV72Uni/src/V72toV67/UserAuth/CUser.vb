@@ -41,9 +41,9 @@ Namespace V72toV67.UserAuth
             Dim intArgCount As Integer = 0
             Dim intCount As Integer = 0
 
-            ' A start index at or past the last entry returns 0 and leaves destList untouched. For
-            ' example, with Count 3 and a start index of 2, nothing is converted.
-            If intStartIndex < (destList.Count - 1) Then
+            ' A start index past the last entry returns 0 and leaves destList untouched. For
+            ' example, with Count 3 and a start index of 3, nothing is converted.
+            If intStartIndex < destList.Count Then
                 ' Collect, in order, the dest slots flagged Modify or Overwrite. For example, with
                 ' five entries, start 1 and flags Modify, NoChange, Overwrite, Modify at 1 to 4,
                 ' aryArgs becomes {1, 3, 4}.
