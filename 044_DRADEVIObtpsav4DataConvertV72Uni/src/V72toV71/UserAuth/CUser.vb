@@ -48,7 +48,7 @@ Namespace V72toV71.UserAuth
             Dim moveCount As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     '追加・更新用のデータが配列に何件あるか検索
                     For i = intStartIndex To .Count - 1
@@ -75,6 +75,7 @@ Namespace V72toV71.UserAuth
                                 ' into slot 7.
                                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '追加・更新用のデータを上記で検索した配列に返す
+                                    If moveCount >= changeCount Then Exit For
                                     ConvertItem(source, .Item(changeListIndex(moveCount)), oAppOption)
 
                                     moveCount = moveCount + 1
