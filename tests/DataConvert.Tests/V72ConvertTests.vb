@@ -65,4 +65,24 @@ Public Class V72ConvertTests
         Assert.Equal("False", v61User.FunctionLimit.EnableScan)
     End Sub
 
+    <Fact>
+    Public Sub MoveCollectionUpToV72FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: the first qualifying source user (or track) fills it, the others are left.
+        Dim v42Users = DRADEVIO.bt.psa.v4.DataConvertV42.UnityToUnity.V20toV42.CConvertDevice.DataDataToV42(V23ConvertTests.NewV20Data()).Authentication.UserCollection
+        For Each user As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In v42Users
+            user.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim users As New V72.UserAuth.CUserInfoCollection
+        users.Add(New V72.UserAuth.CUserInfo With {.EditFlag = V72.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V42toV72.UserAuth.CUser.MoveCollection(v42Users, users, 0, New CAppOption))
+        Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+
+        Dim v41Tracks = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V20toV41.CConvertDevice.DataDataToV41(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        v41Tracks(0).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+        Dim tracks As New V72.UserAuth.CTrackInfoCollection
+        tracks.Add(New V72.UserAuth.CTrackInfo With {.EditFlag = V72.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V41toV72.UserAuth.CTrack.MoveCollection(v41Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
+    End Sub
+
 End Class
