@@ -59,11 +59,12 @@ Namespace V72toV63.Address
                                     ' converted delete flag instead of being skipped.
                                     Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                         ' Each qualifying source item takes the next slot index in
-                                        ' order; the slot array holds only as many indexes as
-                                        ' slots were found.
+                                        ' order; once every slot found is filled, the remaining
+                                        ' items are not moved.
                                         If IsEnableSendMode(sourceListItem) = True _
                                         Then
                                             ' 指定された位置にデータを入れていく
+                                            If intAbbrCount >= intTotalAbbrCount Then Exit For
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
                                             intAbbrCount += 1
                                         End If
