@@ -178,15 +178,14 @@ Namespace V71toV612.UserAuth
                     '  .TrackUserSetting  ・・・・・・・変換対象外
 
                     With .FunctionLimit
-                        ' For the public user, the Print, Scan, PrintSend, Copy and FaxSend limits
-                        ' are read from the FunctionLimit of the server setting. The remaining
-                        ' items below are read from PublicUserSetting.FunctionLimit.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                        ' For the public user, all limits below are read from
+                        ' PublicUserSetting.FunctionLimit.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
 
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                         .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
