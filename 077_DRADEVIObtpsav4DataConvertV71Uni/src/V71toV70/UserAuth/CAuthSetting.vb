@@ -154,14 +154,13 @@ Namespace V71toV70.UserAuth
                     End With
                     .ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
                     With .FunctionLimit
-                        ' The public user's print, scan, print-send, copy and fax-send values come
-                        ' from AuthMode.ServerSetting.FunctionLimit. The remaining flags come from
-                        ' PublicUserSetting.FunctionLimit.
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        ' The public user's print, scan, print-send, copy and fax-send values and
+                        ' the remaining flags come from PublicUserSetting.FunctionLimit.
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
 
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
