@@ -29,9 +29,8 @@ Namespace V30toV71.UserAuth
             Dim indexArr As Integer() = Nothing
             Dim updateFlag As Integer = 0
             Dim updateIndex As Integer = 0
-            ' Nothing is written and 0 is returned unless intStartIndex is below destList.Count -
-            ' 1.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -47,6 +46,7 @@ Namespace V30toV71.UserAuth
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If updateIndex >= updateFlag Then Exit For
                                 CTrack.ConvertItem(item, destList(indexArr(updateIndex)))
                                 updateIndex += 1
                         End Select
