@@ -45,7 +45,7 @@ Namespace V30toV71.UserAuth
             Dim intIdxSource As Integer = 0
             With destList
                 ' コピー先のコレクションの Added、Deleted フラグが設定された要素を列挙する
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Collects, in order, the dest positions from intStartIndex on whose flag is
                     ' Added or Deleted. Example: flags None, Added, None, Deleted from index 0
                     ' give slots 1 and 3.
@@ -69,10 +69,10 @@ Namespace V30toV71.UserAuth
                             ' dest(3), and 2 is returned.
                             Select Case objInfoSource.EditFlag
                                 Case V30Device.Common.CEnumDefine.EEditFlag.Appended, V30Device.Common.CEnumDefine.EEditFlag.Deleted, V30Device.Common.CEnumDefine.EEditFlag.Modified
-                                    ' There must be no more flagged source items than slots, or
-                                    ' the next index runs past arrIdxDest and throws. The existing
+                                    ' Flagged source items past the last slot found are not written. The existing
                                     ' dest item is updated in place, so the return value is not
                                     ' needed.
+                                    If intIdxSource >= intIdxOfArray Then Exit For
                                     ConvertItem(objInfoSource, .Item(arrIdxDest(intIdxSource)), oAppOption)
                                     intIdxSource += 1
                             End Select
