@@ -50,7 +50,7 @@ Public Class CTrack
         With destList
 
             ' Search Change & Delete item(s) in Dest
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For intIndex = intStartIndex To .Count - 1
                     ' Dest items flagged Delete or Modified are the slots that can be overwritten.
                     ' Their positions are kept in ascending order.
@@ -83,6 +83,7 @@ Public Class CTrack
                              v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Change or Delete in Dest
+                            If intPosAdd >= intNumAdd Then Exit For
                             ConvertItem(sItem, destList.Item(intArrAdd(intPosAdd)))
                             ' Each source item is written in place onto the existing dest item, so
                             ' the return value of ConvertItem is not needed here.
