@@ -47,9 +47,8 @@ Namespace V31toV71.UserAuth
 			Dim intLoopCount As Integer = 0
 
 			With destList
-				' Nothing is moved unless intStartIndex is below the last index, so a start at the
-				' last slot or beyond returns 0.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex < .Count Then
 					' Collects, in order, the destination slots from intStartIndex whose EditFlag
 					' is NORMAL or TMPDEL; only these slots are overwritten.
 					For i As Integer = intStartIndex To .Count - 1
@@ -71,6 +70,7 @@ Namespace V31toV71.UserAuth
 								Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 									' Converts into the existing slot object, so its fields are
 									' updated in place rather than replaced by a new instance.
+									If intLoopCount >= intEditFlagCount Then Exit For
 									ConvertItem(item, .Item(arrEditFlagIndex(intLoopCount)), oAppOption)
 									intLoopCount += 1
 							End Select
