@@ -41,9 +41,8 @@ Namespace V322toV71.UserAuth
 
             With destList
 
-                ' Slots are only gathered when intStartIndex is below Count - 1. An empty list, or
-                ' a start at or past the last index, writes nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         With .Item(i)
                             ' Flags 2 and 4 mark reusable slots, recorded in list order. For
@@ -67,10 +66,10 @@ Namespace V322toV71.UserAuth
                                 ' flags 0,2,1 fill slots 6 and 8.
                                 Select Case .EditFlag
                                     Case 1, 3, 0
-                                        ' intDestIndex moves one slot per written item, so there
-                                        ' must be at least as many recorded slots as source items
-                                        ' flagged 0, 1 or 3. The slot's existing object is
-                                        ' overwritten in place.
+                                        ' intDestIndex moves one slot per written item, and writing stops once the
+                                        ' recorded slots are used up. The slot's existing object is overwritten in
+                                        ' place.
+                                        If intDestIndex >= intDeletedIndex Then Exit For
                                         ConvertItem(sourceItem, destList(intBasePos(intDestIndex)), IsMonochrome)
                                         intDestIndex += 1
                                 End Select
