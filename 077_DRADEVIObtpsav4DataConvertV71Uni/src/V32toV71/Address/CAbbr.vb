@@ -53,9 +53,8 @@ Namespace V32toV71.Address
             Dim intItemCount As Integer = 0
 
             With destList
-                ' Nothing is scanned and 0 is returned unless intStartIndex is below Count - 1.
-                ' With a Count of 5, a start index of 3 is the highest that runs.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     '新短縮宛先のコレクションから更新・新規追加されたインデックスを取得する
                     For intItemCount = intStartIndex To .Count - 1
                         ' Only enumNormalMod and enumNew slots become targets; slots with any
@@ -75,9 +74,8 @@ Namespace V32toV71.Address
                         For Each source As v3.DataObjectV32.Device.Address.CAbbr In sourceList
                             ' Source entries are paired with the collected slots by position. The
                             ' first qualifying source overwrites the slot at
-                            ' arr_intModifyIndexList(0), the next the one at (1), and so on. The
-                            ' number of qualifying sources must therefore not exceed
-                            ' intModifyCount.
+                            ' arr_intModifyIndexList(0), the next the one at (1), and so on, up to
+                            ' intModifyCount sources.
                             Select Case source.EditFlag
                                 ' Sources with any other edit flag are skipped and use up no slot.
                                 Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -87,6 +85,7 @@ Namespace V32toV71.Address
                                     If IsEnableSendMode(source) Then
                                         ' The slot already holds an object, so ConvertItem writes
                                         ' into it in place instead of creating a new one.
+                                        If intUpdateCount >= intModifyCount Then Exit For
                                         ConvertItem(source, destList.Item(arr_intModifyIndexList(intUpdateCount)))
                                         intUpdateCount += 1
                                     End If
