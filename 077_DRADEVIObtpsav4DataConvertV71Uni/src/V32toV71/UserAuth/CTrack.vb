@@ -18,9 +18,8 @@ Public Class CTrack
         Dim intIndex2 As Integer = 0
         Dim intIndex As Integer = 0
         With destList
-            ' Nothing is done unless intStartIndex is before the last index. A start at the last
-            ' item, or beyond it, returns 0.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -37,9 +36,9 @@ Public Class CTrack
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                ' The nth edited source item goes into the nth collected slot. The
-                                ' source must not have more edited items than there are slots.
-                                ' Unflagged source items take no slot.
+                                ' The nth edited source item goes into the nth collected slot. Edited items
+                                ' beyond the slots are not written. Unflagged source items take no slot.
+                                If intIndex >= intIndex2 Then Exit For
                                 CTrack.ConvertItem(item, .Item(intIndexes(intIndex)))
                                 intIndex += 1
                         End Select
