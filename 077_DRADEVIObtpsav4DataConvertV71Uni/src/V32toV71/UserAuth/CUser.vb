@@ -20,16 +20,15 @@ Namespace V32toV71.UserAuth
 
         ''' <summary>
         ''' Returns how many existing slots were overwritten. Zero is returned when no slot
-        ''' qualifies or when intStartIndex is not below the last index of destList.
+        ''' qualifies or when intStartIndex is past the last index of destList.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As V32.CUserInfoCollection, ByRef destList As CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As AppOption.CAppOption) As Integer
             Dim indexs() As Integer = Nothing
             Dim addCounter As Integer = 0
             Dim editCounter As Integer = 0
 
-            ' The slot scan runs only when intStartIndex lies before the last slot. For example,
-            ' with 5 slots a start of 3 scans slots 3 and 4, but a start of 4 scans nothing.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     ' Only slots flagged EDIT or DEL can be reused. Their positions are collected
                     ' in ascending order.
@@ -53,6 +52,7 @@ Namespace V32toV71.UserAuth
                             item.EditFlag = V32Common.CEnumDefine.EEditFlag.Deleted Then
                             ' The slot object is updated in place, so the returned value can be
                             ' ignored.
+                            If editCounter >= addCounter Then Exit For
                             ConvertItem(item, destList.Item(indexs(editCounter)), oAppOption)
                             editCounter = editCounter + 1
                         End If
