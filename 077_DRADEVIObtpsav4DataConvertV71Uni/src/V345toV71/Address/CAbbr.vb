@@ -42,7 +42,7 @@ Namespace V345toV71.Address
             Dim lngIndex As Integer = 0
             Dim lngCount As Integer = 0
             Dim intDestData() As Integer = Nothing
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Collects, in ascending order, the indexes from intStartIndex onward whose
                 ' EditFlag is Add or Update. Only these slots may be reused.
                 For i As Integer = intStartIndex To destList.Count - 1
@@ -73,6 +73,7 @@ Namespace V345toV71.Address
                                 If IsEnableSendMode(item) Then
                                     ' The destination entry is not Nothing here, so ConvertItem
                                     ' updates it in place and keeps any fields it does not assign.
+                                    If lngCount >= lngIndex Then Exit For
                                     ConvertItem(item, destList.Item(intDestData(lngCount)))
                                     lngCount += 1
                                 End If
