@@ -46,9 +46,8 @@ Namespace V345toV71.UserAuth
             Dim setIdx As Integer = 0
             Dim moveIdx() As Integer = Nothing
             With destList
-                ' Nothing is written and 0 is returned unless the start index is below the last
-                ' index of the list, so a start at the last item or beyond moves nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         With .Item(i)
                             ' Only items flagged No or Mod_ from the start index on are reused as
@@ -70,6 +69,7 @@ Namespace V345toV71.UserAuth
                                 ' goes to the first collected position. Items with any other flag
                                 ' are skipped and use no target.
                                 Case OldCommon.CEnumDefine.EEditFlag.Registered, OldCommon.CEnumDefine.EEditFlag.Appended, OldCommon.CEnumDefine.EEditFlag.Modified
+                                    If intMoveCnt >= setIdx Then Exit For
                                     ConvertItem(item, destList(moveIdx(intMoveCnt)), IsMonochrome)
                                     intMoveCnt += 1
                             End Select
