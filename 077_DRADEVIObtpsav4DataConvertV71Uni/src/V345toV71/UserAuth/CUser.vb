@@ -61,7 +61,7 @@ Namespace V345toV71.UserAuth
 
             With destList
                 '変換開始Index ～ 最後
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     ' Collects, in list order, the indexes of ADD/COPY items from intStartIndex
                     ' onward as the slots to fill.
                     For i As Integer = intStartIndex To .Count - 1 Step 1
@@ -77,13 +77,14 @@ Namespace V345toV71.UserAuth
                     '追加Itemが１件以上存在時は移行処理実施
                     If (intAddleng > 0) Then
                         ' The mapping is by position: the nth ADD/COPY/EDIT source item is written
-                        ' into the nth collected slot. The source must hold no more such items
-                        ' than there are slots.
+                        ' into the nth collected slot. Such items beyond the slots are not
+                        ' written.
                         For Each oSource In sourceList
                             Select Case oSource.EditFlag
                                 Case CDI345.Device.Common.CEnumDefine.EEditFlag.Appended, CDI345.Device.Common.CEnumDefine.EEditFlag.Registered, CDI345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot item is converted in place, so its position in
                                     ' destList does not change.
+                                    If intDestIndex >= intAddleng Then Exit For
                                     ConvertItem(oSource, destList(addItemIndex(intDestIndex)), oAppOption)
                                     intDestIndex += 1
                                 ' Any other flag, such as RECYCLE, is skipped and uses no slot.
