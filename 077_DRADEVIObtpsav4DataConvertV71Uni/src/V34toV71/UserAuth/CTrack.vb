@@ -37,9 +37,8 @@ Namespace V34toV71.UserAuth
             Dim intIndCount As Integer = 0
             Dim iIndexDest As Integer = 0
             Dim i As Integer
-            ' Only runs when at least two destination items lie from intStartIndex on; with Count
-            ' 3 and intStartIndex 2 nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 ' Collects, in order, the positions of destination items flagged ADD or DELETE;
                 ' only these slots get overwritten, so other destination items keep their values.
                 For i = intStartIndex To destList.Count - 1
@@ -56,13 +55,13 @@ Namespace V34toV71.UserAuth
                 Next
                 If intIndCount > 0 Then
                     ' Source items flagged DELETE are skipped and take no slot. Each remaining
-                    ' source item fills the next collected slot. There must be no more of them
-                    ' than collected slots, or iIndexIgnore is read past its end.
+                    ' source item fills the next collected slot until the collected slots run out.
                     For Each CAppSrcItem As bt.psa.v4.DataObjectV34.Device.UserAuth.CTrackInfo In sourceList
                         Select Case CAppSrcItem.EditFlag
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If iIndexDest >= intIndCount Then Exit For
                                 ConvertItem(CAppSrcItem, destList(iIndexIgnore(iIndexDest)))
                                 iIndexDest = iIndexDest + 1
                         End Select
