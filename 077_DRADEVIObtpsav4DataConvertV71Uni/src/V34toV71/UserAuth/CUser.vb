@@ -41,9 +41,8 @@ Public Class CUser
         Dim intSourceEditCount As Integer = 0
         Dim intCount As Integer
         With destList
-            ' Only runs when intStartIndex is below Count - 1. Otherwise nothing is touched and 0
-            ' is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 'EditFlag Check
                 For intCount = intStartIndex To .Count - 1
                     ' Records, in order, the indexes of destination entries flagged NotEdit or
@@ -69,6 +68,7 @@ Public Class CUser
                                  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object, so the return
                                 ' value is not needed here.
+                                If intSourceEditCount >= intEditIndexCount Then Exit For
                                 ConvertItem(source, destList(intEditIndex(intSourceEditCount)), oAppOption)
                                 intSourceEditCount += 1
                         End Select
