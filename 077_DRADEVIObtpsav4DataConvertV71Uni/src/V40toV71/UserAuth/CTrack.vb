@@ -50,9 +50,8 @@ Namespace V40toV71.UserAuth
 
             With destList
 
-                ' Runs only when intStartIndex is at most .Count - 2, so an empty list, or a start
-                ' index on the last slot or beyond, changes nothing and returns 0.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
 
                     '更新データのインデックスを取得
                     For intI = intStartIndex To .Count - 1
@@ -90,6 +89,7 @@ Namespace V40toV71.UserAuth
                                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination object is filled in place, so the
                                     ' return value of ConvertItem is not needed here.
+                                    If intDestIndex >= intCounter Then Exit For
                                     ConvertItem(sourceItem, .Item(intId(intDestIndex)))
                                     intDestIndex += 1
 
