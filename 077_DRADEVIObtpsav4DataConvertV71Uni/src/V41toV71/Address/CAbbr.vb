@@ -55,9 +55,8 @@ Namespace V41toV71.Address
             Dim iMatchList() As Integer = Nothing
 
             With destList
-                ' Runs only when intStartIndex is at least two below Count. With Count 5, a start
-                ' of 3 scans, but a start of 4 returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     '不要項目の抽出
                     For intLoopCnt = intStartIndex To .Count - 1
                         ' Slot indices are collected in ascending order, so the first qualifying
@@ -84,9 +83,9 @@ Namespace V41toV71.Address
                                     ' Example: with slots 2 and 5 and three sources where the
                                     ' middle one is Fax, sources 1 and 3 go to slots 2 and 5.
                                     If IsEnableSendMode(source) Then
-                                        ' Each qualifying source takes the next collected slot, so
-                                        ' there must be at least as many slots as qualifying
-                                        ' sources.
+                                        ' Each qualifying source takes the next collected slot; once the
+                                        ' slots run out, the remaining sources are not moved.
+                                        If intDelIndex >= intMatchCnt Then Exit For
                                         ConvertItem(source, .Item(iMatchList(intDelIndex)))
                                         intDelIndex += 1
                                     End If
