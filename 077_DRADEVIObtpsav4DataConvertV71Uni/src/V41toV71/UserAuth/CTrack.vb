@@ -26,9 +26,8 @@ Namespace V41toV71.UserAuth
 			Dim sourceIndexList() As Integer = Nothing
 			Dim sourceIndexListType As Integer = 0
 			Dim intSourceIndex As Integer = 0
-			' Nothing is moved unless the start index is before the last destination item, so a
-			' start on the last item also returns 0.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex < destList.Count Then
 				'コピー先配列の編集フラグを元に、適用可能なインデックス一覧を作成する
 				For intIndex As Integer = intStartIndex To destList.Count - 1
 					Select Case destList.Item(intIndex).EditFlag
@@ -50,6 +49,7 @@ Namespace V41toV71.UserAuth
 					For Each sourceItem As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
 						Select Case sourceItem.EditFlag
 							Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+								If intSourceIndex >= sourceIndexListType Then Exit For
 								ConvertItem(sourceItem, destList.Item(sourceIndexList(intSourceIndex)))
 								intSourceIndex += 1
 							Case Else
