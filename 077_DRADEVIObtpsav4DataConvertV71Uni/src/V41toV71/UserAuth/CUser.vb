@@ -44,9 +44,8 @@ Namespace V41toV71.UserAuth
 
             Dim x As Integer = 0
             With destList
-                ' Runs only when intStartIndex is at most Count - 2, so at least two destination
-                ' items lie at or after it. Otherwise nothing is converted and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
                             Case DstEnum.EEditFlag.Appended, DstEnum.EEditFlag.Registered
@@ -64,12 +63,12 @@ Namespace V41toV71.UserAuth
                             Select Case (item.EditFlag)
                                 Case SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Modified
                                     ' Each qualifying source item fills the next recorded slot in
-                                    ' order, and source items with other flags use no slot. There
-                                    ' must be no more qualifying source items than recorded slots,
-                                    ' or indexes(x) runs past the array. Example: destination
+                                    ' order, and source items with other flags use no slot. Qualifying
+                                    ' items beyond the recorded slots are not written. Example: destination
                                     ' flags Add, Delete, None from the start give slots start and
                                     ' start + 2. Source flags Modify, Delete, Add then fill those
                                     ' two slots, and 2 is returned.
+                                    If x >= checkIndex Then Exit For
                                     ConvertItem(item, .Item(indexes(x)), oAppOption)
                                     x = x + 1
                             End Select
