@@ -42,9 +42,8 @@ Public Class CAbbr
         Dim intDestIndex As Integer = 0
 
         With destList
-            ' Nothing is changed, and 0 is returned, unless intStartIndex is below Count - 1. With
-            ' Count 6 and intStartIndex 5, no slot is searched.
-            If (intStartIndex < .Count - 1) Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If (intStartIndex < .Count) Then
                 ' Collects, in order, the positions at or after intStartIndex whose flag is Modify
                 ' or Delete. For example, start 2 with flags Modify, Add, Delete, Modify at 2 to 5
                 ' gives positions 2, 4 and 5.
@@ -58,9 +57,8 @@ Public Class CAbbr
                 Next
 
                 ' Qualifying source entries fill the collected positions in order. In the example,
-                ' two qualifying entries overwrite positions 2 and 4, and 2 is returned. More
-                ' qualifying entries than positions make indexs(intDestIndex) throw
-                ' IndexOutOfRangeException, so the counts must match.
+                ' two qualifying entries overwrite positions 2 and 4, and 2 is returned. Once
+                ' every position is filled, the remaining entries are not moved.
                 If (j > 0) Then
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
@@ -69,6 +67,7 @@ Public Class CAbbr
                                 If (IsEnableSendMode(source)) Then
                                     ' The slot is not Nothing, so ConvertItem fills the existing
                                     ' object, and members it does not set keep their old values.
+                                    If intDestIndex >= j Then Exit For
                                     Dim strAbbrNo As String = .Item(indexs(intDestIndex)).AbbrNo
                                     ConvertItem(source, .Item(indexs(intDestIndex)))
                                     .Item(indexs(intDestIndex)).AbbrNo = strAbbrNo
