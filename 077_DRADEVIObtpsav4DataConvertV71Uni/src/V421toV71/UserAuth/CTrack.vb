@@ -35,9 +35,8 @@ Public Class CTrack
         Dim item As DataObjectV421.Device.UserAuth.CTrackInfo
 
         With destList
-            ' Nothing is searched or written unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To (.Count - 1)
                     Select Case (.Item(i).EditFlag)
                         Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -58,6 +57,7 @@ Public Class CTrack
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intMove >= intSearch Then Exit For
                                 ConvertItem(item, .Item(intParamList(intMove)), IsMonochrome)
                                 intMove += 1
                         End Select
