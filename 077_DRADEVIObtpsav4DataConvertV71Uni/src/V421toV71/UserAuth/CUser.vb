@@ -48,9 +48,8 @@ Namespace V421toV71.UserAuth
             '1. Get index array
             Dim aryProcessIndex As Integer() = Nothing
             With destList
-                ' Rows are picked only when intStartIndex is below Count - 1. A start on the last
-                ' row, or past it, converts nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For intProcessIndex = intStartIndex To .Count - 1
                         ' Only destination rows flagged NONE or EDIT receive data. Rows with any
                         ' other flag are skipped and keep their contents.
@@ -67,12 +66,12 @@ Namespace V421toV71.UserAuth
                     '2.Convert data for index value which function will process 
                     If intRowCount > 0 Then
                         ' Matching is by position, not by key. The nth source item flagged NONE,
-                        ' EDIT or DELETE is written into the nth picked destination row. The
-                        ' source must not hold more such items than there are picked rows, or the
-                        ' array lookup runs past its end.
+                        ' EDIT or DELETE is written into the nth picked destination row. Such
+                        ' items beyond the picked rows are not written.
                         For Each item As SrcUserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
+                                    If intWorkIndex >= intRowCount Then Exit For
                                     ConvertItem(item, .Item(aryProcessIndex(intWorkIndex)), oAppOption)
                                     intWorkIndex = intWorkIndex + 1
                                 Case Else
