@@ -39,9 +39,9 @@ Namespace V42toV71.Address
             Dim SourceNo As Integer = 0
 
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below the last
+                ' Nothing is written and 0 is returned when intStartIndex is past the last
                 ' index of destList. Entries before intStartIndex are never touched.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For OverNo = intStartIndex To .Count - 1
                         Select Case .Item(OverNo).EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -65,6 +65,7 @@ Namespace V42toV71.Address
                                     If IsEnableSendMode(sourceitem) Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that instance in place rather than creating a new one.
+                                        If SourceNo >= intOverNo Then Exit For
                                         ConvertItem(sourceitem, .Item(allOverNo(SourceNo)))
                                         SourceNo += 1
                                     End If
