@@ -36,9 +36,8 @@ Namespace V42toV71.UserAuth
             Dim arrIndex As Integer() = Nothing
 
             With destList
-                ' Slots are searched only when intStartIndex is below the last index. A start at
-                ' the last index or beyond moves nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For destIndex = intStartIndex To .Count - 1
                         ' Items flagged Del or Replace at or after intStartIndex are the slots
                         ' that may be overwritten, collected in index order. Example: flags [Sync,
@@ -58,6 +57,7 @@ Namespace V42toV71.UserAuth
                                 ' source fills the n-th collected slot in place, so in the example
                                 ' above the first two go to items 1 and 3.
                                 Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If dynamicCount >= intMoveCount Then Exit For
                                     ConvertItem(source, .Item(arrIndex(dynamicCount)), IsMonochrome)
                                     dynamicCount += 1
                             End Select
