@@ -54,7 +54,7 @@ Namespace V50toV71.UserAuth
             '変換先ForEach用
             With destList
                 '対象が存在するか
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     'データが存在する場合、変換元からAddモードのインデックスを検索しに移送対象データを取得する
                     For i = intStartIndex To .Count - 1
                         ' Collects, in ascending order, the destination indices from intStartIndex
@@ -85,6 +85,7 @@ Namespace V50toV71.UserAuth
                                 ' Duplicate therefore takes the source entry's translated flag.
                                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'データコピー(歯抜けを考慮してaddList(j)を指定)
+                                    If j >= addCnt Then Exit For
                                     ConvertItem(moveElement, .Item(addList(j)), IsMonochrome)
                                     '移送済みデータ数をインクリメント
                                     j += 1
