@@ -27,9 +27,8 @@ Namespace V50toV71.UserAuth
             Dim modifiedIndex As Integer = 0
             Dim destCollection As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfoCollection = destList
             Dim convertIndex As Integer = 0
-            ' The scan runs only when intStartIndex is before the last entry, so a start index at
-            ' the last entry or beyond converts nothing and returns 0.
-            If intStartIndex < destCollection.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destCollection.Count Then
                 ' 更新データの有無を検索し、そのインデックスを格納する
                 For index = intStartIndex To destCollection.Count - 1
                     ' 更新データ、削除データの場合
@@ -51,6 +50,7 @@ Namespace V50toV71.UserAuth
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If convertIndex >= modifiedIndex Then Exit For
                                 ConvertItem(source, destCollection(modifiedIndexList(convertIndex)), oAppOption, IsMonochrome)
                                 convertIndex += 1
                         End Select
