@@ -49,9 +49,8 @@ Public Class CUser
         intRowCount = 0
         intEndIntex = 0
 
-        ' The block runs only when intStartIndex is below the last index. With destList.Count = 5,
-        ' a start of 4 or more moves nothing and returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1 Step 1
                 Select Case destList(i).EditFlag
                     Case V30.Device.Common.CEnumDefine.EEditFlag.Appended,
@@ -75,9 +74,9 @@ Public Class CUser
                              V53.Device.Common.CEnumDefine.EEditFlag.OnError
 
                             ' Qualifying source items fill the collected destination rows in
-                            ' order. The count of source items flagged _Add, _Edit or _NoChange
-                            ' must not exceed intRowCount, or intSourceIndexArr is read past its
-                            ' end.
+                            ' order. Source items flagged _Add, _Edit or _NoChange beyond
+                            ' intRowCount are not written.
+                            If intDestRowCount >= intRowCount Then Exit For
                             ConvertItem(sourceClass, destList(intSourceIndexArr(intDestRowCount)), oAppOption)
                             intDestRowCount += 1
                     End Select
