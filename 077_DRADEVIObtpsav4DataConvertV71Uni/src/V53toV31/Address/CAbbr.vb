@@ -57,9 +57,8 @@ Namespace V53toV31.Address
             Dim intAllInvalid() As Integer = Nothing
             Dim intInvalidMin As Integer = 0
             Dim intAll As Integer = 0
-            ' Nothing is scanned unless intStartIndex is below the last index. A start index on or
-            ' past the last slot returns 0 without touching destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     '-- 対象無効データが発生した場合
                     Select Case destList(i).EditFlag
@@ -91,6 +90,7 @@ Namespace V53toV31.Address
                                 If Not IsEnableSendMode(source) = True Then Continue For
                                 ' ConvertItem writes into the existing slot object, so fields it
                                 ' does not assign keep the slot's previous values.
+                                If intAll >= intInvalidMin Then Exit For
                                 ConvertItem(source, destList(intAllInvalid(intAll)))
                                 intAll += 1
                         End Select
