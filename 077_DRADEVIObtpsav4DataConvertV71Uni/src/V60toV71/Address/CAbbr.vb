@@ -42,9 +42,8 @@ Public Class CAbbr
         Dim refDestList As V71.Device.Address.CAbbrCollection
 
         refDestList = destList
-        ' Nothing is done, and 0 is returned, unless intStartIndex is below the last index; with 6
-        ' entries the start must be 4 or less.
-        If intStartIndex < refDestList.Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < refDestList.Count Then
             For intLoop As Integer = intStartIndex To refDestList.Count - 1
                 ' Collects the writable slot positions. Example: start 2 with flags None, Added,
                 ' Modified, None at positions 2 to 5 gives slots 2, 4 and 5.
@@ -66,11 +65,11 @@ Public Class CAbbr
                 For Each Item As V60.Device.Address.CAbbr In sourceList
                     Select Case CInt(Item.EditFlag)
                         Case V60.Device.Common.CEnumDefine.EEditFlag.Appended, V60.Device.Common.CEnumDefine.EEditFlag.Modified, V60.Device.Common.CEnumDefine.EEditFlag.Registered
-                            ' The number of source entries passing both the flag and the send mode
-                            ' checks must not exceed the number of collected slots, since
-                            ' intListIndexes has exactly that many elements.
+                            ' Source entries passing both the flag and the send mode checks are
+                            ' moved only while collected slots remain.
                             If IsEnableSendMode(Item) Then
                                 refSource = Item
+                                If intListIndex >= intListIdx Then Exit For
                                 refDest = refDestList.Item(intListIndexes(intListIndex))
                                 ' Only the fields set in ConvertItem are overwritten; any other
                                 ' field of the existing destination entry keeps its value.
