@@ -47,9 +47,8 @@ Namespace V60toV71.UserAuth
             Dim j As Integer = 0
 
             With destList
-                ' Nothing is converted and 0 is returned unless intStartIndex is below the last
-                ' index, so a start at the last slot or beyond leaves destList untouched.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or Update are collected as slots
                         ' that source items may overwrite, kept in ascending index order.
@@ -71,8 +70,8 @@ Namespace V60toV71.UserAuth
                             Dim editFlag As DataObjectV60.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
                             Select Case CType(editFlag, DataObjectV60.Device.Common.CEnumDefine.EEditFlag)
                                 Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    ' The number of such source items must not exceed cnt,
-                                    ' otherwise idx(j) raises IndexOutOfRangeException.
+                                    ' Such source items beyond cnt are not written.
+                                    If j >= cnt Then Exit For
                                     ConvertItem(item, .Item(idx(j)), IsMonochrome)
                                     j += 1
                             End Select
