@@ -51,9 +51,8 @@ Public Class CUser
         '移行済み用ループカウンター
         Dim intNo As Integer = 0
         With destList
-            ' Migration runs only when destList has at least two entries from intStartIndex
-            ' onward. Otherwise nothing is changed and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 '移行済みリスト作成
                 For intLoop As Integer = intStartIndex To .Count - 1
                     '移行処理済
@@ -83,8 +82,9 @@ Public Class CUser
 
                                 ' The k-th source item flagged Create, Update or Delete is written
                                 ' into the k-th flagged destination index, so order, not identity,
-                                ' pairs them. More flagged source items than recorded indices
-                                ' would read past intHistoryArray and throw.
+                                ' pairs them. Flagged source items beyond the recorded indices
+                                ' are not written.
+                                If intNo >= intHistoryCount Then Exit For
                                 ConvertItem(OldItem, .Item(intHistoryArray(intNo)), oAppOption, IsMonochrome)
                                 intNo += 1
 
