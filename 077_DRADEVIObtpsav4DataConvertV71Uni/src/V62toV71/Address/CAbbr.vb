@@ -32,9 +32,8 @@ Namespace V62toV71.Address
             Dim moveCnt As Integer = 0
 
             With destList
-                ' Nothing runs unless intStartIndex is below Count - 1. With 5 entries, a start of
-                ' 4 or more returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -46,8 +45,7 @@ Namespace V62toV71.Address
                         End Select
                     Next
 
-                    ' Precondition: qualifying source entries must not outnumber the collected
-                    ' slots. With 2 slots, a third match indexes past indexList and throws.
+                    ' Qualifying source entries beyond the collected slots are not moved.
                     If cnt > 0 Then
                         For Each buff As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbr In sourceList
                             Select Case buff.EditFlag
@@ -60,6 +58,7 @@ Namespace V62toV71.Address
                                     If IsEnableSendMode(buff) = True Then
                                         ' The slot is not Nothing, so ConvertItem fills the
                                         ' existing entry instead of creating one.
+                                        If moveCnt >= cnt Then Exit For
                                         Call ConvertItem(buff, .Item(indexList(moveCnt)))
                                         moveCnt += 1
                                     End If
