@@ -30,9 +30,8 @@ Public Class CTrack
 
 
         With destList
-            ' Nothing is scanned or updated, and 0 is returned, unless intStartIndex is below
-            ' Count - 1.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 ' Records, in order, the positions of destination entries flagged as added or
                 ' edited. Only these positions are targets for the update.
                 For nIndex = intStartIndex To .Count - 1
@@ -59,6 +58,7 @@ Public Class CTrack
                                  DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' ConvertItem fills the given destination object itself, so the
                                 ' return value is not needed here.
+                                If nRet >= nCountNextDestListIndex Then Exit For
                                 CTrack.ConvertItem(oSourceListItem, .Item(nSearchIndico(nRet)), IsMonochrome)
                                 nRet += 1
                                 Continue For
