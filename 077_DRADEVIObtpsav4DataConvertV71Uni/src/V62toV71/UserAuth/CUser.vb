@@ -49,9 +49,8 @@ Public Class CUser
 
         ' Existing entries are changed in place; destList itself is never replaced.
         With destList
-            ' Nothing is converted unless intStartIndex is below Count - 1. Otherwise the function
-            ' returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For intIndex As Integer = intStartIndex To .Count - 1
 
                     '編集内容によって処理を分ける
@@ -84,6 +83,7 @@ Public Class CUser
                             Case V62.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 V62.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                 V62.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If iMakeNewIndex >= iMakeNewCount Then Exit For
                                 ConvertItem(sourceItem, .Item(aryMakeNewIndex(iMakeNewIndex)), oAppOption, IsMonochrome)
 
                                 '追加分の要素用のカウンタを追加
