@@ -54,9 +54,8 @@ Namespace V63toV71.Address
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Nothing is scanned unless intStartIndex is below the last index. An empty
-                ' destList, or a start at or past the last index, returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     '空きの短縮番号を取得する
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
@@ -85,6 +84,7 @@ Namespace V63toV71.Address
                                         ' in place. The entry therefore keeps that slot's position
                                         ' in destList and its AbbrNo, and members ConvertItem does
                                         ' not assign keep the slot's earlier values.
+                                        If intMoveCount >= intCount Then Exit For
                                         Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
                                         ConvertItem(source, .Item(intIndexList(intMoveCount)))
                                         .Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
