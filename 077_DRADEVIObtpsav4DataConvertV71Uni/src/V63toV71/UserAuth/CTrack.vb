@@ -36,9 +36,8 @@ Namespace V63toV71.UserAuth
             Dim isEditCount As Integer = 0
             Dim cnt As Integer = 0
             With destList
-                ' Nothing is scanned unless intStartIndex is less than .Count - 1. Otherwise the
-                ' method returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     ' Records the positions of destList entries flagged Modify or Delete, in
                     ' ascending order. For example, flags at 3 and 5 give isEditIndexes = {3, 5}.
                     For i As Integer = intStartIndex To .Count - 1
@@ -63,8 +62,8 @@ Namespace V63toV71.UserAuth
                                 Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                         DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                    ' sourceList must not hold more Add/Modify/Delete items than
-                                    ' isEditCount, or this index lookup throws.
+                                    ' Add/Modify/Delete items beyond isEditCount are not written.
+                                    If cnt >= isEditCount Then Exit For
                                     ConvertItem(item, .Item(isEditIndexes(cnt)), IsMonochrome)
                                     cnt += 1
                                 Case Else
