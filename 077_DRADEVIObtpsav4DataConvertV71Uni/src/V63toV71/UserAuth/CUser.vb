@@ -38,9 +38,8 @@ Namespace V63toV71.UserAuth
 
 			objdestList = destList
 
-			' When intStartIndex is not below Count - 1, nothing is scanned or converted and 0 is
-			' returned.
-			If intStartIndex < objdestList.Count - 1 Then
+			' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex < objdestList.Count Then
 				'先に一致indexを検索しておく
 				For intIndex = intStartIndex To objdestList.Count - 1
 					Select Case objdestList.Item(intIndex).EditFlag
@@ -59,6 +58,7 @@ Namespace V63toV71.UserAuth
 								' source order, into the matched slots in turn. Each existing
 								' destination object is overwritten in place, so the list itself
 								' is never added to or shrunk.
+								If intDestIndex >= intCopy Then Exit For
 								CUser.ConvertItem(itySource, objdestList.Item(aryMatchIndex(intDestIndex)), oAppOption, IsMonochrome)
 								intDestIndex = intDestIndex + 1
 							Case Else
