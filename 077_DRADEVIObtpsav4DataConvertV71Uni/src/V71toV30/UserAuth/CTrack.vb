@@ -33,9 +33,8 @@ Namespace V71toV30.UserAuth
             intSourceIndex = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is below Count - 1, so a start at the last
-                ' entry or beyond returns 0.
-                If intStartIndex >= (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex >= .Count Then
                     Return 0
                 End If
 
@@ -59,6 +58,7 @@ Namespace V71toV30.UserAuth
                     For Each info As SrcUserAuth.CTrackInfo In sourceList
                         Select Case info.EditFlag
                             Case SrcCommon.EEditFlag.Appended, SrcCommon.EEditFlag.Modified, SrcCommon.EEditFlag.Deleted
+                                If intSourceIndex >= intAddCount Then Exit For
                                 ConvertItem(info, .Item(ArrayDiff(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
                             Case Else
