@@ -23,9 +23,8 @@ Namespace V71toV30.UserAuth
             Dim iAddCount As Integer = 0
             Dim iChangeCount As Integer = 0
             With destList
-                ' Nothing is written unless at least two destination entries lie at or after
-                ' intStartIndex. With Count 5, intStartIndex must be 3 or less.
-                If (intStartIndex < (.Count - 1)) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex < .Count) Then
                     ' Collects, in order, the indexes of destination entries flagged Add or
                     ' AllNew; only these slots receive converted users. With Count 5, start 1, and
                     ' entries 2 and 4 flagged Add, the slots are {2, 4}.
@@ -41,14 +40,14 @@ Namespace V71toV30.UserAuth
                     Next i
                     If (iChangeCount > 0) Then
                         ' Source users flagged None, RegisteredDelayApply or Register fill the
-                        ' collected slots in order; other users are skipped and use no slot. If
-                        ' more users qualify than there are slots, ret(iAddCount) is out of range
-                        ' and an IndexOutOfRangeException is thrown.
+                        ' collected slots in order; other users are skipped and use no slot. Users
+                        ' that qualify beyond the slots are not written.
                         For Each item As CUserInfo In sourceList
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                                    If iAddCount >= iChangeCount Then Exit For
                                     ConvertItem(item, destList.Item(ret(iAddCount)), oAppOption)
                                     iAddCount += 1
                             End Select
