@@ -45,14 +45,14 @@ Namespace V71toV31.Address
 
 			' Overwrites existing destList entries instead of adding new ones. The slots are the
 			' indexes from intStartIndex on whose EditFlag is Delete or Update. Returns how many
-			' slots were overwritten. When intStartIndex is at or past the last index of destList,
+			' slots were overwritten. When intStartIndex is past the last index of destList,
 			' nothing changes and 0 is returned.
 			Dim deleteOrEidtOldEntities As Integer() = Nothing   'all delete or update old Entities index
 			Dim deleteOrEidtOldEntitiesCount As Integer = 0      'all delete or update old Entities index count
 			Dim successCount As Integer = 0
 
 			'## find
-			If intStartIndex < (destList.Count - 1) Then
+			If intStartIndex < destList.Count Then
 
 				For index = intStartIndex To destList.Count - 1
 					Select Case destList(index).EditFlag
@@ -87,6 +87,7 @@ Namespace V71toV31.Address
 								If IsEnableSendMode(disItem) Then
 									' Updates the existing object's fields in place. Fields that
 									' ConvertItem does not set keep their old values.
+									If successCount >= deleteOrEidtOldEntitiesCount Then Exit For
 									Dim strAbbrNo As String = destList(deleteOrEidtOldEntities(successCount)).AbbrNo
 									ConvertItem(disItem, destList(deleteOrEidtOldEntities(successCount)))
 									destList(deleteOrEidtOldEntities(successCount)).AbbrNo = strAbbrNo
