@@ -46,9 +46,8 @@ Namespace V71toV322.Address
             Dim intVirtualIndexList() As Integer = Nothing
             Dim intUpdownCount As Integer = 0
             Dim intSourceListUpdownCount As Integer = 0
-            ' Slots are only searched when intStartIndex is below destList.Count - 1. Otherwise
-            ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         'Edit
@@ -77,6 +76,7 @@ Namespace V71toV322.Address
                                     ' The n-th accepted source entry is written into the object
                                     ' already in the n-th collected slot. The collection itself is
                                     ' not restructured.
+                                    If intSourceListUpdownCount >= intUpdownCount Then Exit For
                                     ConvertItem(item, destList.Item(intVirtualIndexList(intSourceListUpdownCount)))
                                     intSourceListUpdownCount += 1
                                 End If
