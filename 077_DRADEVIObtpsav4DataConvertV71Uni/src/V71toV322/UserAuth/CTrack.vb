@@ -26,7 +26,7 @@ Namespace V71toV322.UserAuth
 			Dim arysrcCount As Integer = 0
 			Dim destCount As Integer = 0
 			' Returns 0 without touching destList when this test fails.
-			If intStartIndex < (destList.Count - 1) Then
+			If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To (destList.Count - 1)
                     Select Case destList(i).EditFlag
                         ' Only slots marked Del or Reg count as free. Their indexes are kept in
@@ -43,6 +43,7 @@ Namespace V71toV322.UserAuth
                         Select Case source.EditFlag
                             ' Sources with any other flag are skipped and use up no slot.
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If destCount >= arysrcCount Then Exit For
                                 ConvertItem(source, destList(arysrc(destCount)))
                                 destCount += 1
                             Case Else
