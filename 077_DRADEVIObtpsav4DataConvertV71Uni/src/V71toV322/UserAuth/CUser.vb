@@ -40,9 +40,8 @@ Namespace V71toV322.UserAuth
             Dim intMoveCount As Integer = 0
 
             With destList
-                ' Slots are only searched when intStartIndex is below the last index. Otherwise
-                ' nothing is written and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For intDestIndex = intStartIndex To .Count - 1
                         ' Items flagged Du or Ud count as free slots. They are recorded in
                         ' ascending index order, so they are filled front to back.
@@ -62,6 +61,7 @@ Namespace V71toV322.UserAuth
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing slot object is updated in place, so the return
                                     ' value is not needed here.
+                                    If intMoveCount >= intAddCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intIndex(intMoveCount)), oAppOption)
                                     intMoveCount += 1
                             End Select
