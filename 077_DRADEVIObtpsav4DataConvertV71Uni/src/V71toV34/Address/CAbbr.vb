@@ -50,10 +50,8 @@ Namespace V71toV34.Address
 
             With destList
 
-                ' When intStartIndex is Count - 1 or greater, nothing is written and 0 is
-                ' returned. For example, with 5 entries a start of 3 scans indexes 3 and 4, and a
-                ' start of 4 scans none.
-                If (intStartIndex < .Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex < .Count) Then
                     '編集で処理しわけて、配列に格納する
                     For i = intStartIndex To .Count - 1
                         ' The flag is cast through Integer and matched against V71 enum members.
@@ -97,6 +95,7 @@ Namespace V71toV34.Address
                                     If bResult = True Then
                                         ' The existing destination entry is filled in place and
                                         ' keeps its position in destList.
+                                        If i3410 >= intCount Then Exit For
                                         Dim strAbbrNo As String = .Item(array(i3410)).AbbrNo
                                         ConvertItem(obj69, .Item(array(i3410)))
                                         .Item(array(i3410)).AbbrNo = strAbbrNo
