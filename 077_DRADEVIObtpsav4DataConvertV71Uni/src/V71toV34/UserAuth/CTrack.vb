@@ -36,9 +36,8 @@ Public Class CTrack
         Dim intLoop As Integer = 0
         Dim addCount As Integer = 0
 
-        ' Nothing is reused, and 0 is returned, unless intStartIndex lies before the last index of
-        ' destList.
-        If intStartIndex < (destListTmp.Count - 1) Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < destListTmp.Count Then
 
             For intLoop = intStartIndex To (destListTmp.Count - 1)
 
@@ -69,6 +68,7 @@ Public Class CTrack
                             ' source record lands in the k-th collected slot; e.g. start 2 with
                             ' flags Existing, Added, Modified, Existing at 2..5 gives slots 2, 4,
                             ' 5.
+                            If addCount >= removeImageIndex Then Exit For
                             ConvertItem(item, destListTmp.Item(removeImage(addCount)))
                             addCount += 1
                     End Select
