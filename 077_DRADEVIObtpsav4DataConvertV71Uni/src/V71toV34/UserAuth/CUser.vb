@@ -42,9 +42,8 @@ Namespace V71toV34.UserAuth
             Dim pArrayCount As Integer = 0
             intIndex = 0
             With destList
-                ' Nothing is written and 0 is returned unless intStartIndex is below Count - 1, so
-                ' a start at the last index writes nothing.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' eNEW and eDELETE entries count as free slots; their indices are gathered
                         ' in order from intStartIndex onward.
@@ -61,12 +60,12 @@ Namespace V71toV34.UserAuth
                                 ' Only reference, create and update entries are written. Each
                                 ' takes the next free slot in ascending index order and fills the
                                 ' slot object in place, so the return value of ConvertItem is not
-                                ' needed. There must be at least as many free slots as such
-                                ' entries, or pOutArray(intIndex) goes out of range.
+                                ' needed. Such entries beyond the free slots are not written.
                                 Case V71.Device.Common.CEnumDefine.EEditFlag.Registered _
                                          , V71.Device.Common.CEnumDefine.EEditFlag.Appended _
                                          , V71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '追加
+                                    If intIndex >= pArrayCount Then Exit For
                                     ConvertItem(pin, .Item(pOutArray(intIndex)), oAppOption)
                                     intIndex += 1
                                 Case Else
