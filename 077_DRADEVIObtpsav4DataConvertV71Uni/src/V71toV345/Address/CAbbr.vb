@@ -51,9 +51,8 @@ Namespace V71toV345.Address
 
             Dim count As Integer = 0
 
-            ' Nothing is done and 0 is returned unless intStartIndex is below the last index. For
-            ' example, with Count 5, intStartIndex must be 3 or less.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only slots flagged deleted or current count as free. Their indexes are
                     ' collected in ascending order, so the lowest free slot is filled first.
@@ -83,6 +82,7 @@ Namespace V71toV345.Address
                                     ' Count 5, start 1, items 2 and 4 free gives indexArray {2,
                                     ' 4}. The first two eligible sources overwrite items 2 and 4,
                                     ' and count returns 2.
+                                    If count >= indexArrayLength Then Exit For
                                     Dim strAbbrNo As String = destList.Item(indexArray(count)).AbbrNo
                                     ConvertItem(source, destList.Item(indexArray(count)))
                                     destList.Item(indexArray(count)).AbbrNo = strAbbrNo
