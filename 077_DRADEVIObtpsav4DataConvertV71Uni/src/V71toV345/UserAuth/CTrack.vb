@@ -45,9 +45,8 @@ Public Class CTrack
         intUnknownCount = 0
         Dim intSrcIndex As Integer = 0
 
-        ' Slots are scanned only when intStartIndex is at least two below destList.Count. If it is
-        ' the last index or beyond, nothing is filled and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                         'Edit flag of the destItem is UnKnown, so this item is not filled.
@@ -62,9 +61,10 @@ Public Class CTrack
                 For Each source As V71DeVice.UserAuth.CTrackInfo In sourceList
                     Select Case source.EditFlag
                         ' Only source items flagged None, Edit or Delete are written; Add items
-                        ' are skipped and take no slot. Each written item needs its own free slot,
-                        ' so more such items than slots raises IndexOutOfRangeException.
+                        ' are skipped and take no slot. Each written item takes its own free slot,
+                        ' and such items beyond the slots are not written.
                         Case V71DeVice.Common.CEnumDefine.EEditFlag.Registered, V71DeVice.Common.CEnumDefine.EEditFlag.Modified, V71DeVice.Common.CEnumDefine.EEditFlag.Deleted
+                            If intSrcIndex >= intUnknownCount Then Exit For
                             ConvertItem(source, destList.Item(intUnknownIndexes(intSrcIndex)))
                             intSrcIndex = intSrcIndex + 1
                     End Select
