@@ -33,9 +33,8 @@ Namespace V71toV345.UserAuth
             Dim dest As DataObjectV345.Device.UserAuth.CUserInfoCollection
             dest = destList
 
-            ' Nothing is written and 0 is returned unless intStartIndex lies below the last index
-            ' of destList.
-            If (intStartIndex < dest.Count - 1) Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If (intStartIndex < dest.Count) Then
 
                 '既存データ不一致の場合、list.items.addRangeを使用したいので
                 '一致結果データを表す配列を作成する
@@ -57,9 +56,10 @@ Namespace V71toV345.UserAuth
                     For Each row As DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                         Select Case row.EditFlag
                             ' Each NEW, UPDATED or UNDEFINED source row takes the next collected
-                            ' slot in order. There must be at least as many slots as such rows.
+                            ' slot in order, until the slots run out.
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '一致結果を元に戻す
+                                If j >= cntRow Then Exit For
                                 ConvertItem(row, dest.Item(redirect(j)), oAppOption)
                                 j = j + 1
                         End Select
