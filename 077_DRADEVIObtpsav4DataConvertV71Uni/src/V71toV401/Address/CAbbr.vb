@@ -42,7 +42,7 @@ Namespace V71toV401.Address
             Dim moveCount As Integer = 0 '実際に移動した数
             Dim source As DataObjectV71.Device.Address.CAbbr
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 '移動させる
                 '追加/更新された項目のインデックス配列を作成
                 For i = intStartIndex To destList.Count - 1
@@ -61,8 +61,7 @@ Namespace V71toV401.Address
 
                 '移動
                 If 0 < count Then
-                    ' The number of eligible source entries must not exceed count. One more would
-                    ' index past the end of arrayEditFlag and throw IndexOutOfRangeException.
+                    ' Eligible source entries beyond count are not moved.
                     For Each source In sourceList
                         '移動すべきソース側の編集状態かどうか
                         Select Case source.EditFlag
@@ -75,6 +74,7 @@ Namespace V71toV401.Address
                                 ' entry takes it.
                                 If IsEnableSendMode(source) Then
                                     'ダンプしたデータを変換して目的の場所に格納する
+                                    If moveCount >= count Then Exit For
                                     ConvertItem(source, destList.Item(arrayEditFlag(moveCount)))
                                     '実際にコピーした数を加算
                                     moveCount += 1
