@@ -43,9 +43,8 @@ Public Class CTrack
         Dim intIndexStoreValue As Integer = 0
         Dim intIndexSource As Integer = 0
 
-        ' The scan runs only when intStartIndex is below destList.Count - 1. Otherwise nothing is
-        ' written and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < destList.Count Then
             For intIndex = intStartIndex To destList.Count - 1
                 ' Records, in list order, the positions of destination entries flagged ADD or
                 ' UPDATE. These are the only entries the source items can be written into.
@@ -68,6 +67,7 @@ Public Class CTrack
                         Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If intIndexSource >= intIndexStoreValue Then Exit For
                             ConvertItem(SourceItem, destList.Item(intIndexStore(intIndexSource)))
                             intIndexSource += 1
                     End Select
