@@ -36,9 +36,8 @@ Namespace V71toV401.UserAuth
 			editFlagCount = 0
 			movCount = 0
 
-			' The range only runs when the start index is before the last slot. For example, with
-			' Count 5, a start of 4 or more returns 0 and nothing is moved.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex < destList.Count Then
 				'SrcListから共通のNoをもつSrcListのNoを検索する
 				'intStartIndexからdestList.Count-1までの間
 				For i = intStartIndex To destList.Count - 1
@@ -63,9 +62,9 @@ Namespace V71toV401.UserAuth
 					For Each sourceItem As SrcDevice.UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
 							Case SrcDevice.Common.CEnumDefine.EEditFlag.Registered, SrcDevice.Common.CEnumDefine.EEditFlag.Appended, SrcDevice.Common.CEnumDefine.EEditFlag.Modified
-								' Free slots are filled in source order. If there are more
-								' None/Created/Updated source items than free slots,
-								' editFlagIndex(movCount) throws IndexOutOfRangeException.
+								' Free slots are filled in source order. None/Created/Updated
+								' source items beyond the free slots are not written.
+								If movCount >= editFlagCount Then Exit For
 								ConvertItem(sourceItem, destList.Item(editFlagIndex(movCount)), oAppOption)
 								movCount += 1
 							Case Else
