@@ -56,11 +56,11 @@ Namespace V71toV41.Address
             Dim iDestPtr As Integer = 0
 
             ' 差分更新対象の検索開始インデックスが終端に達していない場合、検索を行う
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' 差分更新対象を探索
                 For iSearchPtr As Integer = intStartIndex To destList.Count - 1
                     ' Only ADD and EDIT slots from intStartIndex onward become targets. If
-                    ' intStartIndex is at or past the last index, nothing is searched and 0 is
+                    ' intStartIndex is past the last index, nothing is searched and 0 is
                     ' returned.
                     Select Case destList.Item(iSearchPtr).EditFlag
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -88,10 +88,10 @@ Namespace V71toV41.Address
                                 DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 送信モードが存在する場合、返却コレクションの情報を更新する
                                 If IsEnableSendMode(sourceItem) = True Then
-                                    ' Qualifying source items must not outnumber the collected
-                                    ' slots, or intNot0Index(iDestPtr) runs past the array and
-                                    ' throws IndexOutOfRangeException. The existing slot object is
-                                    ' updated in place rather than replaced.
+                                    ' Qualifying source items beyond the collected slots are
+                                    ' not written. The existing slot object is updated in place
+                                    ' rather than replaced.
+                                    If iDestPtr >= iCount Then Exit For
                                     ConvertItem(sourceItem, destList(intNot0Index(iDestPtr)))
 
                                     ' 返却コレクションのカウンタをインクリメント
