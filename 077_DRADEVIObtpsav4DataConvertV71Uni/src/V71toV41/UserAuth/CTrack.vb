@@ -54,7 +54,7 @@ Namespace V71toV41.UserAuth
             Dim aryIndex() As Integer = Nothing
 
             ' 更新データだけ先に変換する
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -74,6 +74,7 @@ Namespace V71toV41.UserAuth
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 
+                                If intListIndex >= intCount Then Exit For
                                 ConvertItem(item, destList.Item(aryIndex(intListIndex)))
                                 intListIndex += 1
                         End Select
