@@ -39,9 +39,8 @@ Public Class CUser
         Dim intConvertCount As Integer = 0
 
         With destList
-            ' When intStartIndex is at or past the last slot, nothing is written and 0 is
-            ' returned.
-            If intStartIndex < (.Count - 1) Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For intIndex = intStartIndex To (.Count - 1)
                     ' Only slots flagged Add or None are collected as free targets, in index
                     ' order.
@@ -63,6 +62,7 @@ Public Class CUser
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended,
                                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified,
                                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intConvertCount >= intArrayCount Then Exit For
                                 ConvertItem(source, .Item(intArray(intConvertCount)), oAppOption)
                                 intConvertCount += 1
                         End Select
