@@ -50,11 +50,11 @@ Public Class CAbbr
         Dim idxCount As Integer = 0
         Dim updateIndexs() As Integer = Nothing
 
-        ' Scanning runs only when intStartIndex is below Count - 1. Otherwise nothing is moved and
+        ' Scanning runs only when intStartIndex is below Count. Otherwise nothing is moved and
         ' 0 is returned.
         With destList
             '新規、変更を探す
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
                         Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -80,8 +80,9 @@ Public Class CAbbr
                             If IsEnableSendMode(source) = True Then
                                 ' Sources and slots pair up by order. With slots at 3 and 5, the
                                 ' first qualifying source overwrites item 3, the second overwrites
-                                ' item 5, and 2 is returned. Qualifying sources must not outnumber
-                                ' the slots found.
+                                ' item 5, and 2 is returned. Qualifying sources beyond the slots
+                                ' found are not moved.
+                                If moveCount >= idxCount Then Exit For
                                 ConvertItem(source, .Item(updateIndexs(moveCount)))
                                 moveCount += 1
                             End If
