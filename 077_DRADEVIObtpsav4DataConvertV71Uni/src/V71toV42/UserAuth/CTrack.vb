@@ -45,9 +45,8 @@ Namespace V71toV42.UserAuth
 
             'IDから移動先リストのコレクション内のインデックスを取得
             With destList
-                ' Nothing is updated unless intStartIndex is below Count - 1, so a start at the
-                ' last entry or an empty list returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For id = intStartIndex To .Count - 1
                         Select Case .Item(id).EditFlag
                             Case V42Common.CEnumDefine.EEditFlag.Modified, _
@@ -70,8 +69,9 @@ Namespace V71toV42.UserAuth
                                      V71Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairs by position: the nth source item flagged eRegister,
                                     ' eAlreadyRegister or eEdit overwrites the nth recorded entry.
-                                    ' There must be at least as many recorded entries as matching
-                                    ' source items, or indexing past intDestIndex throws.
+                                    ' Matching source items beyond the recorded entries are not
+                                    ' written.
+                                    If intSourceIndexCount >= intDestIndexCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intDestIndex(intSourceIndexCount)))
                                     intSourceIndexCount += 1
                             End Select
