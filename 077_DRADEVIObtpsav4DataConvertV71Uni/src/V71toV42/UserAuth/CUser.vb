@@ -44,9 +44,8 @@ Public Class CUser
         Dim aryEditPos() As Integer = Nothing
         '開始行から編集する場合
         With destList
-            ' Editing happens only when intStartIndex is below Count - 1. If the start is the last
-            ' row or beyond, no row is touched and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 '編集行を特定する
                 For intLoop = intStartIndex To .Count - 1 Step 1
                     Select Case .Item(intLoop).EditFlag
@@ -59,11 +58,12 @@ Public Class CUser
                 If intEditCount > 0 Then
                     ' Qualifying source rows (Added, Modify or None) are written in order onto the
                     ' collected edit positions. For example, edit positions {3, 5} take the first
-                    ' and second qualifying sources. There must be no more qualifying sources than
-                    ' edit positions, or aryEditPos is indexed past its end.
+                    ' and second qualifying sources. Qualifying sources beyond the edit positions
+                    ' are not written.
                     For Each source As DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If intIndex >= intEditCount Then Exit For
                                 ConvertItem(source, .Item(aryEditPos(intIndex)), oAppOption)
                                 intIndex = intIndex + 1
                         End Select
