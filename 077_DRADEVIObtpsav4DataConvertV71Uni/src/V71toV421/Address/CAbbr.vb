@@ -38,10 +38,8 @@ Namespace V71toV421.Address
 			Dim targetIndex As Integer = 0
 			Dim itemCount As Integer
 
-			' Runs only when intStartIndex is at least two below the last index. For example, with
-			' Count 5 a start of 3 proceeds, while a start of 4 returns 0 and leaves destList
-			' unchanged.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex < destList.Count Then
 
 				' 開始Index以降で編集できるIndexのListを作成する
 				For itemCount = intStartIndex To destList.Count - 1
@@ -68,6 +66,7 @@ Namespace V71toV421.Address
 								If IsEnableSendMode(i) Then
 									' Overwrites the existing destination item in place, filling
 									' the collected slots in the order they were found.
+									If targetIndex >= addedIndex Then Exit For
 									ConvertItem(i, destList(arrayList(targetIndex)))
 									targetIndex = targetIndex + 1
 								End If
