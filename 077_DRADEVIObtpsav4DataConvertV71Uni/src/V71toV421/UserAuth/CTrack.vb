@@ -51,7 +51,7 @@ Namespace V71toV421.UserAuth
 
             With destList
                 '後方から削除と追加を同時に行っているかチェックしてインデックスを保持
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex < destList.Count Then
                     For i = intStartIndex To destList.Count - 1
                         If .Item(i).EditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted _
                         OrElse .Item(i).EditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended Then
@@ -69,6 +69,7 @@ Namespace V71toV421.UserAuth
                                    , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified _
                                    , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ''追加
+                                    If k >= j Then Exit For
                                     CTrack.ConvertItem(entry, .Item(nullableArray(k)))
                                     k += 1
                             End Select
