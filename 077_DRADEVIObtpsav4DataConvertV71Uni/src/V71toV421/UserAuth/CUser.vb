@@ -54,10 +54,8 @@ Namespace V71toV421.UserAuth
             ' destは基本的に編集済みであるため、間引かれた状態なので
             ' 更新先インデックスを作成しておく。
             With destList
-                ' Runs only when intStartIndex is below Count - 1. For example, with Count 5, a
-                ' start of 0 to 3 is processed, while a start of 4 or more returns 0 without
-                ' converting anything.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered _
@@ -76,13 +74,13 @@ Namespace V71toV421.UserAuth
                     ' 更新先が1件もない場合、全て削除されているため、変換なし
                     If intDestCount > 0 Then
                         ' Source and dest are paired purely by position among non-deleted entries.
-                        ' The source must not hold more non-deleted entries than intDestIndex, or
-                        ' the array lookup throws.
+                        ' Non-deleted source entries beyond intDestIndex are not written.
                         For Each oUserInfo As DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                             Select Case oUserInfo.EditFlag
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered _
                                         , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 前項にも記載があれ百ように、addはUpdとして扱われる
+                                    If intConvertedCount >= intDestCount Then Exit For
                                     ConvertItem(oUserInfo, .Item(intDestIndex(intConvertedCount)), oAppOption)
                                     ' Counts only source entries written into dest, so deleted
                                     ' source entries are not included in the returned total.
