@@ -32,9 +32,8 @@ Namespace V71toV422.Address
             Dim idx As Integer = 0
             Dim ns As Integer() = Nothing
 
-            ' Nothing is written unless intStartIndex is below destList.Count - 1. With 5 slots, a
-            ' start of 3 proceeds, while a start of 4 returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
@@ -59,14 +58,15 @@ Namespace V71toV422.Address
                         Select Case source.EditFlag
                             ' Source entries flagged Edit are skipped, and Delete entries are
                             ' moved like None and Create ones. Each accepted entry takes the next
-                            ' free slot in ns, so the number of accepted entries must not exceed
-                            ' idx, the length of ns.
+                            ' free slot in ns; once all idx slots are filled, the rest are not
+                            ' moved.
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
                                     With destList
                                         ' The existing destination object is passed in and
                                         ' overwritten field by field. Properties that ConvertItem
                                         ' does not set keep their earlier values in that slot.
+                                        If intCurrentDeviceCount >= idx Then Exit For
                                         Dim result As DataObjectV422.Device.Address.CAbbr = DirectCast(.Item(ns(intCurrentDeviceCount)), DataObjectV422.Device.Address.CAbbr)
                                         ConvertItem(source, result)
                                         .Item(ns(intCurrentDeviceCount)) = result
