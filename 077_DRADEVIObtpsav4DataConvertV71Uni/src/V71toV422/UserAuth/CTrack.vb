@@ -66,9 +66,8 @@ Namespace V71toV422.UserAuth
 
       With destList
 
-        ' Only a start index below the last position is scanned, so a start at or past the last
-        ' element moves nothing and returns 0.
-        If intStartIndex < .Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < .Count Then
 
           For c1 = intStartIndex To .Count - 1
 
@@ -102,6 +101,7 @@ Namespace V71toV422.UserAuth
                 DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
                 DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
 
+                  If c3 >= c2 Then Exit For
                   ConvertItem(objIn, .Item(aryIndex(c3)))
 
                   c3 += 1
