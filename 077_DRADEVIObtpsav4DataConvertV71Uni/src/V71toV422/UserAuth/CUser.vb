@@ -54,9 +54,8 @@ Public Class CUser
         Dim intEditFlagNumber As Integer = 0
         Dim intSourceIndex As Integer = 0
         With destList
-            ' Nothing is converted unless at least two entries exist from intStartIndex onward.
-            ' For example, with Count 5, a start index of 4 skips the whole method and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 '変換要素IndexのList作成
                 For intIndex As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
@@ -77,9 +76,10 @@ Public Class CUser
                             ' are skipped and do not advance intSourceIndex.
                             Case SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Modified, SrcEnum.EEditFlag.Registered
                                 ' Pairing is by position: the nth non-deleted source item is
-                                ' written into the nth Added or Edited destination entry. There
-                                ' must be no more non-deleted source items than collected indices,
-                                ' or the index runs past the end of the array.
+                                ' written into the nth Added or Edited destination entry.
+                                ' Non-deleted source items beyond the collected indices are not
+                                ' written.
+                                If intSourceIndex >= intEditFlagNumber Then Exit For
                                 ConvertItem(oItem, .Item(intEditPrintModeListIndex(intSourceIndex)), oAppOption)
                                 intSourceIndex += 1
                             Case SrcEnum.EEditFlag.Deleted
