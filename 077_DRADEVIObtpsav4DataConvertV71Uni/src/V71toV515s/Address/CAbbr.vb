@@ -50,9 +50,8 @@ Namespace V71toV515s.Address
             Dim currCount As Integer = 0
 
             With destList
-                ' Nothing is done unless intStartIndex is below the last index of destList. In
-                ' that case the function returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     ' Slots are collected in ascending index order from intStartIndex on. Only
                     ' items flagged create or update are taken.
                     For intIndex As Integer = intStartIndex To .Count - 1
@@ -68,8 +67,7 @@ Namespace V71toV515s.Address
                     ' With no writable slot, the source list is not read at all.
                     If lnt > 0 Then
                         ' The nth qualifying source item is written into the nth collected slot.
-                        ' The number of qualifying source items must not exceed lnt, because paths
-                        ' has no entry beyond lnt - 1.
+                        ' Qualifying source items beyond lnt are not written.
                         For Each sourceItem As DO69.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Delete-flagged items are written too, so a slot can receive a
@@ -82,6 +80,7 @@ Namespace V71toV515s.Address
                                         ' The slot item is not Nothing, since its EditFlag was
                                         ' read above. ConvertItem therefore fills it in place and
                                         ' creates no new object.
+                                        If currCount >= lnt Then Exit For
                                         ConvertItem(sourceItem, .Item(paths(currCount)))
                                         currCount = currCount + 1
                                     End If
