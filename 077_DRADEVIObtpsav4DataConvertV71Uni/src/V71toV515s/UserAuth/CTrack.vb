@@ -38,9 +38,8 @@ Namespace V71toV515s.UserAuth
             Dim intAddNum As Integer = 0
             Dim intIndexDest() As Integer = Nothing
 
-            ' Nothing is moved, and 0 is returned, unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
 
                 For ii As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(ii).EditFlag
@@ -56,14 +55,14 @@ Namespace V71toV515s.UserAuth
 
                 If intAddNum > 0 Then
                     ' Source items flagged Add, None or Update fill the collected slots in order;
-                    ' other flags are skipped and use up no slot. There must be no more such
-                    ' source items than slots, or intIndexDest(intCopyIndex) throws
-                    ' IndexOutOfRangeException.
+                    ' other flags are skipped and use up no slot. Such source items beyond the
+                    ' slots are not written.
                     For Each sourceItem As DataObjectV71.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intCopyIndex >= intAddNum Then Exit For
                                 ConvertItem(sourceItem, destList.Item(intIndexDest(intCopyIndex)))
                                 intCopyIndex = intCopyIndex + 1
                         End Select
