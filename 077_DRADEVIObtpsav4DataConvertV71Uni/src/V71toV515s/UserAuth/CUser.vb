@@ -26,9 +26,8 @@ Namespace V71toV515s.UserAuth
             Dim intReplaceCounter As Integer = 0
 
             With destList
-                ' Nothing is replaced unless intStartIndex is below Count - 1. For example, with
-                ' Count 5 the start index must be 3 or less.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     ' First pass collects the indexes of dest items flagged update or delete. For
                     ' example, flags update, none, delete at indexes 2 to 4 give slots {2, 4}.
                     For intLoopA = intStartIndex To (.Count - 1)
@@ -42,11 +41,12 @@ Namespace V71toV515s.UserAuth
                     Next
                     If intCount > 0 Then
                         ' Second pass writes source items flagged add, update or delete into those
-                        ' slots in order, converting in place. Flagged source items must not
-                        ' outnumber the slots collected.
+                        ' slots in order, converting in place. Flagged source items beyond the
+                        ' slots collected are not written.
                         For Each source As CUserInfo In sourceList
                             Select Case source.EditFlag
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intReplaceCounter >= intCount Then Exit For
                                     ConvertItem(source, .Item(intReplaceRefValNo(intReplaceCounter)), oAppOption)
                                     intReplaceCounter += 1
                                 Case Else
