@@ -40,9 +40,8 @@ Public Class CAbbr
         Dim arrBackup() As Integer = Nothing
         Dim intBackupCount As Integer = 0, intCounter As Integer = 0
 
-        ' Only runs when intStartIndex is before the last entry, so a start at the last entry or
-        ' beyond changes nothing and returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < destList.Count Then
             '事前のデータ変換を必要とするコピーを格納
             For i = intStartIndex To destList.Count - 1
                 ' [ 操作種別 ]　と　[ 処理区分 ] により事前退避範囲を選択
@@ -71,6 +70,7 @@ Public Class CAbbr
 
                             If IsEnableSendMode(value) Then
                                 ' 送信先のセンドモードの情報が 暗号種別FTP/SMB、(ダウンロード種別、暗号種別FTP/SMB)だった場合リストに追加しない
+                                If intCounter >= intBackupCount Then Exit For
                                 ConvertItem(value, destList(arrBackup(intCounter)))
                                 ' Counts the overwritten entries and also points to the next
                                 ' recorded position.
