@@ -34,9 +34,8 @@ Namespace V71toV60.UserAuth
 
             With destList
 
-                ' The scan runs only when intStartIndex is below the last index of destList.
-                ' Otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only entries flagged Delete or Modify are collected as slots that can be
                         ' overwritten, in ascending index order.
@@ -56,6 +55,7 @@ Namespace V71toV60.UserAuth
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so its return value is not needed here.
+                                    If intSourceIndex >= intDestCount Then Exit For
                                     ConvertItem(oItem, .Item(intDestIndexArray(intSourceIndex)), oAppOption, IsMonochrome)
                                     intSourceIndex = intSourceIndex + 1
                             End Select
