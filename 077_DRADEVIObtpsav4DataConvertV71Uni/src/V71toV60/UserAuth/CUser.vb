@@ -42,9 +42,8 @@ Namespace V71toV60.UserAuth
 			' 変換要素取得
 			intCount = 0
 			With destList
-				' Nothing is converted unless intStartIndex is before the last entry, so a start
-				' at or past the last index returns 0.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+				If intStartIndex < .Count Then
 					' 変更・削除要素の位置を取得
 					For min = intStartIndex To .Count - 1
 						' Only CHANGE and DELETE entries from intStartIndex onward are reused as
@@ -73,6 +72,7 @@ Namespace V71toV60.UserAuth
 									 DatObj69.Common.CEnumDefine.EEditFlag.Appended, _
 									 DatObj69.Common.CEnumDefine.EEditFlag.Modified
 									' 新規、変更、NONの場合
+									If intMoveCount >= intCount Then Exit For
 									ConvertItem(item, .Item(lstEdit(intMoveCount)), oAppOption)
 									' 更新数インクリメント
 									intMoveCount += 1
