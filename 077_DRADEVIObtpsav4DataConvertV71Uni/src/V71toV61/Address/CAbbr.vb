@@ -52,9 +52,8 @@ Public Class CAbbr
 		Dim intArr() As Integer = Nothing
 		Dim intIndexSource As Integer = 0
 
-		' Nothing is done and 0 is returned unless intStartIndex is below the last index. With
-		' Count 5, only a start of 0 to 3 proceeds.
-		If intStartIndex < destList.Count - 1 Then
+		' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+		If intStartIndex < destList.Count Then
 			For intIndexOrig = intStartIndex To destList.Count - 1
 				'対象はDestにあって、SourceにないAddress(元となったAddressが削除された)。
 				'またはお気にいり一覧で、かつ送信モードでなくなったAddressがあった場合。
@@ -82,6 +81,7 @@ Public Class CAbbr
 								'動的配列のインデックスに+1を加算し、
 								'配列の要素を作成する場合、VISDMのコードチェックでエラーになる
 								'一時データに格納してから、配列に格納するようにする
+								If intIndexSource >= intCount Then Exit For
 								Dim item As DataObjectV61.Device.Address.CAbbr = destList(intArr(intIndexSource))
 								' The existing item is overwritten field by field, EditFlag
 								' included.
