@@ -37,9 +37,8 @@ Namespace V71toV61.UserAuth
             intRemoveMaxIndex = 0
             Dim intCurrentCount As Integer = 0
             With destList
-                ' Runs only when at least two entries lie from intStartIndex onward. Otherwise
-                ' nothing changes and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For intIndex = intStartIndex To (.Count - 1)
                         ' UPDATED and DELETED entries are both treated as free slots. Their
                         ' indexes are collected in list order.
@@ -67,6 +66,7 @@ Namespace V71toV61.UserAuth
                                     ' DELETED, NONE and intStartIndex is 2. The free slots are 3
                                     ' and 4, so two eligible source entries overwrite entry 3 and
                                     ' then entry 4, and the method returns 2.
+                                    If intCurrentCount >= intRemoveMaxIndex Then Exit For
                                     ConvertItem(sourceTracInfo, .Item(intRemoveIndex(intCurrentCount)), oAppOption, IsMonochrome)
                                     intCurrentCount += 1
                             End Select
