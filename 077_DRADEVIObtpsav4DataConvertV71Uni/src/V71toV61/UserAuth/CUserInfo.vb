@@ -48,9 +48,8 @@ Public Class CUser
         Dim intExeCnt As Integer = 0
 
         With destList
-            ' Work is done only when intStartIndex is below Count - 1. With Count 5 and
-            ' intStartIndex 4 nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -63,12 +62,13 @@ Public Class CUser
                 Next
 
                 ' Pairing is by position. The nth Added, Edited or Deleted source item overwrites
-                ' the destination item at the nth collected index. There must therefore be at
-                ' least as many collected indices as such source items.
+                ' the destination item at the nth collected index. Such source items beyond the
+                ' collected indices are not written.
                 If intEditCnt > 0 Then
                     For Each sourceObject As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceObject.EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intExeCnt >= intEditCnt Then Exit For
                                 ConvertItem(sourceObject, .Item(intEditIdx(intExeCnt)), oAppOption)
                                 intExeCnt = intExeCnt + 1
                         End Select
