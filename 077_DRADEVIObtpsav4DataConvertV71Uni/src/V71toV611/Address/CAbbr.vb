@@ -43,9 +43,8 @@ Namespace V71toV611.Address
             jj = 0
             Dim index As Integer = 0
 
-            ' Runs only when the start index is below the last slot, so a start index equal to the
-            ' last slot writes nothing and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 ' データ情報リストに書き込む
                 For ii = intStartIndex To destList.Count - 1
                     ' Slots flagged eDelete or eNone are treated as free. Their positions are
@@ -73,6 +72,7 @@ Namespace V71toV611.Address
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) Then
                                     ' 書き込む
+                                    If index >= jj Then Exit For
                                     Dim strAbbrNo As String = destList(arrNo(index)).AbbrNo
                                     ConvertItem(item, destList(arrNo(index)))
                                     destList(arrNo(index)).AbbrNo = strAbbrNo
