@@ -85,13 +85,13 @@ Namespace V71toV611.UserAuth
             Dim nPos As Integer   ' Count
             Dim nMax As Integer   ' End point
 
-            ' When intStartIndex is at or past the last index of destList, nothing is scanned and
+            ' When intStartIndex is past the last index of destList, nothing is scanned and
             ' 0 is returned.
             With destList
                 '-----------------------------------------------
                 ' Check whether there is a blank and add
                 '-----------------------------------------------
-                If (intStartIndex < (.Count - 1)) Then
+                If (intStartIndex < .Count) Then
                     ' Entries flagged eNew or eDNewU count as free slots. Their indexes are
                     ' collected in ascending order, so source items fill the lowest free slot
                     ' first.
@@ -122,6 +122,7 @@ Namespace V71toV611.UserAuth
                                     '-----------------------------------------------
                                     ' Convert each element
                                     '-----------------------------------------------
+                                    If intTargetCount >= intEmptyCount Then Exit For
                                     CTrack.ConvertItem(targetItem, .Item(intEmptyIndexList(intTargetCount)), oAppOption, IsMonochrome)
                                     ' The return value of ConvertItem is ignored here. The
                                     ' existing slot object is passed as dest and is filled in
