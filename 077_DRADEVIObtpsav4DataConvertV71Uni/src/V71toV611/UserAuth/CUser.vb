@@ -47,9 +47,8 @@ Public Class CUser
 
         'Index for update original list
         With destList
-            ' Slots are reused only when intStartIndex is below the last index of destList;
-            ' otherwise nothing is overwritten and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For intItemOfIndex1 = intStartIndex To .Count - 1
                     ' Only slots flagged NoCheck or Delete are collected as reusable, in ascending
                     ' index order.
@@ -75,6 +74,7 @@ Public Class CUser
                                 ' For example, if slots 3 and 5 were collected and two source
                                 ' items qualify, the first overwrites slot 3 and the second slot
                                 ' 5. Items with other flags are skipped and use no slot.
+                                If intIndex2 >= intIndex1 Then Exit For
                                 ConvertItem(sourceItem, .Item(destIndex(intIndex2)), oAppOption)
                                 intIndex2 += 1
                         End Select
