@@ -58,9 +58,8 @@ Namespace V71toV612.UserAuth
             Dim cnt As Integer
 
             With destList
-                ' Collection runs only when intStartIndex is below Count - 1. With fewer than two
-                ' entries from the start position, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For cnt = intStartIndex To .Count - 1
                         ' Only destination entries flagged Add or Modified are used as targets,
                         ' and their indexes are kept in list order.
@@ -84,6 +83,7 @@ Namespace V71toV612.UserAuth
                                 Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                       v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'コピー先データのインデックス番号を取り出し、データをコピーする
+                                    If idx >= i Then Exit For
                                     ConvertItem(item, .Item(indexDestList(idx)), oAppOption, IsMonochrome)
                                     ' The return value of ConvertItem is not used here. The
                                     ' destination entry is a reference type, so it is changed in
