@@ -32,9 +32,8 @@ Namespace V71toV612.UserAuth
             Dim intConutCounter As Integer = 0
             Dim intPos As Integer
             With destList
-                ' The comparison is strict, so a start index of Count - 1 or more scans nothing
-                ' and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For intPos = intStartIndex To .Count - 1
                         Select Case .Item(intPos).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -49,8 +48,7 @@ Namespace V71toV612.UserAuth
 
                     If intIndexCounter > 0 Then
                         ' Matching source users are paired with the recorded positions in order.
-                        ' Their number must not exceed intIndexCounter, or the intIndex lookup
-                        ' throws.
+                        ' Users beyond intIndexCounter are not written.
                         For Each oUser In sourceList
                             Select Case oUser.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
@@ -58,6 +56,7 @@ Namespace V71toV612.UserAuth
                                      DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The destination entry is updated in place, so the return
                                     ' value of ConvertItem is not needed here.
+                                    If intConutCounter >= intIndexCounter Then Exit For
                                     ConvertItem(oUser, destList.Item(intIndex(intConutCounter)), oAppOption)
                                     intConutCounter += 1
                             End Select
