@@ -35,9 +35,8 @@ Namespace V71toV613.Address
             Dim intCount As Integer = 0
             Dim intMovedCount As Integer = 0
             With destList
-                ' Runs only when intStartIndex is below the last index of destList. For an empty
-                ' list, or a start at the last entry, nothing is overwritten and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -58,10 +57,10 @@ Namespace V71toV613.Address
                                     ' The send mode check matches the one in CreateCollection, so
                                     ' entries left out there are not counted here either.
                                     If IsEnableSendMode(csource) Then
-                                        ' The number of qualifying source entries must not exceed
-                                        ' the number of collected indexes. Otherwise changedId is
-                                        ' read past its end. Passing the existing entry makes
+                                        ' Qualifying source entries beyond the collected indexes are
+                                        ' not moved. Passing the existing entry makes
                                         ' ConvertItem fill it rather than create a new one.
+                                        If intMovedCount >= intCount Then Exit For
                                         ConvertItem(csource, .Item(changedId(intMovedCount)))
                                         intMovedCount = intMovedCount + 1
                                     End If
