@@ -51,9 +51,8 @@ Namespace V71toV613.UserAuth
 
       With destList
 
-        ' The scan runs only when intStartIndex is less than Count - 1. Otherwise nothing is
-        ' updated and 0 is returned.
-        If intStartIndex < .Count - 1 Then
+        ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+        If intStartIndex < .Count Then
           For i As Integer = intStartIndex To .Count - 1
             'UpdateByAdd,DeleteByUpdateの場合は無条件でEditItemIndexに追加
             Select Case .Item(i).EditFlag
@@ -84,6 +83,7 @@ Namespace V71toV613.UserAuth
 
                   ' dest is an existing entry, so its fields are set in place and the return value
                   ' is not needed.
+                  If Num >= EditItemCount Then Exit For
                   ConvertItem(tmpFrom, .Item(DestEditItemIndex(Num)), oAppOption, IsMonochrome)
                   Num = Num + 1
 
