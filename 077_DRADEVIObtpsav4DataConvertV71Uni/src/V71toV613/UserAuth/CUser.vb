@@ -46,9 +46,8 @@ Namespace V71toV613.UserAuth
             Dim destIndex As Integer
 
             With destList
-                ' Runs only when intStartIndex is below Count - 1, so an empty list or a start at
-                ' the last index converts nothing and returns 0.
-                If intStartIndex < .Count - 1 Then '変更位置が範囲より内側
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then '変更位置が範囲より内側
                     ' The scan includes intStartIndex itself, and it collects the positions of
                     ' entries flagged Update or Set as slots to overwrite in place.
                     For destIndex = intStartIndex To .Count - 1 '次の位置から最後まで
@@ -70,6 +69,7 @@ Namespace V71toV613.UserAuth
                             Select Case item.EditFlag
                                 Case cCommonV61.CEnumDefine.EEditFlag.Registered, cCommonV61.CEnumDefine.EEditFlag.Appended, cCommonV61.CEnumDefine.EEditFlag.Registered
                                     'アイテム変換
+                                    If wSourceIndex >= wCount Then Exit For
                                     ConvertItem(item, .Item(wUpdateArray(wSourceIndex)), oAppOption)
                                     wSourceIndex += 1
                             End Select
