@@ -51,8 +51,7 @@ Public Class CAbbr
     ''' Reuses existing destination entries instead of appending. Slots from intStartIndex on whose
     ''' flag is AddOnce or Delete are overwritten, in ascending order, by source entries flagged
     ''' AddOnce, None or Update that pass the send-mode check. Returns how many slots were filled.
-    ''' Nothing is written unless intStartIndex is below the last index of destList, so a start on
-    ''' the last entry returns 0.
+    ''' Nothing is written and 0 is returned when intStartIndex is past the last index of destList.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DataObjectV71.Device.Address.CAbbrCollection, ByRef destList As DataObjectV62.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
         Dim newIndex() As Integer = Nothing
@@ -60,7 +59,7 @@ Public Class CAbbr
         Dim fileCount As Integer = 0
 
         'Search the new File
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For loopCnt As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(loopCnt).EditFlag
                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -86,6 +85,7 @@ Public Class CAbbr
                                 ' The slot object is updated in place. Its EditFlag becomes the
                                 ' mapped flag of the source entry, and members ConvertItem does
                                 ' not assign keep the slot's old values.
+                                If fileCount >= addCount Then Exit For
                                 Dim strAbbrNo As String = destList(newIndex(fileCount)).AbbrNo
                                 ConvertItem(abbr, destList(newIndex(fileCount)))
                                 destList(newIndex(fileCount)).AbbrNo = strAbbrNo
