@@ -57,9 +57,9 @@ Namespace V71toV62.UserAuth
 			Dim intCount As Integer = 0
 			Dim intSetCount As Integer = 0
 
-			' MoveCollection does nothing and returns 0 unless intStartIndex is below the last
+			' MoveCollection does nothing and returns 0 when intStartIndex is past the last
 			' index of destList.
-			If intStartIndex < destList.Count - 1 Then
+			If intStartIndex < destList.Count Then
 
 				' Collect, in order, the positions of dest entries flagged Edited or Appended.
 				' Only these slots are overwritten, and every other dest entry stays as it is.
@@ -84,6 +84,7 @@ Namespace V71toV62.UserAuth
 							   , V71.Device.Common.CEnumDefine.EEditFlag.Appended _
 							   , V71.Device.Common.CEnumDefine.EEditFlag.Registered
 
+								If intSetCount >= intCount Then Exit For
 								ConvertItem(item, destList(intIndex(intSetCount)), oAppOption, IsMonochrome)
 								intSetCount += 1
 
