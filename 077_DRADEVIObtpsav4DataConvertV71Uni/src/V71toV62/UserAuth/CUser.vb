@@ -22,8 +22,8 @@ Public Class CUser
 		Dim intIndexListCount As Integer = 0
 		Dim intSetCount As Integer = 0
 		With destList
-			' With intStartIndex at or beyond Count - 1, nothing is moved and 0 is returned.
-			If intStartIndex < .Count - 1 Then
+			' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+			If intStartIndex < .Count Then
 				For index = intStartIndex To .Count - 1
 					Select Case .Item(index).EditFlag
 						' Only items flagged modified or new are collected as slots to overwrite;
@@ -42,8 +42,8 @@ Public Class CUser
 						Select Case sourcePart.EditFlag
 							Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 								' Each source item flagged modified, new or unchanged fills the
-								' next collected slot in order, so their number must not exceed
-								' intIndexListCount.
+								' next collected slot in order, until the slots run out.
+								If intSetCount >= intIndexListCount Then Exit For
 								ConvertItem(sourcePart, .Item(intIndexList(intSetCount)), oAppOption)
 								intSetCount += 1
 							Case Else
