@@ -24,9 +24,8 @@ Namespace V71toV63.UserAuth
             Dim intMatchCount As Integer = 0
             Dim arrMatchIndex As Integer() = Nothing
             Dim intIndex As Integer = 0
-            ' If the start index is the last entry or beyond, nothing is scanned or written and 0
-            ' is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 ' Only entries flagged Delete or None count as reusable slots. They are collected
                 ' in list order.
                 For i = intStartIndex To destList.Count - 1
@@ -47,6 +46,7 @@ Namespace V71toV63.UserAuth
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored because the existing destination
                                 ' object is filled in directly.
+                                If intIndex >= intMatchCount Then Exit For
                                 CTrack.ConvertItem(item, destList(arrMatchIndex(intIndex)), oAppOption, IsMonochrome)
                                 intIndex += 1
                             Case Else
