@@ -48,9 +48,8 @@ Public Class CUser
         Dim index As Integer = 0
 
         With destList
-            ' Runs only when intStartIndex is below the last index. With 5 items, a start of 3
-            ' scans items 3 and 4, while a start of 4 returns 0 without scanning.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
 
                 ' make a list of Add and Delete item on collection of destination
                 For i = intStartIndex To .Count - 1
@@ -79,9 +78,9 @@ Public Class CUser
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The n-th source item flagged Add, Update or Delete is written
-                                ' into the n-th Add or Delete slot of destList. If the source has
-                                ' more flagged items than there are slots, indexList(index) goes
-                                ' past its end and throws.
+                                ' into the n-th Add or Delete slot of destList. Flagged items
+                                ' beyond the slots are not written.
+                                If index >= countData Then Exit For
                                 ConvertItem(oItem, .Item(indexList(index)), oAppOption)
                                 index += 1
 
