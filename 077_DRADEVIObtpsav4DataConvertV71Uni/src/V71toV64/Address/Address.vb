@@ -47,7 +47,7 @@ Namespace V71toV64.Address
             Dim intDestIndex As Integer = 0
 
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
 
 
                 ' A slot can be reused only if its EditFlag is Add or None. Slots with any other
@@ -83,6 +83,7 @@ Namespace V71toV64.Address
                                 ' returned.
                                 If IsEnableSendMode(source) Then
                                     '表示可能なBOXNo
+                                    If intDestIndex >= intTotalCount Then Exit For
                                     ConvertItem(source, destList(lstEnable(intDestIndex)))
                                     intDestIndex = intDestIndex + 1
                                 End If
