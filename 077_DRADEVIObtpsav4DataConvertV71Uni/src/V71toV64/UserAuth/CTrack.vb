@@ -42,9 +42,8 @@ Namespace V71toV64.UserAuth
             count = 0
             Dim sourceIndex As Integer = 0
             With destList
-                ' The scan runs only while intStartIndex is below the last index of destList.
-                ' Otherwise nothing is refilled and 0 is returned.
-                If intStartIndex < (.Count - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     ' 保留中のIndexコレクションを作成する
                     For index = intStartIndex To .Count - 1
                         ' Only entries from intStartIndex onward that are flagged Added or Updated
@@ -79,6 +78,7 @@ Namespace V71toV64.UserAuth
                                     ' are skipped and use no slot. The destination entry is
                                     ' changed in place, so ConvertItem's return value is not
                                     ' needed.
+                                    If sourceIndex >= count Then Exit For
                                     Call ConvertItem(item, .Item(arrInfo(sourceIndex)), oAppOption, IsMonochrome)
                                     sourceIndex = sourceIndex + 1
 
