@@ -27,7 +27,7 @@ Namespace V71toV64.UserAuth
         End Function
         ''' <summary>
         ''' Writes converted records into free slots of destList, starting at intStartIndex, and
-        ''' returns how many were written. If intStartIndex is at or past the last index, nothing is
+        ''' returns how many were written. If intStartIndex is past the last index, nothing is
         ''' written and 0 is returned.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As V71UserAuth.CUserInfoCollection, ByRef destList As V64UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
@@ -38,7 +38,7 @@ Namespace V71toV64.UserAuth
             zCounter = 0
             With destList
                 '推定拡張されたデータを編集することはできないため、Yの個数のみカウントするので始点はオリジナルのデータ数
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To (.Count - 1)
                         '編集フラグで条件分け
                         Select Case (.Item(i)).EditFlag
@@ -63,6 +63,7 @@ Namespace V71toV64.UserAuth
                                    , V71Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot object is overwritten in place, so its previous
                                     ' contents are replaced field by field.
+                                    If zCounter >= yCounter Then Exit For
                                     ConvertItem(userInfo, .Item(targetArray(zCounter)), oAppOption)
                                     zCounter = zCounter + 1
                                 Case Else
