@@ -49,7 +49,7 @@ Namespace V71toV65.Address
             ' after intStartIndex take the edited source entries, paired strictly by order.
             ' Example: if dest flags from intStartIndex are None, Upd, None, Del, slots 1 and 3
             ' are recorded, and the first two edited, sendable source items are written into them.
-            ' Nothing runs unless intStartIndex is before the last index of destList. Returns how
+            ' Nothing runs when intStartIndex is past the last index of destList. Returns how
             ' many entries were overwritten, 0 if none.
             Dim intIDX As Integer
             Dim intDstEditIdx As Integer
@@ -60,7 +60,7 @@ Namespace V71toV65.Address
             ' Foward 1
             intCount = 0
             'Address Grosing EditFlag is "Upd" OR "Del"- add to List
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Loop 1
                 For intIDX = intStartIndex To destList.Count - 1
                     ' Destination flags use the V65 enum. Only Updated and Deleted entries become
@@ -89,9 +89,9 @@ Namespace V71toV65.Address
                                     With destList
                                         ' The slot object is not Nothing, so ConvertItem fills it
                                         ' instead of creating a new one, and its edit flag becomes
-                                        ' the source's mapped flag. There must be at least as many
-                                        ' recorded slots as qualifying source items, or
-                                        ' arrDstIndex is read past its end.
+                                        ' the source's mapped flag. Qualifying source items beyond
+                                        ' the recorded slots are not written.
+                                        If intDstEditIdx >= intCount Then Exit For
                                         Dim strAbbrNo As String = .Item(arrDstIndex(intDstEditIdx)).AbbrNo
                                         ConvertItem(item, .Item(arrDstIndex(intDstEditIdx)))
                                         .Item(arrDstIndex(intDstEditIdx)).AbbrNo = strAbbrNo
