@@ -49,9 +49,8 @@ Namespace V71toV65.UserAuth
             intItemSum = 0
             intItemCount = 0
             With destList
-                ' Slots are scanned only when intStartIndex is below Count - 1, so a start at the
-                ' last slot, or past the end, fills nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     For intCount1 As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intCount1).EditFlag
                             ' Only slots flagged Delete or Clear are reused. Their indexes are
@@ -78,9 +77,10 @@ Namespace V71toV65.UserAuth
                                 , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'Set ConvertItem values to Destination class
+                                    If intItemSum >= intItemCount Then Exit For
                                     CTrack.ConvertItem(element, .Item(intIndex(intItemSum)), oAppOption, IsMonochrome)
-                                    ' Eligible source items must not outnumber the collected
-                                    ' slots, because intItemSum indexes intIndex directly.
+                                    ' The loop stops once intItemSum reaches intItemCount, because
+                                    ' intItemSum indexes intIndex directly.
                                     intItemSum += 1
                             End Select
                         Next
