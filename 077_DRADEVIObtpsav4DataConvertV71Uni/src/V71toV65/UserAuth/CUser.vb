@@ -57,10 +57,8 @@ Namespace V71toV65.UserAuth
             '--------------------------------------------------
             Dim iDestCount As Integer = 0
             With destList
-                ' Scanning runs only when intStartIndex is below Count - 1. With Count = 5, a
-                ' start of 3 checks slots 3 and 4. A start of 4 or more leaves destList untouched
-                ' and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
                         ' Slot indices are kept in ascending list order, which fixes the dest
@@ -95,10 +93,10 @@ Namespace V71toV65.UserAuth
                                      V71.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      V71.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Each qualifying source item overwrites the next collected
-                                    ' slot in order, so there must be at least as many ADD or
-                                    ' DELETE slots as qualifying source items. The slot object is
-                                    ' changed in place, which is why the return value of
+                                    ' slot in order, until the ADD or DELETE slots run out. The slot
+                                    ' object is changed in place, which is why the return value of
                                     ' ConvertItem is not needed.
+                                    If iDestCount >= iCount Then Exit For
                                     ConvertItem(item, .Item(arrDestIndex(iDestCount)), oAppOption)
                                     iDestCount += 1
                             End Select
