@@ -47,8 +47,8 @@ Public Class CAbbr
 		Dim updateIndex As Integer = 0
 
 		'更新データ数をリストに抜き出す
-		If intStartIndex < destList.Count - 1 Then
-			' Nothing is scanned unless intStartIndex is below destList.Count - 1; in every other
+		If intStartIndex < destList.Count Then
+			' Nothing is scanned unless intStartIndex is below destList.Count; in every other
 			' case the function returns 0 and destList is left unchanged.
 			For index As Integer = intStartIndex To destList.Count - 1
 
@@ -73,9 +73,10 @@ Public Class CAbbr
 							' source does not use up a slot.
 							If IsEnableSendMode(source) Then
 								' The array holds exactly updateIndex entries, so eligible sources
-								' must not outnumber the collected slots. Continuing the example,
+								' beyond the collected slots are not moved. Continuing the example,
 								' two eligible sources go to slots 6 and 8 and the function
 								' returns 2.
+								If increment >= updateIndex Then Exit For
 								Dim strAbbrNo As String = destList(updateIndexList(increment)).AbbrNo
 								ConvertItem(source, destList(updateIndexList(increment)))
 								destList(updateIndexList(increment)).AbbrNo = strAbbrNo
