@@ -49,9 +49,8 @@ Namespace V71toV66.UserAuth
             Dim intIndexListFind As Integer = 0
             Dim intFindCount As Integer = 0
             With destList
-                ' Scanning runs only while intStartIndex is below Count - 1. With Count 5, start 3
-                ' scans indices 3 and 4, and start 4 scans nothing and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     'Get index need modify
                     For intIndex As Integer = intStartIndex To .Count - 1 Step 1
                         ' Only destination entries flagged Add or None can be overwritten. With
@@ -68,14 +67,14 @@ Namespace V71toV66.UserAuth
                     Next
                     If intIndexListFind > 0 Then
                         ' Source entries flagged Modify, None or Delete fill the free slots in
-                        ' order. Add entries are skipped and take no slot. There must be at least
-                        ' as many free slots as matching source entries, or blnFind(intFindCount)
-                        ' runs past the end of the array.
+                        ' order. Add entries are skipped and take no slot. Matching entries beyond
+                        ' the free slots are not written.
                         For Each item As V71Auth.CTrackInfo In sourceList
                             Select Case item.EditFlag
                                 Case V71Common.CEnumDefine.EEditFlag.Modified, V71Common.CEnumDefine.EEditFlag.Registered, V71Common.CEnumDefine.EEditFlag.Deleted
                                     ' The return value is dropped because ConvertItem writes into
                                     ' the existing list object.
+                                    If intFindCount >= intIndexListFind Then Exit For
                                     ConvertItem(item, .Item(blnFind(intFindCount)), oAppOption, IsMonochrome)
                                     intFindCount += 1
                             End Select
