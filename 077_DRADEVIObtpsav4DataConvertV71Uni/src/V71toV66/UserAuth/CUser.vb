@@ -49,7 +49,7 @@ Namespace V71toV66.UserAuth
             Dim intAddCount As Integer = 0
             Dim intUpdateCount As Integer = 0
             ' 最後にコレクションに追加されたアイテムの要素番号を得る
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         Case V66.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -72,6 +72,7 @@ Namespace V71toV66.UserAuth
                                 ' sourceList is written in place into the nth Add or Update slot
                                 ' recorded above. Items with any other flag are skipped on both
                                 ' sides.
+                                If intUpdateCount >= intAddCount Then Exit For
                                 ConvertItem(OldItem, destList.Item(intListSubscript(intUpdateCount)), oAppOption)
 
                                 intUpdateCount += 1
