@@ -38,9 +38,8 @@ Namespace V71toV66s.Address
       Dim intDeleteCount As Integer = 0
       Dim intSendModeCount As Integer = 0
 
-      ' Nothing is moved and 0 is returned unless intStartIndex is below the last index of
-      ' destList.
-      If intStartIndex < destList.Count - 1 Then
+      ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+      If intStartIndex < destList.Count Then
         For i = intStartIndex To destList.Count - 1
           ' Only slots flagged Delete or NoEdit count as free. Slots with any other flag are never
           ' overwritten.
@@ -59,10 +58,10 @@ Namespace V71toV66s.Address
               ' Source entries with any other edit flag are skipped and use no slot.
               Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                 If IsEnableSendMode(source) Then
-                  ' There must be at least as many free slots as qualifying source entries. One
-                  ' more entry indexes past deleteArray and throws IndexOutOfRangeException. The
+                  ' Qualifying source entries beyond the free slots are not moved. The
                   ' slot object is updated in place, so fields ConvertItem does not assign keep
                   ' the old entry's values.
+                  If intSendModeCount >= intDeleteCount Then Exit For
                   Dim strAbbrNo As String = destList(deleteArray(intSendModeCount)).AbbrNo
                   ConvertItem(source, destList(deleteArray(intSendModeCount)))
                   destList(deleteArray(intSendModeCount)).AbbrNo = strAbbrNo
