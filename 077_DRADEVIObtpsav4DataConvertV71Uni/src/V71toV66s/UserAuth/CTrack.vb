@@ -30,10 +30,8 @@ Public Class CTrack
         Dim count As Integer = 0
         Dim index As Integer = 0
         With destList
-            ' Nothing is moved unless intStartIndex is below Count - 1, so at least two entries
-            ' must remain from the start index. When intStartIndex equals Count - 1, the function
-            ' returns 0 and leaves destList unchanged.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 ' This records, in order, the positions of dest entries flagged Modify or Delete
                 ' from intStartIndex on. These positions are the only slots that the loop below
                 ' overwrites.
@@ -62,6 +60,7 @@ Public Class CTrack
                             ' source [Modify, Add, None] with slots [3, 5] writes source 0 into
                             ' dest 3 and source 2 into dest 5, and the function returns 2.
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If index >= count Then Exit For
                                 ConvertItem(item, .Item(pdfList(index)), oAppOption, IsMonochrome)
                                 index = index + 1
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
