@@ -73,7 +73,7 @@ Namespace V71toV66s.UserAuth
             Dim idxArr() As Integer = Nothing
 
             ' Check if start index is within destination collection.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Loop for all item in destination collection.
                 For index = intStartIndex To destList.Count - 1
                     ' Check if recived user info is for Add user.
@@ -89,14 +89,14 @@ Namespace V71toV66s.UserAuth
                 Next
 
                 ' The source items with None, Add or Update are paired with the collected slots in
-                ' order. There must be no more of them than slots, or idxArr(idx) is read past its
-                ' end.
+                ' order; those beyond the slots are not written.
                 If cnt > 0 Then
                     For Each userInfo As SrcUser.CUserInfo In sourceList
                         Select Case userInfo.EditFlag
                             Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ' The result is not stored, because ConvertItem fills the existing
                                 ' destList item in place.
+                                If idx >= cnt Then Exit For
                                 ConvertItem(userInfo, destList(idxArr(idx)), oAppOption)
                                 idx += 1
                             Case Else
