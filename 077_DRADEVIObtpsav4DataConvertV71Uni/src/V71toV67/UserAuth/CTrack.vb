@@ -52,9 +52,8 @@ Namespace V71toV67.UserAuth
             intListCnt = 0
             j = 0
 
-            ' Runs only when intStartIndex is before the last index of destList; otherwise nothing
-            ' is converted and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 ' Collects, in order from intStartIndex, the positions of destination entries
                 ' flagged Add or Delete; these are the slots that receive source data.
                 For i = intStartIndex To destList.Count - 1
@@ -69,13 +68,14 @@ Namespace V71toV67.UserAuth
 
                 If intListCnt > 0 Then
                     ' Source entries flagged None, Update or Delete fill the collected slots in
-                    ' order, and Add entries are skipped. The number of such source entries must
-                    ' not exceed the number of slots, because intList(j) is read for each one.
+                    ' order, and Add entries are skipped. Such source entries beyond the
+                    ' number of slots are not written.
                     For Each itemSource As DataObjectV71.Device.UserAuth.CTrackInfo In sourceList
                         Select Case itemSource.EditFlag
                             Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If j >= intListCnt Then Exit For
                                 ConvertItem(itemSource, destList(intList(j)), oAppOption, IsMonochrome)
                                 j = j + 1
                         End Select
