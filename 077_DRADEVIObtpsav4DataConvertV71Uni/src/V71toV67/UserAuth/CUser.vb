@@ -31,9 +31,8 @@ Public Class CUser
         Dim sourceIndex As Integer = 0
 
         With destList
-            ' Nothing is changed and 0 is returned unless intStartIndex is below the last index of
-            ' destList.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < .Count Then
                 For intIndex = intStartIndex To .Count - 1
 
                     ' Collects, in list order, the indices of dest items flagged Add or Edit.
@@ -59,6 +58,7 @@ Public Class CUser
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                If sourceIndex >= targetIndexArrayIndex Then Exit For
                                 ConvertItem(oSourceItem, .Item(targetIndexArray(sourceIndex)), oAppOption)
                                 sourceIndex = sourceIndex + 1
                         End Select
