@@ -54,9 +54,8 @@ Namespace V71toV70.Address
             Dim newIndex As Integer = 0
             Dim saveIndex As Integer() = Nothing
 
-            ' The scan runs only when intStartIndex is below the last index of destList. Otherwise
-            ' nothing is written and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+            If intStartIndex < destList.Count Then
                 ' Records, in order, the indices of entries flagged Add or Edit. Example: with 5
                 ' entries, intStartIndex 1, and Add or Edit at 2 and 4, saveIndex becomes {2, 4}
                 ' and newIndex becomes 2.
@@ -76,8 +75,8 @@ Namespace V71toV70.Address
                 ' Without any Add or Edit slot, the source list is not read at all.
                 If newIndex > 0 Then
                     ' Qualifying source entries fill the recorded slots in order: the first goes
-                    ' to saveIndex(0), the second to saveIndex(1). Their count must not exceed
-                    ' newIndex, or saveIndex(itemCount) runs past the end of the array.
+                    ' to saveIndex(0), the second to saveIndex(1). Entries beyond the newIndex
+                    ' slots are not written.
                     For Each source As DataObjectV71.Device.Address.CAbbr In sourceList
                         ' 変換元の Edit Flag に応じた処理を行う
                         Select Case source.EditFlag
@@ -87,6 +86,7 @@ Namespace V71toV70.Address
                                 If IsEnableSendMode(source) = True Then
                                     ' dest is not Nothing here, so ConvertItem overwrites that
                                     ' existing entry in place, including its EditFlag.
+                                    If itemCount >= newIndex Then Exit For
                                     ConvertItem(source, destList(saveIndex(itemCount)))
                                     itemCount += + 1
                                 End If
