@@ -41,9 +41,8 @@ Namespace V71toV70.UserAuth
             Dim i As Integer
 
             With destList
-                ' Work is done only when intStartIndex is below the last index. If it is the last
-                ' index or beyond, nothing is written and 0 is returned.
-                If (intStartIndex < .Count() - 1) Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If (intStartIndex < .Count()) Then
                     For i = intStartIndex To .Count() - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -58,13 +57,13 @@ Namespace V71toV70.UserAuth
 
                     If (intEditIndex > 0) Then
                         ' Source entries flagged eNone, eAdd or eFlgChange fill those slots one by
-                        ' one. The source must not have more such entries than there are slots, or
-                        ' indexing past the array throws.
+                        ' one. Such entries beyond the slots are not written.
                         For Each sourceData In sourceList
                             Select Case sourceData.EditFlag
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed, because the existing
                                     ' destination object is changed in place.
+                                    If intIndex >= intEditIndex Then Exit For
                                     CTrack.ConvertItem(sourceData, .Item(destListEditIndex(intIndex)), oAppOption, IsMonochrome)
 
                                     intIndex += 1
