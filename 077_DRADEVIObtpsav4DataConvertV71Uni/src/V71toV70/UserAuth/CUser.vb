@@ -68,9 +68,8 @@ Namespace V71toV70.UserAuth
             Dim iID As Integer
 
             With destList
-                ' The body runs only when intStartIndex is below the last index. With a start at
-                ' the last entry or beyond, nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved and 0 is returned when intStartIndex is past the last index.
+                If intStartIndex < .Count Then
                     ' This collects, in list order, the indices of destination entries flagged
                     ' Update or AddUpdate. Those entries are the slots the source items are
                     ' written into.
@@ -93,12 +92,13 @@ Namespace V71toV70.UserAuth
                         ' item goes to index 2, the second to index 5, and 2 is returned.
                         For Each item As DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                             ' Source items flagged Add are counted here as well, but only Update
-                            ' and AddUpdate mark a destination slot. The number of flagged source
-                            ' items must not exceed the number of collected slots.
+                            ' and AddUpdate mark a destination slot. Flagged source items beyond
+                            ' the collected slots are not written.
                             Select Case CType(item.EditFlag, DataObjectV71.Device.Common.CEnumDefine.EEditFlag)
                                 Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                                    If alertReset >= iEditFlag Then Exit For
                                     ConvertItem(item, .Item(copyArr(alertReset)), oAppOption)
                                     alertReset = alertReset + 1
                             End Select
