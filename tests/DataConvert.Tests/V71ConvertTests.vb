@@ -44,6 +44,11 @@ Public Class V71ConvertTests
 
         Dim v71User = V60toV71.CConvertDevice.DataDatatoV71(v60Data, opt, False).Authentication.AuthSetting.PublicUserSetting
         Assert.Equal("False", v71User.FunctionLimit.EnableScan)
+
+        ' And back down from V7.1.
+        Dim v71Data = V60toV71.CConvertDevice.DataDatatoV71(v60Data, opt, False)
+        v71Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableScan = "True"
+        Assert.Equal("False", V71toV66.CConvertDevice.DataDatatoV66(v71Data, opt, False).Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableScan)
     End Sub
 
     <Fact>
@@ -89,6 +94,15 @@ Public Class V71ConvertTests
         v53Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended})
         Assert.Equal(1, V71toV53.UserAuth.CUser.MoveCollection(v71Users, v53Users, 0, New CAppOption))
         Assert.Equal("alice", v53Users(0).AuthUserSetting.UserName)
+        ' Down from V7.1: one destination slot, the start on it, two qualifying users.
+        Dim v71UsersToV66 = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.UserCollection
+        For Each user As V71.UserAuth.CUserInfo In v71UsersToV66
+            user.EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim v66Users As New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CUserInfoCollection
+        v66Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V71toV66.UserAuth.CUser.MoveCollection(v71UsersToV66, v66Users, 0, New CAppOption))
+        Assert.Equal("alice", v66Users(0).AuthUserSetting.UserName)
     End Sub
 
     <Fact>
