@@ -236,6 +236,10 @@ Namespace AdminSetting.Network
                 If (Me.SmbServerSetting.Equals(.SmbServerSetting) = False) Then
                     Return False
                 End If
+                ' Enable
+                If (Me.Enable.Equals(.Enable) = False) Then
+                    Return False
+                End If
                 ' DirectHosting
                 If (Me.DirectHosting.Equals(.DirectHosting) = False) Then
                     Return False
