@@ -93,6 +93,13 @@ Public Class V5211ConvertTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyPullScanSwitchConvertsAsOff()
+        Dim data As V5211.CDeviceData = NewV5211Data()
+        data.Authentication.AuthSetting.CommonMode.NoAuthPullScanOn = ""
+        Assert.False(V5211toV521.CConvertDevice.DataDataToV521(data, New CAppOption, False).Authentication.AuthSetting.CommonMode.IsNoAuthPullScanOn)
+    End Sub
+
+    <Fact>
     Public Sub ReflectionTransferCopiesValueTypes()
         Dim abbr As V5211.Address.CAbbr = NewV5211Data().Address.AbbrCollection(0)
         abbr.IsLinkedToTsi = True

@@ -79,8 +79,8 @@ Namespace UserAuth.Parameter
                 If Not Me.NoAuthPrintOn.ToUpper.Equals(.NoAuthPrintOn.ToUpper) Then
                     Return False
                 End If
-                ' This compares through the Boolean property, so each side's NoAuthPullScanOn must
-                ' convert to Boolean or InvalidCastException is thrown. "True" and "true" compare
+                ' This compares through the Boolean property, so each side's NoAuthPullScanOn must be
+                ' empty or convert to Boolean, or InvalidCastException is thrown. "True" and "true" compare
                 ' equal.
                 If Not Me.IsNoAuthPullScanOn.Equals(.IsNoAuthPullScanOn) Then
                     Return False
@@ -232,8 +232,11 @@ Namespace UserAuth.Parameter
         ''' <remarks></remarks>
         <XmlIgnore()> Public Property IsNoAuthPullScanOn() As Boolean
             Get
-                ' There is no empty check here, so NoAuthPullScanOn must hold Boolean or numeric
-                ' text. An empty value throws InvalidCastException.
+                ' Empty or Nothing reads as False, as in IsNoAuthPrintOn. Other text must be Boolean
+                ' or numeric, or InvalidCastException is thrown.
+                If String.IsNullOrEmpty(myNoAuthPullScanOn) Then
+                    Return False
+                End If
                 Return CType(myNoAuthPullScanOn, Boolean)
             End Get
             Set(ByVal value As Boolean)
