@@ -236,7 +236,7 @@ Namespace UserAuth.Parameter
                 ' item 2. "0", a negative number or non-numeric text gives an empty string. CInt
                 ' rounds half to even, so "2.5" becomes 2 and selects item 1.
                 Dim myNumber As Integer = CInt(myDefaultActiveDirectoryDomain) - 1
-                If myNumber > -1 Then
+                If myNumber > -1 AndAlso myNumber < myActiveDirectoryDomainInfoList.Count Then
                     myDefaultActiveDirectoryDomainInfo = myActiveDirectoryDomainInfoList.Item(myNumber).ActiveDirectoryDomain
                 End If
             End If
