@@ -483,11 +483,9 @@ Namespace AdminSetting.DetailInfo.Parameter
         <XmlIgnore()> _
         Public Property EnableFelicaPrivate() As Boolean
             Get
-                ' Reading this property changes state: an empty or Nothing field is replaced by
-                ' "Off" before the test. For example, a new object holds FelicaPrivate = ""; after
-                ' EnableFelicaPrivate is read, it holds "Off". From then on the serialized text
-                ' differs, and Equals against an untouched copy returns False.
-                If Me.myFelicaPrivate Is Nothing OrElse Me.myFelicaPrivate.Length = 0 Then Me.myFelicaPrivate = FUNC_COMMON_OFF
+                ' An empty or Nothing field reads as False and is left as it is, so reading this
+                ' property does not change the serialized text or the result of Equals.
+                If Me.myFelicaPrivate Is Nothing OrElse Me.myFelicaPrivate.Length = 0 Then Return False
                 ' Upper-casing both sides makes "on", "ON" and "On" all read as True, unlike the
                 ' other card types in this class.
                 If Me.myFelicaPrivate.ToUpper.Equals(FUNC_COMMON_ON.ToUpper) Then
