@@ -199,9 +199,12 @@ Namespace UserAuth.Parameter
         <XmlIgnore()> _
         Public Property IsNoAuthPullScanOn() As Boolean
             Get
-                ' Unlike IsNoAuthPrintOn, there is no empty check here. Empty or unconvertible
-                ' text throws InvalidCastException, and Equals reaches this getter on both
-                ' objects.
+                ' Empty or Nothing reads as False, as in IsNoAuthPrintOn. Other text that CBool
+                ' cannot convert throws InvalidCastException, and Equals reaches this getter on
+                ' both objects.
+                If String.IsNullOrEmpty(myNoAuthPullScanOn) = True Then
+                    Return False
+                End If
                 Return CBool(myNoAuthPullScanOn)
             End Get
             Set(ByVal value As Boolean)
