@@ -182,8 +182,11 @@ Namespace UserAuth.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsNoAuthPullScanOn() As Boolean
             Get
-                ' This uses VB String-to-Boolean conversion. Empty text throws
-                ' InvalidCastException, so the field must hold Boolean text.
+                ' Empty or Nothing reads as False, as in IsNoAuthPrintOn. Other text goes through
+                ' VB String-to-Boolean conversion, so it must be Boolean text.
+                If String.IsNullOrEmpty(myNoAuthPullScanOn) Then
+                    Return False
+                End If
                 Return Me.myNoAuthPullScanOn
             End Get
             Set(ByVal Value As Boolean)
