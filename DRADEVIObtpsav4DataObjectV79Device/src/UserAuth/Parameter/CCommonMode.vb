@@ -234,8 +234,8 @@ Namespace UserAuth.Parameter
                 If NoAuthPrintOn.ToUpper.Equals(.NoAuthPrintOn.ToUpper) = False Then
                     Return False
                 End If
-                ' Compared through the Boolean view, so "true" and "True" match. Text that is not
-                ' Boolean throws InvalidCastException.
+                ' Compared through the Boolean view, so "true" and "True" match and empty reads as
+                ' False. Other text that is not Boolean throws InvalidCastException.
                 If IsNoAuthPullScanOn.Equals(.IsNoAuthPullScanOn) = False Then
                     Return False
                 End If
@@ -296,8 +296,11 @@ Namespace UserAuth.Parameter
         <XmlIgnore()> _
         Public Property IsNoAuthPullScanOn() As Boolean
             Get
-                ' There is no empty check here, unlike IsNoAuthPrintOn, so an empty value throws
-                ' InvalidCastException.
+                ' Empty or Nothing reads as False, as in IsNoAuthPrintOn. Other text that is not
+                ' Boolean or numeric throws InvalidCastException.
+                If String.IsNullOrEmpty(myNoAuthPullScanOn) Then
+                    Return False
+                End If
                 Return CType(myNoAuthPullScanOn, Boolean)
             End Get
             Set(ByVal value As Boolean)
