@@ -127,7 +127,7 @@ Public Class CBackupDataFactory
     Public Shared Function SaveWithAES(ByVal _FileName As String, ByVal _target As Object, ByVal rijnKey() As Byte, Optional ByVal sRootNameSpace As String = "") As Boolean
 
         ' Returns False for a missing name or for any failure while serializing. Errors during the
-        ' file swap are swallowed and leave the result True.
+        ' file swap also make the result False.
         If _FileName Is Nothing OrElse _FileName.Equals("") Then Return False '// return if the file name is invalid.
 
         Dim bSuccess As Boolean = True
@@ -145,8 +145,6 @@ Public Class CBackupDataFactory
             stream = v2.Library.Crypto.CCryptoControl.GetEncryptedStream(sTempFileName, rijnKey)
             _xmlWriter = New Xml.XmlTextWriter(stream, System.Text.Encoding.UTF8)
             serial.Serialize(_xmlWriter, _target)
-
-            Return True
 
         Catch ex As Exception
             bSuccess = False
@@ -173,14 +171,14 @@ Public Class CBackupDataFactory
                 End If
 
             Catch ex As Exception
-
+                bSuccess = False
             Finally
                 _xmlWriter = Nothing
             End Try
             '// deserializeメモリリーク対応
             System.GC.Collect()
         End Try
-
+        Return bSuccess
     End Function
 
     Private Shared Function CreateTempFile(ByVal strFileName As String) As String
