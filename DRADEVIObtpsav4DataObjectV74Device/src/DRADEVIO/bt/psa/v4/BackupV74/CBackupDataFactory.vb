@@ -114,8 +114,8 @@ Public Class CBackupDataFactory
         Return SaveWithAES(_FileName, _target, System.Text.Encoding.ASCII.GetBytes(strKey), sRootNameSpace)
     End Function
     ''' <summary>
-    ''' Returns False for a Nothing or empty name. Otherwise the result reflects only serialization,
-    ''' and exceptions are swallowed rather than thrown.
+    ''' Returns False for a Nothing or empty name. Otherwise the result reflects serialization and
+    ''' the file swap, and exceptions are swallowed rather than thrown.
     ''' </summary>
     Public Shared Function SaveWithAES(ByVal _FileName As String, _
                                    ByVal _target As Object, _
@@ -151,8 +151,7 @@ Public Class CBackupDataFactory
                 End If
 
                 ' Order matters: the old file is moved aside before the temp file takes its name,
-                ' and it is deleted only after that move succeeds. Errors here are ignored and do
-                ' not change the result.
+                ' and it is deleted only after that move succeeds. Any error here returns False.
                 If bHit Then
                     If Not _FileName.Equals(strTempFName) Then
                         Dim saveFileName As String = strTempFName + ".b"
@@ -162,6 +161,7 @@ Public Class CBackupDataFactory
                     End If
                 End If
             Catch ex As Exception
+                bSuccess = False
             Finally
                 writer = Nothing
             End Try
