@@ -114,8 +114,8 @@ Public Class CBackupDataFactory
         Return SaveWithAES(_FileName, _target, System.Text.Encoding.ASCII.GetBytes(strKey), sRootNameSpace)
     End Function
     ''' <summary>
-    ''' Returns False for a Nothing or empty name. Otherwise the result reflects only serialization,
-    ''' and exceptions are swallowed rather than thrown.
+    ''' Returns False for a Nothing or empty name. Otherwise the result reflects serialization and
+    ''' the file swap, and exceptions are swallowed rather than thrown.
     ''' </summary>
     Public Shared Function SaveWithAES(ByVal _FileName As String, _
                                    ByVal _target As Object, _
