@@ -216,6 +216,10 @@ Namespace AdminSetting.Network
                     Exit Function
                 End If
 
+                If IsEnable <> .IsEnable Then
+                    Exit Function
+                End If
+
             End With
 
             Return True
