@@ -40,8 +40,8 @@ Public Class CDataUtility
                 Return ""
             End If
 
-            ' A String property ends the walk even if the path has more segments. Any other type
-            ' is descended into with the rest of the path.
+            ' The last segment, or a String property even if the path has more segments, ends the
+            ' walk. Any other type is descended into with the rest of the path.
             If index = -1 OrElse prop.PropertyType.Name.Equals("String") = True Then
                 Return Convert.ToString(prop_val)
             End If
