@@ -413,8 +413,7 @@ Namespace UserAuth.Parameter
             ' objInfo must not be Nothing. ListOn, PublicUser and BoxAdmin are compared through
             ' their Boolean forms, so "true" matches "True", but text CBool cannot read throws
             ' InvalidCastException. The other strings compare ordinally and case-sensitively, and
-            ' a Nothing field on objInfo compares unequal. ExtServerAllocation is copied but not
-            ' compared.
+            ' a Nothing field on objInfo compares unequal.
             With objInfo
                 If Not Me.AuthType.Equals(.AuthType) Then
                     Return False
@@ -432,6 +431,9 @@ Namespace UserAuth.Parameter
                     Return False
                 End If
                 If Not Me.AssignedAuthUser.Equals(.AssignedAuthUser) Then
+                    Return False
+                End If
+                If Not String.Equals(Me.ExtServerAllocation, .ExtServerAllocation) Then
                     Return False
                 End If
                 If Not Me.IsPublicUser.Equals(.IsPublicUser) Then
