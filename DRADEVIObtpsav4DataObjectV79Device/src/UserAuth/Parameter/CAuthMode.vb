@@ -741,6 +741,10 @@ Namespace UserAuth.Parameter
                     Return False
                 End If
 
+                If Not String.Equals(Me.ExtServerAllocation, .ExtServerAllocation) Then
+                    Return False
+                End If
+
                 If Not Me.IsPublicUser.Equals(.IsPublicUser) Then
                     Return False
                 End If
