@@ -155,6 +155,9 @@ Namespace AdminSetting.Network
 				If Not Me.DirectHosting.Equals(.DirectHosting) Then
 					Return False
 				End If
+				If Not Me.IsEnable.Equals(.IsEnable) Then
+					Return False
+				End If
 			End With
 			Return (True)
 		End Function
