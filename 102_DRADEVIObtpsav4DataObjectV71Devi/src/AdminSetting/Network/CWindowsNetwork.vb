@@ -157,6 +157,7 @@ Namespace AdminSetting.Network
                 If Me.Wins.Equals(.Wins) = False Then Return False
                 If Me.SmbServerSetting.Equals(.SmbServerSetting) = False Then Return False
                 If Me.DirectHosting.Equals(.DirectHosting) = False Then Return False
+                If Me.IsEnable.Equals(.IsEnable) = False Then Return False
                 If Me.SmbBrowsing.Equals(.SmbBrowsing) = False Then Return False
             End With
 
