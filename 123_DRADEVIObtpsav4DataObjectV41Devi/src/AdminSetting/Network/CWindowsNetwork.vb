@@ -179,9 +179,7 @@ Namespace AdminSetting.Network
         ''' <returns>比較結果(True:等しい,False:異なる)</returns>
         ''' <remarks></remarks>
         Public Overloads Function Equals(ByVal objInfo As CWindowsNetwork) As Boolean
-            ' objInfo must not be Nothing. The enable state takes no part, so two records that
-            ' differ only in IsEnable compare equal. Text is compared ordinally and
-            ' case-sensitively.
+            ' objInfo must not be Nothing. Text is compared ordinally and case-sensitively.
             With objInfo
                 If Not Me.WorkGroup.Equals(.WorkGroup) Then
                     Return False
@@ -202,6 +200,9 @@ Namespace AdminSetting.Network
                     Return False
                 End If
                 If Not Me.DirectHosting.Equals(.DirectHosting) Then
+                    Return False
+                End If
+                If Not Me.IsEnable.Equals(.IsEnable) Then
                     Return False
                 End If
             End With
