@@ -91,8 +91,8 @@ Public Class CWindowsNetwork
     End Function
 
     ''' <summary>
-    ''' Compares the same six properties, with strings compared case-sensitively. IsEnable takes no
-    ''' part. objInfo and each field must be non-Nothing.
+    ''' Compares the same six properties and IsEnable, with strings compared case-sensitively.
+    ''' objInfo and each field must be non-Nothing.
     ''' </summary>
     Public Function Equals(ByVal objInfo As CWindowsNetwork) As Boolean
         'Equals()
@@ -108,6 +108,8 @@ Public Class CWindowsNetwork
             ElseIf PrintFunction.Equals(.PrintFunction) = False Then
                 Equals = False
             ElseIf Wins.Equals(.Wins) = False Then
+                Equals = False
+            ElseIf IsEnable.Equals(.IsEnable) = False Then
                 Equals = False
             Else
                 Equals = True
