@@ -74,7 +74,7 @@ Namespace AdminSetting.Network
 
         ''' <summary>
         ''' Assigning the Boolean False to a String stores the text "False". IsEnable is the only
-        ''' access to this field and is kept out of XML. Copy and Equals do not include it.
+        ''' access to this field and is kept out of XML. Copy and Equals include it.
         ''' </summary>
         Private myEnable As String = False
         <System.Xml.Serialization.XmlIgnore()> _
@@ -165,6 +165,7 @@ Namespace AdminSetting.Network
                 If Not PrintFunction.Equals(.PrintFunction) Then Return False
                 If Not Wins.Equals(.Wins) Then Return False
                 If Not DirectHosting.Equals(.DirectHosting) Then Return False
+                If Not IsEnable.Equals(.IsEnable) Then Return False
             End With
             Return True
         End Function
