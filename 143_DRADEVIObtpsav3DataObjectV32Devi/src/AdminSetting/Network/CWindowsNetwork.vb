@@ -143,6 +143,7 @@ Namespace AdminSetting.Network
                 If Not Me.PrintFunction.Equals(.PrintFunction) Then Return False
                 If Not Me.Wins.Equals(.Wins) Then Return False
                 If Not Me.DirectHosting.Equals(.DirectHosting) Then Return False
+                If Not Me.IsEnable.Equals(.IsEnable) Then Return False
             End With
             Return True
         End Function
@@ -176,7 +177,7 @@ Namespace AdminSetting.Network
         ''' <summary>Enable</summary>
         Private myEnable As String = CStr(False)
         ''' <summary>
-        ''' myEnable is never serialized, and Equals does not read it. It starts as
+        ''' myEnable is never serialized. It starts as
         ''' CStr(False), which is "False".
         ''' </summary>
         <XmlIgnore()> _
