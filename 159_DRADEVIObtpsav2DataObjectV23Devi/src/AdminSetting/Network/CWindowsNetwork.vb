@@ -12,7 +12,7 @@ Public Class CWindowsNetwork
     Private myWins As CWins
     ''' <summary>
     ''' No public string property exposes this field and IsEnable is XmlIgnore, so it is not written
-    ''' to XML. Copy and Equals also leave it out, so every new or copied object starts at False.
+    ''' to XML. Copy and Equals carry it through IsEnable.
     ''' </summary>
     Private myEnable As String = CStr(False)
 #End Region
@@ -108,6 +108,7 @@ Public Class CWindowsNetwork
             If ScanFunction.Equals(.ScanFunction) = False Then Return False
             If PrintFunction.Equals(.PrintFunction) = False Then Return False
             If Wins.Equals(.Wins) = False Then Return False
+            If IsEnable.Equals(.IsEnable) = False Then Return False
 
             Return True
         End With
