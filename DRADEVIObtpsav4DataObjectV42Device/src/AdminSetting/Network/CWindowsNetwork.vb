@@ -225,6 +225,10 @@ Public Class CWindowsNetwork
                     Return False
                 End If
 
+                If IsEnable.Equals(.IsEnable) = False Then
+                    Return False
+                End If
+
             End With
 
             Return True
