@@ -180,6 +180,10 @@ Namespace AdminSetting.Network
                     Return False
                 End If
 
+                If Not IsEnable.Equals(.IsEnable) Then
+                    Return False
+                End If
+
             End With
 
             Return True
