@@ -214,13 +214,13 @@ Namespace AdminSetting.Permanent
 
             ' compare all property from parameter object with current object.
             With myObj
-                ' objInfo must not be Nothing. LoadAuthDeviceName is not compared here, so two
-                ' objects that differ only in it are equal. A Nothing string on this object
-                ' throws, while a Nothing string only on objInfo gives False.
+                ' objInfo must not be Nothing. A Nothing string on this object throws, while a
+                ' Nothing string only on objInfo gives False (LoadAuthDeviceName aside).
                 If Not Me.DeviceAuthMethod.Equals(.DeviceAuthMethod) Then Return False
                 If Not Me.CardAuthSetting.Equals(.CardAuthSetting) Then Return False
                 If Not Me.BiometricAuthSetting.Equals(.BiometricAuthSetting) Then Return False
                 If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then Return False
+                If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then Return False
             End With
 
             myObj = Nothing
