@@ -20,8 +20,7 @@ Public Class CAuthDeviceSetting
     ''' コピーメソッド.
     ''' </summary>
     Public Function Copy() As CAuthDeviceSetting
-        ' Card and biometric settings are copied through their own Copy. LoadAuthDeviceName is
-        ' copied here, although Equals does not compare it.
+        ' Card and biometric settings are copied through their own Copy.
         Dim _Obj As New CAuthDeviceSetting
         With _Obj
             .DeviceAuthMethod = Me.DeviceAuthMethod
@@ -38,13 +37,13 @@ Public Class CAuthDeviceSetting
     ''' </summary>
     ''' <param name="objInfo">比較する対象</param>
     Public Function Equals(ByVal objInfo As CAuthDeviceSetting) As Boolean
-        ' objInfo must not be Nothing. LoadAuthDeviceName is left out of the comparison, so two
-        ' settings that differ only in it are equal.
+        ' objInfo must not be Nothing.
         With objInfo
             If Not (Me.DeviceAuthMethod.Equals(.DeviceAuthMethod)) Then Return False
             If Not (Me.CardAuthSetting.Equals(.CardAuthSetting)) Then Return False
             If Not (Me.BiometricAuthSetting.Equals(.BiometricAuthSetting)) Then Return False
             If Not (Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode)) Then Return False
+            If Not (String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName)) Then Return False
         End With
         Return True
     End Function
