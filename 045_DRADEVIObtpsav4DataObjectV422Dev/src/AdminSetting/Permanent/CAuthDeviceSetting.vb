@@ -166,11 +166,10 @@ Namespace AdminSetting.Permanent
         ''' <remarks>値の比較はディープ・コンペア</remarks>
         '------------------------------------------------------------------------------
         Public Overloads Function Equals(ByVal objInfo As CAuthDeviceSetting) As Boolean
-            ' Compares four members and stops at the first difference; LoadAuthDeviceName is not
-            ' included. objInfo must not be Nothing. A Nothing DeviceAuthMethod or
-            ' PrinterJobStoreMode on this side throws, while a Nothing on objInfo's side just
-            ' gives False. This is an Overloads, so Object.Equals(Object) still compares
-            ' references.
+            ' Compares five members and stops at the first difference. objInfo must not be
+            ' Nothing. A Nothing DeviceAuthMethod or PrinterJobStoreMode on this side throws,
+            ' while a Nothing on objInfo's side just gives False. This is an Overloads, so
+            ' Object.Equals(Object) still compares references.
             With objInfo
                 '値の比較（ディープ・コンペア）
                 '使用するデバイス認証列挙値
@@ -187,6 +186,9 @@ Namespace AdminSetting.Permanent
                 End If
                 'プリンタジョブStoreモード設定
                 If Not (PrinterJobStoreMode.Equals(.PrinterJobStoreMode)) Then
+                    Return (False)
+                End If
+                If Not (String.Equals(LoadAuthDeviceName, .LoadAuthDeviceName)) Then
                     Return (False)
                 End If
             End With
