@@ -283,6 +283,10 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
 
+                If String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) = False Then
+                    Return False
+                End If
+
                 If Me.IccAuthenticatonSetting.Equals(.IccAuthenticatonSetting) = False Then
                     Return False
                 End If
