@@ -129,8 +129,7 @@ Namespace AdminSetting.Permanent
         End Function
 
         ''' <summary>
-        ''' LoadAuthDeviceName is copied but not compared, so two objects that differ only in it are
-        ''' equal. A Nothing argument or a Nothing compared field throws NullReferenceException.
+        ''' A Nothing argument or a Nothing compared field throws NullReferenceException.
         ''' </summary>
         Public Function Equals(ByVal objInfo As CAuthDeviceSetting) As Boolean
             With objInfo
@@ -138,6 +137,7 @@ Namespace AdminSetting.Permanent
                 If Not Me.CardAuthSetting.Equals(.CardAuthSetting) Then Return (False)
                 If Not Me.BiometricAuthSetting.Equals(.BiometricAuthSetting) Then Return (False)
                 If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then Return (False)
+                If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then Return (False)
             End With
             Return (True)
         End Function
