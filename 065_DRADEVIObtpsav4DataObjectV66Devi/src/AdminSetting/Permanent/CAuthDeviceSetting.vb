@@ -155,9 +155,8 @@ Namespace AdminSetting.Permanent
                 If Not Me.CardAuthSetting.Equals(.CardAuthSetting) Then Return False
                 If Not Me.BiometricAuthSetting.Equals(.BiometricAuthSetting) Then Return False
 
-                ' LoadAuthDeviceName is copied but takes no part in this comparison, so two
-                ' settings differing only in it are equal.
                 If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then Return False
+                If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then Return False
             End With
 
             Return True
