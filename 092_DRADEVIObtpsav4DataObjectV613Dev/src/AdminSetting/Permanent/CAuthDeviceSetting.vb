@@ -199,6 +199,9 @@ Public Class CAuthDeviceSetting
             If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then
                 Return False
             End If
+            If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then
+                Return False
+            End If
             If Not Me.IccAuthenticatonSetting.Equals(.IccAuthenticatonSetting) Then
                 Return False
             End If
