@@ -434,6 +434,7 @@ Namespace AdminSetting.Permanent
                 If Me.BiometricAuthSetting.Equals(.BiometricAuthSetting) = False Then Return False
 
                 If Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) = False Then Return False
+                If String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) = False Then Return False
             End With
 
             Return True
