@@ -268,7 +268,6 @@ Namespace AdminSetting.Permanent
                 .CardAuthSetting = Me.CardAuthSetting.Copy()
                 .BiometricAuthSetting = Me.BiometricAuthSetting.Copy()
                 .PrinterJobStoreMode = Me.PrinterJobStoreMode
-                ' LoadAuthDeviceName is copied here, but Equals does not compare it.
                 .LoadAuthDeviceName = Me.LoadAuthDeviceName
 
             End With
@@ -277,8 +276,7 @@ Namespace AdminSetting.Permanent
         End Function
 
         ''' <summary>
-        ''' LoadAuthDeviceName is left out, so two settings read from devices with different names
-        ''' are equal if everything else matches. objInfo must not be Nothing. Each compared member
+        ''' objInfo must not be Nothing. Each compared member
         ''' must be non-null, which the constructor ensures for new objects. Strings compare
         ''' ordinally and case-sensitively.
         ''' </summary>
@@ -294,6 +292,9 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
                 If Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) = False Then
+                    Return False
+                End If
+                If String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) = False Then
                     Return False
                 End If
                 Return True
