@@ -127,8 +127,7 @@ Public Class CAuthDeviceSetting
   End Function
 
   ''' <summary>
-  ''' LoadAuthDeviceName is not compared, although Copy carries it. Two settings that differ only in
-  ''' that name are equal here. objInfo must not be Nothing.
+  ''' objInfo must not be Nothing.
   ''' </summary>
   Public Overloads Function Equals(ByVal objInfo As CAuthDeviceSetting) As Boolean
     With objInfo
@@ -138,6 +137,7 @@ Public Class CAuthDeviceSetting
       If Not (Me.BiometricAuthSetting.Equals(.BiometricAuthSetting)) Then Return False
 
       If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then Return False
+      If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then Return False
     End With
 
     Return True
