@@ -182,6 +182,10 @@ Public Class CAuthDeviceSetting
                 Return False
             End If
 
+            If String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) = False Then
+                Return False
+            End If
+
         End With
 
         Return True
