@@ -116,7 +116,6 @@ Namespace AdminSetting.Permanent
 		End Function
 
 		''' <summary>
-		''' LoadAuthDeviceName is not compared, so instances that differ only there are equal.
 		''' Overloads, not Overrides. objInfo must not be Nothing, and neither may the string
 		''' properties on this instance, since .Equals is called on them. A Nothing on objInfo's
 		''' side just gives False.
@@ -138,6 +137,10 @@ Namespace AdminSetting.Permanent
 				End If
 
 				If PrinterJobStoreMode.Equals(.PrinterJobStoreMode) = False Then
+					Return False
+				End If
+
+				If String.Equals(LoadAuthDeviceName, .LoadAuthDeviceName) = False Then
 					Return False
 				End If
 
