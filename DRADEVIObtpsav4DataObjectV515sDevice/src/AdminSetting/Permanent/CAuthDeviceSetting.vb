@@ -120,13 +120,13 @@ Namespace AdminSetting.Permanent
 
         Public Overloads Function Equals(ByVal objInfo As CAuthDeviceSetting) As Boolean
 
-            ' objInfo must not be Nothing. LoadAuthDeviceName is not compared, so two settings
-            ' that differ only there are equal here, even though Copy carries it.
+            ' objInfo must not be Nothing.
             With objInfo
                 If Not Me.DeviceAuthMethod.Equals(.DeviceAuthMethod) Then Return False
                 If Not Me.CardAuthSetting.Equals(.CardAuthSetting) Then Return False
                 If Not Me.BiometricAuthSetting.Equals(.BiometricAuthSetting) Then Return False
                 If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then Return False
+                If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then Return False
             End With
 
             Return True
