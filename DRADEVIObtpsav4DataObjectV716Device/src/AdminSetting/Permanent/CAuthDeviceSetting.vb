@@ -158,6 +158,7 @@ Namespace AdminSetting.Permanent
                 If Not Me.CardAuthSetting.Equals(.CardAuthSetting) Then Return False
                 If Not Me.BiometricAuthSetting.Equals(.BiometricAuthSetting) Then Return False
                 If Not Me.PrinterJobStoreMode.Equals(.PrinterJobStoreMode) Then Return False
+                If Not String.Equals(Me.LoadAuthDeviceName, .LoadAuthDeviceName) Then Return False
                 If Not Me.IccAuthenticatonSetting.Equals(.IccAuthenticatonSetting) Then Return False 'Ver4.1 ICカード認証
                 Return True
             End With
