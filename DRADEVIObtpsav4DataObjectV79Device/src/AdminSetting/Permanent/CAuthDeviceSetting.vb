@@ -662,6 +662,7 @@ Namespace AdminSetting.Permanent
             If Not CardAuthSetting.Equals(cAuth.CardAuthSetting) Then Return False
             If Not BiometricAuthSetting.Equals(cAuth.BiometricAuthSetting) Then Return False
             If Not PrinterJobStoreMode.Equals(cAuth.PrinterJobStoreMode) Then Return False
+            If Not String.Equals(LoadAuthDeviceName, cAuth.LoadAuthDeviceName) Then Return False
             If Not IccAuthenticatonSetting.Equals(cAuth.IccAuthenticatonSetting) Then Return False
 
             cAuth = Nothing
