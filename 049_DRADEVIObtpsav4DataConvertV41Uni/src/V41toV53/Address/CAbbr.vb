@@ -61,7 +61,7 @@ Namespace V41toV53.Address
 #Region "移送インデックスリスト"
 
       With destList
-        If intStartIndex < .Count - 1 Then
+        If intStartIndex < .Count Then
           For index = intStartIndex To .Count - 1
             Select Case .Item(index).EditFlag
               Case NewEnum.EEditFlag.Appended, NewEnum.EEditFlag.Modified
@@ -88,6 +88,7 @@ Namespace V41toV53.Address
                 If IsEnableSendMode(abbr) Then
                   ' ConvertItem fills the existing item, so fields it does not assign keep the
                   ' values already in that slot.
+                  If destIndexList >= indexList Then Exit For
                   ConvertItem(abbr, .Item(list(destIndexList)))
                   ' Counts only entries actually written; this is the value returned.
                   destIndexList += 1
