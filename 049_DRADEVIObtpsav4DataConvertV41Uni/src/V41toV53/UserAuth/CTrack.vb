@@ -39,7 +39,7 @@ Namespace V41toV53.UserAuth
             Dim intExceptCount As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
 
                         ' Only records flagged Update or Delete are reused as targets, and their
@@ -63,6 +63,7 @@ Namespace V41toV53.UserAuth
                                 Case Dt41.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , Dt41.Device.Common.CEnumDefine.EEditFlag.Registered _
                                     , Dt41.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intExceptCount >= intUpdateIndexCount Then Exit For
                                     ConvertItem(itemSreceArray, .Item(intUpdateIndex(intExceptCount)))
                                     intExceptCount += 1
                                 Case Else
