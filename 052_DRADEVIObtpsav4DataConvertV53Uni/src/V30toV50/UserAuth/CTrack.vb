@@ -20,9 +20,9 @@ Namespace V30toV50.UserAuth
 			Dim ErrRowIndex() As Integer
 			Dim ErrRow As Integer = 0
 			Dim intSourceRow As Integer = 0
-			' Nothing is reused unless at least two rows lie from intStartIndex to the end, e.g.
-			' Count 5 needs intStartIndex of 3 or less.
-			If intStartIndex < destList.Count - 1 Then
+			' Nothing is reused unless at least one row lies from intStartIndex to the end, e.g.
+			' Count 5 needs intStartIndex of 4 or less.
+			If intStartIndex < destList.Count Then
 				For intIndex As Integer = intStartIndex To destList.Count - 1
 					Select Case destList(intIndex).EditFlag
 						Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -38,6 +38,7 @@ Namespace V30toV50.UserAuth
 							' Source rows flagged as deleted or edited are skipped, so they take
 							' no destination row.
 							Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+								If intSourceRow >= ErrRow Then Exit For
 								ConvertItem(source, destList(ErrRowIndex(intSourceRow)))
 								intSourceRow += 1
 						End Select
