@@ -36,10 +36,10 @@ Namespace V30toV50.UserAuth
 
             '移行先の新規追加可能位置に転送情報を格納
             With destList
-                ' Scanning only runs when at least two positions remain from intStartIndex. With
-                ' Count 5, a start index of 3 or less is needed, otherwise nothing is written and
+                ' Scanning only runs when at least one position remains from intStartIndex. With
+                ' Count 5, a start index of 4 or less is needed, otherwise nothing is written and
                 ' 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' Only slots flagged NEW or EDIT count as writable. Their indexes are kept
                         ' in ascending order.
@@ -59,6 +59,7 @@ Namespace V30toV50.UserAuth
                             Select Case item.EditFlag
                                 Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '移行先情報の取得・設定
+                                    If intDestID >= intAddCount Then Exit For
                                     ConvertItem(item, .Item(intAddIndexList(intDestID)), oAppOption)
 
                                     'インクリメント
