@@ -41,9 +41,9 @@ Public Class CAbbr
         Dim intEditIndex As Integer() = Nothing
         Dim intTargetCount As Integer = 0
         Dim intItemIndex As Integer = 0
-        ' When intStartIndex is not below the last index of destList, nothing is touched and 0 is
+        ' When intStartIndex is past the last index of destList, nothing is touched and 0 is
         ' returned.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For intCount As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(intCount).EditFlag
                 Case CV53.CEnumDefine.EEditFlag.Appended,
@@ -65,6 +65,7 @@ Public Class CAbbr
                             ' Passing the existing entry makes ConvertItem update it rather than
                             ' create a new one, so properties ConvertItem does not set keep their
                             ' previous values.
+                            If intItemIndex >= intTargetCount Then Exit For
                             ConvertItem(item, destList(intEditIndex(intItemIndex)))
                             intItemIndex += 1
                         End If
