@@ -44,7 +44,7 @@ Public Class CTrack
         Dim intCount As Integer = 0
 
         With destList ' NEW_Device_UserAuth.CTrackInfoCollection
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex < .Count Then
                 ' search new data 
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -70,6 +70,7 @@ Public Class CTrack
                                 , OLD_Device_Common.CEnumDefine.EEditFlag.Appended
                                 ' This overwrites the existing destination item in place rather
                                 ' than adding a new one.
+                                If intCount >= n Then Exit For
                                 ConvertItem(olditem, .Item(intIndexList(intCount)))
                                 intCount = intCount + 1
                             Case Else
