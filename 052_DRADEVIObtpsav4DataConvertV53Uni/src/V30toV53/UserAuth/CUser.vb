@@ -58,9 +58,9 @@ Namespace V30toV53.UserAuth
             intDestCount = 0
             Dim sourceData As V30.UserAuth.CUserInfo
             With destList
-                ' If intStartIndex is not below Count - 1, nothing is overwritten and 0 is
-                ' returned. With Count = 5, only start indexes 0 to 3 get past this check.
-                If intStartIndex < .Count - 1 Then
+                ' If intStartIndex is not below Count, nothing is overwritten and 0 is
+                ' returned. With Count = 5, only start indexes 0 to 4 get past this check.
+                If intStartIndex < .Count Then
                     ' This collects the destination slots that may be overwritten, from
                     ' intStartIndex to the end. Only NOEDIT and UPDATE records qualify. The array
                     ' grows by one on each match, so arySourceIndex(n) holds the position of the
@@ -86,6 +86,7 @@ Namespace V30toV53.UserAuth
                                     V30Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing V53 object is changed in place, not replaced.
                                     ' Its position in destList therefore stays the same.
+                                    If intDestCount >= intCnt Then Exit For
                                     CUser.ConvertItem(sourceData, .Item(arySourceIndex(intDestCount)), oAppOption)
                                     intDestCount += 1
                             End Select
