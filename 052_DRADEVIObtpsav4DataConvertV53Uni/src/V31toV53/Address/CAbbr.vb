@@ -78,9 +78,9 @@ Namespace V31toV53.Address
             Dim intTypeCount As Integer = 0
 
             With destList
-                ' Nothing happens unless intStartIndex is below the last index. With Count 6, a
-                ' start of 5 or more returns 0 and leaves destList untouched.
-                If intStartIndex < destList.Count - 1 Then
+                ' Nothing happens unless intStartIndex is at most the last index. With Count 6, a
+                ' start of 6 or more returns 0 and leaves destList untouched.
+                If intStartIndex < destList.Count Then
                     For intTypeCount = intStartIndex To destList.Count - 1
                         Select Case .Item(intTypeCount).EditFlag
                             Case V53COM.CEnumDefine.EEditFlag.Modified, V53COM.CEnumDefine.EEditFlag.Deleted
@@ -109,11 +109,10 @@ Namespace V31toV53.Address
                                     If IsEnableSendMode(source) = True Then
                                         ' Slots are filled in the order collected, lowest index
                                         ' first, and each slot object is changed in place because
-                                        ' dest is not Nothing. intIndex is not checked against
-                                        ' intMoveCount. If there are more qualifying sources than
-                                        ' free slots, the index runs past arrSelectDelete and
-                                        ' throws IndexOutOfRangeException after the earlier slots
-                                        ' were already overwritten.
+                                        ' dest is not Nothing. Once intIndex reaches intMoveCount,
+                                        ' the loop stops and the remaining qualifying sources are
+                                        ' not moved.
+                                        If intIndex >= intMoveCount Then Exit For
                                         Dim strAbbrNo As String = destList(arrSelectDelete(intIndex)).AbbrNo
                                         ConvertItem(source, destList(arrSelectDelete(intIndex)))
                                         destList(arrSelectDelete(intIndex)).AbbrNo = strAbbrNo
