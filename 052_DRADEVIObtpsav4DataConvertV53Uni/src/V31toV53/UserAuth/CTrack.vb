@@ -37,8 +37,8 @@ Public Class CTrack
         ' 開始位置確認
         Dim intSourceList As Integer
         Dim intDestList As Integer = 0
-        ' If intStartIndex is the last index or beyond, nothing is converted and 0 is returned.
-        If intStartIndex < destList.Count - 1 Then
+        ' If intStartIndex is beyond the last index, nothing is converted and 0 is returned.
+        If intStartIndex < destList.Count Then
             ' 追加位置検索
             For intSourceList = intStartIndex To destList.Count - 1
                 Select Case destList(intSourceList).EditFlag
@@ -56,13 +56,14 @@ Public Class CTrack
             If intAddDestCount > 0 Then
                 For Each source As bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
                     ' Qualifying sources fill the collected slots in order, so the nth qualifying
-                    ' source goes into the nth slot. The number of such sources must not exceed
-                    ' intAddDestCount. Sources with any other flag are skipped and use no slot.
+                    ' source goes into the nth slot. Once intAddDestCount slots are filled, the loop
+                    ' stops. Sources with any other flag are skipped and use no slot.
                     Select Case source.EditFlag
                         Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
                             , bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' データ作成
+                            If intDestList >= intAddDestCount Then Exit For
                             ConvertItem(source, destList(intAddDestIndex(intDestList)))
                             intDestList += 1
                     End Select
