@@ -43,9 +43,9 @@ Namespace V31toV53.UserAuth
 
 			With destList
 
-				' Work is done only when at least two rows remain from intStartIndex onward;
+				' Work is done only when at least one row remains from intStartIndex onward;
 				' otherwise nothing is converted and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 
 					'destList再レスポンスであった場合、更新フラグがNothing以外とはならないので
 					'以下の処理は意味が無くなります
@@ -70,6 +70,7 @@ Namespace V31toV53.UserAuth
 						For Each userInfo As V31UserAuth.CUserInfo In sourceList
 							Select Case userInfo.EditFlag
 								Case V31Common.CEnumDefine.EEditFlag.Registered, V31Common.CEnumDefine.EEditFlag.Appended, V31Common.CEnumDefine.EEditFlag.Deleted
+									If count >= index Then Exit For
 									Call ConvertItem(userInfo, .Item(aryNo(count)), oAppOption)
 									count += 1
 							End Select
