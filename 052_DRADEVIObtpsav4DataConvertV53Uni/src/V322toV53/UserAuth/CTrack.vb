@@ -36,7 +36,7 @@ Public Class CTrack
         With destList
             ' Destination entries from intStartIndex onward are scanned in index order. Only
             ' entries flagged INSERT or UPDATE become slots that can be overwritten.
-            If (intStartIndex < .Count - 1) Then
+            If (intStartIndex < .Count) Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case WELTAREL_PSA4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -58,6 +58,7 @@ Public Class CTrack
                             Case WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If setPos >= changedCnt Then Exit For
                                 ConvertItem(info, .Item(indexOfChanged(setPos)), IsMonochrome)
                                 setPos += 1
                         End Select
