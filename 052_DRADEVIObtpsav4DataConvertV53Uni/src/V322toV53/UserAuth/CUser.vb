@@ -38,9 +38,9 @@ Public Class CUser
         Dim objList = destList
 
         With objList
-            ' Work is done only when intStartIndex is below the last index of destList; otherwise
+            ' Work is done only when intStartIndex is at most the last index of destList; otherwise
             ' nothing is converted and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' Example: with intStartIndex = 2 and dest flags Add, Delete, Modify at indexes 2,
                 ' 3, 4, intNewIndex becomes {2, 4}. Source flags Refer, Modify then fill indexes 2
                 ' and 4, and 2 is returned.
@@ -61,6 +61,7 @@ Public Class CUser
                             Case V322Device.Common.CEnumDefine.EEditFlag.Appended, V322Device.Common.CEnumDefine.EEditFlag.Modified, V322Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Writes into the existing destination object, so that item keeps
                                 ' its place and any fields the conversion does not set.
+                                If intIndex >= intIndex2 Then Exit For
                                 destItem = .Item(intNewIndex(intIndex))
                                 ConvertItem(sourceItem, destItem, oAppOption)
                                 intIndex += 1
