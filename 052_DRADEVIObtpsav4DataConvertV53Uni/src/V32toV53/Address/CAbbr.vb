@@ -53,9 +53,9 @@ Namespace V32toV53.Address
 			Dim intIndex As Integer = 0
 
 			With destList
-				' Runs only when intStartIndex is below Count - 1. Otherwise nothing in destList
+				' Runs only when intStartIndex is below Count. Otherwise nothing in destList
 				' is changed and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					For i As Integer = intStartIndex To .Count - 1
 						' Slots flagged D or S are not removed from destList. They stay in place
 						' and are overwritten below, so the positions of the other entries do not
@@ -83,6 +83,7 @@ Namespace V32toV53.Address
 										' first and second qualifying entries. The slot's existing
 										' object is filled in place, and its EditFlag is replaced
 										' by the source's mapped flag.
+										If intIndex >= intDeleteCount Then Exit For
 										Dim strAbbrNo As String = .Item(intRemoveItemArray(intIndex)).AbbrNo
 										CAbbr.ConvertItem(xmlItem, .Item(intRemoveItemArray(intIndex)))
 										.Item(intRemoveItemArray(intIndex)).AbbrNo = strAbbrNo
