@@ -39,9 +39,9 @@ Namespace V32toV53.UserAuth
             Dim intListCount As Integer = 0
 
             With destList
-                ' The scan runs only while the start index is below the last index of destList;
+                ' The scan runs only while the start index is at most the last index of destList;
                 ' otherwise nothing is converted and 0 is returned.
-                If intStartIndex < (destList.Count - 1) Then
+                If intStartIndex < destList.Count Then
                     '===========================================================================
                     ' Create a orginal index array for result list
                     ' Get the index in destList where EditFlag = insert/updated for update the value from targetList later
@@ -79,6 +79,7 @@ Namespace V32toV53.UserAuth
                                     '===========================================================================
                                     ' Convert the related values
                                     '===========================================================================
+                                    If intListCount >= intOrgListCount Then Exit For
                                     CTrack.ConvertItem(mItem, destList.Item(orgIndex(intListCount)))
 
                                     intListCount += 1
