@@ -23,9 +23,9 @@ Namespace V32toV53.UserAuth
 
 #Region "更新・挿入"
             With destList
-                ' Only runs when the start index is before the last destination entry. If it is
-                ' the last index or beyond, nothing is updated and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                ' Only runs when the start index is at most the last destination index. If it is
+                ' beyond the last index, nothing is updated and 0 is returned.
+                If (intStartIndex < .Count) Then
                     ' Collects, in order, the positions of destination entries flagged Modify or
                     ' ModifyInNotExist. Entries flagged exist are left untouched.
                     For i = intStartIndex To .Count - 1
@@ -46,6 +46,7 @@ Namespace V32toV53.UserAuth
                         ' source goes to entry 3 and the second to entry 7.
                         For Each item As bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
 
+                            If Count >= IndexCount Then Exit For
                             Select Case item.EditFlag
                                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Converts into the existing destination object, so the list
