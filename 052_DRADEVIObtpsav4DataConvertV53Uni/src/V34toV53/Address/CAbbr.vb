@@ -61,7 +61,7 @@ Public Class CAbbr
         count = 0
         targetItem = 0
         ' 移行元のコレクション要素を探す
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             ' 移動先アドレスのサイズ分開始
             For i = intStartIndex To destList.Count - 1
                 ' Matching indexes are collected in ascending order, and the array grows by one
@@ -88,6 +88,7 @@ Public Class CAbbr
                                 ' This entry's EditFlag was read above, so it is not Nothing and
                                 ' ConvertItem fills it in place. V53 fields that ConvertItem does
                                 ' not set keep the values already in that slot.
+                                If targetItem >= count Then Exit For
                                 ConvertItem(item, destList(sourceIndexs(targetItem)))
                                 targetItem += 1
                             End If
