@@ -32,9 +32,9 @@ Namespace V34toV53.UserAuth
             intCurrentIndex = 0
 
             With destList
-                ' Nothing is scanned or moved unless intStartIndex is below the last index of
+                ' Nothing is scanned or moved unless intStartIndex is at most the last index of
                 ' destList.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     '配列の中に挿入するものがあれば、挿入するアイテムのindexを保持
                     For intIndex = intStartIndex To .Count - 1
                         ' Only dest slots flagged eAdd or eUpdate are reused. Their indexes are
@@ -55,9 +55,10 @@ Namespace V34toV53.UserAuth
                             Select Case itemSource.EditFlag
                                 ' Source entries flagged eAdd, eNone or eUpdate each take the next
                                 ' free slot in order. Entries with any other flag are skipped and
-                                ' use no slot. There must be no more such entries than slots,
-                                ' otherwise aryInsertIndex is indexed past its end.
+                                ' use no slot. Once every slot is filled, the loop stops and
+                                ' the remaining entries are not moved.
                                 Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                    If intCurrentIndex >= intNewItemCount Then Exit For
                                     ConvertItem(itemSource, .Item(aryInsertIndex(intCurrentIndex)))
                                     intCurrentIndex += 1
                             End Select
