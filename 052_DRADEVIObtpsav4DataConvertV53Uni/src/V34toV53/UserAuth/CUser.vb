@@ -51,9 +51,9 @@ Namespace V34toV53.UserAuth
             'Update位置の記録（このデータに対してはUpdateを実行）
             Dim k As Integer = 0
             With destList
-                ' Positions are collected only when intStartIndex is before the last index. A
-                ' start at the last entry or beyond leaves destList untouched and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Positions are collected only when intStartIndex is at most the last index. A
+                ' start beyond the last entry leaves destList untouched and returns 0.
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only Update and Delete entries from intStartIndex onward become targets.
                         ' Entries with other flags are never written.
@@ -75,8 +75,9 @@ Namespace V34toV53.UserAuth
                                     ' Source and destination are paired by order: the k-th source
                                     ' item flagged NOCHANGE, Update or Delete overwrites the k-th
                                     ' recorded slot. Source items with any other flag are skipped.
-                                    ' The qualifying source items must not outnumber the recorded
-                                    ' slots, or pos is indexed past its end.
+                                    ' Once every recorded slot is filled, the loop stops and the
+                                    ' remaining qualifying source items are not moved.
+                                    If k >= j Then Exit For
                                     ConvertItem(info, .Item(pos(k)), oAppOption)
                                     k = k + 1
                             End Select
