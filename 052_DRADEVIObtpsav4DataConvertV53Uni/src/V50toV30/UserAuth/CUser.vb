@@ -31,7 +31,7 @@ Namespace V50toV30.UserAuth
 
             Dim intCounter As Integer = 0
             '新リストの未入力数分の現リスト位置
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Records, in ascending order, the positions of destList items flagged Invalid or
                 ' Delete. These are the free slots that converted items are written into.
                 With destList
@@ -59,6 +59,7 @@ Namespace V50toV30.UserAuth
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '作成、適用済、更新の場合コンバートする
+                                If intCounter >= intCurrentCount Then Exit For
                                 ConvertItem(srcitem, destList.Item(arrListLimitOn(intCounter)), oAppOption)
                                 intCounter += 1
                         End Select
