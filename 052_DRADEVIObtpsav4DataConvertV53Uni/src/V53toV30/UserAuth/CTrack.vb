@@ -40,7 +40,7 @@ Namespace V53toV30.UserAuth
             Dim i As Integer = 0
 
             '必要なコピー位置を取得
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For iIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only dest entries flagged ADD or UPDATE from intStartIndex onward are
                     ' recorded as write targets, in list order.
@@ -67,6 +67,7 @@ Namespace V53toV30.UserAuth
 
                             ' ConvertItem overwrites the existing dest entry, including its
                             ' EditFlag.
+                            If i >= iMoveCount Then Exit For
                             ConvertItem(sourceItem, destList(iMoveIndex(i)))
                             i += 1
                         End If
