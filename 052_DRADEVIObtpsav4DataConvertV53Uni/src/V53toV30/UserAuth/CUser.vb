@@ -49,9 +49,9 @@ Public Class CUser
         intRowCount = 0
         intEndIntex = 0
 
-        ' The block runs only when intStartIndex is below the last index. With destList.Count = 5,
-        ' a start of 4 or more moves nothing and returns 0.
-        If intStartIndex < destList.Count - 1 Then
+        ' The block runs only when intStartIndex is at most the last index. With destList.Count = 5,
+        ' a start of 5 or more moves nothing and returns 0.
+        If intStartIndex < destList.Count Then
             For i = intStartIndex To destList.Count - 1 Step 1
                 Select Case destList(i).EditFlag
                     Case V30.Device.Common.CEnumDefine.EEditFlag.Appended,
@@ -76,8 +76,9 @@ Public Class CUser
 
                             ' Qualifying source items fill the collected destination rows in
                             ' order. The count of source items flagged _Add, _Edit or _NoChange
-                            ' must not exceed intRowCount, or intSourceIndexArr is read past its
-                            ' end.
+                            ' fill at most intRowCount rows; once those are used up, the loop
+                            ' stops.
+                            If intDestRowCount >= intRowCount Then Exit For
                             ConvertItem(sourceClass, destList(intSourceIndexArr(intDestRowCount)), oAppOption)
                             intDestRowCount += 1
                     End Select
