@@ -57,9 +57,9 @@ Namespace V53toV31.Address
             Dim intAllInvalid() As Integer = Nothing
             Dim intInvalidMin As Integer = 0
             Dim intAll As Integer = 0
-            ' Nothing is scanned unless intStartIndex is below the last index. A start index on or
+            ' Nothing is scanned unless intStartIndex is at most the last index. A start index
             ' past the last slot returns 0 without touching destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     '-- 対象無効データが発生した場合
                     Select Case destList(i).EditFlag
@@ -91,6 +91,7 @@ Namespace V53toV31.Address
                                 If Not IsEnableSendMode(source) = True Then Continue For
                                 ' ConvertItem writes into the existing slot object, so fields it
                                 ' does not assign keep the slot's previous values.
+                                If intAll >= intInvalidMin Then Exit For
                                 Dim strAbbrNo As String = destList(intAllInvalid(intAll)).AbbrNo
                                 ConvertItem(source, destList(intAllInvalid(intAll)))
                                 destList(intAllInvalid(intAll)).AbbrNo = strAbbrNo
