@@ -46,9 +46,9 @@ Namespace V53toV31.UserAuth
             Dim intStackCounter As Integer = 0
             Dim intIndex As Integer = 0
 
-            ' Nothing is updated and 0 is returned when intStartIndex is the last index of
-            ' destList or beyond it.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is updated and 0 is returned when intStartIndex is past the last index of
+            ' destList.
+            If intStartIndex < destList.Count Then
                 ' Collects the positions of entries flagged NONE or UPDATE. These are the only
                 ' slots that may be overwritten. For example, flags NONE, DELETE, UPDATE at
                 ' positions 2, 3, 4 give indexArr = {2, 4}.
@@ -67,6 +67,7 @@ Namespace V53toV31.UserAuth
                     For Each item As SrcAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
+                                If intIndex >= intStackCounter Then Exit For
                                 ConvertItem(item, destList(indexArr(intIndex)))
                                 intIndex += 1
                         End Select
