@@ -39,9 +39,9 @@ Namespace V53toV31.UserAuth
             Dim intAddCount As Integer = 0
             Dim intCurrentIndex As Integer = 0
 
-            ' Nothing is scanned unless intStartIndex is below the last index, so a start at or
-            ' past Count - 1 leaves destList untouched and returns 0.
-            If intStartIndex < destList.Count - 1 Then
+            ' Nothing is scanned unless intStartIndex is at most the last index, so a start at or
+            ' past Count leaves destList untouched and returns 0.
+            If intStartIndex < destList.Count Then
                 ' The indices of entries flagged Add or Modify are collected in ascending order,
                 ' so they become the targets for the pairing below.
                 For iCnt As Integer = intStartIndex To destList.Count - 1
@@ -55,13 +55,14 @@ Namespace V53toV31.UserAuth
                 If intAddCount > 0 Then
                     ' Source items flagged Add, Modify or DeleteAndAdd are paired by position with
                     ' the collected slots. The nth such item overwrites the nth Add/Modify entry
-                    ' at or after intStartIndex. Their number must not exceed intAddCount, because
-                    ' each one takes the next index from arrAdd.
+                    ' at or after intStartIndex, each taking the next index from arrAdd. Once
+                    ' intAddCount slots are filled, the loop stops.
                     For Each oItem As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                         Select Case oItem.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intCurrentIndex >= intAddCount Then Exit For
                                 ConvertItem(oItem, destList(arrAdd(intCurrentIndex)), oAppOption)
                                 intCurrentIndex += 1
                         End Select
