@@ -62,7 +62,7 @@ Namespace V53toV32.Address
             Dim intTempIndex As Integer = 0
             Dim intDestCounter As Integer = 0
             ' --- まずはコピー先で編集分のインデックスを取得する ---
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -89,6 +89,7 @@ Namespace V53toV32.Address
                                         ' not Nothing, and ConvertItem fills this existing entry
                                         ' rather than creating a new one. Fields ConvertItem does
                                         ' not assign keep the values the slot already had.
+                                        If intDestCounter >= intTempIndex Then Exit For
                                         ConvertItem(source, .Item(intTemp(intDestCounter)))
                                     End With
                                     ' Only written entries advance the counter, so skipped sources
@@ -100,7 +101,7 @@ Namespace V53toV32.Address
                 End If
             End If
             ' Nothing is written, and 0 is returned, when intStartIndex is not below
-            ' destList.Count - 1 or when no slot is flagged append or update.
+            ' destList.Count or when no slot is flagged append or update.
             Return intDestCounter
         End Function
 
