@@ -22,9 +22,9 @@ Namespace V53toV32.UserAuth
             Dim sourceItem As DataObjectV53.Device.UserAuth.CTrackInfo
 
             With destList
-                ' Scanning happens only when intStartIndex is below the last index, so a start at
-                ' the last index or an empty list leaves i at 0 and nothing is converted.
-                If intStartIndex < .Count - 1 Then
+                ' Scanning happens only when intStartIndex is at most the last index, so a start
+                ' past the last index or an empty list leaves i at 0 and nothing is converted.
+                If intStartIndex < .Count Then
                     '2008/07/27 target only new and update items
                     For idx As Integer = intStartIndex To .Count - 1
                         ' Only items marked NEW or UPDATE get an index, so NO_EDIT items in the
@@ -49,6 +49,7 @@ Namespace V53toV32.UserAuth
                         Select Case sourceItem.EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'Convert when have index to convert 
+                                If j >= i Then Exit For
                                 ConvertItem(sourceItem, .Item(intIndexes(j)))
                                 j += 1
                         End Select
