@@ -84,7 +84,7 @@ Namespace V53toV322.Address
             Dim moveCount As Integer = 0
 
             '変換後の空きインデックスを求める
-            If (intStartIndex < destList.Count - 1) Then
+            If (intStartIndex < destList.Count) Then
 
                 ' Entries before intStartIndex are never touched. With an empty destList or a
                 ' start index past its end, no slot is scanned and 0 is returned.
@@ -119,9 +119,9 @@ Namespace V53toV322.Address
 
                                     ' This writes into the object already in the slot, so any
                                     ' field ConvertItem does not set keeps the value that was
-                                    ' there. There must be at least as many free slots as eligible
-                                    ' sources; one more eligible source would read past the end of
-                                    ' voidIndex and throw IndexOutOfRangeException.
+                                    ' there. Once every free slot is filled, the loop stops and
+                                    ' the remaining eligible sources are not moved.
+                                    If moveCount >= voidCount Then Exit For
                                     ConvertItem(source, destList(voidIndex(moveCount)))
 
                                     moveCount += 1
