@@ -25,9 +25,9 @@ Namespace V53toV322.UserAuth
             Dim intIndex As Integer = 0
 
             With destList
-                ' Filling runs only when intStartIndex is below the last index of destList.
+                ' Filling runs only when intStartIndex is at most the last index of destList.
                 ' Otherwise nothing is written and 0 is returned.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     ' Collects, in list order, the indexes of entries flagged New or
                     ' Change_DeleteSame. These are the slots that source items are written into.
                     For intCounter As Integer = intStartIndex To .Count - 1
@@ -55,6 +55,7 @@ Namespace V53toV322.UserAuth
                                     ' The n-th qualifying source item overwrites the n-th
                                     ' collected slot in place, so the slot keeps its position in
                                     ' destList.
+                                    If intIndex >= intValidCount Then Exit For
                                     ConvertItem(sourceItem, .Item(intValidArr(intIndex)))
                                     intIndex = intIndex + 1
                             End Select
