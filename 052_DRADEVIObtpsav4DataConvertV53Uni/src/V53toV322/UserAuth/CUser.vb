@@ -25,9 +25,9 @@ Public Class CUser
 		Dim sesrchNo() As Integer = Nothing
 		Dim searchCnt As Integer = 0
 		With destList
-			' Nothing is matched unless at least two items lie at or after intStartIndex. When
-			' intStartIndex equals the last index, the function returns 0.
-			If intStartIndex < .Count - 1 Then
+			' Nothing is matched unless at least one item lies at or after intStartIndex. When
+			' intStartIndex is past the last index, the function returns 0.
+			If intStartIndex < .Count Then
 				'DBに存在する数以降から追加された項目をチェックし
 				'削除項目の場合は移行元データをNo順に検索開始してからみ追加する
 				For Index = intStartIndex To .Count - 1
@@ -53,6 +53,7 @@ Public Class CUser
 								' order, overwriting the existing target object in place. The
 								' first fills sesrchNo(0), the next sesrchNo(1), and so on. Source
 								' items with any other flag are skipped and take no slot.
+								If NewDataCount >= searchCnt Then Exit For
 								ConvertItem(infoSource, .Item(sesrchNo(NewDataCount)), oAppOption)
 								NewDataCount += 1
 						End Select
