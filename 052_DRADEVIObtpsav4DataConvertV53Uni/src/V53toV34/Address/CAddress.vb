@@ -57,10 +57,10 @@ Namespace V53toV34.Address
             '全件数チェック
             Dim intUpdateCount As Integer = 0
 
-            ' Scanning runs only when intStartIndex is before the last index. With Count 5, a
-            ' start of 0 to 3 is scanned, while a start of 4 or more returns 0 without touching
+            ' Scanning runs only when intStartIndex is at most the last index. With Count 5, a
+            ' start of 0 to 4 is scanned, while a start of 5 or more returns 0 without touching
             ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 '一旦不要なデータの抽出
                 For i = intStartIndex To destList.Count - 1
                     ' Only Unknown and Delete entries at or after intStartIndex count as free.
@@ -96,8 +96,9 @@ Namespace V53toV34.Address
                                     ' Each accepted item takes the next free slot in ascending
                                     ' order, so the Nth matching New, Edit or Move item overwrites
                                     ' the Nth Unknown or Delete slot. The number of matching items
-                                    ' must not exceed j, because intUpdateCount indexes
-                                    ' aryTempList directly.
+                                    ' fill at most j slots; once intUpdateCount reaches j, the
+                                    ' loop stops.
+                                    If intUpdateCount >= j Then Exit For
                                     Dim strAbbrNo As String = destList(aryTempList(intUpdateCount)).AbbrNo
                                     ConvertItem(source, destList(aryTempList(intUpdateCount)))            '個別の情報を上書き
                                     destList(aryTempList(intUpdateCount)).AbbrNo = strAbbrNo
