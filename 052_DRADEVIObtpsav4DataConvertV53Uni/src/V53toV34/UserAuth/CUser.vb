@@ -25,10 +25,10 @@ Namespace V53toV34.UserAuth
             Dim intIndex As Integer = 0
             Dim intArray() As Integer = Nothing
             With destList
-                ' The method runs only when intStartIndex is below the last index of destList.
+                ' The method runs only when intStartIndex is at most the last index of destList.
                 ' Otherwise nothing is written and 0 is returned. Only slots from intStartIndex
                 ' onward are considered.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -48,6 +48,7 @@ Namespace V53toV34.UserAuth
                         For Each data As CUserInfo In sourceList
                             Select Case data.EditFlag
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                    If intIndex >= intCount Then Exit For
                                     CUser.ConvertItem(data, destList.Item(intArray(intIndex)), oAppOption)
                                     intIndex += 1
                                 Case Else
