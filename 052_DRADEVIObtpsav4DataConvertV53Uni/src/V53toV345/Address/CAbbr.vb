@@ -53,9 +53,9 @@ Namespace V53toV345.Address
             Dim intFmlCnt As Integer = 0
             Dim intItemCnt As Integer = 0
 
-            ' When intStartIndex is not below destList.Count - 1, nothing is scanned or changed
+            ' When intStartIndex is not below destList.Count, nothing is scanned or changed
             ' and 0 is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 '更新、削除された床番号の取得
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
@@ -84,6 +84,7 @@ Namespace V53toV345.Address
                                 If IsEnableSendMode(source) Then
                                     ' ConvertItem writes into the existing destList entry rather
                                     ' than adding one, so the collection keeps its length.
+                                    If intItemCnt >= intFmlCnt Then Exit For
                                     Dim strAbbrNo As String = destList.Item(intArray(intItemCnt)).AbbrNo
                                     ConvertItem(source, destList.Item(intArray(intItemCnt)))
                                     destList.Item(intArray(intItemCnt)).AbbrNo = strAbbrNo
