@@ -20,8 +20,8 @@ Public Class CTrack
         Dim i As Integer = 0
         Dim index As Integer = 0
         Dim moveCount As Integer = 0
-        ' Returns 0 without touching destList unless intStartIndex is below destList.Count - 1.
-        If intStartIndex < destList.Count - 1 Then
+        ' Returns 0 without touching destList unless intStartIndex is below destList.Count.
+        If intStartIndex < destList.Count Then
 
             ' Collects, in order, the positions of destination entries flagged Edited or Added.
             ' These are the only slots the source items are written into.
@@ -38,13 +38,14 @@ Public Class CTrack
 
             If index > 0 Then
                 ' Each Added, Edited or NoEdit source item overwrites the next collected slot.
-                ' Items with other flags are skipped and use no slot. There must be at least as
-                ' many slots as such items, or indexArray(moveCount) is out of range.
+                ' Items with other flags are skipped and use no slot. Once every slot is filled,
+                ' the loop stops and the remaining such items are not moved.
                 For Each sourceItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
                         Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended,
                              DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified,
                              DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                            If moveCount >= index Then Exit For
                             ConvertItem(sourceItem, destList(indexArray(moveCount)))
                             moveCount = moveCount + 1
                     End Select
