@@ -59,7 +59,7 @@ Namespace V53toV345.UserAuth
             Dim m As Integer = 0
 
             '--読込データ有り、且つ変換先の件数が変換元より多い場合
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     ' Only slots flagged Delete or Other are collected for reuse. Their indexes go
                     ' into intArray in ascending order, and the array grows by one element per
@@ -81,6 +81,7 @@ Namespace V53toV345.UserAuth
                             Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Modified
                                 ' The existing destination item is overwritten in place instead of
                                 ' being replaced, so the list keeps its length and slot positions.
+                                If m >= intCnt Then Exit For
                                 ConvertItem(sourceItem, destList.Item(intArray(m)), oAppOption)
                                 m = m + 1
                         End Select
