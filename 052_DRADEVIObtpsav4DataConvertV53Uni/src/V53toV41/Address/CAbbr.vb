@@ -41,9 +41,9 @@ Namespace V53toV41.Address
             Dim intIndex As Integer = 0
             Dim intCommitCount As Integer = 0
 
-            ' When intStartIndex is not below the last index of destList, nothing is written and 0
+            ' When intStartIndex is past the last index of destList, nothing is written and 0
             ' is returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
 
                 For i As Integer = intStartIndex To destList.Count - 1
 
@@ -71,8 +71,9 @@ Namespace V53toV41.Address
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) = True Then
                                     ' The n-th qualifying source entry overwrites the n-th
-                                    ' collected slot in place, so the qualifying source entries
-                                    ' must not outnumber intCommitCount.
+                                    ' collected slot in place. Once intCommitCount slots are
+                                    ' filled, the loop stops and the rest are not moved.
+                                    If intIndex >= intCommitCount Then Exit For
                                     CAbbr.ConvertItem(source, destList(intDeleteIndexList(intIndex)))
                                     ' Advanced only after a write, so a skipped network-folder
                                     ' entry leaves no gap and the next qualifying entry takes that
