@@ -37,7 +37,7 @@ Public Class CTrack
         Dim intCount As Integer = 0
         Dim arrDestIndex As Integer() = Nothing
         Dim intArrayIndex As Integer = 0
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             '空きいっぱいの要素があるか？
             For idx = intStartIndex To destList.Count - 1
                 ' Destination entries flagged Delete or None count as free slots. Their indices
@@ -60,6 +60,7 @@ Public Class CTrack
                        item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                         ' ConvertItem overwrites the existing destination object in place, so its
                         ' return value is not needed here.
+                        If intCount >= intArrayIndex Then Exit For
                         ConvertItem(item, destList(arrDestIndex(intCount)))
                         ' intCount is both the next position in arrDestIndex and the returned
                         ' number of copied items.
