@@ -52,8 +52,8 @@ Namespace V53toV41.UserAuth
 			Dim intArrayCount As Integer = 0
 
 			With destList
-				' When intStartIndex is not below Count - 1, nothing is written and 0 is returned.
-				If intStartIndex < .Count - 1 Then
+				' When intStartIndex is not below Count, nothing is written and 0 is returned.
+				If intStartIndex < .Count Then
 
 					For index = intStartIndex To .Count - 1
 						' Only items flagged Insert or Refer_Insert from intStartIndex onward
@@ -77,9 +77,10 @@ Namespace V53toV41.UserAuth
 									 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									' Each matching source item fills the next collected slot, in
-									' order. There must be at least as many slots as source items
-									' flagged Insert, Nothing or Update. The dest item is changed
+									' order. Once every slot is filled, the loop stops and the
+									' remaining such source items are not moved. The dest item is changed
 									' in place and the return value is not needed.
+									If intIndex >= intArrayCount Then Exit For
 									ConvertItem(item, .Item(indexArray(intIndex)), oAppOption)
 									intIndex += 1
 
