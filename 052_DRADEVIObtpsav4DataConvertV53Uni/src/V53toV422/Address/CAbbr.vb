@@ -38,10 +38,10 @@ Public Class CAbbr
         Dim itemDest As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr
 
         With destList
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index.
-            ' With five items, a start of 3 scans items 3 and 4, while a start of 4 skips the
+            ' Nothing is moved and 0 is returned unless intStartIndex is at most the last index.
+            ' With five items, a start of 4 scans item 4, while a start of 5 skips the
             ' whole move.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -67,6 +67,7 @@ Public Class CAbbr
                                     ' The slot object is overwritten in place. Fields that
                                     ' ConvertItem does not set keep their earlier values, and the
                                     ' slot's edit flag is replaced by the source's mapped flag.
+                                    If j >= arr.Length Then Exit For
                                     Dim strAbbrNo As String = .Item(arr(j)).AbbrNo
                                     ConvertItem(itemDest, .Item(arr(j)))
                                     .Item(arr(j)).AbbrNo = strAbbrNo
