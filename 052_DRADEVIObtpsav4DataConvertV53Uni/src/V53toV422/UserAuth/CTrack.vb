@@ -36,9 +36,9 @@ Public Class CTrack
 		Dim arrEditIndex() As Integer = Nothing
 		Dim refDestList As DestAuth.CTrackInfoCollection = destList
 
-		' Nothing is copied and 0 is returned when intStartIndex is at or past the last index of
+		' Nothing is copied and 0 is returned when intStartIndex is past the last index of
 		' destList.
-		If (intStartIndex < refDestList.Count - 1) Then
+		If (intStartIndex < refDestList.Count) Then
 			For i = intStartIndex To refDestList.Count - 1
 				' Records, in list order, the positions of destination entries flagged Reference
 				' or Delete. These are the only slots that source entries may overwrite.
@@ -62,6 +62,7 @@ Public Class CTrack
 					Select Case objInfo.EditFlag
 						Case SrcCommon.CEnumDefine.EEditFlag.Deleted, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified
 							' 盉杅擂蚚誧
+							If intCount >= intEditCount Then Exit For
 							ConvertItem(objInfo, refDestList.Item(arrEditIndex(intCount)))
 							intCount += 1
 						Case Else
