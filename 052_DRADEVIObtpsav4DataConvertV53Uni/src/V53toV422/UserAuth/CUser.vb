@@ -45,10 +45,10 @@ Public Class CUser
         intCount = 0
 
         With destList
-            ' Nothing is written and 0 is returned unless intStartIndex lies before the last index
-            ' of destList. For example, with 5 items a start index of 4 or more does no work, and
-            ' a list of one item never does.
-            If intStartIndex < .Count - 1 Then
+            ' Nothing is written and 0 is returned unless intStartIndex is at most the last index
+            ' of destList. For example, with 5 items a start index of 5 or more does no work, and
+            ' an empty list never does.
+            If intStartIndex < .Count Then
                 'EditFlag の変更があったインデックスを調べる
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -65,8 +65,8 @@ Public Class CUser
 
                 ' Pairing is by position. The nth source item flagged Add, NoEdit or Modify is
                 ' written into the nth destination slot found above, and source items with any
-                ' other flag are skipped. The source must not hold more qualifying items than
-                ' there are slots, or the lookup in intNewIndex goes past its end and throws.
+                ' other flag are skipped. Once every slot is filled, the loop stops and the
+                ' remaining qualifying items are not moved.
                 If intNewCount > 0 Then
                     '変更(Modify, Add)があったインデックスに従って、後ろに追加していく
                     For Each sItem As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
@@ -77,6 +77,7 @@ Public Class CUser
                                 ' The existing destination item is updated in place. Its
                                 ' AuthUserSetting and, when the source has counters, its
                                 ' AuthCounter are replaced with new objects, not merged.
+                                If intCount >= intNewCount Then Exit For
                                 ConvertItem(sItem, .Item(intNewIndex(intCount)), oAppOption)
 
                                 intCount += 1
