@@ -31,9 +31,9 @@ Namespace V53toV50.Address
             Dim size As Integer = 0
             ''2012.05.14 save contents LeftNoEditMode Start
             With destList
-                ' Runs only when intStartIndex is below the last index. With Count 5, a start of 3
-                ' runs and a start of 4 does nothing, and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                ' Runs only when intStartIndex is at most the last index. With Count 5, a start of 4
+                ' runs and a start of 5 does nothing, and 0 is returned.
+                If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
                         ' Only slots marked LeftNoEditMode or NoEdtiMode are collected as targets,
                         ' so entries being edited in the destination are never overwritten here.
@@ -61,6 +61,7 @@ Namespace V53toV50.Address
                                         ' Converts into the existing destination object, so that
                                         ' slot's contents are replaced field by field and its
                                         ' EditFlag takes the source entry's mapped flag.
+                                        If cnt >= size Then Exit For
                                         ConvertItem(source, .Item(arrindex(cnt)))
                                         cnt += 1
                                     End If
