@@ -25,7 +25,7 @@ Namespace V53toV50.UserAuth
         ''' <summary>
         ''' Writes source items over destList entries marked Delete or Overwrite instead of
         ''' appending them, and returns how many entries were overwritten. It returns 0 when no such
-        ''' entry exists or when intStartIndex is not below Count - 1. The list reference itself is
+        ''' entry exists or when intStartIndex is not below Count. The list reference itself is
         ''' never replaced.
         ''' </summary>
         Public Shared Function MoveCollection _
@@ -47,7 +47,7 @@ Namespace V53toV50.UserAuth
             With destList
 
                 'SourceCodeのEditFlagが"削除","上書き"の数を取得する
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     ' Scans only from intStartIndex onward and records the positions of entries
                     ' that may be replaced. Example: flags None, Delete, None, Overwrite from
@@ -81,6 +81,7 @@ Namespace V53toV50.UserAuth
                                     ' Converts into the existing entry in place, so the collected
                                     ' Delete or Overwrite slots are reused in index order. The
                                     ' return value of ConvertItem is not needed here.
+                                    If intPrintSucceseIndex >= intDelCount Then Exit For
                                     ConvertItem(cItem, CType(.Item(alstDelIndex(intPrintSucceseIndex)), OldObject.CTrackInfo), oAppOption, IsMonochrome)
                                     intPrintSucceseIndex = intPrintSucceseIndex + 1
                             End Select
