@@ -28,9 +28,9 @@ Namespace V53toV50.UserAuth
             Dim intArrayNum As Integer = 0
             Dim intSourceNum As Integer = 0
             With destList
-                ' Nothing is written unless intStartIndex is below the last index. For example,
-                ' with 5 entries the start must be 0 to 3, and the function then returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is written unless intStartIndex is at most the last index. For example,
+                ' with 5 entries the start must be 0 to 4, or the function returns 0.
+                If intStartIndex < .Count Then
                     Dim intCounter As Integer
                     ' The scan includes intStartIndex itself and runs to the end of the list.
                     For intCounter = intStartIndex To .Count - 1
@@ -49,8 +49,8 @@ Namespace V53toV50.UserAuth
                             For Each sourceItem In sourceList
                                 Select Case sourceItem.EditFlag
                                     ' Each source entry flagged Add, Edit or Delete takes the next
-                                    ' collected position in order. The list therefore needs at
-                                    ' least as many collected positions as such source entries.
+                                    ' collected position in order. Once every collected position
+                                    ' is filled, the loop stops.
                                     ' Entries with other flags are skipped and use up no position.
                                     Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                          DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
@@ -59,6 +59,7 @@ Namespace V53toV50.UserAuth
                                         ' The return value is not used. The existing destination
                                         ' object is changed in place, but its AuthUserSetting and
                                         ' AuthCounter are replaced with new objects.
+                                        If intSourceNum >= intArrayNum Then Exit For
                                         ConvertItem(sourceItem, destList.Item(arrayIndex(intSourceNum)), oAppOption)
                                         intSourceNum = intSourceNum + 1
                                 End Select
