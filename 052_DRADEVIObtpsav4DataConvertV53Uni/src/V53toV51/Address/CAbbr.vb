@@ -44,9 +44,9 @@ Namespace V53toV51.Address
             Dim moveAbbrE As DataObjectV53.Device.Address.CAbbr
 
             With destList
-                ' Nothing is changed and 0 is returned unless intStartIndex is below the last
+                ' Nothing is changed and 0 is returned unless intStartIndex is at most the last
                 ' index of destList. An empty destList also returns 0.
-                If intStartIndex < destList.Count - 1 Then
+                If intStartIndex < destList.Count Then
                     For i = intStartIndex To destList.Count - 1
 
                         Select Case destList(i).EditFlag
@@ -76,6 +76,7 @@ Namespace V53toV51.Address
                                         ' assign keep the slot's old values, and the slot's
                                         ' EditFlag is replaced by the source flag run through
                                         ' GetEditFlag.
+                                        If cnt >= arrIndexLimit Then Exit For
                                         Dim strAbbrNo As String = destList.Item(arrIndex(cnt)).AbbrNo
                                         ConvertItem(moveAbbrE, destList.Item(arrIndex(cnt)))
                                         destList.Item(arrIndex(cnt)).AbbrNo = strAbbrNo
