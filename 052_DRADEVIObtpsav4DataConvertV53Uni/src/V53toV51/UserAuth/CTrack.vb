@@ -30,10 +30,9 @@ Namespace V53toV51.UserAuth
             Dim intSourceIndex As Integer = 0
 
             With destList
-                ' Nothing is moved unless intStartIndex is at least two below the destination
-                ' count, so a start index on the last item or past the end leaves destList
-                ' untouched and returns 0.
-                If intStartIndex < .Count - 1 Then
+                ' Nothing is moved unless intStartIndex is below the destination count, so a
+                ' start index past the end leaves destList untouched and returns 0.
+                If intStartIndex < .Count Then
                     ' スタート位置より後ろに廃止されていない要素がいくつあるか数えながらフラグ設定
                     For intCount As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
@@ -53,6 +52,7 @@ Namespace V53toV51.UserAuth
                                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so the item keeps its position in destList.
+                                    If intSourceIndex >= FlgCount Then Exit For
                                     ConvertItem(trackInfo, destList.Item(Flg(intSourceIndex)), oAppOption, IsMonochrome)
                                     intSourceIndex += 1
                             End Select
