@@ -38,8 +38,8 @@ Namespace V53toV51.UserAuth
 			Dim intAddCount As Integer = 0
 			Dim intHitCount As Integer = 0
 
-			' A start index at or past the last element leaves destList unchanged and returns 0.
-			If intStartIndex < destList.Count - 1 Then
+			' A start index past the last element leaves destList unchanged and returns 0.
+			If intStartIndex < destList.Count Then
 
 				'addデータの位置登録用
 				For i = intStartIndex To destList.Count - 1
@@ -57,10 +57,11 @@ Namespace V53toV51.UserAuth
 				If intAddCount > 0 Then
 					For Each item As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
 						' Only source items with flag 0, 1 or 3 use up a slot, and they fill the
-						' collected positions in source order. The number of such items must not
-						' exceed intAddCount.
+						' collected positions in source order. Once intAddCount positions are filled,
+						' the loop stops.
 						Select Case item.EditFlag
 							Case 0, 1, 3								'None, Add,  Update
+								If intHitCount >= intAddCount Then Exit For
 								ConvertItem(item, destList(tempList(intHitCount)), oAppOption)
 								intHitCount += 1
 								Exit Select
