@@ -58,9 +58,9 @@ Namespace V53toV52.Address
             Dim moveCount As Integer = 0
 
             Dim index As Integer
-            ' Nothing is moved and 0 is returned unless intStartIndex is below the last index of
+            ' Nothing is moved and 0 is returned unless intStartIndex is at most the last index of
             ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
                         Case UnityV52.Common.CEnumDefine.EEditFlag.Appended _
@@ -86,8 +86,9 @@ Namespace V53toV52.Address
 
                                 If IsEnableSendMode(Source) Then
                                     ' Each moved entry goes into the next collected slot, in
-                                    ' order. moveCount indexes the slot array directly, so the
-                                    ' eligible sources must not outnumber the slots.
+                                    ' order. Once every slot is filled, the loop stops and the
+                                    ' remaining eligible sources are not moved.
+                                    If moveCount >= enableProgConIndexCount Then Exit For
                                     Dim strAbbrNo As String = destList(enableProgConIndexList(moveCount)).AbbrNo
                                     ConvertItem(Source, _
                                                 destList( _
