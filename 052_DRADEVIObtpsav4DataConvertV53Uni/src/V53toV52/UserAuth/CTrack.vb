@@ -47,9 +47,9 @@ Namespace V53toV52.UserAuth
             Dim intCount As Integer = 0
 
             With destList
-                ' Nothing is scanned unless intStartIndex is below Count - 1. Otherwise the
+                ' Nothing is scanned unless intStartIndex is below Count. Otherwise the
                 ' function returns 0 and destList is left unchanged.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' Only destination items flagged Add or Delete become slots. Their indexes are
                     ' kept in ascending order.
                     For I As Integer = intStartIndex To .Count - 1
@@ -73,9 +73,9 @@ Namespace V53toV52.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
-                                    ' The count of qualifying source items must not exceed the
-                                    ' collected slots, because intTargetIndex(intCount) is read
-                                    ' without a bounds check.
+                                    ' Once every collected slot is filled, the loop stops and the
+                                    ' remaining qualifying source items are not moved.
+                                    If intCount >= intTargetCount Then Exit For
                                     Call ConvertItem(item, .Item(intTargetIndex(intCount)), oAppOption, IsMonochrome)
                                     intCount += 1
                             End Select
