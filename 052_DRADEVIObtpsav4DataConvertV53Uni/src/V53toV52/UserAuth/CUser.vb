@@ -32,7 +32,7 @@ Namespace V53toV52.UserAuth
             Dim ret As Integer = 0
             With destList
 
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' DELETE entries are never overwritten. Only GENERATED and
                         ' EXISTED_MODIFIED entries from intStartIndex on become target slots, kept
@@ -63,9 +63,10 @@ Namespace V53toV52.UserAuth
 
                                     ' Eligible source items are paired in order with the collected
                                     ' slots: the first goes into targetIndexs(0), the second into
-                                    ' targetIndexs(1), and so on. More eligible source items than
-                                    ' slots raises an IndexOutOfRangeException, so both lists must
-                                    ' line up.
+                                    ' targetIndexs(1), and so on. Once every slot is filled, the
+                                    ' loop stops and the remaining eligible source items are not
+                                    ' moved.
+                                    If ret >= targetCount Then Exit For
                                     ConvertItem(oItem, .Item(targetIndexs(ret)), oAppOption)
                                     ret += 1
                             End Select
