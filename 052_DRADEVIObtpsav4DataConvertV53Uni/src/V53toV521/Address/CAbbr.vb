@@ -37,9 +37,9 @@ Namespace V53toV521.Address
             Dim TargetCount As Integer = 0
             Dim TargetIndex As Integer = 0
 
-            ' When intStartIndex is at or past the last index, no slot is overwritten and 0 is
+            ' When intStartIndex is past the last index, no slot is overwritten and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Only slots flagged Get or SetEdit may be overwritten; slots with any other flag
                 ' keep their contents. For example, flags [Get, Add_New, SetEdit, Get] with
                 ' intStartIndex 1 give TargetList {2, 3}.
@@ -64,8 +64,9 @@ Namespace V53toV521.Address
                                 'V50以降を参照する場合、以下SendModeは除外
                                 If IsEnableSendMode(source) Then
                                     ' Qualifying sources fill the collected slots in order, one
-                                    ' each. There must be no more qualifying sources than
-                                    ' TargetCount.
+                                    ' each. Once TargetCount slots are filled, the loop
+                                    ' stops.
+                                    If TargetIndex >= TargetCount Then Exit For
                                     ConvertItem(source, destList.Item(TargetList(TargetIndex)))
                                     TargetIndex += 1
                                 End If
