@@ -55,10 +55,10 @@ Public Class CTrack
         intIndex = 0
         Dim intCount As Integer = 0
         With destList
-            ' Nothing is copied and 0 is returned unless intStartIndex is before the last index of
-            ' destList, so an empty list or a start at the final element leaves destList
+            ' Nothing is copied and 0 is returned unless intStartIndex is at most the last index of
+            ' destList, so an empty list or a start past the final element leaves destList
             ' unchanged.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         ' Only destination entries whose EditFlag is Update or None are gathered
@@ -85,6 +85,7 @@ Public Class CTrack
                                 ' Converting into an existing slot overwrites its fields in place.
                                 ' Its counters are replaced only when the source carries a
                                 ' TrackCounter.
+                                If intCount >= intIndex Then Exit For
                                 ConvertItem(sourceItem, .Item(intTargetIndex(intCount)), oAppOption, IsMonochrome)
                                 intCount = intCount + 1
                         End Select
