@@ -54,9 +54,9 @@ Namespace V53toV521.UserAuth
             Dim sourceinfo As DataObjectV53.Device.UserAuth.CUserInfo
 
             With destList
-                ' The check is strict, so when intStartIndex is Count - 1 or higher, no slots are
+                ' The check is strict, so when intStartIndex is Count or higher, no slots are
                 ' collected and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     ' 追加、更新で完全に削除されたものとする
                     For i = intStartIndex To .Count - 1
@@ -87,6 +87,7 @@ Namespace V53toV521.UserAuth
                                     ' than adding a new one. For example, with start 2 and items 2
                                     ' to 5 flagged Add, None, Update, Add, the slots are {2, 4,
                                     ' 5}. Three matching sources then overwrite items 2, 4 and 5.
+                                    If sourceIndex >= intAddressIndex Then Exit For
                                     ConvertItem(sourceinfo, .Item(dimArray(sourceIndex)), oAppOption)
                                     sourceIndex = sourceIndex + 1
                             End Select
