@@ -40,7 +40,7 @@ Namespace V53tov511s.Address
       Dim j As Integer = 0
       Dim k As Integer = 0
       ' New,Deletedの個数を調べる
-      If (intStartIndex < destList.Count - 1) Then
+      If (intStartIndex < destList.Count) Then
         ' doubts collects, in ascending order, the indexes from intStartIndex onward whose flag is
         ' Add or Deleted. Example: flags Add, None, Deleted, Add at indexes 3 to 6 with a start of
         ' 3 give doubts = {3, 5, 6} and j = 3.
@@ -62,8 +62,9 @@ Namespace V53tov511s.Address
               Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' 送信モードがMTP,SFTPに切り替わった場合、必要な情報が無いので移行しない
                 If (IsEnableSendMode(data)) Then
-                  ' Qualifying source items overwrite the collected slots in order, so their count
-                  ' must not exceed j, or doubts(k) runs past the end of the array.
+                  ' Qualifying source items overwrite the collected slots in order; once k reaches j,
+                  ' the loop stops.
+                  If k >= j Then Exit For
                   Dim strAbbrNo As String = destList(doubts(k)).AbbrNo
                   ConvertItem(data, destList(doubts(k)))
                   destList(doubts(k)).AbbrNo = strAbbrNo
