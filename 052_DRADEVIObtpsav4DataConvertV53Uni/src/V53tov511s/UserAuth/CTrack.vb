@@ -47,7 +47,7 @@ Public Class CTrack
         With destList
 
             ''既存リストの更新
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For index = intStartIndex To .Count - 1
                     ' Only entries already flagged AddExisting or Update are collected as update
                     ' targets; other destination entries are left untouched.
@@ -74,6 +74,7 @@ Public Class CTrack
                                 ' order rather than by index. For example, with eligible
                                 ' destination indexes {2, 5}, the first such source item updates
                                 ' entry 2 and the second updates entry 5.
+                                If intCopyCount >= intListCount Then Exit For
                                 ConvertItem(sourceItem, .Item(editFlagIn(intCopyCount)))
                                 intCopyCount += 1
                         End Select
