@@ -42,9 +42,9 @@ Namespace V53tov511s.UserAuth
 			Dim intArrCount As Integer = 0
 			Dim bInfo As DataObjectV53.Device.UserAuth.CUserInfo
 			With destList
-				' Nothing is collected unless the start index is below the last index, so a start
-				' index equal to the last index returns 0.
-				If intStartIndex < .Count - 1 Then
+				' Nothing is collected unless the start index is at most the last index, so a start
+				' index past the last index returns 0.
+				If intStartIndex < .Count Then
 					' Records the positions of destination items flagged Add or Edit, from the
 					' start index onward. Example: flags Add, another flag, Edit at indexes 2, 3,
 					' 4 give the target positions {2, 4}.
@@ -67,6 +67,7 @@ Namespace V53tov511s.UserAuth
 								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
 									, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
 									, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+									If intOutCount >= intArrCount Then Exit For
 									ConvertItem(bInfo, .Item(alTargetList(intOutCount)), oAppOption)
 									intOutCount = intOutCount + 1
 							End Select
