@@ -44,9 +44,9 @@ Namespace V53tov512s.Address
 			Dim intMoveCount As Integer = 0
 
 			With destList
-				' Nothing is moved when intStartIndex is at or beyond the last position of
+				' Nothing is moved when intStartIndex is beyond the last position of
 				' destList; the result is then 0.
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					'空き位置を取得
 					For intCount = intStartIndex To .Count - 1
 						Select Case .Item(intCount).EditFlag
@@ -65,6 +65,7 @@ Namespace V53tov512s.Address
 							Select Case source.EditFlag
 								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(source) Then
+										If intMoveCount >= intDelCount Then Exit For
 										Dim strAbbrNo As String = .Item(intIndexList(intMoveCount)).AbbrNo
 										ConvertItem(source, .Item(intIndexList(intMoveCount)))
 										.Item(intIndexList(intMoveCount)).AbbrNo = strAbbrNo
