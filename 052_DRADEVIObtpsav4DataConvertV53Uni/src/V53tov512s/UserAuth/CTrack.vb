@@ -31,9 +31,9 @@ Namespace V53tov512s.UserAuth
             Dim indexDest As Integer = 0
 
             With destList
-                ' Exit Function returns 0 here, so a start index at or past the last entry
+                ' Exit Function returns 0 here, so a start index past the last entry
                 ' rewrites nothing and reports 0.
-                If Not (intStartIndex < .Count - 1) Then Exit Function
+                If Not (intStartIndex < .Count) Then Exit Function
 
                 '情報のインデックス群を取得
 
@@ -49,13 +49,14 @@ Namespace V53tov512s.UserAuth
                 Next index
 
                 If indexCount > 0 Then
-                    ' Each source flagged U, A or D overwrites the next slot in order, so the
-                    ' number of such sources must not exceed indexCount.
+                    ' Each source flagged U, A or D overwrites the next slot in order. Once
+                    ' indexCount slots are filled, the loop stops.
                     For Each source As aSource.CTrackInfo In sourceList
                         Select Case source.EditFlag
                             Case CommonSource.CEnumDefine.EEditFlag.Modified, CommonSource.CEnumDefine.EEditFlag.Appended, CommonSource.CEnumDefine.EEditFlag.Deleted
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' the entry keeps its position in destList.
+                                If indexDest >= indexCount Then Exit For
                                 Call ConvertItem(source, .Item(indexList(indexDest)))
                                 indexDest += 1
                         End Select
