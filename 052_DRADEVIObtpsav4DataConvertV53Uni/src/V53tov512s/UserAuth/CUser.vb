@@ -44,7 +44,7 @@ Namespace V53tov512s.UserAuth
 
 			With destList
 				'移行先コレクション内での既存項目チェック
-				If intStartIndex < .Count - 1 Then
+				If intStartIndex < .Count Then
 					For i As Integer = intStartIndex To .Count - 1
 						' Only entries flagged Delete or Normal count as reusable slots. Their
 						' indexes are collected in ascending order.
@@ -59,11 +59,12 @@ Namespace V53tov512s.UserAuth
 					'削除対象項目があれば、データ上書き
 					If deleteCount > 0 Then
 						' The nth source item flagged Add, Normal or Update overwrites the nth
-						' collected slot, and other source items are skipped. More such items than
-						' slots makes deleteIndexs(updateCount) throw IndexOutOfRangeException.
+						' collected slot, and other source items are skipped. Once every slot is
+						' filled, the loop stops.
 						For Each sourceItem As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
 							Select Case sourceItem.EditFlag
 								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+									If updateCount >= deleteCount Then Exit For
 									destIndex = deleteIndexs(updateCount)
 									ConvertItem(sourceItem, destList.Item(destIndex), oAppOption)
 									updateCount += 1
