@@ -52,9 +52,9 @@ Namespace V421toV53.Address
             Dim indexCount As Integer = 0                   '有効宛先帳票数
             Dim descCount As Integer = 0                    '移行データ用カウンタ
             Dim dest As DataObjectV53.Device.Address.CAbbrCollection = destList
-            ' Nothing is written and 0 is returned unless intStartIndex is below dest.Count - 1. A
-            ' start at the last slot or beyond leaves destList as it was.
-            If (intStartIndex < (dest.Count - 1)) Then
+            ' Nothing is written and 0 is returned unless intStartIndex is below dest.Count. A
+            ' start beyond the last slot leaves destList as it was.
+            If (intStartIndex < dest.Count) Then
                 ' Collects, in ascending order, the indexes from intStartIndex onward whose
                 ' EditFlag marks them as writable. Other slots are left untouched. Example: with 6
                 ' slots, start 1 and Edit flags at 2 and 4, arrIndex becomes {2, 4}.
@@ -86,6 +86,7 @@ Namespace V421toV53.Address
                                     ' The slot already holds an object, so ConvertItem overwrites
                                     ' its fields in place instead of creating a new entry. Slots
                                     ' are filled in the order collected above.
+                                    If descCount >= indexCount Then Exit For
                                     CAbbr.ConvertItem(abbr, dest(arrIndex(descCount)))
                                     descCount += 1
                                 Else
