@@ -35,9 +35,9 @@ Public Class CTrack
 
         With destList
 
-            ' Nothing is converted, and 0 is returned, unless at least two items lie from
+            ' Nothing is converted, and 0 is returned, unless at least one item lies from
             ' intStartIndex to the end of destList.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
 
                 '開始インデックス～末尾のTrackを追加した順番に検索
                 For intCounter = intStartIndex To .Count - 1
@@ -64,6 +64,7 @@ Public Class CTrack
                             ' target, the second into the second, and so on. Source items with
                             ' other flags are skipped and use no target.
                             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                If intExecICount >= intChangedCount Then Exit For
                                 ConvertItem(trackinfo, .Item(intChnageIndex(intExecICount)), IsMonochrome)
                                 intExecICount = intExecICount + 1
                         End Select
