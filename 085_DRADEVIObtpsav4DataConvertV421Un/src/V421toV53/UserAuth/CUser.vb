@@ -60,9 +60,9 @@ Public Class CUser
         '------------------------------------------------------
         With destList
             Dim intDestCnt As Integer
-            ' Nothing is converted unless intStartIndex is below Count - 1. Otherwise the function
+            ' Nothing is converted unless intStartIndex is below Count. Otherwise the function
             ' returns 0 and destList is left untouched.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For intDestCnt = intStartIndex To .Count - 1
                     '------------------------------------------------------
                     ' EditFlag判定
@@ -89,8 +89,8 @@ Public Class CUser
                 '------------------------------------------------------
                 If AddModifyDeleteCnt > 0 Then
                     ' Each source item flagged Nothing, Add or Modify takes the next collected
-                    ' slot in order. The number of such items must not exceed the number of
-                    ' collected slots, or the array index runs past its end.
+                    ' slot in order. Once every collected slot is filled, the loop stops and the
+                    ' remaining such items are not moved.
                     For Each sourceItem In sourceList
                         '------------------------------------------------------
                         ' EditFlag判定
@@ -102,6 +102,7 @@ Public Class CUser
                                 '------------------------------------------------------
                                 ' Add,Modifyの場合、処理を行う
                                 '------------------------------------------------------
+                                If intCnt >= AddModifyDeleteCnt Then Exit For
                                 ConvertItem(sourceItem, .Item(aryAddModifyDelete(intCnt)), oAppOption)
                                 ' For example, dest flags from the start index 2 are [Nothing,
                                 ' Add, Delete, Add], giving slots [3, 4, 5]. With source flags
