@@ -38,9 +38,9 @@ Namespace V53toV421.Address
             Dim intTargetIndex() As Integer = Nothing
             Dim intCounter As Integer = 0
             Dim intCount As Integer = 0
-            ' Nothing is written and 0 is returned unless intStartIndex is below the last
+            ' Nothing is written and 0 is returned unless intStartIndex is at most the last
             ' destination index.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         Case V421.Device.Common.CEnumDefine.EEditFlag.Appended, V421.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -50,9 +50,8 @@ Namespace V53toV421.Address
                         Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, V421.Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
                 Next
-                ' Qualifying sources fill the collected slots one by one in source order. There
-                ' must be at least as many Add or Edited slots as sources passing the filters
-                ' below.
+                ' Qualifying sources fill the collected slots one by one in source order. Once
+                ' every Add or Edited slot is filled, the loop stops.
                 If intCounter > 0 Then
                     For Each source As V53.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
@@ -64,6 +63,7 @@ Namespace V53toV421.Address
                                 ' This is the same send-mode filter as CreateCollection, so
                                 ' entries dropped there are not written here either.
                                 If IsEnableSendMode(source) = True Then
+                                    If intCount >= intCounter Then Exit For
                                     ConvertItem(source, destList(intTargetIndex(intCount)))
                                     intCount += 1
                                 End If
