@@ -42,9 +42,9 @@ Namespace V53toV421.UserAuth
 
             ' 編集されたトラックのインデックスを取得する
             Dim intIndex As Integer = 0
-            ' Nothing is scanned and 0 is returned unless intStartIndex is below the last index of
+            ' Nothing is scanned and 0 is returned unless intStartIndex is at most the last index of
             ' destList.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For intPos As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intPos).EditFlag
                         Case EEditFlag.Appended, EEditFlag.Modified
@@ -65,9 +65,9 @@ Namespace V53toV421.UserAuth
                                  ObjV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Sources and destinations are paired by order. The nth added or
                                 ' edited source is written into the nth added or edited
-                                ' destination found above. The source list must not hold more such
-                                ' entries than that scan found, or the index runs past
-                                ' intEditFlagIndex.
+                                ' destination found above. Once every slot that scan found is
+                                ' filled, the loop stops.
+                                If counter >= intIndex Then Exit For
                                 ConvertItem(source, destList(intEditFlagIndex(counter)))
                                 counter += 1
                         End Select
