@@ -50,9 +50,9 @@ Public Class CUser
         intMoveCount = 0
         Dim intResultCount As Integer = 0
         With destList
-            ' The overwrite only runs when intStartIndex is below Count - 1; otherwise nothing in
+            ' The overwrite only runs when intStartIndex is below Count; otherwise nothing in
             ' destList changes and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 'ユーザー認証の「目的のユーザー一覧」list内にDelete_Noneがあればその情報を取得する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -74,10 +74,11 @@ Public Class CUser
                             ' Source items with any other edit flag are skipped and use up no
                             ' slot.
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-                                ' Each qualifying source item takes the next collected slot, so
-                                ' sourceList must not hold more None, Insert or Update items than
-                                ' there are slots. For example, 3 slots and 2 such sources
+                                ' Each qualifying source item takes the next collected slot, and
+                                ' once every slot is filled the loop stops, so further None, Insert
+                                ' or Update items are not moved. For example, 3 slots and 2 such sources
                                 ' overwrite the first two slots and leave the third unchanged.
+                                If intResultCount >= intMoveCount Then Exit For
                                 ConvertItem(oSource, .Item(arrDestIndex(intResultCount)), oAppOption)
                                 intResultCount = intResultCount + 1
                         End Select
