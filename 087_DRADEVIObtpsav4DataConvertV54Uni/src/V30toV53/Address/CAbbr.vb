@@ -62,7 +62,7 @@ Namespace V30toV53.Address
             With destList
 
                 ' 空データの場所を探す
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
 
                     For i = intStartIndex To .Count - 1
 
@@ -109,6 +109,7 @@ _CONT:
                             If IsEnableSendMode(sourceData) Then
 
                                 ' お引越し先の空パラメータを再利用
+                                If intEditCount >= intCount Then Exit For
                                 ConvertItem(sourceData, .Item(intEmptyPointerArr(intEditCount)))
                                 intEditCount += 1
                             End If
