@@ -23,8 +23,8 @@ Public Class CTrack
         Dim intChangeIDList() As Integer = Nothing
         Dim intChangeFlag As Integer = 0
         With destList
-            ' A start index at or beyond the last destination index skips all work and returns 0.
-            If intStartIndex < .Count - 1 Then
+            ' A start index beyond the last destination index skips all work and returns 0.
+            If intStartIndex < .Count Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -45,6 +45,7 @@ Public Class CTrack
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is overwritten in place, so the
                                 ' caller's list reflects the change without reassignment.
+                                If intCount >= intChangeFlag Then Exit For
                                 ConvertItem(sourceItem, .Item(intChangeIDList(intCount)))
                                 intCount += 1
                         End Select
