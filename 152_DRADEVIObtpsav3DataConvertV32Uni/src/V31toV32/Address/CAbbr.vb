@@ -28,7 +28,7 @@ Namespace V31toV32.Address
             Dim destIndex As Integer = 0
             Dim ret As Integer = 0
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag()
                         Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
