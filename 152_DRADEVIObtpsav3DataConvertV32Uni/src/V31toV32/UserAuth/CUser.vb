@@ -54,9 +54,9 @@ Namespace V31toV32.UserAuth
 
             With destList
 
-                ' When intStartIndex is at or past the last index, nothing is scanned and 0 is
-                ' returned. For example, with Count 5 and a start of 4, no item is moved.
-                If intStartIndex < .Count - 1 Then
+                ' When intStartIndex is past the last index, nothing is scanned and 0 is
+                ' returned. For example, with Count 5 and a start of 5, no item is moved.
+                If intStartIndex < .Count Then
 
                     '検索開始インデックス以降の有効行を検索
                     For idx = intStartIndex To .Count - 1
@@ -87,6 +87,7 @@ Namespace V31toV32.UserAuth
                                      DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination object is passed in, so it is
                                     ' updated in place rather than replaced in the list.
+                                    If idxCount >= validCount Then Exit For
                                     ConvertItem(sourceItem, .Item(destIndex(idxCount)))
                                     idxCount += 1
                             End Select
