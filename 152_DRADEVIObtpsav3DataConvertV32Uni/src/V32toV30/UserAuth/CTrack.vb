@@ -31,7 +31,7 @@ Namespace V32toV30.UserAuth
             Dim intSlotCount As Integer = 0
             Dim intListIndex As Integer = 0
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
@@ -45,6 +45,7 @@ Namespace V32toV30.UserAuth
                         For Each track As SrcUserAuth.CTrackInfo In sourceList
                             Select Case track.EditFlag
                                 Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
+                                    If intListIndex >= intSlotCount Then Exit For
                                     ConvertItem(track, .Item(intSlots(intListIndex)))
                                     intListIndex += 1
                             End Select
