@@ -32,7 +32,7 @@ Namespace V32toV30.UserAuth
             Dim validCount As Integer = 0
 
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For idx = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
                             Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
@@ -46,6 +46,7 @@ Namespace V32toV30.UserAuth
                         For Each sourceItem As SrcUserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
                                 Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
+                                    If idxCount >= validCount Then Exit For
                                     ConvertItem(sourceItem, .Item(destIndex(idxCount)))
                                     idxCount += 1
                             End Select
