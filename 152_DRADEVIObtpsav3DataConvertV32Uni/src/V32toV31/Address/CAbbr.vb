@@ -43,9 +43,9 @@ Public Class CAbbr
         Dim existCount As Integer = 0
         Dim convCount As Integer = 0
 
-        ' Nothing is filled and 0 is returned unless intStartIndex is below the last index of
+        ' Nothing is filled and 0 is returned unless intStartIndex is at most the last index of
         ' destList.
-        If intStartIndex < destList.Count - 1 Then
+        If intStartIndex < destList.Count Then
             For index = intStartIndex To destList.Count - 1
                 ' A slot counts as unused only when its flag is NoDefinition or None. Slots with
                 ' any other flag are left untouched.
@@ -72,6 +72,7 @@ Public Class CAbbr
                             If IsEnableSendMode(source) = True Then
                                 ' The existing slot object is updated in place. Fields that
                                 ' ConvertItem does not set keep the slot's previous values.
+                                If convCount >= existCount Then Exit For
                                 Dim strAbbrNo As String = destList(existIndexList(convCount)).AbbrNo
                                 ConvertItem(source, destList(existIndexList(convCount)))
                                 destList(existIndexList(convCount)).AbbrNo = strAbbrNo
