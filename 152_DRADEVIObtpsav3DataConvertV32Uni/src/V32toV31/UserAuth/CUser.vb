@@ -43,9 +43,9 @@ Namespace V32toV31.UserAuth
 
             With destList
 
-                ' Slots are gathered only when intStartIndex is below the last index of destList;
+                ' Slots are gathered only when intStartIndex is at most the last index of destList;
                 ' otherwise nothing is written and 0 is returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -67,6 +67,7 @@ Namespace V32toV31.UserAuth
                                 ' source entry overwrites item 3 and the second overwrites item 7.
                                 Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                                    If UpDate >= arrayIndex Then Exit For
                                     ConvertItem(temp, .Item(array(UpDate)))
 
                                     UpDate += 1
