@@ -95,7 +95,7 @@ Namespace V63toV66.Address
                     Next
                     'next(cAbbr)
                 End If '(intIndex > 0)
-            End If '(intStartIndex < destList.Count - 1)
+            End If '(intStartIndex <= destList.Count - 1)
             ' Returns the number of source entries written into destList. This is 0 when no slot
             ' matched or the index check failed.
             Return intBT10630Counter
