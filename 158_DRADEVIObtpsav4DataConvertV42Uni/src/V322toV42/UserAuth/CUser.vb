@@ -61,9 +61,9 @@ Namespace V322toV42.UserAuth
 
             Dim intConvCount As Integer = 0
             With destList
-                ' Nothing is scanned or converted unless intStartIndex is below .Count - 1.
+                ' Nothing is scanned or converted unless intStartIndex is below .Count.
                 ' Otherwise the function returns 0 and destList is left unchanged.
-                If (intStartIndex < .Count - 1) Then
+                If (intStartIndex < .Count) Then
                     '========================
                     '〔Insert,Update対象の対応関係を調べる
                     '========================
@@ -96,6 +96,7 @@ Namespace V322toV42.UserAuth
                                     V322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     V322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '変換したデータをコレクションに戻します
+                                    If intConvCount >= intCorrespondCount Then Exit For
                                     ConvertItem(userInfo, .Item(intCorrespondIndex(intConvCount)))
 
                                     intConvCount += 1
