@@ -32,8 +32,8 @@ Namespace V42toV53.Address
 		''' Overwrites existing destination entries in place and returns how many were overwritten.
 		''' Only entries at intStartIndex or later that are flagged MOD or DEL are overwritten.
 		''' Qualifying source entries fill those slots in order: the first goes into the first
-		''' flagged slot, and so on. The source must not hold more qualifying entries than there are
-		''' flagged slots, because each one takes the next index from intEditSum.
+		''' flagged slot, and so on, each taking the next index from intEditSum. Once every flagged
+		''' slot is filled, the remaining qualifying entries are not moved.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As DataObjectV42.Device.Address.CAbbrCollection, ByRef destList As DataObjectV53.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
 			Dim intCnt As Integer = 0
@@ -44,9 +44,9 @@ Namespace V42toV53.Address
 
 			Dim eachDestType As DataObjectV42.Device.Address.CAbbr
 			With destList
-				' When intStartIndex is the last index or beyond, nothing is scanned and 0 is
+				' When intStartIndex is beyond the last index, nothing is scanned and 0 is
 				' returned.
-				If intStartIndex < (.Count - 1) Then
+				If intStartIndex < .Count Then
 					For intCnt = intStartIndex To .Count - 1
 						Select Case .Item(intCnt).EditFlag
 							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
@@ -69,6 +69,7 @@ Namespace V42toV53.Address
 									If IsEnableSendMode(eachDestType) = True Then
 										' The flagged object is updated in place. Fields that
 										' ConvertItem does not assign keep their old values.
+										If intSumCnt >= intLen Then Exit For
 										Dim strAbbrNo As String = .Item(intEditSum(intSumCnt)).AbbrNo
 										ConvertItem(eachDestType, .Item(intEditSum(intSumCnt)))
 										.Item(intEditSum(intSumCnt)).AbbrNo = strAbbrNo
