@@ -42,7 +42,7 @@ Namespace V42toV53.UserAuth
             Dim tmpcount As Integer = 0
 
             '追加分なし時処理スキップ
-            If intStartIndex >= (destList.Count - 1) Then
+            If intStartIndex >= destList.Count Then
                 Return tmpcount
             End If
             'トラック情報が入っているインデックスを取得
@@ -64,15 +64,15 @@ Namespace V42toV53.UserAuth
             End With
             'トラック情報が入っているインデックスの数だけコンバート開始
             If iActive > 0 Then
-                ' Each qualifying source entry takes the next collected slot. If there are more
-                ' Add/Update/DeleteAdd entries in sourceList than slots, arrindex(tmpcount) throws
-                ' IndexOutOfRangeException.
+                ' Each qualifying source entry takes the next collected slot. Once every slot is
+                ' filled, the loop stops and further Add/Update/DeleteAdd entries are not moved.
                 For Each prop As DataObjectV42.Device.UserAuth.CTrackInfo In sourceList
                     Select Case prop.EditFlag
                         ' Entries with any other flag are skipped and use up no slot.
                         Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' ConvertItem writes into the existing destination object in place, so
                             ' its return value is not needed here.
+                            If tmpcount >= iActive Then Exit For
                             ConvertItem(prop, destList.Item(arrindex(tmpcount)), IsMonochrome)
                             ' The value returned counts the converted source entries. For example,
                             ' 3 qualifying source entries and 5 active slots gives 3.
