@@ -38,9 +38,9 @@ Namespace V42toV53.UserAuth
       ' This refers to the same collection as destList, so the existing items are changed in
       ' place.
       Dim oTempList As DataObjectV53.Device.UserAuth.CUserInfoCollection = destList
-      ' Slots are gathered only when intStartIndex is below Count - 1; otherwise nothing is
+      ' Slots are gathered only when intStartIndex is below Count; otherwise nothing is
       ' written and 0 is returned.
-      If intStartIndex < oTempList.Count - 1 Then
+      If intStartIndex < oTempList.Count Then
         For intIndex As Integer = intStartIndex To oTempList.Count - 1
           ' Only destination entries flagged Modified or Deleted are collected as slots to
           ' overwrite; all other entries are left untouched.
@@ -61,6 +61,7 @@ Namespace V42toV53.UserAuth
                 ' Each eligible source item overwrites the next collected slot in ascending index
                 ' order, so the first eligible source lands in the lowest free slot at or after
                 ' intStartIndex.
+                If intNewItemCount >= intArrayCount Then Exit For
                 ConvertItem(oSource, oTempList(intIndexArray(intNewItemCount)), oAppOption)
                 intNewItemCount = intNewItemCount + 1
             End Select
