@@ -32,7 +32,7 @@ Namespace V53toV42.Address
         ''' <summary>
         ''' Writes source entries over existing destination entries from intStartIndex on, instead
         ''' of appending. Returns the number of entries written. Returns 0 when intStartIndex is not
-        ''' below destList.Count - 1 or no destination slot qualifies.
+        ''' below destList.Count or no destination slot qualifies.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV53.Device.Address.CAbbrCollection, ByRef destList As K.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
             Dim intInsertCount As Integer = 0
@@ -42,7 +42,7 @@ Namespace V53toV42.Address
             Dim IndexOfSend As Integer = 0
             Dim intDestIndex As Integer = 0
 
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For IndexofDest As Integer = intStartIndex To destList.Count - 1
                     With destList.Item(IndexofDest)
                         Select Case .EditFlag
@@ -71,6 +71,7 @@ Namespace V53toV42.Address
                                 If IsEnableSendMode(source) Then
                                     ' The existing object in that slot is passed, so ConvertItem
                                     ' creates no new entry and overwrites its fields.
+                                    If intDestIndex >= IndexOfSend Then Exit For
                                     ConvertItem(source, destList(Array(intDestIndex)))
                                     intDestIndex += 1
                                 End If
