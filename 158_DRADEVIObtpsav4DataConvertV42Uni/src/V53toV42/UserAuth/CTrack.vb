@@ -35,7 +35,7 @@ Public Class CTrack
         Dim count As Integer = 0
 
         With destList
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
@@ -57,6 +57,7 @@ Public Class CTrack
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The target is updated in place, so destList keeps the same
                                 ' objects. Each target's EditFlag takes the source's mapped flag.
+                                If count >= counter Then Exit For
                                 ConvertItem(item, .Item(SourceIndexList(count)))
                                 count += 1
                         End Select
