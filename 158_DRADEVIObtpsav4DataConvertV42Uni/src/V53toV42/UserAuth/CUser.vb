@@ -51,7 +51,7 @@ Namespace V53toV42.UserAuth
             With destList
 
                 ' 更新、削除の場合
-                If intStartIndex < (.Count - 1) Then
+                If intStartIndex < .Count Then
                     For intTempDestLast = intStartIndex To .Count - 1
                         Select Case .Item(intTempDestLast).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified _
@@ -78,6 +78,7 @@ Namespace V53toV42.UserAuth
                                     , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is converted in place, so
                                     ' the call's return value is not needed.
+                                    If intCreateCount >= intReplaceCount Then Exit For
                                     ConvertItem(oSourceItem, .Item(intDestIndexTable(intCreateCount)), oAppOption)
                                     intCreateCount += 1
                             End Select
