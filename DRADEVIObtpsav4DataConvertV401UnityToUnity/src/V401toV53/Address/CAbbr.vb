@@ -45,9 +45,9 @@ Public Class CAbbr
 
 		With destList
 
-			' The comparison is strict, so when intStartIndex is the last index or beyond, no slot
+			' The comparison is strict, so when intStartIndex is beyond the last index, no slot
 			' is collected and 0 is returned.
-			If (intStartIndex < (.Count - 1)) Then
+			If (intStartIndex < .Count) Then
 
 				For i As Integer = intStartIndex To (.Count - 1)
 					Select Case .Item(i).EditFlag
@@ -71,11 +71,12 @@ Public Class CAbbr
 									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
-								' There must be no more qualifying source entries than collected
-								' slots, or the slot lookup runs past the end of intCheckArray.
+								' Once every collected slot is filled, the loop stops and the
+								' remaining qualifying source entries are not moved.
 								If (IsEnableSendMode(Item)) Then
 									' The existing slot object is filled in place, because
 									' ConvertItem only creates an object when given Nothing.
+									If intArrayIndex >= intCheckArrayIndex Then Exit For
 									Dim strAbbrNo As String = .Item(intCheckArray(intArrayIndex)).AbbrNo
 									ConvertItem(Item, .Item(intCheckArray(intArrayIndex)))
 									.Item(intCheckArray(intArrayIndex)).AbbrNo = strAbbrNo
