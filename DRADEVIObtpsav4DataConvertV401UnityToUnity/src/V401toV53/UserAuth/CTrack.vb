@@ -24,9 +24,9 @@ Public Class CTrack
         Dim nListCount As Integer = 0
         Dim dObj As DataObjectV53.Device.UserAuth.CTrackInfoCollection = destList
 
-        ' Runs only when intStartIndex is below the last index, so a start on the last entry
+        ' Runs only when intStartIndex is at most the last index, so a start past the last entry
         ' converts nothing and returns 0.
-        If intStartIndex < dObj.Count - 1 Then
+        If intStartIndex < dObj.Count Then
             ' Records, in list order, the destination indexes flagged add or modify; these are the
             ' slots that receive source data.
             For idx As Integer = intStartIndex To dObj.Count - 1
@@ -44,13 +44,14 @@ Public Class CTrack
 
             If nListCount > 0 Then
                 ' Pairs by position: the nth added, deleted or modified source entry overwrites
-                ' the nth recorded destination slot. The changed source entries must not outnumber
-                ' the recorded slots.
+                ' the nth recorded destination slot. Once every recorded slot is filled, the loop
+                ' stops.
                 For Each selem As DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
                     Select Case selem.EditFlag
                         Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                            If nPosition >= nListCount Then Exit For
                             Call ConvertItem(selem, dObj.Item(arrConvertService(nPosition)))
                             nPosition = nPosition + 1
                     End Select
