@@ -33,9 +33,9 @@ Namespace V401toV53.UserAuth
             Dim convertedCount As Integer = 0
 
             With destList
-                ' When intStartIndex is at or beyond the last index, nothing is converted and 0 is
+                ' When intStartIndex is beyond the last index, nothing is converted and 0 is
                 ' returned.
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For i = intStartIndex To .Count - 1
                         ' Only ADD and DEL destination items receive converted data; other items
                         ' from intStartIndex onward are skipped and left unchanged.
@@ -55,6 +55,7 @@ Namespace V401toV53.UserAuth
                                     ' The nth flagged source is written into the nth collected
                                     ' destination position, so items are paired by their order in
                                     ' each list, not by AuthNo or any other key.
+                                    If convertedCount >= num Then Exit For
                                     ConvertItem(src, .Item(pos(convertedCount)), oAppOption)
                                     convertedCount += 1
                             End Select
