@@ -41,7 +41,7 @@ Public Class CAbbr
 
         With destList
             '一旦データ移動有りのものがないか確認
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 'データを移動する場合
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
@@ -68,6 +68,7 @@ Public Class CAbbr
                                     ' slot, so the pairing depends on both collections keeping
                                     ' their order. The slot already holds an object, so
                                     ' ConvertItem fills that object instead of creating one.
+                                    If intCopyCount >= intTempDataIndex Then Exit For
                                     ConvertItem(sourceItem, .Item(tempDataIndexList(intCopyCount)))
 
                                     intCopyCount += 1
