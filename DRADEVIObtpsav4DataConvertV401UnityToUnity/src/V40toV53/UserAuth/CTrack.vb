@@ -32,7 +32,7 @@ Namespace V40toV53.UserAuth
             ia = 0
             ' 先にコレクションの数を数えておく：Addメソッドを実行すればCountは自動的に増えるため。
             With destList
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     ' StartIndexから後ろのデータを取得したい
                     For i As Integer = intStartIndex To .Count - 1
 
@@ -52,6 +52,7 @@ Namespace V40toV53.UserAuth
                                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' ConvertItem changes the existing entry itself, so its return
                                     ' value is not needed here.
+                                    If ia >= intCount Then Exit For
                                     ConvertItem(source, .Item(iDestList(ia)))
                                     ia += 1
                             End Select
