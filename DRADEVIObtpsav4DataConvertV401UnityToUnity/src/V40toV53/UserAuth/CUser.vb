@@ -43,7 +43,7 @@ Namespace V40toV53.UserAuth
             Dim intEditIndex As Integer = 0
             With destList
                 ' Find addnew items
-                If intStartIndex < .Count - 1 Then
+                If intStartIndex < .Count Then
                     For intIndex = intStartIndex To .Count - 1
                         ' Records, in ascending order, the destList positions flagged add-new or
                         ' update; these are the slots the source items fill.
@@ -70,6 +70,7 @@ Namespace V40toV53.UserAuth
                                 Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The dest item is changed in place, so the return value is
                                     ' not needed.
+                                    If intEditIndex >= intEditLength Then Exit For
                                     ConvertItem(oItem, .Item(arrEditIndex(intEditIndex)), oAppOption)
                                     intEditIndex += 1
 
