@@ -54,7 +54,7 @@ Public Class CAbbr
         ' caller's list.
         Dim dest As DataObjectV40.Device.Address.CAbbrCollection = destList
 
-        If Not (intStartIndex >= dest.Count - 1) Then
+        If Not (intStartIndex >= dest.Count) Then
 
             '設定値の存在する場所を探す
             For paramIndex = intStartIndex To dest.Count - 1
@@ -75,9 +75,8 @@ Public Class CAbbr
             ' When no slot is found, the source list is not read at all.
             If intParentCnt > 0 Then
                 ' Slots are filled in source order: the first eligible source entry goes to the
-                ' first slot, and so on. The number of eligible source entries must not exceed the
-                ' number of slots, because intParentIndex is indexed by intAddCnt with no bound
-                ' check.
+                ' first slot, and so on. Once intAddCnt reaches the number of slots, the loop stops
+                ' and the remaining source entries are not moved.
                 For Each parentItem As DataObjectV53.Device.Address.CAbbr In sourceList
 
                     ' Only NONE, ADD and EDIT entries are written. DEL and any other flag are
@@ -92,6 +91,7 @@ Public Class CAbbr
                             ' entry does not use a slot.
                             If True = IsEnableSendMode(parentItem) Then
                                 'ソース側が工場出荷チェック対象外の場合
+                                If intAddCnt >= intParentCnt Then Exit For
                                 ConvertItem(parentItem, dest(intParentIndex(intAddCnt)))
                                 ' intAddCnt is both the index of the next slot and the count
                                 ' returned.
