@@ -39,7 +39,7 @@ Public Class CTrack
 
         With destList
             ' find indexes that can be modifed
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 For i As Integer = intStartIndex To .Count - 1
                     ' Only slots flagged UpdateEntry or AddedEntry are collected. Their positions
                     ' are kept in ascending order and filled in that order.
@@ -59,6 +59,7 @@ Public Class CTrack
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If indexCount >= count Then Exit For
                                 ConvertItem(item, .Item(indexes(indexCount)))
                                 indexCount += 1
                         End Select
