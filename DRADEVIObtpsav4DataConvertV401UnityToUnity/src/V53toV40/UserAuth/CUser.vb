@@ -58,7 +58,7 @@ Namespace V53toV40.UserAuth
             Dim intUpdateIndex() As Integer = Nothing
 
             'UPDATEフラグの付いている項目のindexを取得
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 For intLoopIdx = intStartIndex To destList.Count - 1
 
                     Select Case destList.Item(intLoopIdx).EditFlag
@@ -72,9 +72,8 @@ Namespace V53toV40.UserAuth
 
                 Next
 
-                ' Nothing checks that enough slots exist. If more source users qualify than there
-                ' are slots, intUpdateIndex is read past its end and an IndexOutOfRangeException
-                ' is thrown. Example: destination flags from index 2 are UPDATE, ADD, DELETE,
+                ' Once every slot is filled, the loop stops and the remaining qualifying source
+                ' users are not moved. Example: destination flags from index 2 are UPDATE, ADD, DELETE,
                 ' UPDATE, so the slots are 2, 4 and 5. Source flags ADD, DELETE, UPDATE then write
                 ' to 2 and 4, and 2 is returned.
                 If intTmpCount > 0 Then
@@ -82,6 +81,7 @@ Namespace V53toV40.UserAuth
                         Select Case oSourceUser.EditFlag
 
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If intWorkIdx >= intTmpCount Then Exit For
                                 ConvertItem(oSourceUser, destList.Item(intUpdateIndex(intWorkIdx)), oAppOption)
                                 intWorkIdx += 1
                         End Select
