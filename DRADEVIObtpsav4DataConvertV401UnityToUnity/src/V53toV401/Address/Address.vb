@@ -36,9 +36,9 @@ Namespace V53toV401.Address
             ' intIndex holds the positions of destList slots that can be overwritten, and
             ' intParentCount counts how many of them have been used.
             Dim intIndex() As Integer = Nothing, intCount As Integer = 0, intParentCount As Integer = 0
-            ' When intStartIndex is not below the last index, destList is left untouched and 0 is
+            ' When intStartIndex is past the last index, destList is left untouched and 0 is
             ' returned.
-            If intStartIndex < destList.Count - 1 Then
+            If intStartIndex < destList.Count Then
                 ' Only entries already flagged new or updated from intStartIndex on are collected,
                 ' in ascending order.
                 For i As Integer = intStartIndex To destList.Count - 1
@@ -53,8 +53,8 @@ Namespace V53toV401.Address
                 Next
 
                 ' Pairing is by position. The n-th qualifying source entry overwrites the n-th
-                ' collected slot, so there must be at least as many slots as qualifying source
-                ' entries.
+                ' collected slot. Once every slot is filled, the loop stops and the remaining
+                ' qualifying source entries are not moved.
                 If intCount > 0 Then
                     For Each main As DataObjectV53.Device.Address.CAbbr In sourceList
                         Select Case main.EditFlag
@@ -64,6 +64,7 @@ Namespace V53toV401.Address
                                 If (IsEnableSendMode(main)) Then
                                     ' The destination entry already exists here, so its fields are
                                     ' written in place and no new object is created.
+                                    If intParentCount >= intCount Then Exit For
                                     ConvertItem(main, destList(intIndex(intParentCount)))
                                     intParentCount += 1
                                 End If
