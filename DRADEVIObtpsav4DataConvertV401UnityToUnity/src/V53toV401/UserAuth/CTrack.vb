@@ -35,7 +35,7 @@ ByVal sourceList As DataObjectV53.Device.UserAuth.CTrackInfoCollection _
             intIndex = 0
             ' Entries before intStartIndex are never touched. With no Insert or Update entry from
             ' there on, nothing is carried over and 0 is returned.
-            If intStartIndex < (.Count - 1) Then
+            If intStartIndex < .Count Then
                 ' 移行するもののキーを取得
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
@@ -56,6 +56,7 @@ ByVal sourceList As DataObjectV53.Device.UserAuth.CTrackInfoCollection _
                                 ' Pairing is by order only: the nth flagged source item overwrites
                                 ' the nth flagged destination slot collected above, so both lists
                                 ' must list their new and changed accounts in the same order.
+                                If count >= intIndex Then Exit For
                                 ConvertItem(item, .Item(arySortKey(count)))
                                 count = count + 1
                         End Select
