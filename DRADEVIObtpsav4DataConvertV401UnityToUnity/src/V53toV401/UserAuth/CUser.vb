@@ -40,9 +40,9 @@ Public Class CUser
         Dim intIndex As Integer = 0
         Dim intEditedCount As Integer = 0
         With destList
-            ' The scan runs only when at least two entries sit at or after intStartIndex.
+            ' The scan runs only when at least one entry sits at or after intStartIndex.
             ' Otherwise nothing is written and 0 is returned.
-            If intStartIndex < .Count - 1 Then
+            If intStartIndex < .Count Then
                 ' Python版修正履歴No.4
                 ' MFPから得た初期データを数を取得（Unregistedを除く）
                 For i = intStartIndex To .Count - 1
@@ -66,9 +66,10 @@ Public Class CUser
                                  v53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ' The n-th source flagged Updated, Deleted or Unregisted is
                                 ' written into the n-th collected entry. Each such source has
-                                ' exactly one target, so the number of these sources must not
-                                ' exceed intIndex, or destIndexList is indexed past its end.
+                                ' exactly one target; once intIndex entries are filled, the
+                                ' loop stops.
                                 ' Sources with any other flag are skipped and use no slot.
+                                If intEditedCount >= intIndex Then Exit For
                                 ConvertItem(obj, .Item(destIndexList(intEditedCount)), oAppOption)
                                 intEditedCount += 1
                         End Select
