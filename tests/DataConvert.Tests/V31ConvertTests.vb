@@ -42,4 +42,15 @@ Public Class V31ConvertTests
         Assert.Equal({"Office fax", "Scans"}, (From a As V30.Address.CAbbr In back Select a.Name).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub TracksMovedFromV30FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V30.UserAuth.CTrackInfoCollection = NewV30Data().Authentication.TrackCollection
+        source(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V31.UserAuth.CTrackInfoCollection
+        dest.Add(New V31.UserAuth.CTrackInfo With {.EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V30toV31.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
+    End Sub
+
 End Class

@@ -49,4 +49,15 @@ Public Class V32ConvertTests
         Assert.True(V20toV32.UserAuth.CUser.ConvertItem(user, Nothing).AuthUserSetting.FunctionLimit.IsEnableScanToUsb)
     End Sub
 
+    <Fact>
+    Public Sub TracksMovedFromV30FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V30.UserAuth.CTrackInfoCollection = V31ConvertTests.NewV30Data().Authentication.TrackCollection
+        source(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V32.UserAuth.CTrackInfoCollection
+        dest.Add(New V32.UserAuth.CTrackInfo With {.EditFlag = V32.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V30toV32.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
+    End Sub
+
 End Class

@@ -3,6 +3,7 @@ Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V345 = DRADEVIO.bt.psa.v4.DataObjectV345.Device
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV345.UnityToUnity
 
 ''' <summary>Part 132: V2.0 data up to V3.4.5, and V3.4.5 data down the formats that plug-in 169 writes.</summary>
@@ -41,6 +42,20 @@ Public Class V345ConvertTests
         Assert.Equal("bob", user.AuthUserSetting.UserName)
         Dim track As V345.UserAuth.CTrackInfo = V20toV345.UserAuth.CTrack.ConvertItem(source.Authentication.TrackCollection(0), Nothing)
         Assert.Equal("Accounting", track.TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub AddressesMovedFromV53ToV40FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source entry fills it (the others are deleted).
+        Dim source As V53.Address.CAbbrCollection = DRADEVIO.bt.psa.v4.DataConvertV53.UnityToUnity.V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), New DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption, False).Address.AbbrCollection
+        For Each abbr As V53.Address.CAbbr In source
+            abbr.EditFlag = V53.Common.CEnumDefine.EEditFlag.Deleted
+        Next
+        source(0).EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V40.Address.CAbbrCollection
+        dest.Add(New V40.Address.CAbbr With {.EditFlag = V40.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V53toV40.Address.CAbbr.MoveCollection(source, dest, 0))
+        Assert.Equal("Sales", dest(0).Name)
     End Sub
 
 End Class

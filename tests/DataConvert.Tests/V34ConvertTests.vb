@@ -60,4 +60,15 @@ Public Class V34ConvertTests
         Assert.Equal("10", v32Data.Authentication.TrackCollection(0).TrackSetting.TrackID)
     End Sub
 
+    <Fact>
+    Public Sub TracksMovedToV40FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V34.UserAuth.CTrackInfoCollection = V20toV34.CConvertDevice.DataDataToV34(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        source(0).EditFlag = V34.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V40.UserAuth.CTrackInfoCollection
+        dest.Add(New V40.UserAuth.CTrackInfo With {.EditFlag = V40.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V34toV40.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
+    End Sub
+
 End Class

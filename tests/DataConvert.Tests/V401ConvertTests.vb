@@ -3,6 +3,7 @@ Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity
 
 ''' <summary>DataConvertV401: V2.0 data up to V4.01 and back down, as plug-in 037 and the newer converters call it.</summary>
@@ -54,6 +55,17 @@ Public Class V401ConvertTests
         Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
         Dim v401Data As V401.CDeviceData = V23toV401.CConvertDevice.DataDataToV401(v23Data)
         Assert.Equal("alice-pw", v401Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+    End Sub
+
+    <Fact>
+    Public Sub TracksMovedToV53FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V401.UserAuth.CTrackInfoCollection = NewV401Data().Authentication.TrackCollection
+        source(0).EditFlag = V401.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V53.UserAuth.CTrackInfoCollection
+        dest.Add(New V53.UserAuth.CTrackInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V401toV53.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
     End Sub
 
 End Class

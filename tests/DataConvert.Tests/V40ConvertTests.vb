@@ -57,4 +57,15 @@ Public Class V40ConvertTests
         Assert.Equal("10", v40Data.Authentication.TrackCollection(0).TrackSetting.TrackID)
     End Sub
 
+    <Fact>
+    Public Sub TracksMovedFromV32FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V32.UserAuth.CTrackInfoCollection = V40toV32.CConvertDevice.DataDataToV32(NewV40Data()).Authentication.TrackCollection
+        source(0).EditFlag = V32.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V40.UserAuth.CTrackInfoCollection
+        dest.Add(New V40.UserAuth.CTrackInfo With {.EditFlag = V40.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V32toV40.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
+    End Sub
+
 End Class

@@ -5,6 +5,7 @@ Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device
 Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device
 Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V41 = DRADEVIO.bt.psa.v4.DataObjectV41.Device
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity
 
 ''' <summary>Part 049: V2.0 data up to V4.1, and V4.1 data down the formats that plug-in 001 writes.</summary>
@@ -60,6 +61,17 @@ Public Class V41ConvertTests
 
         Assert.Equal(1, V322toV41.UserAuth.CUser.MoveCollection(source, dest, 1))
         Assert.Equal("alice", dest(1).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub TracksMovedToV53FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V41.UserAuth.CTrackInfoCollection = V20toV41.CConvertDevice.DataDataToV41(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        source(0).EditFlag = V41.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V53.UserAuth.CTrackInfoCollection
+        dest.Add(New V53.UserAuth.CTrackInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V41toV53.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
     End Sub
 
 End Class

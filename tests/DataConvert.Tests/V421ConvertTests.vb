@@ -2,6 +2,7 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421.Device
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV421.UnityToUnity
 
 ''' <summary>Part 085: V2.0 and V2.3 data up to V4.2.1, and V4.2.1 data down to V4.0, V2.3 and V2.0.</summary>
@@ -27,6 +28,17 @@ Public Class V421ConvertTests
         ' A V2.3 file reaches V4.2.1 too.
         Dim fromV23 As V421.CDeviceData = V23toV421.CConvertDevice.DataDataToV421(V30ConvertTests.NewV23Data())
         Assert.Equal("bob", fromV23.Authentication.UserCollection(1).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub TracksMovedToV53FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V421.UserAuth.CTrackInfoCollection = V20toV421.CConvertDevice.DataDataToV421(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        source(0).EditFlag = V421.Common.CEnumDefine.EEditFlag.Appended
+        Dim dest As New V53.UserAuth.CTrackInfoCollection
+        dest.Add(New V53.UserAuth.CTrackInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V421toV53.UserAuth.CTrack.MoveCollection(source, dest, 0, False))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
     End Sub
 
 End Class

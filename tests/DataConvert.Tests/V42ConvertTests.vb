@@ -5,6 +5,7 @@ Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
 Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device
 Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40.Device
 Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42.Device
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports DRADEVIO.bt.psa.v4.DataConvertV42.UnityToUnity
 
 ''' <summary>Part 158: V2.0 data up to V4.2, and V4.2 data down the formats that SdkLibV42 and plug-in 038 write.</summary>
@@ -53,6 +54,17 @@ Public Class V42ConvertTests
         Assert.Equal("Sales", V20toV42.Address.CAbbr.ConvertItem(source.Address.AbbrCollection(0), Nothing).Name)
         Assert.Equal("alice", V20toV42.UserAuth.CUser.ConvertItem(source.Authentication.UserCollection(0), Nothing).AuthUserSetting.UserName)
         Assert.Equal("Accounting", V20toV42.UserAuth.CTrack.ConvertItem(source.Authentication.TrackCollection(0), Nothing).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub TracksMovedToV53FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it.
+        Dim source As V42.UserAuth.CTrackInfoCollection = V20toV42.CConvertDevice.DataDataToV42(V23ConvertTests.NewV20Data()).Authentication.TrackCollection
+        source(0).EditFlag = V42.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V53.UserAuth.CTrackInfoCollection
+        dest.Add(New V53.UserAuth.CTrackInfo With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V42toV53.UserAuth.CTrack.MoveCollection(source, dest, 0, False))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
     End Sub
 
 End Class

@@ -54,4 +54,17 @@ Public Class V53ConvertTests
         Assert.Equal("All", keep.EnableCopy2)
     End Sub
 
+    <Fact>
+    Public Sub TracksMovedToV31FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source track fills it, and a
+        ' second qualifying track finds no slot left and is not moved.
+        Dim source As V53.UserAuth.CTrackInfoCollection = V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.TrackCollection
+        source(0).EditFlag = V53.Common.CEnumDefine.EEditFlag.Modified
+        source.Add(source(0))
+        Dim dest As New V31.UserAuth.CTrackInfoCollection
+        dest.Add(New V31.UserAuth.CTrackInfo With {.EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V53toV31.UserAuth.CTrack.MoveCollection(source, dest, 0))
+        Assert.Equal("Accounting", dest(0).TrackSetting.TrackName)
+    End Sub
+
 End Class

@@ -3,6 +3,7 @@ Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device
 Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42.Device
 Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53.Device
 Imports V54 = DRADEVIO.bt.psa.v4.DataObjectV54.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV54.UnityToUnity
 
@@ -50,6 +51,20 @@ Public Class V54MoveAndFailureTests
         Dim v54Data As V54.CDeviceData = V20toV54.CConvertDevice.DataDatatoV54(V23ConvertTests.NewV20Data(), New CAppOption, False)
         v54Data.Authentication.AuthSetting = Nothing
         Assert.ThrowsAny(Of Exception)(Function() V54toV30.CConvertDevice.DataDataToV30(v54Data, New CAppOption))
+    End Sub
+
+    <Fact>
+    Public Sub AddressesMovedFromV30FillAStartOnTheLastSlot()
+        ' One destination slot, the start on it: the edited source entry fills it (the others are deleted).
+        Dim source As V30.Address.CAbbrCollection = V31ConvertTests.NewV30Data().Address.AbbrCollection
+        For Each abbr As V30.Address.CAbbr In source
+            abbr.EditFlag = V30.Common.CEnumDefine.EEditFlag.Deleted
+        Next
+        source(0).EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified
+        Dim dest As New V53.Address.CAbbrCollection
+        dest.Add(New V53.Address.CAbbr With {.EditFlag = V53.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V30toV53.Address.CAbbr.MoveCollection(source, dest, 0))
+        Assert.Equal("Sales", dest(0).Name)
     End Sub
 
 End Class
