@@ -20,8 +20,8 @@ Namespace V322toV612.UserAuth
 
         ''' <summary>
         ''' Writes converted source records into edited target records from intStartIndex onward and
-        ''' returns how many were written. When intStartIndex is not below the last index (for
-        ''' example 0 on a one-item list), nothing is converted and 0 is returned.
+        ''' returns how many were written. When intStartIndex is past the last index (for
+        ''' example 1 on a one-item list), nothing is converted and 0 is returned.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV322.Device.UserAuth.CUserInfoCollection, ByRef destList As DataObjectV612.Device.UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
             Dim i As Integer
