@@ -22,7 +22,7 @@ Namespace V54toV612.Address
         ''' <summary>
         ''' Overwrites existing destination entries in place instead of appending. Returns how many
         ''' destination entries were filled. The result is 0 when nothing matched or when
-        ''' intStartIndex is not before the last index.
+        ''' intStartIndex is past the last index.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV54.Device.Address.CAbbrCollection _
                                             , ByRef destList As DataObjectV612.Device.Address.CAbbrCollection _
