@@ -27,7 +27,7 @@ Namespace V612toV51.Address
         ''' <summary>
         ''' Writes edited source entries into existing destList slots starting at intStartIndex, and
         ''' returns how many slots were overwritten. Nothing is written when intStartIndex is not
-        ''' below destList.Count - 1.
+        ''' below destList.Count.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DataObjectV612.Device.Address.CAbbrCollection _
                                               , ByRef destList As DataObjectV51.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
