@@ -45,7 +45,7 @@ Public Class CAbbr
             '転送先の始まりのインデックスから末尾までEditFalgがAddまたはModifyのアイテムを探して Index を記録する([A])。
             For i = intStartIndex To destList.Count - 1
                 ' Only items from intStartIndex onward are scanned. The scan runs only when
-                ' intStartIndex is below the last index of destList. Otherwise nothing is recorded
+                ' intStartIndex is at most the last index of destList. Otherwise nothing is recorded
                 ' or written and 0 is returned.
                 Select Case destList.Item(i).EditFlag
                     Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
