@@ -50,7 +50,7 @@ Public Class CAbbr
         Dim idxCount As Integer = 0
         Dim updateIndexs() As Integer = Nothing
 
-        ' Scanning runs only when intStartIndex is below Count - 1. Otherwise nothing is moved and
+        ' Scanning runs only when intStartIndex is below Count. Otherwise nothing is moved and
         ' 0 is returned.
         With destList
             '新規、変更を探す
