@@ -54,7 +54,7 @@ Namespace V62toV51.Address
             'その後、配列数作成
             If intStartIndex <= destList.Count - 1 Then
                 ' Nothing is changed and 0 is returned unless intStartIndex is below
-                ' destList.Count - 1. A start at the last index or beyond leaves the list
+                ' destList.Count. A start beyond the last index leaves the list
                 ' untouched.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
