@@ -45,7 +45,7 @@ Namespace V613toV31.Address
 
 			' Overwrites existing destList entries instead of adding new ones. The slots are the
 			' indexes from intStartIndex on whose EditFlag is Delete or Update. Returns how many
-			' slots were overwritten. When intStartIndex is at or past the last index of destList,
+			' slots were overwritten. When intStartIndex is past the last index of destList,
 			' nothing changes and 0 is returned.
 			Dim deleteOrEidtOldEntities As Integer() = Nothing   'all delete or update old Entities index
 			Dim deleteOrEidtOldEntitiesCount As Integer = 0      'all delete or update old Entities index count
