@@ -60,7 +60,7 @@ Namespace V613toV41.Address
                 ' 差分更新対象を探索
                 For iSearchPtr As Integer = intStartIndex To destList.Count - 1
                     ' Only ADD and EDIT slots from intStartIndex onward become targets. If
-                    ' intStartIndex is at or past the last index, nothing is searched and 0 is
+                    ' intStartIndex is past the last index, nothing is searched and 0 is
                     ' returned.
                     Select Case destList.Item(iSearchPtr).EditFlag
                         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
