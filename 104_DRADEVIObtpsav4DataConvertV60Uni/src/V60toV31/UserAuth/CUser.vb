@@ -31,7 +31,7 @@ Namespace V60toV31.UserAuth
         ''' on, target items flagged Udate or Delete are collected in order as slots. Each source
         ''' item flagged Add, None or Update is converted into the next slot, while other source
         ''' items are skipped and use no slot. Returns the number of items written. Nothing is
-        ''' written unless intStartIndex is below Count - 1 and at least one slot is found.
+        ''' written unless intStartIndex is below Count and at least one slot is found.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.CUserInfoCollection,
                                               ByRef destList As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfoCollection,
