@@ -22,7 +22,7 @@ Namespace V345toV53.UserAuth
         ''' <summary>
         ''' Writes each configured source user over a free slot of destList, from intStartIndex on,
         ''' and returns how many were written. It returns zero when no slot is Empty or Delete, or
-        ''' when intStartIndex is not below the last index of destList, because the scan is skipped
+        ''' when intStartIndex is past the last index of destList, because the scan is skipped
         ''' then.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As v4.DataObjectV345.Device.UserAuth.CUserInfoCollection,
