@@ -27,7 +27,7 @@ Namespace V67toV64.UserAuth
         End Function
         ''' <summary>
         ''' Writes converted records into free slots of destList, starting at intStartIndex, and
-        ''' returns how many were written. If intStartIndex is at or past the last index, nothing is
+        ''' returns how many were written. If intStartIndex is past the last index, nothing is
         ''' written and 0 is returned.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal sourceList As V67UserAuth.CUserInfoCollection, ByRef destList As V64UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer, ByVal oAppOption As CAppOption) As Integer
