@@ -26,7 +26,7 @@ Public Class CAbbr
 
     ''' <summary>
     ''' Reuses existing destination entries instead of adding new ones, and returns how many were
-    ''' overwritten. Returns 0 when intStartIndex is not below destList.Count - 1, or when no
+    ''' overwritten. Returns 0 when intStartIndex is not below destList.Count, or when no
     ''' reusable slot is found.
     ''' </summary>
     Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbrCollection, ByRef destList As CAbbrCollection, ByVal intStartIndex As Integer) As Integer
