@@ -30,7 +30,7 @@ Namespace V521toV66.UserAuth
 
 		''' <summary>
 		''' Overwrites existing entries in place and returns how many were overwritten. Nothing is
-		''' done unless intStartIndex is below destList.Count - 1.
+		''' done unless intStartIndex is below destList.Count.
 		''' </summary>
 		Public Shared Function MoveCollection(ByVal sourceList As V521UserAuth.CUserInfoCollection _
 											   , ByRef destList As CUserInfoCollection, ByVal intStartIndex As Integer _
