@@ -72,7 +72,8 @@ Namespace V322toV66.UserAuth
             '置き換え対象項目のリストを作成
             '****************************************************
             With destList
-                ' A one-item list started at 0 falls in this branch too.
+                ' When the start index is past the last index of the destination list, nothing is
+                ' collected or converted and 0 is returned.
                 If intStartIndex > .Count - 1 Then
 
                 Else
