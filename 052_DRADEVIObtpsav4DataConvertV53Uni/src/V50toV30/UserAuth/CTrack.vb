@@ -58,6 +58,7 @@ Public Class CTrack
                             ' are Add, None, Update, the slots are 2 and 4. Source items flagged
                             ' Update, some other flag, None then fill slots 2 and 4, and the
                             ' method returns 2.
+                            If cnt >= intCount Then Exit For
                             ConvertItem(item, destList(tgtIndexList(cnt)))
                             cnt += 1
                         Case Else
