@@ -46,6 +46,7 @@ Public Class CUser
                                 ' Update or Delete is written over the nth Update or Delete slot
                                 ' found above. Source items with any other flag are skipped and
                                 ' take no slot.
+                                If intMoveCount >= intTmpCount Then Exit For
                                 ConvertItem(item, .Item(intTmpList(intMoveCount)), oAppOption)
                                 intMoveCount = intMoveCount + 1
                         End Select
