@@ -47,6 +47,7 @@ Public Class CTrack
                         Case V53EnumDefine.EEditFlag.Appended, V53EnumDefine.EEditFlag.Modified, V53EnumDefine.EEditFlag.Deleted
                             ' The existing destination row is overwritten in place, so the list's
                             ' size never changes here.
+                            If destColCount >= destIndexCount Then Exit For
                             CTrack.ConvertItem(value, destList(destIndexList(destColCount)))
                             destColCount = destColCount + 1
                     End Select
