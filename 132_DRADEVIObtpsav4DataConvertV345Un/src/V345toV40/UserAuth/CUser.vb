@@ -76,8 +76,8 @@ Namespace V345toV40.UserAuth
                     If intNewAddedItemIndex > 0 Then
                         ' Pairing is by order: the n-th source entry flagged Invalid, Update or
                         ' Delete overwrites the destination entry at the n-th collected position.
-                        ' The source must not hold more such entries than positions were
-                        ' collected, or the array index goes out of range.
+                        ' Once every collected position is filled, the loop stops and the
+                        ' remaining such entries are not moved.
                         For Each item As DataObjectV345.Device.UserAuth.CUserInfo _
                                         In sourceList
 
@@ -88,6 +88,7 @@ Namespace V345toV40.UserAuth
                                     '-----------------------------------------
                                     'update the new added data
                                     '-----------------------------------------
+                                    If intMyIndex >= intNewAddedItemIndex Then Exit For
                                     ConvertItem(item, _
                                             .Item(intDestListNewAddedItemIndex(intMyIndex)))
 
