@@ -80,8 +80,9 @@ Public Class CTrack
                             ' Source entries flagged Add, Modify or Delete are paired with the
                             ' collected destination rows by position, in order. Example: rowNums =
                             ' {6, 8}, so the first changed source item is written over destList(6)
-                            ' and the second over destList(8). The number of such source items
-                            ' must not exceed intCount.
+                            ' and the second over destList(8). Once intCount rows are filled,
+                            ' the loop stops.
+                            If intAddedIndex >= intCount Then Exit For
                             ConvertItem(trackInfo, destList(rowNums(intAddedIndex)), IsMonochrome)
                             intAddedIndex = intAddedIndex + 1
                     End Select
