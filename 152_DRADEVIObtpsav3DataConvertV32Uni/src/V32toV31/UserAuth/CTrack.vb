@@ -67,8 +67,8 @@ Namespace V32toV31.UserAuth
                 ' With no writable slot, the source is not read and 0 is returned.
                 If addCount > 0 Then
                     ' Source entries are matched to slots by position, not by TrackID. The n-th
-                    ' qualifying source entry overwrites the n-th collected slot. The qualifying
-                    ' source entries must not outnumber the collected slots.
+                    ' qualifying source entry overwrites the n-th collected slot. Once every
+                    ' collected slot is filled, the loop stops.
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             ' Source entries with any other edit flag are skipped and use no slot.
@@ -77,6 +77,7 @@ Namespace V32toV31.UserAuth
                                  DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Converts into the existing dest object in place, so the list
                                 ' keeps the same instance.
+                                If moved >= addCount Then Exit For
                                 ConvertItem(item, destList(addList(moved)))
                                 moved += 1
 
