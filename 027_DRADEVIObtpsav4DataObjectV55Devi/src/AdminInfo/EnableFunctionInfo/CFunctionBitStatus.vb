@@ -10,7 +10,7 @@ Public Class CFunctionBitStatus
             myFunctionCode = Value
             ' Every assignment of FunctionCode rebuilds the bit list, including assignments from
             ' Copy and from XML deserialization through this setter. The flags below therefore
-            ' follow the last non-empty code.
+            ' follow the current code.
             SetFuncBit(Value)
         End Set
     End Property
@@ -60,10 +60,10 @@ Public Class CFunctionBitStatus
 
     Private myFuncBitList As System.Collections.ArrayList
     Private Sub SetFuncBit(ByVal sSource As String)
-        ' Nothing or an empty string leaves the previous bit list untouched, so the flags keep
-        ' their earlier values.
+        ' Nothing or an empty string clears the bit list, so no flag reads as set.
         If sSource Is Nothing OrElse sSource.Length = 0 Then
-            Return 'ignore this set
+            If myFuncBitList IsNot Nothing Then myFuncBitList.Clear()
+            Return
         End If
 
         If myFuncBitList Is Nothing Then
