@@ -518,6 +518,9 @@ Public Class CAuthDeviceSetting
         If Not IsCard() Then
             Return (False)
         End If
+        If CardAuthSetting Is Nothing Then
+            Return (False)
+        End If
         If CardAuthSetting.CardType Is Nothing OrElse "".Equals(CardAuthSetting.CardType) Then
             Return (False)
         End If
