@@ -311,6 +311,7 @@ Namespace Address.Parameter
                 .PhotoSize = PhotoSize
                 .PhotoEditFlag = PhotoEditFlag
                 .WebDavMode = WebDavMode.Copy
+                .CertificationData = CertificationData
             End With
             Return obj
         End Function
@@ -340,6 +341,7 @@ Namespace Address.Parameter
                 If Not (PhotoSize.Equals(.PhotoSize)) Then Return False
                 If Not (PhotoEditFlag.Equals(.PhotoEditFlag)) Then Return False
                 If Not (WebDavMode.Equals(.WebDavMode)) Then Return False
+                If Not (CertificationData.Equals(.CertificationData)) Then Return False
             End With
             Return True
         End Function
