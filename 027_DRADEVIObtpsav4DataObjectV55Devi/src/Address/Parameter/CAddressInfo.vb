@@ -341,6 +341,7 @@ Namespace Address.Parameter
                 If Not (PhotoSize.Equals(.PhotoSize)) Then Return False
                 If Not (PhotoEditFlag.Equals(.PhotoEditFlag)) Then Return False
                 If Not (WebDavMode.Equals(.WebDavMode)) Then Return False
+                If Not (CertificationData.Equals(.CertificationData)) Then Return False
             End With
             Return True
         End Function
