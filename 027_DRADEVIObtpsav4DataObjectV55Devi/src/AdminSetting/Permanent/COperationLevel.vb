@@ -119,9 +119,15 @@ End Function
             If bufOpenAPI.Equals(.IsOverlayLock) = False Then
                 Return False
             End If
-            bufOpenAPI = Me.IsAddressLock
-            If bufOpenAPI.Equals(.IsAddressLock) = False Then
-                Return False
+            If IsAddressLockMode(Me.AddressLock) OrElse IsAddressLockMode(.AddressLock) Then
+                If Not String.Equals(Me.AddressLock, .AddressLock) Then
+                    Return False
+                End If
+            Else
+                bufOpenAPI = Me.IsAddressLock
+                If bufOpenAPI.Equals(.IsAddressLock) = False Then
+                    Return False
+                End If
             End If
             bufOpenAPI = Me.IsDeleteJobLock
             If bufOpenAPI.Equals(.IsDeleteJobLock) = False Then
@@ -163,6 +169,13 @@ End Function
 
         Return True
 
+    End Function
+
+    ''' <summary>
+    ''' AddressLockがAddressLock_の設定値かどうか
+    ''' </summary>
+    Private Shared Function IsAddressLockMode(ByVal value As String) As Boolean
+        Return value = AddressLock_Allow OrElse value = AddressLock_FixedAdmin OrElse value = AddressLock_PriorityUser
     End Function
 
 #End Region
@@ -395,10 +408,13 @@ End Property
     <System.Xml.Serialization.XmlIgnore()> _
 Public Property IsAddressLock() As Boolean
 Get
-' This uses the same write-back and CBool reading as the other lock flags, not the AddressLock_
-' text constants.
+' This uses the same write-back and CBool reading as the other lock flags; of the AddressLock_
+' text constants, Allow reads False and the others True.
 If String.IsNullOrEmpty(Me.myAddressLock) = True Then
         Me.myAddressLock = CStr(False)
+End If
+If IsAddressLockMode(Me.myAddressLock) Then
+        Return Me.myAddressLock <> AddressLock_Allow
 End If
 Return CBool(Me.myAddressLock)
 End Get
@@ -411,6 +427,9 @@ Public Property IsAddressLock_Permission() As Boolean
 Get
 If String.IsNullOrEmpty(Me.myAddressLock) = True Then
         Me.myAddressLock = CStr(False)
+End If
+If IsAddressLockMode(Me.myAddressLock) Then
+        Return Me.myAddressLock = AddressLock_Allow
 End If
 Return Not CBool(Me.myAddressLock)
 End Get
