@@ -666,6 +666,7 @@ Namespace AdminSetting.Permanent
         '------------------------------------------------------------------------------
         Public Function IsHidIClass() As Boolean
             ' Returns True only under card authentication with the exact string "HidIClass".
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Not (Me.IsCard) Then
                 'カード認証でない場合
                 Return (False)
