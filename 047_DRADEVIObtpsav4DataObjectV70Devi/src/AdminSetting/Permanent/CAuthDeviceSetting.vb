@@ -618,6 +618,7 @@ Namespace AdminSetting.Permanent
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function IsHidIClass() As Boolean
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Not IsCard() Then
                 Return False
             ElseIf Me.CardAuthSetting.CardType Is Nothing OrElse _
