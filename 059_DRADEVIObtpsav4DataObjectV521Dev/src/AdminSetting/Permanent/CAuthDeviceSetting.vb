@@ -509,6 +509,7 @@ Namespace AdminSetting.Permanent
 
         ' v5.2.1 HID iClass
         Function IsHidIClass() As Boolean
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Not Me.IsCard() Then
                 Return (False)
             End If
