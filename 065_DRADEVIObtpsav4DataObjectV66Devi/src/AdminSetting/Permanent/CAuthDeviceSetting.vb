@@ -464,6 +464,7 @@ Namespace AdminSetting.Permanent
 
         Public Function IsHidIClass() As Boolean
             If Not Me.IsCard Then Return False
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Me.CardAuthSetting.CardType Is Nothing OrElse "".Equals(Me.CardAuthSetting.CardType) Then Return False
             If Me.CardType_HidIClass.Equals(Me.CardAuthSetting.CardType) Then Return True
             Return False
