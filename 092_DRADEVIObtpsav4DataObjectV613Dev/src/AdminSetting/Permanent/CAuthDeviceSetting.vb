@@ -593,6 +593,7 @@ Public Class CAuthDeviceSetting
     ''' </summary>
     ''' <returns>True:IClass,False or null or empty: no IClass</returns>
     Public Function IsHidIClass() As Boolean
+        If Me.CardAuthSetting Is Nothing Then Return False
         If Not Me.IsCard() Then
             Return False
         End If
