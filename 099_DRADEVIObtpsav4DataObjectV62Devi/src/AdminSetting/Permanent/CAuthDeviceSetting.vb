@@ -293,11 +293,11 @@ Namespace AdminSetting.Permanent
         End Function
 
         ''' <summary>
-        ''' This needs a non-Nothing CardAuthSetting whenever the method is CardAuth, because
-        ''' CardAuthSetting.CardType is read without a Nothing test.
+        ''' Like the other card tests, a missing CardAuthSetting gives False.
         ''' </summary>
         Public Function IsHidIClass() As Boolean
             If Me.IsCard = False Then Return False
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Me.CardAuthSetting.CardType Is Nothing OrElse "".Equals(Me.CardAuthSetting.CardType) Then Return False
 
             If CardType_HidIClass.Equals(Me.CardAuthSetting.CardType) = True Then
