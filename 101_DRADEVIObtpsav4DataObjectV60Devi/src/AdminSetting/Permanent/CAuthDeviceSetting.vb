@@ -629,6 +629,7 @@ Namespace AdminSetting.Permanent
 
             ' Card auth must be selected before CardType is read.
             If IsCard() = False Then Return False
+            If Me.CardAuthSetting Is Nothing Then Return False
 
             If Me.CardAuthSetting.CardType Is Nothing OrElse "".Equals(Me.CardAuthSetting.CardType) Then Return False
 
