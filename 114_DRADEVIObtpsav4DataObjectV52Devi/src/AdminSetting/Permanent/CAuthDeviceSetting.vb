@@ -520,6 +520,7 @@ Namespace AdminSetting.Permanent
         ''' Hid iClassかどうかを返す
         ''' </summary>
         Public Function IsHidIClass() As Boolean
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Not Me.IsCard Then
                 Return False
             ElseIf Me.CardAuthSetting.CardType Is Nothing OrElse "".Equals(Me.CardAuthSetting.CardType) Then
