@@ -401,6 +401,7 @@ Public Class CAuthDeviceSetting
 
   Public Function IsHidIClass() As Boolean
     If Not Me.IsCard Then Return False
+    If Me.CardAuthSetting Is Nothing Then Return False
     If (Me.CardAuthSetting.CardType Is Nothing) OrElse ("".Equals(Me.CardAuthSetting.CardType)) Then
       Return False
     End If
