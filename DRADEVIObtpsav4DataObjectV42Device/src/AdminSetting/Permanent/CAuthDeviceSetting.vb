@@ -503,6 +503,7 @@ Namespace AdminSetting.Permanent
 		'''  ユーザー認証データ(Hid iClass カード)
 		''' </summary>
 		Public Function IsHidIClass() As Boolean
+			If CardAuthSetting Is Nothing Then Return False
 			If Me.IsCard = False Then
 				Return False
 			ElseIf CardAuthSetting.CardType Is Nothing Then
