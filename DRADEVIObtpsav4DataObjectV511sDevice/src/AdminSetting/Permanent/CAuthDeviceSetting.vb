@@ -327,6 +327,7 @@ Namespace AdminSetting.Permanent
         End Function
 
         Public Function IsHidIClass() As Boolean
+            If Me.CardAuthSetting Is Nothing Then Return False
             If Me.IsCard = False Then
                 Return False
             End If
