@@ -351,6 +351,7 @@ Namespace AdminSetting.Permanent
 
         Public Function IsHidIClass() As Boolean
             If IsCard() = False Then Return False
+            If CardAuthSetting Is Nothing Then Return False
 
             ' This check has no Nothing test on CardAuthSetting, so it must be set before this
             ' call.
