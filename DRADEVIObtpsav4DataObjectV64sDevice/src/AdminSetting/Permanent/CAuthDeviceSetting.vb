@@ -586,6 +586,7 @@ Public Class CAuthDeviceSetting
     End Function
 
     Public Function IsHidIClass() As Boolean
+        If Me.CardAuthSetting Is Nothing Then Return False
         If Not Me.IsCard Then
             Return False
         End If
