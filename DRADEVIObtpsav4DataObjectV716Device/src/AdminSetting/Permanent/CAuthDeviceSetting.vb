@@ -624,6 +624,7 @@ Namespace AdminSetting.Permanent
         'Ver4.0対応：SIRIUS-25270
         Public Function IsHidIClass() As Boolean
 
+            If CardAuthSetting Is Nothing Then Return False
             If (IsCard() = False) Then
                 Return False
             End If
