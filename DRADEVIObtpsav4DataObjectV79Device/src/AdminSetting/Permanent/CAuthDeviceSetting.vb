@@ -530,6 +530,7 @@ Namespace AdminSetting.Permanent
         ''' True only under card authentication with CardType exactly "HidIClass".
         ''' </summary>
         Public Function IsHidIClass() As Boolean
+            If Me.CardAuthSetting Is Nothing Then Return False
             If (Not Me.IsCard) Then
                 Return False
             Else
