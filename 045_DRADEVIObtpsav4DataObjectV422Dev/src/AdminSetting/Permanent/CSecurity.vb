@@ -351,6 +351,9 @@ Namespace AdminSetting.Permanent
                 If Not Me.HoldBoxJob.Equals(.HoldBoxJob) Then
                     Return False
                 End If
+                If Not Me.SslCertificate.Equals(.SslCertificate) Then
+                    Return False
+                End If
                 If Not Me.DeleteTouchAndPrint.Equals(.DeleteTouchAndPrint) Then
                     Return False
                 End If
