@@ -737,6 +737,9 @@ Namespace AdminSetting.Permanent
             If Not HoldBoxJob.Equals(sys.HoldBoxJob) Then
                 Return False
             End If
+            If Not SslCertificate.Equals(sys.SslCertificate) Then
+                Return False
+            End If
             If Not DeleteTouchAndPrint.Equals(sys.DeleteTouchAndPrint) Then
                 Return False
             End If
