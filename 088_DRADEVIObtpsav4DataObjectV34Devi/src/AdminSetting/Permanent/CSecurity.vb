@@ -197,6 +197,7 @@ Namespace AdminSetting.Permanent
                 If Me.CommunicationHistoryDisplay.Equals(.CommunicationHistoryDisplay) = False Then Return False
                 If Me.InspectLog.Equals(.InspectLog) = False Then Return False
                 If Me.HoldBoxJob.Equals(.HoldBoxJob) = False Then Return False
+                If Me.SslCertificate.Equals(.SslCertificate) = False Then Return False
             End With
             Return True
         End Function
