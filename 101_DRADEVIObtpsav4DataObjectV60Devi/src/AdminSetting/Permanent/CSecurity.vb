@@ -658,6 +658,9 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
 
+                If Me.SslCertificate.Equals(.SslCertificate) = False Then
+                    Return False
+                End If
                 If Me.DeleteTouchAndPrint.Equals(.DeleteTouchAndPrint) = False Then
                     Return False
                 End If
