@@ -232,6 +232,7 @@ Public Class CSecurity
         If Me.CommunicationHistoryDisplay.Equals(info.CommunicationHistoryDisplay) = False Then Return False
         If Me.InspectLog.Equals(info.InspectLog) = False Then Return False
         If Me.HoldBoxJob.Equals(info.HoldBoxJob) = False Then Return False
+        If Me.SslCertificate.Equals(info.SslCertificate) = False Then Return False
 
         Return True
 
