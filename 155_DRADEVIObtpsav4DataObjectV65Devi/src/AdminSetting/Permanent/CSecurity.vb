@@ -493,6 +493,7 @@ Namespace AdminSetting.Permanent
                 If Me.CommunicationHistoryDisplay.Equals(.CommunicationHistoryDisplay) = False Then Return False
                 If Me.InspectLog.Equals(.InspectLog) = False Then Return False
                 If Me.HoldBoxJob.Equals(.HoldBoxJob) = False Then Return False
+                If Me.SslCertificate.Equals(.SslCertificate) = False Then Return False
                 If Me.DeleteTouchAndPrint.Equals(.DeleteTouchAndPrint) = False Then Return False
                 If Me.DeleteAuthAndPrint.Equals(.DeleteAuthAndPrint) = False Then Return False
                 If Me.DeleteBoxDocument.Equals(.DeleteBoxDocument) = False Then Return False
