@@ -328,6 +328,7 @@ Namespace AdminSetting.Permanent
                 If Not CommunicationHistoryDisplay.Equals(.CommunicationHistoryDisplay) Then Return False
                 If Not InspectLog.Equals(.InspectLog) Then Return False
                 If Not HoldBoxJob.Equals(.HoldBoxJob) Then Return False
+                If Not SslCertificate.Equals(.SslCertificate) Then Return False
                 If Not DeleteTouchAndPrint.Equals(.DeleteTouchAndPrint) Then Return False
                 If Not DeleteAuthAndPrint.Equals(.DeleteAuthAndPrint) Then Return False
                 If Not DeleteBoxDocument.Equals(.DeleteBoxDocument) Then Return False
