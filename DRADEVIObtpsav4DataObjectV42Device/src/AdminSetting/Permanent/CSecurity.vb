@@ -427,6 +427,7 @@ Namespace AdminSetting.Permanent
             If False = Me.CommunicationHistoryDisplay().Equals(tmpObjInfo.CommunicationHistoryDisplay()) Then Return False
             If False = Me.InspectLog().Equals(tmpObjInfo.InspectLog()) Then Return False
             If False = Me.HoldBoxJob().Equals(tmpObjInfo.HoldBoxJob()) Then Return False
+            If False = Me.SslCertificate().Equals(tmpObjInfo.SslCertificate()) Then Return False
             If False = Me.DeleteTouchAndPrint().Equals(tmpObjInfo.DeleteTouchAndPrint()) Then Return False
             If False = Me.DeleteAuthAndPrint().Equals(tmpObjInfo.DeleteAuthAndPrint()) Then Return False
             If False = Me.DeleteBoxDocument().Equals(tmpObjInfo.DeleteBoxDocument()) Then Return False
