@@ -451,6 +451,9 @@ Public Class CSecurity
             If Me.HoldBoxJob.Equals(.HoldBoxJob) = False Then
                 Return False
             End If
+            If Me.SslCertificate.Equals(.SslCertificate) = False Then
+                Return False
+            End If
             ''[NF]送信・ボックス保存の受信原稿削除
             If Me.DeleteTouchAndPrint.Equals(.DeleteTouchAndPrint) = False Then
                 Return False
