@@ -613,6 +613,7 @@ Namespace AdminSetting.Permanent
                 If Not Me.CommunicationHistoryDisplay.Equals(.CommunicationHistoryDisplay) Then Return False
                 If Not Me.InspectLog.Equals(.InspectLog) Then Return False
                 If Not Me.HoldBoxJob.Equals(.HoldBoxJob) Then Return False
+                If Not Me.SslCertificate.Equals(.SslCertificate) Then Return False
                 If Not Me.DeleteTouchAndPrint.Equals(.DeleteTouchAndPrint) Then Return False
                 If Not Me.DeleteAuthAndPrint.Equals(.DeleteAuthAndPrint) Then Return False
                 If Not Me.DeleteBoxDocument.Equals(.DeleteBoxDocument) Then Return False
