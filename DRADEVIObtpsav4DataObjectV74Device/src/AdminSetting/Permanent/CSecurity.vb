@@ -668,6 +668,9 @@ Namespace AdminSetting.Permanent
 			If Me.HoldBoxJob.Equals(objCheck.HoldBoxJob) = False Then
 				Return False
 			End If
+			If Me.SslCertificate.Equals(objCheck.SslCertificate) = False Then
+				Return False
+			End If
 			If Me.DeleteTouchAndPrint.Equals(objCheck.DeleteTouchAndPrint) = False Then
 				Return False
 			End If
