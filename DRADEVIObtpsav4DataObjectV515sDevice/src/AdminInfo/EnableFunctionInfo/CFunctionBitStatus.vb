@@ -83,6 +83,9 @@ Namespace AdminInfo.EnableFunctionInfo
         ''' 12-character "100000000000" puts "1" at index 11, so IsFEK is True.
         ''' </summary>
         Private Sub SetFuncBit(ByVal sSource As String)
+            If (myFuncBitList IsNot Nothing) Then
+                myFuncBitList.Clear()
+            End If
             If (sSource Is Nothing) Then
                 Exit Sub
             End If
