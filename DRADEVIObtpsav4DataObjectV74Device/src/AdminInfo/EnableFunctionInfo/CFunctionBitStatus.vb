@@ -117,8 +117,9 @@ Namespace AdminInfo.EnableFunctionInfo
         ''' <param name="sSource"></param>
         ''' <remarks></remarks>
         Private Sub SetFuncBit(ByVal sSource As String)
-            ' A Nothing or empty code returns before Clear, so the existing bit list is kept as it
-            ' was.
+            ' A Nothing or empty code clears the bit list before it returns, so no bit reads as
+            ' set.
+            If myFuncBitList IsNot Nothing Then myFuncBitList.Clear()
             If sSource Is Nothing = True Then Return
             If sSource.Length = 0 Then Return
             If myFuncBitList Is Nothing = True Then myFuncBitList = New ArrayList
