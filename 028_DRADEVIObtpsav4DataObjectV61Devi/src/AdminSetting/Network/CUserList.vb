@@ -97,8 +97,7 @@ Namespace AdminSetting.Network
 					Return (i)
 				End If
 			Next
-			' Returns 0 when nothing matches, which is the same result as a match at position 0.
-			Return (0)	'ERR
+			Return (-1)	'ERR
 		End Function
 
 		' パスワードIsSet
