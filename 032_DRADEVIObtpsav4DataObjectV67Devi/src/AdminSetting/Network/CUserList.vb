@@ -85,8 +85,7 @@ Namespace AdminSetting.Network
                 End If
             Next
 
-            ' No match also yields 0, the same value as a match on the first entry.
-            Return 0
+            Return -1
         End Function
 
         ''' <summary>
