@@ -98,8 +98,7 @@ Namespace AdminSetting.Network
                 End If
             Next
 
-            ' No match also yields 0, the same result as a match at the first position.
-            Return 0
+            Return -1
         End Function
 
         ''' <summary>
