@@ -115,14 +115,12 @@ Namespace AdminSetting.Network
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
-            ' Returns 0 when no item matches, which is the same value as a match at the first
-            ' position.
             For cnt As Integer = 0 To Me.Count - 1
                 If Me.Item(cnt).AccessType = _AccessType Then
                     Return cnt
                 End If
             Next
-            Return 0
+            Return -1
         End Function
 
         ''' <summary>いずれかのパスワード使用が設定されているかを返す</summary>
