@@ -159,8 +159,7 @@ Public Class CUserList
             End If
         Next
 
-        ' With no match the result is 0, the same value as a match at the first position.
-        Return 0
+        Return -1
 
     End Function
 
