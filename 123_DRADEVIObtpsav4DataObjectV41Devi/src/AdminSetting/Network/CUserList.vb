@@ -138,14 +138,12 @@ Namespace AdminSetting.Network
         '戻値：オブジェクトのインデックス (該当時) / 0 (非該当時)
         '----------------------------------------------------------------------
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
-            ' Not finding a match also returns 0, the same result as a match at the first
-            ' position. Use GetItemByAccessType when absence matters.
             For intIndex As Integer = 0 To Me.Count - 1
                 If Me.Item(intIndex).AccessType = _AccessType Then
                     Return (intIndex)
                 End If
             Next
-            Return (0)
+            Return (-1)
         End Function
 
         '----------------------------------------------------------------------
