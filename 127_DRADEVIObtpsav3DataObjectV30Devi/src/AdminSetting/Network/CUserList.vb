@@ -103,7 +103,7 @@ Public Class CUserList
                 Return count
             End If
         Next
-        Return Nothing
+        Return -1
     End Function
     '
     ' 機能      : SetPasswordNameの値比較
