@@ -109,15 +109,13 @@ Namespace AdminSetting.Network
         ''' <returns>アクセス種別が一致するオブジェクトのインデックス</returns>
         ''' <remarks></remarks>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
-            ' Returns 0 when nothing matches. That is the same value as a match at the first
-            ' position, so the result alone cannot tell the two cases apart.
             For i As Integer = 0 To Me.Count - 1
                 If Me.Item(i).AccessType = _AccessType Then
                     Return i
                 End If
             Next
             'ここにきたときは結果なし
-            Return 0
+            Return -1
         End Function
         ''' <summary>
         ''' パスワードが設定されているか否か
