@@ -106,7 +106,7 @@ Namespace AdminSetting.Network
                     Exit Function
                 End If
             Next intLoopindex
-            Return 0
+            Return -1
         End Function
         ''' <summary>
         '''機器にSNMPv3パスワードが設定されていればTrue
