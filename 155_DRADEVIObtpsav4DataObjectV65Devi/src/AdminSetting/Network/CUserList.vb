@@ -118,7 +118,7 @@ Namespace AdminSetting.Network
                 End If
             Next
 
-            Return 0
+            Return -1
         End Function
         ''' <summary>
         ''' 設定済みで使用できるユーザーがあるか確認
