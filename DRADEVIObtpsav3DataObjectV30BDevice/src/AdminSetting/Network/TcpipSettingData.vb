@@ -519,14 +519,12 @@ Namespace AdminSetting.Network
         ''' ReadWrite / ReadOnly
         ''' </summary>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
-            ' Returns the position of the first match, or 0 when none match. A result of 0
-            ' therefore does not by itself show that a match exists.
             For i As Integer = 0 To Me.Count - 1
                 If Me(i).AccessType = _AccessType Then
                     Return i
                 End If
             Next
-            Return 0
+            Return -1
         End Function
 
         ''' <summary>
