@@ -92,9 +92,7 @@ Namespace AdminSetting.Network
                     Return i
                 End If
             Next
-            ' 0 is returned both when the first user matches and when none matches, including on
-            ' an empty list. A 0 result alone does not prove a match.
-            Return 0
+            Return -1
         End Function
 
         Public Function IsSetPassword() As Boolean
