@@ -95,9 +95,7 @@ Namespace AdminSetting.Network
                 End If
             Next i
 
-            ' Returning Nothing from an Integer function yields 0. That is the same value as a
-            ' match at the first position.
-            Return Nothing
+            Return -1
         End Function
 
         'ReadWrite、ReadOnlyのいずれかのユーザにパスワードが設定されているかを返す
