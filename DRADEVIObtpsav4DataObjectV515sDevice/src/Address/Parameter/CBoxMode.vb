@@ -113,11 +113,12 @@ Namespace Address.Parameter
         End Function
 
         ''' <summary>
-        ''' Resets only the name and box ID. GenFormatAutoCnv keeps its current value.
+        ''' Resets the name, the box ID and GenFormatAutoCnv to the values that New sets.
         ''' </summary>
         Public Sub SetDefault()
             myName = ""
             myBoxID = "0"
+            myGenFormatAutoCnv = COMMON_OFF
         End Sub
 
         ''' <summary>
