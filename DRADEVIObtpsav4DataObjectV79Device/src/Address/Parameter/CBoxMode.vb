@@ -88,12 +88,13 @@ Namespace Address.Parameter
         End Function
 
         ''' <summary>
-        ''' Only Name and BoxID are reset here. GenFormatAutoCnv keeps its current value, while New
-        ''' sets it to Off.
+        ''' Name, BoxID and GenFormatAutoCnv are reset to the same values that New
+        ''' sets.
         ''' </summary>
         Public Sub SetDefault()
             myName = ""
             myBoxID = "0"
+            myGenFormatAutoCnv = COMMON_OFF
         End Sub
 
         ''' <summary>
