@@ -102,6 +102,17 @@ Public Class SdkLibV50Tests
     End Sub
 
     <Fact>
+    Public Sub EditedDeviceDataComparesAnAddressLockLevel()
+        Dim data As Device.CDeviceData = Load(NewDeviceInfo("12345678")).Device.DeviceDataB02
+        data.DeviceAdminSetting.PermanentSetting.OperationLevel.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_FixedAdmin
+        Dim edited As Device.CDeviceData = data.Copy()
+        Assert.True(edited.Equals(data))
+
+        edited.DeviceAdminSetting.PermanentSetting.OperationLevel.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(edited.Equals(data))
+    End Sub
+
+    <Fact>
     Public Sub ImportWithAnotherKeyGivesNoDevice()
         Dim device As CDevice = Load(NewDeviceInfo("12345678")).Device
         Dim file As String = Path.Combine(m_Folder, "export.dat")

@@ -265,7 +265,7 @@ Namespace AdminSetting.Permanent
                 'REV 2015/07/30 Change judge condition
                 If Not Me.IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
                 If Not Me.IsOverlayLock.Equals(.IsOverlayLock) Then Return False
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If Not String.Equals(Me.AddressLock, .AddressLock) Then Return False
                 If Not Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
                 If Not Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) Then Return False
 
