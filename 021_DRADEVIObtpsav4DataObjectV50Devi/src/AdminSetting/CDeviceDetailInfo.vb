@@ -6,9 +6,9 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.DetailInfo
 
 Namespace AdminSetting
     ''' <summary>
-    ''' Groups the device detail sections into one object. Each section that Copy and Equals use
-    ''' starts as a fresh instance, so both methods can call into it directly. A setter that assigns
-    ''' Nothing makes them throw.
+    ''' Groups the device detail sections into one object. Each section that Copy and Equals use,
+    ''' except Sensor, starts as a fresh instance, so both methods can call into it directly. A setter
+    ''' that assigns Nothing to any other section makes them throw.
     ''' </summary>
     Public Class CDeviceDetailInfo
         Private myDeviceGeneralInfo As New CDeviceGeneralInfo
