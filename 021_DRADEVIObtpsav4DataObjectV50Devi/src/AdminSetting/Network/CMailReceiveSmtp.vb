@@ -174,7 +174,7 @@ Namespace AdminSetting.Network
             End Set
         End Property
         ''' <summary>
-        ''' Same rule as IsEnable: only "Off" reads false, and the setter writes "On" or "Off".
+        ''' Only "Off" reads false, and the setter writes "On" or "Off".
         ''' </summary>
         <XmlIgnore()> Public Property IsDsnResult() As Boolean '// ■Issue No.0001408 10.12.06 add
             Get
