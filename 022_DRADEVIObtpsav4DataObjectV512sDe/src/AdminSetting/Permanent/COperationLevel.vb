@@ -274,12 +274,12 @@ Namespace AdminSetting.Permanent
             With objInfo
 
                 If Not Me.ProtectCopyProgramList.Equals(.ProtectCopyProgramList) Then Return False
-                ' The lock fields are compared through their Boolean views, so an empty field and
-                ' "False" count as equal. Reading those views writes "False" into empty fields on
-                ' both this instance and objInfo.
+                ' The lock fields but AddressLock are compared through their Boolean views, so an
+                ' empty field and "False" count as equal. Reading those views writes "False" into
+                ' empty fields on both this instance and objInfo.
                 If Not Me.IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
                 If Not Me.IsOverlayLock.Equals(.IsOverlayLock) Then Return False
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If Not String.Equals(Me.AddressLock, .AddressLock) Then Return False
                 If Not Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
                 If Not Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) Then Return False
                 ' DirectEditAddressLock holds the three-valued FaxOnly/On/Off text and has no
