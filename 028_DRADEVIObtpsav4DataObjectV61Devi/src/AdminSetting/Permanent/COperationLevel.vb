@@ -401,7 +401,7 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
                 '宛先登録ボタン表示モードの設定値（文字列型）
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then
+                If Not String.Equals(Me.AddressLock, .AddressLock) Then
                     Return False
                 End If
                 '蓄積ジョブの削除禁止設定の固定設定値（文字列型）
