@@ -485,7 +485,7 @@ Namespace AdminSetting.Permanent
 				If (Me.ProtectCopyProgramList.Equals(.ProtectCopyProgramList) = False) Then Return False
 				If (Me.IsMagnificationLock.Equals(.IsMagnificationLock) = False) Then Return False
 				If (Me.IsOverlayLock.Equals(.IsOverlayLock) = False) Then Return False
-				If (Me.IsAddressLock.Equals(.IsAddressLock) = False) Then Return False
+				If (String.Equals(Me.AddressLock, .AddressLock) = False) Then Return False
 				If (Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) = False) Then Return False
 				If (Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) = False) Then Return False
 				' 2012/03/08 UPDATE
