@@ -239,7 +239,7 @@ Public Class COperationLevel
 			If Not Me.ProtectCopyProgramList.Equals(.ProtectCopyProgramList) Then Return False
 			If Not Me.IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
 			If Not Me.IsOverlayLock.Equals(.IsOverlayLock) Then Return False
-			If Not Me.IsAddressLock.Equals(.IsAddressLock) Then Return False
+			If Not String.Equals(Me.AddressLock, .AddressLock) Then Return False
 			If Not Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
 			If Not Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) Then Return False
 			' These fields, FromAddressLock2, ChangeSynchronizedTrack and ProgramFunctionByUser
