@@ -277,7 +277,7 @@ Namespace AdminSetting.Permanent
                 ' into any empty lock field of either one.
                 If Not (IsMagnificationLock.Equals(.IsMagnificationLock)) Then Return False
                 If Not (IsOverlayLock.Equals(.IsOverlayLock)) Then Return False
-                If Not (IsAddressLock.Equals(.IsAddressLock)) Then Return False
+                If Not (String.Equals(AddressLock, .AddressLock)) Then Return False
                 If Not (IsDeleteJobLock.Equals(.IsDeleteJobLock)) Then Return False
                 If Not (IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock)) Then Return False
                 ' These members compare as raw text with ordinal, case-sensitive String.Equals, so
