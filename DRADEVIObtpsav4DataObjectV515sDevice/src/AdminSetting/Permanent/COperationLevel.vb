@@ -279,7 +279,7 @@ Namespace AdminSetting.Permanent
                 ' both this instance and objInfo.
                 If Not Me.IsMagnificationLock.Equals(.IsMagnificationLock) Then Return False
                 If Not Me.IsOverlayLock.Equals(.IsOverlayLock) Then Return False
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If Not String.Equals(Me.AddressLock, .AddressLock) Then Return False
                 If Not Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
                 If Not Me.IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) Then Return False
                 ' DirectEditAddressLock holds the three-valued FaxOnly/On/Off text and has no
