@@ -77,7 +77,7 @@ Namespace AdminSetting.Permanent
             With objInfo
                 If Not Me.DeviceNameAddrSetting.Equals(.DeviceNameAddrSetting) Then : Return False : End If
                 If Not Me.KeyMode.Equals(.KeyMode) Then : Return False : End If
-                If Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then : Return False : End If
+                If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then : Return False : End If
             End With
             Return True
         End Function
