@@ -140,7 +140,7 @@ Namespace AdminSetting.Permanent
                     Return False
                 End If
 
-                If Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then
+                If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then
                     Return False
                 End If
 
