@@ -36,14 +36,14 @@ Public Class CSystemPermanentSetting
 
 #Region " Equals関数 "
     ''' <summary>
-    ''' objInfo must not be Nothing, and this object's KeyMode and IntegrationManagementAuth must be
-    ''' non-Nothing. Comparison is ordinal.
+    ''' objInfo and this object's KeyMode must not be Nothing. Comparison is ordinal; the
+    ''' integration flag is read through its Boolean view first, so empty or Nothing reads Off.
     ''' </summary>
     Public Function Equals(ByVal objInfo As CSystemPermanentSetting) As Boolean
         With objInfo
             If Me.DeviceNameAddrSetting.Equals(.DeviceNameAddrSetting) = False Then Return False
             If Me.KeyMode.Equals(.KeyMode) = False Then Return False
-            If Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then Return False
+            If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then Return False
         End With
         Return True
     End Function
