@@ -125,7 +125,7 @@ Namespace AdminSetting.Permanent
                 ' difference returns False.
                 If Not Me.DeviceNameAddrSetting.Equals(.DeviceNameAddrSetting) Then Return False
                 If Not Me.KeyMode.Equals(.KeyMode) Then Return False
-                If Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then Return False
+                If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then Return False
             End With
 
             Return True
