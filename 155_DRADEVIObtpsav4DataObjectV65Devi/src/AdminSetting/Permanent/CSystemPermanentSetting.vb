@@ -84,7 +84,7 @@ Namespace AdminSetting.Permanent
             With objInfo
                 If Me.DeviceNameAddrSetting.Equals(.DeviceNameAddrSetting) = False Then Return False
                 If Me.KeyMode.Equals(.KeyMode) = False Then Return False
-                If Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then Return False
+                If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then Return False
             End With
             Return True
         End Function
