@@ -137,7 +137,7 @@ Namespace AdminSetting.Permanent
                 'Key Mode
                 If Not Me.KeyMode.Equals(.KeyMode) Then Return False
                 'IntegrationManagementAuth
-                If Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then Return False
+                If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Not Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) Then Return False
             End With
 
             Return True
