@@ -86,7 +86,7 @@ Public Class CSystemPermanentSetting
                 Return False
             End If
             ''V4.0.0.0-285
-            If Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then
+            If Me.IsIntegrationManagementAuth <> .IsIntegrationManagementAuth OrElse Me.IntegrationManagementAuth.Equals(.IntegrationManagementAuth) = False Then
                 Return False
             End If
 
