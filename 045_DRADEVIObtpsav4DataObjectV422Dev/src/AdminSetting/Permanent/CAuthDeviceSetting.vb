@@ -267,13 +267,16 @@ Namespace AdminSetting.Permanent
             Get
                 ' The first match wins, and biometric is checked before any card type.
                 ' DeviceAuthMethod holds only one value, so Me.IsBiometric and the Me.Is* card
-                ' checks cannot both be True. The Hid to FcfCampus and FelicaPrivate checks call
-                ' CardAuthSetting's own methods, not this class's IsCard path, so reaching them
-                ' requires CardAuthSetting not to be Nothing. The property is read-only, so
-                ' XmlSerializer skips it even without XmlIgnore.
+                ' checks cannot both be True. A method other than CardAuth gives None before any
+                ' card type is tested. The Hid to FcfCampus and FelicaPrivate checks call
+                ' CardAuthSetting's own methods, so reaching them requires CardAuthSetting not to
+                ' be Nothing. The property is read-only, so XmlSerializer skips it even without
+                ' XmlIgnore.
                 If Me.IsBiometric Then
                     '指認証の場合
                     Return AuthDataTypeEnum.Biometric
+                ElseIf Not Me.IsCard Then
+                    Return AuthDataTypeEnum.None
                 ElseIf Me.IsFelica Then
                     'フェリカの場合
                     Return AuthDataTypeEnum.Felica
