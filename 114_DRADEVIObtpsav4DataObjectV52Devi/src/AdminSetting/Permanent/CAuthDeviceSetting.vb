@@ -287,13 +287,15 @@ Namespace AdminSetting.Permanent
         ''' </summary>
         Public ReadOnly Property AuthDataType() As AuthDataTypeEnum
             Get
-                ' First match wins, with Biometric tested first. Felica, Mifare and HidIClass use
-                ' this class's checks, which also require DeviceAuthMethod to be CardAuth, while
-                ' the other card types ask CardAuthSetting directly. None is returned only when
-                ' every test fails. Being read-only, this property is not written by
+                ' First match wins, with Biometric tested first. A card type counts only when
+                ' DeviceAuthMethod is CardAuth; Felica, Mifare and HidIClass use this class's
+                ' checks, while the other card types ask CardAuthSetting directly. None is
+                ' returned when every test fails. Being read-only, this property is not written by
                 ' XmlSerializer.
                 If Me.IsBiometric Then
                     Return AuthDataTypeEnum.Biometric
+                ElseIf Not Me.IsCard Then
+                    Return AuthDataTypeEnum.None
                 ElseIf Me.IsFelica Then
                     Return AuthDataTypeEnum.Felica
                 ElseIf Me.IsMifare Then
