@@ -281,6 +281,8 @@ Namespace AdminSetting.Permanent
                 ' type that matches no constant, ends in None.
                 If Me.IsBiometric Then
                     Return AuthDataTypeEnum.Biometric
+                ElseIf Not Me.IsCard Then
+                    Return AuthDataTypeEnum.None
 
                 ElseIf Me.IsFelica Then
                     Return AuthDataTypeEnum.Felica
