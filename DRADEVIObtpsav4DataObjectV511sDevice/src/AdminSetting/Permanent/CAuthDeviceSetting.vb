@@ -156,6 +156,8 @@ Namespace AdminSetting.Permanent
             Get
                 If Me.IsBiometric Then
                     Return AuthDataTypeEnum.Biometric
+                ElseIf Not Me.IsCard Then
+                    Return AuthDataTypeEnum.None
                 ElseIf Me.IsFelica Then
                     Return AuthDataTypeEnum.Felica
                 ElseIf Me.IsMifare Then
