@@ -180,15 +180,16 @@ Namespace AdminSetting.Permanent
         End Enum
 
         ''' <summary>
-        ''' The first match wins, and biometric is tested before any card type. Felica, Mifare and
-        ''' HidIClass use this class's checks, which need DeviceAuthMethod to be CardAuth. The other
-        ''' types are asked of CardAuthSetting directly, and reaching them needs CardAuthSetting to
-        ''' be set.
+        ''' The first match wins, and biometric is tested before any card type. A card type counts
+        ''' only when DeviceAuthMethod is CardAuth, as in this class's own checks; reaching the
+        ''' types asked of CardAuthSetting directly needs CardAuthSetting to be set.
         ''' </summary>
         Public ReadOnly Property AuthDataType() As AuthDataTypeEnum
             Get
                 If IsBiometric() Then
                     Return AuthDataTypeEnum.Biometric
+                ElseIf Not IsCard() Then
+                    Return AuthDataTypeEnum.None
                 ElseIf IsFelica() Then
                     Return AuthDataTypeEnum.Felica
                 ElseIf IsMifare() Then
