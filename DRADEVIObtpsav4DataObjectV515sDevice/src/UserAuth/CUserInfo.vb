@@ -430,7 +430,7 @@ Public Class CUserInfo
         Next
         rtnVal.Append(TotalCount & vbTab)
         rtnVal.Append(BwCount & vbTab)
-        rtnVal.Append(FullColorCount & vbTab)
+        rtnVal.Append(FullColorCount)
 
         Return rtnVal.ToString()
     End Function
