@@ -311,6 +311,7 @@ Namespace Address.Parameter
                 .PhotoSize = PhotoSize
                 .PhotoEditFlag = PhotoEditFlag
                 .WebDavMode = WebDavMode.Copy
+                .CertificationData = CertificationData
             End With
             Return obj
         End Function
@@ -340,14 +341,14 @@ Namespace Address.Parameter
                 If Not (PhotoSize.Equals(.PhotoSize)) Then Return False
                 If Not (PhotoEditFlag.Equals(.PhotoEditFlag)) Then Return False
                 If Not (WebDavMode.Equals(.WebDavMode)) Then Return False
+                If Not (CertificationData.Equals(.CertificationData)) Then Return False
             End With
             Return True
         End Function
 
         ''' <summary>
         ''' Resets in place instead of replacing the mode objects, so references held elsewhere see
-        ''' the defaults. Unlike the constructor, it leaves SmimeData, SmimeSetting, PhotoData,
-        ''' PhotoSize and CertificationData as they are.
+        ''' the defaults. Unlike the constructor, it leaves SmimeSetting as it is.
         ''' </summary>
         Public Sub SetDefault()
             mySendMode = CAddressInfo.SendMode_None
@@ -365,6 +366,10 @@ Namespace Address.Parameter
             myIconID = "1"
             myPhotoEditFlag = CEnumDefine.EEditFlag.NotRegistered
             myWebDavMode.SetDefault()
+            mySmimeData = SmimeData_NoExist
+            myPhotoData = ""
+            myPhotoSize = "0"
+            myCertificationData = ""
         End Sub
 
         ''' <summary>
