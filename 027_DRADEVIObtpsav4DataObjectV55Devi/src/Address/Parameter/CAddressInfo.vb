@@ -348,8 +348,7 @@ Namespace Address.Parameter
 
         ''' <summary>
         ''' Resets in place instead of replacing the mode objects, so references held elsewhere see
-        ''' the defaults. Unlike the constructor, it leaves SmimeData, SmimeSetting, PhotoData,
-        ''' PhotoSize and CertificationData as they are.
+        ''' the defaults. Unlike the constructor, it leaves SmimeSetting as it is.
         ''' </summary>
         Public Sub SetDefault()
             mySendMode = CAddressInfo.SendMode_None
@@ -367,6 +366,10 @@ Namespace Address.Parameter
             myIconID = "1"
             myPhotoEditFlag = CEnumDefine.EEditFlag.NotRegistered
             myWebDavMode.SetDefault()
+            mySmimeData = SmimeData_NoExist
+            myPhotoData = ""
+            myPhotoSize = "0"
+            myCertificationData = ""
         End Sub
 
         ''' <summary>
