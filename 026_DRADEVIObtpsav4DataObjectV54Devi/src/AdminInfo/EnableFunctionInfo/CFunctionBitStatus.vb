@@ -119,7 +119,6 @@ Namespace AdminInfo.EnableFunctionInfo
             If myFuncBitList Is Nothing Then
                 myFuncBitList = New ArrayList()
             End If
-            myFuncBitList.Clear()
 
             ' Reversing puts the rightmost character at index 0. For example, "100000100000" gives
             ' "1" at index 5 and at index 11.

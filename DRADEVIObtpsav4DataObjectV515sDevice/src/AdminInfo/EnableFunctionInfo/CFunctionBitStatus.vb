@@ -83,6 +83,7 @@ Namespace AdminInfo.EnableFunctionInfo
         ''' 12-character "100000000000" puts "1" at index 11, so IsFEK is True.
         ''' </summary>
         Private Sub SetFuncBit(ByVal sSource As String)
+            ' Clearing first stops bits from a longer earlier code from surviving.
             If (myFuncBitList IsNot Nothing) Then
                 myFuncBitList.Clear()
             End If
@@ -96,8 +97,6 @@ Namespace AdminInfo.EnableFunctionInfo
             If (myFuncBitList Is Nothing) Then
                 myFuncBitList = New ArrayList
             End If
-            ' Clearing first stops bits from a longer earlier code from surviving.
-            myFuncBitList.Clear()
 
             Dim idx As Integer = sSource.Length() - 1
             Dim i As Integer

@@ -123,7 +123,6 @@ Namespace AdminInfo.EnableFunctionInfo
             If sSource Is Nothing = True Then Return
             If sSource.Length = 0 Then Return
             If myFuncBitList Is Nothing = True Then myFuncBitList = New ArrayList
-            myFuncBitList.Clear()
             ' Characters are added from the end of the string backwards, so bit 0 is the rightmost
             ' character. Example: for "100000000010", list(0) = "0", list(1) = "1" and list(11) =
             ' "1".
