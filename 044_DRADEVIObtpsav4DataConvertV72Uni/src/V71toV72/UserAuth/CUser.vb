@@ -66,7 +66,6 @@ Namespace V71toV72.UserAuth
 								v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
 								' The returned value is ignored because the slot object itself is
 								' filled in.
-								If intTargetCount >= intAddCount Then Exit For
 								ConvertItem(item, destList(intIndexArray(intTargetCount)), oAppOption, IsMonochrome)
 								intTargetCount += 1
 								If (intTargetCount >= intAddCount) Then Exit For
