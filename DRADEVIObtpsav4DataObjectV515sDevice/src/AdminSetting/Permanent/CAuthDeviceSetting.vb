@@ -353,9 +353,6 @@ Namespace AdminSetting.Permanent
         Public Function IsHidIClass() As Boolean
             If IsCard() = False Then Return False
             If CardAuthSetting Is Nothing Then Return False
-
-            ' This check has no Nothing test on CardAuthSetting, so it must be set before this
-            ' call.
             If CardAuthSetting.CardType Is Nothing OrElse "".Equals(CardAuthSetting.CardType) Then Return False
 
             If CardType_HidIClass.Equals(CardAuthSetting.CardType) Then Return True
