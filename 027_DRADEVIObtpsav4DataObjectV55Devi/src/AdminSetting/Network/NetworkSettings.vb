@@ -92,8 +92,8 @@ Namespace AdminSetting.Network
                     Return iLoop
                 End If
             Next
-            ' Returns 0 when no user matches, the same value as a match at the first position.
-            Return 0
+            ' Returns -1 when no user matches.
+            Return -1
         End Function
 
         ''' <summary>
@@ -581,6 +581,7 @@ Namespace AdminSetting.Network
                 .Wins = Wins.Copy()
                 .SmbServerSetting = SmbServerSetting.Copy
                 .DirectHosting = DirectHosting
+                .myEnable = myEnable
             End With
             Return objInfo
         End Function
@@ -617,6 +618,10 @@ Namespace AdminSetting.Network
                 End If
 
                 If Not DirectHosting.Equals(.DirectHosting) Then
+                    Return False
+                End If
+
+                If Not myEnable.Equals(.myEnable) Then
                     Return False
                 End If
 
