@@ -480,7 +480,7 @@ Namespace UserAuth
 								Return EAuthMode.ErrorMode
 						End Select
 
-					Case CAuthMode.AuthType_DeviceAndServer
+					Case CAuthMode.AuthType_DeviceAndServer, CAuthMode.AuthType_DeviceAndExtServer
 						Select Case TrackMode.TrackType
 							Case CTrackMode.TrackType_None
 								Return EAuthMode.DeviceServer
@@ -495,8 +495,6 @@ Namespace UserAuth
 					Case CAuthMode.AuthType_MiddleServer
 						Return EAuthMode.MiddleServer
 
-					Case CAuthMode.AuthType_DeviceAndExtServer
-						'未定義
 					Case Else
 						Return EAuthMode.ErrorMode
 				End Select
@@ -749,10 +747,12 @@ Namespace UserAuth
 				   TrackMode.TrackType.Equals(CTrackMode.TrackType_OnWithUserAuthentication) Then
 					' Second rule: two track-with-authentication modes match even when the
 					' authentication types differ. For example, Device+AccountPassword against
-					' Server+OnWithUserAuthentication returns True. It does not apply when this
+					' Server+OnWithUserAuthentication returns True. It does not apply when either
 					' side has no authentication, uses the relay server type, or has
 					' MiddleServerUse On.
-					If target.AuthMode.AuthType.Equals(CAuthMode.AuthType_None) = False Then
+					If target.AuthMode.AuthType.Equals(CAuthMode.AuthType_None) = False _
+						And target.AuthMode.AuthType.Equals(CAuthMode.AuthType_MiddleServer) = False _
+						And target.AuthMode.MiddleServerUse.Equals(CAuthMode.MiddleServerUse_On) = False Then
 						If target.TrackMode.TrackType.Equals(CTrackMode.TrackType_AccountPassword) OrElse _
 						   target.TrackMode.TrackType.Equals(CTrackMode.TrackType_OnWithUserAuthentication) Then
 							Return True
