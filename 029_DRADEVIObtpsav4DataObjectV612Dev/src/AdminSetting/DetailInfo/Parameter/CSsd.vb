@@ -87,6 +87,7 @@ Namespace AdminSetting.DetailInfo.Parameter
             If "1G".Equals(m_SsdType) Then
                 Return SsdTypeEnum.Ssd1G
             End If
+            Return SsdTypeEnum.SsdNothing
         End Function
     End Class
 
