@@ -230,7 +230,7 @@ Public Class COperationLevel
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function Equals(ByVal objInfo As COperationLevel) As Boolean
-        ' Seven locks are compared through their Boolean views, so "" equals "False". For
+        ' Six locks are compared through their Boolean views, so "" equals "False". For
         ' AuthDataRegisterLock, any value but "On" counts as equal. Reading the CBool-based
         ' getters writes "False" into empty fields on both objects. The other properties compare
         ' raw strings, ordinal and case-sensitive, and throw if this side holds Nothing. EditFlag
@@ -239,7 +239,7 @@ Public Class COperationLevel
             If ProtectCopyProgramList.Equals(.ProtectCopyProgramList) = False Then Return False
             If IsMagnificationLock.Equals(.IsMagnificationLock) = False Then Return False
             If IsOverlayLock.Equals(.IsOverlayLock) = False Then Return False
-            If IsAddressLock.Equals(.IsAddressLock) = False Then Return False
+            If String.Equals(If(String.IsNullOrEmpty(AddressLock), CStr(False), AddressLock), If(String.IsNullOrEmpty(.AddressLock), CStr(False), .AddressLock), StringComparison.OrdinalIgnoreCase) = False Then Return False
             If IsDeleteJobLock.Equals(.IsDeleteJobLock) = False Then Return False
             If IsPriorityJobChangeLock.Equals(.IsPriorityJobChangeLock) = False Then Return False
             If DirectEditAddressLock.Equals(.DirectEditAddressLock) = False Then Return False
