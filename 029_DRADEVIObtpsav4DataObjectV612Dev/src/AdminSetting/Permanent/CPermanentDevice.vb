@@ -155,11 +155,11 @@ Namespace AdminSetting.Permanent
         End Property
 
         ''' <summary>
-        ''' WarmUp is the only nested object that is not created here, so it starts as Nothing. Copy
-        ''' and Equals call into it, so it must be assigned, by a setter or by an element in the
-        ''' deserialized document, before either is used.
+        ''' WarmUp is created here like the other nested objects, so it keeps a default instance
+        ''' when no setter or element in the deserialized document assigns it. Copy and Equals
+        ''' call into it.
         ''' </summary>
-        Private myWarmUp As CWarmUp
+        Private myWarmUp As New CWarmUp
         Public Property WarmUp() As CWarmUp
             Get
                 Return myWarmUp
@@ -299,8 +299,7 @@ Namespace AdminSetting.Permanent
 
         ''' <summary>
         ''' Follows the same copy rule as the other settings classes: strings are assigned directly
-        ''' and every nested object goes through its own Copy. WarmUp must not be Nothing at this
-        ''' point.
+        ''' and every nested object goes through its own Copy.
         ''' </summary>
         Public Function Copy() As CPermanentDevice
             Dim retCopy As New CPermanentDevice
@@ -382,7 +381,7 @@ Namespace AdminSetting.Permanent
                     If Not AlternativeCharacterSet.Equals(.AlternativeCharacterSet) Then Return False
                 End If
 
-                ' WarmUp must have been assigned on this instance, as it has no default.
+                ' WarmUp has a default instance, like the other nested settings.
                 If Not WarmUp.Equals(.WarmUp) Then Return False
 
                 If Not LogDestination.Equals(.LogDestination) Then Return False
