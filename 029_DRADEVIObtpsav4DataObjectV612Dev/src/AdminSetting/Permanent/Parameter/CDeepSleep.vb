@@ -70,6 +70,7 @@ Namespace AdminSetting.Permanent.Parameter
 		''' <param name="objInfo">Instance to compare</param>
 		''' <returns>True if equal; False if not</returns>
         Public Function Equals(ByVal objInfo As CDeepSleep) As Boolean
+            If Not String.Equals(Enable, objInfo.Enable) Then Return False
             If Not ExtendedEnable.Equals(objInfo.ExtendedEnable) Then Return False
             Return True
         End Function
