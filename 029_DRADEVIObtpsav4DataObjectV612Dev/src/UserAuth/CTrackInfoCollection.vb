@@ -78,8 +78,9 @@ Public Class CTrackInfoCollection : Inherits System.Collections.CollectionBase :
             ' match ("007" finds 7). The first match wins, and the result is Nothing when none
             ' matches.
             For i As Integer = 0 To Me.Count - 1
-                If IsNumeric(Me(i).TrackSetting.TrackID) Then
-                    If Convert.ToInt32(Me(i).TrackSetting.TrackID) = TrackID Then
+                Dim parsedID As Integer
+                If Integer.TryParse(Me(i).TrackSetting.TrackID, parsedID) Then
+                    If parsedID = TrackID Then
                         Return Me(i)
                     End If
                 End If
