@@ -688,6 +688,38 @@ Namespace UserAuth.Parameter
         Public Function Equals(ByVal objInfo As CServerSetting) As Boolean
             With objInfo
 
+                If myServerType.Equals(.ServerType) = False Then
+                    Return False
+                End If
+
+                If myActiveDirectoryDomain.Equals(.ActiveDirectoryDomain) = False Then
+                    Return False
+                End If
+
+                If myNtlmDomain.Equals(.NtlmDomain) = False Then
+                    Return False
+                End If
+
+                If myNdsTree.Equals(.NdsTree) = False Then
+                    Return False
+                End If
+
+                If myNdsContext.Equals(.NdsContext) = False Then
+                    Return False
+                End If
+
+                If myAuthenticationWithPassword.Equals(.AuthenticationWithPassword) = False Then
+                    Return False
+                End If
+
+                If myDefaultActiveDirectoryDomain.Equals(.DefaultActiveDirectoryDomain) = False Then
+                    Return False
+                End If
+
+                If myActiveDirectoryDomainInfoList.Equals(.ActiveDirectoryDomainInfoList) = False Then
+                    Return False
+                End If
+
                 If myServerReconnectSetting.Equals(.ServerReconnectSetting) = False Then
                     Return False
                 End If
@@ -723,7 +755,7 @@ Namespace UserAuth.Parameter
 
             If IsNumeric(myDefaultActiveDirectoryDomain) = True Then
                 Dim iIndex As Integer = CInt(myDefaultActiveDirectoryDomain) - 1
-                If iIndex > -1 Then
+                If iIndex > -1 AndAlso iIndex < myActiveDirectoryDomainInfoList.Count Then
                     'default active directory domain
                     strDefaultDomainName = myActiveDirectoryDomainInfoList(iIndex).ActiveDirectoryDomain
                 End If
