@@ -37,8 +37,8 @@ Namespace AdminSetting.Permanent
         Private myFromAddressLock2 As String = ""      ' IDS_FromAddress_Lock
         Private myAuthDataRegisterLock As String = ""       ' IDS_AuthDataRegisterLock
         ''' <summary>
-        ''' While AddressLock holds one of these values, IsAddressLock, IsAddressLock_Permission and
-        ''' Equals throw InvalidCastException, because they read the field through CBool.
+        ''' While AddressLock holds one of these values, IsAddressLock and IsAddressLock_Permission
+        ''' throw InvalidCastException, because they read the field through CBool.
         ''' </summary>
         Public Const AddressLock_Allow As String = "Allow"
         Public Const AddressLock_FixedAdmin As String = "FixedAdminAddr"
@@ -542,7 +542,11 @@ Namespace AdminSetting.Permanent
                 ' はり込み／つづり禁止
                 If Not IsOverlayLock.Equals(.IsOverlayLock) Then Return False
                 ' アドレス帳操作制限
-                If Not IsAddressLock.Equals(.IsAddressLock) Then Return False
+                If IsAddressLockChoice(AddressLock) OrElse IsAddressLockChoice(.AddressLock) Then
+                    If Not String.Equals(AddressLock, .AddressLock) Then Return False
+                ElseIf Not IsAddressLock.Equals(.IsAddressLock) Then
+                    Return False
+                End If
                 ' ジョブ削除禁止
                 If Not IsDeleteJobLock.Equals(.IsDeleteJobLock) Then Return False
                 ' 優先実行禁止
@@ -565,6 +569,10 @@ Namespace AdminSetting.Permanent
                 If Not ProgramFunctionByUser.Equals(.ProgramFunctionByUser) Then Return False
             End With
             Return True
+        End Function
+
+        Private Shared Function IsAddressLockChoice(ByVal value As String) As Boolean
+            Return value = AddressLock_Allow OrElse value = AddressLock_FixedAdmin OrElse value = AddressLock_PriorityUser
         End Function
 
 #End Region
