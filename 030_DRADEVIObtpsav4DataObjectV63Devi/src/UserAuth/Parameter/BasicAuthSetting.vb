@@ -423,6 +423,14 @@ Namespace UserAuth.Parameter
         ''' </summary>
         Public Overloads Function Equals(ByVal objInfo As CServerSetting) As Boolean
             With objInfo
+                If Not Me.ServerType.Equals(.ServerType) Then Return False
+                If Not Me.ActiveDirectoryDomain.Equals(.ActiveDirectoryDomain) Then Return False
+                If Not Me.NtlmDomain.Equals(.NtlmDomain) Then Return False
+                If Not Me.NdsTree.Equals(.NdsTree) Then Return False
+                If Not Me.NdsContext.Equals(.NdsContext) Then Return False
+                If Not Me.AuthenticationWithPassword.Equals(.AuthenticationWithPassword) Then Return False
+                If Not Me.DefaultActiveDirectoryDomain.Equals(.DefaultActiveDirectoryDomain) Then Return False
+                If Not Me.ActiveDirectoryDomainInfoList.Equals(.ActiveDirectoryDomainInfoList) Then Return False
                 If Not Me.ServerReconnectSetting.Equals(.ServerReconnectSetting) Then Return False
                 If Not Me.FunctionLimit.Equals(.FunctionLimit) Then Return False
                 If Not Me.DefaultServer.Equals(.DefaultServer) Then Return False        'V8.4.0 (IC-302)
@@ -632,8 +640,8 @@ Namespace UserAuth.Parameter
                 ' CInt rounds fractional text half to even, so "1.5" and "2.5" both become 2,
                 ' which is index 1.
                 idxInfoList = CInt(myDefaultActiveDirectoryDomain) - 1
-                ' Values below one return the empty string instead of indexing the list.
-                If idxInfoList > -1 Then
+                ' Values below one or beyond the list return the empty string instead of indexing the list.
+                If idxInfoList > -1 AndAlso idxInfoList < myActiveDirectoryDomainInfoList.Count Then
                     myActiveDirectoryDomainInfo = myActiveDirectoryDomainInfoList(idxInfoList).ActiveDirectoryDomain
                 End If
             End If
