@@ -569,11 +569,13 @@ Namespace AdminSetting.Permanent
 		<System.Xml.Serialization.XmlIgnoreAttribute()> _
 		Public Property IsAddressLock() As Boolean
 			Get
-				' This view needs AddressLock to hold "True"/"False" or a number. CBool throws
-				' InvalidCastException on the Allow/FixedAdminAddr/PriorityUserAddr constants.
+				' AddressLock may hold "True"/"False", a number, or one of the address-lock
+				' constants: Allow reads as False, FixedAdminAddr and PriorityUserAddr read as True.
 				If myAddressLock Is Nothing OrElse myAddressLock.Length = 0 Then
 					myAddressLock = False
 				End If
+				If myAddressLock.Equals(AddressLock_Allow) Then Return False
+				If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
 				Return CBool(myAddressLock)
 			End Get
 			Set(ByVal Value As Boolean)
@@ -588,7 +590,7 @@ Namespace AdminSetting.Permanent
 				If myAddressLock Is Nothing OrElse myAddressLock.Length = 0 Then
 					myAddressLock = False
 				End If
-				Return Not CBool(myAddressLock)
+				Return Not IsAddressLock
 			End Get
 			Set(ByVal Value As Boolean)
 				myAddressLock = Not Value
