@@ -463,8 +463,7 @@ Namespace AdminSetting.Network
         End Function
 
         ''' <summary>
-        ''' Returns 0 both when the first user matches and when no user does, so the result cannot
-        ''' show whether the user exists.
+        ''' Returns -1 when no user matches.
         ''' </summary>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
             For ii As Integer = 0 To Me.Count - 1
@@ -472,7 +471,7 @@ Namespace AdminSetting.Network
                     Return ii
                 End If
             Next
-            Return 0
+            Return -1
         End Function
 
         ''' <summary>
