@@ -343,7 +343,12 @@ Namespace AdminSetting.Permanent
                 If Not Me.IsOverlayLock.Equals(.IsOverlayLock) Then
                     Return False
                 End If
-                If Not Me.IsAddressLock.Equals(.IsAddressLock) Then
+                ' AddressLock may hold one of the AddressLock_ constants, which compare as text.
+                If IsAddressLockChoice(Me.AddressLock) OrElse IsAddressLockChoice(.AddressLock) Then
+                    If Not String.Equals(Me.AddressLock, .AddressLock) Then
+                        Return False
+                    End If
+                ElseIf Not Me.IsAddressLock.Equals(.IsAddressLock) Then
                     Return False
                 End If
                 If Not Me.IsDeleteJobLock.Equals(.IsDeleteJobLock) Then
@@ -377,6 +382,10 @@ Namespace AdminSetting.Permanent
                 End If
             End With
             Return True
+        End Function
+
+        Private Shared Function IsAddressLockChoice(ByVal value As String) As Boolean
+            Return value = AddressLock_Allow OrElse value = AddressLock_FixedAdmin OrElse value = AddressLock_PriorityUser
         End Function
 
         ''' <summary>
