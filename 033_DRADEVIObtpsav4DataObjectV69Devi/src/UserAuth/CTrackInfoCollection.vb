@@ -38,12 +38,13 @@ Namespace UserAuth
         Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
             Get
                 ' TrackID is text: non-numeric IDs are skipped, leading zeros still match ("007"
-                ' finds 7), and the first match wins. IsNumeric also accepts text such as "1.5" or
-                ' numbers beyond Int32, where Convert.ToInt32 throws instead of skipping. Returns
+                ' finds 7), and the first match wins. Text such as "1.5" or numbers beyond Int32
+                ' are skipped as well. Returns
                 ' Nothing when nothing matches.
                 For icnt As Integer = 0 To Me.Count - 1
-                    If IsNumeric(Me.Item(icnt).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me.Item(icnt).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(icnt).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then
                             Return Me.Item(icnt)
                         End If
                     End If
