@@ -61,12 +61,12 @@ Namespace Define.Valid.UserAuth
                                 Return False
                             End If
                             '要素ActiveDirectorySiteNameに対するチェック
-                            If chkDefineItem(.ActiveDirectoryTimeout, objDefObject.ActiveDirectoryInfo.ActiveDirectorySiteName) = False Then
+                            If chkDefineItem(.ActiveDirectorySiteName, objDefObject.ActiveDirectoryInfo.ActiveDirectorySiteName) = False Then
                                 ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Cst.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ActiveDirectoryInfo_ActiveDirectorySiteName
                                 Return False
                             End If
                             '要素ActiveDirectoryDCHostNameに対するチェック
-                            If chkDefineItem(.ActiveDirectoryTimeout, objDefObject.ActiveDirectoryInfo.ActiveDirectoryDCHostName) = False Then
+                            If chkDefineItem(.ActiveDirectoryDCHostName, objDefObject.ActiveDirectoryInfo.ActiveDirectoryDCHostName) = False Then
                                 ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Cst.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ActiveDirectoryInfo_ActiveDirectoryDCHostName
                                 Return False
                             End If
