@@ -180,12 +180,14 @@ Public Class FAbbrNoChange
                 'コピーオブジェクト生成
                 Dim selAbbr As Device.Address.CAbbr
                 Try
-                    ' A non-numeric tag or an out-of-range index throws here. ChangeNo then keeps
-                    ' its previous value ("" on first use), and the link checks below still run.
+                    ' A non-numeric tag or an out-of-range index throws here. The selection is then
+                    ' reported as invalid and the dialog stays open.
                     selAbbr = Me.GetAbbr(Convert.ToInt32(Me.lstAbbrNo.SelectedItems(0).Tag)).Copy
                     ChangeNo = selAbbr.AbbrNo
                 Catch ex As Exception
                     selAbbr = Nothing
+                    Me.myMessageBox.ShowErrorMsg("Error_NoSelectItem", "")
+                    Return
                 End Try
 
                 '紐付けチェック
