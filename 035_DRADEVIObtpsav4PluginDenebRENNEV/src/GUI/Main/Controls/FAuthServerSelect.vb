@@ -55,9 +55,9 @@ Public Class FAuthServerSelect
             myAuthServerList = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfoList
 
             If value IsNot Nothing Then
-                ' The last three entries of value are always skipped. For example, with 10
-                ' entries, indexes 0 to 6 are copied. With 3 or fewer entries, nothing is copied.
-                For index As Integer = 0 To value.Count - 1 - 3
+                ' Every entry of value is copied. For example, with 10 entries, indexes 0 to 9
+                ' are copied.
+                For index As Integer = 0 To value.Count - 1
                     myAuthServerList.Add(value.Item(index))
                 Next
             End If
@@ -198,7 +198,7 @@ Public Class FAuthServerSelect
             ' affect the lookup.
             If Integer.TryParse(selectString.Split(CType(":", Char))(0), iterationIndex) = True Then
                 For fs As Integer = 0 To myAuthServerList.Count - 1
-                    If myAuthServerList(fs).Index.Equals(CStr(iterationIndex)) Then
+                    If myAuthServerList(fs).Index.Equals(selectString.Split(CType(":", Char))(0)) Then
                         indexOfMyAuthServerList = fs
                         Exit For
                     End If
