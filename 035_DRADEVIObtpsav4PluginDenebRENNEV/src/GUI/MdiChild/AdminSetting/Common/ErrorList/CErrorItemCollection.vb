@@ -111,10 +111,14 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
 
             ' 要素を参照します
             For i As Integer = 0 To Me.Count - 1
-                ' CErrorItem does not override Equals, so only the same instances match. A
-                ' collection made by Copy() therefore compares unequal to its source unless it is
-                ' empty.
-                If (objInfo.Item(i).Equals(Me.Item(i)) = False) Then
+                ' CErrorItem does not override Equals, so the items are compared by AdminType,
+                ' ItemIndex, ResourceCode and DetailMessage.
+                Dim objSrcItem As CErrorItem = Me.Item(i)
+                Dim objDstItem As CErrorItem = objInfo.Item(i)
+                If (objDstItem.AdminType <> objSrcItem.AdminType) OrElse _
+                   (objDstItem.ItemIndex <> objSrcItem.ItemIndex) OrElse _
+                   (String.Equals(objDstItem.ResourceCode, objSrcItem.ResourceCode) = False) OrElse _
+                   (String.Equals(objDstItem.DetailMessage(), objSrcItem.DetailMessage()) = False) Then
                     Return False
                 End If
             Next
