@@ -119,6 +119,7 @@ Public Class UCtlAdminListFaxIdName
                 ' Delete is enabled only when at least one selected row is a registered entry.
                 ' Edit needs exactly one selected row.
                 SetEnabledDeleteButton(IsExist_Entry)
+                SetEnabledDefaultButton(True)
             Case Else
                 SetEnabledEditButton(False)
                 SetEnabledDeleteButton(IsExist_Entry)
