@@ -159,7 +159,7 @@ Public Class UCtlLimitSettingAll
             Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
         Else
             ' Replaces any Indeterminate state with Checked or Unchecked.
-            Me.chkClearCounter_Acs.Checked = blnClearCounter
+            Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
         End If
 
         '' "編集する" を反映
@@ -231,7 +231,7 @@ Public Class UCtlLimitSettingAll
         If objLimitSetting.ClearCounterCheck.CheckState = CheckState.Indeterminate Then
             Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
         Else
-            Me.chkClearCounter_Acs.Checked = blnClearCounter
+            Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
         End If
 
         ' "編集する" を反映
