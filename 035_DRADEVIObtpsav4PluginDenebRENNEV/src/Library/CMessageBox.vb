@@ -136,9 +136,9 @@ Namespace Library
         ''' <returns>DialogResult Enum(System.Windows.Forms)</returns>
         Public Function ShowDeleteConfirmMsg(ByVal sResource As String) As DialogResult   'E00032
 
-            ' Shows only an OK button with an Information icon, so the caller cannot read a
-            ' decline from the result.
-            Return DispInfomationMsg(Nothing, CResource.GetResource(sResource))
+            ' Shows Yes and No buttons with a Question icon, so the caller can read a decline
+            ' from the result.
+            Return DispYesNoMsg(Nothing, CResource.GetResource(sResource))
 
         End Function
 
@@ -151,8 +151,8 @@ Namespace Library
         ''' </remarks>
         Public Function ShowUpdateConfirmMsg(ByVal sResource As String) As DialogResult
 
-            ' Same as the delete message: only an OK button, so there is no Yes or No to check.
-            Return DispInfomationMsg(Nothing, CResource.GetResource(sResource))
+            ' Same as the delete message: Yes and No buttons, so the caller can check for Yes.
+            Return DispYesNoMsg(Nothing, CResource.GetResource(sResource))
 
         End Function
 
@@ -447,9 +447,9 @@ Namespace Library
         Public Function ShowConfirmMessage(ByVal sResourceNo As String, _
                                            ByVal ParamArray args() As Object) As Boolean
             ' args fill {0}, {1} and so on in order. Fewer args than placeholders throws
-            ' FormatException. The box has only an OK button.
+            ' FormatException. The box has OK and Cancel buttons.
             If MessageBox.Show(String.Format(CResource.GetResource(sResourceNo), args), myMessageBoxTitle, _
-                           MessageBoxButtons.OK) = DialogResult.OK Then
+                           MessageBoxButtons.OKCancel) = DialogResult.OK Then
                 Return True
             Else
                 Return False
