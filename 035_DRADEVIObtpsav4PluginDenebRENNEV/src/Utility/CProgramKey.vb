@@ -1820,7 +1820,7 @@ Namespace Utility
             Dim ICount As Boolean = False
             For i = 0 To objHeaderFooterStamp.HeaderFooterStampList.Count - 1
                 If objHeaderFooterStamp.HeaderFooterStampList.Item(i).Enable = "On" Then
-                    ICount = ICount Xor 1
+                    ICount = True
                 Else
                     ICount = ICount Xor 0
                 End If
