@@ -275,8 +275,8 @@ Public Class CDeviceImportController
                         Exit Sub
                     Else
                         '最後の2要素を削除する。(要素1の中に要素2が入っているため)
-                        .Forms.Item(.Forms.Count - 1) = Nothing : .Forms.RemoveAt(.Forms.Count - 1) '最後の要素を削除
-                        .Forms.Item(.Forms.Count - 1) = Nothing : .Forms.RemoveAt(.Forms.Count - 1) '最後の要素を削除
+                        CType(.Forms.Item(.Forms.Count - 1), Windows.Forms.Form).Dispose() : .Forms.RemoveAt(.Forms.Count - 1) '最後の要素を削除
+                        CType(.Forms.Item(.Forms.Count - 1), Windows.Forms.Form).Dispose() : .Forms.RemoveAt(.Forms.Count - 1) '最後の要素を削除
                         ' Example: [frmSelectDevice, frmImportFileSelecter, frmSelectABURecord]
                         ' becomes [frmSelectDevice], and nextFormControl then pushes a new
                         ' frmImportFileSelecter. The previous page therefore comes back as a fresh
