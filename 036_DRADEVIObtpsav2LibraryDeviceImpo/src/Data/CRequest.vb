@@ -188,6 +188,8 @@ Public Class CRequest
             .AbbrRequestItems = Me.AbbrRequestItems.Copy
             .TrackRequestItems = Me.TrackRequestItems.Copy
             .UserRequestItems = Me.UserRequestItems.Copy
+            If Not Me.ObjectID Is Nothing Then .ObjectID = CType(Me.ObjectID.Clone, String())
+            If Not Me.TargetIP Is Nothing Then .TargetIP = CType(Me.TargetIP.Clone, String())
         End With
         Return request
     End Function
