@@ -146,6 +146,7 @@ Public Class CResult
         With result
             .Status = Me.Status
             .FileClass = Me.FileClass
+            .LimitListSelect = Me.LimitListSelect
             .DataObject = Me.DataObject.Copy
             .AbbrAutoChange = Me.AbbrAutoChange.Copy
         End With
