@@ -90,6 +90,7 @@ Public Class CAbbrRequestItems
         With abbrRequestItems
             .SendModeOptions = Me.SendModeOptions.Copy
             .AutoChange = Me.AutoChange
+            .AutoChange2 = Me.AutoChange2
         End With
         Return abbrRequestItems
     End Function
