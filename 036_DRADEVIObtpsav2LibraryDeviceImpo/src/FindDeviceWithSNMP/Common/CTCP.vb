@@ -50,29 +50,33 @@ Namespace FindDeviceWithSNMP.Common
 
             Dim strBuf As String = ""
             Dim strIPAddress As String() = Nothing
+            Dim mc As ManagementObjectSearcher = Nothing
+            Dim moc As ManagementObjectCollection = Nothing
 
             Try
                 'WMI経由でネットワークアダプタを操作する管理オブジェクトを取得
-                Dim mc As New ManagementObjectSearcher( _
+                mc = New ManagementObjectSearcher( _
                   "SELECT * FROM Win32_NetworkAdapterConfiguration " & _
                   "WHERE MACAddress is not null")
 
                 'ネットワークアダプタを操作するためのWMIオブジェクトを取得
-                Dim moc As ManagementObjectCollection = mc.Get()
+                moc = mc.Get()
                 Dim mo As ManagementObject
 
                 'ネットワークアダプタの数だけ処理を繰り返す
                 For Each mo In moc
+                    Using mo
 
-                    'IP が有効なアダプタか。動作中のアダプタならTrue、無効化されている場合Falseとなる。
-                    If CBool(mo("IPEnabled")) = True Then
-                        '動作中のアダプタであれば、現在のサブネットマスクを取得。
-                        strIPAddress = CType(mo("IPSubnet"), String())
-                        '最初のサブネットマスクを返す
-                        For Each strBuf In strIPAddress
-                            Return strBuf
-                        Next
-                    End If
+                        'IP が有効なアダプタか。動作中のアダプタならTrue、無効化されている場合Falseとなる。
+                        If CBool(mo("IPEnabled")) = True Then
+                            '動作中のアダプタであれば、現在のサブネットマスクを取得。
+                            strIPAddress = CType(mo("IPSubnet"), String())
+                            '最初のサブネットマスクを返す
+                            For Each strBuf In strIPAddress
+                                Return strBuf
+                            Next
+                        End If
+                    End Using
                 Next
                 ' With no IP-enabled adapter that lists a subnet, the result is an empty string,
                 ' the same as any WMI failure.
@@ -81,7 +85,8 @@ Namespace FindDeviceWithSNMP.Common
             Catch ex As Exception
                 Return ""
             Finally
-
+                If moc IsNot Nothing Then moc.Dispose()
+                If mc IsNot Nothing Then mc.Dispose()
             End Try
 
         End Function
