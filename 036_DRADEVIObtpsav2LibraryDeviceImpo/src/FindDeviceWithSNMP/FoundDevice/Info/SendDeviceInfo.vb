@@ -69,6 +69,8 @@ Namespace FindDeviceWithSNMP.FoundDevice.Info
                 .OpenAPIPassword = OpenAPIPassword
                 .OpenAPIUserID = OpenAPIUserID
                 .PortNo = PortNo
+                .ProductID = ProductID
+                .UnityType = UnityType
                 .Result = Result
 
             End With
