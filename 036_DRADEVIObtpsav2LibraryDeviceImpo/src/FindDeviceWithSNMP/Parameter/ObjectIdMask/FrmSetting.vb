@@ -124,17 +124,17 @@ Public Class FrmSetting
 		Dim Index As Integer
 
 		If oDataTable.Rows.Count = 0 Then
-			Return Nothing
+			Return oObjectIdMaskCollection
 		End If
 
 		For Index = 0 To oDataTable.Rows.Count - 1
 			oObjectIdMaskInfo = New Info.CObjectIdMaskInfo
 			With oObjectIdMaskInfo
-				.DeviceName = oDataTable.Rows.Item(Index).Item(ITEM_0)
-				.DeviceNameDetail = oDataTable.Rows.Item(Index).Item(ITEM_1)
-				.ObjectID = oDataTable.Rows.Item(Index).Item(ITEM_2)
-				.IsUnity = oDataTable.Rows.Item(Index).Item(ITEM_3)
-				.ResourceCode = oDataTable.Rows.Item(Index).Item(ITEM_4)
+				.DeviceName = Convert.ToString(oDataTable.Rows.Item(Index).Item(ITEM_0))
+				.DeviceNameDetail = Convert.ToString(oDataTable.Rows.Item(Index).Item(ITEM_1))
+				.ObjectID = Convert.ToString(oDataTable.Rows.Item(Index).Item(ITEM_2))
+				.IsUnity = Not IsDBNull(oDataTable.Rows.Item(Index).Item(ITEM_3)) AndAlso CBool(oDataTable.Rows.Item(Index).Item(ITEM_3))
+				.ResourceCode = Convert.ToString(oDataTable.Rows.Item(Index).Item(ITEM_4))
 			End With
 			oObjectIdMaskCollection.Add(oObjectIdMaskInfo)
 		Next
