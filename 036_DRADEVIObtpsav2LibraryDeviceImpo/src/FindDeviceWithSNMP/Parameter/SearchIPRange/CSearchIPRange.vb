@@ -47,7 +47,7 @@ Partial Public Class CSearchIPRange
                         For Counter2 = 0 To 255
                             ' Addresses already listed by an earlier range are skipped, so
                             ' overlapping ranges do not repeat an address.
-                            If stBuilder.ToString.IndexOf(CInt(strSplitTemp(0)).ToString & "." & _
+                            If (";" & stBuilder.ToString.Replace(",", "")).IndexOf(";" & CInt(strSplitTemp(0)).ToString & "." & _
                                 CInt(strSplitTemp(1)).ToString & "." & _
                                 CInt(strSplitTemp(2)).ToString & "." & CInt(strSplitTemp(3)).ToString & ";") < 0 Then
                                 stBuilder.Append(CInt(strSplitTemp(0)).ToString & "." & _
