@@ -72,7 +72,8 @@ Public Class FrmSetting
         ' The value passes only if it prints back exactly as typed. "+5", "05", " 5" and "-0" all
         ' differ from their printed form and are refused. "-5" prints back unchanged, so negative
         ' parts get through here and are refused by the range check that follows.
-        If CInt(strData).ToString = strData Then
+        Dim intValue As Integer
+        If Integer.TryParse(strData, intValue) AndAlso intValue.ToString = strData Then
             Return False
         Else
             Return True
@@ -424,7 +425,7 @@ Public Class FrmSetting
                                 lstIPAddress.Items.Add(.Item(intCount).IpRange)
                             End If
                         Next
-                        lstIPAddress.SelectedIndex = 0
+                        If lstIPAddress.Items.Count > 0 Then lstIPAddress.SelectedIndex = 0
 
                     End If
 
