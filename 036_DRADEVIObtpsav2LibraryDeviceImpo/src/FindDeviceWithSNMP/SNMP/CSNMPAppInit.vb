@@ -28,7 +28,7 @@ Public Class CSNMPAppInit
 
             'レジストリに登録するIP( 000からloopi, 192.168.xxx.xxx -192.168.xxx.xxx, をつくる 
             Dim i As Integer, j As Integer, k As Integer, l As Integer
-            Dim regCW As Microsoft.Win32.RegistryKey
+            Dim regCW As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(REDISTRY_FOLDER)
             ' For each octet, a mask of 255 keeps the host octet and 0 gives 255. Any other mask
             ' gives the last address of the host's block: mask 192 makes the block size 64, so
             ' host octet 70 gives 127.
