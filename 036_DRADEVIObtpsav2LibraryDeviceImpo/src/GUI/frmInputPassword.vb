@@ -170,6 +170,7 @@ Public Class frmInputPassword
             ' message.
             retMsg = "Message_ErrorLoadMissing"
         Finally
+            Me.Cursor = Cursors.Default
             importDev = Nothing
 
             ' DialogResult is set only on success, which closes the dialog. After an error message
