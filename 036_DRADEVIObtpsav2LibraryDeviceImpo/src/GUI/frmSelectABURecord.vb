@@ -587,6 +587,7 @@ Friend Class frmSelectABURecord
 
         ' The first highlighted row decides the direction, and that direction is applied to every
         ' highlighted row.
+        If lstRecord.SelectedIndices.Count = 0 Then Exit Sub
         str = lstRecord.Items.Item(lstRecord.SelectedIndices(0)).SubItems(0).Text
         If str = SELECTED_TEXT_SELECT Then
             '選択 → 解除
