@@ -80,14 +80,14 @@ Public Class CheckCharacter
     End Function
 
     ''' <summary>
-    ''' Sign characters ('+' and '-') return False here and in IsHankaku, although UsefulType.Ascii
+    ''' Sign characters ('+' and '-') return True here and in IsHankaku, as UsefulType.Ascii
     ''' includes Sign.
     ''' </summary>
     Public Shared Function IsAscii(ByVal strChar As String) As Boolean
 
         Select Case GetCharacterType(strChar)
 
-            Case Characters.Type.CapitalAlphabet, Characters.Type.SmallAlphabet, Characters.Type.Numeric, Characters.Type.Symbol
+            Case Characters.Type.CapitalAlphabet, Characters.Type.SmallAlphabet, Characters.Type.Numeric, Characters.Type.Symbol, Characters.Type.Sign
 
                 Return True
             Case Else
@@ -102,7 +102,7 @@ Public Class CheckCharacter
 
         Select Case GetCharacterType(strChar)
 
-            Case Characters.Type.CapitalAlphabet, Characters.Type.SmallAlphabet, Characters.Type.Numeric, Characters.Type.Symbol, Characters.Type.HanKana
+            Case Characters.Type.CapitalAlphabet, Characters.Type.SmallAlphabet, Characters.Type.Numeric, Characters.Type.Symbol, Characters.Type.Sign, Characters.Type.HanKana
 
                 Return True
             Case Else
