@@ -79,9 +79,10 @@ Public Class IP
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Shared Function IsWithSign(ByVal strData As String) As Boolean
-        ' Requires numeric text, because CInt is applied first. For example, "007" gives 7, and
-        ' "7" <> "007", so the result is True.
-        If CInt(strData).ToString() = strData Then
+        ' Text that is not an Integer gives True. For example, "007" gives 7, and "7" <> "007",
+        ' so the result is True.
+        Dim intValue As Integer
+        If Integer.TryParse(strData, intValue) AndAlso intValue.ToString() = strData Then
             Return False
         Else
             Return True
