@@ -24,7 +24,7 @@ Public Class FormInit
     Public Const DEFAULT_HELP_LEFT As Integer = 8
 
     Dim myStartupPath As String = Application.StartupPath
-    Dim myHelpNameSpace As String = myHelpNameSpace & Path.DirectorySeparatorChar & HELP_NAMESPACE
+    Dim myHelpNameSpace As String = myStartupPath & Path.DirectorySeparatorChar & HELP_NAMESPACE
 
 #Region "SetResource"
 
@@ -78,7 +78,6 @@ Public Class FormInit
                         .Height = 48
                         .Width = 594
                     End With
-                    bFoundPnlFooter = True
                 Case "pnlFooter"
                     With ctl
                         .Left = 0
