@@ -168,7 +168,7 @@ Public Class PsaComboBox
                 .lblText.Text = sLabelText
             End If
 
-            InitializeWithLabel(sLabelText)
+            .InitializeWithLabel(sLabelText)
         End With
     End Sub
 #End Region
