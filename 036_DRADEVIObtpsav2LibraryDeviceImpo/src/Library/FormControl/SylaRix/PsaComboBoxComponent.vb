@@ -61,10 +61,10 @@ Public Class PsaComboBoxComponent
 #Region "Public Property"
     Public Overloads ReadOnly Property SelectedText() As String
         Get
-            If Me.SelectedValue.GetType Is GetType(String) Then
+            If Me.SelectedValue Is Nothing OrElse Me.SelectedValue.GetType Is GetType(String) OrElse Not TypeOf Me.SelectedItem Is DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem Then
                 Return Me.Text
             Else
-                Dim objItem As DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem = CType(Me.SelectedValue, DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem)
+                Dim objItem As DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem = CType(Me.SelectedItem, DRADEVIO.bt.psa.v2.Library.Combo.CComboBoxListItem)
                 Return objItem.DisplayMember
             End If
         End Get
