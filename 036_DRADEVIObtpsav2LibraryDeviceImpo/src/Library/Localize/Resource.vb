@@ -19,7 +19,7 @@ Public Class Resource
             ' "Message_ExitSystem" becomes
             ' "DRADEVIO_bt_psa_v2_Library_DeviceImportLib_Message_ExitSystem".
             strPropertyValue = My.Resources.Resources.ResourceManager.GetString(getNormalizedNamespace(strResourceCode))
-            If strResourceCode = strPropertyValue Then
+            If strPropertyValue Is Nothing OrElse strResourceCode = strPropertyValue Then
                 Log.ApendLog(strResourceCode & "," & sTag & "," & tText, "")
             End If
             ' A value that is just one carriage return counts as empty.
