@@ -164,7 +164,7 @@ Public Class CMitaLio
         Dim retArray As DataObject.IDevice() = New DataObject.IDevice(7) {}
 
         ' Callers read the formats by position: 0 is the V401 source, 1 is V34, 2 is V322, 3
-        ' is V40, 4 is V31, 5 is V30, 6 is V23 and 7 is V20.
+        ' is V40, 4 is V31, 5 is V30, 6 is V23, 7 is V20 and 8 is V32.
         retArray(0) = fr4
         retArray(1) = dv34
         retArray(2) = dv322
@@ -173,6 +173,7 @@ Public Class CMitaLio
         retArray(5) = dv30
         retArray(6) = dv23
         retArray(7) = dv20
+        retArray(8) = dv32
         Return retArray
     End Function
 
