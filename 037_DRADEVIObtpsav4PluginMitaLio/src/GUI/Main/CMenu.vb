@@ -576,6 +576,7 @@ Namespace GUI.Main
                     Or .mnuFileImportFromICCardFileSerial.Enabled _
                     Or .mnuFileImportFromHidICCardFile.Enabled _
                     Or .mnuFileImportFromOldDeviceFile.Enabled _
+                    Or .mnuFileImportFromFileAll.Enabled _
                     Or .mnuFileImportRtua.Enabled Then     ' @Add 2014/09/09
                     blnImportEnabled = True
                 Else
@@ -585,6 +586,7 @@ Namespace GUI.Main
                 blnExportEnabled = .mnuFileExportTrack.Enabled _
                              Or .mnuFileExportUser.Enabled _
                              Or .mnuFileExportAddress.Enabled _
+                             Or .mnuFileExportAll.Enabled _
                              Or .mnuFileExportRtua.Enabled     ' @Add 2014/09/09
             End With
         End Sub
