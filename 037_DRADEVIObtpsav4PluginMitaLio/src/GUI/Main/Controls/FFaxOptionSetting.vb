@@ -29,10 +29,10 @@ Public Class FFaxOptionSetting
             Return mySendMode
         End Get
         Set(ByVal Value As SendModeType)
-            ' This setter does not refresh the radios, and the display is only filled in the
-            ' constructor. The next radio change overwrites the value with whatever the radios
-            ' show.
+            ' The radios are refreshed here so that the display and the returned value agree.
             mySendMode = Value
+            updateDisplay()
+            updateEnableDisable()
         End Set
     End Property
 
@@ -42,6 +42,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As TargetModelType)
             myDeviceType = Value
+            updateDisplay()
+            updateEnableDisable()
         End Set
     End Property
 #End Region
