@@ -475,7 +475,7 @@ Namespace UserAuth
                                 Return EAuthMode.ErrorMode
                         End Select
 
-                    Case Parameter.CAuthMode.AuthType_DeviceServer
+                    Case Parameter.CAuthMode.AuthType_DeviceServer, Parameter.CAuthMode.AuthType_DeviceExtServer
                         Select Case Me.TrackMode.TrackType
                             Case Parameter.CTrackMode.TrackType_None
                                 Return EAuthMode.DeviceServer
@@ -491,7 +491,6 @@ Namespace UserAuth
                     Case Parameter.CAuthMode.AuthType_MiddleServer
                         Return EAuthMode.MiddleServer
 
-                    Case Parameter.CAuthMode.AuthType_DeviceExtServer
                     Case Else
                         Return EAuthMode.ErrorMode
                 End Select
