@@ -463,7 +463,7 @@ Namespace UserAuth
                                 Case Else
                                     Return EAuthMode.ErrorMode
                             End Select
-                        Case CAuthMode.AuthType_DeviceAndServer
+                        Case CAuthMode.AuthType_DeviceAndServer, CAuthMode.AuthType_DeviceAndExtServer
                             Select Case Me.TrackMode.TrackType
                                 Case CTrackMode.TrackType_None
                                     Return EAuthMode.DeviceServer
@@ -477,7 +477,6 @@ Namespace UserAuth
                         Case CAuthMode.AuthType_MiddleServer
                             'MiddleServerをした場合は使用するしないに関わらずMiddleServerとする。
                             Return EAuthMode.MiddleServer
-                        Case CAuthMode.AuthType_DeviceAndExtServer
                         Case Else
                             Return EAuthMode.ErrorMode
                     End Select
