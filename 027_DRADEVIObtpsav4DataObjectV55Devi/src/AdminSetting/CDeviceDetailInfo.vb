@@ -11,7 +11,7 @@ Public Class CDeviceDetailInfo
 #Region "Member variables"
     ''' <summary>
     ''' The members used by Copy and Equals start as new instances, because both methods call into
-    ''' them without a null check.
+    ''' them without a null check. Sensor may be Nothing and is checked before use.
     ''' </summary>
     Private myDeviceGeneralInfo As New CDeviceGeneralInfo
     Private myLoadingOption As New CLoadingOption
