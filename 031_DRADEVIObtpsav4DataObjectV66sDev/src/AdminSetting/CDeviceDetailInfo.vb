@@ -103,7 +103,7 @@ Namespace AdminSetting
 
         ''' <summary>
         ''' Creates the members that Copy and Equals use, so a new object can be copied or compared
-        ''' without setting them first.
+        ''' without setting them first. Sensor stays unset until assigned.
         ''' </summary>
         Public Sub New()
             myDeviceGeneralInfo = New CDeviceGeneralInfo()
