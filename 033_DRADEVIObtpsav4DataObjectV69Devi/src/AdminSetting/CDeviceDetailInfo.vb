@@ -102,13 +102,13 @@ Public Class CDeviceDetailInfo
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function Copy() As CDeviceDetailInfo
-        ' Builds a new object and replaces each of the six members below with that member's own
+        ' Builds a new object and replaces each of the seven members below with that member's own
         ' Copy, so editing the result does not change this object.
         Dim info As New CDeviceDetailInfo
         'プロパティ
         With info
-            ' Each member must be non-Nothing here; a member set to Nothing through its property
-            ' makes Copy throw NullReferenceException.
+            ' Each member other than Sensor must be non-Nothing here; such a member set to Nothing
+            ' through its property makes Copy throw NullReferenceException.
             .DeviceGeneralInfo = Me.DeviceGeneralInfo.Copy()
             .LoadingOption = Me.LoadingOption.Copy()
             .ControllerInfList = Me.ControllerInfList.Copy()
