@@ -372,6 +372,8 @@ Namespace AdminSetting.Permanent
                 If Me.myAddressLock = Nothing OrElse Me.myAddressLock.Length = 0 Then
                     Me.myAddressLock = False
                 End If
+                If Me.myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If Me.myAddressLock.Equals(AddressLock_FixedAdmin) OrElse Me.myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CType(Me.myAddressLock, Boolean)
 
             End Get
@@ -389,7 +391,7 @@ Namespace AdminSetting.Permanent
                 If Me.myAddressLock = Nothing OrElse Me.myAddressLock.Length = 0 Then
                     Me.myAddressLock = False
                 End If
-                Return CType(Not CType(Me.myAddressLock, Boolean), Boolean)
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 Me.myAddressLock = Not value
