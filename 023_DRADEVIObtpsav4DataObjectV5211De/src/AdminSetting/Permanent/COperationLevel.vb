@@ -112,6 +112,8 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = False
                 End If
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CBool(myAddressLock)
             End Get
         End Property
@@ -127,7 +129,7 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = False
                 End If
-                Return Not CBool(myAddressLock)
+                Return Not IsAddressLock
             End Get
         End Property
 
