@@ -367,6 +367,8 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CType(False, String)
                 End If
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CType(myAddressLock, Boolean)
             End Get
             Set(ByVal value As Boolean)
@@ -382,7 +384,7 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CType(False, String)
                 End If
-                Return CType(myAddressLock, Boolean) = False
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 myAddressLock = CType(CType(value, Boolean) = False, String)
