@@ -538,6 +538,8 @@ Namespace AdminSetting.Permanent
                     myAddressLock = CStr(False)
                 End If
                 ' CType to Boolean converts text the same way CBool does.
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CType(myAddressLock, Boolean)
             End Get
             Set(ByVal value As Boolean)
@@ -553,7 +555,7 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CStr(False)
                 End If
-                Return Not CType(myAddressLock, Boolean)
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 myAddressLock = CStr(Not value)
