@@ -376,8 +376,10 @@ Public Class COperationLevel
                 '初期値をFalseセットする
                 myAddressLock = CStr(False)
             End If
-            ' AddressLock_* values such as "Allow" are not Boolean text, so CBool throws
-            ' InvalidCastException on them.
+            ' Of the AddressLock_* values, Allow reads as False and FixedAdminAddr and
+            ' PriorityUserAddr read as True.
+            If myAddressLock.Equals(AddressLock_Allow) Then Return False
+            If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
             Return CBool(myAddressLock)
         End Get
         Set(ByVal value As Boolean)
@@ -405,7 +407,7 @@ Public Class COperationLevel
                 '初期値をFalseセットする
                 myAddressLock = CStr(False)
             End If
-            Return Not CBool(myAddressLock)
+            Return Not IsAddressLock
         End Get
         Set(ByVal value As Boolean)
             'そのまま文字列変換して保持しておく
