@@ -430,7 +430,7 @@ Namespace AdminSetting.Permanent
 
         ''' <summary>
         ''' Same pattern as IsPriorityJobChangeLock. It reads and writes the same field as
-        ''' AddressLock, which carries no text values of its own.
+        ''' AddressLock; of the AddressLock_ values, Allow reads as False and the others as True.
         ''' </summary>
         <XmlIgnore()> _
         Public Property IsAddressLock() As Boolean
@@ -438,6 +438,8 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CStr(False)
                 End If
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CType(myAddressLock, Boolean)
             End Get
             Set(ByVal Value As Boolean)
@@ -451,7 +453,7 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CStr(False)
                 End If
-                Return Not CType(myAddressLock, Boolean)
+                Return Not IsAddressLock
             End Get
             Set(ByVal Value As Boolean)
                 myAddressLock = CStr(Not Value)
