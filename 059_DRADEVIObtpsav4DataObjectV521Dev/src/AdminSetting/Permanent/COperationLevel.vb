@@ -44,8 +44,8 @@ Namespace AdminSetting.Permanent
         Public Const FUNC_COMMON_OFF As String = "Off"
 
         ''' <summary>
-        ''' The Boolean views of AddressLock and DirectEditAddressLock cannot read these values.
-        ''' CBool accepts none of them, so they are only usable through the string properties.
+        ''' IsAddressLock reads Allow as False and FixedAdminAddr and PriorityUserAddr as True. The
+        ''' DirectEditAddressLock values are only usable through the string properties.
         ''' </summary>
         Public Const AddressLock_Allow As String = "Allow"
         Public Const AddressLock_FixedAdmin As String = "FixedAdminAddr"
@@ -295,6 +295,8 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CStr(False)
                 End If
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CBool(myAddressLock)
             End Get
             Set(ByVal Value As Boolean)
@@ -306,7 +308,7 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = CStr(False)
                 End If
-                Return Not CBool(myAddressLock)
+                Return Not IsAddressLock
             End Get
             Set(ByVal Value As Boolean)
                 myAddressLock = CStr(Not Value)
