@@ -378,6 +378,8 @@ Public Class COperationLevel
             If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                 myAddressLock = CStr(False)
             End If
+            If myAddressLock.Equals(AddressLock_Allow) Then Return False
+            If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
             Return CBool(myAddressLock)
         End Get
     End Property
@@ -394,7 +396,7 @@ Public Class COperationLevel
             If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                 myAddressLock = CStr(False)
             End If
-            Return Not CBool(myAddressLock)
+            Return Not IsAddressLock
         End Get
     End Property
     ''' <summary>
