@@ -384,6 +384,8 @@ Namespace AdminSetting.Permanent
             If (Me.myAddressLock = Nothing) OrElse (Me.myAddressLock.Length = 0) Then
                 Me.myAddressLock = False
             End If
+            If Me.myAddressLock.Equals(AddressLock_Allow) Then Return False
+            If Me.myAddressLock.Equals(AddressLock_FixedAdmin) OrElse Me.myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
             Return CBool(Me.myAddressLock)
         End Get
         Set(ByVal Value As Boolean)
@@ -398,7 +400,7 @@ Namespace AdminSetting.Permanent
             If (Me.myAddressLock = Nothing) OrElse (Me.myAddressLock.Length = 0) Then
                 Me.myAddressLock = False
             End If
-            Return Not CBool(Me.myAddressLock)
+            Return Not IsAddressLock
         End Get
         Set(ByVal Value As Boolean)
             Me.myAddressLock = Not Value
