@@ -418,6 +418,8 @@ Namespace AdminSetting.Permanent
                 If Me.myAddressLock = Nothing OrElse Me.myAddressLock.Length = 0 Then
                     Me.myAddressLock = False
                 End If
+                If Me.myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If Me.myAddressLock.Equals(AddressLock_FixedAdmin) OrElse Me.myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return Me.myAddressLock
             End Get
             Set(ByVal value As Boolean)
@@ -437,7 +439,7 @@ Namespace AdminSetting.Permanent
                 If Me.myAddressLock = Nothing OrElse Me.myAddressLock.Length = 0 Then
                     Me.myAddressLock = False
                 End If
-                Return Not Me.myAddressLock
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 ' Granting permission stores "False" in AddressLock.
