@@ -104,8 +104,8 @@ Namespace AdminSetting.Permanent
         ''' <summary>Address Lock</summary>
         Public Property AddressLock() As String
             Set(ByVal Value As String)
-                ' This is stored as given with no validation. IsAddressLock reads it with CBool,
-                ' so that view needs "True", "False" or numeric text here.
+                ' This is stored as given with no validation. IsAddressLock reads the AddressLock_
+                ' constants and otherwise needs "True", "False" or numeric text here.
                 myAddressLock = Value
             End Set
             Get
@@ -402,6 +402,8 @@ Namespace AdminSetting.Permanent
                     ' CBool throw here.
                     myAddressLock = False
                 End If
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CBool(myAddressLock)
             End Get
             Set(ByVal value As Boolean)
@@ -418,7 +420,7 @@ Namespace AdminSetting.Permanent
                     myAddressLock.Length = 0 Then
                     myAddressLock = False
                 End If
-                Return Not CBool(myAddressLock)
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 ' This stores the inverse of the permission in the shared AddressLock field.
