@@ -314,6 +314,8 @@ Namespace AdminSetting.Permanent
                     myAddressLock = CType(False, String)
                 End If
 
+                If Me.myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If Me.myAddressLock.Equals(AddressLock_FixedAdmin) OrElse Me.myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CType(Me.myAddressLock, Boolean)
             End Get
             Set(ByVal value As Boolean)
@@ -327,7 +329,7 @@ Namespace AdminSetting.Permanent
                     myAddressLock = CType(False, String)
                 End If
 
-                Return Not CType(Me.myAddressLock, Boolean)
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 Me.myAddressLock = CType(Not value, String)
