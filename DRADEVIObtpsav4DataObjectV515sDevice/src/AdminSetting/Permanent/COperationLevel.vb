@@ -384,6 +384,8 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = False
                 End If
+                If myAddressLock.Equals(AddressLock_Allow) Then Return False
+                If myAddressLock.Equals(AddressLock_FixedAdmin) OrElse myAddressLock.Equals(AddressLock_PriorityUser) Then Return True
                 Return CType(myAddressLock, Boolean)
             End Get
             Set(ByVal value As Boolean)
@@ -396,7 +398,7 @@ Namespace AdminSetting.Permanent
                 If myAddressLock = Nothing OrElse myAddressLock.Length = 0 Then
                     myAddressLock = False
                 End If
-                Return Not CType(myAddressLock, Boolean)
+                Return Not IsAddressLock
             End Get
             Set(ByVal value As Boolean)
                 myAddressLock = Not value
