@@ -67,6 +67,15 @@ Public Class V55DeviceTests
         Assert.False(list(2).IsEntry())
     End Sub
 
+    <Fact>
+    Public Sub DeviceAndExtensionServerAuthWithAccountTrackingIsADeviceServerTrackMode()
+        Dim setting As New Device.UserAuth.CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndExtServer"
+        setting.TrackMode.TrackType = "AccountPassword"
+
+        Assert.Equal(Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack, setting.AuthenticateMode)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub
