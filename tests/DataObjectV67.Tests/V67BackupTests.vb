@@ -38,6 +38,18 @@ Public Class V67BackupTests
         Assert.Equal("192.0.2.9", loadedFilter.PacketFiltering.AddressRangeList(0).IPv4Address.EndAddress)
     End Sub
 
+    <Fact>
+    Public Sub OperationLevelReadsItsOwnAddressLockValuesAsFlags()
+        Dim level As New Device.AdminSetting.Permanent.COperationLevel
+        level.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_FixedAdmin
+        Assert.True(level.IsAddressLock)
+        Assert.False(level.IsAddressLock_Permission)
+
+        level.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(level.IsAddressLock)
+        Assert.True(level.IsAddressLock_Permission)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub
