@@ -24,7 +24,7 @@ Namespace AdminSetting.DetailInfo.Parameter
         Public Enum SsdTypeEnum As Integer
             ''' <summary>
             ''' The values are implicit: Ssd512M = 0, Ssd1G = 1 and SsdNothing = 2. Reordering the
-            ''' members changes them, including what an unmatched string maps to.
+            ''' members changes them.
             ''' </summary>
             Ssd512M
             Ssd1G
@@ -77,9 +77,9 @@ Namespace AdminSetting.DetailInfo.Parameter
                     Return CSsd.SsdTypeEnum.Ssd512M
                 Case "1G".Equals(Me.m_SsdType)
                     Return CSsd.SsdTypeEnum.Ssd1G
-                ' This branch has no Return, so the function ends with its default value 0, which
-                ' is Ssd512M.
+                ' Any other value gives SsdNothing.
                 Case Else
+                    Return CSsd.SsdTypeEnum.SsdNothing
             End Select
         End Function
     End Class
