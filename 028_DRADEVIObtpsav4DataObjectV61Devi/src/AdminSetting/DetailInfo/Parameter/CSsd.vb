@@ -95,6 +95,7 @@ Public Class CSsd
             ' Reached only for the exact text "1G". Matching is case-sensitive.
             Return SsdTypeEnum.Ssd1G
         End If
+        Return SsdTypeEnum.SsdNothing
     End Function
 End Class
 End Namespace
