@@ -118,7 +118,7 @@ Namespace AdminSetting.DetailInfo.Parameter
             ElseIf "1G".Equals(m_SsdType) Then
                 Return SsdTypeEnum.Ssd1G
             End If
-
+            Return SsdTypeEnum.SsdNothing
         End Function
 #End Region
 
