@@ -550,9 +550,8 @@ Namespace AdminSetting.Network
         '	備考		:
         '*********************************************************************
         Public Function Copy() As CWindowsNetwork
-            ' myEnable has no public property, so the copy keeps the constructor's "False"
-            ' whatever IsEnable is on this object, and Equals leaves it out as well. ScanFunction,
-            ' PrintFunction and Wins must be non-Nothing.
+            ' The copy keeps IsEnable, but Equals leaves it out. ScanFunction, PrintFunction and
+            ' Wins must be non-Nothing.
             Copy = Nothing
             'ローカル変数の宣言
             Dim tmpData As CWindowsNetwork
@@ -573,6 +572,8 @@ Namespace AdminSetting.Network
                 .Wins = Wins.Copy
                 'DirectHosting
                 .DirectHosting = DirectHosting
+                'IsEnable
+                .IsEnable = IsEnable
             End With
             'オブジェクトを返す
             Copy = tmpData
