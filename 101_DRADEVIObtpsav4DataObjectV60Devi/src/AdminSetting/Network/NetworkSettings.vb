@@ -110,6 +110,7 @@ Namespace AdminSetting.Network
                 .Wins = Wins.Copy()
                 .SmbServerSetting = SmbServerSetting.Copy
                 .DirectHosting = DirectHosting
+                .IsEnable = IsEnable
             End With
             Return objInfo
         End Function
