@@ -580,8 +580,8 @@ Namespace AdminSetting.Network
 
         ''' <summary>
         ''' Initialised from Boolean False, giving "False". This field has no public property, so
-        ''' XmlSerializer does not write it, and Copy and Equals below do not carry it. IsEnable is
-        ''' its only access.
+        ''' XmlSerializer does not write it, and Equals below does not compare it. Copy carries it
+        ''' through IsEnable, its only access.
         ''' </summary>
         Private myEnable As String = False                  ' Nullable
 
@@ -684,6 +684,7 @@ Namespace AdminSetting.Network
                 .ScanFunction = ScanFunction.Copy
                 .PrintFunction = PrintFunction.Copy
                 .Wins = Wins.Copy
+                .IsEnable = IsEnable
             End With
             Return objWindowsNetwork
         End Function
