@@ -174,8 +174,7 @@ Public Class CWindowsNetwork
         Public Function Copy() As CWindowsNetwork
             Dim retObj As New CWindowsNetwork
 
-            ' Strings are assigned directly, and child objects go through their own Copy. IsEnable
-            ' is not among the copied values, so a copy starts with it False.
+            ' Strings are assigned directly, and child objects go through their own Copy.
             With retObj
                 .WorkGroup = Me.WorkGroup
                 .Host = Me.Host
@@ -185,6 +184,7 @@ Public Class CWindowsNetwork
                 .Wins = Me.Wins.Copy
                 .SmbServerSetting = Me.SmbServerSetting.Copy
                 .DirectHosting = Me.DirectHosting
+                .IsEnable = Me.IsEnable
             End With
 
             Return retObj
