@@ -216,8 +216,7 @@ Namespace AdminSetting.Network
         ''' <returns>複製されたインスタンス</returns>
         ''' <remarks></remarks>
         Public Function Copy() As CWindowsNetwork
-            ' The Enable flag has only an XmlIgnore Boolean view and is not copied here. A copy
-            ' always has IsEnable False whatever the source held, and the flag never reaches XML.
+            ' The Enable flag has only an XmlIgnore Boolean view, so it never reaches XML.
             Dim objNew As New CWindowsNetwork
             objNew.WorkGroup = Me.WorkGroup
             objNew.Host = Me.Host
@@ -230,6 +229,7 @@ Namespace AdminSetting.Network
             ' own Copy and must not be Nothing.
             objNew.DirectHosting = Me.DirectHosting
             objNew.SmbBrowsing = Me.SmbBrowsing
+            objNew.IsEnable = Me.IsEnable
             Return objNew
         End Function
 
