@@ -777,7 +777,7 @@ Namespace Address.Parameter
             ' Stores "None", not the "" the field starts with.
             mySpecialOriginModeType = SpacialOrigin_None
             myResolution.SetDefault()
-            myResolution.SetDefault()
+            myFaxResolution.SetDefault()
             myFileFormat = ScanFaxType_Pdf
             myOutputPageMode = OutputPageMode_AllPage
             myPageUnit = "1"
