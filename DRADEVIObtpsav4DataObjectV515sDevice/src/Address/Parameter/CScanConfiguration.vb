@@ -772,7 +772,7 @@ Namespace Address.Parameter
             ' Stores "None", not the "" the field starts with.
             mySpecialOriginModeType = SpacialOrigin_None
             myResolution.SetDefault()
-            myResolution.SetDefault()
+            myFaxResolution.SetDefault()
             myFileFormat = ScanFaxType_Pdf
             myZoom.SetDefault()
             myOriginalErase.SetDefault()
