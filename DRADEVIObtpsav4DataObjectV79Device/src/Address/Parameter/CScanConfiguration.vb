@@ -593,7 +593,7 @@ Public Class CScanConfiguration
         Me.myOriginalSize.SetDefault()
         Me.mySpecialOriginModeType = SpacialOrigin_None
         Me.myResolution.SetDefault()
-        Me.myResolution.SetDefault()
+        Me.myFaxResolution.SetDefault()
         Me.myFileFormat = ScanFaxType_Pdf
         Me.myOutputPageMode = OutputPageMode_AllPage
         Me.myPageUnit = "1"
