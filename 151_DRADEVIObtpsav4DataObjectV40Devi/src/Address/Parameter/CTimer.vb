@@ -95,7 +95,8 @@ Namespace Address.Parameter
 #Region "アクセサプロパティ"
         <XmlIgnore()> Public Property IsEnable() As Boolean
             Get
-                ' Text that is not a Boolean or a number makes this throw InvalidCastException.
+                ' Empty text reads as False; other text that is not a Boolean or a number throws.
+                If String.IsNullOrEmpty(myEnable) Then Return False
                 Return CType(myEnable, Boolean)
             End Get
 
