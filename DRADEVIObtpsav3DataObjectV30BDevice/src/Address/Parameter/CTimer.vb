@@ -105,8 +105,8 @@ Namespace Address.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' CBool throws InvalidCastException on the initial empty Enable, so SetDefault
-                ' must run or Enable must be assigned before this is read.
+                ' The initial empty Enable reads as False; other text CBool cannot read throws.
+                If String.IsNullOrEmpty(myEnable) Then Return False
                 Return CBool(myEnable)
             End Get
             Set(ByVal value As Boolean)
