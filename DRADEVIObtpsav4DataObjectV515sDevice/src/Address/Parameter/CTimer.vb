@@ -4,9 +4,8 @@ Namespace Address.Parameter
 
 #Region "private member"
         ''' <summary>
-        ''' A new instance starts with Enable "", but SetDefault stores "False". IsEnable, and so
-        ''' Equals, needs text CBool accepts. Set Enable through SetDefault, Enable or IsEnable
-        ''' before comparing.
+        ''' A new instance starts with Enable "", which IsEnable reads as False; SetDefault stores
+        ''' "False".
         ''' </summary>
         Private myEnable As String = ""
         Private myTimeAccessValue As New CTimeAccessValue
@@ -102,7 +101,8 @@ Namespace Address.Parameter
         <Xml.Serialization.XmlIgnore()> Public Property IsEnable() As Boolean
             Get
                 ' CBool accepts "True"/"False" in any case and numeric text. Any other text,
-                ' including "", raises InvalidCastException.
+                ' except "", which reads as False, raises InvalidCastException.
+                If String.IsNullOrEmpty(myEnable) Then Return False
                 Return CBool(myEnable)
             End Get
             Set(ByVal value As Boolean)
