@@ -48,8 +48,7 @@ Namespace Address.Parameter
         ''' <remarks></remarks>
         Public Sub New()
 
-            ' Starts empty, which IsEnable cannot parse. Equals needs Enable set first, for
-            ' example by SetDefault, which stores "False".
+            ' Starts empty, which IsEnable reads as False. SetDefault stores "False".
             myEnable = ""
             myTimeAccessValue = New CTimeAccessValue
         End Sub
@@ -114,6 +113,7 @@ Namespace Address.Parameter
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
+                If String.IsNullOrEmpty(myEnable) Then Return False
                 Return CType(myEnable, Boolean)
             End Get
             Set(ByVal Value As Boolean)
