@@ -137,6 +137,7 @@ Namespace Address.Parameter
                 If Not Me.AddressType.Equals(.AddressType) Then Return False
                 If Not Me.AddressNo.Equals(.AddressNo) Then Return False
                 If Not Me.CertSize.Equals(.CertSize) Then Return False
+                If Not String.Equals(Me.AddressKind, .AddressKind) Then Return False
                 ''CertData
                 If IsNothing(Me.CertData) Then
                     ' Two missing certificates are equal. A missing one is never equal to a
