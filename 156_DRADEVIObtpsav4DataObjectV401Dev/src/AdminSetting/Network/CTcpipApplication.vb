@@ -708,14 +708,13 @@ Namespace AdminSetting.Network
         ''' <returns>指定AccessType名のオブジェクトのインデックス位置を返します.</returns>
         ''' <remarks></remarks>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
-            ' Returns 0 both when nothing matches and on an empty list, which is the same value as
-            ' a match at the first position. A result of 0 does not prove a match.
             For nCnt As Integer = 0 To Count - 1
                 If Me(nCnt).AccessType = _AccessType Then
                     Return nCnt
                 End If
             Next
-            Return 0
+            ' Returns -1 when no user matches.
+            Return -1
         End Function
 
         ''' <summary>SnmpCommunityパスワード情報が設定されているか取得する関数</summary>
