@@ -90,8 +90,7 @@ Namespace AdminSetting.Network
         End Function
 
         ''' <summary>
-        ''' Returns 0 both for a match at the first position and for no match at all, so the result
-        ''' alone cannot tell them apart. With duplicate access types the first index wins.
+        ''' Returns -1 when no user matches. With duplicate access types the first index wins.
         ''' </summary>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
 
@@ -101,7 +100,8 @@ Namespace AdminSetting.Network
                 End If
             Next
 
-            Return 0
+            ' Returns -1 when no user matches.
+            Return -1
 
         End Function
 
