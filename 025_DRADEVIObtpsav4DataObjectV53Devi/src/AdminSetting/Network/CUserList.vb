@@ -140,8 +140,8 @@ Namespace AdminSetting.Network
                 End If
             Next
 
-            ' Returns 0 when no user matches, which cannot be told apart from a match at index 0.
-            Return 0
+            ' Returns -1 when no user matches.
+            Return -1
         End Function
         '##############################
         'Function Name : IsSetPassword
