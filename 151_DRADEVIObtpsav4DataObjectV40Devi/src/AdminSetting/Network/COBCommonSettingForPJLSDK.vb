@@ -1133,8 +1133,7 @@ Namespace AdminSetting.Network
 
         ''' <summary>
         ''' Returns the position of the first user whose AccessType matches exactly. When no user
-        ''' matches, the result is also 0, the same as a match in the first slot. With an empty list
-        ''' it is 0 as well.
+        ''' matches, or the list is empty, the result is -1.
         ''' </summary>
         Public Function GetIndexByAccessTypeIndex(ByVal _AccessType As String) As Integer
             For Idx As Integer = 0 To Me.Count - 1
@@ -1142,7 +1141,8 @@ Namespace AdminSetting.Network
                     Return Idx
                 End If
             Next
-            Return 0
+            ' Returns -1 when no user matches.
+            Return -1
         End Function
 
         ''' <summary>
