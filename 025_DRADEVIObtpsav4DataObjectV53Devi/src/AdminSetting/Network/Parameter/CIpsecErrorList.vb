@@ -47,7 +47,7 @@ Namespace AdminSetting.Network.Parameter
         Public Function Copy() As CIpsecErrorList
             Dim objList As CIpsecErrorList = New CIpsecErrorList()
             For i As Integer = 0 To Count - 1
-                objList.Add(Me(i))
+                objList.Add(Me(i).Copy())
             Next
             Return objList
         End Function
