@@ -101,9 +101,7 @@ Namespace AdminSetting.Network.Parameter
             Dim i As Integer
 
             For i = 0 To Me.Count - 1
-                ' Each item is added as Item returns it. No per-item copy is made here, unlike
-                ' CIpsecPolicyList.Copy.
-                newInfo.Add(Me.Item(i))
+                newInfo.Add(Me.Item(i).Copy())
             Next
 
             Return newInfo
