@@ -57,7 +57,7 @@ Namespace AdminSetting.Network.Parameter
 
             For i As Integer = 0 To Count - 1
 
-                Call objInfo.Add(Me.Item(i))
+                Call objInfo.Add(Me.Item(i).Copy())
             Next
             Copy = objInfo
         End Function
