@@ -214,12 +214,15 @@ Namespace AdminSetting.Permanent.Parameter
                 ' The first mismatching field returns False and the rest are not read.
                 If Not Me.Index.Equals(.Index) Then Return False
                 If Not Me.SelectFunction.Equals(.SelectFunction) Then Return False
+                If Not Me.Application.Equals(.Application) Then Return False
+                If Not Me.CopySetting.Equals(.CopySetting) Then Return False
                 If Not Me.ScanFax.Equals(.ScanFax) Then Return False
                 If Not Me.SystemBox.Equals(.SystemBox) Then Return False
                 If Not Me.CopyProgramId.Equals(.CopyProgramId) Then Return False
                 If Not Me.CopyProgramIconId.Equals(.CopyProgramIconId) Then Return False
                 If Not Me.ScanFaxProgramId.Equals(.ScanFaxProgramId) Then Return False
                 If Not Me.ScanFaxProgramIconId.Equals(.ScanFaxProgramIconId) Then Return False
+                If Not Me.OpenapiAppliName.Equals(.OpenapiAppliName) Then Return False
                 If Not Me.OpenapiAppliListIconId.Equals(.OpenapiAppliListIconId) Then Return False
                 If Not Me.OpenapiAppGroupId.Equals(.OpenapiAppGroupId) Then Return False
             End With
