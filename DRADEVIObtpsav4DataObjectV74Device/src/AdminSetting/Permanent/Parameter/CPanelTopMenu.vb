@@ -247,9 +247,7 @@ Namespace AdminSetting.Permanent.Parameter
         ''' </remarks>
         ''' -----------------------------------------------------------------------------
         Public Overloads Function Equals(ByVal objInfo As CPanelTopMenu) As Boolean
-            ' Only ten members are compared. Application, CopySetting and OpenapiAppliName are not
-            ' checked, so two entries that differ only in those three are Equal. objInfo must not
-            ' be Nothing.
+            ' All thirteen members are compared. objInfo must not be Nothing.
             With objInfo
                 ' Every comparison is ordinal and case-sensitive. A member that is Nothing on this
                 ' side throws NullReferenceException.
@@ -257,6 +255,15 @@ Namespace AdminSetting.Permanent.Parameter
                     Return (False)
                 End If
                 If (Me.SelectFunction.Equals(.SelectFunction) = False) Then
+                    Return (False)
+                End If
+                If (Me.Application.Equals(.Application) = False) Then
+                    Return (False)
+                End If
+                If (Me.CopySetting.Equals(.CopySetting) = False) Then
+                    Return (False)
+                End If
+                If (Me.OpenapiAppliName.Equals(.OpenapiAppliName) = False) Then
                     Return (False)
                 End If
                 If (Me.ScanFax.Equals(.ScanFax) = False) Then
