@@ -622,14 +622,15 @@ Namespace UserAuth.Parameter
         ''' </summary>
         Public Sub SetDefault()
             ' Nested settings are reset in place through their own SetDefault, so references
-            ' already handed out see the reset. OverWritePassword, TargetTrackType,
-            ' CopyCustomPattern and ScanCustomPattern are not assigned here and keep their current
-            ' values.
+            ' already handed out see the reset. CopyCustomPattern and ScanCustomPattern are
+            ' replaced with new default instances instead.
             myAuthNo = ""
             myUserType = "User"
             myAddress = ""
             myUserName = ""
+            myOverWritePassword = "True"
             myPassword = ""
+            myTargetTrackType = "TrackName"
             myTrackID = ""
             myTrackName = ""
             myFunctionLimit.SetDefault()
@@ -653,6 +654,8 @@ Namespace UserAuth.Parameter
             myAccountStop = CAuthUserSetting.FUNC_OFF
             myNumberOfBox = "0"
             myBoxOperation = "Public"
+            myCopyCustomPattern = New CAuthCustomPattern
+            myScanCustomPattern = New CAuthCustomPattern
         End Sub
 
         ''' <summary>
