@@ -324,7 +324,9 @@ Public Class CAuthUserSetting
         myUserType = "User"
         myAddress = ""
         myUserName = ""
+        myOverWritePassword = "True"
         myPassword = ""
+        myTargetTrackType = "TrackName"
         myTrackID = ""
         myTrackName = ""
         myFunctionLimit.SetDefault()
