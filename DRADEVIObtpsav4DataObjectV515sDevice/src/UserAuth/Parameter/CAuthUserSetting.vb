@@ -498,7 +498,9 @@ Namespace UserAuth.Parameter
             myUserType = "User"
             myAddress = ""
             myUserName = ""
+            myOverWritePassword = "True"
             myPassword = ""
+            myTargetTrackType = "TrackName"
             myTrackID = ""
             myTrackName = ""
             myFunctionLimit.SetDefault()
