@@ -76,6 +76,25 @@ Public Class V55DeviceTests
         Assert.Equal(Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack, setting.AuthenticateMode)
     End Sub
 
+    <Fact>
+    Public Sub NewTimerComparesWithoutThrowing()
+        ' A timer whose Enable was never set, as after reading XML without it.
+        Assert.True(New Parameter.CTimer().Equals(New Parameter.CTimer()))
+    End Sub
+
+    <Fact>
+    Public Sub ResetAndEditedSettingsAreSeen()
+        Dim scan As New Parameter.CScanConfiguration
+        scan.FaxResolution.Type = Parameter.CFaxResolution.Type_UltraSuperFine
+        scan.SetDefault()
+        Assert.Equal(Parameter.CFaxResolution.Type_Normal, scan.FaxResolution.Type)
+
+        Dim menu As New Device.AdminSetting.Permanent.Parameter.CPanelTopMenu
+        Dim edited = menu.Copy()
+        edited.Application = "Scan"
+        Assert.False(menu.Equals(edited))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub
