@@ -71,7 +71,7 @@ Namespace AdminSetting.Permanent.Parameter
         Public Function Copy() As CDeepSleep
             Dim objInfo As New CDeepSleep
             With objInfo
-                ' Both settings are copied, although Equals looks only at ExtendedEnable.
+                ' Both settings are copied, and Equals compares both.
                 .Enable = Me.Enable
                 .ExtendedEnable = Me.ExtendedEnable
             End With
@@ -84,8 +84,10 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>プロパティが一致するか否か</returns>
         Public Overloads Function Equals(ByVal objInfo As CDeepSleep) As Boolean
             With objInfo            
-				' Only ExtendedEnable is compared, so two objects that differ only in Enable are
-				' equal. objInfo must not be Nothing.
+				' Enable and ExtendedEnable are both compared. objInfo must not be Nothing.
+				If String.Equals(Me.Enable, .Enable) = False Then
+					Return False
+				End If
 				If Me.ExtendedEnable.Equals(.ExtendedEnable) = False Then   '比較対象が異なった場合
 					Return False
 				End If
