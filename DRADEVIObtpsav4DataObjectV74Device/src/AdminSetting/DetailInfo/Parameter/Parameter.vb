@@ -612,6 +612,7 @@ Namespace AdminSetting.DetailInfo.Parameter
             ElseIf "1G".Equals(m_SsdType) Then
                 Return SsdTypeEnum.Ssd1G
             End If
+            Return SsdTypeEnum.SsdNothing
 
         End Function
 
