@@ -203,12 +203,12 @@ Namespace UserAuth.Parameter
                 If IsMonochrom = False Then
                     Return Me.myTotalCounterList.GetCounterValue("Total")
                 Else
-                    ' UInt16 limits the result to 0..65535. "1200" gives "1200", while "70000",
+                    ' UInt64 limits the result to non-negative values. "1200" gives "1200", while
                     ' "-5" or text that is not a number gives "0".
-                    Dim uValue, uResult As UInt16
+                    Dim uValue, uResult As UInt64
                     uResult = 0
                     uValue = 0
-                    If UInt16.TryParse(Me.myTotalCounterList.GetCounterValue("Bw"), uValue) = True Then
+                    If UInt64.TryParse(Me.myTotalCounterList.GetCounterValue("Bw"), uValue) = True Then
                         uResult = uValue
                     End If
 
