@@ -569,6 +569,9 @@ Public Class CPanelTopMenu
 		With objInfo
             If Me.Index.Equals(.Index) = False Then Return False
             If Me.SelectFunction.Equals(.SelectFunction) = False Then Return False
+            If Me.Application.Equals(.Application) = False Then Return False
+            If Me.CopySetting.Equals(.CopySetting) = False Then Return False
+            If Me.OpenapiAppliName.Equals(.OpenapiAppliName) = False Then Return False
             If Me.ScanFax.Equals(.ScanFax) = False Then Return False
             If Me.SystemBox.Equals(.SystemBox) = False Then Return False
             If Me.CopyProgramId.Equals(.CopyProgramId) = False Then Return False
