@@ -314,7 +314,11 @@ Namespace AdminSetting.Permanent
                 End If
 
                 'アドレス編集禁止設定
-                If IsAddressLock.Equals(.IsAddressLock) = False Then
+                If IsAddressLockChoice(AddressLock) OrElse IsAddressLockChoice(.AddressLock) Then
+                    If String.Equals(AddressLock, .AddressLock) = False Then
+                        Return False
+                    End If
+                ElseIf IsAddressLock.Equals(.IsAddressLock) = False Then
                     Return False
                 End If
 
@@ -357,6 +361,10 @@ Namespace AdminSetting.Permanent
 
             Return True
 
+        End Function
+
+        Private Shared Function IsAddressLockChoice(ByVal value As String) As Boolean
+            Return value = AddressLock_Allow OrElse value = AddressLock_FixedAdmin OrElse value = AddressLock_PriorityUser
         End Function
 
         ''' <summary>
