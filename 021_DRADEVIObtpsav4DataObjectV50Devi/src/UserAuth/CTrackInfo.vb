@@ -540,8 +540,9 @@ Namespace UserAuth
                     ' TrackID is compared as a number, so a text ID such as "007" matches 7 and
                     ' non-numeric IDs are skipped. When IDs repeat, the first match in list order
                     ' is returned, and no match gives Nothing.
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) AndAlso _
-                       Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) AndAlso _
+                       parsedID = TrackID Then
                         Return Me.Item(i)
                     End If
                 Next
