@@ -399,8 +399,9 @@ Namespace UserAuth
                 For index = 0 To Me.Count - 1
                     ' Accounts whose TrackID is not numeric are skipped. Text such as "007"
                     ' matches 7. Returns the first match, or Nothing when there is none.
-                    If IsNumeric(Me.Item(index).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me.Item(index).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(index).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then
                             Return Me.Item(index)
                         End If
                     End If
