@@ -379,7 +379,8 @@ Public Class CTrackInfoCollection
     Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
         Get
             For i As Integer = 0 To Me.Count - 1
-                If IsNumeric(Me.Item(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                Dim parsedID As Integer
+                If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                     Return Me.Item(i)
                 End If
             Next i
