@@ -718,7 +718,8 @@ Namespace UserAuth
                 For i As Integer = 0 To Me.Count - 1
                     ' IDs that are not numeric are skipped rather than converted. The first match
                     ' in list order wins, and Nothing comes back when none matches.
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me.Item(i)
                     End If
                 Next
