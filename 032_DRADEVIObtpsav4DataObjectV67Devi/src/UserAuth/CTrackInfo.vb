@@ -429,7 +429,8 @@ Public Class CTrackInfoCollection
             For i As Integer = 0 To Count - 1 Step 1
                 ' TrackID is text; non-numeric IDs are skipped, and numeric text is compared as an
                 ' integer, so "007" matches 7. The first match wins.
-                If IsNumeric(Item(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Item(i).TrackSetting.TrackID) = TrackID Then
+                Dim parsedID As Integer
+                If Integer.TryParse(Item(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                     Return Item(i)
                 End If
             Next
