@@ -135,9 +135,9 @@ Namespace UserAuth
                 Dim index As Integer
 
                 For index = 0 To Count - 1
-                    ' The IsNumeric check skips IDs that are not numbers instead of letting
-                    ' Convert throw. With duplicate IDs the first match is returned.
-                    If IsNumeric(Me(index).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me(index).TrackSetting.TrackID) = TrackID Then
+                    ' IDs that do not parse as an Int32 are skipped. With duplicate IDs the first match is returned.
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me(index).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me(index)
                     End If
                 Next
