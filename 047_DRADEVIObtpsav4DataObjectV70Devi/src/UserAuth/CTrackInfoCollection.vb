@@ -375,7 +375,8 @@ Namespace UserAuth
         Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
             Get
                 For i As Integer = 0 To Count - 1
-                    If IsNumeric(Item(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Item(i).TrackSetting.TrackID) = TrackID Then Return Item(i)
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Item(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then Return Item(i)
                 Next
                 Return Nothing
             End Get
