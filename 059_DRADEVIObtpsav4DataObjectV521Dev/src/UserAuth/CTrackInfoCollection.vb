@@ -103,7 +103,8 @@ Namespace UserAuth
                 For i As Integer = 0 To Me.Count - 1
                     ' Linear scan that returns the first match. Tracks whose ID is not numeric are
                     ' skipped, and Nothing comes back when none match.
-                    If IsNumeric(Me(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me(i).TrackSetting.TrackID) = TrackID Then Return Me(i)
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then Return Me(i)
                 Next
                 Return Nothing
             End Get
