@@ -446,7 +446,8 @@ Namespace UserAuth
                 For count As Integer = 0 To Me.Count - 1
                     ' Non-numeric IDs are skipped. Numeric text is compared as a number, so "007"
                     ' matches 7. With duplicate IDs the first one wins.
-                    If IsNumeric(Me.Item(count).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(count).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(count).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me.Item(count)
                     End If
 
