@@ -98,8 +98,9 @@ Public Class CTrackInfoCollection
             ' wins. For example, with IDs "3", "x", "3", a search for 3 returns the element at
             ' index 0. No match gives Nothing.
             For i As Integer = 0 To Me.Count - 1
-                If IsNumeric(Me.Item(i).TrackSetting.TrackID) Then
-                    If Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                Dim parsedID As Integer
+                If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) Then
+                    If parsedID = TrackID Then
                         Return Me.Item(i)
                     End If
                 End If
