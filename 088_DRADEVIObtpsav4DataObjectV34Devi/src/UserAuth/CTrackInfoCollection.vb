@@ -95,8 +95,9 @@ Namespace UserAuth
                 ' Entries whose TrackID is not numeric are skipped. If several entries share the
                 ' number, the first one wins. Nothing is returned when there is no match.
                 For index As Integer = 0 To Count - 1
-                    If IsNumeric(Item(index).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Item(index).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Item(index).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then
                             Return Item(index)
                         End If
                     End If
