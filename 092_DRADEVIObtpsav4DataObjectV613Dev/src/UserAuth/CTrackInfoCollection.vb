@@ -145,7 +145,8 @@ Namespace UserAuth
                 While iCount <= Me.Count - 1
                     ' IDs are compared as numbers, so "007" matches 7. Non-numeric IDs are
                     ' skipped, and the first match wins.
-                    If IsNumeric(Me.Item(iCount).TrackSetting.TrackID) AndAlso System.Convert.ToInt32(Me.Item(iCount).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(iCount).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         objInfo = Me.Item(iCount)
                         Return objInfo
                     End If
