@@ -84,13 +84,14 @@ Namespace UserAuth
         ''' <returns>取得結果.一致条件が存在しない場合はNothing.</returns>
         Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
             Get
-                ' IsNumeric skips non-numeric or empty IDs before Convert.ToInt32 is reached. The
+                ' IDs that are empty or do not parse as an Int32 are skipped. The
                 ' first match wins, and EditFlag is not checked, so a deleted or failed track can
                 ' be returned.
                 For index As Integer = 0 To Count - 1
                     'Xmlでnil指定された情報は初期値(0)が設定される.
                     ' nil指定ならばId の有無にかかわらず有効情報とみなす
-                    If IsNumeric(Me.Item(index).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(index).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(index).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Item(index)
                     End If
                 Next
