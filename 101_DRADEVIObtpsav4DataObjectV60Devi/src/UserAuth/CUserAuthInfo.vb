@@ -830,7 +830,8 @@ Namespace UserAuth
                 For iIndex As Integer = 0 To Me.Count - 1
                     ' TrackID is held as text. Non-numeric IDs are skipped, numeric text is
                     ' matched by value (for example "007" matches 7), and the first match wins.
-                    If IsNumeric(Me.Item(iIndex).TrackSetting.TrackID) = True AndAlso Convert.ToInt32(Me.Item(iIndex).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(iIndex).TrackSetting.TrackID, parsedID) = True AndAlso parsedID = TrackID Then
                         Return Me.Item(iIndex)
                     End If
                 Next
