@@ -418,8 +418,9 @@ Namespace UserAuth
             Get
                 Dim i As Integer = 0
                 For i = 0 To Count - 1
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then Return Me.Item(i)
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then Return Me.Item(i)
                     End If
                 Next
 
