@@ -120,9 +120,10 @@ Public Class CTrackInfoCollection
             ' TrackID is text. Entries whose ID is not numeric are skipped, and the first match
             ' wins when IDs repeat. With no match the result is Nothing.
             For i As Integer = 0 To Me.Count - 1
-                If IsNumeric(Me.Item(i).TrackSetting.TrackID) = True Then
+                Dim parsedID As Integer
+                If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) = True Then
                     ' The comparison is by number, so an ID of "007" matches 7.
-                    If Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    If parsedID = TrackID Then
                         Return Me.Item(i)
                     End If
                 End If
