@@ -283,8 +283,9 @@ Namespace UserAuth
                 For i = 0 To (Me.Count - 1)
                     ' Entries whose TrackID is not numeric are skipped. The lowest index that
                     ' matches wins, and Nothing is returned when none matches.
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) = True Then
-                        If Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) = True Then
+                        If parsedID = TrackID Then
                             Return Me.Item(i)
                         End If
                     End If
