@@ -93,10 +93,10 @@ Public Class CTrackInfoCollection
     Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
         Get
             For i As Integer = 0 To Me.Count - 1
-                ' IsNumeric is checked first so a blank or non-numeric TrackID is skipped instead
-                ' of making Convert.ToInt32 throw. When IDs repeat, the first match wins.
-                If IsNumeric(Me.Item(i).TrackSetting.TrackID) AndAlso _
-                    Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                ' A blank TrackID, or one that does not parse as an Int32, is skipped. When IDs repeat, the first match wins.
+                Dim parsedID As Integer
+                If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) AndAlso _
+                    parsedID = TrackID Then
                     Return Me.Item(i)
                 End If
             Next i
