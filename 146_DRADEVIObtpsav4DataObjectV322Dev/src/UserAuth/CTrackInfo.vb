@@ -474,11 +474,11 @@ Namespace UserAuth
         Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
 
             Get
-                ' The IsNumeric guard skips non-numeric TrackIDs instead of passing them to
-                ' Convert.ToInt32. The first match in list order wins, and Nothing is returned if
+                ' TrackIDs that do not parse as an Int32 are skipped. The first match in list order wins, and Nothing is returned if
                 ' none match.
                 For i As Integer = 0 To Count - 1
-                    If IsNumeric(Me(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me(i)
                     End If
                 Next
