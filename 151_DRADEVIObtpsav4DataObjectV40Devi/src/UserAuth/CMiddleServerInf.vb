@@ -878,11 +878,12 @@ Namespace UserAuth
         Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
             Get
                 For index As Integer = 0 To Me.Count - 1
-                    ' IDs that are not numeric are skipped instead of making Convert throw. A
+                    ' IDs that do not parse as an Int32 are skipped. A
                     ' numeric match ignores formatting, so "007" is found for 7. The first match
                     ' in list order wins.
-                    If IsNumeric(Me(index).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me(index).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me(index).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then
                             Return Me(index)
                         End If
                     End If
