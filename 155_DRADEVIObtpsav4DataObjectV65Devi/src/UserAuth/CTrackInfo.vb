@@ -482,7 +482,8 @@ Namespace UserAuth
                 ' Nothing if no item matches.
                 Dim ii As Integer
                 For ii = 0 To Count - 1
-                    If IsNumeric(Me.Item(ii).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(ii).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(ii).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me.Item(ii)
                     End If
                 Next ii
