@@ -91,7 +91,8 @@ Namespace UserAuth
                 For i = 0 To Me.Count - 1
                     ' Returns the first match. Non-numeric TrackIDs are skipped, and numeric text
                     ' is compared as an integer, so "007" matches 7.
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me.Item(i)
                     End If
                 Next
