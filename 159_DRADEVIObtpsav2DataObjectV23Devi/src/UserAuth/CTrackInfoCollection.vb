@@ -99,8 +99,9 @@ Namespace UserAuth
             Get
                 Dim MyResult As CTrackInfo = Nothing
                 For Ct As Integer = 0 To Me.Count - 1
-                    If IsNumeric(Me(Ct).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me(Ct).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me(Ct).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then
                             MyResult = Me.Item(Ct)
                             Exit For
                         End If
