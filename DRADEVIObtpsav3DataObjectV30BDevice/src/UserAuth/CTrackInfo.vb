@@ -413,8 +413,9 @@ Namespace UserAuth
                     ' Entries with a non-numeric ID are skipped. IDs are compared as integers, so
                     ' leading zeros do not matter. The first match is returned, or Nothing when
                     ' none matches.
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) Then
-                        If Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) Then
+                        If parsedID = TrackID Then
                             Return Me(i)
                         End If
                     End If
