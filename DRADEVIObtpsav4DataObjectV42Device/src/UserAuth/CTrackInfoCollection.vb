@@ -89,10 +89,10 @@ Namespace UserAuth
         Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
             Get
                 For index As Integer = 0 To Me.Count - 1
-                    ' IsNumeric is checked first so that a non-numeric TrackID is skipped instead
-                    ' of making Convert.ToInt32 throw. The first match wins, and Nothing is
+                    ' A TrackID that does not parse as an Int32 is skipped. The first match wins, and Nothing is
                     ' returned when no track matches.
-                    If IsNumeric(Me(index).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me(index).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me(index).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me(index)
                     End If
                 Next
