@@ -44,7 +44,8 @@ Namespace UserAuth
                 For i As Integer = 0 To Me.Count - 1
                     ' Entries whose TrackID is not numeric are skipped rather than compared. The
                     ' first matching entry is returned, and Nothing if no entry matches.
-                    If IsNumeric(Me.Item(i).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) = TrackID Then
+                    Dim parsedID As Integer
+                    If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
                         Return Me.Item(i)
                     End If
                 Next
