@@ -767,7 +767,8 @@ Namespace UserAuth
         ' TrackID is a string; non-numeric IDs are skipped rather than compared. The first match
         ' wins, and Nothing is returned when none matches.
         For index As Integer = 0 To Me.Count - 1
-          If IsNumeric(Me.Item(index).TrackSetting.TrackID) AndAlso Convert.ToInt32(Me.Item(index).TrackSetting.TrackID) = TrackID Then
+          Dim parsedID As Integer
+          If Integer.TryParse(Me.Item(index).TrackSetting.TrackID, parsedID) AndAlso parsedID = TrackID Then
             Return Me.Item(index)
           End If
         Next
