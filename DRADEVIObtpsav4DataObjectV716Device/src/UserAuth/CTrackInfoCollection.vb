@@ -24,14 +24,14 @@ Namespace UserAuth
 #Region "◆トラックID情報"
 		''' <summary>
 		''' TrackID is text. Entries with non-numeric IDs are skipped, and the first numeric match
-		''' wins. A numeric ID that is not a whole Int32, such as "1.5", makes Convert.ToInt32
-		''' throw. Returns Nothing when nothing matches.
+		''' wins. An ID that is not a whole Int32, such as "1.5", is skipped as well. Returns Nothing when nothing matches.
 		''' </summary>
 		Public ReadOnly Property ItemByTrackID(ByVal TrackID As Integer) As CTrackInfo
 			Get
 				For i As Integer = 0 To Me.Count - 1 Step 1
-					If IsNumeric(Me.Item(i).TrackSetting.TrackID) = False Then Continue For
-					If Convert.ToInt32(Me.Item(i).TrackSetting.TrackID) <> TrackID Then Continue For
+					Dim parsedID As Integer
+					If Integer.TryParse(Me.Item(i).TrackSetting.TrackID, parsedID) = False Then Continue For
+					If parsedID <> TrackID Then Continue For
 					Return Me.Item(i)
 				Next
 				Return Nothing
