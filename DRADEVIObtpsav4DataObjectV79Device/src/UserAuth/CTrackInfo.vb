@@ -376,7 +376,8 @@ Namespace UserAuth
         For i As Integer = 0 To Count - 1
           ' TrackID is held as text. Non-numeric IDs are skipped, and with duplicate IDs the first
           ' item wins.
-          If (IsNumeric(Item(i).TrackSetting.TrackID) = True) AndAlso (Convert.ToInt32(Item(i).TrackSetting.TrackID) = TrackID) Then
+          Dim parsedID As Integer
+          If (Integer.TryParse(Item(i).TrackSetting.TrackID, parsedID) = True) AndAlso (parsedID = TrackID) Then
             Return Item(i)
           End If
         Next
