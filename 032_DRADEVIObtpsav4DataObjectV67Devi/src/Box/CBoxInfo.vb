@@ -249,7 +249,7 @@ Namespace Box
         End Property
 
         ''' <summary>
-        ''' EditFlag is neither copied by Copy nor compared by Equals.
+        ''' EditFlag is copied by Copy but not compared by Equals.
         ''' </summary>
         Public Property EditFlag() As DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag
             Get
@@ -313,8 +313,7 @@ Namespace Box
         End Sub
 
         ''' <summary>
-        ''' EditFlag is left out, so every copy starts as NotRegistered whatever state the source is
-        ''' in. ComInf and CreateInf go through their own Copy.
+        ''' EditFlag is carried over. ComInf and CreateInf go through their own Copy.
         ''' </summary>
         Public Function Copy() As CBoxInfo
             Dim obj As New CBoxInfo
@@ -332,6 +331,7 @@ Namespace Box
                 .NumberOfFile = Me.NumberOfFile
                 .ServerName = Me.ServerName
                 .TrackID = Me.TrackID
+                .EditFlag = Me.EditFlag
                 .GenFormatAutoCnv = Me.GenFormatAutoCnv
                 .SmbEncryption = Me.SmbEncryption
             End With
