@@ -248,6 +248,7 @@ Namespace Box
                 .NumberOfFile = Me.NumberOfFile
                 .ServerName = Me.ServerName
                 .TrackID = Me.TrackID
+                .EditFlag = Me.EditFlag
 #Region "Added"
                 .GenFormatAutoCnv = Me.GenFormatAutoCnv
 #End Region
