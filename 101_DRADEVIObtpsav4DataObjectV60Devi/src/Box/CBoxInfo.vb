@@ -197,7 +197,7 @@ Public Class CBoxInfo
     End Sub
 
     ''' <summary>
-    ''' EditFlag is not carried over, so the copy is always NotRegistered. ComInf and CreateInf are
+    ''' EditFlag is carried over. ComInf and CreateInf are
     ''' copied through their own Copy, so the copy does not share them.
     ''' </summary>
     Public Function Copy() As CBoxInfo
@@ -217,6 +217,7 @@ Public Class CBoxInfo
             .NumberOfFile = Me.NumberOfFile
             .ServerName = Me.ServerName
             .TrackID = Me.TrackID
+            .EditFlag = Me.EditFlag
             .GenFormatAutoCnv = Me.GenFormatAutoCnv
         End With
 
