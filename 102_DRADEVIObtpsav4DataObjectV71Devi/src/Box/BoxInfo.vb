@@ -446,6 +446,7 @@ Namespace Box
             objNewObject.NumberOfFile = Me.NumberOfFile
             objNewObject.ServerName = Me.ServerName
             objNewObject.TrackID = Me.TrackID
+            objNewObject.EditFlag = Me.EditFlag
 
             objNewObject.GenFormatAutoCnv = Me.GenFormatAutoCnv
             objNewObject.SmbEncryption = Me.SmbEncryption
