@@ -205,7 +205,7 @@ Namespace Box
 
         ''' <summary>
         ''' ComInf and CreateInf are copied through their own Copy, so the new box does not share
-        ''' them. EditFlag is not copied, so the copy starts as NotRegistered.
+        ''' them. EditFlag is copied as well.
         ''' </summary>
         Public Function Copy() As CBoxInfo
             Dim objBoxInfo As New CBoxInfo()
@@ -224,6 +224,7 @@ Namespace Box
                 .NumberOfFile = Me.NumberOfFile
                 .ServerName = Me.ServerName
                 .TrackID = Me.TrackID
+                .EditFlag = Me.EditFlag
                 .GenFormatAutoCnv = Me.GenFormatAutoCnv
                 .SmbEncryption = Me.SmbEncryption
             End With
