@@ -3,7 +3,7 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common
 Namespace Box
     ''' <summary>
     ''' One box entry, used by the user, bulletin board and relay lists. Copy and Equals cover the
-    ''' same fields, and EditFlag takes part in neither.
+    ''' same fields, except EditFlag, which only Copy carries.
     ''' </summary>
     <Xml.Serialization.XmlType(TypeName:="BoxInfo")> Public Class CBoxInfo
 
@@ -196,7 +196,7 @@ Namespace Box
 #Region " CopyFrom "
         ''' <summary>
         ''' ComInf and CreateInf go through their own Copy so the clone does not share them.
-        ''' EditFlag is not assigned, so the clone carries NotRegistered.
+        ''' EditFlag is carried over.
         ''' </summary>
         Public Function Copy() As CBoxInfo
             Dim objInfo As New CBoxInfo
@@ -214,6 +214,7 @@ Namespace Box
                 .NumberOfFile = NumberOfFile
                 .ServerName = ServerName
                 .TrackID = TrackID
+                .EditFlag = EditFlag
                 .GenFormatAutoCnv = GenFormatAutoCnv
 
             End With
