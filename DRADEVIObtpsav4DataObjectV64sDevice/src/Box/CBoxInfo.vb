@@ -295,6 +295,7 @@ Namespace Box
                 .NumberOfFile = NumberOfFile
                 .ServerName = ServerName
                 .TrackID = TrackID
+                .EditFlag = EditFlag
                 .GenFormatAutoCnv = GenFormatAutoCnv
             End With
 
