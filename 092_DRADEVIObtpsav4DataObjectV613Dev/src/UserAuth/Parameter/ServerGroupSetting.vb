@@ -688,6 +688,30 @@ Namespace UserAuth.Parameter
         Public Function Equals(ByVal objInfo As CServerSetting) As Boolean
             With objInfo
 
+                If myServerType.Equals(.ServerType) = False Then
+                    Return False
+                End If
+                If myActiveDirectoryDomain.Equals(.ActiveDirectoryDomain) = False Then
+                    Return False
+                End If
+                If myNtlmDomain.Equals(.NtlmDomain) = False Then
+                    Return False
+                End If
+                If myNdsTree.Equals(.NdsTree) = False Then
+                    Return False
+                End If
+                If myNdsContext.Equals(.NdsContext) = False Then
+                    Return False
+                End If
+                If myAuthenticationWithPassword.Equals(.AuthenticationWithPassword) = False Then
+                    Return False
+                End If
+                If myDefaultActiveDirectoryDomain.Equals(.DefaultActiveDirectoryDomain) = False Then
+                    Return False
+                End If
+                If myActiveDirectoryDomainInfoList.Equals(.ActiveDirectoryDomainInfoList) = False Then
+                    Return False
+                End If
                 If myServerReconnectSetting.Equals(.ServerReconnectSetting) = False Then
                     Return False
                 End If
