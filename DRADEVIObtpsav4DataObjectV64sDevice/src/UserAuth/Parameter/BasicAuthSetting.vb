@@ -423,6 +423,14 @@ Namespace UserAuth.Parameter
         ''' </summary>
         Public Overloads Function Equals(ByVal objInfo As CServerSetting) As Boolean
             With objInfo
+                If Not Me.ServerType.Equals(.ServerType) Then Return False
+                If Not Me.ActiveDirectoryDomain.Equals(.ActiveDirectoryDomain) Then Return False
+                If Not Me.NtlmDomain.Equals(.NtlmDomain) Then Return False
+                If Not Me.NdsTree.Equals(.NdsTree) Then Return False
+                If Not Me.NdsContext.Equals(.NdsContext) Then Return False
+                If Not Me.AuthenticationWithPassword.Equals(.AuthenticationWithPassword) Then Return False
+                If Not Me.DefaultActiveDirectoryDomain.Equals(.DefaultActiveDirectoryDomain) Then Return False
+                If Not Me.ActiveDirectoryDomainInfoList.Equals(.ActiveDirectoryDomainInfoList) Then Return False
                 If Not Me.ServerReconnectSetting.Equals(.ServerReconnectSetting) Then Return False
                 If Not Me.FunctionLimit.Equals(.FunctionLimit) Then Return False
                 If Not Me.DefaultServer.Equals(.DefaultServer) Then Return False        'V8.4.0 (IC-302)
