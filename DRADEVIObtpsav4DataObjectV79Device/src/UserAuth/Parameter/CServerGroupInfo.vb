@@ -639,13 +639,37 @@ Namespace UserAuth.Parameter
         End Function
 
         ''' <summary>
-        ''' Only five members decide the result: the reconnect setting, function limit, ticket,
-        ''' search-attribute permission and server list. ServerType, the domain and NDS fields,
-        ''' AuthenticationWithPassword, DefaultActiveDirectoryDomain and the domain list do not.
+        ''' ServerType, the domain and NDS fields, AuthenticationWithPassword,
+        ''' DefaultActiveDirectoryDomain, the domain list, the reconnect setting, function limit,
+        ''' ticket, search-attribute permission and server list decide the result.
         ''' objInfo must not be Nothing, since its members are read straight away.
         ''' </summary>
         Public Overloads Function Equals(ByVal objInfo As CServerSetting) As Boolean
             With objInfo
+                If Not ServerType.Equals(.ServerType) Then
+                    Return False
+                End If
+                If Not ActiveDirectoryDomain.Equals(.ActiveDirectoryDomain) Then
+                    Return False
+                End If
+                If Not NtlmDomain.Equals(.NtlmDomain) Then
+                    Return False
+                End If
+                If Not NdsTree.Equals(.NdsTree) Then
+                    Return False
+                End If
+                If Not NdsContext.Equals(.NdsContext) Then
+                    Return False
+                End If
+                If Not AuthenticationWithPassword.Equals(.AuthenticationWithPassword) Then
+                    Return False
+                End If
+                If Not DefaultActiveDirectoryDomain.Equals(.DefaultActiveDirectoryDomain) Then
+                    Return False
+                End If
+                If Not ActiveDirectoryDomainInfoList.Equals(.ActiveDirectoryDomainInfoList) Then
+                    Return False
+                End If
                 If Not ServerReconnectSetting.Equals(.ServerReconnectSetting) Then
                     Return False
                 End If
