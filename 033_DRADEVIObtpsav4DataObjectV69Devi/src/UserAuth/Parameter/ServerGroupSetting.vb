@@ -890,9 +890,9 @@ Namespace UserAuth.Parameter
 			If IsNumeric(Me.myDefaultActiveDirectoryDomain) Then
 				Dim index As Integer
 				' DefaultActiveDirectoryDomain is 1-based. "1" reads entry 0 of the domain list,
-				' and "0" or a negative number gives index -1 or less and returns "".
+				' and "0", a negative number or one beyond the list returns "".
 				index = CType(Me.myDefaultActiveDirectoryDomain, Integer) - 1
-				If (index > -1) Then
+				If (index > -1 AndAlso index < Me.myActiveDirectoryDomainInfoList.Count) Then
 					strDefaultDomainName = Me.myActiveDirectoryDomainInfoList(index).ActiveDirectoryDomain
 				End If
 			End If
