@@ -747,7 +747,7 @@ Namespace UserAuth.Parameter
 
             If IsNumeric(myDefaultActiveDirectoryDomain) = True Then
                 Dim iIndex As Integer = CInt(myDefaultActiveDirectoryDomain) - 1
-                If iIndex > -1 Then
+                If iIndex > -1 AndAlso iIndex < myActiveDirectoryDomainInfoList.Count Then
                     'default active directory domain
                     strDefaultDomainName = myActiveDirectoryDomainInfoList(iIndex).ActiveDirectoryDomain
                 End If
