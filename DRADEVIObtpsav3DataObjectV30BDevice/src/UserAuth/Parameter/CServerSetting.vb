@@ -211,8 +211,7 @@ Namespace UserAuth.Parameter
 
         ''' <summary>
         ''' Returns the default entry's domain name. "3" gives index 2, the third entry. "0",
-        ''' negative or non-numeric values give "". The list must hold at least that many entries,
-        ''' because only the lower bound is checked here.
+        ''' negative, non-numeric or past-the-end values give "".
         ''' </summary>
         Public Function DefaultActiveDirectoryDomainInfo() As String
 
@@ -221,7 +220,7 @@ Namespace UserAuth.Parameter
             If IsNumeric(myDefaultActiveDirectoryDomain) Then
 
                 Dim iIdx As Integer = CInt(myDefaultActiveDirectoryDomain) - 1
-                If iIdx > -1 Then
+                If iIdx > -1 AndAlso iIdx < myActiveDirectoryDomainInfoList.Count Then
                     retValue = myActiveDirectoryDomainInfoList(iIdx).ActiveDirectoryDomain
                 End If
             End If
