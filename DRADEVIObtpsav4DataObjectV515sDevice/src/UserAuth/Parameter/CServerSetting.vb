@@ -401,11 +401,10 @@ Namespace UserAuth.Parameter
             ' The position is one-based: "1" reads element 0 and "3" reads element 2. Zero,
             ' negative or non-numeric text gives an empty string. IsNumeric accepts "2.5", which
             ' CInt rounds to even, giving 2 and element 1. A number outside the Integer range
-            ' makes CInt throw OverflowException. A position past the end goes to the list indexer
-            ' as is.
+            ' makes CInt throw OverflowException. A position past the end gives "".
             If IsNumeric(Me.myDefaultActiveDirectoryDomain) Then
                 intIndex = CInt(Me.myDefaultActiveDirectoryDomain) - 1
-                If intIndex > -1 Then
+                If intIndex > -1 AndAlso intIndex < Me.myActiveDirectoryDomainInfoList.Count Then
                     strValue = Me.myActiveDirectoryDomainInfoList(intIndex).ActiveDirectoryDomain
                 End If
             End If
