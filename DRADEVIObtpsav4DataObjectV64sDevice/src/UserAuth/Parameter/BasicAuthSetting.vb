@@ -632,16 +632,16 @@ Namespace UserAuth.Parameter
         'Active Directoryドメインの設定値名称を返す
         Public Function DefaultActiveDirectoryDomainInfo() As String
             ' Converts the one-based setting to a list index. For example, "2" gives index 1 and
-            ' returns that entry's ActiveDirectoryDomain. Non-numeric text, "0" or a negative
-            ' number leave the result empty.
+            ' returns that entry's ActiveDirectoryDomain. Non-numeric text, "0", a negative
+            ' number or one beyond the list leave the result empty.
             Dim myActiveDirectoryDomainInfo As String = ""
             Dim idxInfoList As Integer
             If IsNumeric(myDefaultActiveDirectoryDomain) Then
                 ' CInt rounds fractional text half to even, so "1.5" and "2.5" both become 2,
                 ' which is index 1.
                 idxInfoList = CInt(myDefaultActiveDirectoryDomain) - 1
-                ' Values below one return the empty string instead of indexing the list.
-                If idxInfoList > -1 Then
+                ' Values below one or beyond the list return the empty string instead of indexing the list.
+                If idxInfoList > -1 AndAlso idxInfoList < myActiveDirectoryDomainInfoList.Count Then
                     myActiveDirectoryDomainInfo = myActiveDirectoryDomainInfoList(idxInfoList).ActiveDirectoryDomain
                 End If
             End If
