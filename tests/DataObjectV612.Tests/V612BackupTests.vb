@@ -34,6 +34,23 @@ Public Class V612BackupTests
         Assert.Equal("Sales", loaded.DeviceDataB02.Address.AbbrCollection(0).Name)
     End Sub
 
+    <Fact>
+    Public Sub NewPermanentDeviceCopies()
+        Dim setting As New Device.AdminSetting.Permanent.CPermanentDevice
+        Assert.NotNull(setting.Copy().WarmUp)
+    End Sub
+
+    <Fact>
+    Public Sub TrackLookupSkipsIdThatIsNoWholeNumber()
+        Dim tracks As New Device.UserAuth.CTrackInfoCollection
+        For Each id As String In {"1.5", "7"}
+            Dim track As New Device.UserAuth.CTrackInfo
+            track.TrackSetting.TrackID = id
+            tracks.Add(track)
+        Next
+        Assert.Equal("7", tracks.ItemByTrackID(7).TrackSetting.TrackID)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub
