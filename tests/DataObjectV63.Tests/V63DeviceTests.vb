@@ -64,6 +64,16 @@ Public Class V63DeviceTests
         Assert.Equal("False", record(Array.IndexOf(header, "EmpowermentAuthorityBoxAdmin")))
     End Sub
 
+    <Fact>
+    Public Sub OperationLevelComparesAddressLockChoice()
+        Dim level As New Device.AdminSetting.Permanent.COperationLevel
+        level.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_FixedAdmin
+        Dim other As Device.AdminSetting.Permanent.COperationLevel = level.Copy()
+        Assert.True(level.Equals(other))
+        other.AddressLock = Device.AdminSetting.Permanent.COperationLevel.AddressLock_Allow
+        Assert.False(level.Equals(other))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub
