@@ -699,18 +699,16 @@ Namespace UserAuth.Parameter
         ''' <remarks></remarks>
         Public Function DefaultActiveDirectoryDomainInfo() As String
             ' The stored number is 1-based: "1" selects item 0 of the domain list and "3" item 2.
-            ' Non-numeric text, "0" and negative numbers give an empty string.
+            ' Non-numeric text, "0", negative numbers and numbers beyond the list give an empty string.
             DefaultActiveDirectoryDomainInfo = ""
             If Not IsNumeric(myDefaultActiveDirectoryDomain) Then
                 Exit Function
             End If
             Dim DefaultDomain As Integer
             DefaultDomain = CInt(myDefaultActiveDirectoryDomain) - 1
-            If DefaultDomain < 0 Then
+            If DefaultDomain < 0 OrElse DefaultDomain >= myActiveDirectoryDomainInfoList.Count Then
                 Exit Function
             End If
-            ' Only the lower bound is checked above; the index goes to the list's Item as it is,
-            ' so the number must not exceed the count of the domain list.
             DefaultActiveDirectoryDomainInfo = myActiveDirectoryDomainInfoList.Item(DefaultDomain).ActiveDirectoryDomain
         End Function
 
