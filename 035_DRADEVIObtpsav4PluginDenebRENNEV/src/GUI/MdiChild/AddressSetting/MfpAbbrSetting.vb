@@ -1204,7 +1204,7 @@ Public Class MfpAbbrSetting
         If lstTemp.SelectedItems.Count = 0 Then
             Return myEmptyCount
         Else
-            Dim intFirstSelectIndex As Integer = lstTemp.SelectedIndices(0)
+            Dim intFirstSelectIndex As Integer = GetObjectIndex(lstTemp.SelectedItems(0))
             Dim intEmptyCount As Integer = 0
             Dim objAbbr As DataObjectV71.Device.Address.CAbbr
             With Me.m_DeviceInfo.DeviceData.Address
@@ -1568,7 +1568,7 @@ Public Class MfpAbbrSetting
             Return myEmptyCount
         End If
 
-        Dim intFirstSelectIndex As Integer = lstTemp.SelectedIndices(0)
+        Dim intFirstSelectIndex As Integer = GetObjectIndex(lstTemp.SelectedItems(0))
         Dim intEmptyCount As Integer = 0
         With Me.m_DeviceInfo.DeviceData.Address
             For i As Integer = intFirstSelectIndex To .AbbrCollection.Count - 1
