@@ -841,8 +841,10 @@ Namespace GUI.MdiChild.AuthSetting
                         BoxOption = "Public"
                     End If
                 Else
+                    fdel.Dispose()
                     Exit Sub
                 End If
+                fdel.Dispose()
             ElseIf myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
             End If
@@ -1794,10 +1796,9 @@ Namespace GUI.MdiChild.AuthSetting
                         For Each itemx As ListViewItem In lstUser.Items
                             tmpInfo = Me.GetObject(GetObjectIndex(itemx))
                             originalInfo = Me.GetOriginalInfo(GetObjectIndex(itemx))
-                            ' Results are matched back by user name, not by row. A row takes the
-                            ' card ID at the first position in NameList that holds its name.
-                            Dim strAuthData As String = CardIDList(NameList.IndexOf(tmpInfo.AuthUserSetting.UserName))
-                            Dim strCardType As String = CardTypeList(NameList.IndexOf(tmpInfo.AuthUserSetting.UserName))
+                            ' Results are matched back by row, the order in which the lists were built.
+                            Dim strAuthData As String = CardIDList(itemx.Index)
+                            Dim strCardType As String = CardTypeList(itemx.Index)
                             ' The card data is written only for users added since load or when the
                             ' ID differs from the loaded one.
                             If originalInfo Is Nothing OrElse Not strAuthData.Equals(originalInfo.UserAuthData.AuthData) Then
@@ -1819,6 +1820,7 @@ Namespace GUI.MdiChild.AuthSetting
 
                     End If
                 End If
+                objFrm.Dispose()
             End If
         End Sub
 
