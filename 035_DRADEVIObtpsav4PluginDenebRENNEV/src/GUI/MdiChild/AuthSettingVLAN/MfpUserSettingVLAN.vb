@@ -914,8 +914,10 @@ Public Class MfpUserSettingVLAN
                     AuthName = "Public"
                 End If
             Else
+                objDialogBoxDelete.Dispose()
                 Exit Sub
             End If
+            objDialogBoxDelete.Dispose()
         Else
             If myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") <> DialogResult.Yes Then
                 Exit Sub
@@ -1765,10 +1767,9 @@ Public Class MfpUserSettingVLAN
         For Each itm As ListViewItem In lstUser.Items
             Info = Me.GetObject(GetObjectIndex(itm))
             OldInfo = Me.GetOriginalInfo(GetObjectIndex(itm))
-            ' Results are read back by user name from the same lists handed to the dialog. IndexOf
-            ' returns the first match, so users sharing a name all receive the first one's card.
-            NewCardID = CardIDList(UserNameList.IndexOf(Info.AuthUserSetting.UserName))
-            NewCardType = CardTypeList(UserNameList.IndexOf(Info.AuthUserSetting.UserName))
+            ' Results are read back by row from the same lists handed to the dialog.
+            NewCardID = CardIDList(itm.Index)
+            NewCardType = CardTypeList(itm.Index)
             ' The new card ID is compared with the device's original data, not the working copy.
             ' The card ID, type and auth method are written when there is no original or they
             ' differ from it.
