@@ -1220,10 +1220,10 @@ Public Class MfpAbbrSetting
         Dim intListIndex As Integer
         With Me.lstDial
             ' With no selection the total empty count is returned. Otherwise the count starts at
-            ' the collection index equal to the first selected row's position.
+            ' the first selected entry's collection index.
             If .SelectedItems.Count = 0 Then Return myEmptyCount
 
-            Dim intSelectIndex As Integer = .SelectedIndices.Item(0)
+            Dim intSelectIndex As Integer = GetObjectIndex(.SelectedItems(0))
 
             Dim intNumofBlank As Integer = 0
             With m_DeviceInfo.DeviceData.Address
@@ -1539,7 +1539,7 @@ Public Class MfpAbbrSetting
         With Me.lstDial
             If .SelectedItems.Count = 0 Then Return myEmptyCount
 
-            Dim intSelectIndex As Integer = .SelectedIndices.Item(0)
+            Dim intSelectIndex As Integer = GetObjectIndex(.SelectedItems(0))
 
             Dim intNumofBlank As Integer = 0
             With m_DeviceInfo.DeviceData.Address
