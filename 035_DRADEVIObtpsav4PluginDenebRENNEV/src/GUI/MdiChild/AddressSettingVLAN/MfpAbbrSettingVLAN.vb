@@ -1272,11 +1272,11 @@ Public Class MfpAbbrSettingVLAN
                 ' 選択されていない場合、空き件数を返す
                 Return myEmptyCount
             Else
-                Dim editfrom As Integer = .SelectedIndices(0)
+                Dim editfrom As Integer = GetObjectIndex(.SelectedItems(0))
                 Dim laterEmptyCount As Integer = 0
                 With m_DeviceInfo.DeviceDataVLAN.Address
                     For intIdx As Integer = editfrom To .AbbrCollection.Count - 1
-                        ' Counts entries that are not registered, from the first selected position
+                        ' Counts entries that are not registered, from the first selected entry
                         ' to the end of the collection.
                         If (Not .AbbrCollection(intIdx).IsEntry) Then
                             laterEmptyCount = laterEmptyCount + 1
@@ -1406,7 +1406,9 @@ Public Class MfpAbbrSettingVLAN
                     GetDataCount()
 
                     DispListViewItem(Me.lstDial.SelectedItems(0))
-                    DispListViewItem(Me.lstDial.Items.Item(CInt(changeAbbrNo) - 2001))
+                    For Each objNewItem As ListViewItem In Me.lstDial.Items
+                        If GetObjectIndex(objNewItem) = CInt(changeAbbrNo) - 2001 Then DispListViewItem(objNewItem)
+                    Next
 
                     SetButtonsEnabled()
 
@@ -1638,7 +1640,7 @@ Public Class MfpAbbrSettingVLAN
                 ' 選択されていない場合、空き件数を返す
                 Return myEmptyCount
             Else
-                Dim editfrom As Integer = .SelectedIndices(0)
+                Dim editfrom As Integer = GetObjectIndex(.SelectedItems(0))
                 Dim laterEmptyCount As Integer = 0
                 With m_DeviceInfo.DeviceDataVLAN.Address
                     For intIdx As Integer = editfrom To .AbbrCollection.Count - 1
