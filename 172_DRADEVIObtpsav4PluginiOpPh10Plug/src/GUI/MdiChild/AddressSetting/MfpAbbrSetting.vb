@@ -1416,12 +1416,12 @@ Namespace GUI.MdiChild.AddressSetting
 
       With lstDial
         ' With no selection this returns the total empty count. Otherwise it counts non-entry
-        ' slots from collection position row to the end.
+        ' slots from the first selected entry's collection index to the end.
         If .SelectedItems.Count = 0 Then
           Return Me.myEmptyCount
         End If
 
-        row = .SelectedIndices(0)
+        row = GetObjectIndex(.SelectedItems(0))
       End With
 
       ReturnValue = 0
@@ -1565,7 +1565,9 @@ Namespace GUI.MdiChild.AddressSetting
           GetDataCount()
 
           DispListViewItem(lstDial.SelectedItems.Item(0))
-          DispListViewItem(lstDial.Items.Item(CInt(strNewAbbrNo) - 1))
+          For Each lstItem As ListViewItem In lstDial.Items
+            If GetObjectIndex(lstItem) = CInt(strNewAbbrNo) - 1 Then DispListViewItem(lstItem)
+          Next
 
           ' ボタン状態の設定
           SetButtonsEnabled()
