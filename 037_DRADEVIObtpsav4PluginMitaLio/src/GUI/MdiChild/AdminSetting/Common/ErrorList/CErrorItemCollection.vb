@@ -79,8 +79,8 @@ Public Class CErrorItemCollection
 
     ''' <summary>
     ''' Order matters: both lists need the same count and a matching item at each position.
-    ''' CErrorItem does not override Equals, so two items match only when they are the same
-    ''' instance.
+    ''' CErrorItem does not override Equals, so the items are compared by AdminType, ItemIndex,
+    ''' ResourceCode and DetailMessage.
     ''' </summary>
     Public Function Equals(ByVal objInfo As CErrorItemCollection) As Boolean
         Dim intPointer As Integer
@@ -91,7 +91,10 @@ Public Class CErrorItemCollection
             Return False
         End If
         For intPointer = 0 To Count - 1
-            If objInfo.Item(intPointer).Equals(Item(intPointer)) = False Then
+            If objInfo.Item(intPointer).AdminType <> Item(intPointer).AdminType OrElse _
+               objInfo.Item(intPointer).ItemIndex <> Item(intPointer).ItemIndex OrElse _
+               String.Equals(objInfo.Item(intPointer).ResourceCode, Item(intPointer).ResourceCode) = False OrElse _
+               String.Equals(objInfo.Item(intPointer).DetailMessage, Item(intPointer).DetailMessage) = False Then
                 Return False
             End If
         Next
