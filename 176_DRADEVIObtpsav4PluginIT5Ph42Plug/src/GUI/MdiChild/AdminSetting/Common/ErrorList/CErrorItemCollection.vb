@@ -116,9 +116,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
         End Function
 
         ''' <summary>
-        ''' Items are compared with CErrorItem.Equals, which CErrorItem does not override. Two items
-        ''' therefore match only when they are the same instance, and a collection built by Copy()
-        ''' compares equal to its source only when both are empty.
+        ''' CErrorItem does not override Equals, so the items are compared by AdminType, ItemIndex,
+        ''' ResourceCode and DetailMessage.
         ''' </summary>
         Public Overloads Function Equals(ByVal objInfo As CErrorItemCollection) As Boolean
             Equals = False
@@ -134,7 +133,10 @@ Namespace GUI.MdiChild.AdminSetting.Common.ErrorList
             End If
 
             For i As Integer = 0 To Count - 1
-                If objInfo(i).Equals(Item(i)) = False Then
+                If objInfo(i).AdminType <> Item(i).AdminType OrElse _
+                   objInfo(i).ItemIndex <> Item(i).ItemIndex OrElse _
+                   String.Equals(objInfo(i).ResourceCode, Item(i).ResourceCode) = False OrElse _
+                   String.Equals(objInfo(i).DetailMessage, Item(i).DetailMessage) = False Then
                     Equals = False
                     Exit Function
                 End If
