@@ -129,9 +129,9 @@ Public Class UCtlAdminListFaxIdName
 
             Case 1
                 Me.SetEnabledEditButton(True)
-                ' With one row selected, the Default menu item keeps its previous state. Delete
-                ' needs at least one selected row that is an entry.
+                ' Delete needs at least one selected row that is an entry.
                 Me.SetEnabledDeleteButton(IsExist_Entry())
+                Me.SetEnabledDefaultButton(True)
 
             Case Else
                 Me.SetEnabledEditButton(False)
