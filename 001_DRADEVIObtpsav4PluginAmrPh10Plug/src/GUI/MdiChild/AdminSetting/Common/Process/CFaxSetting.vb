@@ -471,12 +471,14 @@ Public Class CFaxSetting
                             '3台まで受信が可能となる
                             objTarget.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
 
-                        ' A device in area 7 gets a receive count maximum of 2. Any other area, or
-                        ' a Nothing device, leaves whatever Max the definition object already
-                        ' holds.
+                        ' A device in area 7 gets a receive count maximum of 2, and any other area
+                        ' the default of 15. A Nothing device leaves whatever Max the definition
+                        ' object already holds.
                         Case CType(7, v4.DataObjectV41.Device.Common.CEnumDefine.FaxMarketAreaType)
                             '2台まで受信が可能となる
                             objTarget.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                        Case Else
+                            objTarget.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
 
                     End Select
                 End If
@@ -499,17 +501,16 @@ Public Class CFaxSetting
                             objTarget.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_2
 
                         ' These four named areas get a redial maximum of 1. They take no part in
-                        ' the receive count branch, so their receive Max is left as the definition
-                        ' object holds it.
+                        ' the receive count branch, so their receive Max is the default.
                         Case (v4.DataObjectV41.Device.Common.CEnumDefine.FaxMarketAreaType.FAX_MARKET_AREA_05_TAIWAN_FOR_DIANZI), _
                              (v4.DataObjectV41.Device.Common.CEnumDefine.FaxMarketAreaType.FAX_MARKET_AREA_15_KOREA), _
                              (v4.DataObjectV41.Device.Common.CEnumDefine.FaxMarketAreaType.FAX_MARKET_AREA_19_MIDEAST), _
                              (v4.DataObjectV41.Device.Common.CEnumDefine.FaxMarketAreaType.FAX_MARKET_AREA_31_ASEAN)
                             'リダイヤル回数の上限が1のマーケットエリアの場合
                             objTarget.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_1
-                        ' Any other area leaves NumberOfReDial.Max as the definition object holds
-                        ' it.
+                        ' Any other area gets the default redial maximum of 7.
                         Case Else
+                            objTarget.CircuitParameter.NumberOfReDial.Max = DEF_NUMBEROFREDIAL_7
 
                     End Select
                 End If
