@@ -352,8 +352,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                     Return objMultiLinesSetting.CircuitParameter.RingPattern
                     '4回線目呼出回数設定
                 Case Is = CConst.TypeAdminSetting.ctlNumberOfReceive4th
-                    ' The device is optional. Without it, or for market areas other than Korea and
-                    ' Scandinavia, Max stays as the definition supplies it.
+                    ' The device is optional. Without it Max stays as the definition supplies it;
+                    ' market areas other than Korea and Scandinavia get 15.
                     If objDevice IsNot Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea()
                             Case Utility.CConst.FAX_KOREA
@@ -361,6 +361,8 @@ Namespace GUI.MdiChild.AdminSetting.Common.Process.Fax
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_3
                             Case Utility.CConst.FAX_SCANDINAVIA
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_2
+                            Case Else
+                                objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return objMultiLinesSetting.CircuitParameter.NumberOfReceive
