@@ -259,7 +259,7 @@ Public Class CMultiLineSetting4
                     Return .CircuitParameter.RingPattern
                 Case CConst.TypeAdminSetting.ctlNumberOfReceive4th
                     ' The override happens only when a device is passed. Then Taiwan gets Max "3"
-                    ' and Hong Kong gets Max "2". Other areas and a missing device leave Max as it
+                    ' and Hong Kong gets Max "2", other areas 15. A missing device leaves Max as it
                     ' is on the item.
                     If Not objDevice Is Nothing Then
                         Select Case objDevice.WhatIsMyFaxMarketArea
@@ -267,6 +267,8 @@ Public Class CMultiLineSetting4
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = "3"
                             Case DataObjects.Device.Common.CEnumDefine.FaxMarketAreaType.HongKong
                                 objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = "2"
+                            Case Else
+                                objMultiLinesSetting.CircuitParameter.NumberOfReceive.Max = DEF_NUMBEROFRECIVE_15
                         End Select
                     End If
                     Return .CircuitParameter.NumberOfReceive
