@@ -753,6 +753,7 @@ Namespace GUI.MdiChild.AddressSetting
 
                 Finally
                     ' The dialog is disposed even if writing a row fails.
+                    objEditInfo.Dispose()
                     objFormSendTo.Dispose()
                     objFormSendTo = Nothing
                 End Try
