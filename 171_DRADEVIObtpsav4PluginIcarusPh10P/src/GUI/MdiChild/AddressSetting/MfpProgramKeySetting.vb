@@ -910,6 +910,7 @@ Public Class MfpProgramKeySetting
                 End If
                 SetButtonsEnabled()
             Finally
+                objFSingleEdit.Dispose()
                 objFselectReferMuti.Dispose()
                 objFselectReferMuti = Nothing
             End Try
