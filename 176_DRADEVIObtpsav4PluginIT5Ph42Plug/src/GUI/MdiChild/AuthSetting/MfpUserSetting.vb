@@ -1728,10 +1728,9 @@ Partial Public Class MfpUserSetting
                 For Each objItem As ListViewItem In lstUser.Items
                     objUserInfo = GetObject(GetObjectIndex(objItem))
                     OriginalUserInfo = GetOriginalInfo(GetObjectIndex(objItem))
-                    ' Results are matched back by user name, so duplicate names all take the first
-                    ' match.
-                    strCardID = CardIDList.Item(SourceUserList.IndexOf(objUserInfo.AuthUserSetting.UserName))
-                    strCardType = CardTypeList.Item(SourceUserList.IndexOf(objUserInfo.AuthUserSetting.UserName))
+                    ' Results are matched back by row, the order in which the lists were built.
+                    strCardID = CardIDList.Item(objItem.Index)
+                    strCardType = CardTypeList.Item(objItem.Index)
                     ' Only users whose card ID differs from the original, or who have no original,
                     ' are changed, and the device's authentication method is stored with the new ID.
                     If OriginalUserInfo Is Nothing OrElse Not strCardID.Equals(OriginalUserInfo.UserAuthData.AuthData) Then
