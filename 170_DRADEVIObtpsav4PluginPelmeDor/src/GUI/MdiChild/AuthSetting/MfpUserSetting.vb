@@ -757,8 +757,10 @@ Partial Public Class MfpUserSetting
                 End If
             Else
                 ' Cancelling the box dialog deletes nothing.
+                frmDelete.Dispose()
                 Exit Sub
             End If
+            frmDelete.Dispose()
         ElseIf myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") <> Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
@@ -1480,10 +1482,9 @@ Partial Public Class MfpUserSetting
                 ' ユーザ情報を取得
                 objUserBase = Me(Me.GetObjectIndex(objListViewItem))
                 Dim objOriginalInfo As DataObjectV62.Device.UserAuth.CUserInfo = GetOriginalInfo(GetObjectIndex(objListViewItem))
-                ' Results are matched back by user name through the parallel lists, so each row's
-                ' name must be present in objUserNameList.
-                strCardId = objCardIDList(objUserNameList.IndexOf(objUserBase.AuthUserSetting.UserName))
-                strCardType = objCardTypeList(objUserNameList.IndexOf(objUserBase.AuthUserSetting.UserName))
+                ' Results are matched back by row through the parallel lists.
+                strCardId = objCardIDList(objListViewItem.Index)
+                strCardType = objCardTypeList(objListViewItem.Index)
                 ' A user is written only when it has no original entry or its card ID differs from
                 ' the original one.
                 If objOriginalInfo Is Nothing OrElse Not strCardId.Equals(objOriginalInfo.UserAuthData.AuthData) Then
