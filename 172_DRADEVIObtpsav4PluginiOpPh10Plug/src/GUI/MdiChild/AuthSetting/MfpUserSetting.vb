@@ -1775,9 +1775,8 @@ Public Class MfpUserSetting
                     objUserInfo = Me.GetObject(Me.GetObjectIndex(lvi))
                     objUserInfoOlg = Me.GetOriginalInfo(Me.GetObjectIndex(lvi))
                     ' Card IDs are read back from the same collection object given to the dialog,
-                    ' looked up by user name. Two users with the same name both get the card ID at
-                    ' the first position.
-                    strCardID = objArrayCardIdList(objUserNameList.IndexOf(objUserInfo.AuthUserSetting.UserName))
+                    ' by row.
+                    strCardID = objArrayCardIdList(lvi.Index)
                     ' Only a card ID that differs from the original is written. The authentication
                     ' method and card type are then taken from the device settings.
                     If objUserInfoOlg Is Nothing OrElse strCardID.Equals(objUserInfoOlg.UserAuthData.AuthData) = False Then
