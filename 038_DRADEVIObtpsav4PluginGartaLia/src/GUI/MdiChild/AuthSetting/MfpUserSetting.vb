@@ -1465,6 +1465,7 @@ Public Class MfpUserSetting
         dlg.SetHelpProvider(m_ParameterInfo.HelpFolderPath)
 
         If dlg.IsInstalled = False Then
+            dlg.Dispose()
             Exit Sub
         End If
 
@@ -1520,10 +1521,9 @@ Public Class MfpUserSetting
             For Each listviewItem In lstUser.Items
                 userinfo = Me.GetObject(Me.GetObjectIndex(listviewItem))
                 originalinfo = Me.GetOriginalInfo(Me.GetObjectIndex(listviewItem))
-                ' The card is looked up by user name, and IndexOf returns the first match. If two
-                ' rows share a name, both receive the first row's card data.
-                strCardID = strCardIDDisplayList.Item(strUserNameList.IndexOf(userinfo.AuthUserSetting.UserName))
-                strCardType = strCardIDHexList.Item(strUserNameList.IndexOf(userinfo.AuthUserSetting.UserName))
+                ' The card is looked up by row, the order in which the lists were built.
+                strCardID = strCardIDDisplayList.Item(listviewItem.Index)
+                strCardType = strCardIDHexList.Item(listviewItem.Index)
 
                 ' The new ID is compared with the original user's card data when an original
                 ' exists, and otherwise with the current data. A read that merely restores the
@@ -1547,6 +1547,7 @@ Public Class MfpUserSetting
             Me.SetButtonsEnabled()
             m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
         End If
+        dlg.Dispose()
 
     End Sub
     ''' <summary>
