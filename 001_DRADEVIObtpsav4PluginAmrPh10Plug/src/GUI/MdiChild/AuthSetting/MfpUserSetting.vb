@@ -1266,6 +1266,7 @@ Public Class MfpUserSetting
         Dim fIC As New DRADEVIO.bt.Library.UserAuth.GUI.FICCardSerialRead
         fIC.SetHelpProvider(m_ParameterInfo.HelpFolderPath)
         If Not fIC.IsInstalled Then
+            fIC.Dispose()
             Return
         End If
         'タイプの指定
@@ -1303,8 +1304,8 @@ Public Class MfpUserSetting
                 'データ取り込み
                 objUser = Me.GetObject(Me.GetObjectIndex(listItemNew))
                 objEditInfo = Me.GetOriginalInfo(Me.GetObjectIndex(listItemNew))
-                'データとりだし　取得データが名前具合が問題
-                strAuthData = listCardID(listName.IndexOf(objUser.AuthUserSetting.UserName))
+                ' The read data is taken back by row, the order in which the lists were built.
+                strAuthData = listCardID(listItemNew.Index)
                 ' A user with no original always takes the read value. A user with an original
                 ' takes it only when the ID differs from the original's.
                 If objEditInfo Is Nothing OrElse Not strAuthData.Equals(objEditInfo.UserAuthData.AuthData) Then
@@ -1328,6 +1329,7 @@ Public Class MfpUserSetting
 
             m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
         End If
+        fIC.Dispose()
 
 
     End Sub
