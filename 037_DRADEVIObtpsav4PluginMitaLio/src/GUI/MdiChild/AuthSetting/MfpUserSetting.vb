@@ -1567,6 +1567,7 @@ Namespace GUI.MdiChild.AuthSetting
 
             'フォーム生成に失敗した場合終了
             If Not frm.IsInstalled Then
+                frm.Dispose()
                 Return
             End If
 
@@ -1608,9 +1609,8 @@ Namespace GUI.MdiChild.AuthSetting
                 For Each li In Me.lstUser.Items
                     objItem = Me(Me.GetObjectIndex(li))
                     objSrc = Me.GetOriginalInfo(Me.GetObjectIndex(li))
-                    ' The card ID is found through the user's name in the name list. With
-                    ' duplicate names, IndexOf returns the first match.
-                    strUziUserName = myUserCardIDs.Item(myUserNames.IndexOf(objItem.AuthUserSetting.UserName))
+                    ' The card ID is taken by row, the order in which the lists were built.
+                    strUziUserName = myUserCardIDs.Item(li.Index)
                     ' The user is written only if it has no baseline or its card ID now differs
                     ' from the baseline. The ID, auth method and card type are then set together.
                     If objSrc Is Nothing OrElse Not strUziUserName.Equals(objSrc.UserAuthData.AuthData) Then
@@ -1632,6 +1632,7 @@ Namespace GUI.MdiChild.AuthSetting
                 ' ツリー部署名更新
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False)
             End If
+            frm.Dispose()
         End Sub
 
         ''' <summary>
