@@ -908,6 +908,7 @@ Public Class MfpUserSettingVLAN
             fDlgBox.HelpKeyWord = "/data/PSDA_1deviceAuthSetting.html#user"
             fDlgBox.ParentType = "user"
             If fDlgBox.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                fDlgBox.Dispose()
                 Exit Sub
 
             End If
@@ -921,6 +922,7 @@ Public Class MfpUserSettingVLAN
                 strOption = "Public"
 
             End If
+            fDlgBox.Dispose()
         Else
             If myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") <> Windows.Forms.DialogResult.Yes Then
                 Exit Sub
@@ -1751,10 +1753,9 @@ Public Class MfpUserSettingVLAN
                     For Each objListItem As ListViewItem In lstUser.Items
                         objAuthUserInfo = GetObject(GetObjectIndex(objListItem))
                         objOriginalinfo = GetOriginalInfo(GetObjectIndex(objListItem))
-                        ' After the dialog, card data is found by user name with IndexOf, so users
-                        ' with the same name all get the first match.
-                        strCardId = arrCardId.Item(hashName.IndexOf(objAuthUserInfo.AuthUserSetting.UserName))
-                        strCardType = arrCardType.Item(hashName.IndexOf(objAuthUserInfo.AuthUserSetting.UserName))
+                        ' After the dialog, card data is taken by row, as the lists were built.
+                        strCardId = arrCardId.Item(objListItem.Index)
+                        strCardType = arrCardType.Item(objListItem.Index)
                         ' A user is changed if it has no original or the read card ID differs
                         ' from the original one. A user with an original is marked Edited only
                         ' if it then differs from that original.
@@ -1773,6 +1774,7 @@ Public Class MfpUserSettingVLAN
                     m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
                 End If
             End If
+            objFICCardSerial.Dispose()
         End If
     End Sub
 
