@@ -1041,6 +1041,7 @@ Namespace GUI.MdiChild.AuthSetting
                 objDeleteConfirm.ParentType = "user"
                 'box削除する? 問答
                 If objDeleteConfirm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                    objDeleteConfirm.Dispose()
                     Exit Sub
                 End If
                 If objDeleteConfirm.BOXDeleteOption Then
@@ -1051,6 +1052,7 @@ Namespace GUI.MdiChild.AuthSetting
                 Else
                     BoxOption = "Public" 'Publicとして残す
                 End If
+                objDeleteConfirm.Dispose()
             Else
                 'Box所有していないので、通常の削除問答は残す
                 If myMessageBox.ShowYesNoMsg("Message_DeleteAddressItem") _
@@ -2102,6 +2104,7 @@ Namespace GUI.MdiChild.AuthSetting
             frmCardID.SetHelpProvider(m_ParameterInfo.HelpFolderPath)
 
             If Not frmCardID.IsInstalled Then
+                frmCardID.Dispose()
                 Exit Sub
             End If
 
@@ -2174,6 +2177,7 @@ Namespace GUI.MdiChild.AuthSetting
                 m_ParameterInfo.UpdateTree(m_DeviceInfo, False, False, False)
 
             End If
+            frmCardID.Dispose()
 
         End Sub
 
