@@ -292,10 +292,10 @@ Public Class CDenebRENNEVOPh10Plugin
         Dim v20 As DataObject.CDevice = DataConvertV71.UnityToUnity.V30toV20.CConvertDevice.DeviceToV20(V30)
         v20.DeviceDataB02 = DataConvertV71.UnityToUnity.V30toV20.CConvertDevice.DataDataToV20(V30.DeviceDataB02)
 
-        ' The V71 object comes first, then V613 down to V322, then the chained formats. V40 sits
-        ' after V322, so the array is not in strict version order. Keep positions stable if
-        ' callers index into it.
-        Dim arr As IDevice() = {OldFormat, V613, V612, V611, V67, V66s, V66, V65, V64, V63, V62, V61, V60, V55, V54, V53, V521, V52, V51, V50, V515s, V512s, V511s, V422, V421, V42, V41, V401, V345, V34, V322, V40, V32, V31, V30, V23, v20}
+        ' The V71 object comes first, then V613 down to V322, then the chained formats, then V70.
+        ' V40 sits after V322 and V70 sits last, so the array is not in strict version order.
+        ' Keep positions stable if callers index into it.
+        Dim arr As IDevice() = {OldFormat, V613, V612, V611, V67, V66s, V66, V65, V64, V63, V62, V61, V60, V55, V54, V53, V521, V52, V51, V50, V515s, V512s, V511s, V422, V421, V42, V41, V401, V345, V34, V322, V40, V32, V31, V30, V23, v20, V70}
         Return arr
 
     End Function
