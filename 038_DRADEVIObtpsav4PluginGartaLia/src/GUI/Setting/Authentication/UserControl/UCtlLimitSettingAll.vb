@@ -77,7 +77,7 @@ Namespace GUI.Setting.Authentication.UserControl
                 ' blnClearCounter is ignored; only a definite state takes the passed flag.
                 chkClearCounter_Acs.CheckState = CheckState.Indeterminate
             Else
-                chkClearCounter_Acs.Checked = blnClearCounter
+                chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
             End If
             ' カウンタクリアのセット　-----------------------------------------------------------end
 
@@ -109,7 +109,7 @@ Namespace GUI.Setting.Authentication.UserControl
             If objLimitSetting.ClearCounterCheck.CheckState = CheckState.Indeterminate Then
                 chkClearCounter_Acs.CheckState = CheckState.Indeterminate
             Else
-                chkClearCounter_Acs.Checked = blnClearCounter
+                chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
             End If
             ' カウンタクリアのセット　-----------------------------------------------------------end
 
