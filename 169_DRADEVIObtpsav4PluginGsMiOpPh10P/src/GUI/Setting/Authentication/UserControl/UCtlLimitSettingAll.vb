@@ -130,7 +130,7 @@ Namespace GUI.Setting.Authentication.UserControl
                 ' blnClearCounter is ignored in that case.
                 Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
             Else
-                Me.chkClearCounter_Acs.Checked = blnClearCounter
+                Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
             End If
 
             ' 編集チェック
@@ -201,7 +201,7 @@ Namespace GUI.Setting.Authentication.UserControl
             If objLimitSetting.ClearCounterCheck.CheckState = CheckState.Indeterminate Then
                 Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
             Else
-                Me.chkClearCounter_Acs.Checked = blnClearCounter
+                Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
             End If
 
             ' 編集チェック
