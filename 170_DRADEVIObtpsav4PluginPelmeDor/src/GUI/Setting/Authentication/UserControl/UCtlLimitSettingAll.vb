@@ -114,7 +114,7 @@ Public Class UCtlLimitSettingAll
         If objLimitSetting.ClearCounterCheck.CheckState = CheckState.Indeterminate Then
             Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
         Else
-            Me.chkClearCounter_Acs.Checked = blnClearCounter
+            Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
         End If
 
         ' Applies the same edit-box state again before SetEnabled reads it.
@@ -188,7 +188,7 @@ Public Class UCtlLimitSettingAll
         If objLimitSetting.ClearCounterCheck.CheckState = CheckState.Indeterminate Then
             Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
         Else
-            Me.chkClearCounter_Acs.Checked = blnClearCounter
+            Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
         End If
 
         If objLimitSetting.Equals = True Then
