@@ -139,7 +139,7 @@ Namespace GUI.Setting.Authentication.UserControl
                 ' Keeps the mixed state rather than turning it into a plain True or False.
                 chkClearCounter_Acs.CheckState = CheckState.Indeterminate
             Else
-                chkClearCounter_Acs.Checked = blnClearCounter
+                chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
             End If
 
 
@@ -230,7 +230,7 @@ Namespace GUI.Setting.Authentication.UserControl
             If objLimitSetting.ClearCounterCheck.CheckState = CheckState.Indeterminate Then
                 chkClearCounter_Acs.CheckState = CheckState.Indeterminate
             Else
-                chkClearCounter_Acs.Checked = blnClearCounter
+                chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
             End If
 
 
