@@ -144,7 +144,7 @@ Public Class UCtlLimitSettingAll
             'クリアカウント
             Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
         Else
-            Me.chkClearCounter_Acs.Checked = blnClearCounter
+            Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
         End If
 
         ' The edit box is assigned again after the rows are filled. Assigning a CheckState it
@@ -233,7 +233,7 @@ Public Class UCtlLimitSettingAll
             'クリアカウント
             Me.chkClearCounter_Acs.CheckState = CheckState.Indeterminate
         Else
-            Me.chkClearCounter_Acs.Checked = blnClearCounter
+            Me.chkClearCounter_Acs.CheckState = If(blnClearCounter, CheckState.Checked, CheckState.Unchecked)
         End If
 
         If objLimitSetting.Equals Then      ' 1件選択時
