@@ -72,11 +72,11 @@ Namespace Library
             Return DispErrorMsg(sMessage)
         End Function
         Public Function ShowDeleteConfirmMsg(ByVal sResource As String) As DialogResult
-            Return DispInfomationMsg(Nothing, CResource.GetResource(sResource))
+            Return DispYesNoMsg(Nothing, CResource.GetResource(sResource))
         End Function
 
         Public Function ShowUpdateConfirmMsg(ByVal sResource As String) As DialogResult
-            Return DispInfomationMsg(Nothing, CResource.GetResource(sResource))
+            Return DispYesNoMsg(Nothing, CResource.GetResource(sResource))
         End Function
 
         ''' <summary>
@@ -233,7 +233,7 @@ Namespace Library
             Dim sResult As String = CResource.GetResource(sResourceNo)
             ' A resource with more placeholders than args makes this throw FormatException.
             Dim sMessage As String = String.Format(sResult, args)
-            If MessageBox.Show(sMessage, myMessageBoxTitle, MessageBoxButtons.OK) = Windows.Forms.DialogResult.OK Then
+            If MessageBox.Show(sMessage, myMessageBoxTitle, MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
                 Return True
             End If
             Return False
