@@ -106,7 +106,7 @@ Namespace Library
         ''' </summary>
         ''' <param name="sResource">Resource Key Value</param>
         Public Function ShowDeleteConfirmMsg(ByVal sResource As String) As Windows.Forms.DialogResult
-            Return Me.DispInfomationMsg(Nothing, CResource.GetResource(sResource))
+            Return Me.DispYesNoMsg(Nothing, CResource.GetResource(sResource))
         End Function
 
         ''' <summary>
@@ -114,7 +114,7 @@ Namespace Library
         ''' </summary>
         ''' <param name="sResource">Resource Key Value</param>
         Public Function ShowUpdateConfirmMsg(ByVal sResource As String) As Windows.Forms.DialogResult
-            Return Me.DispInfomationMsg(Nothing, CResource.GetResource(sResource))
+            Return Me.DispYesNoMsg(Nothing, CResource.GetResource(sResource))
         End Function
 
         ''' <summary>
@@ -380,7 +380,7 @@ Namespace Library
             Dim msg As String = CResource.GetResource(sResourceNo)
             Dim message As String = String.Format(msg, args)
             ' show the Message Box
-            If System.Windows.Forms.MessageBox.Show(message, myMessageBoxTitle, System.Windows.Forms.MessageBoxButtons.OK) = Windows.Forms.DialogResult.OK Then
+            If System.Windows.Forms.MessageBox.Show(message, myMessageBoxTitle, System.Windows.Forms.MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
                 Return True
             Else
                 Return False
