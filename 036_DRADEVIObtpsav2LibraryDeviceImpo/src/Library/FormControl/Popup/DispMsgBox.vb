@@ -85,8 +85,8 @@ Public Class DispMsgBox
     ''' </summary>
     Public Function ShowDeleteConfirmMsg(ByVal sResource As String) As DialogResult
 
-        ' Only an OK button is offered, so the result cannot be Yes or No.
-        Return DispInfomationMsg(Nothing, Resource.GetResource(sResource))
+        ' Yes and No buttons are offered, so the caller can read a decline from the result.
+        Return DispYesNoMsg(Nothing, Resource.GetResource(sResource))
 
     End Function
 
@@ -96,7 +96,7 @@ Public Class DispMsgBox
     ''' </summary>
     Public Function ShowUpdateConfirmMsg(ByVal sResource As String) As DialogResult
 
-        Return DispInfomationMsg(Nothing, Resource.GetResource(sResource))
+        Return DispYesNoMsg(Nothing, Resource.GetResource(sResource))
 
     End Function
 
@@ -267,10 +267,10 @@ Public Class DispMsgBox
         Dim sMsg As String = String.Format(sFormat, args)
 
         Dim DResult As DialogResult = MessageBox.Show(sMsg, myMessageBoxTitle, _
-                                              MessageBoxButtons.OK)
+                                              MessageBoxButtons.OKCancel)
 
 
-        ' Only an OK button is shown; True is returned only for DialogResult.OK.
+        ' OK and Cancel are shown; True is returned only for DialogResult.OK.
         If DResult = DialogResult.OK Then
             Return True
         Else
