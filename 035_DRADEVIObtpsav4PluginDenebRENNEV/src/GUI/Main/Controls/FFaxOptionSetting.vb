@@ -28,7 +28,7 @@ Namespace GUI.Main.Controls
 
 
         ''' <summary>
-        ''' Setting this changes only the field; the radios are set from it only in myInit.
+        ''' Setting this also refreshes the radios, so the display and the returned value agree.
         ''' </summary>
         Public Property SendMode() As SendModeType
             Get
@@ -36,6 +36,8 @@ Namespace GUI.Main.Controls
             End Get
             Set(ByVal value As SendModeType)
                 mySendMode = value
+                updateDisplay()
+                updateEnableDisable()
             End Set
         End Property
 
@@ -45,6 +47,8 @@ Namespace GUI.Main.Controls
             End Get
             Set(ByVal value As TargetModelType)
                 myDeviceType = value
+                updateDisplay()
+                updateEnableDisable()
             End Set
         End Property
 
