@@ -44,9 +44,10 @@ Public Class FFaxOptionSetting
             Return Me.mySendMode
         End Get
         Set(ByVal Value As SendModeType)
-            ' Only the field changes; the radios are synced from the fields once in the
-            ' constructor, and the next CheckedChanged rewrites this from them.
+            ' The radios are refreshed here so that the display and the returned value agree.
             Me.mySendMode = Value
+            Call updateDisplay()
+            Call updateEnableDisable()
         End Set
     End Property
 
@@ -57,6 +58,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As TargetModelType)
             Me.myDeviceType = Value
+            Call updateDisplay()
+            Call updateEnableDisable()
         End Set
     End Property
 #End Region
