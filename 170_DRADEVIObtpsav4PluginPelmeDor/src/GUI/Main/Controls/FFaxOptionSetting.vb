@@ -21,6 +21,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As DataObjectV62.Device.Common.CEnumDefine.SendModeType)
             mySendMode = Value
+            Call Me.updateDisplay()
+            Call Me.updateEnableDisable()
         End Set
     End Property
 
@@ -30,6 +32,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As DataObjectV62.Device.Common.CEnumDefine.TargetModelType)
             myDeviceType = Value
+            Call Me.updateDisplay()
+            Call Me.updateEnableDisable()
         End Set
     End Property
 
