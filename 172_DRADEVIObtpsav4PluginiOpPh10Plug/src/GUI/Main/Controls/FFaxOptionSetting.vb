@@ -196,8 +196,7 @@ Public Class FFaxOptionSetting
 #Region "メソッドとプロパティ"
 
     ''' <summary>
-    ''' The setter only stores the field. The radio buttons were set once in the constructor, so a
-    ''' value set later is not shown and is overwritten by the next button change.
+    ''' The setter also refreshes the radio buttons, so the display and the returned value agree.
     ''' </summary>
     Public Property SendMode() As CEnumDefine.SendModeType
         Get
@@ -205,6 +204,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As CEnumDefine.SendModeType)
             mySendMode = Value
+            Call updateDisplay()
+            Call updateEnableDisable()
         End Set
     End Property
 
@@ -218,6 +219,8 @@ Public Class FFaxOptionSetting
         End Get
         Set(ByVal Value As CEnumDefine.TargetModelType)
             myDeviceType = Value
+            Call updateDisplay()
+            Call updateEnableDisable()
         End Set
     End Property
 
