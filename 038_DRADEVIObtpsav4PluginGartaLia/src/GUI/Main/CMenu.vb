@@ -489,15 +489,13 @@ Namespace GUI.Main
 
                 End Select
 
-                ' mnuFileImportFromFileAll is not part of this result. On the address root, group
-                ' and program nodes it is the only enabled import item, so the parent Import menu
-                ' is off there.
+                ' mnuFileImportFromFileAll and mnuFileExportAll count too, so the parent menus stay
+                ' on where they are the only enabled items.
                 blnImportEnabled = .mnuFileImportFromFile.Enabled Or .mnuFileImportFromLDAP.Enabled Or .mnuFileImportFromDevice.Enabled _
                 Or .mnuFileImportFromICCardFile.Enabled OrElse .mnuFileImportFromICCardFileSerial.Enabled OrElse _
-                .mnuFileImportFromHidICCardFile.Enabled OrElse .mnuFileImportFromOldDeviceFile.Enabled OrElse .mnuFileImportRtua.Enabled
-                ' mnuFileExportAll is not counted here either. Its own state comes from the single
-                ' EnabledFileAllExport result for every node.
-                blnExportEnabled = .mnuFileExportTrack.Enabled Or .mnuFileExportUser.Enabled Or .mnuFileExportAddress.Enabled Or .mnuFileExportRtua.Enabled
+                .mnuFileImportFromHidICCardFile.Enabled OrElse .mnuFileImportFromOldDeviceFile.Enabled OrElse .mnuFileImportRtua.Enabled _
+                OrElse .mnuFileImportFromFileAll.Enabled
+                blnExportEnabled = .mnuFileExportTrack.Enabled Or .mnuFileExportUser.Enabled Or .mnuFileExportAddress.Enabled Or .mnuFileExportRtua.Enabled Or .mnuFileExportAll.Enabled
 
             End With
         End Sub
