@@ -369,11 +369,11 @@ Namespace GUI.Main
 
                 ' ImportするかExportするか
                 blnImportEnabled = .mnuFileImportFromOldDeviceFile.Enabled
-                ' mnuFileExportAll is left out of the parent flag: Export All alone never enables
-                ' the Export parent.
+                ' mnuFileExportAll counts too: Export All alone enables the Export parent.
                 blnExportEnabled = (.mnuFileExportTrack.Enabled Or _
                                     .mnuFileExportUser.Enabled Or _
-                                    .mnuFileExportAddress.Enabled)
+                                    .mnuFileExportAddress.Enabled Or _
+                                    .mnuFileExportAll.Enabled)
             End With
         End Sub
 
