@@ -416,9 +416,8 @@ Public Class CMenu
                     Exit Select
             End Select
 
-            ' mnuFileImportFromFileAll is not part of this result, so the parent Import state
-            ' follows only the items listed here. On the address root, group and program nodes,
-            ' where import-all is the only import item turned on, blnImportEnabled is False.
+            ' mnuFileImportFromFileAll and mnuFileExportAll count too, so the parent menus stay on
+            ' where they are the only enabled items.
             blnImportEnabled = (.mnuFileImportFromFile.Enabled _
                 Or .mnuFileImportFromLDAP.Enabled _
                 Or .mnuFileImportFromDevice.Enabled _
@@ -426,12 +425,13 @@ Public Class CMenu
                 OrElse .mnuFileImportFromICCardFileSerial.Enabled _
                 OrElse .mnuFileImportFromHidICCardFile.Enabled _
                 OrElse .mnuFileImportFromOldDeviceFile.Enabled _
-                OrElse .mnuFileImportRtua.Enabled)
-            ' mnuFileExportAll is likewise left out; its own state comes from blnExportAll.
+                OrElse .mnuFileImportRtua.Enabled _
+                OrElse .mnuFileImportFromFileAll.Enabled)
             blnExportEnabled = (.mnuFileExportTrack.Enabled _
                 Or .mnuFileExportUser.Enabled _
                 Or .mnuFileExportAddress.Enabled _
-                Or .mnuFileExportRtua.Enabled)
+                Or .mnuFileExportRtua.Enabled _
+                Or .mnuFileExportAll.Enabled)
         End With
     End Sub
 
