@@ -558,6 +558,7 @@ Friend Class frmSelectTrackRecord
 
         ' The first highlighted row decides the direction for all highlighted rows. If that row is
         ' marked, all are unmarked; otherwise all are marked.
+        If lstRecord.SelectedIndices.Count = 0 Then Exit Sub
         listText = lstRecord.Items.Item(lstRecord.SelectedIndices(0)).SubItems(0).Text()
 
         If listText = SELECTED_TEXT_SELECT Then
