@@ -44,6 +44,19 @@ Public Class DiscoveryTests
         Assert.Equal(0, finder.FoundDeviceList.Count)
     End Sub
 
+    <Fact>
+    Public Sub RangeIsSearchedWhenAnEarlierRangeHoldsAnAddressEndingWithIt()
+        Dim ranges(2, 0) As String
+        ranges(0, 0) = "public"
+        ranges(1, 0) = "11.2.3.4-11.2.3.4"
+        ranges(2, 0) = "1.2.3.4-1.2.3.4"
+        Dim community As String = Nothing
+        Dim addresses As String() = Nothing
+
+        Assert.True(Parameter.SearchIPRange.CSearchIPRange.GetParameter(Parameter.SearchIPRange.CSearchIPRange.ArrayToData(ranges), community, addresses))
+        Assert.Equal("11.2.3.4;1.2.3.4;", String.Join(",", addresses))
+    End Sub
+
     Private Shared Function SnmpAgent() As Dictionary(Of String, String)
         Dim path As String = Environment.GetEnvironmentVariable("PSA_SNMP_SETTINGS")
         If String.IsNullOrEmpty(path) Then
