@@ -92,6 +92,20 @@ Public Class Plugin037Tests
     End Sub
 
     <Fact>
+    Public Sub ImportAndExportOfAllSettingsCanBeReachedFromTheAddressBookPage()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ShowFunction(view, CMitaLioTypes.FunctionTreeNodeType.AddressRootType, "MfpAddressInfo")
+
+        ' Import (MenuItem_0_3) holds only "all settings" (MenuItem_0_3_1) enabled here; Export (MenuItem_0_4) only "All" (MenuItem_0_4_3).
+        Dim items As Func(Of ToolStripItemCollection, IEnumerable(Of ToolStripMenuItem)) = Nothing
+        items = Function(c) c.OfType(Of ToolStripMenuItem).SelectMany(Function(i) {i}.Concat(items(i.DropDownItems)))
+        Dim menu As Dictionary(Of String, ToolStripMenuItem) = items(view.MainMenuStrip.Items).ToDictionary(Function(i) i.Name)
+        Assert.True(menu("MenuItem_0_3_1").Enabled AndAlso menu("MenuItem_0_4_3").Enabled)
+        Assert.True(menu("MenuItem_0_3").Enabled, "Import")
+        Assert.True(menu("MenuItem_0_4").Enabled, "Export")
+    End Sub
+
+    <Fact>
     Public Sub WrongAdminPasswordIsRefused()
         Dim plugin As CMitaLio = NewPlugin()
         Dim confirmed As Boolean = True
