@@ -527,9 +527,9 @@ Partial Public Class CParameterInfo
     Public Function GetPageCopyBindName(ByVal strBind As String) As String
         Select Case strBind
             Case "LeftBind"
-                Return myPageCopyBindNameRight
-            Case "RightBind"
                 Return myPageCopyBindNameLeft
+            Case "RightBind"
+                Return myPageCopyBindNameRight
             Case Else
                 Return ""
         End Select
