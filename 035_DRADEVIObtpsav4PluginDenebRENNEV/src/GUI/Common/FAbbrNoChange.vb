@@ -137,9 +137,9 @@ Public Class FAbbrNoChange
                         Next
 
                         ' The tag holds the list position, not the number: AbbrNo "5" gives tag 4,
-                        ' and OK later reads myAbbrList.Item(4). The selected row only resolves to
-                        ' the right entry while position equals AbbrNo minus 1.
-                        itemLstView.Tag = CInt(Abbr.AbbrNo) - 1
+                        ' and OK later reads myAbbrList.Item(4). The second network's list starts at
+                        ' 2001, as its page counts (AbbrNo "2005" gives tag 4).
+                        itemLstView.Tag = CInt(Abbr.AbbrNo) - If(Me.myIsVLANCall, 2001, 1)
 
                         itemLstView = Nothing
 
