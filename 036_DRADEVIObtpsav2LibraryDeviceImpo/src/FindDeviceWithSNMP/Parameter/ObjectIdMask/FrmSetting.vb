@@ -50,6 +50,8 @@ Public Class FrmSetting
         ' The file is read on Load rather than in the constructor, and every later change check
         ' reads it again.
         myObjectIdMaskCollection = CObjectIDMask.LoadFile(mySysObjectID_Path)
+        ' No file yet (first use) reads as an empty list.
+        If myObjectIdMaskCollection Is Nothing Then myObjectIdMaskCollection = New CObjectIdMaskCollection
         Call Me.UpdateList()
     End Sub
 
@@ -148,6 +150,7 @@ Public Class FrmSetting
     ''' </summary>
     Private Function CheckEdit(ByVal oDstObjectIdMaskCollection As CObjectIdMaskCollection) As Boolean
 		Dim oObjectIdMaskCollection As CObjectIdMaskCollection = CObjectIDMask.LoadFile(mySysObjectID_Path)
+		If oObjectIdMaskCollection Is Nothing Then oObjectIdMaskCollection = New CObjectIdMaskCollection
 
 		CheckEdit = False
 		If oObjectIdMaskCollection.Count <> oDstObjectIdMaskCollection.Count Then
