@@ -289,6 +289,7 @@ Namespace GUI.MdiChild.AdminSetting.Common
                 Case CMitaLioTypes.FunctionTreeNodeType.AdminRawType
                     strResult = Process.Network.CRawSetting.GetDisplayData(myControl, enmType)
                 Case CMitaLioTypes.FunctionTreeNodeType.AdminIpFilterRootType
+                    strResult = Process.Network.CIPFilteringInfo.GetDisplayData(myControl, enmType)
                 Case CMitaLioTypes.FunctionTreeNodeType.AdminIpFilterAdmissionType
                     strResult = Process.Network.IPFiltering.CAdmission.GetDisplayData(myControl, enmType)
                 Case CMitaLioTypes.FunctionTreeNodeType.AdminIpFilterRejectionType
