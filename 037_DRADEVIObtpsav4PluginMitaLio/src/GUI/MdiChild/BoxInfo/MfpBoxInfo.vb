@@ -73,8 +73,8 @@ Public Class MfpBoxInfo
         '' ソートする列のフラグ
         ReDim myColumnModes(3)
         ' One sort mode per list column, indexed by column position, so four columns are expected;
-        ' column 0 sorts as date/time and the rest as ASCII text.
-        myColumnModes(0) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.DateTime
+        ' every column sorts as ASCII text.
+        myColumnModes(0) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
         myColumnModes(1) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
         myColumnModes(2) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
         myColumnModes(3) = bt.psa.v2.Library.GUI.ListViewLibrary.CListViewComparer.EComparerMode.[String]
