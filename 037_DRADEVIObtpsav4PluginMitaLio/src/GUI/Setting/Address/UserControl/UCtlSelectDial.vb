@@ -13,7 +13,7 @@ Namespace GUI.Setting.Address.UserControl
         Inherits System.Windows.Forms.UserControl
 
         ''' <summary>
-        ''' ObjectToGUI fills this from DispAbbrNo, and GUIToObject writes it back to AbbrNo.
+        ''' ObjectToGUI fills this from DispAbbrNo, and GUIToObject writes the matching entry's AbbrNo.
         ''' DispData matches it against DispAbbrNo.
         ''' </summary>
         Private mySelectAbbrNo As String
@@ -108,8 +108,16 @@ Namespace GUI.Setting.Address.UserControl
         ''' <param name="objAddressInfo">付帯情報</param>
         ''' <remarks></remarks>
         Public Sub GUIToObject(ByRef objAddressInfo As DataObjectV401.Device.Address.Parameter.CAddressInfo)
+            Dim objAbbr As DataObjectV401.Device.Address.CAbbr
+
             'プロパティに選択された短縮Noをsetする。
             objAddressInfo.AbbrNo = Me.mySelectAbbrNo
+            For Each objAbbr In Me.myAbbrCollection
+                If objAbbr.DispAbbrNo = Me.mySelectAbbrNo Then
+                    objAddressInfo.AbbrNo = objAbbr.AbbrNo
+                    Exit For
+                End If
+            Next
         End Sub
 #End Region
 
