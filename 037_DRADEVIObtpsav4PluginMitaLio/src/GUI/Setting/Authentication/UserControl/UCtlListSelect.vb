@@ -157,11 +157,14 @@ Public Class UCtlListSelect
             objComboBox.CheckState = CheckState.Checked
 
         Else
-            ' When unticked, CheckState on objComboBox is left unchanged.
+            ' When unticked, CheckState on objComboBox is set to Unchecked.
             strData = ""
 
             '編集許可フラグをセット
             objComboBox.Equals = False
+
+            'チェック状態を更新
+            objComboBox.CheckState = CheckState.Unchecked
 
         End If
 
