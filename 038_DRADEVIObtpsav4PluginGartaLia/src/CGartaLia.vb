@@ -233,6 +233,7 @@ Public Class CGartaLia
             If objLoadConfigScan.LoadOption = bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.DeviceAndLocalFile OrElse _
                 objDeviceManagementInfo.IsLocalFileManagement = True Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.Scan).LastAccessDate = nowDate
+                updated = True
             End If
         End If
 
@@ -241,11 +242,12 @@ Public Class CGartaLia
             If objLoadConfigGeneral.LoadOption = bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.DeviceAndLocalFile OrElse _
                 objDeviceManagementInfo.IsLocalFileManagement = True Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.General).LastAccessDate = nowDate
+                updated = True
             End If
         End If
 
 
-        ' The notification is sent only when the Create or Security entry was stamped.
+        ' The notification is sent only when at least one entry was stamped.
         If updated = True Then
             Me.NotifyChangeDeviceManagement(objDeviceManagementInfo.Copy)
         End If
