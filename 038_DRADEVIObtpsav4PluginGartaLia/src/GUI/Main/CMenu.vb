@@ -359,13 +359,11 @@ Namespace GUI.Main
                         Next
 
                         'Bug#18320 ユーザアカウント、登録があるかにて判定していない、
-                        If EnabledICCardFileImport(objDeviceData) OrElse EnabledHidICCardFileImport(objDeviceData) Then
+                        If EnabledICCardFileImport(objDeviceData) OrElse EnabledHidICCardFileImport(objDeviceData) OrElse EnabledBiometricFileImport(objDeviceData) Then
                             blnCardOrBioFeatures = True
                         End If
-                        ' Rtua import needs at least one entered user and an IC or HID card import
-                        ' path. Biometric is not counted here, although it is counted for export
-                        ' below. Example: a biometric device with entered and counted users gets
-                        ' Rtua import off and Rtua export equal to user export.
+                        ' Rtua import needs at least one entered user and an IC card, HID card or
+                        ' biometric import path, the same paths that are counted for export below.
                         .mnuFileImportRtua.Enabled = If(blnHasEntryUser = True AndAlso blnCardOrBioFeatures = True, True, False)
                         If EnabledICCardFileImport(objDeviceData) Or EnabledHidICCardFileImport(objDeviceData) Or EnabledBiometricFileImport(objDeviceData) Then
                             ' Otherwise blnRtuaExportEnabled keeps its default of False.
