@@ -52,21 +52,25 @@ Namespace GUI.Main.FileIO
             openFDialog.Filter = GartaLia.Utility.CConst.MFP_FILE_FILTER
 
             If openFDialog.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+                openFDialog.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             Dim path As String = openFDialog.FileName
+            openFDialog.Dispose()
 
             Dim fInputPass As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore)
             fInputPass.EnableConfirm = False
             ' Any result other than OK, not just Cancel, is treated as the user cancelling.
             If fInputPass.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+                fInputPass.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             Dim password As String = fInputPass.Key
+            fInputPass.Dispose()
 
             Dim importDev As CDevice = GartaLia.MainControl.CLocalFileConctol.ImportLocalFile(path, password)
 
@@ -148,7 +152,7 @@ Namespace GUI.Main.FileIO
                                          ByVal _DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
                                          ByVal _HelpFolderPath As String) As Boolean
 
-            ' These flags are cleared at the start so they describe only this call.
+            ' These flags are reset at the start so they describe only this call.
             UserCancel = False
             OnSecurity = False
             bDeviceConflict = False
@@ -160,20 +164,24 @@ Namespace GUI.Main.FileIO
             openFDialog.Filter = GartaLia.Utility.CConst.MFP_FILE_FILTER
 
             If openFDialog.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+                openFDialog.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             Dim path As String = openFDialog.FileName
+            openFDialog.Dispose()
 
             Dim fInputPass As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
             fInputPass.EnableConfirm = False
             If fInputPass.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+                fInputPass.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             Dim password As String = fInputPass.Key
+            fInputPass.Dispose()
 
             Dim importDev As CDevice = GartaLia.MainControl.CLocalFileConctol.ImportLocalFile(path, password)
 
