@@ -251,8 +251,8 @@ Namespace Utility
         ''' <summary>
         ''' Returns True when some key uses the number directly in Abbr mode, or through a group
         ''' whose AbbrNoList contains it. Groups missing from objGroupAbbrCollection are skipped.
-        ''' Any exception during the scan is swallowed and the result found so far is returned, so a
-        ''' conversion failure reads as "not linked" unless a match came earlier.
+        ''' Any exception during the scan ends it and is treated as a link, so a conversion failure
+        ''' reads as "linked".
         ''' </summary>
         Public Shared Function IsFoundLinkAbbrData(ByVal objProgramKeyCollection As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKeyCollection, ByVal strAbbrNo As String, ByVal objGroupAbbrCollection As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CGroupAbbrCollection) As Boolean
             Dim rtn As Boolean = False
@@ -292,6 +292,7 @@ Namespace Utility
                             End With
                         Next
                     Catch ex As Exception
+                        rtn = True
                     End Try
                 End If
             Finally
@@ -324,8 +325,8 @@ Namespace Utility
             End If
         End Sub
         ''' <summary>
-        ''' Returns True when any AbbrGroup key uses the group number. Exceptions are swallowed, so
-        ''' the answer is False unless a match was found before the failure.
+        ''' Returns True when any AbbrGroup key uses the group number. An exception ends the scan
+        ''' and is treated as a link, as in IsFoundLinkAbbrData.
         ''' </summary>
         Public Shared Function IsFoundLinkGroupAbbrData(ByVal objProgramKeyCollection As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKeyCollection, ByVal strGroupAbbrNo As String) As Boolean
             Dim rtn As Boolean = False
@@ -344,6 +345,7 @@ Namespace Utility
                             End With
                         Next
                     Catch ex As Exception
+                        rtn = True
                     End Try
                 End If
             Finally
