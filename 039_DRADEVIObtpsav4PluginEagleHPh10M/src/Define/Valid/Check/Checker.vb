@@ -447,8 +447,8 @@ Namespace Define.Valid.Check
 
                 ' Nothing or an empty list means there is no pattern restriction. In the pair test
                 ' below, And binds tighter than Or, so it reads as (TRUE, FALSE) or (FALSE, TRUE).
-                ' The FALSE entry is compared without ToUpper, so it must already be upper case,
-                ' while TRUE may be in any case. When the pair matches, only "true" or "false", in
+                ' Both TRUE and FALSE entries may be in any case.
+                ' When the pair matches, only "true" or "false", in
                 ' any case, passes.
                 If aryPattern Is Nothing OrElse aryPattern.Count < 1 Then
                     '問題なし
@@ -460,9 +460,9 @@ Namespace Define.Valid.Check
                     (Convert.ToString(aryPattern(0)) <> "" And _
                     Convert.ToString(aryPattern(1)) <> "") AndAlso _
                     (Convert.ToString(aryPattern(0)).ToUpper = "TRUE".ToUpper And _
-                    Convert.ToString(aryPattern(1)) = "FALSE".ToUpper Or _
+                    Convert.ToString(aryPattern(1)).ToUpper = "FALSE".ToUpper Or _
                     Convert.ToString(aryPattern(1)).ToUpper = "TRUE".ToUpper And _
-                    Convert.ToString(aryPattern(0)) = "FALSE".ToUpper) Then
+                    Convert.ToString(aryPattern(0)).ToUpper = "FALSE".ToUpper) Then
                     '問題なし
                     If strValue.ToUpper = "TRUE".ToUpper Or strValue.ToUpper = "FALSE".ToUpper Then
                         blnResult = True
