@@ -72,6 +72,7 @@ Namespace Logger
             End If
             ' レジストリのNameパスに対応する値を取得する
             Dim regValue As String = System.Convert.ToString(subKey.GetValue(DEBUGLOG))
+            subKey.Close()
 
             ' Only the exact string "1" enables logging. A DWORD 1 converts to "1", while a
             ' missing value converts to an empty string and leaves logging off.
