@@ -124,10 +124,10 @@ Public Class CLDAPSearcher
             End Select
 
             'ディレクトリエントリ
-            Dim mEntry As DirectoryEntry = New DirectoryEntry(strADsPath, objProviderDataInfo.UserName, objProviderDataInfo.Password, objProtocol)
+            Using mEntry As DirectoryEntry = New DirectoryEntry(strADsPath, objProviderDataInfo.UserName, objProviderDataInfo.Password, objProtocol)
 
             '検索オブジェクト
-            Dim mSeacher As DirectorySearcher = New DirectorySearcher(mEntry)
+            Using mSeacher As DirectorySearcher = New DirectorySearcher(mEntry)
 
             'フィルタ
             If strFilters = "" Then
@@ -211,7 +211,8 @@ Public Class CLDAPSearcher
             Dim i As Integer = 0
             ' Errors from FindAll surface during this enumeration and are handled by the
             ' catches below.
-            For Each objSearchResult As System.DirectoryServices.SearchResult In mSeacher.FindAll
+            Using objResults As SearchResultCollection = mSeacher.FindAll
+            For Each objSearchResult As System.DirectoryServices.SearchResult In objResults
 
                 ReDim Preserve strSearchData(mySearchItemDataCollection.Count, i)
 
@@ -243,14 +244,18 @@ Public Class CLDAPSearcher
                                 ' result array. A value that passes checkCert is stored under
                                 ' the hit's column index as text, e.g. "0" for the first hit,
                                 ' and a key already present is never overwritten. Without
-                                ' X509List the value is stored like any other item.
+                                ' X509List a binary value is stored as Base64 text and any
+                                ' other value like any other item.
                                 If Not X509List Is Nothing AndAlso strName.ToUpper = Constant.Parameter.Attributes.PKIUSER.ToUpper AndAlso Not objValues Is Nothing Then
-                                    If checkCert(mail, CType(objValues, Byte())) Then
+                                    Dim certBytes As Byte() = CType(objValues, Byte())
+                                    If checkCert(mail, certBytes) Then
                                         intPkiuser = CStr(i)
                                         If False = X509List.ContainsKey(intPkiuser) Then
-                                            X509List.Item(intPkiuser) = CType(objValues, Byte())
+                                            X509List.Item(intPkiuser) = certBytes
                                         End If
                                     End If
+                                ElseIf TypeOf objValues Is Byte() Then
+                                    strSearchData(n, i) = System.Convert.ToBase64String(CType(objValues, Byte()))
                                 Else
                                     strSearchData(n, i) = objValues
                                 End If
@@ -338,6 +343,10 @@ Public Class CLDAPSearcher
             strSearchArrayData = strSearchData
             Search_AbbrUser = Fixed.ESearchStatus.OK
 
+            End Using
+            End Using
+            End Using
+
         Catch ex As System.Runtime.InteropServices.COMException '通信失敗
 
             ' Every failure path leaves the ByRef output Nothing, so callers never receive a
@@ -409,10 +418,10 @@ Public Class CLDAPSearcher
             End Select
 
             'ディレクトリエントリ
-            Dim mEntry As DirectoryEntry = New DirectoryEntry(strADsPath, objProviderDataInfo.UserName, objProviderDataInfo.Password, objProtocol)
+            Using mEntry As DirectoryEntry = New DirectoryEntry(strADsPath, objProviderDataInfo.UserName, objProviderDataInfo.Password, objProtocol)
 
             '検索オブジェクト
-            Dim mSeacher As DirectorySearcher = New DirectorySearcher(mEntry)
+            Using mSeacher As DirectorySearcher = New DirectorySearcher(mEntry)
 
             'フィルタ
             If strFilters = "" Then
@@ -454,7 +463,8 @@ Public Class CLDAPSearcher
 
             '検索
             i = 0
-            For Each objSearchResult As System.DirectoryServices.SearchResult In mSeacher.FindAll
+            Using objResults As SearchResultCollection = mSeacher.FindAll
+            For Each objSearchResult As System.DirectoryServices.SearchResult In objResults
 
                 ReDim Preserve strSearchData(mySearchItemDataCollection.Count, i)
 
@@ -503,6 +513,10 @@ Public Class CLDAPSearcher
             '正常終了
             strSearchArrayData = strSearchData
             Search_Track = Fixed.ESearchStatus.OK
+
+            End Using
+            End Using
+            End Using
 
         Catch ex As System.Runtime.InteropServices.COMException '通信失敗
 
