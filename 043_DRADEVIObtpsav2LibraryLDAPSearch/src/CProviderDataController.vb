@@ -51,6 +51,7 @@ Public Class CProviderDataController
         If RegistryKey Is Nothing Then
             RegistryKey = RegistryUTL.CreateSubKey(myRegistryPath & "\" & LDAP_REGISTRY_FOLDER)
         End If
+        Using RegistryKey
 
         Dim i As Integer
         Dim strCurrentValue As String
@@ -76,11 +77,13 @@ Public Class CProviderDataController
             End With
             myProviderDataCollection.Add(objProviderDataInfo)
         Next
+        End Using
     End Sub
 
     Public Sub ProviderInfoAdd(ByVal objProviderDataInfo As CProviderDataInfo)
         Dim RegistryKey As Microsoft.Win32.RegistryKey
         RegistryKey = RegistryUTL.OpenSubKey(myRegistryPath & "\" & LDAP_REGISTRY_FOLDER)
+        Using RegistryKey
 
         Dim strNextRegistryKey As String
         strNextRegistryKey = LDAP_REGISTRY_KEY & (myProviderDataCollection.Count + 1).ToString.PadLeft(3, "0")
@@ -97,6 +100,7 @@ Public Class CProviderDataController
             RegistryKey.SetValue(strNextRegistryKey & "09", CStr(.SSL))
             RegistryKey.SetValue(strNextRegistryKey & "10", .DomainName)
         End With
+        End Using
 
         myProviderDataCollection.Add(objProviderDataInfo)
     End Sub
@@ -104,6 +108,7 @@ Public Class CProviderDataController
     Public Sub ProviderInfoEdit(ByVal objProviderDataInfo As CProviderDataInfo, ByVal intSettingIndex As Integer)
         Dim RegistryKey As Microsoft.Win32.RegistryKey
         RegistryKey = RegistryUTL.OpenSubKey(myRegistryPath & "\" & LDAP_REGISTRY_FOLDER)
+        Using RegistryKey
 
         Dim strNextRegistryKey As String
         strNextRegistryKey = LDAP_REGISTRY_KEY & (intSettingIndex + 1).ToString.PadLeft(3, "0")
@@ -120,6 +125,7 @@ Public Class CProviderDataController
             RegistryKey.SetValue(strNextRegistryKey & "09", CStr(.SSL))
             RegistryKey.SetValue(strNextRegistryKey & "10", .DomainName)
         End With
+        End Using
 
         With myProviderDataCollection.Item(intSettingIndex)
             .Auth = objProviderDataInfo.Auth
@@ -140,6 +146,7 @@ Public Class CProviderDataController
         Dim i As Integer
         Dim RegistryKey As Microsoft.Win32.RegistryKey
         RegistryKey = RegistryUTL.OpenSubKey(myRegistryPath & "\" & LDAP_REGISTRY_FOLDER)
+        Using RegistryKey
 
         Dim strCurrentRegistryKey As String
         strCurrentRegistryKey = LDAP_REGISTRY_KEY & (intDeleteIndex + 1).ToString.PadLeft(3, "0")
@@ -174,6 +181,7 @@ Public Class CProviderDataController
             Next
 
         End If
+        End Using
         myProviderDataCollection.Remove(intDeleteIndex)
     End Sub
 
