@@ -31,10 +31,13 @@ Namespace AppSetting
             key = myRegistry.OpenSubKey(myRegistryKey)
             If key Is Nothing Then
                 key = myRegistry.CreateSubKey(myRegistryKey)
+                If key IsNot Nothing Then key.Close()
                 Return Nothing
             End If
 
-            Return key.GetValue(sItem)
+            Dim result As Object = key.GetValue(sItem)
+            key.Close()
+            Return result
         End Function
 
         Public Function HasValue(ByVal sItem As String) As Boolean
@@ -44,6 +47,7 @@ Namespace AppSetting
             End If
 
             Dim itemList As String() = key.GetValueNames()
+            key.Close()
             Dim exist As String
             For Each exist In itemList
                 If exist.Equals(sItem) = True Then
@@ -57,6 +61,7 @@ Namespace AppSetting
         Public Sub SetValue(ByVal sItem As String, ByVal value As Object)
             key = myRegistry.CreateSubKey(myRegistryKey)
             key.SetValue(sItem, value)
+            key.Close()
         End Sub
 
         Public Sub DeleteValue(ByVal sItem As String)
@@ -68,15 +73,19 @@ Namespace AppSetting
         End Sub
 
         Public Sub DeleteSubKey(ByVal sSubKey As String)
-            If Not (myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey) Is Nothing) Then
+            Dim existing As RegistryKey = myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey)
+            If Not (existing Is Nothing) Then
+                existing.Close()
                 myRegistry.DeleteSubKey(REDISTRY_DIR & "\" & sSubKey)
             End If
         End Sub
 
         Public Sub CreateSubKey(ByVal sSubKey As String)
-            If myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey) Is Nothing Then
-                myRegistry.CreateSubKey(REDISTRY_DIR & "\" & sSubKey)
+            Dim existing As RegistryKey = myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey)
+            If existing Is Nothing Then
+                existing = myRegistry.CreateSubKey(REDISTRY_DIR & "\" & sSubKey)
             End If
+            If existing IsNot Nothing Then existing.Close()
         End Sub
     End Class
 End Namespace
