@@ -63,20 +63,24 @@ Namespace GUI.Main.FileIO
 
             'キャンセルボタン押下時
             If retbool = DialogResult.Cancel Then
+                dlgFileOpen.Dispose()
                 UserCancel = True
                 ' UserCancel separates a user cancel from a failed check, since both return False.
                 Return False
             End If
 
             Dim strFullPath As String = dlgFileOpen.FileName
+            dlgFileOpen.Dispose()
 
             Dim InputCryptoKey As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore)
             InputCryptoKey.EnableConfirm = False
             If InputCryptoKey.ShowDialog(m_ParentForm) <> Windows.Forms.DialogResult.OK Then
+                InputCryptoKey.Dispose()
                 UserCancel = True
                 Return False
             Else
                 Dim key As String = InputCryptoKey.Key
+                InputCryptoKey.Dispose()
                 Dim impDevice As DataObjectV401.CDevice = CLocalFileConctol.ImportLocalFile(strFullPath, key)
 
                 'インポートデータの実行整合チェックを行う
@@ -166,19 +170,23 @@ Namespace GUI.Main.FileIO
 
             'キャンセルボタン押下時
             If retbool = DialogResult.Cancel Then
+                dlgFileOpen.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             Dim strFullPath As String = dlgFileOpen.FileName
+            dlgFileOpen.Dispose()
 
             Dim InputCryptoKey As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
             InputCryptoKey.EnableConfirm = False
             If InputCryptoKey.ShowDialog(m_ParentForm) <> Windows.Forms.DialogResult.OK Then
+                InputCryptoKey.Dispose()
                 UserCancel = True
                 Return False
             Else
                 Dim key As String = InputCryptoKey.Key
+                InputCryptoKey.Dispose()
                 Dim impDevice As DataObjectV401.CDevice = CLocalFileConctol.ImportLocalFile(strFullPath, key)
 
                 'インポートデータの実行整合チェックを行う
