@@ -17,7 +17,7 @@ Namespace MainControl
             result = New DeviceManagement.CBackupDeviceManagementInfo
 
             result.AccessLimitOn = source.AccessLimitOn
-            ' If AccessPermissionList is Nothing, the Nothing returned makes .Copy throw.
+            ' If AccessPermissionList is Nothing, the result keeps its own empty list.
             If source.AccessPermissionList IsNot Nothing Then result.AccessPermissionList = convertAccessPermessionList(source.AccessPermissionList).Copy
             result.AdminInfo.Password = source.AdminInfo.Password
             result.FWVersion = source.FWVersion
