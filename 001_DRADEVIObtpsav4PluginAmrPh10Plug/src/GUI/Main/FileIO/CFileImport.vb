@@ -68,11 +68,13 @@ Public Class CFileImport
         ' Only Cancel is treated as a user cancel. Any other dialog result goes on to read the
         ' chosen file.
         If fileOpenDlg.ShowDialog(m_ParentForm) = Windows.Forms.DialogResult.Cancel Then
+            fileOpenDlg.Dispose()
             UserCancel = True
             Return False
         End If
 
         Dim fileName As String = fileOpenDlg.FileName
+        fileOpenDlg.Dispose()
         ' The key dialog opens in DoRestore mode here and in DoAuthRestore mode for the
         ' authentication import.
         Dim frm As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore)
@@ -177,11 +179,13 @@ Public Class CFileImport
         fileOpenDlg.Filter = CConst.MFP_FILE_FILTER
 
         If fileOpenDlg.ShowDialog(m_ParentForm) = Windows.Forms.DialogResult.Cancel Then
+            fileOpenDlg.Dispose()
             UserCancel = True
             Return False
         End If
 
         Dim fileName As String = fileOpenDlg.FileName
+        fileOpenDlg.Dispose()
         Dim frm As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
         frm.EnableConfirm = False
         If frm.ShowDialog(m_ParentForm) <> System.Windows.Forms.DialogResult.OK Then
