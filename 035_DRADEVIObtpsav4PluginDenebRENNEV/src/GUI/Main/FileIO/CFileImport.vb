@@ -61,12 +61,14 @@ Namespace GUI.Main.FileIO
             myFileDialog.Filter = CommonUtil.CConst.MFP_FILE_FILTER
 
             If myFileDialog.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+                myFileDialog.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             'ファイル名取得
             Dim LocalFilePath As String = myFileDialog.FileName
+            myFileDialog.Dispose()
 
             '====================================================================
             ' InputKeyダイアログ表示
@@ -76,12 +78,14 @@ Namespace GUI.Main.FileIO
             FinCrypto.EnableConfirm = False
             ' Any result other than OK counts as a user cancel.
             If FinCrypto.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+                FinCrypto.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             'キーが入力された場合ファイルを復号する
             Dim m_InputString As String = FinCrypto.Key
+            FinCrypto.Dispose()
 
             '====================================================================
             ' ローカル Import
@@ -263,12 +267,14 @@ Namespace GUI.Main.FileIO
             myFileDialog.Filter = CommonUtil.CConst.MFP_FILE_FILTER
 
             If myFileDialog.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+                myFileDialog.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             'ファイル名取得
             Dim LocalFilePath As String = myFileDialog.FileName
+            myFileDialog.Dispose()
 
             '====================================================================
             ' InputKeyダイアログ表示
@@ -277,12 +283,14 @@ Namespace GUI.Main.FileIO
             Dim FinCrypto As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
             FinCrypto.EnableConfirm = False
             If FinCrypto.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+                FinCrypto.Dispose()
                 UserCancel = True
                 Return False
             End If
 
             'キーが入力された場合ファイルを復号する
             Dim m_InputString As String = FinCrypto.Key
+            FinCrypto.Dispose()
 
             '====================================================================
             ' ローカル Import
