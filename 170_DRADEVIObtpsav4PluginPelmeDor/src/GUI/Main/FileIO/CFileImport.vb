@@ -64,6 +64,7 @@ Namespace GUI.Main.FileIO
             dlg.Filter = Utility.CConst.MFP_FILE_FILTER
             ' Show Dialog.
             If dlg.ShowDialog(Me.m_ParentForm) = Windows.Forms.DialogResult.Cancel Then
+                dlg.Dispose()
                 '中止
                 UserCancel = True
                 ' UserCancel lets the caller tell a cancelled dialog from a rejected file, since
@@ -72,15 +73,18 @@ Namespace GUI.Main.FileIO
             End If
 
             Dim strFilePath As String = dlg.FileName
+            dlg.Dispose()
 
             Dim inputKey As FInputCryptoKey = New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore)
             inputKey.EnableConfirm = False
             If inputKey.ShowDialog(Me.m_ParentForm) <> Windows.Forms.DialogResult.OK Then
+                inputKey.Dispose()
                 '中止
                 UserCancel = True
                 Return False
             End If
             Dim key As String = inputKey.Key
+            inputKey.Dispose()
 
             '---------------------------------------------------------------
             ' Import read file.
@@ -209,23 +213,27 @@ Namespace GUI.Main.FileIO
             dlg.Filter = Utility.CConst.MFP_FILE_FILTER
             ' Show Dialog.
             If dlg.ShowDialog(Me.m_ParentForm) = Windows.Forms.DialogResult.Cancel Then
+                dlg.Dispose()
                 '中止
                 UserCancel = True
                 Return False
             End If
 
             Dim strFilePath As String = dlg.FileName
+            dlg.Dispose()
 
             ' DoAuthRestore opens the key dialog for a login settings restore; the address import
             ' uses DoRestore.
             Dim inputKey As FInputCryptoKey = New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
             inputKey.EnableConfirm = False
             If inputKey.ShowDialog(Me.m_ParentForm) <> Windows.Forms.DialogResult.OK Then
+                inputKey.Dispose()
                 '中止
                 UserCancel = True
                 Return False
             End If
             Dim key As String = inputKey.Key
+            inputKey.Dispose()
 
             '---------------------------------------------------------------
             ' Import read file.
