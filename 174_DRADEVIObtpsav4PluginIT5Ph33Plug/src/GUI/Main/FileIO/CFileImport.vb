@@ -34,21 +34,25 @@ Namespace GUI.Main.FileIO
             ' Only Cancel counts as a cancel here. In the key dialog below, any result other than
             ' OK does.
             If OpenFileDlg.ShowDialog(Me.m_ParentForm) = DialogResult.Cancel Then
+                OpenFileDlg.Dispose()
                 Me.UserCancel = True
                 Return False
             End If
 
             Dim FileName As String = OpenFileDlg.FileName
+            OpenFileDlg.Dispose()
 
             'SecurityMode'
             Dim InputCrypto As FInputCryptoKey = New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoRestore)
             InputCrypto.EnableConfirm = False
 
             If InputCrypto.ShowDialog(Me.m_ParentForm) <> DialogResult.OK Then
+                InputCrypto.Dispose()
                 Me.UserCancel = True
                 Return False
             End If
             Dim pass As String = InputCrypto.Key
+            InputCrypto.Dispose()
 
             Dim _CurrentDeviceImport As DRADEVIO.bt.psa.v4.DataObjectV67.CDevice
             Dim _Ret As Boolean
@@ -159,20 +163,24 @@ Namespace GUI.Main.FileIO
             OpenFileDlg.Filter = Plugin.IT5Ph33Plugin.Utility.CConst.MFP_FILE_FILTER
 
             If OpenFileDlg.ShowDialog(Me.m_ParentForm) = DialogResult.Cancel Then
+                OpenFileDlg.Dispose()
                 Me.UserCancel = True
                 Return False
             End If
             Dim FileName As String = OpenFileDlg.FileName
+            OpenFileDlg.Dispose()
 
             'SecurityMode'
             Dim InputCrypto As FInputCryptoKey = New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
             InputCrypto.EnableConfirm = False
 
             If InputCrypto.ShowDialog(Me.m_ParentForm) <> DialogResult.OK Then
+                InputCrypto.Dispose()
                 Me.UserCancel = True
                 Return False
             End If
             Dim pass As String = InputCrypto.Key
+            InputCrypto.Dispose()
 
             Dim _CurrentDeviceImport As DRADEVIO.bt.psa.v4.DataObjectV67.CDevice
             Dim _Ret As Boolean
