@@ -67,6 +67,7 @@ Public Class CFileImport
         openFileDialog1.DefaultExt = Utility.CConst.MFP_FILE_EXT
         openFileDialog1.Filter = Utility.CConst.MFP_FILE_FILTER
         If openFileDialog1.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+            openFileDialog1.Dispose()
             ' UserCancel lets callers tell a dismissed dialog apart from a rejected file; both
             ' cases return False.
             UserCancel = True
@@ -74,6 +75,7 @@ Public Class CFileImport
         End If
 
         Dim File As String = openFileDialog1.FileName
+        openFileDialog1.Dispose()
 
         '------------------------------
         Dim frm As FInputCryptoKey
@@ -81,11 +83,13 @@ Public Class CFileImport
         frm.EnableConfirm = False
         ' Any result other than OK from the key form counts as a user cancel.
         If frm.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+            frm.Dispose()
             UserCancel = True
             Return False
         End If
 
         Dim key As String = frm.Key
+        frm.Dispose()
 
         Dim ImportDevice As CDevice = CLocalFileConctol.ImportLocalFile(File, key)
         Dim b As Boolean = True
@@ -227,21 +231,25 @@ Public Class CFileImport
         openFileDialog1.DefaultExt = Utility.CConst.MFP_FILE_EXT
         openFileDialog1.Filter = Utility.CConst.MFP_FILE_FILTER
         If openFileDialog1.ShowDialog(m_ParentForm) = DialogResult.Cancel Then
+            openFileDialog1.Dispose()
             UserCancel = True
             Return False
         End If
 
         Dim File As String = openFileDialog1.FileName
+        openFileDialog1.Dispose()
 
         '------------------------------
         Dim frm As New FInputCryptoKey(_HelpFolderPath, FInputCryptoKey.OpenMode.DoAuthRestore)
         frm.EnableConfirm = False
         If frm.ShowDialog(m_ParentForm) <> DialogResult.OK Then
+            frm.Dispose()
             UserCancel = True
             Return False
         End If
 
         Dim key As String = frm.Key
+        frm.Dispose()
 
         Dim CurrentDevice As CDevice = CLocalFileConctol.ImportLocalFile(File, key)
         Dim b As Boolean = True
