@@ -106,6 +106,12 @@ Partial Public Class UCtlSelectDial
         ' This is the empty string set in myInit until ObjectToGUI runs or a selection is
         ' confirmed.
         objAddressInfo.AbbrNo = mySelectAbbrNo
+        For Each abbr As Device.Address.CAbbr In myAbbrCollection
+            If abbr.DispAbbrNo = mySelectAbbrNo Then
+                objAddressInfo.AbbrNo = abbr.AbbrNo
+                Exit For
+            End If
+        Next
     End Sub
 
     '=========================================================================
