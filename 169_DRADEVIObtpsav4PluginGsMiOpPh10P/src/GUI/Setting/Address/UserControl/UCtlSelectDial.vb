@@ -79,6 +79,12 @@ Namespace GUI.Setting.Address.UserControl
         Public Sub GUIToObject(ByRef objAddressInfo As DataObjectV345.Device.Address.Parameter.CAddressInfo)
             ' If nothing was chosen, this writes an empty string.
             objAddressInfo.AbbrNo = mySelectAbbrNo
+            For Each objAbbr As DataObjectV345.Device.Address.CAbbr In myAbbrCollection
+                If (objAbbr.DispAbbrNo = mySelectAbbrNo) Then
+                    objAddressInfo.AbbrNo = objAbbr.AbbrNo
+                    Exit For
+                End If
+            Next
         End Sub
 
         '----------------------------------------------------------------------'
