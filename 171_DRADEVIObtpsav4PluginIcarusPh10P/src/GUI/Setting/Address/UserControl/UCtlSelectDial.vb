@@ -111,6 +111,12 @@ Partial Public Class UCtlSelectDial
 	Public Sub GUIToObject(ByRef objAddressInfo As CAddressInfo)
 		'短縮No
 		objAddressInfo.AbbrNo = mySelectAbbrNo
+		For Each wkAbbr As CAbbr In myAbbrCollection
+			If (wkAbbr.DispAbbrNo = mySelectAbbrNo) Then
+				objAddressInfo.AbbrNo = wkAbbr.AbbrNo
+				Exit For
+			End If
+		Next
 	End Sub
 
 #Region "一覧作成メソッド"
