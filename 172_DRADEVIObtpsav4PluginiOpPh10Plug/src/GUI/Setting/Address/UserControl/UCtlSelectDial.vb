@@ -91,9 +91,15 @@ Namespace GUI.Setting.Address.UserControl
         ''' <param name="objAddressInfo"></param>
         ''' <remarks></remarks>
         Public Sub GUIToObject(ByRef objAddressInfo As DataObjectV40.Device.Address.Parameter.CAddressInfo)
-            ' This writes back the stored number, which stays the value from ObjectToGUI unless a
-            ' dialog was confirmed with OK.
+            ' This writes the AbbrNo of the entry whose display number is stored, which stays the
+            ' value from ObjectToGUI unless a dialog was confirmed with OK.
             objAddressInfo.AbbrNo = Me.mySelectAbbrNo
+            For Each objAbbr As DataObjectV40.Device.Address.CAbbr In Me.myAbbrCollection
+                If objAbbr.DispAbbrNo = Me.mySelectAbbrNo Then
+                    objAddressInfo.AbbrNo = objAbbr.AbbrNo
+                    Exit For
+                End If
+            Next
         End Sub
         ''' <summary>
         ''' リストビュー初期化
