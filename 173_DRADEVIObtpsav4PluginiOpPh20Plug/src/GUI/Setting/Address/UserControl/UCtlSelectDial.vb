@@ -105,6 +105,12 @@ Public Class UCtlSelectDial
     ''' </summary>
     Public Sub GUIToObject(ByRef objAddressInfo As CAddressInfo)
         objAddressInfo.AbbrNo = mySelectAbbrNo
+        For Each objAbbr As CAbbr In myAbbrCollection
+            If objAbbr.DispAbbrNo = mySelectAbbrNo Then
+                objAddressInfo.AbbrNo = objAbbr.AbbrNo
+                Exit For
+            End If
+        Next
     End Sub
 
     Private Sub InitListView()
