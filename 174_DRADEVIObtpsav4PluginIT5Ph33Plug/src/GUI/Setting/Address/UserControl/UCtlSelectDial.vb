@@ -7,7 +7,7 @@ Imports System.Windows.Forms
 Namespace GUI.Setting.Address.UserControl
     ''' <summary>
     ''' Panel that shows one speed-dial entry and lets the user pick another through FSelectList.
-    ''' The choice is held in mySelectAbbrNo until GUIToObject writes it back.
+    ''' The choice is held in mySelectAbbrNo until GUIToObject writes the matching entry's AbbrNo.
     ''' </summary>
     Public Class UCtlSelectDial
 
@@ -158,6 +158,12 @@ Namespace GUI.Setting.Address.UserControl
 
             ' 選択中の短縮にて更新
             objAddressInfo.AbbrNo = mySelectAbbrNo
+            For Each objAbbr As DataObjectV67.Device.Address.CAbbr In myAbbrCollection
+                If objAbbr.DispAbbrNo = mySelectAbbrNo Then
+                    objAddressInfo.AbbrNo = objAbbr.AbbrNo
+                    Exit For
+                End If
+            Next
 
         End Sub
 #End Region
