@@ -97,6 +97,12 @@ Public Class UCtlSelectDial
     Public Sub GUIToObject(ByRef objAddressInfo As CAddressInfo)
 
         objAddressInfo.AbbrNo = mySelectAbbrNo
+        For Each objAbbr As CAbbr In myAbbrCollection
+            If objAbbr.DispAbbrNo = mySelectAbbrNo Then
+                objAddressInfo.AbbrNo = objAbbr.AbbrNo
+                Exit For
+            End If
+        Next
     End Sub
 
     '-----------------
