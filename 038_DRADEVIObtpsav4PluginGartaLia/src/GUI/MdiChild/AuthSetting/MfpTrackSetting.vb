@@ -1438,7 +1438,8 @@ Namespace GUI.MdiChild.AuthSetting
                                     If Not (.AuthUserSetting.AuthNo.Equals("")) Then
 
                                         ' 名称を検索する 
-                                        objOriginalUser = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
+                                        objOriginalUser = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo))
+                                        If Not objOriginalUser Is Nothing Then objOriginalUser = objOriginalUser.Copy
 
                                         ' The flag is resynced against the original user:
                                         ' eNoModify becomes eModify if the user now differs, and
