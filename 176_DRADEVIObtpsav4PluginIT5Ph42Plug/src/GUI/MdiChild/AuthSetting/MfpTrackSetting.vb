@@ -1281,7 +1281,8 @@ Namespace GUI.MdiChild.AuthSetting
                                 If Not .AuthUserSetting.AuthNo.Equals("") Then
                                     ' CInt throws on a non-numeric AuthNo. The Try has no Catch,
                                     ' so the exception leaves this method.
-                                    objOriginal = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
+                                    objOriginal = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo))
+                                    If Not objOriginal Is Nothing Then objOriginal = objOriginal.Copy
                                     If .EditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                                         ' A Normal user becomes Update only if it now differs from
