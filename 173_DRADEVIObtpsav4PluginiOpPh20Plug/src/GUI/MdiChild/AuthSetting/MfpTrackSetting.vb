@@ -1296,7 +1296,8 @@ Public Class MfpTrackSetting
                                 ' an edited user returns to None if it matches again. Users
                                 ' without an AuthNo, or in other states such as Entry, keep their
                                 ' flag.
-                                objOriginalUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
+                                objOriginalUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo))
+                                If objOriginalUserInfo Is Nothing = False Then objOriginalUserInfo = objOriginalUserInfo.Copy
 
                                 If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered Then
                                     If objOriginalUserInfo Is Nothing = False AndAlso _
