@@ -1922,7 +1922,8 @@ Namespace GUI.MdiChild.AuthSetting
 						' Users without an AuthNo keep their flag. CInt throws on an AuthNo that
 						' is not numeric, and the Try has no Catch.
 						If (Not obju.AuthUserSetting.AuthNo.Equals("")) Then
-							objOriginalUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(obju.AuthUserSetting.AuthNo)).Copy()
+							objOriginalUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(obju.AuthUserSetting.AuthNo))
+							If Not (objOriginalUserInfo Is Nothing) Then objOriginalUserInfo = objOriginalUserInfo.Copy()
 							' NonEdit becomes Edited when the user now differs from the original.
 							' Edited goes back to NonEdit when it now equals it. Other flags are
 							' left as they are.
