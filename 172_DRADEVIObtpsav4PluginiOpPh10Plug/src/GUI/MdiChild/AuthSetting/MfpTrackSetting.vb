@@ -1190,7 +1190,8 @@ Public Class MfpTrackSetting
                                     ' non-numeric AuthNo, and Finally does not catch it, so the
                                     ' exception leaves this method. Users with an empty AuthNo
                                     ' keep their edit flag.
-                                    objOrg = Me.m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(objUserInfo.AuthUserSetting.AuthNo)).Copy
+                                    objOrg = Me.m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(objUserInfo.AuthUserSetting.AuthNo))
+                                    If Not objOrg Is Nothing Then objOrg = objOrg.Copy
 
                                     ' A Registered user becomes Modified only when clearing the track
                                     ' made it differ from the original. A Modified user returns to
