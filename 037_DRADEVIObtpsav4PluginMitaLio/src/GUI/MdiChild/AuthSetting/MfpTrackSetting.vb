@@ -1769,7 +1769,8 @@ ContinueForEach:   '---> 2008.06.06 データを部分的にチェックしな�
                         ' Looks up the original user by AuthNo, which must be numeric text here.
                         ' An empty AuthNo skips the flag update; the Finally block still runs.
                         objDefaultInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo( _
-                                                            CType(.AuthUserSetting.AuthNo, Integer)).Copy()
+                                                            CType(.AuthUserSetting.AuthNo, Integer))
+                        If Not objDefaultInfo Is Nothing Then objDefaultInfo = objDefaultInfo.Copy()
                         '編集フラグを更新
                         If .EditFlag = EEditFlag.Registered Then
                             If Not objDefaultInfo Is Nothing Then
