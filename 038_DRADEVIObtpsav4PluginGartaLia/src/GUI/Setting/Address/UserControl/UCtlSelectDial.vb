@@ -81,8 +81,15 @@ Namespace GUI.Setting.Address.UserControl
 		''' <param name="objAddressInfo">アドレス情報オブジェクト</param>
 		''' <remarks></remarks>
 		Public Sub GUIToObject(ByRef objAddressInfo As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter.CAddressInfo)
-			' This writes an empty string if no entry was ever selected.
+			' This writes an empty string if no entry was ever selected. The number kept is the
+			' display number, so the matching entry's own AbbrNo is written.
 			objAddressInfo.AbbrNo = mySelectAbbrNo
+			For Each objAbbr As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CAbbr In myAbbrCollection
+				If objAbbr.DispAbbrNo = mySelectAbbrNo Then
+					objAddressInfo.AbbrNo = objAbbr.AbbrNo
+					Exit For
+				End If
+			Next
 		End Sub
 
 #End Region
