@@ -169,7 +169,7 @@ Namespace MainControl
                     .Filter = CResource.GetResource("FelicaPrivate_Filter", "", "")
                     If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                         Try
-                            fs = New System.IO.FileStream(.FileName, System.IO.FileMode.Open)
+                            fs = New System.IO.FileStream(.FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                             ' A single Read of at most 2048 bytes is done, so longer files
                             ' contribute only their first 2048 bytes.
                             readSize = fs.Read(buffer, 0, 2048)
@@ -182,12 +182,12 @@ Namespace MainControl
                                 End Try
                             End If
                         End Try
-                        ' The whole 2048 byte buffer is encoded, not just readSize bytes, giving
-                        ' 2732 Base64 characters. This runs even when opening or reading failed;
-                        ' felicaPrivateData stays empty only when the dialog is not confirmed with
-                        ' OK.
-                        felicaPrivateData = Convert.ToBase64String(buffer)
+                        ' Only the readSize bytes actually read are encoded. When opening or
+                        ' reading fails, readSize stays 0 and felicaPrivateData stays empty, as it
+                        ' does when the dialog is not confirmed with OK.
+                        felicaPrivateData = Convert.ToBase64String(buffer, 0, readSize)
                     End If
+                    .Dispose()
                 End With
             End If
 
