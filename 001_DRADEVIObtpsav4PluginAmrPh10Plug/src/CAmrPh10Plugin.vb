@@ -257,6 +257,7 @@ Public Class CAmrPh10Plugin
             If abbrLoadConfig.LoadOption = v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.Only_When_Offline OrElse _
                         objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.ShortCutAddressBook).LastAccessDate = datetimeNow
+                changeFlag = True
             End If
         End If
 
@@ -264,6 +265,7 @@ Public Class CAmrPh10Plugin
             If addressLoadConfig.LoadOption = v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.Only_When_Offline OrElse _
                         objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AddressBook).LastAccessDate = datetimeNow
+                changeFlag = True
             End If
         End If
 
