@@ -288,20 +288,20 @@ Public Class CCtrAPh10MR2Plugin
                    _isNeedChangeNotify = True
                End If
            End If
-           ' The extended counter follows the same rule, but stamping it does not set
-           ' _isNeedChangeNotify.
+           ' The extended counter follows the same rule.
            _daily = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.GetExtendCounterSetting)
            If _daily.DoLoad = True Then
                If _daily.LoadOption = ELoadOption.LoadInstantly OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                    objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.GetExtendCounterSetting).LastAccessDate = _now
+                   _isNeedChangeNotify = True
                End If
            End If
-           ' The counter setting follows the same rule, and it also leaves _isNeedChangeNotify
-           ' unchanged.
+           ' The counter setting follows the same rule.
            _hourly = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.GetCounterSetting)
            If _hourly.DoLoad = True Then
                If _hourly.LoadOption = ELoadOption.LoadInstantly OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                    objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.GetCounterSetting).LastAccessDate = _now
+                   _isNeedChangeNotify = True
                End If
            End If
            If _isNeedChangeNotify Then
