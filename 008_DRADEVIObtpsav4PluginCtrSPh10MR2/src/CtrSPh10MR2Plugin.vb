@@ -226,18 +226,18 @@ Public Class CCtrSPh10MR2Plugin
 				bIsChanged = True
 			End If
 		End If
-		' Unlike DeviceInfo and Auth, this stamp and the Address stamp do not set bIsChanged.
-		' On their own they are written into the passed object without any notification.
 		loadConfigData = objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.AccessControl)
 		If loadConfigData.DoLoad Then
 			If (loadConfigData.LoadOption = CEnumDefine.ELoadOption.All) OrElse objDeviceManagementInfo.IsLocalFileManagement Then
 				objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.AccessControl).LastAccessDate = nowDate
+				bIsChanged = True
 			End If
 		End If
 		loadConfigData = objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Address)
 		If loadConfigData.DoLoad Then
 			If (loadConfigData.LoadOption = CEnumDefine.ELoadOption.All) OrElse objDeviceManagementInfo.IsLocalFileManagement Then
 				objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Address).LastAccessDate = nowDate
+				bIsChanged = True
 			End If
 		End If
 		If bIsChanged Then
