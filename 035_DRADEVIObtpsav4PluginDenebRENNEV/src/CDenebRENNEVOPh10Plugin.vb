@@ -326,21 +326,22 @@ Public Class CDenebRENNEVOPh10Plugin
         loadinfo = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.NetworkSetting)
         If loadinfo.DoLoad Then
             If loadinfo.LoadOption = ELoadOption.Force Or objDeviceManagementInfo.IsLocalFileManagement Then
-                ' Stamping NetworkSetting, CounterCheck or SupportTool does not set dirty. These
-                ' dates are only passed on when Import or Add also changed in the same call.
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.NetworkSetting).LastAccessDate = nowDate
+                dirty = True
             End If
         End If
         loadinfo = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.CounterCheck)
         If loadinfo.DoLoad Then
             If loadinfo.LoadOption = ELoadOption.Force Or objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.CounterCheck).LastAccessDate = nowDate
+                dirty = True
             End If
         End If
         loadinfo = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.SupportTool)
         If loadinfo.DoLoad Then
             If loadinfo.LoadOption = ELoadOption.Force Or objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.SupportTool).LastAccessDate = nowDate
+                dirty = True
             End If
         End If
         If dirty Then
