@@ -217,6 +217,7 @@ Public Class CMitaLio
                 OrElse objDeviceManagementInfo.IsLocalFileManagement Then
 
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.WorkFlow).LastAccessDate = dtStamp
+                bNeedUpdate = True
             End If
         End If
 
@@ -227,6 +228,7 @@ Public Class CMitaLio
                 OrElse objDeviceManagementInfo.IsLocalFileManagement Then
 
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Fax).LastAccessDate = dtStamp
+                bNeedUpdate = True
             End If
         End If
 
