@@ -182,8 +182,7 @@ Public Class CGsLpMPh10Plugin
     '変更日付を更新する
     Public Sub NotifyLastAccessDate(ByRef objDeviceManagementInfo As DeviceManagement.CDeviceManagementInfo)
 
-        ' Only the Device and System areas set this flag. If only Authentication or Address is
-        ' stamped, no change notification is sent.
+        ' Every area stamped below sets this flag, so any stamp sends the change notification.
         Dim WDoIntegrate As Boolean = False
         ' A single timestamp is taken so that every area stamped in this call gets the same
         ' date and time.
@@ -215,6 +214,7 @@ Public Class CGsLpMPh10Plugin
             If (WAuthentication.LoadOption = CEnumDefine.ELoadOption.Full) _
                 OrElse (objDeviceManagementInfo.IsLocalFileManagement) Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Authentication).LastAccessDate = WNow
+                WDoIntegrate = True
             End If
         End If
 
@@ -224,6 +224,7 @@ Public Class CGsLpMPh10Plugin
             If (WAddress.LoadOption = CEnumDefine.ELoadOption.Full) _
                 OrElse (objDeviceManagementInfo.IsLocalFileManagement) Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Address).LastAccessDate = WNow
+                WDoIntegrate = True
             End If
         End If
 
