@@ -250,9 +250,8 @@ Public Class CPelmeDor
         tmpCLFINITADMIN = objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Administrator)
         If tmpCLFINITADMIN.DoLoad Then
             If tmpCLFINITADMIN.LoadOption = CEnumDefine.ELoadOption.DeviceInfo OrElse objDeviceManagementInfo.IsLocalFileManagement Then
-                ' Administrator and JobManagement stamps do not set bFlg. If only these change, no
-                ' notification is sent, though the ByRef object still carries the new dates.
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Administrator).LastAccessDate = Now
+                bFlg = True
             End If
         End If
 
@@ -260,6 +259,7 @@ Public Class CPelmeDor
         If tmpCLFCONFIRINIT.DoLoad Then
             If tmpCLFCONFIRINIT.LoadOption = CEnumDefine.ELoadOption.DeviceInfo OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.JobManagement).LastAccessDate = Now
+                bFlg = True
             End If
         End If
         If bFlg Then
