@@ -273,6 +273,7 @@ Public Class CiOpPh10Plugin
         If state.DoLoad Then
             If state.LoadOption = ELoadOption.All OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Bookmark).LastAccessDate = lastAccessDate
+                isNeedNotifyDeviceManagement = True
             End If
         End If
 
@@ -280,12 +281,11 @@ Public Class CiOpPh10Plugin
         If state.DoLoad Then
             If state.LoadOption = ELoadOption.All OrElse objDeviceManagementInfo.IsLocalFileManagement Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.UserBox).LastAccessDate = lastAccessDate
+                isNeedNotifyDeviceManagement = True
             End If
         End If
 
 
-        ' Only the ConfirmAdmin and Authentication stamps set this flag. Bookmark or UserBox
-        ' stamps alone change the caller's object but send no notification.
         If isNeedNotifyDeviceManagement Then
             ' The host gets the Copy result, not the caller's object, which is also changed in
             ' place through ByRef.
