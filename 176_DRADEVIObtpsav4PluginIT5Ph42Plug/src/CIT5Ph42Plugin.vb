@@ -226,16 +226,16 @@ Public Class CIT5Ph42Plugin
         End If
         Dim _PrinterLoadConfig2 As CLoadConfig = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Send)
         If _PrinterLoadConfig2.DoLoad = True Then
-            ' Send and Scan do not set _Notify. Their new dates reach the host only when
-            ' DeviceInfo or Print also changed.
             If _PrinterLoadConfig2.LoadOption = ELoadOption.All OrElse objDeviceManagementInfo.IsLocalFileManagement = True Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Send).LastAccessDate = _date
+                _Notify = True
             End If
         End If
         Dim _PrinterLoadConfig3 As CLoadConfig = objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Scan)
         If _PrinterLoadConfig3.DoLoad = True Then
             If _PrinterLoadConfig3.LoadOption = ELoadOption.All OrElse objDeviceManagementInfo.IsLocalFileManagement = True Then
                 objDeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Scan).LastAccessDate = _date
+                _Notify = True
             End If
         End If
         If _Notify Then
