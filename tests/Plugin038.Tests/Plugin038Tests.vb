@@ -552,4 +552,21 @@ Public Class Plugin038Tests
         Dim reopened As FDeviceView = Open(NewPlugin())
         Assert.True(reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Single(Function(t) t.TrackSetting.TrackName = "Office").TrackSetting.IsAccountStop)
     End Sub
+
+    <Fact>
+    Public Sub TrackDeletedWhileAUserAddedInTheWindowBelongsToIt()
+        Dim view As FDeviceView = Open(NewPlugin())
+        ' carol is added in this window (no original on the device) and belongs to Office.
+        Dim users As CUserInfoCollection = view.TargetDevice.DeviceData.Authentication.UserCollection
+        Dim carol As CUserInfo = users.Cast(Of CUserInfo).Single(Function(u) u.AuthUserSetting.UserName = "alice").Copy()
+        carol.AuthUserSetting.AuthNo = "4"
+        carol.AuthUserSetting.UserName = "carol"
+        carol.EditFlag = CEnumDefine.EEditFlag.Appended
+        users.Add(carol)
+        Dim trackView As Form = ShowFunction(view, CGartaLiaTypes.FunctionTreeNodeType.AuthAccountType, "MfpTrackSetting")
+        Find(Of ListView)(trackView, "lstTrack").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Office").Selected = True
+        Answering(Sub() Find(Of Button)(trackView, "btnDelete_Acs").PerformClick())
+
+        Assert.Equal({"", ""}, users.Cast(Of CUserInfo).Where(Function(u) u.AuthUserSetting.UserName = "alice" OrElse u.AuthUserSetting.UserName = "carol").Select(Function(u) u.AuthUserSetting.TrackID))
+    End Sub
 End Class
