@@ -57,7 +57,9 @@ Public Class CTrack
                             ' collected slot. For example, if the destination flags from index 2
                             ' are Add, None, Update, the slots are 2 and 4. Source items flagged
                             ' Update, some other flag, None then fill slots 2 and 4, and the
-                            ' method returns 2.
+                            ' method returns 2. Once every collected slot is filled, the remaining
+                            ' source items are not moved.
+                            If cnt >= intCount Then Exit For
                             ConvertItem(item, destList(tgtIndexList(cnt)))
                             cnt += 1
                         Case Else
