@@ -71,8 +71,8 @@ Public Class CUser
             If editIndex > 0 Then
                 ' Pairing is by position: the k-th source item with a qualifying flag overwrites
                 ' the k-th collected dest item. Source items with other flags are skipped and use
-                ' up no dest slot. The qualifying source items must not outnumber the collected
-                ' positions, or destIndex(addIndex) is out of range.
+                ' up no dest slot. Once every collected position is filled, the remaining
+                ' qualifying source items are not moved.
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                     Select Case sourceItem.EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
@@ -82,6 +82,7 @@ Public Class CUser
 
                             ' The dest item is updated in place, so destList keeps the same item
                             ' references.
+                            If addIndex >= editIndex Then Exit For
                             ConvertItem(sourceItem, .Item(destIndex(addIndex)), oAppOption)
                             addIndex = addIndex + 1
                         Case Else
