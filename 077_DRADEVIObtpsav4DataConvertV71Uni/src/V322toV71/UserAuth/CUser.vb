@@ -72,7 +72,9 @@ Public Class CUser
                                 ' the recorded slots by position. The first such item overwrites
                                 ' the slot at elementIndex(0), the next the slot at
                                 ' elementIndex(1), and so on, so both sides must keep the same
-                                ' order.
+                                ' order. Once every recorded slot is filled, the remaining
+                                ' source items are not moved.
+                                If dstElement >= elementCount Then Exit For
                                 ConvertItem(userInfo, .Item(elementIndex(dstElement)), oAppOption)
                                 dstElement += 1
                         End Select
