@@ -210,7 +210,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V65toV727.UserAuth
                     dest.FunctionLimit.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint;
                     dest.FunctionLimit.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead;
                     dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload;
-                    dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload;
+                    dest.FunctionLimit.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload;
                     // On a monochrome device "BlackOnly" permits the same output as "All", so it
                     // is widened to "All". Any other value is copied as it stands.
                     if (IsMonochrome == false)
