@@ -197,7 +197,7 @@ public class CTrack
                 dest.FunctionLimit.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint;
                 dest.FunctionLimit.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead;
                 dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload;
-                dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload;
+                dest.FunctionLimit.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload;
                 // On a monochrome device, "BlackOnly" is stored as "All". Any other value,
                 // including "All", is copied unchanged. Only an exact "BlackOnly" string is
                 // converted.
