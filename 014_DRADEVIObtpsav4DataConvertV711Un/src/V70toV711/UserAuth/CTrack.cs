@@ -247,7 +247,7 @@ public class CTrack
                 dest.FunctionLimit.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint;
                 dest.FunctionLimit.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead;
                 dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload;
-                dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload;
+                dest.FunctionLimit.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload;
 
                 // On a monochrome device a "BlackOnly" value for copy, print or print-send becomes
                 // "All", and any other value is carried over unchanged. On a colour device all
