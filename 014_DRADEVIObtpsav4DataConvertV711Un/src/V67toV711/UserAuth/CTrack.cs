@@ -200,7 +200,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V67toV711.UserAuth
                     dest.FunctionLimit.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint;
                     dest.FunctionLimit.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead;
                     dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload;
-                    dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload;
+                    dest.FunctionLimit.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload;
                     // On colour devices copy, print and print-send limits are copied unchanged. On
                     // monochrome devices a "BlackOnly" value becomes "All" and any other value is
                     // copied as is. Scan and fax limits are copied either way.
