@@ -215,7 +215,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V60toV711.UserAuth
                     dest.FunctionLimit.IsEnableMobilePrint = source.FunctionLimit.IsEnableMobilePrint;
                     dest.FunctionLimit.IsEnableUsbRead = source.FunctionLimit.IsEnableUsbRead;
                     dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileUpload;
-                    dest.FunctionLimit.IsEnableFileUpload = source.FunctionLimit.IsEnableFileDownload;
+                    dest.FunctionLimit.IsEnableFileDownload = source.FunctionLimit.IsEnableFileDownload;
                     // On colour devices the three colour-mode permissions are copied unchanged.
                     if (!IsMonochrome)
                     {
