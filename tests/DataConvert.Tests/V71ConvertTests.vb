@@ -84,6 +84,14 @@ Public Class V71ConvertTests
         users.Add(New V71.UserAuth.CUserInfo With {.EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended})
         Assert.Equal(1, V40toV71.UserAuth.CUser.MoveCollection(v40Users, users, 0, New CAppOption))
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
+        Dim v322Users = V322ConvertTests.NewV322Data().Authentication.UserCollection
+        For Each user As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo In v322Users
+            user.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+        Next
+        Dim usersFromV322 As New V71.UserAuth.CUserInfoCollection
+        usersFromV322.Add(New V71.UserAuth.CUserInfo With {.EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V322toV71.UserAuth.CUser.MoveCollection(v322Users, usersFromV322, 0, New CAppOption))
+        Assert.Equal("alice", usersFromV322(0).AuthUserSetting.UserName)
 
         ' Down to V5.3 too: one destination slot, the start on it, two V7.1 users.
         Dim v71Users = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.UserCollection

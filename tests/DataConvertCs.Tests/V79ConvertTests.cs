@@ -144,5 +144,19 @@ namespace DataConvertCs.Tests
 
             Assert.ThrowsAny<System.Exception>(() => V79toV30.CConvertDevice.DataDataToV30(v79Data, null));
         }
+
+        [Fact]
+        public void TrackFromV60KeepsTheFileDownloadPermissionApartFromTheUpload()
+        {
+            var source = new DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.Parameter.CTrackSetting();
+            source.FunctionLimit.IsEnableFileUpload = false;
+            source.FunctionLimit.IsEnableFileDownload = true;
+            var dest = new V79.UserAuth.Parameter.CTrackSetting();
+
+            DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.UserAuth.CTrack.ConvertTrackSetting(source, ref dest, false);
+
+            Assert.False(dest.FunctionLimit.IsEnableFileUpload);
+            Assert.True(dest.FunctionLimit.IsEnableFileDownload);
+        }
     }
 }
