@@ -189,14 +189,14 @@ Namespace V66toV72.UserAuth
                     'Function limit
                     With .FunctionLimit
                         '//////////////////////settings COPY PRINT FAX ////////////////////
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
                         ' Like EnablePrint above, the public user's print, scan, print-send, copy
                         ' and fax limits are taken from AuthMode.ServerSetting.FunctionLimit, not
                         ' from PublicUserSetting.
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                         '//////////////////////settings box, address, usb///////////////////
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                         ' Box, address input, USB, device, mobile, web and file limits come from
