@@ -153,14 +153,14 @@ Public Class CAuthSetting
                 'GES's2 Add atuh function limit start
                 With .FunctionLimit
                     'ver.2025.04add ES対応
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
                     ' Together with EnablePrint, these four string values come from the
                     ' server-setting limits in AuthMode, not from PublicUserSetting. The remaining
                     ' flags come from the public user's own limits.
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
