@@ -228,19 +228,13 @@ Namespace V612toV613.UserAuth
                         .IsSend = source.PublicUserSetting.ColorSend.IsSend
                     End With
 
-                    ' The public user's five main switches (EnablePrint, EnableScan,
-                    ' EnablePrintSend, EnableCopy, EnableFaxSend) come from the source's
-                    ' server-setting FunctionLimit, not from the public user's own. The remaining
-                    ' flags come from the public user. The "Off" overrides above change only
-                    ' dest's server setting, not these values.
                     With .FunctionLimit
                         '機能制限
-                        '全てデフォルト設定からコピー
-                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                        .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
 
 
                         .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
