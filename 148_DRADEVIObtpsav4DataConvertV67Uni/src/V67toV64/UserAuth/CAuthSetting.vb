@@ -197,14 +197,11 @@ Public Class CAuthSetting
                 '20190403_1_No.55_公共ユーザーをパブリックユーザー権限にする
                 'FunctionLimit関数へ出す方法もありだが、コードの記述量が縮小するのでここに記述している
                 With .FunctionLimit
-                    ' The five string limits come from the server setting's FunctionLimit, not
-                    ' from the public user's own. The remaining flags below come from the public
-                    ' user's FunctionLimit.
-                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
                     .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
                     .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
