@@ -157,13 +157,11 @@ Namespace V67toV66.UserAuth
           End With
 
           With .FunctionLimit
-            ' The five Enable strings are read from the server setting's function limit. The flags
-            ' below come from the public user's own function limit.
-            .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
-            .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
-            .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
-            .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
-            .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+            .EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint
+            .EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan
+            .EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend
+            .EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy
+            .EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend
             .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
             .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
             .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
