@@ -168,11 +168,11 @@ public class CAuthSetting
                     ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
                     ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
                     ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
-                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
-                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
-                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
-                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
-                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint;
+                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan;
+                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend;
+                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy;
+                    ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend;
                     ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
                     ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
                     ((Device.UserAuth.CAuthSetting)(dest)).PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
