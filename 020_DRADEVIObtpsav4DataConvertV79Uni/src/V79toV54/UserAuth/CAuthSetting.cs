@@ -240,14 +240,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV54.UserAuth
 
                         dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
 
-                        // These five strings come from AuthMode.ServerSetting.FunctionLimit, not
-                        // from PublicUserSetting.FunctionLimit. The public user therefore gets the
-                        // server-side limit values.
-                        dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
-                        dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
-                        dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
-                        dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
-                        dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+                        dest.PublicUserSetting.FunctionLimit.EnablePrint = source.PublicUserSetting.FunctionLimit.EnablePrint;
+                        dest.PublicUserSetting.FunctionLimit.EnableScan = source.PublicUserSetting.FunctionLimit.EnableScan;
+                        dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.PublicUserSetting.FunctionLimit.EnablePrintSend;
+                        dest.PublicUserSetting.FunctionLimit.EnableCopy = source.PublicUserSetting.FunctionLimit.EnableCopy;
+                        dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.PublicUserSetting.FunctionLimit.EnableFaxSend;
 
                         // The remaining flags come from the public user's own function limits.
                         dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
