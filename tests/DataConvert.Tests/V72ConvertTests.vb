@@ -66,6 +66,16 @@ Public Class V72ConvertTests
     End Sub
 
     <Fact>
+    Public Sub PublicUserKeepsItsOwnFunctionLimitsUpFromV61()
+        Dim opt As New CAppOption
+        Dim v61Data = V72toV61.CConvertDevice.DataDataToV61(V20toV72.CConvertDevice.DataDatatoV72(V23ConvertTests.NewV20Data(), opt, False), opt, False)
+        v61Data.Authentication.AuthSetting.AuthMode.ServerSetting.FunctionLimit.EnableCopy = "On"
+        v61Data.Authentication.AuthSetting.PublicUserSetting.FunctionLimit.EnableCopy = "Off"
+        Dim v72User = V61toV72.CConvertDevice.DataDatatoV72(v61Data, opt, False).Authentication.AuthSetting.PublicUserSetting
+        Assert.Equal("Off", v72User.FunctionLimit.EnableCopy)
+    End Sub
+
+    <Fact>
     Public Sub MoveCollectionUpToV72FillsAStartOnTheLastSlotAndStopsWhenTheSlotsRunOut()
         ' One destination slot, the start on it: the first qualifying source user (or track) fills it, the others are left.
         Dim v42Users = DRADEVIO.bt.psa.v4.DataConvertV42.UnityToUnity.V20toV42.CConvertDevice.DataDataToV42(V23ConvertTests.NewV20Data()).Authentication.UserCollection
