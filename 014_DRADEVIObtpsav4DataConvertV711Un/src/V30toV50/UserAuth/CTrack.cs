@@ -26,9 +26,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
 			int[] ErrRowIndex = default(int[]);
 			int ErrRow = 0;
 			int intSourceRow = 0;
-			// Nothing is reused unless at least two rows lie from intStartIndex to the end, e.g.
-			// Count 5 needs intStartIndex of 3 or less.
-			if (intStartIndex < destList.Count - 1)
+			// Nothing is reused and 0 is returned when intStartIndex is past the last index.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
 				{
@@ -54,6 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
 							case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended:
 							case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError:
 							case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
+								if (intSourceRow >= ErrRow) break;
 								ConvertItem(source, destList[ErrRowIndex[intSourceRow]]);
 								intSourceRow += 1;
 						    break;
