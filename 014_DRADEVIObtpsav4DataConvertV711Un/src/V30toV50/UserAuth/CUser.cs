@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
                 // Scanning only runs when at least two positions remain from intStartIndex. With
                 // Count 5, a start index of 3 or less is needed, otherwise nothing is written and
                 // 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -72,6 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V30toV50.UserAuth
                                 case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                     //移行先情報の取得・設定
+                                    if (intDestID >= intAddCount) break;
                                     ConvertItem(item, destList[intAddIndexList[intDestID]], oAppOption);
 
                                     //インクリメント
