@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
             DestinationV711.CTrackInfoCollection destCollection = destList;
 
             //開始位置が、最後じゃない限り
-            if (intStartIndex < destCollection.Count - 1)
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 //intStartIndexから最後までを検索
                 for (i = intStartIndex; i <= destCollection.Count - 1; i++)
