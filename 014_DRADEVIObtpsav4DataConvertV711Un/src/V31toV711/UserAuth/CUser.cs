@@ -54,9 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
 
             BaseV71s.CUserInfoCollection oV71UserInfoList = destList;
 
-            // Nothing is converted unless at least two entries remain from intStartIndex; with
-            // Count 5 and start 4 the method returns 0.
-            if (intStartIndex < oV71UserInfoList.Count - 1)
+            // Nothing is converted and 0 is returned when intStartIndex is past the last
+            // index.
+            if (intStartIndex <= oV71UserInfoList.Count - 1)
             {
                 //編集可能なIndexを検索
                 for (intLoop = intStartIndex; intLoop <= oV71UserInfoList.Count - 1; intLoop++)
@@ -83,9 +83,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                 if (intEditCount > 0)
                 {
                     // Source entries are paired in order with the editable slots, so the third
-                    // Original, Overwrite or Rewrite source fills the third editable slot. If the
-                    // source has more such entries than there are editable slots,
-                    // intIndex[intConvCount] is read past its end.
+                    // Original, Overwrite or Rewrite source fills the third editable slot. Once
+                    // every editable slot is used, the remaining source entries are not written.
                     foreach (BaseV31a.CUserInfo oUserInfo in sourceList)
                     {
                         BaseV31t.EEditFlag enumEiteFlag = oUserInfo.EditFlag;
@@ -95,6 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                             || enumEiteFlag == BaseV31t.EEditFlag.Registered)
                         {
                             //ユーザー情報コレクションを変換
+                            if (intConvCount >= intEditCount) break;
                             ConvertItem(oUserInfo, oV71UserInfoList[intIndex[intConvCount]], oAppOption);
 
                             // The count of converted entries is returned so the caller can see how
@@ -105,7 +105,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V31toV711.UserAuth
                 }
             }
 
-            // Returns 0 when no slot was editable or the start index is too close to the end.
+            // Returns 0 when no slot was editable or the start index is past the last index.
             return intConvCount;
         }
 
