@@ -37,10 +37,8 @@ public class CTrack
         int intChangedCount = 0;
         int intCount = 0;
 
-        // The strict comparison means the method does nothing and returns 0 when intStartIndex is
-        // the last index. For example, with 5 destination entries, a start index of 4 does
-        // nothing.
-        if (intStartIndex < destList.Count - 1)
+        // The method does nothing and returns 0 when intStartIndex is past the last index.
+        if (intStartIndex <= destList.Count - 1)
         {
             for (int i = intStartIndex; i <= destList.Count - 1; i++)
             {
@@ -64,8 +62,8 @@ public class CTrack
             if (intChangedCount > 0)
             {
                 // Source entries are paired with marked destination slots purely by order, so the
-                // nth qualifying source entry overwrites the nth marked slot. If there are more
-                // qualifying source entries than marked slots, indexing changedIndexList throws.
+                // nth qualifying source entry overwrites the nth marked slot. Qualifying source
+                // entries beyond the marked slots are not written.
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo current in sourceList)
                 {
                     var enumVaue = current.EditFlag;
@@ -73,6 +71,7 @@ public class CTrack
                     {
                         // The return value is ignored because ConvertItem fills the existing
                         // destination object in place.
+                        if (intCount >= intChangedCount) break;
                         CTrack.ConvertItem(current, destList[changedIndexList[intCount]], IsMonochrome);
                         intCount++;
                     }
