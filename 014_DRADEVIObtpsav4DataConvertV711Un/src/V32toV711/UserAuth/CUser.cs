@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
             v711.Device.UserAuth.CUserInfoCollection copyDestList = destList;
 
             // 一定数以下なら終了
-            if (intStartIndex >= copyDestList.Count - 1)
+            if (intStartIndex > copyDestList.Count - 1)
             {
                 return lastImportIndex;
             }
@@ -81,8 +81,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.UserAuth
                         case v32.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case v32.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case v32.Device.Common.CEnumDefine.EEditFlag.Modified:
-                            // This assumes there are no more qualifying source entries than
-                            // collected slots; an extra one would index past the end of the array.
+                            // Once every collected slot is used, the remaining qualifying source
+                            // entries are not written.
+                            if (lastImportIndex >= count) break;
                             ConvertItem(source, copyDestList[array[lastImportIndex]], oAppOption);
                             lastImportIndex++;
                             break;
