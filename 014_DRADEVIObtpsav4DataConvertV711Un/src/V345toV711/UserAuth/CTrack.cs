@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.UserAuth
             int intMoveCnt = 0;
             int setIdx = 0;
             int[] moveIdx = null;
-                // Nothing is written and 0 is returned unless the start index is below the last
-                // index of the list, so a start at the last item or beyond moves nothing.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last
+                // index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.UserAuth
                                 case OldCommon.CEnumDefine.EEditFlag.Registered:
                                 case OldCommon.CEnumDefine.EEditFlag.Appended:
                                 case OldCommon.CEnumDefine.EEditFlag.Modified:
+                                    if (intMoveCnt >= setIdx) break;
                                     ConvertItem(item, destList[moveIdx[intMoveCnt]], IsMonochrome);
                                     intMoveCnt += 1;
                                 break;
