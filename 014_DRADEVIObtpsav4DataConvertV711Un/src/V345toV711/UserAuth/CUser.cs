@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.UserAuth
             CDI345.Device.UserAuth.CUserInfo oSource = default(CDI345.Device.UserAuth.CUserInfo);
 
                 //変換開始Index ～ 最後
-                if ((intStartIndex < destList.Count - 1))
+                if ((intStartIndex <= destList.Count - 1))
                 {
                     // Collects, in list order, the indexes of ADD/COPY items from intStartIndex
                     // onward as the slots to fill.
@@ -84,8 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.UserAuth
                     if ((intAddleng > 0))
                     {
                         // The mapping is by position: the nth ADD/COPY/EDIT source item is written
-                        // into the nth collected slot. The source must hold no more such items
-                        // than there are slots.
+                        // into the nth collected slot. Items beyond the slots are not written.
                         foreach (var oSource_ in sourceList)
                         {
                             oSource = (CDI345.Device.UserAuth.CUserInfo)oSource_;
@@ -96,6 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.UserAuth
                                 case CDI345.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The slot item is converted in place, so its position in
                                     // destList does not change.
+                                    if (intDestIndex >= intAddleng) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CUserInfo)oSource, destList[addItemIndex[intDestIndex]], oAppOption);
                                     intDestIndex += 1;
                                 // Any other flag, such as RECYCLE, is skipped and uses no slot.
