@@ -36,9 +36,9 @@ public class CTrack
         int intMove = 0;
         DataObjectV421.Device.UserAuth.CTrackInfo item = default(DataObjectV421.Device.UserAuth.CTrackInfo);
 
-            // Nothing is searched or written unless intStartIndex is below the last index of
+            // Nothing is searched or written when intStartIndex is past the last index of
             // destList.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -67,6 +67,7 @@ public class CTrack
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:
+                                if (intMove >= intSearch) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo)item, destList[intParamList[intMove]], IsMonochrome);
                                 intMove += 1;
                             break;
