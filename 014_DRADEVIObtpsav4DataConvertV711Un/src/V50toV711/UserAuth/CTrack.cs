@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V50toV711.UserAuth
             DataObjectV50.Device.UserAuth.CTrackInfo moveElement = default(DataObjectV50.Device.UserAuth.CTrackInfo);
             //変換先ForEach用
                 //対象が存在するか
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //データが存在する場合、変換元からAddモードのインデックスを検索しに移送対象データを取得する
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -97,6 +97,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V50toV711.UserAuth
                                 case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     //データコピー(歯抜けを考慮してaddList(j)を指定)
+                                    if (j >= addCnt) break;
                                     ConvertItem(moveElement, destList[addList[j]], IsMonochrome);
                                     //移送済みデータ数をインクリメント
                                     j += 1;
