@@ -33,9 +33,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V50toV711.UserAuth
             int modifiedIndex = 0;
             DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.CUserInfoCollection destCollection = destList;
             int convertIndex = 0;
-            // The scan runs only when intStartIndex is before the last entry, so a start index at
-            // the last entry or beyond converts nothing and returns 0.
-            if (intStartIndex < destCollection.Count - 1)
+            // A start index past the last entry converts nothing and returns 0.
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 // 更新データの有無を検索し、そのインデックスを格納する
                 for (index = intStartIndex; index <= destCollection.Count - 1; index++)
@@ -66,6 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V50toV711.UserAuth
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (convertIndex >= modifiedIndex) break;
                                 ConvertItem(source, destCollection[modifiedIndexList[convertIndex]], oAppOption, IsMonochrome);
                                 convertIndex += 1;
                             break;
