@@ -38,7 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.UserAuth
                 // Only items flagged Add or Edit from intStartIndex onward are reused as targets.
                 // Their indexes are kept in order, so the nth eligible source item overwrites the
                 // nth such slot.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -65,6 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.UserAuth
                                 case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                    if (j >= editCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.CTrackInfo)sourceItem,  destList[editIndex[j]],  IsMonochrome);
                                     j = j + 1;
                                 break;
