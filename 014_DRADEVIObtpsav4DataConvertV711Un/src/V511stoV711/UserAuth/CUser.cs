@@ -62,10 +62,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.UserAuth
             int loop1 = default(int);
 
 
-                // Nothing is converted unless intStartIndex is below Count - 1. For example, with
-                // 5 destination items a start index of 3 scans items 3 and 4, but a start index of
-                // 4 scans nothing and returns 0.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is converted and 0 is returned when intStartIndex is past the last
+                // index. For example, with 5 destination items a start index of 4 scans item 4
+                // alone.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (loop1 = intStartIndex; loop1 <= destList.Count - 1; loop1++)
                     {
@@ -93,6 +93,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V511stoV711.UserAuth
                                 case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended:
 
+                                    if (consumerCount >= selectedCount) break;
                                     ConvertItem(source, destList[selectedIndex[consumerCount]], oAppOption);
                                     consumerCount += 1;
 
