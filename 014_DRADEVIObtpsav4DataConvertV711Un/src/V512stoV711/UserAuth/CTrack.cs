@@ -29,9 +29,9 @@ public class CTrack
         int idxCount = 0;
         int intCounter = 0;
 
-            // Nothing is moved, and 0 is returned, unless intStartIndex is below the last index of
+            // Nothing is moved, and 0 is returned, when intStartIndex is past the last index of
             // destList.
-            if (!(intStartIndex >= (destList.Count - 1)))
+            if (!(intStartIndex > (destList.Count - 1)))
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -49,8 +49,8 @@ public class CTrack
 
                 if (0 < idxCount)
                 {
-                    // Expects no more qualifying source items than collected slots;
-                    // idx(intCounter) would otherwise run past the end of idx.
+                    // Once every collected slot is used, the remaining qualifying
+                    // source items are not written.
                     foreach (DataObjectV512s.Device.UserAuth.CTrackInfo item in sourceList)
                     {
                         switch (item.EditFlag)
@@ -60,6 +60,7 @@ public class CTrack
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // The item is changed in place, so the entry already in destList
                                 // receives the values and the return value is not needed.
+                                if (intCounter >= idxCount) break;
                                 ConvertItem(item, destList[idx[intCounter]], IsMonochrome);
                                 intCounter = intCounter + 1;
                                 break;
