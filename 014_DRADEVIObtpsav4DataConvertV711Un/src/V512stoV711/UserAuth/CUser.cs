@@ -35,7 +35,7 @@ public class CUser
 
         int inti = default(int);
             //残りの領域に対して処理する
-            if (System.Convert.ToInt32(intStartIndex) < (destList.Count - 1))
+            if (System.Convert.ToInt32(intStartIndex) <= (destList.Count - 1))
             {
                 for (inti = System.Convert.ToInt32(intStartIndex); inti <= destList.Count - 1; inti++)
                 {
@@ -65,6 +65,7 @@ public class CUser
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (intMoveCnt >= intAddedCnt) break;
                                 ConvertItem(item, destList[intMoveTo[intMoveCnt]], oAppOption);
                                 intMoveCnt += 1;
                             break;
