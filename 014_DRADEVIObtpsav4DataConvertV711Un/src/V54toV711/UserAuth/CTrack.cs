@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V54toV711.UserAuth
             // The nth source entry flagged None, Add or Mod overwrites the nth destination entry
             // flagged Add or Mod, counting from intStartIndex. Source entries with any other flag
             // are skipped and use up no destination slot.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int intLoopIndex = intStartIndex; intLoopIndex <= destList.Count - 1; intLoopIndex++)
                 {
@@ -79,6 +79,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V54toV711.UserAuth
                             case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // The existing destination object is updated in place, so the
                                 // return value is not needed here.
+                                if (destListCnt >= AddCount) break;
                                 ConvertItem(sourceItem, destList[iWork[destListCnt]], IsMonochrome);
                                 destListCnt = destListCnt + 1;
                             break;
