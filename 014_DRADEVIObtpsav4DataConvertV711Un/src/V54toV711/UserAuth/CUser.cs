@@ -38,7 +38,7 @@ public class CUser
         int[] intIndex = null;
         int ArrayCount = 0;
         int SourceCount = 0;
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -67,6 +67,7 @@ public class CUser
                                 // Each source record flagged Add, Update or Original takes the
                                 // next collected slot in order. Source records with any other flag
                                 // are skipped and use no slot.
+                                if (SourceCount >= ArrayCount) break;
                                 ConvertItem(Item, destList[intIndex[SourceCount]], oAppOption, IsMonochrome);
                                 SourceCount += 1;
                             break;
