@@ -52,9 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V60toV711.UserAuth
 
             int j = 0;
 
-                // Nothing is converted and 0 is returned unless intStartIndex is below the last
-                // index, so a start at the last slot or beyond leaves destList untouched.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is converted and 0 is returned when intStartIndex is past the last
+                // index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -85,8 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V60toV711.UserAuth
                             {
                                 case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                    // The number of such source items must not exceed cnt,
-                                    // otherwise idx(j) raises IndexOutOfRangeException.
+                                    // Such source items beyond the cnt collected slots are
+                                    // not written.
+                                    if (j >= cnt) break;
                                     ConvertItem(item, destList[idx[j]], IsMonochrome);
                                     j += 1;
                                 break;
