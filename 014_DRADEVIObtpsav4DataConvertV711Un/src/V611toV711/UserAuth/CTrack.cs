@@ -41,9 +41,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.UserAuth
             int sourceIndex = 0;
             int i = default(int);
 
-                // Work is done only when at least two entries remain from intStartIndex to the end
-                // of destList.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is done when intStartIndex is past the last index of destList.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -82,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.UserAuth
                                     // The n-th accepted source entry fills the n-th collected
                                     // slot, so with slots {3, 5} the first accepted entry goes to
                                     // index 3 and the second to index 5.
+                                    if (sourceIndex >= editFlagIndex) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CTrackInfo)source, destList[destIndex[sourceIndex]], IsMonochrome);
 
                                     sourceIndex = sourceIndex + 1;
