@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.UserAuth
             int sourceItemListCount = 0; //New or Edit件数
             int sourceItemListIndex = 0;
 
-                // The pairing runs only when intStartIndex is below Count - 1. Otherwise nothing
-                // is copied and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // The pairing runs only when intStartIndex is not past the last index. Otherwise
+                // nothing is copied and 0 is returned.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //New or Edit項目のListを構築
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -75,6 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V611toV711.UserAuth
                                 case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                     // Each call consumes the next stored dest index, which keeps
                                     // the pairing in the same order on both sides.
+                                    if (sourceItemListIndex >= sourceItemListCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CUserInfo)sourceItem, destList[srcIndexList[sourceItemListIndex]], oAppOption, IsMonochrome);
                                     sourceItemListIndex += 1;
                                 break;
