@@ -43,9 +43,9 @@ public class CTrack
         int intIndex = 0;
         int intMoveCount = 0;
         int i = default(int);
-            // When intStartIndex is at or past the last index, nothing is written and 0 is
+            // When intStartIndex is past the last index, nothing is written and 0 is
             // returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // check index whose editflag is add(2) or update(4)
                 i = intStartIndex;
@@ -84,6 +84,7 @@ public class CTrack
                                 // The return value is ignored because ConvertItem writes into the
                                 // existing slot object itself. No new object replaces it in
                                 // destList.
+                                if (intMoveCount >= intIndex) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo)source, destList[Index[intMoveCount]], IsMonochrome);
                                 intMoveCount += 1;
                             break;
