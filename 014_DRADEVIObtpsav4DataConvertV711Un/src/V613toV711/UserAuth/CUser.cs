@@ -57,10 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V613toV711.UserAuth
             int targetCount = 0;
 
 
-                // Nothing is scanned or copied unless at least two destination entries lie at or
-                // after intStartIndex. In that case the result is 0 and destList is left
-                // untouched.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is scanned or copied when intStartIndex is past the last index. In
+                // that case the result is 0 and destList is left untouched.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //適用範囲内に変更データが存在するか
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -95,8 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V613toV711.UserAuth
 
                                     // The n-th changed, added or deleted source record is
                                     // converted in place into the n-th collected destination slot.
-                                    // The source must not hold more such records than there are
-                                    // slots, or TargetIndex(retVal) throws.
+                                    // Such records beyond the slots are not written.
+                                    if (retVal >= idx) break;
                                     ConvertItem(item, destList[TargetIndex[retVal]], oAppOption, IsMonochrome);
                                     retVal += 1;
 
