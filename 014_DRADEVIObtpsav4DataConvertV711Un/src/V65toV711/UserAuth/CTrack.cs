@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V65toV711.UserAuth
             int intAddCnt = 0;
             int intUpdCnt = 0;
 
-                // Nothing is changed and 0 is returned unless the start index lies before the last
+                // Nothing is changed and 0 is returned when the start index is past the last
                 // destination item.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V65toV711.UserAuth
                                     // with the collected destination positions, so the Nth such
                                     // source item overwrites the Nth flagged destination item in
                                     // place rather than being appended.
+                                    if (intUpdCnt >= intAddCnt) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CTrackInfo)itemSorce, destList[intIndex[intUpdCnt]], IsMonochrome);
 
                                     intUpdCnt = intUpdCnt + 1;
