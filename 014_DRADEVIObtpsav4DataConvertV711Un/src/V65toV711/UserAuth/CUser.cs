@@ -34,9 +34,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V65toV711.UserAuth
             int[] arrIndex = null;
             int intCount = 0;
             int intOutCount = 0;
-                // Nothing is scanned unless intStartIndex is below Count - 1; otherwise the result
-                // is 0.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is scanned when intStartIndex is past the last index; the result is then
+                // 0.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Collects the positions of destination entries flagged Add or LocalTemp, from
                     // intStartIndex to the end. For example, start 2 with flags Add, Change,
@@ -65,10 +65,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V65toV711.UserAuth
                                 case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                     // Each qualifying source record overwrites the next collected
-                                    // slot in place, in order. The number of source records
-                                    // flagged No, Change or Delete must not exceed the slots
-                                    // found, or arrIndex runs out of range. Source records flagged
-                                    // Add are skipped and take no slot.
+                                    // slot in place, in order. Source records flagged No, Change
+                                    // or Delete beyond the slots found are not written. Source
+                                    // records flagged Add are skipped and take no slot.
+                                    if (intOutCount >= intCount) break;
                                     ConvertItem(obj, destList[arrIndex[intOutCount]], oAppOption, IsMonochrome);
                                     intOutCount = intOutCount + 1;
                                 break;
