@@ -51,10 +51,10 @@ public class CTrack
         int intOrg = 0;
         int cntVer = default(int);
 
-            // The scan runs only when intStartIndex is below the last index. For example, with
-            // Count = 5, a start of 3 scans items 3 and 4, while a start of 4 or more scans
+            // The scan runs only when intStartIndex is not past the last index. For example,
+            // with Count = 5, a start of 4 scans item 4, while a start of 5 or more scans
             // nothing and the function returns 0.
-            if ((intStartIndex < destList.Count - 1) == true)
+            if ((intStartIndex <= destList.Count - 1) == true)
             {
                 // Records, in ascending order, the indices of destination entries flagged Change
                 // or ChangeTemp. These are the slots the source items get written into. For
@@ -74,8 +74,8 @@ public class CTrack
                 if ((intAdd > 0))
                 {
                     // Each source item flagged Origin, ReadOnly or Change takes the next collected
-                    // slot, in order. Items with other flags are skipped and use no slot, so the
-                    // collected slots must be at least as many as these items.
+                    // slot, in order. Items with other flags are skipped and use no slot; such
+                    // items beyond the collected slots are not written.
                     foreach (DataObjectV70.Device.UserAuth.CTrackInfo wsrc in sourceList)
                     {
                         switch (wsrc.EditFlag)
@@ -84,6 +84,7 @@ public class CTrack
                             case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // Writes into the existing destination object in place, so the
                                 // return value is not needed.
+                                if (intOrg >= intAdd) break;
                                 ConvertItem(wsrc, destList[aryAddFlag[intOrg]], IsMonochrome);
                                 intOrg += 1;
                             break;
