@@ -20,7 +20,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.UserAuth
 
         /// <summary>
         /// Fills reusable slots of destList, starting at intStartIndex, with converted source
-        /// entries and returns how many slots were written. A start index at or past the last
+        /// entries and returns how many slots were written. A start index past the last
         /// position (Count - 1) leaves the list untouched and returns 0.
         /// </summary>
         public static int MoveCollection(DataObjectV70.Device.UserAuth.CUserInfoCollection sourceList, ref DataObjectV711.Device.UserAuth.CUserInfoCollection destList, int intStartIndex, Plugin.InterfaceDefine.AppOption.CAppOption oAppOption, bool IsMonochrome)
@@ -29,7 +29,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.UserAuth
             int intCount = 0;
             int intSubIndex = 0;
                 // コレクションに空きがあるかチェック
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // 空きインデックスを取得
                     int i = default(int);
@@ -69,6 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V70toV711.UserAuth
                                 case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The slot is converted in place, so the existing V711 object
                                     // is reused rather than replaced.
+                                    if (intSubIndex >= intCount) break;
                                     ConvertItem(source, destList[strArY[intSubIndex]], oAppOption, IsMonochrome);
                                     intSubIndex += 1;
                                     break;
