@@ -38,9 +38,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.UserAuth
             intAddCount = 0;
             intSourceIndex = 0;
 
-                // Nothing is moved unless intStartIndex is below Count - 1, so a start at the last
-                // entry or beyond returns 0.
-                if (intStartIndex >= (destList.Count - 1))
+                // Nothing is moved when intStartIndex is past the last entry; 0 is returned.
+                if (intStartIndex > (destList.Count - 1))
                 {
                     return 0;
                 }
@@ -75,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV30.UserAuth
                             case SrcCommon.EEditFlag.Appended:
                             case SrcCommon.EEditFlag.Modified:
                             case SrcCommon.EEditFlag.Deleted:
+                                if (intSourceIndex >= intAddCount) break;
                                 ConvertItem(info, destList[ArrayDiff[intSourceIndex]]);
                                 intSourceIndex = intSourceIndex + 1;
                                 break;
