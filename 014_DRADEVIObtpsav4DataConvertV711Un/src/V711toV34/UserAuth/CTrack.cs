@@ -42,9 +42,9 @@ public class CTrack
         int intLoop = 0;
         int addCount = 0;
 
-        // Nothing is reused, and 0 is returned, unless intStartIndex lies before the last index of
+        // Nothing is reused, and 0 is returned, when intStartIndex is past the last index of
         // destList.
-        if (intStartIndex < (destListTmp.Count - 1))
+        if (intStartIndex <= (destListTmp.Count - 1))
         {
 
             for (intLoop = intStartIndex; intLoop <= (destListTmp.Count - 1); intLoop++)
@@ -83,6 +83,7 @@ public class CTrack
                             // source record lands in the k-th collected slot; e.g. start 2 with
                             // flags Existing, Added, Modified, Existing at 2..5 gives slots 2, 4,
                             // 5.
+                            if (addCount >= removeImageIndex) break;
                             ConvertItem(item, destListTmp[removeImage[addCount]]);
                             addCount += 1;
                         break;
