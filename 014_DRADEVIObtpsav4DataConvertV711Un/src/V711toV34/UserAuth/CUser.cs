@@ -48,9 +48,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV34.UserAuth
             int[] pOutArray = null;
             int pArrayCount = 0;
             intIndex = 0;
-                // Nothing is written and 0 is returned unless intStartIndex is below Count - 1, so
-                // a start at the last index writes nothing.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -75,12 +74,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV34.UserAuth
                                 // Only reference, create and update entries are written. Each
                                 // takes the next free slot in ascending index order and fills the
                                 // slot object in place, so the return value of ConvertItem is not
-                                // needed. There must be at least as many free slots as such
-                                // entries, or pOutArray(intIndex) goes out of range.
+                                // needed. Such entries beyond the free slots are not written.
                                 case V711.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case V711.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case V711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     //追加
+                                    if (intIndex >= pArrayCount) break;
                                     ConvertItem(pin, destList[pOutArray[intIndex]], oAppOption);
                                     intIndex += 1;
                                     break;
