@@ -42,7 +42,7 @@ public class CTrack
         // 上書きすべきアイテムのインデックスを取得
             // Runs only when the start index is before the last destination item. Otherwise
             // nothing is overwritten and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -71,6 +71,7 @@ public class CTrack
                                 // Source items flagged Add, Update or No fill the collected slots
                                 // one by one in source order. Items with any other flag are
                                 // skipped and take no slot.
+                                if (intIndex >= intSubCount) break;
                                 ConvertItem(sourceItem, destList[arrSub[intIndex]]);
                                 intIndex += 1;
                             break;
