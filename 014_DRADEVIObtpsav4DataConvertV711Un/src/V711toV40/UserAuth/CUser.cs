@@ -76,7 +76,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV40.UserAuth
                 // EditとDeleteフラグ立ちIndexの取得 ①
                 // (DBへExecuteしてもIndexが変更されないのは All or Nothing であるから)
                 int intCountOld = 0; // EditとDeleteフラグが立つ件数
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Records, in ascending order, the destination indexes from intStartIndex
                     // onward whose flag is Edit or Delete; other entries are passed over and keep
@@ -119,11 +119,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV40.UserAuth
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // The nth source item flagged None, Edit or Delete is written into
                                 // the nth recorded destination index, so both sides must list
-                                // these records in the same order. If there are more such source
-                                // items than recorded indexes, arrDestIndex(intCount) throws
-                                // IndexOutOfRangeException. Example: start 2, destination Edit at
-                                // 3 and Delete at 5, source flags None, other, Edit: source 0 goes
-                                // to 3, source 2 goes to 5, and 2 is returned.
+                                // these records in the same order. Such source items beyond the
+                                // recorded indexes are not written. Example: start 2, destination
+                                // Edit at 3 and Delete at 5, source flags None, other, Edit:
+                                // source 0 goes to 3, source 2 goes to 5, and 2 is returned.
+                                if (intCount >= intCountOld) break;
                                 ConvertItem(item, destList[arrDestIndex[intCount]], oAppOption);
                                 intCount += 1;
 
