@@ -49,7 +49,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV42.UserAuth
             //IDから移動先リストのコレクション内のインデックスを取得
                 // Nothing is updated unless intStartIndex is below Count - 1, so a start at the
                 // last entry or an empty list returns 0.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (id = intStartIndex; id <= destList.Count - 1; id++)
                     {
@@ -78,8 +78,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV42.UserAuth
                                 case V711Common.CEnumDefine.EEditFlag.Modified:
                                     // Pairs by position: the nth source item flagged eRegister,
                                     // eAlreadyRegister or eEdit overwrites the nth recorded entry.
-                                    // There must be at least as many recorded entries as matching
-                                    // source items, or indexing past intDestIndex throws.
+                                    // Matching source items beyond the recorded entries are not
+                                    // written.
+                                    if (intSourceIndexCount >= intDestIndexCount) break;
                                     ConvertItem(sourceItem, destList[intDestIndex[intSourceIndexCount]]);
                                     intSourceIndexCount += 1;
                                 break;
