@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.UserAuth
             int k = 0;
 
                 //後方から削除と追加を同時に行っているかチェックしてインデックスを保持
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -75,6 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.UserAuth
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     //'追加
+                                    if (k >= j) break;
                                     CTrack.ConvertItem(entry, destList[nullableArray[k]]);
                                     k += 1;
                                 break;
