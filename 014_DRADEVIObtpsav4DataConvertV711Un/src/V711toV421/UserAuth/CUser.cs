@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.UserAuth
                 // Runs only when intStartIndex is below Count - 1. For example, with Count 5, a
                 // start of 0 to 3 is processed, while a start of 4 or more returns 0 without
                 // converting anything.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -82,8 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.UserAuth
                     if (intDestCount > 0)
                     {
                         // Source and dest are paired purely by position among non-deleted entries.
-                        // The source must not hold more non-deleted entries than intDestIndex, or
-                        // the array lookup throws.
+                        // Non-deleted source entries beyond intDestIndex are not written.
                         foreach (DataObjectV711.Device.UserAuth.CUserInfo oUserInfo in sourceList)
                         {
                             switch (oUserInfo.EditFlag)
@@ -92,6 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.UserAuth
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // 前項にも記載があれ百ように、addはUpdとして扱われる
+                                    if (intConvertedCount >= intDestCount) break;
                                     ConvertItem(oUserInfo, destList[intDestIndex[intConvertedCount]], oAppOption);
                                     // Counts only source entries written into dest, so deleted
                                     // source entries are not included in the returned total.
