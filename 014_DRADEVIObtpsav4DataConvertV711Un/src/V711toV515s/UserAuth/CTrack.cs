@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.UserAuth
             int intAddNum = 0;
             int[] intIndexDest = null;
 
-            // Nothing is moved, and 0 is returned, unless intStartIndex is below the last index of
+            // Nothing is moved, and 0 is returned, when intStartIndex is past the last index of
             // destList.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 for (int ii = intStartIndex; ii <= destList.Count - 1; ii++)
@@ -65,9 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.UserAuth
                 if (intAddNum > 0)
                 {
                     // Source items flagged Add, None or Update fill the collected slots in order;
-                    // other flags are skipped and use up no slot. There must be no more such
-                    // source items than slots, or intIndexDest(intCopyIndex) throws
-                    // IndexOutOfRangeException.
+                    // other flags are skipped and use up no slot. Such source items beyond the
+                    // slots are not written.
                     foreach (DataObjectV711.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                     {
                         switch (sourceItem.EditFlag)
@@ -75,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.UserAuth
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (intCopyIndex >= intAddNum) break;
                                 ConvertItem(sourceItem, destList[intIndexDest[intCopyIndex]]);
                                 intCopyIndex = intCopyIndex + 1;
                             break;
