@@ -31,9 +31,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.UserAuth
             int intCount = 0;
             int intReplaceCounter = 0;
 
-                // Nothing is replaced unless intStartIndex is below Count - 1. For example, with
-                // Count 5 the start index must be 3 or less.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is replaced when intStartIndex is past the last index. For example,
+                // with Count 5 the start index must be 4 or less.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     // First pass collects the indexes of dest items flagged update or delete. For
                     // example, flags update, none, delete at indexes 2 to 4 give slots {2, 4}.
@@ -54,8 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.UserAuth
                     if (intCount > 0)
                     {
                         // Second pass writes source items flagged add, update or delete into those
-                        // slots in order, converting in place. Flagged source items must not
-                        // outnumber the slots collected.
+                        // slots in order, converting in place. Flagged source items beyond the
+                        // slots collected are not written.
                         foreach (CUserInfo source in sourceList)
                         {
                             switch (source.EditFlag)
@@ -63,6 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.UserAuth
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                                    if (intReplaceCounter >= intCount) break;
                                     ConvertItem(source, destList[intReplaceRefValNo[intReplaceCounter]], oAppOption);
                                     intReplaceCounter += 1;
                                     break;
