@@ -57,9 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV521.UserAuth
             int intCount = 0;
 
 
-                // Nothing is filled and 0 is returned unless intStartIndex is below the last row
-                // index. For example, with 5 rows, a start of 4 does nothing.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is filled and 0 is returned when intStartIndex is past the last row
+                // index. For example, with 5 rows, a start of 5 does nothing.
+                if (intStartIndex <= destList.Count - 1)
                 {
 
                     // ～Appendで終りの時→移し変え元のデータがない
@@ -103,9 +103,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV521.UserAuth
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                                     // The n-th qualifying source row fills the n-th recorded
-                                    // destination row in place. There must be at least as many
-                                    // recorded rows as qualifying source rows, or oDestArray is
-                                    // indexed past its end.
+                                    // destination row in place. Qualifying source rows beyond
+                                    // the recorded rows are not written.
+                                    if (intCount >= oDestArrayIndex) break;
                                     ConvertItem(oSource, destList[oDestArray[intCount]], oAppOption, IsMonochrome);
 
                                     //行インデックス
