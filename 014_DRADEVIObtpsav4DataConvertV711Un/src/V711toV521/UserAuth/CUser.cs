@@ -56,9 +56,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV521.UserAuth
             int[] intAddItem = null;
             j = 0;
             int intConvertSourceCount = 0;
-                // Nothing is converted unless intStartIndex is before the last index. With 5
-                // items, start 3 runs the update, but start 4 or more returns 0.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is converted when intStartIndex is past the last index. With 5
+                // items, start 4 runs the update, but start 5 or more returns 0.
+                if (intStartIndex <= (destList.Count - 1))
                 {
 
                     //Create Add Item Array
@@ -94,9 +94,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV521.UserAuth
                                 case EEditFlagV71.Registered:
                                 case EEditFlagV71.Modified:
                                     // Each non-deleted source item takes the next reusable slot in
-                                    // order. The list must hold at least as many slots as such
-                                    // source items, or intAddItem runs out of range. The return
-                                    // value is discarded, so the slot object itself is updated.
+                                    // order; once every slot is used, the remaining ones are not
+                                    // written. The return value is discarded, so the slot object
+                                    // itself is updated.
+                                    if (intConvertSourceCount >= j) break;
                                     ConvertItem(sourceItem, destList[intAddItem[intConvertSourceCount]], oAppOption);
                                     intConvertSourceCount = intConvertSourceCount + 1;
                                 // Deleted source items use no slot and are not counted. With
