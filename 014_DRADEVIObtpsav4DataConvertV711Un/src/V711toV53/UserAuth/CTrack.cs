@@ -31,9 +31,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV53.UserAuth
 
             int j = 0;
             DataObjectV53.Device.UserAuth.CTrackInfoCollection _destlist = destList;
-            // The scan runs only when intStartIndex is below the last index of the destination
-            // list. Otherwise nothing is written and 0 is returned.
-            if (intStartIndex < _destlist.Count - 1)
+            // The scan runs only when intStartIndex is not past the last index of the
+            // destination list. Otherwise nothing is written and 0 is returned.
+            if (intStartIndex <= _destlist.Count - 1)
             {
                 //################################################################
                 //Get index from dest Collection by the same item with list
@@ -71,6 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV53.UserAuth
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // Each kept source item uses up the next collected slot. j is both
                                 // the slot cursor and the result.
+                                if (j >= k) break;
                                 ConvertItem(item, _destlist[sameIndexList[j]], oAppOption, IsMonochrome);
                                 j += 1;
                                 break;
