@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV53.UserAuth
             int intTargetCount = 0;
             int intIndex = 0;
 
-                // Runs only when intStartIndex is below Count - 1; otherwise nothing is converted
-                // and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // Runs only when intStartIndex is not past the last index; otherwise nothing is
+                // converted and 0 is returned.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -69,11 +69,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV53.UserAuth
                             {
                                 // Entries are paired in order: the nth source entry flagged Add,
                                 // Edit or Verification overwrites the destination entry at the nth
-                                // map position, so the number of such source entries must not
-                                // exceed intTargetCount.
+                                // map position. Such entries beyond intTargetCount are not
+                                // written.
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
+                                    if (intIndex >= intTargetCount) break;
                                     ConvertItem(Item, destList[intTargetIndexMap[intIndex]], oAppOption);
                                     intIndex = intIndex + 1;
                                 break;
