@@ -36,9 +36,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV55.UserAuth
 			int intMapCount = 0;
 			int intCount = 0;
 
-				// When intStartIndex is the last index or beyond, no slot is collected and 0 is
+				// When intStartIndex is past the last index, no slot is collected and 0 is
 				// returned.
-				if (intStartIndex < (destList.Count - 1))
+				if (intStartIndex <= (destList.Count - 1))
 				{
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
 					{
@@ -68,6 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV55.UserAuth
 									// example, slots at indices 3 and 7 receive the first and
 									// second qualifying items, and source items flagged 2 or 4 use
 									// no slot.
+									if (intCount >= intMapCount) break;
 									ConvertItem(item, destList[intMap[intCount]], oAppOption, IsMonochrome);
 									intCount = intCount + 1;
 							    break;
