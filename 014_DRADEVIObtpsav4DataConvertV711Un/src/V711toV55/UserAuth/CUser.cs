@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV55.UserAuth
 
             int intEditUserCount1 = 0; //ユーザー登録数
 
-                // Runs only when the start index is below the last index of destList. Otherwise
-                // nothing is touched and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // Runs only when the start index is not past the last index of destList.
+                // Otherwise nothing is touched and 0 is returned.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                     {
@@ -85,6 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV55.UserAuth
                                 case v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 case v4.DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     //追加データ処理
+                                    if (intEditUserCount1 >= intCountOfEditUser) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.CUserInfo)userAddNow, destList[intIndexList[intEditUserCount1]], oAppOption);
 
                                     // This counts the source users that were written, and it is
