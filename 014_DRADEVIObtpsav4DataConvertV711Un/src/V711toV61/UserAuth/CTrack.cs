@@ -39,9 +39,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV61.UserAuth
 
             intRemoveMaxIndex = 0;
             int intCurrentCount = 0;
-                // Runs only when at least two entries lie from intStartIndex onward. Otherwise
-                // nothing changes and 0 is returned.
-                if (intStartIndex < (destList.Count - 1))
+                // Runs only when intStartIndex is not past the last index. Otherwise nothing
+                // changes and 0 is returned.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (intIndex = intStartIndex; intIndex <= (destList.Count - 1); intIndex++)
                     {
@@ -76,6 +76,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV61.UserAuth
                                     // DELETED, NONE and intStartIndex is 2. The free slots are 3
                                     // and 4, so two eligible source entries overwrite entry 3 and
                                     // then entry 4, and the method returns 2.
+                                    if (intCurrentCount >= intRemoveMaxIndex) break;
                                     ConvertItem(sourceTracInfo, destList[intRemoveIndex[intCurrentCount]], oAppOption, IsMonochrome);
                                     intCurrentCount += 1;
                                 break;
