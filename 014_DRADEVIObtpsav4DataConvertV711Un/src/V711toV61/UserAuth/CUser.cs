@@ -48,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV61.UserAuth
             int j = 0;
             int i = default(int);
             //
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -79,6 +79,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV61.UserAuth
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 //
+                                if (j >= num) break;
                                 CUser.ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV711.Device.UserAuth.CUserInfo)tempV72, destList[UpdateList[j]], oAppOption);
                                 j += 1;
                                 break;
