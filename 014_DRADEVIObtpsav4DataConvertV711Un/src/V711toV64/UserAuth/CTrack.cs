@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.UserAuth
 
             count = 0;
             int sourceIndex = 0;
-                // The scan runs only while intStartIndex is below the last index of destList.
-                // Otherwise nothing is refilled and 0 is returned.
-                if (intStartIndex < (destList.Count - 1))
+                // The scan runs only while intStartIndex is not past the last index of
+                // destList. Otherwise nothing is refilled and 0 is returned.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     // 保留中のIndexコレクションを作成する
                     for (index = intStartIndex; index <= destList.Count - 1; index++)
@@ -85,6 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.UserAuth
                                     // are skipped and use no slot. The destination entry is
                                     // changed in place, so ConvertItem's return value is not
                                     // needed.
+                                    if (sourceIndex >= count) break;
                                     ConvertItem(item, destList[arrInfo[sourceIndex]], oAppOption, IsMonochrome);
                                     sourceIndex = sourceIndex + 1;
 
