@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.UserAuth
         }
         /// <summary>
         /// Writes converted records into free slots of destList, starting at intStartIndex, and
-        /// returns how many were written. If intStartIndex is at or past the last index, nothing is
+        /// returns how many were written. If intStartIndex is past the last index, nothing is
         /// written and 0 is returned.
         /// </summary>
         public static int MoveCollection(V711UserAuth.CUserInfoCollection sourceList, ref V64UserAuth.CUserInfoCollection destList, int intStartIndex, CAppOption oAppOption)
@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.UserAuth
             yCounter = 0;
             zCounter = 0;
                 //推定拡張されたデータを編集することはできないため、Yの個数のみカウントするので始点はオリジナルのデータ数
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (i = intStartIndex; i <= (destList.Count - 1); i++)
                     {
@@ -77,6 +77,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.UserAuth
                                 case V711Common.CEnumDefine.EEditFlag.Modified:
                                     // The slot object is overwritten in place, so its previous
                                     // contents are replaced field by field.
+                                    if (zCounter >= yCounter) break;
                                     ConvertItem(userInfo, destList[targetArray[zCounter]], oAppOption);
                                     zCounter = zCounter + 1;
                                     break;
