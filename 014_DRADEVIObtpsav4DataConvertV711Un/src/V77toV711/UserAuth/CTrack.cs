@@ -85,6 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V77toV711.UserAuth
                 case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Deleted:
                   //カウンタ情報_コレクションからv74トラック情報_コレクションへ変換
+                  if (sIndex >= loopCount) break;
                   ConvertItem(item, destList[inte[sIndex]], IsMonochrome);
                   sIndex += 1;
                     break;
