@@ -47,9 +47,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
             // Counts the destination slots collected so far; it is also the next free index in
             // intEditItems.
             int intSourceViewEditUserNameNewCounter = 0;
-            // The test is strict, so when intStartIndex is the last index, or past it, nothing is
-            // converted and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            // When intStartIndex is past the last index, nothing is converted and 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // The bound is inclusive, so the scan covers every index from intStartIndex
                 // through the last entry of destList.
@@ -85,9 +84,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                     foreach (DataObjectV31.Device.UserAuth.CUserInfo item in sourceList)
                     {
                         // The n-th matching source user is written into the n-th collected
-                        // destination slot, so the order of both lists decides the pairing. More
-                        // matching source users than collected slots runs past the end of
-                        // intEditItems.
+                        // destination slot, so the order of both lists decides the pairing.
+                        // Matching source users beyond the collected slots are not written.
                         switch (item.EditFlag)
                         {
                             case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -96,6 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                                 {
                                     // The slot entry is changed in place; the return value is not
                                     // needed here.
+                                    if (intTotalCount >= intSourceViewEditUserNameNewCounter) break;
                                     ConvertItem(item, destList[intEditItems[intTotalCount]], oAppOption);
                                     intTotalCount += 1;
                                 }
