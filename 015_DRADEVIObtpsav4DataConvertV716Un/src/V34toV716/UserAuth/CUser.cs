@@ -50,9 +50,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
             int[] updateTargetIndex = null;
             int updateTargetNumber = 0;
             int convertCount = 0;
-            // Nothing is done unless at least two destination items exist from intStartIndex on;
-            // with intStartIndex equal to the last index, or beyond it, the method returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int destIndex = intStartIndex; destIndex <= destList.Count - 1; destIndex++)
                 {
@@ -80,15 +79,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                         switch (sourceItem.EditFlag)
                         {
                             // Only source items flagged New, Reference or Delete are consumed, and
-                            // each is written over the next target in order. If more such source
-                            // items exist than targets, updateTargetIndex[convertCount] goes past
-                            // the end and throws IndexOutOfRangeException.
+                            // each is written over the next target in order. Such source items
+                            // beyond the targets are not written.
                             case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:           //新規追加
                             case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:     //参照
                             case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:        //削除
                                 // The existing destination item is overwritten in place; its
                                 // EditFlag is replaced by the source flag, and its reference-group
                                 // list receives another 20 entries on top of any it already holds.
+                                if (convertCount >= updateTargetNumber) break;
                                 ConvertItem(sourceItem, destList[updateTargetIndex[convertCount]], oAppOption);
                                 convertCount += 1;
                                 break;
