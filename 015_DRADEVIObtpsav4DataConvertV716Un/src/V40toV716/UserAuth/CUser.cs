@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.UserAuth
             DataObjectV716.Device.UserAuth.CUserInfoCollection userInfoCollection = destList;
 
             //インターフェースIDでのソート不要の為、先にアイテムを生成
-            if (intStartIndex < userInfoCollection.Count - 1)
+            if (intStartIndex <= userInfoCollection.Count - 1)
             {
 
 
@@ -79,8 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.UserAuth
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
 
                                 // The nth qualifying source user overwrites the nth recorded
-                                // destination slot. If there are more qualifying sources than
-                                // recorded slots, intNo[no_next] throws IndexOutOfRangeException.
+                                // destination slot. Qualifying sources beyond the recorded slots
+                                // are not written.
+                                if (no_next >= no) break;
                                 CUser.ConvertItem(itemSource, userInfoCollection[intNo[no_next]], oAppOption);
 
                                 no_next += 1;
