@@ -38,9 +38,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V612toV716.UserAuth
             int[] arySoureIndex = null;
             int saIdx = 0;
             int snIdx = 0;
-            // Returns 0 without writing anything when intStartIndex is not before the last index
-            // of destList, so a start at the final slot also writes nothing.
-            if (intStartIndex >= destList.Count - 1) { return 0; }
+            // Returns 0 without writing anything when intStartIndex is past the last index of
+            // destList.
+            if (intStartIndex > destList.Count - 1) { return 0; }
             // Collects the indices of target entries flagged Changed or Unchanged from
             // intStartIndex on; target entries with any other flag are never written.
             for (int lp = intStartIndex; lp <= (destList.Count - 1); lp++)
@@ -66,8 +66,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V612toV716.UserAuth
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Changed:
                         case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // Each qualifying source item overwrites the next collected target
-                            // slot in order, so there must be no more such source items than
-                            // collected slots.
+                            // slot in order; source items beyond the collected slots are not
+                            // written.
+                            if (snIdx >= saIdx) break;
                             ConvertItem(item, destList[arySoureIndex[snIdx]], IsMonochrome);
                             snIdx += 1;
                         break;
