@@ -25,9 +25,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V612toV716.UserAuth
             int intEditIndexCnt = 0;
             int intSourceCnt = 0;
 
-            // Nothing is done unless intStartIndex is below the last index. Then the result is 0
+            // Nothing is done when intStartIndex is past the last index. Then the result is 0
             // and destList is left as it was.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only destination entries flagged Add or Update, from intStartIndex onward, can
                 // receive converted data. They are collected in ascending index order.
@@ -56,8 +56,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V612toV716.UserAuth
                                 // Source items and edited destination slots are paired by
                                 // position: the n-th source item flagged Delete, Normal or Update
                                 // fills the n-th collected slot. Source items flagged Add take no
-                                // slot. There must be at least as many collected slots as such
-                                // source items, because editIndexes is read at intSourceCnt.
+                                // slot. Such source items beyond the collected slots are not
+                                // written.
+                                if (intSourceCnt >= intEditIndexCnt) break;
                                 ConvertItem(item, destList[editIndexes[intSourceCnt]], oAppOption, IsMonochrome);
                                 intSourceCnt = intSourceCnt + 1;
                             break;
