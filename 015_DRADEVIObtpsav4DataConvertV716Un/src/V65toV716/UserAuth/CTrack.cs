@@ -43,9 +43,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V65toV716.UserAuth
             int intArrayCounter = 0;
             int intAddCounter = 0;
 
-                // When intStartIndex is at or past the last index, nothing is updated and 0 is
+                // When intStartIndex is past the last index, nothing is updated and 0 is
                 // returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= (destList.Count - 1); i++)
                     {
@@ -74,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V65toV716.UserAuth
                                 case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // Converts in place into the recorded item, so the entry stays
                                     // at its position in destList.
+                                    if (intAddCounter >= intArrayCounter) break;
                                     ConvertItem(obj2, destList[intArrayIndex[intAddCounter]], IsMonochrome);
                                     intAddCounter += 1;
                                 break;
