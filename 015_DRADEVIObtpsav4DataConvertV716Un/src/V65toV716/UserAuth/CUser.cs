@@ -38,9 +38,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V65toV716.UserAuth
             int len = 0;
             int jj = 0;
                 //ソース情報によって更新が必要なリストを検索
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
-                    // Scanning happens only when intStartIndex is below the last index of
+                    // Scanning happens only when intStartIndex is not past the last index of
                     // destList. All slot indices are gathered before any conversion, so the
                     // EditFlag that ConvertItem rewrites cannot change which slots are chosen.
                     for (int ii = intStartIndex; ii <= destList.Count - 1; ii++)
@@ -72,9 +72,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V65toV716.UserAuth
 
                                     // Pairing is by order, not by key: the nth source entry
                                     // flagged Add, Update or Both overwrites the nth destination
-                                    // entry found above. If more source entries qualify than slots
-                                    // were found, index(jj) throws IndexOutOfRangeException. Slots
-                                    // beyond the qualifying source entries are left unchanged.
+                                    // entry found above. Qualifying source entries beyond the
+                                    // slots found are not written. Slots beyond the qualifying
+                                    // source entries are left unchanged.
+                                    if (jj >= len) break;
                                     ConvertItem(source, destList[index[jj]], oAppOption, IsMonochrome);
                                     jj += 1;
                                 break;
