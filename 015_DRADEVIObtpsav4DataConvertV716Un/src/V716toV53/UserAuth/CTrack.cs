@@ -28,9 +28,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.UserAuth
             cnt = 0;
             n = 0;
 
-                // Nothing is converted and 0 is returned unless intStartIndex is below the last
-                // index, so a start at the last item or beyond leaves destList untouched.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is converted and 0 is returned when intStartIndex is past the last
+                // index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -60,8 +60,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.UserAuth
                                 case V716.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The nth qualifying source entry overwrites the nth collected
                                     // destination slot in place, and the return value is not
-                                    // needed. There must be no more qualifying source entries than
-                                    // collected slots, or arrSrc(n) is out of range.
+                                    // needed. Qualifying source entries beyond the collected slots
+                                    // are not written.
+                                    if (n >= cnt) break;
                                     ConvertItem(element, destList[arrSrc[n]],  oAppOption, IsMonochrome);
                                     n += 1;
                                 break;
