@@ -64,9 +64,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.UserAuth
             int i = 0;
             int j = 0;
             int k = 0;
-                // Nothing is scanned when intStartIndex is the last index or beyond it, and the
+                // Nothing is scanned when intStartIndex is past the last index, and the
                 // function then returns 0.
-                if ((intStartIndex < destList.Count - 1))
+                if ((intStartIndex <= destList.Count - 1))
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -95,6 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.UserAuth
                                     // slot in order. For example, with intStartIndex 3 and flags
                                     // Edit, NoEdit, Delete, Edit at indices 3 to 6, arrayCheck is
                                     // {3, 5, 6}. Two qualifying sources then fill indices 3 and 5.
+                                    if (k >= j) break;
                                     CUser.ConvertItem(source, destList[arrayCheck[k]], oAppOption);
                                     k = k + 1;
                                 break;
