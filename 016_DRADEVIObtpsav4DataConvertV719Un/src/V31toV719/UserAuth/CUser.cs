@@ -42,9 +42,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
             Int32 intConvertCountAfterAdd = 0;
             Int32 intResultCount = 0;
 
-            // The strict less-than skips the work when intStartIndex is the last index, so a start
-            // on the final slot fills nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // The work is skipped when intStartIndex is past the last index, and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (Int32 intLoop = intStartIndex; intLoop <= destList.Count - 1; intLoop++)
                 {
@@ -61,9 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
                     }
                 }
                 // Source and destination are paired by order: the n-th eligible source item goes
-                // into the n-th collected slot. If more source items qualify than slots were
-                // collected, intLoopIndex is read past its end and an IndexOutOfRangeException is
-                // thrown.
+                // into the n-th collected slot. Eligible source items beyond the collected slots
+                // are not written.
                 if (intConvertCountAfterAdd > 0)
                 {
                     foreach (V31.Device.UserAuth.CUserInfo item in sourceList)
@@ -71,6 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V31toV719.UserAuth
                         switch (item.EditFlag)
                         {
                             case V31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                                if (intResultCount >= intConvertCountAfterAdd) break;
                                 ConvertItem(item, destList[intLoopIndex[intResultCount]], oAppOption);
                                 intResultCount++;
                                 break;
