@@ -60,9 +60,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
             intUpdateCount = 0;
             intDataCount = 0;
             convertedDestList = destList;
-            // Nothing is converted unless the start index lies before the last destination row; a
-            // start index equal to the last row, or an empty list, returns 0.
-            if (intStartIndex < (convertedDestList.Count - 1)) {
+            // Nothing is converted when the start index is past the last destination row; a start
+            // index past the last row, or an empty list, returns 0.
+            if (intStartIndex <= (convertedDestList.Count - 1)) {
                 int limit = convertedDestList.Count - 1;
                 // The scan includes the last row, so rows from the start index through Count - 1
                 // are checked.
@@ -104,9 +104,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V32toV719.UserAuth
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
-                                // This assumes there are at least as many writable destination
-                                // rows as matching source rows; if there are more matching source
-                                // rows, the index into the array runs past its end.
+                                // Once every writable destination row is used, the remaining
+                                // matching source rows are not written.
+                                if (intDataCount >= intUpdateCount) break;
                                 ConvertItem(item, convertedDestList[arrConvertTarget[intDataCount]], oAppOption);
                                 intDataCount++;
                                 break;
