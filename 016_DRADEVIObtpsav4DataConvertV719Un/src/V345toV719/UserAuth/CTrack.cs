@@ -37,9 +37,9 @@ public class CTrack
         int intItemCount = 0;
 
         int intIndex = default(int);
-            // When intStartIndex is not below the last index, no slots are collected and the
+            // When intStartIndex is past the last index, no slots are collected and the
             // function returns 0.
-            if ((intStartIndex < destList.Count - 1))
+            if ((intStartIndex <= destList.Count - 1))
             {
                 for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
@@ -65,14 +65,15 @@ public class CTrack
                 {
                     switch (item.EditFlag)
                     {
-                        // Source items with any other flag are skipped and use no slot. The
-                        // matching items must not outnumber the collected slots, or junIndex is
-                        // indexed past its end.
+                        // Source items with any other flag are skipped and use no slot. Once
+                        // every collected slot is used, the remaining matching items are not
+                        // written.
                         case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The return value is ignored because the existing destination object
                             // is filled in place.
+                            if (intItemCount >= intIndexCount) break;
                             ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CTrackInfo)item, destList[junIndex[intItemCount]], IsMonochrome);
                             intItemCount += 1;
                             break;
