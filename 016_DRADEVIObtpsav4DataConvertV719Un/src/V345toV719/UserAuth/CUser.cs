@@ -66,9 +66,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.UserAuth
 
       //開始の index はデバイス情報取り込みされた件数以降。
 
-        // Runs only when intStartIndex is below the last index of destList. Otherwise nothing is
-        // written and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        // Runs only when intStartIndex is not past the last index of destList. Otherwise nothing
+        // is written and 0 is returned.
+        if (intStartIndex <= destList.Count - 1)
         {
 
           //Indexの位置と数量を確定。Integer()のサイズ確定
@@ -107,12 +107,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.UserAuth
               {
 
                 // Source items flagged Add, UnChange or Update fill the collected slots in source
-                // order. Other flags use no slot. The number of such items must not exceed
-                // intItemCount, or aryIndex is indexed past its end.
+                // order. Other flags use no slot. Such items beyond intItemCount are not written.
                 case V345.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case V345.Device.Common.CEnumDefine.EEditFlag.Registered:
                 case V345.Device.Common.CEnumDefine.EEditFlag.Modified:
 
+                  if (intArraySize >= intItemCount) break;
                   ConvertItem(_source, destList[aryIndex[intArraySize]], oAppOption);
                   intArraySize += 1;
 
