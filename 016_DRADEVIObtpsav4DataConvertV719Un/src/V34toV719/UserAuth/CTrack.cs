@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
             int intIdx = 0;
             int returnValue = 0;
 
-            // Free slots are searched only when the start index lies before the last element.
+            // Free slots are searched only when the start index is not past the last element.
             // Otherwise nothing is written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 var _with1 = destList;
                 //削除、追加、修正以外の場所を取得
