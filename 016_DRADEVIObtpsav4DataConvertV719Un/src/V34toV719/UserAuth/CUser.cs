@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
             DestCopy = destList;
 
             // 反映開始インデックス以降に新規がいれば
-            if (intStartIndex < DestCopy.Count - 1)
+            if (intStartIndex <= DestCopy.Count - 1)
             {
                 for (int i = intStartIndex; i <= DestCopy.Count - 1; i++)
                 {
@@ -101,9 +101,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                             case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                // The counter is not checked against intTargetCount, so there must
-                                // be no more qualifying source rows than collected targets, or
-                                // TargetIndex is read past its end.
+                                // Once every collected target is used, the remaining qualifying
+                                // source rows are not written.
+                                if (intCount >= intTargetCount) break;
                                 ConvertItem(objsourceListItem, DestCopy[TargetIndex[intCount]], oAppOption);
                                 intCount++;
                                 break;
