@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.UserAuth
 			int iLength = 0;
 			int i = 0;
 			// EditFlag = Add or Delete
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int iLoop = intStartIndex; iLoop <= (destList.Count - 1); iLoop++)
 				{
@@ -73,14 +73,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V401toV719.UserAuth
 						{
 							// The slot is overwritten in place, including its EditFlag, using the
 							// same AppOption as a full conversion.
+							if (i >= iLength) break;
 							CUser.ConvertItem(objSource, destList[iIndexs[i]], oAppOption);
 							i++;
 						}
 					}
 				}
 			}
-			// The number of slots overwritten. It is 0 when intStartIndex is not below Count - 1
-			// or when no Add/Delete slot exists.
+			// The number of slots overwritten. It is 0 when intStartIndex is past Count - 1 or
+			// when no Add/Delete slot exists.
 			return i;
 		}
 
