@@ -51,9 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.UserAuth
             int intUpdateCount = 0;     //処理対象件数
             int intConvertedCount = 0;  //処理完了件数
 
-            // The comparison is strict against Count - 1, so nothing is done when the start index
-            // is the last slot or beyond it, even if that slot could take an entry.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done when the start index is past the last slot.
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 //登録もしくは削除要求のあるトラックエントリが保持されたインデックスの配列を作成
