@@ -51,9 +51,9 @@ public class CTrack
 		// Create list of new item index in V74 collection
 		int newItemCount = 0;
 		// Collects the destination slots from intStartIndex on that are flagged as added or
-		// modified. When intStartIndex is the last index or past it, nothing is collected and 0 is
+		// modified. When intStartIndex is past the last index, nothing is collected and 0 is
 		// returned.
-		if ((intStartIndex < destList.Count - 1))
+		if ((intStartIndex <= destList.Count - 1))
 		{
 			int i = default(int);
 				for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -81,9 +81,8 @@ public class CTrack
 		//Copy data from V41 objects into V74 objects
 		int index = 0;
 		// The k-th source item flagged added, modified or deleted is written into the k-th
-		// collected slot, so both collections must list those items in the same order. More
-		// flagged source items than collected slots makes indexList(index) throw
-		// IndexOutOfRangeException.
+		// collected slot, so both collections must list those items in the same order.
+		// Flagged source items beyond the collected slots are not written.
 		foreach (DataObjectV41.Device.UserAuth.CTrackInfo item in sourceList)
 		{
 			switch (item.EditFlag)
@@ -91,6 +90,7 @@ public class CTrack
 				case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended:
 				case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified:
 				case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted:
+					if (index >= newItemCount) break;
 					ConvertItem(item, destList[indexList[index]]);
 					index += 1;
 			    break;
