@@ -53,9 +53,9 @@ public class CUser
         V719.CUserInfo oDestItem = default(V719.CUserInfo);
 
 
-            // Merging runs only when intStartIndex is below the last index of destList. Otherwise
-            // nothing is written and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            // Merging runs only when intStartIndex is not past the last index of destList.
+            // Otherwise nothing is written and 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
 
                 // Records, in ascending order, the indices from intStartIndex on whose slot is
@@ -97,6 +97,7 @@ public class CUser
 
                                 // Passing the existing slot makes ConvertItem write into that
                                 // object rather than return a new one.
+                                if (intBuffCount >= intEtcIndexCount) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth.CUserInfo)oSourceUnitUserInfo, destList[intEtcIndex[intBuffCount]], oAppOption);
                                 intBuffCount += 1;
 
