@@ -36,9 +36,9 @@ public class CTrack
         int intSearch = 0;
         int intMove = 0;
 
-            // Nothing is searched or written unless intStartIndex is below the last index of
+            // Nothing is searched or written when intStartIndex is past the last index of
             // destList.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -66,6 +66,7 @@ public class CTrack
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:
+                                if (intMove >= intSearch) break;
                                 ConvertItem(item, destList[intParamList[intMove]], IsMonochrome);
                                 intMove += 1;
                             break;
