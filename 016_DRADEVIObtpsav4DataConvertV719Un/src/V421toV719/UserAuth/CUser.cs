@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.UserAuth
             int intWorkIndex = 0;
             //1. Get index array
             int[] aryProcessIndex = null;
-                // Rows are picked only when intStartIndex is below Count - 1. A start on the last
-                // row, or past it, converts nothing and returns 0.
-                if (intStartIndex < destList.Count - 1)
+                // Rows are picked only when intStartIndex is not past the last row; a start past
+                // it converts nothing and returns 0.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (intProcessIndex = intStartIndex; intProcessIndex <= destList.Count - 1; intProcessIndex++)
                     {
@@ -77,9 +77,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.UserAuth
                     if (intRowCount > 0)
                     {
                         // Matching is by position, not by key. The nth source item flagged NONE,
-                        // EDIT or DELETE is written into the nth picked destination row. The
-                        // source must not hold more such items than there are picked rows, or the
-                        // array lookup runs past its end.
+                        // EDIT or DELETE is written into the nth picked destination row. Such
+                        // items beyond the picked rows are not written.
                         foreach (SrcUserAuth.CUserInfo item in sourceList)
                         {
                             switch (item.EditFlag)
@@ -87,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V421toV719.UserAuth
                                 case SrcCommon.CEnumDefine.EEditFlag.Registered:
                                 case SrcCommon.CEnumDefine.EEditFlag.Modified:
                                 case SrcCommon.CEnumDefine.EEditFlag.Deleted:
+                                    if (intWorkIndex >= intRowCount) break;
                                     ConvertItem(item, destList[aryProcessIndex[intWorkIndex]], oAppOption);
                                     intWorkIndex = intWorkIndex + 1;
                                     break;
