@@ -32,8 +32,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.UserAuth
 #region MoveCollection
         /// <summary>
         /// Writes flagged source entries over destList entries from intStartIndex onward and
-        /// returns how many were written. Nothing is converted unless intStartIndex lies before the
-        /// last destList entry.
+        /// returns how many were written. Nothing is converted when intStartIndex is past the last
+        /// destList entry.
         /// </summary>
         public static int MoveCollection(global::DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfoCollection sourceList, ref global::DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CTrackInfoCollection destList, int intStartIndex, bool IsMonochrome)
         {
@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.UserAuth
             int i = default(int);
             global::DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CTrackInfoCollection listItem = destList;
             //保存されているリストの件数を取得する
-            if (intStartIndex < listItem.Count - 1)
+            if (intStartIndex <= listItem.Count - 1)
             {
                 // Collects, in order, the indexes of destination entries flagged as inserted or
                 // added. These are the slots the source entries are written into.
@@ -73,6 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V42toV719.UserAuth
                             case global::DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // The destination object is updated in place, so destList itself
                                 // is not reassigned.
+                                if (intArrIndex >= intCnt) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfo)item, listItem[arrIndex[intArrIndex]], IsMonochrome);
                                 intArrIndex += 1;
                                 break;
