@@ -27,9 +27,9 @@ public class CUser
         int listCounter = 0;
         int myCount = 0;
         int destIndex = default(int);
-        // Nothing is scanned unless intStartIndex is below the last index; with Count 5 and start
-        // 4, no item is written and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        // Nothing is scanned when intStartIndex is past the last index; with Count 5 and start 5,
+        // no item is written and 0 is returned.
+        if (intStartIndex <= destList.Count - 1)
         {
             // Collects, in list order, the positions of Add or Update items from intStartIndex
             // onward.
@@ -49,9 +49,9 @@ public class CUser
             if (listCounter > 0)
             {
                 // Source items flagged View, Add or Update pair in order with the collected
-                // positions, so the first such item goes to the first Add or Update item. Their
-                // number must not exceed listCounter, or sourceEditFlagList is read past its end.
-                // Other flags are skipped and use no position.
+                // positions, so the first such item goes to the first Add or Update item. Such
+                // items beyond listCounter are not written. Other flags are skipped and use no
+                // position.
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo oSource in sourceList)
                 {
                     switch (oSource.EditFlag)
@@ -62,6 +62,7 @@ public class CUser
 
                             // The return value is not needed because a non-Nothing dest is filled
                             // in place.
+                            if (myCount >= listCounter) break;
                             ConvertItem(oSource, destList[sourceEditFlagList[myCount]], oAppOption);
                             myCount += 1;
                         break;
