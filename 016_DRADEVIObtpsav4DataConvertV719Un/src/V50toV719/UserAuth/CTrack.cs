@@ -56,10 +56,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.UserAuth
             int destListCount = 0;
 
             // Check Dest Start Index
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
-                // Work is done only when intStartIndex is below destList.Count - 1. With 5 items,
-                // start index 3 scans items 3 and 4, but start index 4 returns 0 without scanning.
+                // Work is done only when intStartIndex is not past destList.Count - 1. With 5
+                // items, start index 4 scans item 4, but start index 5 returns 0 without scanning.
                     // Get updated Item index
                     for (int i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -82,8 +82,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.UserAuth
                     if (intUpdatedCount > 0)
                     {
                         // The nth source item flagged Unknown, Added or Updated overwrites
-                        // destList at updatedIndex(n). The number of such source items must not
-                        // exceed intUpdatedCount.
+                        // destList at updatedIndex(n). Such source items beyond intUpdatedCount
+                        // are not written.
                         foreach (DataObjectV50.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                         {
                             switch (sourceItem.EditFlag)
@@ -95,6 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.UserAuth
                                     // returned reference is not needed. Its TrackSetting is
                                     // replaced with a new object, while its TrackCounter is
                                     // replaced only when the source has one.
+                                    if (destListCount >= intUpdatedCount) break;
                                     ConvertItem(sourceItem, destList[updatedIndex[destListCount]], IsMonochrome);
                                     destListCount += 1;
                                 break;
