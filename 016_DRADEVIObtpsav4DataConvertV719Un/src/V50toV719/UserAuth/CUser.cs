@@ -39,9 +39,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.UserAuth
 
             // 既存データEditFlag更新
 
-                // When intStartIndex is the last index or beyond, no slot is collected,
+                // When intStartIndex is past the last index, no slot is collected,
                 // intEdittedCount stays 0, and the call returns 0 without changing destList.
-                if (intStartIndex >= (destList.Count - 1))
+                if (intStartIndex > (destList.Count - 1))
                 {
 
                 }
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.UserAuth
                 {
 
                     // The n-th source entry flagged Lock, Refer or Modify overwrites the n-th
-                    // collected slot, so the order of both lists decides the pairing. Each such
-                    // entry takes the next slot, so their number must not exceed intEdittedCount.
-                    // Source entries with any other flag are skipped and take no slot.
+                    // collected slot, so the order of both lists decides the pairing. Such
+                    // entries beyond intEdittedCount are not written. Source entries with any
+                    // other flag are skipped and take no slot.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo _source in sourceList)
                     {
                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag result = _source.EditFlag;
@@ -96,6 +96,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V50toV719.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 //上書き
+                                if (intProcessCount >= intEdittedCount) break;
                                 ConvertItem(_source, destList[intEdittedIndex[intProcessCount]], oAppOption, IsMonochrome);
                                 intProcessCount += 1;
                                 break;
