@@ -22,8 +22,8 @@ public class CTrack
 	/// <summary>
 	/// Overwrites, in order, the destination items from intStartIndex on whose flag is Add or
 	/// Update with converted source items whose flag is Nothing, Add or Update. Returns how many
-	/// were overwritten, and 0 when intStartIndex is at or after the last destination index, e.g.
-	/// start 4 with 5 items.
+	/// were overwritten, and 0 when intStartIndex is past the last destination index, e.g. start
+	/// 5 with 5 items.
 	/// </summary>
 	public static int MoveCollection(DataObjectV511s.Device.UserAuth.CTrackInfoCollection sourceList, ref CTrackInfoCollection destList, int intStartIndex, bool IsMonochrome)
 	{
@@ -33,7 +33,7 @@ public class CTrack
 
 		//未更新インデックスの確定
 		CTrackInfoCollection dest = destList;
-		if (intStartIndex < dest.Count - 1)
+		if (intStartIndex <= dest.Count - 1)
 		{
 			int i = default(int);
 			DataObjectV719.Device.Common.CEnumDefine.EEditFlag editFlag = default(DataObjectV719.Device.Common.CEnumDefine.EEditFlag);
@@ -61,6 +61,7 @@ public class CTrack
 						case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered:
 						case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended:
 						case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified:
+							if (index >= count) break;
 							ConvertItem(item, dest[inds[index]], IsMonochrome);
 							index += 1;
 					    break;
