@@ -47,9 +47,9 @@ public class CUser
         int cnt = 0;
         int j = 0;
 
-            // Only runs when the start index is before the last item, so a start at the last item
-            // or beyond converts nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Only runs when the start index is not past the last item, so a start past it
+            // converts nothing and returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -80,6 +80,7 @@ public class CUser
                             case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // The return value is ignored because ConvertItem fills the
                                 // existing destination object in place.
+                                if (j >= cnt) break;
                                 ConvertItem(objSource, destList[indexList[j]], oAppOption);
                                 j += 1;
                             break;
