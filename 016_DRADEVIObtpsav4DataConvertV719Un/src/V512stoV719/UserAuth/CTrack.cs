@@ -26,8 +26,8 @@ public class CTrack
     /// <summary>
     /// Refills existing Add or Modify entries of destList, from intStartIndex on, with converted
     /// source items. The n-th source item whose flag is NoEdit, Delete or Modify goes into the n-th
-    /// such slot. Source items flagged Add are skipped. The matching source items must not
-    /// outnumber the slots, or the index lookup fails. Returns how many entries were refilled.
+    /// such slot. Source items flagged Add are skipped. Matching source items beyond the slots are
+    /// not written. Returns how many entries were refilled.
     /// </summary>
     public static int MoveCollection(DataObjectV512s.Device.UserAuth.CTrackInfoCollection sourceList, ref DataObjectV719.Device.UserAuth.CTrackInfoCollection destList, int intStartIndex, bool IsMonochrome)
     {
@@ -36,9 +36,9 @@ public class CTrack
         int sourceCount = 0;
         int i = default(int);
 
-            // Nothing runs unless the start index lies before the last item. A start index at the
-            // last item refills nothing and returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing runs when the start index is past the last item; then nothing is refilled
+            // and 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -64,6 +64,7 @@ public class CTrack
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (sourceCount >= editfNum) break;
                                 ConvertItem(source, destList[editIndexList[sourceCount]], IsMonochrome);
                                 sourceCount += 1;
                             break;
