@@ -35,7 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.UserAuth
       int counter2 = 0;
 
         //'編集対象を抽出
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
           for (int i = intStartIndex; i <= destList.Count - 1; i++)
           {
@@ -62,8 +62,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V512stoV719.UserAuth
                 case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                 case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified:
                   // The n-th matching source entry is written into the n-th flagged destination
-                  // entry. Pairing is by position only, so the number of matching source entries
-                  // must not exceed counter1.
+                  // entry. Pairing is by position only; matching source entries beyond counter1
+                  // are not written.
+                  if (counter2 >= counter1) break;
                   ConvertItem(source, destList[arrayEditIndex[counter2]], oAppOption);
                   counter2 += 1;
                   break;
