@@ -41,9 +41,9 @@ public class CTrack
         int jj = 0;
 
 
-            // Nothing is scanned unless intStartIndex is below .Count - 1. Otherwise no entry
-            // changes and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is scanned when intStartIndex is past .Count - 1. Then no entry changes
+            // and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Records, in list order, the indices of destination entries flagged Add or
                 // Update. For example, flags at 2, 5 and 6 give EditIdxList = {2, 5, 6}.
@@ -73,6 +73,7 @@ public class CTrack
                             case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
+                                if (jj >= ii) break;
                                 ConvertItem(sourceItem, destList[EditIdxList[jj]], IsMonochrome);
                                 jj += 1;
                             break;
