@@ -39,9 +39,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V515stoV719.UserAuth
             intDestCount = 0;
 
             int intConvertCount = 0;
-                // Nothing is converted when intStartIndex is at or past the last destination
+                // Nothing is converted when intStartIndex is past the last destination
                 // index, and the function then returns 0.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (index = intStartIndex; index <= destList.Count - 1; index++)
                     {
@@ -78,6 +78,7 @@ SKIPNODE:;
                                     // item fills the first Add or Update slot at or after
                                     // intStartIndex. The destination item is changed in place, so
                                     // the value ConvertItem returns is not needed here.
+                                    if (intConvertCount >= intDestCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfo)sItem, destList[arrayIndex[intConvertCount]], oAppOption);
                                     intConvertCount += 1;
                                 break;
