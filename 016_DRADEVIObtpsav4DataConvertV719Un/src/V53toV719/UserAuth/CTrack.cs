@@ -38,7 +38,7 @@ public class CTrack
         int intLoop = default(int);
 
             //destListに設定すべきオブジェクトの配列の作成
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // Collects, in order, the destList positions that hold New_ or Update entries;
                 // these are the slots that will be overwritten.
@@ -57,8 +57,8 @@ public class CTrack
                     }
                 }
                 // Pairing is positional: the nth source item whose flag is Undefined, New_ or
-                // Update is written into the nth collected slot. The count of such source items
-                // must not exceed the collected slots, or CreateIndexList(i) throws.
+                // Update is written into the nth collected slot. Such source items beyond the
+                // collected slots are not written.
                 if (CreateIndex > 0)
                 {
                     foreach (DataObjectV53.Device.UserAuth.CTrackInfo item in sourceList)
@@ -68,6 +68,7 @@ public class CTrack
                             case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (i >= CreateIndex) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo)item, destList[CreateIndexList[i]], IsMonochrome);
                                 i += 1;
                                 break;
