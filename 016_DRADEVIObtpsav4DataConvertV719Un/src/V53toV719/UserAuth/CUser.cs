@@ -41,7 +41,7 @@ public class CUser
         int createIndex = 0;
         int resultIndex = 0;
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only items flagged edit or create are collected as slots, keeping their order in
                 // destList.
@@ -71,8 +71,9 @@ public class CUser
                             case SrcCommon.CEnumDefine.EEditFlag.Registered:
                             case SrcCommon.CEnumDefine.EEditFlag.Appended:
                                 // Each matching source item takes the next collected slot in
-                                // order, so there must be at least as many slots as matching
-                                // source items.
+                                // order; matching source items beyond the slots are not
+                                // written.
+                                if (createIndex >= count) break;
                                 ConvertItem(objSource, destList[arrCreateItems[createIndex]], oAppOption, IsMonochrome);
                                 createIndex = createIndex + 1;
                                 break;
