@@ -33,9 +33,9 @@ public class CTrack
         int[] intListIndex = null;
         int sourceCount = 0;
         int destCount = 0;
-        // Unless intStartIndex lies before the last destination index, nothing is converted and 0
-        // is returned.
-        if (intStartIndex < destList.Count - 1)
+        // When intStartIndex is past the last destination index, nothing is converted and 0 is
+        // returned.
+        if (intStartIndex <= destList.Count - 1)
         {
 
             // Collect, in order, the destination positions flagged Add or Edit from intStartIndex
@@ -57,7 +57,7 @@ public class CTrack
             {
 
                 // The nth source item flagged None, Add or Edit is written onto the nth collected
-                // position. The number of such source items must not exceed sourceCount.
+                // position. Such source items beyond sourceCount are not written.
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CTrackInfo sourceItem in sourceList)
                 {
                     switch (sourceItem.EditFlag)
@@ -65,6 +65,7 @@ public class CTrack
                         case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            if (destCount >= sourceCount) break;
                             ConvertItem(sourceItem, destList[intListIndex[destCount]], IsMonochrome);
                             destCount = destCount + 1;
                         break;
