@@ -40,9 +40,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.UserAuth
             int j = 0;
             int intDestIndex = 0;
 
-                // Nothing is done and 0 is returned unless at least two entries lie from
-                // intStartIndex to the end, so a start at the last index is skipped too.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is done and 0 is returned when intStartIndex is past the last
+                // index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -70,6 +70,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V54toV719.UserAuth
                                 case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                     // Inside ConvertItem the slot's own edit flag is replaced by
                                     // the one mapped from the source entry.
+                                    if (intDestIndex >= j) break;
                                     ConvertItem(sourceItem, destList[intIndex[intDestIndex]], oAppOption, IsMonochrome);
                                     intDestIndex += 1;
                                 break;
