@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V60toV719.UserAuth
 
             int j = 0;
 
-                // Nothing is converted and 0 is returned unless intStartIndex is below the last
-                // index, so a start at the last slot or beyond leaves destList untouched.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is converted and 0 is returned when intStartIndex is past the last
+                // index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -86,8 +86,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V60toV719.UserAuth
                             {
                                 case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                    // The number of such source items must not exceed cnt,
-                                    // otherwise idx(j) raises IndexOutOfRangeException.
+                                    // Such source items beyond the cnt collected slots are
+                                    // not written.
+                                    if (j >= cnt) break;
                                     ConvertItem(item, destList[idx[j]], IsMonochrome);
                                     j += 1;
                                 break;
