@@ -57,9 +57,9 @@ public class CUser
         int intHistoryCount = 0;
         //移行済み用ループカウンター
         int intNo = 0;
-            // Migration runs only when destList has at least two entries from intStartIndex
-            // onward. Otherwise nothing is changed and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Migration runs only when intStartIndex is not past the last index. Otherwise
+            // nothing is changed and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //移行済みリスト作成
                 for (int intLoop = intStartIndex; intLoop <= destList.Count - 1; intLoop++)
@@ -94,8 +94,9 @@ public class CUser
 
                                 // The k-th source item flagged Create, Update or Delete is written
                                 // into the k-th flagged destination index, so order, not identity,
-                                // pairs them. More flagged source items than recorded indices
-                                // would read past intHistoryArray and throw.
+                                // pairs them. Flagged source items beyond the recorded indices are
+                                // not written.
+                                if (intNo >= intHistoryCount) break;
                                 ConvertItem(OldItem, destList[intHistoryArray[intNo]], oAppOption, IsMonochrome);
                                 intNo += 1;
 
