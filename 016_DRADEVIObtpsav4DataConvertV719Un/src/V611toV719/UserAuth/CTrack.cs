@@ -52,9 +52,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.UserAuth
 			int cnt = 0;
 			int ccnt = 0;
 
-			// Runs only when intStartIndex is below the last index of destList. With 5 entries, a
-			// start of 3 proceeds, but a start of 4 returns 0 without touching anything.
-			if ((intStartIndex < destList.Count - 1))
+			// Runs only when intStartIndex is not past the last index of destList. With 5
+			// entries, a start of 4 proceeds, but a start of 5 returns 0 without touching
+			// anything.
+			if ((intStartIndex <= destList.Count - 1))
 			{
 				// Collects, in ascending order, the indexes of target entries flagged Add or
 				// Modified. Only these entries may be overwritten.
@@ -84,10 +85,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.UserAuth
 							case EEditFlagV611.Registered:
 							case EEditFlagV611.Modified:
 								// Each qualifying source entry fills the next collected slot in
-								// ascending index order. The number of such source entries must
-								// not exceed cnt, or arr(ccnt) goes out of range. The return value
-								// is ignored because ConvertItem writes into the existing target
-								// object.
+								// ascending index order. Such source entries beyond cnt are not
+								// written. The return value is ignored because ConvertItem writes
+								// into the existing target object.
+								if (ccnt >= cnt) break;
 								ConvertItem(sourceItem, destList[arr[ccnt]], IsMonochrome);
 								ccnt = ccnt + 1;
 							    break;
