@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.UserAuth
             int countChangeIndex = 0;
             int counter = 0;
 
-                if ((intStartIndex >= destList.Count - 1))
+                if ((intStartIndex > destList.Count - 1))
                 {
                     return counter;
                 }
@@ -86,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.UserAuth
                             case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The existing destination object is updated in place, so destList
                                 // keeps its order and length.
+                                if (counter >= countChangeIndex) break;
                                 ConvertItem(sourceCollIte, destList[arrChangeIndex[counter]], oAppOption, IsMonochrome);
                                 counter = counter + 1;
                             break;
