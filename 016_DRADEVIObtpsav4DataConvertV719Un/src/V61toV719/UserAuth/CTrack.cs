@@ -22,9 +22,9 @@ public class CTrack
         int[] intDstIndexes = null;
         int intDstIndexesCount = 0;
         int intSrcIndex = 0;
-            // Slots are scanned only when intStartIndex is below Count - 1; otherwise nothing is
-            // written and 0 is returned.
-            if (intStartIndex < (destList.Count - 1))
+            // Slots are scanned only when intStartIndex is not past Count - 1; otherwise nothing
+            // is written and 0 is returned.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int index = intStartIndex; index <= (destList.Count - 1); index++)
                 {
@@ -53,8 +53,8 @@ public class CTrack
                             case EEditFlag.Registered:
                             case EEditFlag.Modified:
                                 // intSrcIndex counts both the sources written and the slot to use.
-                                // More qualifying sources than free slots raises
-                                // IndexOutOfRangeException, so callers must supply enough slots.
+                                // Qualifying sources beyond the free slots are not written.
+                                if (intSrcIndex >= intDstIndexesCount) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.CTrackInfo)src, destList[intDstIndexes[intSrcIndex]], IsMonochrome);
                                 intSrcIndex = intSrcIndex + 1;
                             break;
