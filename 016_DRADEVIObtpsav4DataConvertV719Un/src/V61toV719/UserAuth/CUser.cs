@@ -97,6 +97,7 @@ public class CUser
 							case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered:
 
 								//同じ位置にある項目のパラメータを地変更する
+								if (intSecondCnt >= intFirstCnt) break;
 								ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV61.Device.UserAuth.CUserInfo)source, destList[editIndex[intSecondCnt]], oAppOption, IsMonochrome);
 								intSecondCnt = intSecondCnt + 1;
 
