@@ -41,7 +41,7 @@ public class CTrack
 		int intIndex = default(int);
 			// Slots are looked for only from intStartIndex onward. When this test fails, nothing
 			// is written and 0 is returned.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				// Collects, in ascending order, the indexes of destination entries flagged Append
 				// or Edit. These are the slots that source items are written into.
@@ -73,6 +73,7 @@ public class CTrack
 							case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended:
 							case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified:
+								if (intCounter >= intAddrCounter) break;
 								ConvertItem(item, destList[intAddr[intCounter]], IsMonochrome);
 								intCounter += 1;
 						    break;
