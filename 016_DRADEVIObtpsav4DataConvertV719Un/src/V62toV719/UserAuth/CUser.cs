@@ -31,9 +31,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.UserAuth
 			int intResultCount = 0;
 			int i = default(int);
 
-				// Nothing is converted and 0 is returned unless intStartIndex is below the last
+				// Nothing is converted and 0 is returned when intStartIndex is past the last
 				// index of destList.
-				if (intStartIndex < destList.Count - 1)
+				if (intStartIndex <= destList.Count - 1)
 				{
 					//既存分のコンバート
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -65,6 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V62toV719.UserAuth
 								case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered:
 								case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended:
 								case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified:
+									if (intResultCount >= intListCount) break;
 									ConvertItem(itemV62,  destList[intList[intResultCount]],  oAppOption,  IsMonochrome);
 									intResultCount += 1;
 							    break;
