@@ -30,9 +30,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V64toV719.UserAuth
             int i = 0;
             int j = default(int);
             DstUserAuth.CTrackInfoCollection destListTemp = destList;
-            // This only runs when intStartIndex is below the last index of destList. Otherwise
-            // nothing is converted and 0 is returned.
-            if (intStartIndex < destListTemp.Count - 1)
+            // This only runs when intStartIndex is not past the last index of destList.
+            // Otherwise nothing is converted and 0 is returned.
+            if (intStartIndex <= destListTemp.Count - 1)
             {
                 for (j = intStartIndex; j <= destListTemp.Count - 1; j++)
                 {
@@ -60,9 +60,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V64toV719.UserAuth
                             case SrcCommon.CEnumDefine.EEditFlag.Modified:
                                 // Source entries with NORMAL, ADD or UPDATE are paired in order
                                 // with the collected destination entries, so the first such source
-                                // entry fills the first ADD or UPDATE destination entry. There
-                                // must not be more such source entries than collected indices, or
-                                // arrInt(i) is out of range.
+                                // entry fills the first ADD or UPDATE destination entry. Such
+                                // source entries beyond the collected indices are not written.
+                                if (i >= count) break;
                                 ConvertItem(help, destListTemp[arrInt[i]], IsMonochrome);
                                 i += 1;
                             break;
