@@ -58,7 +58,7 @@ public class CUser
         int arrIdx = 0;
         int intCounter = 0;
         //MFP登録済ユーザー数が0人の時、実施しない
-        if (intStartIndex < (destList.Count - 1))
+        if (intStartIndex <= (destList.Count - 1))
         {
             for (iCnt = intStartIndex; iCnt <= destList.Count - 1; iCnt++)
             {
@@ -89,8 +89,9 @@ public class CUser
                         case V64Common.CEnumDefine.EEditFlag.Registered:
                             // Sources and targets are paired by order: the nth qualifying source
                             // user is written into the nth Add/Edit entry of destList.
-                            // arrTargetIdx holds only as many slots as targets were found, so the
-                            // qualifying source users must not outnumber them.
+                            // arrTargetIdx holds only as many slots as targets were found;
+                            // qualifying source users beyond them are not written.
+                            if (intCounter >= arrIdx) break;
                             ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV64.Device.UserAuth.CUserInfo)objUserInfo, destList[arrTargetIdx[intCounter]], oAppOption, IsMonochrome);
                             intCounter += 1;
                         break;
