@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.UserAuth
             int j = 0;
 
 
-                // When intStartIndex is the last index or beyond, nothing is written and 0 is
+                // When intStartIndex is past the last index, nothing is written and 0 is
                 // returned.
-                if (intStartIndex < (destList.Count - 1))
+                if (intStartIndex <= (destList.Count - 1))
                 {
 
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -94,8 +94,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.UserAuth
                                 case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered:
 
-                                    // The n-th copied source entry fills the n-th usable slot, so
-                                    // qualifying source entries must not outnumber usable slots.
+                                    // The n-th copied source entry fills the n-th usable slot;
+                                    // qualifying source entries beyond the usable slots are not
+                                    // written.
+                                    if (movedcount >= j) break;
                                     ConvertItem(sourceItem, destList[fromIndex[movedcount]], IsMonochrome);
                                     movedcount += 1;
                                 break;
