@@ -47,9 +47,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.UserAuth
             intCount = 0;
             intSource = 0;
 
-            // When fewer than two destination items lie at or after intStartIndex, nothing is
-            // written and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // When intStartIndex is past the last index, nothing is written and 0 is
+            // returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -71,8 +71,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.UserAuth
                         {
                             case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                // There must be no more qualifying source items than collected
-                                // slots. One more would index past the end of intEdit and throw.
+                                // Once every collected slot is used, the remaining qualifying
+                                // source items are not written.
+                                if (intSource >= intCount) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV66s.Device.UserAuth.CUserInfo)source, destList[intEdit[intSource]], oAppOption, IsMonochrome);
                                 intSource += 1;
                             break;
