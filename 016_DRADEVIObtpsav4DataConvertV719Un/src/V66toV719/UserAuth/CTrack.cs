@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.UserAuth
             DataObjectV719.Device.UserAuth.CTrackInfoCollection wkDL = destList;
 
             //移動可能なdestListのIndexをaryDestIndexに格納する
-            if (intStartIndex < wkDL.Count - 1)
+            if (intStartIndex <= wkDL.Count - 1)
             {
                 for (int intCnt = intStartIndex; intCnt <= wkDL.Count - 1; intCnt++)
                 {
@@ -93,9 +93,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.UserAuth
                             case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // Each Add, Update or Readonly source item fills the next reusable
-                                // slot in order, so sourceList must not hold more of these than
-                                // there are reusable slots. The slot's existing object is filled
-                                // in place, so the return value is not needed.
+                                // slot in order; once every reusable slot is used, the remaining
+                                // ones are not written. The slot's existing object is filled in
+                                // place, so the return value is not needed.
+                                if (intRetCount >= intCount) break;
                                 ConvertItem(newA, wkDL[aryDestIndex[intRetCount]], IsMonochrome);
                                 intRetCount += 1;
                             break;
