@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.UserAuth
             int NoChangeListCount = 0;
             int FixedItemIndex = 0;
             int j = default(int);
-                // Nothing is converted, and 0 is returned, unless at least one item lies after
-                // intStartIndex; an index on or past the last item skips all work.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is converted, and 0 is returned, when intStartIndex is past the last
+                // item.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     //Startindexより後ろの位置で変換を行わないIndex番号を取得する。
                     for (j = intStartIndex; j <= destList.Count - 1; j++)
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66toV719.UserAuth
                                 case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                    if (FixedItemIndex >= NoChangeListCount) break;
                                     ConvertItem(source, (destList[NoChangeIndex[FixedItemIndex]]), oAppOption, IsMonochrome);
                                     FixedItemIndex += 1;
                                 break;
