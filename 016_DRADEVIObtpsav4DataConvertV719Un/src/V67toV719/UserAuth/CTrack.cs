@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.UserAuth
             //操作詳細を取得
                 // When intStartIndex is not below Count - 1, nothing is moved and 0 is returned.
                 // For example, with Count 5 and start 4 no entry is touched.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (int intCount = intStartIndex; intCount <= destList.Count - 1; intCount++)
                     {
@@ -79,6 +79,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.UserAuth
                                     // ConvertItem fills the existing destination object in place,
                                     // so the list keeps its object references and the return value
                                     // is not needed here.
+                                    if (intSourceCount >= intAllArrayCount) break;
                                     ConvertItem(data, destList[intAllArray[intSourceCount]], IsMonochrome);
                                     intSourceCount += 1;
                                 break;
