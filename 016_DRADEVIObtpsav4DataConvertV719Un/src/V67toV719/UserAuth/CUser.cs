@@ -31,15 +31,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.UserAuth
 
 		/// <summary>
 		/// Overwrites existing destination entries instead of adding new ones, and returns how many
-		/// were written. The result is 0 when intStartIndex is not below destList.Count - 1 or when
-		/// no slot qualifies.
+		/// were written. The result is 0 when intStartIndex is past destList.Count - 1 or when no
+		/// slot qualifies.
 		/// </summary>
 		public static int MoveCollection(V67Auth.CUserInfoCollection sourceList, ref V71Auth.CUserInfoCollection destList, int intStartIndex, CAppOption oAppOption, bool IsMonochrome)
 		{
 			int[] editIndexes = null;
 			int itemCount = 0;
 			int index = 0;
-			if ((intStartIndex < (destList.Count - 1)))
+			if ((intStartIndex <= (destList.Count - 1)))
 			{
 				// First pass: from intStartIndex on, record the positions of destination entries
 				// whose edit flag is 2 or 4. These are the slots that may be reused.
@@ -71,6 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.UserAuth
 							case ((V67Common.CEnumDefine.EEditFlag)(0)):
 							case ((V67Common.CEnumDefine.EEditFlag)(1)):
 							case ((V67Common.CEnumDefine.EEditFlag)(3)):
+								if (index >= itemCount) break;
 								ConvertItem(item, destList[editIndexes[index]], oAppOption, IsMonochrome);
 								index += 1;
 							    break;
