@@ -56,9 +56,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.UserAuth
             int intCount = 0;
 
             // Find update track.
-                // Nothing is scanned when intStartIndex is at or beyond the last index (e.g. Count
-                // 5, start 4), and the function then returns 0.
-                if (intStartIndex < (destList.Count - 1))
+                // Nothing is written and 0 is returned when intStartIndex is past the last index.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                     {
@@ -88,9 +87,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.UserAuth
                                 case V719Common.CEnumDefine.EEditFlag.Appended:
                                     // The nth source entry flagged NoChange, Change or Add is
                                     // written into the nth destination entry flagged Change or
-                                    // Add, matched by position and not by TrackID. intCount
-                                    // indexes intArrDestUpdateUser, so the number of such source
-                                    // entries must not exceed intDestUpdateCount.
+                                    // Add, matched by position and not by TrackID. Once every
+                                    // collected slot is used, the remaining source entries are
+                                    // not written.
+                                    if (intCount >= intDestUpdateCount) break;
                                     ConvertItem(src, destList[intArrDestUpdateUser[intCount]]);
                                     intCount += 1;
                                 break;
