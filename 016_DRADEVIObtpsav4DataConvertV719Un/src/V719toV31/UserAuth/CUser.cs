@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.UserAuth
             // Nothing is written unless intStartIndex is below the last index of destList;
             // otherwise the method returns 0 and destList is untouched.
                 //開始Indexの次から最終行まで末尾へ移動する
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     int i = intStartIndex;
                     while (i <= destList.Count - 1)
@@ -105,6 +105,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV31.UserAuth
                                 case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The existing entry is updated in place, so fields that
                                     // ConvertItem does not set keep their previous values.
+                                    if (intCount >= intCrCount) break;
                                     ConvertItem(source, destList[IndexList[intCount]], oAppOption);
 
                                     intCount += 1;
