@@ -31,9 +31,8 @@ public class CTrack
 		int intEditCount = 0;
 		int intIndex = default(int);
 
-			// When the start index is at or past the last element, nothing is written and 0 is
-			// returned.
-			if (intStartIndex < destList.Count - 1)
+			// Nothing is written and 0 is returned when intStartIndex is past the last index.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
 				{
@@ -53,8 +52,8 @@ public class CTrack
 
 					// The nth source item with Delete, Modify or NoChange overwrites the nth
 					// Modify/Delete slot found in destList. Other source flags are skipped without
-					// using a slot. More matching sources than slots raises
-					// IndexOutOfRangeException.
+					// using a slot. Once every collected slot is used, the remaining source
+					// entries are not written.
 					foreach (DataObjectV719.Device.UserAuth.CTrackInfo source in sourceList)
 					{
 						switch (source.EditFlag)
@@ -62,6 +61,7 @@ public class CTrack
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
+								if (intEditCount >= intEditFoundCount) break;
 								ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CTrackInfo)source, destList[arrEditFoundIndex[intEditCount]]);
 								intEditCount += 1;
 						    break;
