@@ -38,7 +38,7 @@ public class CUser
         int intLoop2 = 0;
 
         // 既存目的コレクションのStartIndexから最後尾まで不要なものを削除
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
             // Collects, in order, the indexes of destination items flagged Add or UpdateAndDelete.
             // For example, flags Add, None, UpdateAndDelete, Add at indexes 2 to 5 with
@@ -69,6 +69,7 @@ public class CUser
                         case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                         case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            if (intLoop2 >= intNewCnt) break;
                             CUser.ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo)oItem, destList[intDeleteIndexAry[intLoop2]], oAppOption);
                             intLoop2 = intLoop2 + 1;
                         break;
