@@ -24,7 +24,7 @@ public class CTrack
 		int editCount = 0;
 		int editIndex = 0;
 			// Scanning starts at intStartIndex, so entries before it are never overwritten.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 				//編集数カウント
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -52,6 +52,7 @@ public class CTrack
 						{
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
+								if (editIndex >= editCount) break;
 								ConvertItem(source, destList[indexMap[editIndex]]);
 								editIndex += 1;
 						    break;
