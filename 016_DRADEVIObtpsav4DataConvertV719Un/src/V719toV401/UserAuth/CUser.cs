@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV401.UserAuth
             int intGetCount = 0;
 
             //変換先データのインデックスをチェック
-            if ((intStartIndex < destList.Count - 1))
+            if ((intStartIndex <= destList.Count - 1))
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -94,6 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV401.UserAuth
                                 // Each converted source takes the next free slot in ascending
                                 // index order, so intGetCount is both the slot cursor and the
                                 // count returned to the caller.
+                                if (intGetCount >= intEnableIndexCount) break;
                                 ConvertItem(oSource, destList[intEnableIndex[intGetCount]], oAppOption);
                                 intGetCount = intGetCount + 1;
                                 break;
