@@ -49,8 +49,8 @@ public class CTrack
         int intSameArrCount = 0;
         int intCount = 0;
 
-        // Nothing is moved and 0 is returned unless intStartIndex is below destList.Count - 1.
-        if ((intStartIndex < destList.Count - 1))
+        // Nothing is moved and 0 is returned when intStartIndex is past destList.Count - 1.
+        if ((intStartIndex <= destList.Count - 1))
         {
 
             // Collects, in order, the positions of CHANGED or DELETED items from intStartIndex to
@@ -82,6 +82,7 @@ public class CTrack
                             // Each NEW1, CHANGED or DELETED source item overwrites the next
                             // collected slot, in order. Source items with other flags are skipped
                             // and use no slot.
+                            if (intCount >= intSameArrCount) break;
                             ConvertItem(item, destList[arrIndex[intCount]]);
                             intCount += 1;
                         break;
