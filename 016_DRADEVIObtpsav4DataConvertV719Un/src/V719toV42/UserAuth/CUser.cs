@@ -50,7 +50,7 @@ public class CUser
         //開始行から編集する場合
             // Editing happens only when intStartIndex is below Count - 1. If the start is the last
             // row or beyond, no row is touched and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //編集行を特定する
                 for (intLoop = intStartIndex; intLoop <= destList.Count - 1; intLoop += 1)
@@ -69,8 +69,8 @@ public class CUser
                 {
                     // Qualifying source rows (Added, Modify or None) are written in order onto the
                     // collected edit positions. For example, edit positions {3, 5} take the first
-                    // and second qualifying sources. There must be no more qualifying sources than
-                    // edit positions, or aryEditPos is indexed past its end.
+                    // and second qualifying sources. Qualifying sources beyond the edit positions
+                    // are not written.
                     foreach (DataObjectV719.Device.UserAuth.CUserInfo source in sourceList)
                     {
                         switch (source.EditFlag)
@@ -78,6 +78,7 @@ public class CUser
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
+                                if (intIndex >= intEditCount) break;
                                 ConvertItem(source, destList[aryEditPos[intIndex]], oAppOption);
                                 intIndex = intIndex + 1;
                             break;
