@@ -61,9 +61,9 @@ public class CTrack
         int intSourceIndex = default(int);
         // 書込み可能項目数を取得 -- 追加用 ---
 
-            // Nothing is written and 0 is returned when intStartIndex is at or past the last
-            // index. For example, with Count = 5, a start of 4 writes nothing.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last
+            // index. For example, with Count = 5, a start of 5 writes nothing.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Record the positions of destination slots marked Create or Write. Other slots
                 // stay untouched, and source items fill these recorded positions in list order.
@@ -88,15 +88,15 @@ public class CTrack
                     {
 
                         // Only Create, Write and Update source items are copied. Each one takes
-                        // the next recorded slot in order, so the source must not hold more of
-                        // them than intCreateCnt, or intIndex(intWriteCnt) throws
-                        // IndexOutOfRangeException.
+                        // the next recorded slot in order; those beyond intCreateCnt are not
+                        // written.
                         switch (itemIn.EditFlag)
                         {
                             // 追加モードの場合処理
                             case SrcDefine.EEditFlag.Appended:
                             case SrcDefine.EEditFlag.Registered:
                             case SrcDefine.EEditFlag.Modified:
+                                if (intWriteCnt >= intCreateCnt) break;
                                 ConvertItem(itemIn, destList[intIndex[intWriteCnt]]);
                                 // 追加した数を更新
                                 intWriteCnt += 1;
