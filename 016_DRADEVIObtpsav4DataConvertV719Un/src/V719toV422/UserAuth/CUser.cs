@@ -49,10 +49,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV422.UserAuth
 			int intEditDestIndexCounter = 0;
 			int intSetCount = 0;
 
-				// Only runs when the start index is before the last item; otherwise nothing is
+				// Only runs when the start index is not past the last item; otherwise nothing is
 				// written and 0 is returned. Items flagged UPDATE or DELETE from the start index
 				// onward are collected, in list order, as slots to overwrite.
-				if (intStartIndex < destList.Count - 1)
+				if (intStartIndex <= destList.Count - 1)
 				{
 					for (int intcounter = intStartIndex; intcounter <= destList.Count - 1; intcounter++)
 					{
@@ -80,6 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV422.UserAuth
 									// Example: destination flags NONE, UPDATE, ADD, DELETE with
 									// start 0 give slots 1 and 3, so two matching sources fill
 									// items 1 and 3 and 2 is returned.
+									if (intSetCount >= intEditDestIndexCounter) break;
 									ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo)source, destList[intEditDestIndex[intSetCount]], oAppOption);
 									intSetCount += 1;
 							    break;
