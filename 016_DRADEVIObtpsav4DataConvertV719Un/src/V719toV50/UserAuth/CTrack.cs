@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.UserAuth
 
 				// Slots are searched only from intStartIndex onward, so entries before it are
 				// never overwritten.
-				if (intStartIndex < destList.Count - 1)
+				if (intStartIndex <= destList.Count - 1)
 				{
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
 					{
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.UserAuth
 								case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
 									// ConvertItem writes into the existing destination item, so
 									// destList keeps its size and item references.
+									if (mergeCount >= add) break;
 									ConvertItem(sourceItem, destList[MarginIndexArray[mergeCount]], oAppOption, IsMonochrome);
 									mergeCount += 1;
 							    break;
