@@ -41,10 +41,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.UserAuth
             int intMoveCount = 0;
             int intMoveDestListCount = 0;
             int i = default(int);
-                // Scanning runs only when intStartIndex is below the last index. With 5 entries, a
-                // start of 3 scans indexes 3 and 4, while a start of 4 scans nothing and returns
-                // 0.
-                if (intStartIndex < (destList.Count - 1))
+                // Scanning runs only when intStartIndex is not past the last index. With 5
+                // entries, a start of 4 scans index 4, while a start of 5 scans nothing and
+                // returns 0.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
                     {
@@ -68,10 +68,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.UserAuth
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
-                                    // The qualifying source entries must not outnumber the
-                                    // collected slots, or intMoveList is indexed past its end and
-                                    // throws. ConvertItem fills the existing dest item itself, so
-                                    // its return value is not needed here.
+                                    // Qualifying source entries beyond the collected slots are
+                                    // not written. ConvertItem fills the existing dest item
+                                    // itself, so its return value is not needed here.
+                                    if (intMoveDestListCount >= intMoveCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo)oUserInfo, destList[intMoveList[intMoveDestListCount]], oAppOption);
                                     intMoveDestListCount = intMoveDestListCount + 1;
                                 break;
