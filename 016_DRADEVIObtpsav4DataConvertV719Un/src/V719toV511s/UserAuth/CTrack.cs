@@ -32,7 +32,7 @@ public class CTrack
         int intResultCount = 0; // 放り込んだ数
 
         // 対象がない場合は終了
-        if (intStartIndex >= destList.Count - 1)
+        if (intStartIndex > destList.Count - 1)
         {
             return intResultCount;
         }
@@ -67,6 +67,7 @@ public class CTrack
                 case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
+                    if (intResultCount >= intEditTargetCount) break;
                     ConvertItem(source, destList[arrEditTarget[intResultCount]]);
                     intResultCount += 1;
                 break;
