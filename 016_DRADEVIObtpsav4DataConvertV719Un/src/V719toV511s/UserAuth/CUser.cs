@@ -28,9 +28,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV511s.UserAuth
       int[] NewEditInfo = null;
       ReDim_Count = 0;
       int j = 0;
-      // Nothing is converted and 0 is returned unless intStartIndex is below the last index of
+      // Nothing is converted and 0 is returned when intStartIndex is past the last index of
       // destList.
-      if (intStartIndex < destList.Count - 1)
+      if (intStartIndex <= destList.Count - 1)
       {
           // Collects the indexes of dest slots flagged Normal or Deleted. Only these slots may
           // receive a source user.
@@ -68,6 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV511s.UserAuth
               // order, into the slots collected above and overwrite them in place. For example,
               // with slots 5 to 9 and Normal or Deleted flags only at 6 and 8, two such source
               // users go to slot 6 and then slot 8, and the method returns 2.
+              if (j >= ReDim_Count) break;
               ConvertItem(sourceItem, destList[NewEditInfo[j]], oAppOption);
               j += 1;
             }
