@@ -56,9 +56,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.UserAuth
 
             V512s.Device.UserAuth.CTrackInfoCollection dest = default(V512s.Device.UserAuth.CTrackInfoCollection);
             dest = destList;
-            // Destination slots are only searched when intStartIndex is below the last index.
-            // Otherwise nothing is written and 0 is returned.
-            if (intStartIndex < dest.Count - 1)
+            // Destination slots are only searched when intStartIndex is not past the last
+            // index. Otherwise nothing is written and 0 is returned.
+            if (intStartIndex <= dest.Count - 1)
             {
                 for (int i = intStartIndex; i <= dest.Count - 1; i++)
                 {
@@ -91,6 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.UserAuth
                                 //---------------------------
                                 //New out Set
                                 //----------------------------
+                                if (cnt >= ni) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CTrackInfo)src, dest[arrDestIndex[cnt]]);
                                 cnt += 1;
                             break;
