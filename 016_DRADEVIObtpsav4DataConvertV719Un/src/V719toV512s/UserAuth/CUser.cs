@@ -56,10 +56,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.UserAuth
             int intSourceCounter = 0;
             int intCounter = default(int);
 
-                // Nothing happens unless at least two items lie at or after intStartIndex. With
-                // Count 5, a start of 3 scans items 3 and 4, while a start of 4 skips the whole
-                // merge and returns 0.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing happens when intStartIndex is past the last index. With Count 5, a
+                // start of 4 scans item 4, while a start of 5 skips the whole merge and returns
+                // 0.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     for (intCounter = intStartIndex; intCounter <= destList.Count - 1; intCounter++)
                     {
@@ -81,8 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.UserAuth
                     {
 
                         // Each source item flagged Normal, Add or Modify takes the next collected
-                        // slot in order. The number of such items must not exceed intDestCount,
-                        // since each one reads arrDest at the running counter.
+                        // slot in order. Such items beyond intDestCount are not written.
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo objInfo in sourceList)
                         {
                             switch (objInfo.EditFlag)
@@ -92,6 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.UserAuth
                                 case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The result is discarded because ConvertItem writes into the
                                     // existing destination object passed in.
+                                    if (intSourceCounter >= intDestCount) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo)objInfo, destList[arrDest[intSourceCounter]], oAppOption);
                                     intSourceCounter += 1;
                                 break;
