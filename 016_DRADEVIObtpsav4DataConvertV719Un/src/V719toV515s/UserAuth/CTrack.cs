@@ -51,10 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.UserAuth
 			int intDestMemberCounter = 0;
 			int i = default(int);
 
-				// This block only runs when intStartIndex is at most Count - 2, so at least two
-				// entries lie from intStartIndex onward. Otherwise nothing is changed and 0 is
-				// returned.
-				if (intStartIndex < destList.Count - 1)
+				// This block only runs when intStartIndex is not past the last index. Otherwise
+				// nothing is changed and 0 is returned.
+				if (intStartIndex <= destList.Count - 1)
 				{
 					for (i = intStartIndex; i <= destList.Count - 1; i++)
 					{
@@ -82,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.UserAuth
 								case (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag)EEditFlag.Modified:
 									// ConvertItem fills the existing destination object in place,
 									// so destList sees the change without a reassignment.
+									if (intDestMemberCounter >= intEditTargetCounter) break;
 									ConvertItem(destMember, destList[intEditTargetIndexArray[intDestMemberCounter]]);
 									intDestMemberCounter += 1;
 							    break;
