@@ -48,9 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.UserAuth
             DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfoCollection dat515List = default(DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfoCollection);
 
             dat515List = destList;
-            // Nothing is done unless at least two entries exist from intStartIndex onward. In that
-            // case the method returns 0.
-            if (intStartIndex < (dat515List.Count - 1))
+            // Nothing is done when intStartIndex is past the last index. In that case the method
+            // returns 0.
+            if (intStartIndex <= (dat515List.Count - 1))
             {
                 // Records the indices of destination entries marked Update or NoChange, in
                 // ascending order. Only these slots may receive converted data. For example, if
@@ -78,6 +78,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV515s.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
+                                if (idxInDestList >= j) break;
                                 ConvertItem(dat74, dat515List[arrEditFlag[idxInDestList]], oAppOption);
                                 idxInDestList = idxInDestList + 1;
                             break;
