@@ -34,9 +34,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.UserAuth
 			int index = 0;
 			int moveCounter = 0;
 			int i = default(int);
-			// Nothing is written unless intStartIndex lies before the last index of destList. In
-			// that case the result is 0.
-			if (intStartIndex < (destList.Count - 1))
+			// Nothing is written when intStartIndex is past the last index of destList. In that
+			// case the result is 0.
+			if (intStartIndex <= (destList.Count - 1))
 			{
 				// Slots flagged Delete or Add count as free. Their indexes are collected in
 				// ascending order, so they are filled front to back.
@@ -65,6 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.UserAuth
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
 								// The returned object is ignored because ConvertItem fills the
 								// given slot object itself.
+								if (moveCounter >= index) break;
 								ConvertItem(item, destList[aryDeleteIndex[moveCounter]], oAppOption, IsMonochrome);
 								moveCounter = moveCounter + 1;
 						    break;
