@@ -34,9 +34,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.UserAuth
             int[] iIndex = null;
             int i = 0;
             int j = 0;
-                // Runs only when intStartIndex is before the last index. Otherwise nothing is
-                // written and 0 is returned.
-                if (intStartIndex < (destList.Count - 1))
+                // Runs only when intStartIndex is not past the last index. Otherwise nothing
+                // is written and 0 is returned.
+                if (intStartIndex <= (destList.Count - 1))
                 {
                     for (int iPos = intStartIndex; iPos <= destList.Count - 1; iPos++)
                     {
@@ -61,15 +61,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.UserAuth
                             switch (oSrc.EditFlag)
                             {
                                 // Only new, modified or referenced sources use up a slot. Other
-                                // flags are skipped and do not advance j. There must be at least
-                                // as many free slots as qualifying sources, or iIndex(j) throws
-                                // IndexOutOfRangeException.
+                                // flags are skipped and do not advance j. Qualifying sources
+                                // beyond the free slots are not written.
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                                     // The slot object is filled in place, so the return value is
                                     // not needed. Its AuthUserSetting is still replaced by a new
                                     // object.
+                                    if (j >= i) break;
                                     ConvertItem(oSrc, destList[iIndex[j]], oAppOption);
                                     j = j + 1;
                                 break;
