@@ -51,7 +51,7 @@ public class CTrack
         int IntCount = 0;
 
             // 移動先インデックスの作成
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -83,6 +83,7 @@ public class CTrack
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // The return value is not used, because ConvertItem overwrites the
                                 // existing destination object in place.
+                                if (IntCount >= AddTrackCount) break;
                                 ConvertItem(Item,  destList[arrTrackIndex[IntCount]],  oAppOption,  IsMonochrome);
                                 IntCount += 1;
                             break;
