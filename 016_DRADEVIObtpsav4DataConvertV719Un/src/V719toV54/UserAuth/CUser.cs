@@ -68,6 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV54.UserAuth
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // The existing destination object is filled in place, so the
                                     // collection keeps its own instance.
+                                    if (intSrcIdx >= intMoveCnt) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo)sSource, destList[arrIdx[intSrcIdx]], oAppOption);
                                     intSrcIdx = intSrcIdx + 1;
                                 break;
