@@ -46,9 +46,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.UserAuth
             int intIndexCounter = 0;
             int intMovedCounter = 0;
 
-                // Collection runs only when intStartIndex is below the last index. For example,
-                // with Count 5, intStartIndex must be 3 or less, and otherwise 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                // Collection runs only when intStartIndex is not past the last index. For
+                // example, with Count 5, intStartIndex must be 4 or less, and otherwise 0 is
+                // returned.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // 削除・更新の競合がある場合に更新の直前に移し替えるためのIndex配列作成
                     for (int index = intStartIndex; index <= destList.Count - 1; index++)
@@ -78,10 +79,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.UserAuth
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                                     // Pairing is by position, not by TrackID. The n-th source item
                                     // flagged Same, Modify or DbNull overwrites the n-th collected
-                                    // slot. Such source items must not outnumber the collected
-                                    // slots, because arrIndex is read with intMovedCounter. The
-                                    // returned object is not used because the list item itself is
-                                    // filled in.
+                                    // slot. Such source items beyond the collected slots are not
+                                    // written. The returned object is not used because the list
+                                    // item itself is filled in.
+                                    if (intMovedCounter >= intIndexCounter) break;
                                     ConvertItem(item, destList[arrIndex[intMovedCounter]], oAppOption, IsMonochrome);
                                     intMovedCounter = intMovedCounter + 1;
                                 break;
