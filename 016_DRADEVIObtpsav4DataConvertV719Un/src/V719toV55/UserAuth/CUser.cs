@@ -27,7 +27,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.UserAuth
 		/// Updates existing destination records in place and returns the number of source items
 		/// converted. The n-th source item flagged Upload, Edit or Delete is written into the n-th
 		/// destination record flagged Upload or Edit. Both lists must therefore keep the same
-		/// order, and the source must not hold more such items than slots were collected.
+		/// order; such source items beyond the collected slots are not written.
 		/// </summary>
 		public static int MoveCollection(DataObjectV719.Device.UserAuth.CUserInfoCollection sourceList, ref DataObjectV55.Device.UserAuth.CUserInfoCollection destList, int intStartIndex, bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption oAppOption)
 		{
@@ -36,9 +36,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.UserAuth
 			int intCntSrc = 0;
 			int intDestIndex = default(int);
 			DataObjectV55.Device.UserAuth.CUserInfoCollection destinationList = destList;
-			// Nothing is converted unless intStartIndex is below the last destination index. In
+			// Nothing is converted when intStartIndex is past the last destination index. In
 			// that case 0 is returned.
-			if (intStartIndex < destinationList.Count - 1)
+			if (intStartIndex <= destinationList.Count - 1)
 			{
 				// 処理単位の開始位置から要素数分のループ
 				for (intDestIndex = intStartIndex; intDestIndex <= destinationList.Count - 1; intDestIndex++)
@@ -71,6 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV55.UserAuth
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
 							case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
+								if (intCntSrc >= intCntConvert) break;
 								ConvertItem(sourceItem, destinationList[arrIntIndex[intCntSrc]], oAppOption);
 								intCntSrc += 1;
 							    break;
