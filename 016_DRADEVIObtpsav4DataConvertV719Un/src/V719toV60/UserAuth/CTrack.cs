@@ -59,9 +59,9 @@ public class CTrack
         int i = default(int);
 
 
-            // The scan runs only when intStartIndex is below the last index of destList. Otherwise
-            // nothing is touched and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs only when intStartIndex is not past the last index of destList.
+            // Otherwise nothing is touched and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 //■コピーすべきデータがあるかどうか、ソースコレクションをスキャン
@@ -100,6 +100,7 @@ public class CTrack
                                 // destList item is changed in place and the return value is not
                                 // needed. The nth source with a matching flag fills the nth
                                 // collected slot.
+                                if (arrCopyFlagCount >= intCopyCounter) break;
                                 ConvertItem(source, destList[arrCopyFlag[arrCopyFlagCount]], oAppOption, IsMonochrome);
                                 arrCopyFlagCount += 1;
                             break;
