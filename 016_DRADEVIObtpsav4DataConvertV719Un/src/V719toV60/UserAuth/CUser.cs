@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.UserAuth
             int intTempCtr = 0;
             int intDestCount = 0;
 
-            // Nothing is collected unless intStartIndex is below the last index. A start at the
-            // last entry or beyond, or an empty destList, returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is collected when intStartIndex is past the last index. A start past the
+            // last entry, or an empty destList, returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intDestCount = intStartIndex; intDestCount <= destList.Count - 1; intDestCount++)
                 {
@@ -81,12 +81,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.UserAuth
                         if (EditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered  || EditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered  || EditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             // Pairing is by position: the nth source item flagged Original, Queued
-                            // or dDelete overwrites the nth recorded destination entry. The number
-                            // of such source items must not exceed the recorded positions, or
-                            // intChangedItemNo is indexed past its end. Example: with a destList
-                            // of 5, intStartIndex 1, and entries 2 and 4 flagged UpDate, the
-                            // positions are {2, 4}. The first two qualifying source items go to
-                            // destList(2) and destList(4), and 2 is returned.
+                            // or dDelete overwrites the nth recorded destination entry. Such
+                            // source items beyond the recorded positions are not written. Example:
+                            // with a destList of 5, intStartIndex 1, and entries 2 and 4 flagged
+                            // UpDate, the positions are {2, 4}. The first two qualifying source
+                            // items go to destList(2) and destList(4), and 2 is returned.
+                            if (intTempCtr >= intChangedItemCount) break;
                             CUser.ConvertItem(oinfo, destList[intChangedItemNo[intTempCtr]], oAppOption);
                             intTempCtr = intTempCtr + 1;
                         }
