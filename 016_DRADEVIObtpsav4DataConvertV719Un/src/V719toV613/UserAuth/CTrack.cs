@@ -44,9 +44,9 @@ public class CTrack
         int intCheckIndex = 0;
         int intMoveCount = 0;
 
-            // With intStartIndex at or beyond the last index, nothing is scanned and 0 is
+            // With intStartIndex past the last index, nothing is scanned and 0 is
             // returned.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //EditFlagがUpdate or Insertの移動先インデックスを求める
                 for (int lngCounter = intStartIndex; lngCounter <= destList.Count - 1; lngCounter++)
@@ -78,11 +78,11 @@ public class CTrack
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // Each source item flagged None, Insert or Delete fills the next
-                                // collected slot, in source order. There must be no more such
-                                // items than collected slots, or arrDestIndex(intMoveCount) throws
-                                // IndexOutOfRangeException. Example: Count 5, start 1, flags at
-                                // 1..4 Update, None, Insert, Update gives slots {1, 3, 4}; three
+                                // collected slot, in source order. Such items beyond the collected
+                                // slots are not written. Example: Count 5, start 1, flags at 1..4
+                                // Update, None, Insert, Update gives slots {1, 3, 4}; three
                                 // qualifying items go to 1, 3 and 4, and 3 is returned.
+                                if (intMoveCount >= intCheckIndex) break;
                                 ConvertItem(srcItem, destList[arrDestIndex[intMoveCount]], oAppOption, IsMonochrome);
                                 intMoveCount += 1;
 
