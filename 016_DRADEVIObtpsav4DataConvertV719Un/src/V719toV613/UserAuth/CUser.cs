@@ -37,9 +37,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV613.UserAuth
             int cntSourceAdd = 0;
             int intSourceIndex = 0;
 
-                // Nothing is overwritten and 0 is returned unless intStartIndex is at least two
-                // below Count, so a start at the last index leaves the list unchanged.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is overwritten and 0 is returned when intStartIndex is past the last
+                // index.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Collects, in list order, the indexes from intStartIndex on whose flag is Add
                     // or Edited; only these slots can receive converted values. For example, flags
@@ -69,6 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV613.UserAuth
                                     // Pairing is by position: the n-th source item flagged None,
                                     // Add or Edited is written into the n-th collected slot, and
                                     // other source items are skipped without using a slot.
+                                    if (intSourceIndex >= cntSourceAdd) break;
                                     ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CUserInfo)source, destList[arryDestList[intSourceIndex]], oAppOption);
                                     intSourceIndex += 1;
                                 break;
