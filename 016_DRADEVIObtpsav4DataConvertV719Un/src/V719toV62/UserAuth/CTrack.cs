@@ -42,9 +42,9 @@ public class CTrack
         int intMoveCounter = 0;
         V62.Device.UserAuth.CTrackInfoCollection destList2 = destList;
 
-        // Nothing is written unless intStartIndex is below Count - 1. For example, with 5
-        // destination entries a start of 4 returns 0.
-        if (intStartIndex < destList2.Count - 1) //移動先は1件以上である
+        // Nothing is written when intStartIndex is past Count - 1. For example, with 5
+        // destination entries a start of 5 returns 0.
+        if (intStartIndex <= destList2.Count - 1) //移動先は1件以上である
         {
             for (int i = intStartIndex; i <= destList2.Count - 1; i++)
             {
@@ -69,9 +69,9 @@ public class CTrack
                         case V719.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                             // Each Add, Modify or Delete source takes the next collected slot, in
-                            // order. Reference items use no slot. The caller must supply at least
-                            // as many slots as non-Reference sources, or intIndexList is indexed
-                            // past its end.
+                            // order. Reference items use no slot. Non-Reference sources beyond
+                            // the collected slots are not written.
+                            if (intIndex >= intCounter) break;
                             ConvertItem(oSource, destList2[intIndexList[intIndex]], oAppOption, IsMonochrome);
                             intIndex = intIndex + 1;
                             break;
