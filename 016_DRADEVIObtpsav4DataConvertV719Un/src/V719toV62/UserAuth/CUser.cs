@@ -56,9 +56,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV62.UserAuth
             int[] intEditItems = null;
             int intEditCount = 0;
             int intItemCount = 0;
-                // Nothing is moved unless intStartIndex is below Count - 1, so a start at the last
-                // index or beyond returns 0.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is moved when intStartIndex is past the last index; 0 is returned.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Collects, in ascending order, the indexes of destination items flagged
                     // Modify or Delete; these are the only slots that get overwritten.
@@ -87,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV62.UserAuth
                                 case V719.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 case V719.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 case V719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                    if (intItemCount >= intEditCount) break;
                                     ConvertItem(item, destList[intEditItems[intItemCount]], oAppOption);
                                     intItemCount += 1;
                                 break;
