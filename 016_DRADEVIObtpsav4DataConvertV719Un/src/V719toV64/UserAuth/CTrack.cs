@@ -84,6 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV64.UserAuth
                 {
                     case V74.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                         // 有効な設定（ユーザーカウンター）なら・・・
+                        if (intSourceCounter >= intUpdateCounter) break;
                         ConvertItem(tmp, destList[intUpdateArr[intSourceCounter]], oAppOption, IsMonochrome);
                         intSourceCounter += 1;
                     break;
