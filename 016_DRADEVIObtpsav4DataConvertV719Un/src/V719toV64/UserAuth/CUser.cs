@@ -44,8 +44,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV64.UserAuth
             int intEditFlagCount = 0;
             int intResultCount = 0;
 
-                // Nothing is written when intStartIndex is at or past the last index of destList.
-                if (intStartIndex >= destList.Count - 1) { return 0; }
+                // Nothing is written when intStartIndex is past the last index of destList.
+                if (intStartIndex > destList.Count - 1) { return 0; }
 
                 for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
@@ -77,6 +77,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV64.UserAuth
                             // The existing object is filled in place, so the return value is not
                             // needed. Its AuthUserSetting and, when the source has one, its
                             // AuthCounter are replaced by new objects rather than merged.
+                            if (intResultCount >= intEditFlagCount) break;
                             ConvertItem(obj, destList[arrEditFlag[intResultCount]], oAppOption);
                             intResultCount += 1;
                             break;
