@@ -40,9 +40,9 @@ public class CTrack
         int idsCount = 0;
         int copyCount = 0;
 
-        // When intStartIndex is the last index of destList or beyond it, nothing is collected and
-        // 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        // When intStartIndex is past the last index of destList, nothing is collected and 0 is
+        // returned.
+        if (intStartIndex <= destList.Count - 1)
         {
             for (int index = intStartIndex; index <= destList.Count - 1; index += 1)
             {
@@ -64,15 +64,16 @@ public class CTrack
                 // 標準構成の内容をリストへコピーする
                 foreach (CTrackInfo sourceItem in sourceList)
                 {
-                    // Each qualifying source item takes the next collected slot, so the slots must
-                    // be at least as many as those items. For example, three slots and two NONE,
-                    // NEW or UPDATE items fill ids(0) and ids(1) and return 2.
+                    // Each qualifying source item takes the next collected slot; such items beyond
+                    // the slots are not written. For example, three slots and two NONE, NEW or
+                    // UPDATE items fill ids(0) and ids(1) and return 2.
                     switch (sourceItem.EditFlag)
                     {
                         case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered:
                         case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // データ追加
+                            if (copyCount >= idsCount) break;
                             ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CTrackInfo)sourceItem, destList[ids[copyCount]], oAppOption, IsMonochrome);
                             copyCount += 1;
                         break;
