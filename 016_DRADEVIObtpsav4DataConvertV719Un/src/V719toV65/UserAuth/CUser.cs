@@ -28,9 +28,9 @@ public class CUser
         int cnt_AddIndex = 0;
         int cntUserInfo = 0;
 
-            // Scanning only runs when intStartIndex is below the last index. Otherwise nothing is
-            // converted and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Scanning only runs when intStartIndex is not past the last index. Otherwise nothing
+            // is converted and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int i = default(int);
                 // intStartIndex以降で追加されたアイテムのインデックスを取得
@@ -61,9 +61,10 @@ public class CUser
                             case Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // Pairing is by position. The nth source user flagged Unknown,
                                 // NoChange or Update overwrites the nth destination entry recorded
-                                // above. If more source users qualify than entries were recorded,
-                                // intAddIndex is read past its end and throws. Source users with
-                                // any other flag are skipped and use up no index.
+                                // above. Qualifying source users beyond the recorded entries are
+                                // not written. Source users with any other flag are skipped and
+                                // use up no index.
+                                if (cntUserInfo >= cnt_AddIndex) break;
                                 ConvertItem(userInfo, destList[intAddIndex[cntUserInfo]], oAppOption);
                                 cntUserInfo += 1;
                             break;
