@@ -34,9 +34,9 @@ public class CTrack
         int[] arryDestIndex = null;
         int intDestLength = 0;
         int intDestIndex = 0;
-            // When intStartIndex is Count - 1 or more, no slot is collected and the function
+            // When intStartIndex is past Count - 1, no slot is collected and the function
             // returns 0.
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
@@ -60,6 +60,7 @@ public class CTrack
                             case V719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             case V719.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case V719.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                if (intDestIndex >= intDestLength) break;
                                 ConvertItem((DRADEVIO.bt.psa.v4.DataObjectV719.Device.UserAuth.CTrackInfo)oItem, destList[arryDestIndex[intDestIndex]], oAppOption, IsMonochrome);
                                 intDestIndex += 1;
                             break;
