@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV66.UserAuth
             int intEdidIndexCount = 0;
             //変換元処理件数
             int iCnt = 0;
-            // When intStartIndex is the last index of destList or beyond it, nothing is scanned or
-            // moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // When intStartIndex is past the last index of destList, nothing is scanned or moved
+            // and 0 is returned.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int iIndex = intStartIndex; iIndex <= destList.Count - 1; iIndex++)
                 {
@@ -74,8 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV66.UserAuth
                 {
                     // Matching source items fill the collected slots in order, so the n-th item
                     // with None, New_ or Detail goes into the n-th InsertDiff/RemoveDiff slot.
-                    // There must be no more matching source items than collected slots, or
-                    // iEditIndex(iCnt) goes out of range.
+                    // Matching source items beyond the collected slots are not written.
                     foreach (DataObjectV719.Device.UserAuth.CUserInfo sourceItem in sourceList)
                     {
                         switch (sourceItem.EditFlag)
@@ -84,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV66.UserAuth
                             case (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag)EEditFlag.Registered:
                             case (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag)EEditFlag.Appended:
                                 //確定更新/新規ログイン情報/詳細ログイン情報
+                                if (iCnt >= intEdidIndexCount) break;
                                 ConvertItem(sourceItem, destList[iEditIndex[iCnt]], oAppOption);
                                 //移動件数加算
                                 iCnt = iCnt + 1;
