@@ -61,9 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV70.UserAuth
 
             //円滑にコーディングする為のダミー
 
-                // Nothing is converted and 0 is returned when intStartIndex is at or past the last
-                // index of destList.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is converted and 0 is returned when intStartIndex is past the last index
+                // of destList.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //EditFlag = AddもしくはUpdateのTrackIDを探す
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -106,6 +106,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV70.UserAuth
                                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
 
                                     //一個変換
+                                    if (sourceCount >= targetCount) break;
                                     ConvertItem(source, destList[targetIndex[sourceCount]], oAppOption, IsMonochrome);
 
                                     sourceCount += 1;
