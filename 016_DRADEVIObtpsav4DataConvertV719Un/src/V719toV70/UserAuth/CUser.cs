@@ -52,7 +52,7 @@ public class CUser
 
         //更新データのIndex取得処理
         //コピー先UserAuthInfoCollectionオブジェクトの追加／編集データのIndexを格納
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
             // Collects the positions of Added or Modified entries from intStartIndex on. Example:
             // start 2, flags at 2..5 of None, Added, Modified, None give destIndex {3, 4}.
@@ -81,7 +81,7 @@ public class CUser
             {
                 // Source entries flagged None, Added or Modified are written in order onto the
                 // collected positions. Entries with any other flag are skipped and use no slot.
-                // Their number must not exceed destindexCount.
+                // Such entries beyond destindexCount are not written.
                 foreach (cDO.Device.UserAuth.CUserInfo source in sourceList)
                 {
 
@@ -93,6 +93,7 @@ public class CUser
 
                             // The existing destination object is overwritten in place, so the
                             // caller's collection sees the change.
+                            if (sourceIndexCount >= destindexCount) break;
                             ConvertItem(source, destList[destIndex[sourceIndexCount]], oAppOption);
                             sourceIndexCount += 1;
 
