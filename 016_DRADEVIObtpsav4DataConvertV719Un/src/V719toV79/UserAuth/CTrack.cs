@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV79.UserAuth
                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                   //カウンタ情報_コレクションからv74トラック情報_コレクションへ変換
+                  if (sIndex >= loopCount) break;
                   ConvertItem(item, destList[inte[sIndex]], IsMonochrome);
                   sIndex += 1;
                     break;
