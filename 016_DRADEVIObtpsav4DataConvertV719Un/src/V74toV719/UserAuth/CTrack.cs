@@ -86,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719.UserAuth
                 case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted:
                   //カウンタ情報_コレクションからv74トラック情報_コレクションへ変換
+                  if (sIndex >= loopCount) break;
                   ConvertItem(item, destList[inte[sIndex]], IsMonochrome);
                   sIndex += 1;
                     break;
