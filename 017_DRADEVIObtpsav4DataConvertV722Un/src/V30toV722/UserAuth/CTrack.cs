@@ -52,9 +52,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
             int intWCount = 0;
 
             CTrackInfoCollection oReturnList = destList;
-            // Returns 0 when intStartIndex is at or past the last index. With 5 entries, start
-            // index 4 returns at once, so the last entry alone is never rewritten.
-            if (intStartIndex >= oReturnList.Count - 1)
+            // Returns 0 when intStartIndex is past the last index.
+            if (intStartIndex > oReturnList.Count - 1)
             {
                 return (intWCount);
             }
@@ -82,13 +81,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
             {
                 // Pairs source entries flagged None, Insert or Update, in order, with the recorded
                 // positions, so the nth such source entry overwrites the nth Insert/Update
-                // destination entry. If the source holds more such entries than positions were
-                // recorded, intCountIndex[intWCount] throws IndexOutOfRangeException.
+                // destination entry. Such entries beyond the recorded positions are not written.
                 foreach (DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo oSource in sourceList)
                 {
                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag emFlag = oSource.EditFlag;
                     if (emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
+                        if (intWCount >= intChkCount) break;
                         ConvertItem(oSource, oReturnList[intCountIndex[intWCount]]);
                         intWCount++;
                     }
