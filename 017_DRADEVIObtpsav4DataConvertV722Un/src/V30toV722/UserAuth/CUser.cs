@@ -52,9 +52,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
             int intWCount = 0;
 
             CUserInfoCollection oReturnList = destList;
-            // Returns 0 when intStartIndex is at or past the last index, so an update confined to
-            // the last entry is not applied here.
-            if (intStartIndex >= oReturnList.Count - 1)
+            // Returns 0 when intStartIndex is past the last index.
+            if (intStartIndex > oReturnList.Count - 1)
             {
                 return (intWCount);
             }
@@ -79,13 +78,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
             if (intChkCount > 0)
             {
                 // The nth source user flagged None, Insert or Update overwrites the nth recorded
-                // destination position. A larger number of such source entries overruns
-                // intCountIndex and throws IndexOutOfRangeException.
+                // destination position. Once every recorded position is used, the remaining
+                // source entries are not written.
                 foreach (DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo oSource in sourceList)
                 {
                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag emFlag = oSource.EditFlag;
                     if (emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended || emFlag == DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
+                        if (intWCount >= intChkCount) break;
                         ConvertItem(oSource, oReturnList[intCountIndex[intWCount]], oAppOption);
                         intWCount++;
                     }
