@@ -30,8 +30,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
         /// <summary>
         /// Writes source users over existing destination users whose edit flag is Add or Replace,
         /// from intStartIndex, and returns how many were written. It follows the same pairing and
-        /// the same start index limit as the tracking version: at least two destination items must
-        /// lie past the start index.
+        /// the same start index limit as the tracking version: nothing is written when the start
+        /// index is past the last destination item.
         /// </summary>
         public static int MoveCollection(DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfoCollection sourceList, ref DRADEVIO.bt.psa.v4.DataObjectV722.Device.UserAuth.CUserInfoCollection destList, int intStartIndex, DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption oAppOption)
         {
@@ -40,7 +40,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
             int index = 0;
             int nLoop = 0;
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (index = intStartIndex; index <= destList.Count - 1; index++)
                 {
