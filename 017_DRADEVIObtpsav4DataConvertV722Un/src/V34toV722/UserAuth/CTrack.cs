@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 			int intChangeCounter = 0;
 			int intConvertCounter = 0;
 
-			if ((intStartIndex < (destList.Count - 1)))
+			if ((intStartIndex <= (destList.Count - 1)))
 			{
 				//次のMFP名のありそうなインデックスを求める
 				for (int intCounter = intStartIndex; intCounter <= (destList.Count - 1); intCounter++)
@@ -73,9 +73,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 				//変更のある行を置き換える
 				if (intChangeCounter > 0)
 				{
-					// The Nth eligible source entry goes into the Nth changed slot. If there are
-					// more eligible source entries than changed slots, the index lookup throws
-					// IndexOutOfRangeException.
+					// The Nth eligible source entry goes into the Nth changed slot. Eligible
+					// source entries beyond the changed slots are not written.
 					foreach (CTrackInfo track in sourceList)
 					{
 						v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag co = track.EditFlag;
@@ -87,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// ConvertItem updates the existing destination object in place, so
 								// its return value is not needed here.
+								if (intConvertCounter >= intChangeCounter) break;
 								ConvertItem(track, destList[changedIndices[intConvertCounter]]);
 								intConvertCounter++;
 								break;
