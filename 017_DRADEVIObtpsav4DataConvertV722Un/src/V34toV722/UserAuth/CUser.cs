@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
             // collection itself is never replaced.
             DataObjectV722.Device.UserAuth.CUserInfoCollection homeList = destList;
             // 上書き・追加が1件以上ある前提でループ
-            if (intStartIndex < homeList.Count - 1)
+            if (intStartIndex <= homeList.Count - 1)
             {
                 // 先に移動先データを取得する
                 for (Index = intStartIndex; Index <= homeList.Count - 1; Index++)
@@ -97,17 +97,17 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
                             || element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             || element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
-                            // Throws IndexOutOfRange when the source has more such entries than
-                            // destination slots were collected.
+                            // Such entries beyond the destination slots collected are not
+                            // written.
+                            if (intSourceCount >= intDestCount) break;
                             ConvertItem(element, homeList[IntArrayDestIndex[intSourceCount]], oAppOption);
                             intSourceCount++;
                         }
                     }
                 }
             }
-            // Count of source entries written, which is 0 when intStartIndex is at or beyond the
-            // last destination index; with one destination item and intStartIndex 0 the check 0 <
-            // 0 fails and nothing moves.
+            // Count of source entries written, which is 0 when intStartIndex is past the last
+            // destination index.
             return intSourceCount;
         }
 
