@@ -40,8 +40,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
             int[] numArray = (int[])null;
             int num1 = 0;
             int num2 = 0;
-            // The range check uses Count - 1, so a start index at or after the last slot leaves
-            // the list untouched and returns 0.
+            // A start index past the last slot leaves the list untouched and returns 0.
             if (intStartIndex < ((CollectionBase)destList).Count - 1)
             {
                 int startIndex = intStartIndex;
@@ -76,8 +75,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
-                                // More qualifying source users than free slots would index past
-                                // the end of numArray.
+                                // Qualifying source users beyond the free slots are not
+                                // written.
+                                if (num2 >= num1) break;
                                 CUser.ConvertItem(source, destList[numArray[num2]], oAppOption);
                                 ++num2;
                                 break;
