@@ -36,9 +36,10 @@ public class CTrack
         int destCount = 0;
         int sourceCount = 0;
 
-            // Destinations are collected only when intStartIndex is below Count - 1; otherwise
-            // nothing is collected, no source entry is converted and the function returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Destinations are collected only when intStartIndex is not past Count - 1;
+            // otherwise nothing is collected, no source entry is converted and the function
+            // returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int i = default(int);
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -61,8 +62,7 @@ public class CTrack
         if (destCount > 0)
         {
             // Default, Changed and Added source entries are paired in order with the collected
-            // targets. The source must not have more such entries than there are targets, or the
-            // IntDestIndex lookup runs past the array.
+            // targets. Such entries beyond the targets are not written.
             foreach (SrcAuth.CTrackInfo source in sourceList)
             {
                 switch (source.EditFlag)
@@ -72,6 +72,7 @@ public class CTrack
                     case SrcCommon.CEnumDefine.EEditFlag.Appended:
                         // The target entry is edited in place, so the returned reference is not
                         // needed.
+                        if (sourceCount >= destCount) break;
                         ConvertItem(source, destList[IntDestIndex[sourceCount]], IsMonochrome);
                         sourceCount += 1;
                     break;
