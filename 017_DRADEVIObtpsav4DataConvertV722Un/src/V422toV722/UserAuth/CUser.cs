@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V422toV722.UserAuth
             int intArrIndex = 0;
             int intCount = 0;
 
-                // Only rows after intStartIndex are searched, and only when intStartIndex is below
+                // Rows from intStartIndex on are searched, and only when intStartIndex is not past
                 // Count - 1; otherwise nothing is written and 0 is returned.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Records the positions of destination rows flagged U or A, in list order. For
                     // example, flags U, R, A at positions 5, 6, 7 give the slots 5 and 7.
@@ -97,6 +97,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V422toV722.UserAuth
                                     // The existing destination row is passed in, so ConvertItem
                                     // overwrites that object in place instead of creating a new
                                     // one.
+                                    if (intCount >= intArrIndex) break;
                                     ConvertItem(tempUserInfo, destList[arrDestIndex[intCount]], oAppOption);
                                     intCount = intCount + 1;
                                 break;
