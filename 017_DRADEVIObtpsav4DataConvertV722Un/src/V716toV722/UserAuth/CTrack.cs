@@ -86,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.UserAuth
                 case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended:
                 case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted:
                   //カウンタ情報_コレクションからv74トラック情報_コレクションへ変換
+                  if (sIndex >= loopCount) break;
                   ConvertItem(item, destList[inte[sIndex]], IsMonochrome);
                   sIndex += 1;
                     break;
