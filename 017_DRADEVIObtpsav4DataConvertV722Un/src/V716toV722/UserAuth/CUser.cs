@@ -55,9 +55,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.UserAuth
             int keyCount = 0;
             int moveCount = 0;
 
-            // The mapping runs only when intStartIndex is before the last destination index. For
-            // example, with 5 entries and intStartIndex = 4 nothing is moved and 0 is returned.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved and 0 is returned when intStartIndex is past the last destination
+            // index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 //フラグ:keyのソース指定(フラグ=keyのカウント)
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -88,9 +88,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.UserAuth
                                 // Each source flagged none, add or all overwrites the next
                                 // collected slot in order. Example: slots 2 and 4 are flagged
                                 // edit/delete and two sources are flagged add, so the sources go
-                                // into destList(2) and destList(4) and 2 is returned. If more
-                                // sources qualify than there are slots, keys(moveCount) throws
-                                // IndexOutOfRangeException.
+                                // into destList(2) and destList(4) and 2 is returned. Once every
+                                // slot is used, the remaining qualifying sources are not
+                                // written.
+                                if (moveCount >= keyCount) break;
                                 ConvertItem(source, destList[keys[moveCount]], oAppOption, IsMonochrome);
                                 moveCount += 1;
                             break;
