@@ -29,9 +29,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV30.UserAuth
             int[] intChangeMap = null;
             int intChangeCount = 0;
             int intSourceIndex = 0;
-            // Nothing is written unless intStartIndex is before the last destination index. For a
-            // 5-item list, only start indexes 0 to 3 go on.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written and 0 is returned when intStartIndex is past the last index.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int intDestIndex = intStartIndex; intDestIndex <= destList.Count - 1; intDestIndex++)
                 {
@@ -58,9 +57,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV30.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Modified:
                             case DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Registered:
-                                // The map must have at least as many entries as there are
-                                // qualifying source records, or indexing past its end throws. The
-                                // returned object is not stored back into destList.
+                                // The returned object is not stored back into destList. Once
+                                // every collected slot is used, the remaining source entries are
+                                // not written.
+                                if (intSourceIndex >= intChangeCount) break;
                                 CTrack.ConvertItem(item, destList[intChangeMap[intSourceIndex]]);
                                 intSourceIndex += 1;
                                 break;
