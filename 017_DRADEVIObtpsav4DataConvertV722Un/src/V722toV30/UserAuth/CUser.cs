@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV30.UserAuth
             //中途から始めたいときに変換元リストと変換先リストのカウンタが異なっていると不具合になるため
             
             ////■元データの実処理指定があるインデックスを指定しておく
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 //1.対象件数分ループ
                 for (int j = intStartIndex; j <=destList.Count-1; j++)
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV30.UserAuth
                 //変換データが0でなければリストの値を変換処理に入る
                 if (iCount > 0)
                 {
-                    // Only source entries flagged Nothing, Original or Change are consumed. If
-                    // there are more of them than New/Delete slots collected above,
-                    // iIndex[sourceListIndex] runs out of range and throws.
+                    // Only source entries flagged Nothing, Original or Change are consumed.
+                    // Once every New/Delete slot collected above is used, the remaining ones
+                    // are not written.
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV722.Device.UserAuth.CUserInfo item in sourceList)
                     {
                         switch (item.EditFlag)
@@ -90,6 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV30.UserAuth
                             case DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                                 //リストにあるインデックス番号を参照して処理を行う
+                                if (sourceListIndex >= iCount) break;
                                 ConvertItem(item, destList[iIndex[sourceListIndex]], oAppOption);
 
                                 sourceListIndex++;
