@@ -73,5 +73,27 @@ namespace DataConvertCs.Tests
             // Line3 and Line4 are unknown to V3.x and become "None", which V3.1 stores as Auto on Line1.
             Assert.Equal("Line1", v30.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
         }
+
+        [Fact]
+        public void TracksMovedDownToV30FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        {
+            var dest = new V30.UserAuth.CTrackInfoCollection();
+            var slot = new V30.UserAuth.CTrackInfo();
+            slot.EditFlag = V30.Common.CEnumDefine.EEditFlag.Modified;
+            dest.Add(slot);
+            var source = new V711.UserAuth.CTrackInfoCollection();
+            for (int i = 1; i <= 2; i++)
+            {
+                var track = new V711.UserAuth.CTrackInfo();
+                track.TrackSetting.TrackID = i.ToString();
+                track.TrackSetting.TrackName = "Track" + i;
+                track.EditFlag = V711.Common.CEnumDefine.EEditFlag.Appended;
+                source.Add(track);
+            }
+
+            // The one slot is the last one: the first track fills it, the second has no slot left.
+            Assert.Equal(1, V711toV30.UserAuth.CTrack.MoveCollection(source, ref dest, 0));
+            Assert.Equal("Track1", dest[0].TrackSetting.TrackName);
+        }
     }
 }
