@@ -57,9 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.Address
             int intUpdateCount = 0;
             int intItemCount = 0;
 
-                // Nothing is scanned and 0 is returned unless intStartIndex is below Count - 1.
-                // With a Count of 5, a start index of 3 is the highest that runs.
-                if (intStartIndex < destList.Count - 1)
+                // Nothing is scanned and 0 is returned when intStartIndex is past Count - 1.
+                // With a Count of 5, a start index of 4 is the highest that runs.
+                if (intStartIndex <= destList.Count - 1)
                 {
                     //新短縮宛先のコレクションから更新・新規追加されたインデックスを取得する
                     for (intItemCount = intStartIndex; intItemCount <= destList.Count - 1; intItemCount++)
@@ -84,11 +84,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V32toV711.Address
                         //変換処理実行
                         foreach (v3.DataObjectV32.Device.Address.CAbbr source in sourceList)
                         {
+                            if (intUpdateCount >= intModifyCount) break;
                             // Source entries are paired with the collected slots by position. The
                             // first qualifying source overwrites the slot at
-                            // arr_intModifyIndexList(0), the next the one at (1), and so on. The
-                            // number of qualifying sources must therefore not exceed
-                            // intModifyCount.
+                            // arr_intModifyIndexList(0), the next the one at (1), and so on.
+                            // Qualifying sources beyond intModifyCount are not written.
                             switch (source.EditFlag)
                             {
                                 // Sources with any other edit flag are skipped and use up no slot.
