@@ -46,7 +46,7 @@ public class CAbbr
         int[] AddEditFlagIndex = null;
         int EditCount = 0;
         int moveCount = 0;
-            if ((intStartIndex < destList.Count - 1))
+            if ((intStartIndex <= destList.Count - 1))
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -71,6 +71,7 @@ public class CAbbr
                     //AddとEditのものがある場合データ移動する
                     foreach (DataObjectV40.Device.Address.CAbbr abbr in sourceList)
                     {
+                        if (moveCount >= EditCount) break;
                         switch (abbr.EditFlag)
                         {
                             case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
