@@ -50,9 +50,9 @@ public class CAbbr
         j = 0;
         int intDestIndex = 0;
 
-            // Nothing is changed, and 0 is returned, unless intStartIndex is below Count - 1. With
-            // Count 6 and intStartIndex 5, no slot is searched.
-            if ((intStartIndex < destList.Count - 1))
+            // Nothing is changed, and 0 is returned, when intStartIndex is past Count - 1. With
+            // Count 6 and intStartIndex 6, no slot is searched.
+            if ((intStartIndex <= destList.Count - 1))
             {
                 // Collects, in order, the positions at or after intStartIndex whose flag is Modify
                 // or Delete. For example, start 2 with flags Modify, Add, Delete, Modify at 2 to 5
@@ -71,13 +71,13 @@ public class CAbbr
                 }
 
                 // Qualifying source entries fill the collected positions in order. In the example,
-                // two qualifying entries overwrite positions 2 and 4, and 2 is returned. More
-                // qualifying entries than positions make indexs(intDestIndex) throw
-                // IndexOutOfRangeException, so the counts must match.
+                // two qualifying entries overwrite positions 2 and 4, and 2 is returned. Qualifying
+                // entries beyond the collected positions are not written.
                 if ((j > 0))
                 {
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intDestIndex >= j) break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:
