@@ -46,9 +46,9 @@ public class CAbbr
         int[] intSaveIndex = null;
         int intIndexCount = 0;
         int intConvCount = 0;
-        // The scan runs only when intStartIndex is below Count - 1. Otherwise nothing is converted
+        // The scan runs only when intStartIndex is at most Count - 1. Otherwise nothing is converted
         // and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
             for (int i = intStartIndex; i <= destList.Count - 1; i++)
             {
@@ -71,6 +71,7 @@ public class CAbbr
                 // overwrite items 2, 4 and 5.
                 foreach (DataObjectV50.Device.Address.CAbbr Abbr in sourceList)
                 {
+                    if (intConvCount >= intIndexCount) break;
                     switch (Abbr.EditFlag)
                     {
                         case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -78,8 +79,7 @@ public class CAbbr
                         case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified:
                             if (!IsEnableSendMode(Abbr)) { continue; }
                             // ConvertItem writes into the existing slot object and creates none.
-                            // If more source entries qualify than there are slots,
-                            // intSaveIndex(intConvCount) throws IndexOutOfRangeException.
+                            // Qualifying source entries beyond the slots are not written.
                             { var refItem = destList[intSaveIndex[intConvCount]]; ConvertItem(Abbr, ref refItem); destList[intSaveIndex[intConvCount]] = refItem; }
                             intConvCount += 1;
                         break;
