@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V512stoV711.Address
             int intTargetCount = 0;
             int intCount = 0;
             DV711AddressDevice.CAbbrCollection coll = destList;
-            // Returns 0 when the start index is at or past the last index of the destination,
+            // Returns 0 when the start index is past the last index of the destination,
             // before any entry is looked at.
-            if (intStartIndex >= coll.Count - 1)
+            if (intStartIndex > coll.Count - 1)
                 return 0;
             // Collects, in ascending order, the destination indexes whose edit flag is Add or
             // UpDate. Other flags are left untouched.
@@ -95,6 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V512stoV711.Address
                 // index.
                 foreach (DV512sAddressDevice.CAbbr obj in sourceList)
                 {
+                    if (intCount >= intTargetCount) break;
                     DV512sCommonDevice.CEnumDefine.EEditFlag iEditFlag = obj.EditFlag;
 
                     switch (iEditFlag)
@@ -106,9 +107,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V512stoV711.Address
                                 //送信モードが設定されていなかったら追加しない
                                 if (!IsEnableSendMode(obj)) continue;
 
-                                // If more source entries qualify than destination slots were
-                                // collected, this index runs past the array and throws. The two
-                                // lists must line up.
+                                // Each qualifying source entry takes the next collected slot; entries
+                                // beyond the collected slots are not written.
                                 DV711AddressDevice.CAbbr dest = coll[indexs[intCount]];
 
                                 //変換処理
