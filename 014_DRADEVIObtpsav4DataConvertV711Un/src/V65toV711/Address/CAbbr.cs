@@ -41,7 +41,7 @@ public class CAbbr
 
 		// Search Add or Edit item
 
-			if (intStartIndex < (destList.Count - 1))
+			if (intStartIndex <= (destList.Count - 1))
 			{
 				for (int i = intStartIndex; i <= (destList.Count - 1); i++)
 				{
@@ -63,6 +63,7 @@ public class CAbbr
 					// Move Item to destList
 					foreach (DataObjectV65.Device.Address.CAbbr sourceItem in sourceList)
 					{
+						if (intAbbrCount >= intCount) break;
 						switch ((sourceItem.EditFlag))
 						{
 							// Only source EditFlag values 0, 1 and 3 are moved. Any other value is
@@ -72,11 +73,10 @@ public class CAbbr
 							case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered:
 								if ((IsEnableSendMode(sourceItem)))
 								{
-									// Accepted source entries must not outnumber the slots found
-									// above, or intIndexList is indexed past its end. The slot was
-									// just read, so it is not Nothing and ConvertItem fills it in
-									// place. Its EditFlag is replaced by the one derived from the
-									// source.
+									// Accepted source entries beyond the slots found above are not
+									// written. The slot was just read, so it is not Nothing and
+									// ConvertItem fills it in place. Its EditFlag is replaced by the one
+									// derived from the source.
 									{ var refItem = destList[intIndexList[intAbbrCount]]; ConvertItem(sourceItem, ref refItem); destList[intIndexList[intAbbrCount]] = refItem; }
 									intAbbrCount += 1;
 								}
