@@ -40,7 +40,7 @@ public class CAbbr
         int[] selectdest = null;
         int intCopyCount = 0;
         int intDestIndex = 0;
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
             //Dest Index
             for (int i = intStartIndex; i <= destList.Count - 1; i++)
