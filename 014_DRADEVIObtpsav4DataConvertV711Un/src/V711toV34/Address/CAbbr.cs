@@ -59,10 +59,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV34.Address
             DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag dest3410 = default(DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag);
 
 
-                // When intStartIndex is Count - 1 or greater, nothing is written and 0 is
+                // When intStartIndex is past Count - 1, nothing is written and 0 is
                 // returned. For example, with 5 entries a start of 3 scans indexes 3 and 4, and a
-                // start of 4 scans none.
-                if ((intStartIndex < destList.Count - 1))
+                // start of 4 scans index 4.
+                if ((intStartIndex <= destList.Count - 1))
                 {
                     //編集で処理しわけて、配列に格納する
                     for (i = intStartIndex; i <= destList.Count - 1; i++)
@@ -95,6 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV34.Address
                         // overwrites.
                         foreach (var obj69_ in sourceList)
                         {
+                            if (i3410 >= intCount) break;
                             obj69 = (DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.CAbbr)obj69_;
 
                             // The same numeric match is made here, from the V711 flag to V34 enum
