@@ -57,10 +57,10 @@ public class CAbbr
         int idxCount = 0;
         int[] updateIndexs = null;
 
-        // Scanning runs only when intStartIndex is below Count - 1. Otherwise nothing is moved and
+        // Scanning runs only when intStartIndex is at most Count - 1. Otherwise nothing is moved and
         // 0 is returned.
             //新規、変更を探す
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (i = intStartIndex; i <= (destList.Count - 1); i++)
                 {
@@ -84,6 +84,7 @@ public class CAbbr
                 {
                     foreach (DataObjectV711.Device.Address.CAbbr source in sourceList)
                     {
+                        if (moveCount >= idxCount) break;
                         // Deleted sources are moved as well, so a deleted source also takes a
                         // slot.
                         if (source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended || source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Modified || source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Deleted)
@@ -93,8 +94,8 @@ public class CAbbr
                             {
                                 // Sources and slots pair up by order. With slots at 3 and 5, the
                                 // first qualifying source overwrites item 3, the second overwrites
-                                // item 5, and 2 is returned. Qualifying sources must not outnumber
-                                // the slots found.
+                                // item 5, and 2 is returned. Qualifying sources beyond the slots
+                                // found are not written.
                                 { var refItem = destList[updateIndexs[moveCount]]; ConvertItem(source, ref refItem); destList[updateIndexs[moveCount]] = refItem; }
                                 moveCount += 1;
                             }
