@@ -46,10 +46,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.Address
 			int targetIndex = 0;
 			int itemCount = default(int);
 
-			// Runs only when intStartIndex is at least two below the last index. For example, with
-			// Count 5 a start of 3 proceeds, while a start of 4 returns 0 and leaves destList
+			// Runs only when intStartIndex is not past the last index. For example, with
+			// Count 5 a start of 4 proceeds, while a start of 5 returns 0 and leaves destList
 			// unchanged.
-			if (intStartIndex < destList.Count - 1)
+			if (intStartIndex <= destList.Count - 1)
 			{
 
 				// 開始Index以降で編集できるIndexのListを作成する
@@ -74,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV421.Address
 				{
 					foreach (DataObjectV711.Device.Address.CAbbr i in sourceList)
 					{
+						if (targetIndex >= addedIndex) break;
 						// Source items with other edit flags are skipped and use no slot.
 						switch (i.EditFlag)
 						{
