@@ -51,9 +51,9 @@ public class CAbbr
         int index = 0;
         int listIndex = default(int);
 
-        // Nothing is done unless intStartIndex is below the last index; with 5 entries only a
-        // start of 0 to 3 proceeds, and 0 is returned otherwise.
-        if (intStartIndex < destList.Count - 1)
+        // Nothing is done when intStartIndex is past the last index; with 5 entries a
+        // start of 0 to 4 proceeds, and 0 is returned otherwise.
+        if (intStartIndex <= destList.Count - 1)
         {
             // Collects, in list order, the positions of entries flagged Update or Delete; only
             // these slots can be overwritten.
@@ -79,6 +79,7 @@ public class CAbbr
             {
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV711.Device.Address.CAbbr src in sourceList)
                 {
+                    if (index >= destIndex) break;
                     // Only source entries flagged Delete, None or Any are written; entries with
                     // any other flag use no slot.
                     switch (src.EditFlag)
