@@ -37,9 +37,9 @@ public class CAbbr
         int count = 0;
         int idx = 0;
 
-        // Nothing is written when the start index is the last index or beyond. For example, with
-        // Count 5 a start of 4 returns 0.
-        if (intStartIndex >= (destList.Count - 1)) { return 0; }
+        // Nothing is written when the start index is past the last index. For example, with
+        // Count 5 a start of 5 returns 0.
+        if (intStartIndex > (destList.Count - 1)) { return 0; }
 
         // Collects slot indices in list order, and keys grows by one per match. For example, flags
         // Add, None, Delete from index 0 give keys = {0, 2}.
@@ -60,10 +60,11 @@ public class CAbbr
         if (count <= 0) { return 0; }
 
 
-        // The number of convertible Add, Update and Delete sources must not exceed the slots
-        // collected. Otherwise keys(idx) throws IndexOutOfRangeException.
+        // Convertible Add, Update and Delete sources beyond the slots collected
+        // are not written.
         foreach (DataObjectV711.Device.Address.CAbbr source in sourceList)
         {
+            if (idx >= count) break;
             switch (source.EditFlag)
             {
                 case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
