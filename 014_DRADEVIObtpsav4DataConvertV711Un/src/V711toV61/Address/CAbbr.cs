@@ -59,9 +59,9 @@ public class CAbbr
 		int[] intArr = null;
 		int intIndexSource = 0;
 
-		// Nothing is done and 0 is returned unless intStartIndex is below the last index. With
-		// Count 5, only a start of 0 to 3 proceeds.
-		if (intStartIndex < destList.Count - 1)
+		// Nothing is done and 0 is returned when intStartIndex is past the last index. With
+		// Count 5, a start of 0 to 4 proceeds.
+		if (intStartIndex <= destList.Count - 1)
 		{
 			for (intIndexOrig = intStartIndex; intIndexOrig <= destList.Count - 1; intIndexOrig++)
 			{
@@ -85,6 +85,7 @@ public class CAbbr
 				// send mode use no slot.
 				foreach (DataObjectV711.Device.Address.CAbbr source in sourceList)
 				{
+					if (intIndexSource >= intCount) break;
 					switch (source.EditFlag)
 					{
 						case DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Appended:
