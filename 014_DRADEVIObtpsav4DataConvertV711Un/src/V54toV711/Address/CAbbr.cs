@@ -48,13 +48,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V54toV711.Address
         public static int MoveCollection(DataObjectV54.Device.Address.CAbbrCollection sourceList, ref DataObjectV711.Device.Address.CAbbrCollection destList, int intStartIndex)
         {
             // Writes source entries over existing destList items instead of adding new ones. When
-            // intStartIndex is at or past destList.Count - 1, nothing is written and 0 is
+            // intStartIndex is past destList.Count - 1, nothing is written and 0 is
             // returned.
             int[] intArrayTemp = null;
             var intCnt = 0;
             var intCntMove = 0;
             //編集対象項目検索(編集・追加）
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Records the index of every Add or Edit item from intStartIndex onward. These are
                 // the only slots that get overwritten.
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V54toV711.Address
                     // sources fill them in that order and return 3.
                     foreach (DataObjectV54.Device.Address.CAbbr oldItem in sourceList)
                     {
+                        if (intCntMove >= intCnt) break;
                         switch (oldItem.EditFlag)
                         {
                             case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -89,10 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V54toV711.Address
                             case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(oldItem))
                                 {
-                                    // The caller must supply at least as many Add or Edit slots as
-                                    // there are qualifying source entries, because intArrayTemp
-                                    // has no entry past intCnt - 1. The slot object is updated in
-                                    // place.
+                                    // Qualifying source entries beyond the recorded Add or Edit slots
+                                    // are not written, because intArrayTemp has no entry past
+                                    // intCnt - 1. The slot object is updated in place.
                                     { var refItem = destList[intArrayTemp[intCntMove]]; ConvertItem(oldItem, ref refItem); destList[intArrayTemp[intCntMove]] = refItem; }
                                     intCntMove += 1;
                                 }
