@@ -49,9 +49,9 @@ public class CAbbr
         V711.Device.Address.CAbbrCollection refDestList = default(V711.Device.Address.CAbbrCollection);
 
         refDestList = destList;
-        // Nothing is done, and 0 is returned, unless intStartIndex is below the last index; with 6
-        // entries the start must be 4 or less.
-        if (intStartIndex < refDestList.Count - 1)
+        // Nothing is done, and 0 is returned, when intStartIndex is past the last index; with 6
+        // entries the start must be 5 or less.
+        if (intStartIndex <= refDestList.Count - 1)
         {
             for (int intLoop = intStartIndex; intLoop <= refDestList.Count - 1; intLoop++)
             {
@@ -78,13 +78,14 @@ public class CAbbr
                 // entries in the example above, slots 2 and 4 are overwritten and 2 is returned.
                 foreach (V60.Device.Address.CAbbr Item in sourceList)
                 {
+                    if (intListIndex >= intListIdx) break;
                     switch (System.Convert.ToInt32(Item.EditFlag))
                     {
                         case (int)V60.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case (int)V60.Device.Common.CEnumDefine.EEditFlag.Modified:
                         case (int)V60.Device.Common.CEnumDefine.EEditFlag.Registered:
-                            // The number of source entries passing both the flag and the send mode
-                            // checks must not exceed the number of collected slots, since
+                            // Source entries passing both the flag and the send mode checks
+                            // beyond the number of collected slots are not written, since
                             // intListIndexes has exactly that many elements.
                             if (IsEnableSendMode(Item))
                             {
