@@ -48,10 +48,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V613toV711.Address
 
 
 
-                // Returns 0 and leaves destList untouched unless at least two entries lie between
-                // intStartIndex and the end. For example, with 5 entries intStartIndex must be 3
-                // or less.
-                if (intStartIndex >= destList.Count - 1) { return retCnt; }
+                // Returns 0 and leaves destList untouched when intStartIndex is past the last
+                // entry. For example, with 5 entries intStartIndex must be 4 or less.
+                if (intStartIndex > destList.Count - 1) { return retCnt; }
 
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -72,11 +71,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V613toV711.Address
                 {
                     foreach (DataObjectV613.Device.Address.CAbbr item in sourceList)
                     {
+                        if (retCnt >= j) break;
 
                         // Source entries marked DEL_, or carrying any flag not listed, take no
-                        // slot. Qualifying entries fill the recorded slots in source order, so the
-                        // caller must not supply more qualifying entries than there are slots. One
-                        // extra entry would index past the end of intIndexes and throw.
+                        // slot. Qualifying entries fill the recorded slots in source order;
+                        // entries beyond the recorded slots are not written.
                         switch (item.EditFlag)
                         {
                             case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered:
