@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.Address
             int lnt = 0;
             int currCount = 0;
 
-                // Nothing is done unless intStartIndex is below the last index of destList. In
+                // Nothing is done when intStartIndex is past the last index of destList. In
                 // that case the function returns 0.
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
                     // Slots are collected in ascending index order from intStartIndex on. Only
                     // items flagged create or update are taken.
@@ -76,10 +76,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV515s.Address
                     if (lnt > 0)
                     {
                         // The nth qualifying source item is written into the nth collected slot.
-                        // The number of qualifying source items must not exceed lnt, because paths
+                        // Qualifying source items beyond lnt are not written, because paths
                         // has no entry beyond lnt - 1.
                         foreach (DO69.Device.Address.CAbbr sourceItem in sourceList)
                         {
+                            if (currCount >= lnt) break;
                             switch (sourceItem.EditFlag)
                             {
                                 // Delete-flagged items are written too, so a slot can receive a
