@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV53.Address
 
 
                 // 変換元アイテム数だけループ
-                if (intStartIndex < destList.Count - 1)
+                if (intStartIndex <= destList.Count - 1)
                 {
 
                     //================================
