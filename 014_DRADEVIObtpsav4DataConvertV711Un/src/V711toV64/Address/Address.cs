@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.Address
             int intDestIndex = 0;
 
 
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
 
 
@@ -85,6 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV64.Address
 
                     foreach (V711.CAbbr source in sourceList)
                     {
+                        if (intDestIndex >= intTotalCount) break;
                         switch (source.EditFlag)
                         {
 
