@@ -40,9 +40,9 @@ public class CAbbr
         int i = default(int);
         int j = 0;
         int sumAbbr = 0;
-        // Runs only when intStartIndex is below the last index of destList; otherwise nothing is
+        // Runs only when intStartIndex is not past the last index of destList; otherwise nothing is
         // touched and 0 is returned.
-        if (intStartIndex < destList.Count - 1)
+        if (intStartIndex <= destList.Count - 1)
         {
             for (i = intStartIndex; i <= destList.Count - 1; i++)
             {
@@ -67,6 +67,7 @@ public class CAbbr
             {
                 foreach (DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr source in sourceList)
                 {
+                    if (sumAbbr >= j) break;
                     // Source flags are tested against the V31 CEnumDefine from the Imports, not
                     // the V711 enum used for the destination slots above.
                     switch (source.EditFlag)
