@@ -41,7 +41,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V55toV711.Address {
             int intEditCount = 0;
             int copyCount = 0;
 
-            if (intStartIndex < (destList.Count - 1)) {
+            if (intStartIndex <= (destList.Count - 1)) {
 
                 // 差分情報から編集の対象となるデータを格納を取得
                 for (int i = intStartIndex; i <= (destList.Count - 1); i++) {
