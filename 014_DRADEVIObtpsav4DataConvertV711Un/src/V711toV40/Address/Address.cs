@@ -46,9 +46,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV40.Address
 			// Counts the free slots found. It is also the next write position in intArrayIndex.
 			intStartNoIndex = 0; //Nextコレクション要素数
 			int intMoveCount = 0; //移行した数
-			// The scan runs only when intStartIndex is below the last index. With an empty or
-			// one-item destList, nothing is moved and 0 is returned.
-			if (intStartIndex < destList.Count - 1)
+			// The scan runs only when intStartIndex is not past the last index. With an empty
+			// destList, nothing is moved and 0 is returned.
+			if (intStartIndex <= destList.Count - 1)
 			{
 
 				//開始インデックスが、現在のコレクション要素数より小さい場合
@@ -76,6 +76,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV40.Address
 					foreach (DataObjectV711.Device.Address.CAbbr sourceAbbr in sourceList)
 					{
 
+						if (intMoveCount >= intStartNoIndex) break;
 						// Only NonEdit, Add and Edit entries are carried over. Entries with any
 						// other flag are skipped and use no slot.
 						switch (sourceAbbr.EditFlag)
