@@ -54,9 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V77toV711.Address
 
 			CAbbrCollection _DestList = destList;
 
-			// Returns 0 when the start index is at or past the last target index, so a start on
-			// the final element copies nothing. With Count 5, a start of 4 stops here.
-			if (intStartIndex >= _DestList.Count - 1)
+			// Returns 0 when the start index is past the last target index; a start on the
+			// final element still copies into it. With Count 5, a start of 5 stops here.
+			if (intStartIndex > _DestList.Count - 1)
 			{
 				return count;
 			}
@@ -83,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V77toV711.Address
 				// are skipped and use no target slot.
 				foreach (DataObjectV77.Device.Address.CAbbr _Abbr in sourceList)
 				{
+					if (intDestIndex >= intEditExistCount) break;
 					DataObjectV77.Device.Common.CEnumDefine.EEditFlag enumEditFlag = _Abbr.EditFlag;
 					if ((enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
 						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
@@ -90,8 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V77toV711.Address
 					{
 						if (IsEnableSendMode(_Abbr) == true)
 						{
-							// If more source entries qualify than there are edited target slots,
-							// this index runs past the end of intEditIndex and throws.
+							// Qualifying source entries beyond the edited target slots are not
+							// written.
 							DataObjectV711.Device.Address.CAbbr _DestItem = _DestList[intEditIndex[intDestIndex]];
 							// The existing target object is filled in place, so its reference in
 							// destList does not change.
