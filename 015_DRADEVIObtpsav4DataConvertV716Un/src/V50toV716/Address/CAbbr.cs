@@ -58,9 +58,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V50toV716.Address
             int indexCount = 0;
             int destCount = 0;
 
-            // Nothing is updated unless the start index leaves at least two destination items; a
-            // start at the last item returns zero.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is updated when the start index is past the last destination item; a
+            // start at the last item still updates it.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 変換先のItemが更新対象なので、更新対象となるIndexを取得
                 for (int i = intStartIndex; i < destList.Count; i++)
@@ -83,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V50toV716.Address
                     // Abbr毎まわす
                     foreach (V50.Device.Address.CAbbr item in sourceList)
                     {
+                        if (destCount >= indexCount) break;
                         // Source items are paired with the collected destination slots purely by
                         // order, counting only unedited, added or changed entries that also pass
                         // the send-mode filter.
