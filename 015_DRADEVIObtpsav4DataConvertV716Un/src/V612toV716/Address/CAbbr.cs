@@ -54,9 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V612toV716.Address
             int ListCount = 0;
             int destListSendCount = 0;
 
-            //※旧は、サポート端末数２０だがStartIndexが~１８の場合しかデータを入れない処理だった
-            //バグ？仕様？なので対象件数ゼロで抜けさせる。
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in ascending order, the indices of slots whose edit flag marks them as
                 // replaceable.
