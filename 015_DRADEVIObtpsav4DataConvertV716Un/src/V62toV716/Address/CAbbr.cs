@@ -51,9 +51,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V62toV716.Address
             Int32 intSize = 0;
             Int32 intIndex = 0;
 
-            // Returns 0 without writing anything when the start index is at or past the last
-            // destination position, so a start on the final slot also converts nothing.
-            if (intStartIndex >= destList.Count - 1)
+            // Returns 0 without writing anything when the start index is past the last
+            // destination position; a start on the final slot still converts into it.
+            if (intStartIndex > destList.Count - 1)
             {
                 return intIndex;
             }
@@ -91,6 +91,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V62toV716.Address
                 // 変換元データを回し、変換先へ格納
                 foreach (DataObjectV62.Device.Address.CAbbr item in sourceList)
                 {
+                    if (intIndex >= intSize) break;
                     // 行先：「」「新規追加」のみフィルタ
                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag eEditFlag = item.EditFlag;
                     // Second pass: only NonUse, New and Modified source entries are written; other
@@ -108,9 +109,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V62toV716.Address
                                 DataObjectV716.Device.Address.CAbbr destItem = destList[saryIndexSrc[intIndex]];
                                 // Overwrites the existing destination item in place, so its other
                                 // settings stay where ConvertItem does not assign them. Slots are
-                                // filled in order, one per accepted source entry; if more source
-                                // entries qualify than slots were collected, the index runs past
-                                // the end of saryIndexSrc.
+                                // filled in order, one per accepted source entry; accepted source
+                                // entries beyond the collected slots are not written.
                                 ConvertItem(item, ref destItem);
                                 intIndex++;
                             }
