@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V65toV716.Address
             int intSourceIndexLen = 0;
             int intDestIndex = 0;
 
-            // Nothing is done unless intStartIndex is at least two below the end. With 5 entries,
-            // a start of 3 is processed but a start of 4 returns 0.
-            if (intStartIndex < (destList.Count - 1))
+            // Nothing is done when intStartIndex is past the last index. With 5 entries,
+            // a start of 4 is processed but a start of 5 returns 0.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // destListにある対象EditFlagのインデックス取得
                 for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
@@ -90,11 +90,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V65toV716.Address
                 // sourceListにあるデータ変換
                 if (intSourceIndexLen > 0)
                 {
-                    // Each qualifying source entry takes the next collected slot in order. The
-                    // code does not check intDestIndex against intSourceIndexLen, so it needs at
-                    // least as many Delete or Modify slots as there are qualifying source entries.
+                    // Each qualifying source entry takes the next collected slot in order.
+                    // Qualifying source entries beyond the Delete or Modify slots are not written.
                     foreach (V65Address.CAbbr source in sourceList)
                     {
+                        if (intDestIndex >= intSourceIndexLen) break;
                         V65Common.CEnumDefine.EEditFlag eEditFlag = V65Common.CEnumDefine.EEditFlag.Appended;
 
                         eEditFlag = source.EditFlag;
