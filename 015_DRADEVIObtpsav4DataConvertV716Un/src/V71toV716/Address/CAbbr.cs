@@ -49,7 +49,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V71toV716.Address
             
         
             //XetzIC_XesÈºÈçÎ¤·
-            if(intStartIndex < (destList.Count - 1))
+            if(intStartIndex <= (destList.Count - 1))
             {
                 //±±ç§±±ÜÅEæ(Ý)ÉÁü
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
@@ -80,6 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V71toV716.Address
                     // so on.
                     foreach(DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr src in sourceList)
                     {
+                        if (intIndex >= intDataEditFlagCount) break;
                         // Source entries whose EditFlag is not NoEdit, Edit or Delete are never
                         // placed in a slot and do not advance intIndex.
                         switch(src.EditFlag)
@@ -90,9 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V71toV716.Address
                                 //M[h¿²¯C_ÅÈ¯êÎÇÁ·é
                                 if (IsEnableSendMode(src) == true) 
                                 { 
-                                    // intIndex is not checked against intDataEditFlagCount, so
-                                    // this line needs at least as many candidate slots as there
-                                    // are kept source entries.
+                                    // Kept source entries beyond the candidate slots are not
+                                    // written.
                                     DRADEVIO.bt.psa.v4.DataObjectV716.Device.Address.CAbbr dest = destList[intDataEditFlagIndex[intIndex]];
                                     // The existing destination object is overwritten in place
                                     // through ref, so the slot keeps its identity and only its
@@ -106,7 +106,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V71toV716.Address
                 }
             }
             // Returns the number of source entries written into slots. It is 0 when intStartIndex
-            // is not below destList.Count - 1 or when no slot is flagged Add or Overwrite.
+            // is past destList.Count - 1 or when no slot is flagged Add or Overwrite.
             return intIndex;
         }
 
