@@ -64,10 +64,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.Address
 
             V53Address.CAbbrCollection refDest = destList;
 
-            // The scan runs only when the start lies before the last element. With Count 5 and
-            // start 4, nothing is scanned and 0 is returned, so the last slot alone is never
-            // refilled.
-            if (intStartIndex < refDest.Count - 1)
+            // The scan runs only when the start is not past the last element. With Count 5 and
+            // start 4, only the last slot is scanned; with start 5, nothing is scanned and 0 is
+            // returned.
+            if (intStartIndex <= refDest.Count - 1)
             {
                 // 対応可能インデックスの確認
                 for (int intIndexDest = intStartIndex; intIndexDest <= refDest.Count - 1; intIndexDest++)
@@ -92,6 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.Address
                     // リストの取得
                     foreach (V716Address.CAbbr obj in sourceList)
                     {
+                        if (intCurrentIndex >= intMaxIndex) break;
                         V53Address.CAbbr dest = null;
 
                         // Source entries with any other edit flag are skipped and use no free
@@ -103,9 +104,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.Address
                             case V716Common.CEnumDefine.EEditFlag.Registered:
                                 if (IsEnableSendMode(obj))
                                 {
-                                    // Free slots are taken in scan order. If more source entries
-                                    // qualify than slots were found, intIndex runs out and the
-                                    // indexing throws; nothing here caps the count.
+                                    // Free slots are taken in scan order. Qualifying source entries
+                                    // beyond the slots found are not written.
                                     dest = refDest[intIndex[intCurrentIndex]];
                                     // 置き換え変換を行う
                                     ConvertItem(obj, ref dest);
@@ -118,7 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV53.Address
             }
 
             // Number of slots actually filled, not the number of source entries. With free slots
-            // at 2 and 5 and three qualifying entries, the third entry fails on the missing slot.
+            // at 2 and 5 and three qualifying entries, the third entry is not written.
             return intCurrentIndex;
         }
 
