@@ -54,10 +54,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.Address
             int convertCnt = 0;
 
             DataObjectV719Device.Address.CAbbrCollection destCollection = destList;
-            // The strict comparison means work is done only when at least two entries lie from the
-            // start index onward. With start 3 and 5 entries, 3 < 4 runs; with start 4 and 5
-            // entries, 4 < 4 skips and 0 is returned.
-            if (intStartIndex < destCollection.Count - 1)
+            // Work is done only when at least one entry lies from the start index onward. With
+            // start 4 and 5 entries, 4 <= 4 runs; with start 5 and 5 entries, 5 <= 4 skips and 0 is
+            // returned.
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 //move間で追加されたオブジェクトのindex格納
                 for (int i = intStartIndex; i <= destCollection.Count - 1; i++)
@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.Address
                     //変換元オブジェクトから値を変換してMove間で追加したオブジェクトへ設定
                     foreach (DataObjectV40Device.Address.CAbbr abbrItem in sourceList)
                     {
+                        if (convertCnt >= moveAddCnt) break;
                         // Source entries with None, Added or Deleted flags that pass the send-mode
                         // check are written into the targets in order. The first match fills the
                         // first target index, the second fills the second, and so on.
@@ -96,9 +97,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V40toV719.Address
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Deleted:
-                                // The number of matching source entries must not exceed the number
-                                // of targets, or targetIndex[convertCnt] is out of range and
-                                // throws IndexOutOfRangeException.
+                                // Matching source entries beyond the number of targets are not
+                                // converted; the loop stops when the targets run out.
                                 if (IsEnableSendMode(abbrItem))
                                 {
                                     var destItem = destCollection[targetIndex[convertCnt]];
