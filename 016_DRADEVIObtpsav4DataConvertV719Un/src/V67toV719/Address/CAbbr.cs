@@ -43,10 +43,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.Address
             int[] arr = null;
             int TargetCount = 0;
             int ConvertCount = 0;
-                // Runs only when at least two entries exist from intStartIndex onward; otherwise
-                // nothing is written and 0 is returned. Example: with 5 entries, start index 3 is
-                // processed but start index 4 is not.
-                if ((intStartIndex < destList.Count - 1))
+                // Runs only when at least one entry exists from intStartIndex onward; otherwise
+                // nothing is written and 0 is returned. Example: with 5 entries, start index 4 is
+                // processed but start index 5 is not.
+                if ((intStartIndex <= destList.Count - 1))
                 {
                     // ConvertListから開始インデックスまで
                     // メインデータが追加の場合カウントアップ
@@ -74,6 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.Address
                     {
                         foreach (DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.CAbbr source in sourceList)
                         {
+                            if (ConvertCount >= TargetCount) break;
                             switch (source.EditFlag)
                             {
                                 // Source entries with any other edit flag are skipped and use no
@@ -84,10 +85,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V67toV719.Address
                                     if ((IsEnableSendMode(source) == true))
                                     {
                                         // Overwrites the existing dest entry in place rather than
-                                        // adding one. There must be at least as many slots as
-                                        // qualifying source entries; one more source entry makes
-                                        // arr(ConvertCount) read past the end and throws
-                                        // IndexOutOfRangeException.
+                                        // adding one. Qualifying source entries beyond the slots are
+                                        // not written.
                                         { var refDest = destList[arr[ConvertCount]]; ConvertItem(source, ref refDest); }
                                         ConvertCount = ConvertCount + 1;
                                     }
