@@ -56,7 +56,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV345.Address
 			int intMoveIndex = 0;
 
 			// 未設定の要素を変更するとき
-			if (intStartIndex < (destList.Count - 1))
+			if (intStartIndex <= (destList.Count - 1))
 			{
 				// This scans from the start index to the end of the list. It collects the
 				// positions of slots marked Delete or NotSet, in list order; these are the slots
