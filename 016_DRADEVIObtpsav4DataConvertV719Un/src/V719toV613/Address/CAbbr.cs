@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV613.Address
             NewObject.CAbbrCollection objDestList = destList;
 
             // 編集側のアイテム数が実機側を下回っていれば
-            if (intStartIndex < objDestList.Count - 1)
+            if (intStartIndex <= objDestList.Count - 1)
             {
                 // 宛先区分ごとにグルーピングされていること
                 {
@@ -93,6 +93,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV613.Address
                     // edit flag or a skipped send mode consume no slot.
                     foreach (OldObject.CAbbr source in sourceList)
                     {
+                        if (addItemNum >= arrayItemNum) break;
                         switch (source.EditFlag)
                         {
                             case ParaType.EEditFlag.Registered:
@@ -101,9 +102,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV613.Address
                                 //宛先情報をコピーする
                                 if (IsEnableSendMode(source))
                                 {
-                                    // There is no check that addItemNum stays below arrayItemNum,
-                                    // so more eligible source entries than Add or Edit slots make
-                                    // this index run past the array.
+                                    // Eligible source entries beyond the Add or Edit slots are not
+                                    // written.
                                     NewObject.CAbbr dest = objDestList[arrayListIndex[addItemNum]];
                                     ConvertItem(source, ref dest);
                                     addItemNum++;
