@@ -61,10 +61,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV711.Address
             int add_cnt = 0;
 
             int tempInt;
-            // Nothing is scanned and zero is returned unless the start index lies before the last
-            // destination row. For example, with 5 rows, a start of 3 scans rows 3 and 4, while a
-            // start of 4 scans nothing.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is scanned and zero is returned when the start index is past the last
+            // destination row. For example, with 5 rows, a start of 3 scans rows 3 and 4, and a
+            // start of 4 scans row 4.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (tempInt = intStartIndex; tempInt <= destList.Count - 1; tempInt++)
                 {
