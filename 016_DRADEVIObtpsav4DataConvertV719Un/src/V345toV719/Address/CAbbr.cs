@@ -53,10 +53,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.Address
             // 前提条件： 7.0以下のアドレス帳の表示有効な　数 ＜ 7.0以下のアドレス帳の最終Index
 
             // 差分によって追加アドレスの集計
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
-                // The scan runs only when intStartIndex is below the last index, so a start index
-                // equal to the last index finds nothing and the method returns 0.
+                // The scan runs only when intStartIndex is not past the last index, so a start index
+                // equal to the last index still scans that entry.
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     // 先に、追加アドレスのみを判定
@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.Address
                 // 差分によって追加アドレスの処理
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.CAbbr source in sourceList)
                 {
+                    if (moveCount >= addCount) break;
                     // 差分によって変更・削除されたアドレスの処理
                     switch (source.EditFlag)
                     {
@@ -97,9 +98,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V345toV719.Address
                             {
                                 // Each convertible source entry with Add, AddUpdate or Update
                                 // consumes the next collected slot, and ConvertItem overwrites
-                                // that existing object in place. If there are more such entries
-                                // than collected slots, IndexAddObj[moveCount] is out of range and
-                                // throws.
+                                // that existing object in place. Such entries beyond the collected
+                                // slots are not written.
                                 DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr dest = destList[IndexAddObj[moveCount]];
                                 ConvertItem(source, ref dest);
                                 moveCount++;
