@@ -41,9 +41,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V422toV719.Address
       int[] intTargetIndex = null;
       int intCount = 0;
       int intEditCount = 0;
-      // The strict comparison skips the case where only the last element is left. With Count 5, a
-      // start of 3 is processed and a start of 4 is not.
-      if (intStartIndex < destList.Count - 1)
+      // The scan runs while the start index is not past the last element. With Count 5, a
+      // start of 4 is processed and a start of 5 is not.
+      if (intStartIndex <= destList.Count - 1)
       {
         #region Add籠⇔では、変更処理を行う
         for (int intLoopCounter = intStartIndex; intLoopCounter <= destList.Count - 1; intLoopCounter += 1)
@@ -73,6 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V422toV719.Address
         {
           foreach (DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CAbbr sourceItem in sourceList)
           {
+            if (intEditCount >= intCount) break;
             #region EditFlagが変更パターンであれば
             // Only source entries flagged Add, Update or Delete are written. Unchanged source
             // entries never use up a slot.
@@ -83,9 +84,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V422toV719.Address
               // advance intEditCount.
               if (IsEnableSendMode(sourceItem))
               {
-                // The n-th accepted source entry is written to the n-th free slot. More accepted
-                // entries than free slots runs past the end of intTargetIndex and throws
-                // IndexOutOfRangeException.
+                // The n-th accepted source entry is written to the n-th free slot. Accepted entries
+                // beyond the free slots are not written.
                 DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr destItem = destList[intTargetIndex[intEditCount]];
                 ConvertItem(sourceItem, ref destItem);
                 intEditCount += 1;
