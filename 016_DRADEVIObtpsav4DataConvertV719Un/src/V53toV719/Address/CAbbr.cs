@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V53toV719.Address
             int intAddCount = 0;
             int intMoveCount = 0;
 
-            // The slot scan runs only when intStartIndex is below the last index, so a start index
-            // equal to the last index moves nothing and returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // The slot scan runs only when intStartIndex is not past the last index, so a start index
+            // equal to the last index still scans that entry.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects the positions of destination entries marked New or Modify, from
                 // intStartIndex on; these are the only slots that source entries may overwrite.
@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V53toV719.Address
                     // second to index 5.
                     foreach (V53.Address.CAbbr source in sourceList)
                     {
+                        if (intMoveCount >= intAddCount) break;
                         switch (source.EditFlag)
                         {
                             case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -96,9 +97,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V53toV719.Address
 
                                 if (IsEnableSendMode(source))
                                 {
-                                    // intMoveCount is never compared with intAddCount, so more
-                                    // eligible source entries than collected slots would index
-                                    // past the end of arrAddIndex.
+                                    // Eligible source entries beyond the collected slots are not
+                                    // written.
                                     V719.Address.CAbbr dest = destList[arrAddIndex[intMoveCount]];
                                     ConvertItem(source, ref dest);
                                     intMoveCount++;
