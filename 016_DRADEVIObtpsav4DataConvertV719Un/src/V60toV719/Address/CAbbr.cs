@@ -54,10 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V60toV719.Address
             int start = -1;
             int end = -1;
 
-            // The comparison is against Count - 1, so a start index equal to the last slot also
-            // skips the scan and returns 0. For example, with 10 slots, a start of 9 moves
-            // nothing, while a start of 8 scans slots 8 and 9.
-            if (intStartIndex < destList.Count - 1)
+            // The scan runs when the start index is not past the last slot. For example, with 10
+            // slots, a start of 9 scans slot 9, while a start of 8 scans slots 8 and 9.
+            if (intStartIndex <= destList.Count - 1)
             {
 
                 start = intStartIndex;
@@ -82,6 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V60toV719.Address
                 {
                     foreach (DataObjectV60.Device.Address.CAbbr item in sourceList)
                     {
+                        if (intMoveCount >= intDestModifyCount) break;
                         CEnumDefine.EEditFlag flagEditFlag = item.EditFlag;
                         // Only entries flagged Nothing, Add or Modify are moved, so source entries
                         // with any other flag are not carried into the destination.
@@ -91,10 +91,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V60toV719.Address
                         {
                             if (IsEnableSendMode(item))
                             {
-                                // Each moved entry takes the next collected slot index. This
-                                // assumes there are at least as many qualifying source entries'
-                                // slots as entries; once intMoveCount reaches intDestModifyCount
-                                // the array index goes out of range and throws.
+                                // Each moved entry takes the next collected slot index. Once
+                                // intMoveCount reaches intDestModifyCount, the remaining entries
+                                // are not moved.
                                 DataObjectV719.Device.Address.CAbbr destItem =
                                     destList[ArrayDestModifyIndexList[intMoveCount]];
                                 // destItem is non-null here, so ConvertItem overwrites the
