@@ -54,9 +54,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV422.Address
             int outCount = 0;
 
             DataObjectV422.Device.Address.CAbbrCollection tmpList = destList;
-            // Work is done only when the start index is before the last element. For example, with
-            // Count 5 the start must be 0 to 3; otherwise nothing is written and 0 is returned.
-            if (intStartIndex < tmpList.Count - 1)
+            // Work is done only when the start index is not past the last element. For example, with
+            // Count 5 the start must be 0 to 4; otherwise nothing is written and 0 is returned.
+            if (intStartIndex <= tmpList.Count - 1)
             {
                 //現在一時バッファに記憶されているリストの配列インデックスを作る
                 for (int idx = intStartIndex; idx <= tmpList.Count - 1; idx++)
@@ -88,6 +88,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV422.Address
                     //本体から転送先にコピー
                     foreach (DataObjectV719.Device.Address.CAbbr sWork in sourceList)
                     {
+                        if (outCount >= iIndexArray) break;
                         //転送対象物かどうか
                         switch (sWork.EditFlag)
                         {
@@ -105,9 +106,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV422.Address
                                     //編集対象オブジェクトへの変換と取得
                                     ConvertItem(sWork, ref dWork);
                                     // The n-th accepted source entry is written into the n-th
-                                    // recorded slot. The source must not hold more accepted
-                                    // entries than there are slots, or intWork[outCount] runs past
-                                    // the array and throws IndexOutOfRangeException.
+                                    // recorded slot. Accepted entries beyond the slots are not
+                                    // written.
                                     outCount += 1;
                                 }
                                 break;
