@@ -60,10 +60,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV60.Address
             DRADEVIO.bt.psa.v4.DataObjectV60.Device.Address.CAbbrCollection dest = destList;
 
             // CurrentIndexªÅêÁÄàÈÂê½ÎðÆ
-            if (intStartIndex < dest.Count - 1)
+            if (intStartIndex <= dest.Count - 1)
             {
                 // Scans from intStartIndex to the end of destList. The scan runs only when
-                // intStartIndex is below Count - 1, so a start at the last index or beyond changes
+                // intStartIndex is not past Count - 1, so a start beyond the last index changes
                 // nothing and returns 0.
                 for (int anItemIndex = intStartIndex; anItemIndex <= dest.Count - 1; anItemIndex++)
                 {
