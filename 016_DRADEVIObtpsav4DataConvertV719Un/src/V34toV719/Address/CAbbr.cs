@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.Address
 			int[] intList = null;
 			int intIndexList = 0;
 			int intUpdateTargetNoCounter = 0;
-			// This is a strict test against Count - 1, so when intStartIndex is the last index
-			// nothing is scanned and the result is 0.
-			if (intStartIndex < destList.Count - 1)
+			// When intStartIndex is past the last index nothing is scanned and the result is 0; a
+			// start on the last index still scans that entry.
+			if (intStartIndex <= destList.Count - 1)
 			{
 				for (int x = intStartIndex; x <= destList.Count - 1; x++)
 				{
@@ -88,14 +88,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.Address
 				{
 					foreach (V34CAbbr abbr in sourceList)
 					{
+						if (intUpdateTargetNoCounter >= intIndexList) break;
 						// Only Mod, NEW and Non source entries are moved; deleted and initialising
 						// entries are skipped.
 						if (abbr.EditFlag == DataObjectV34CEnumDefine.Modified || abbr.EditFlag == DataObjectV34CEnumDefine.Appended || abbr.EditFlag == DataObjectV34CEnumDefine.Registered)
 						{
 							if (IsEnableSendMode(abbr))
 							{
-								// Each accepted entry takes the next freed slot in order, so the
-								// counter must stay below the number of freed slots found.
+								// Each accepted entry takes the next freed slot in order; entries
+								// beyond the freed slots found are not written.
 								V719CAbbr tmp = destList[intList[intUpdateTargetNoCounter]];
 								// Converts in place onto the existing dest object; its EditFlag
 								// becomes the source's flag.
