@@ -55,9 +55,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V611toV719.Address
             int intMoveCount = 0;
             int i;
 
-            // The guard is strict, so a start index on the last slot (or beyond) moves nothing and
-            // returns 0, even if that last slot is free.
-            if (intStartIndex < destList.Count - 1)
+            // A start index on the last slot still moves into that slot when it is free; a start
+            // beyond it moves nothing and returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (i = intStartIndex; i <= destList.Count - 1; i++)
                 {
