@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.Address
             int intImploeCount = 0;  // 接続装置用短縮先情報 実装数
 
             // 未登録エリアが無い場合は処理終了（「短縮値IDでの物理データ数+1」）
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 実装対象リスト作成：未実装、更新の件数確保
                 for (int intCount = intStartIndex; intCount <= destList.Count - 1; intCount++)
@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.Address
                     // 構成管理設定値リストを反映する
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr item in sourceList)
                     {
+                        if (intImploeCount >= intCheckCount) break;
                         // Source entries with any flag other than None, New or Modify are ignored
                         // and use up no slot.
                         DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag _flag = item.EditFlag;
@@ -98,9 +99,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.Address
                             // [SendModeType=4(ApplicationSetting)] or [SendModeType=11-12(BinaryFax)]の場合は、スキップする。
                             if (IsEnableSendMode(item))
                             {
-                                // There is no check against intCheckCount. When more source
-                                // entries qualify than there are slots, this indexing throws
-                                // IndexOutOfRangeException.
+                                // Qualifying source entries beyond intCheckCount slots are not
+                                // written.
                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Address.CAbbr _destItem = destList[intArray[intImploeCount]];
                                 // The existing destination object is updated in place; the list
                                 // keeps the same reference, so nothing needs to be reassigned.
@@ -111,7 +111,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV52.Address
                         }
                     }
                 }
-            } // if (intStartIndex < destList.Count - 1)
+            } // if (intStartIndex <= destList.Count - 1)
 
             // Returns 0 when there is no room or no matching slot; otherwise returns the number of
             // slots overwritten.
