@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV65.Address
             int intWkIndex = 0;
             int intRetConvert = 0;
 
-            // Nothing is reused unless intStartIndex is below the last index. With 5 entries, a
-            // start of 4 or more returns 0 at once.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is reused when intStartIndex is past the last index. With 5 entries, a
+            // start of 5 or more returns 0 at once.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 箇所特定
                 for (int intItem = intStartIndex; intItem <= destList.Count - 1; intItem++)
