@@ -65,9 +65,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V74toV719.Address
             // never replaced.
             DataObjectV719.Device.Address.CAbbrCollection refDestList = destList;
 
-            // Runs only when the start index lies before the last element; otherwise nothing
-            // changes and 0 is returned. For example, with Count 5 the start index must be 0 to 3.
-            if (intStartIndex < refDestList.Count - 1)
+            // Runs only when the start index is not past the last element; otherwise nothing
+            // changes and 0 is returned. For example, with Count 5 the start index must be 0 to 4.
+            if (intStartIndex <= refDestList.Count - 1)
             {
                 // 移送対象の検索
                 for (i = intStartIndex; i <= refDestList.Count - 1; i++)
