@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V61toV719.Address
 
 			V719.Device.Address.CAbbrCollection newList = destList;
 
-			// Nothing happens when intStartIndex is at or past the last index, so a start on the
-			// final entry alone is never scanned and 0 is returned.
-			if (intStartIndex < newList.Count - 1)
+			// Nothing happens when intStartIndex is past the last index; a start on the final
+			// entry still scans that entry.
+			if (intStartIndex <= newList.Count - 1)
 			{
 				for (int i = intStartIndex; i <= newList.Count - 1; i++)
 				{
@@ -84,6 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V61toV719.Address
 					// qualifying source entry overwrites the n-th New or Edit slot.
 					foreach (V61.Device.Address.CAbbr source in sourceList)
 					{
+						if (len >= intIndex) break;
 						//編集状態が都合いい奴だけ処理
 						switch (source.EditFlag)
 						{
@@ -95,9 +96,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V61toV719.Address
 								
 								if (IsEnableSendMode(source))
 								{
-									// Indexing assumes there are no more qualifying source entries
-									// than collected slots; one more would run past the end of
-									// a_tmpArray.
+									// Qualifying source entries beyond the collected slots are not
+									// written.
 									V719.Device.Address.CAbbr dest = newList[a_tmpArray[len]];
 									ConvertItem(source, ref dest);
 
