@@ -57,10 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V65toV719.Address
             int intIndexesIndex = 0;
             int intChangeCount = 0;
 
-            // Nothing is done unless at least two destination entries lie at or after
-            // intStartIndex; with intStartIndex equal to Count - 1 the method returns 0 without
-            // looking at that last entry.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is done when intStartIndex is past the last index; with intStartIndex equal
+            // to Count - 1 only that last entry is looked at.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // 変更が必要なアドレス帳のインデックスを取得
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
