@@ -53,9 +53,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV54.Address
             int     intTmp      = 0;
             int     intSendMode = 0;
 
-            // Nothing is moved unless intStartIndex lies before the last element, so a start at
-            // the last slot or beyond returns 0.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved when intStartIndex is past the last element, so a start beyond
+            // the last slot returns 0.
+            if (intStartIndex <= destList.Count - 1)
             {
                 int intLoop;
                 for (intLoop = intStartIndex; intLoop <= (destList.Count - 1); intLoop++)
@@ -82,6 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV54.Address
                 {
                     foreach (CDataObjV719.CAbbr source in sourceList)
                     {
+                        if (intSendMode >= intTmp) break;
                         // Only NoEdit, Modify and Delete sources are moved; any other edit flag is
                         // skipped without using a slot.
                         switch (source.EditFlag)
@@ -92,8 +93,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV54.Address
                                 if (IsEnableSendMode(source))
                                 {
                                     // Each movable source fills the next collected slot in order;
-                                    // there is no check that the slot count covers every movable
-                                    // source.
+                                    // movable sources beyond the collected slots are not written.
                                     CDataObjV54.CAbbr dest = destList[index[intSendMode]];
                                     ConvertItem(source, ref dest);
                                     intSendMode++;
