@@ -76,10 +76,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV62.Address
 			// in the caller's list.
 			CAbbrCollection AcddrList = destList;
 
-			// When intStartIndex is at or past the last index, nothing is moved and 0 is returned.
-			// For example, with 5 entries and a start of 4 the body is skipped, so the final entry
-			// is never considered.
-			if (intStartIndex < (AcddrList.Count - 1))
+			// When intStartIndex is past the last index, nothing is moved and 0 is returned.
+			// For example, with 5 entries and a start of 4 only the final entry is considered.
+			if (intStartIndex <= (AcddrList.Count - 1))
 			{
 				//対象リストのEditFlag==＝AddedもしくはModifyのindexを取得
 				//取得できた配列の長さが移送対象件数(destList = 利用登録サーバ数から+1しています)
@@ -104,6 +103,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV62.Address
 					// source goes into the n-th slot, with no key comparison.
 					foreach (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr source in sourceList)
 					{
+						if (iNowKou >= iTotalCount) break;
 						//Noneの時はそのまま
 
 						if (source.EditFlag == DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Registered ||
@@ -115,9 +115,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV62.Address
 							if (IsEnableSendMode(source))
 							{
 
-								// iIndex is not bounds-checked here; this relies on there being at
-								// least as many Added/Modify slots as qualifying source entries,
-								// otherwise an IndexOutOfRangeException is thrown.
+								// Qualifying source entries beyond the Added/Modify slots are not
+								// written.
 								DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbr dest = AcddrList[iIndex[iNowKou]];
 								// The ref local is pre-filled with an existing entry, so
 								// ConvertItem overwrites it in place rather than allocating a new
