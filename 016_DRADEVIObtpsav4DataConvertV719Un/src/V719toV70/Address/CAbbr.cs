@@ -74,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV70.Address
             int IntConvCounter = 0;
 
             //　①最初編集フラグのみを Index を算出する
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -104,6 +104,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV70.Address
                     // source items.
                     foreach (KOBA.CAbbr source in sourceList)
                     {
+                        if (IntConvCounter >= IntEditIndex) break;
                         BCEDEF.EEditFlag flg = source.EditFlag;
                         if (flg == BCEDEF.EEditFlag.Registered
                                 || flg == BCEDEF.EEditFlag.Appended
@@ -113,9 +114,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV70.Address
                             // with CreateCollection's filtering.
                             if (IsEnableSendMode(source))
                             {
-                                // There is no bound check against IntEditArray.Length; more
-                                // qualifying source items than edited slots throws
-                                // IndexOutOfRangeException.
+                                // Qualifying source items beyond the edited slots are not
+                                // written.
                                 VOBA.CAbbr dest = destList[IntEditArray[IntConvCounter]];
                                 ConvertItem(source, ref dest);
                                 IntConvCounter += 1;
