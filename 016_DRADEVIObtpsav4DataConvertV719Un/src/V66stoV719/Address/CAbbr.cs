@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.Address
             CAbbrCollection moveDestCollection = destList;
             int intListCount = 0;
             //移動開始インデックスが移動先リストの終端の次以外なら処理実施
-            if (intStartIndex < (moveDestCollection.Count - 1))
+            if (intStartIndex <= (moveDestCollection.Count - 1))
             {
                 //移動元リストと同じインデックスを利用
                 for (int syncDestIndex = intStartIndex; syncDestIndex <= (moveDestCollection.Count - 1); syncDestIndex++)
@@ -92,6 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.Address
                     //移動元リストのデータを移動先リストの差分を応じて移動
                     foreach (DataObjectV66s.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intWriteDestIndex >= intListCount) break;
                         // Source entries flagged Del or any other value are ignored here, so they
                         // consume no destination slot.
                         DataObjectV66s.Device.Common.CEnumDefine.EEditFlag eEditFlag = source.EditFlag;
@@ -101,9 +102,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V66stoV719.Address
                             //ケアセンター管理対象外のため、変換しない
                             if (IsEnableSendMode(source))
                             {
-                                // Nothing stops intWriteDestIndex from passing the number of
-                                // collected slots. If more eligible source entries exist than
-                                // Add/Del slots, this indexing throws IndexOutOfRangeException.
+                                // Eligible source entries beyond the Add/Del slots are not
+                                // written.
                                 DataObjectV719.Device.Address.CAbbr dest = moveDestCollection[arrMoveDestItemIndexList[intWriteDestIndex]];
                                 // dest already refers to an existing entry, so ConvertItem updates
                                 // it in place and its return value is not needed.
