@@ -52,10 +52,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV32.Address
             // intStartIndex onward.
             int intCount = 0;
             int intEditIndexCount = 0; // 有効な変更対象アドレス帳の数
-            // The strict "<" means no scan happens when intStartIndex is the last index. With 5
-            // entries and a start of 4, the last entry is never considered and the method returns
-            // 0.
-            if (intStartIndex < (destList.Count - 1))
+            // No scan happens when intStartIndex is past the last index. With 5 entries and a
+            // start of 4, the last entry is still considered.
+            if (intStartIndex <= (destList.Count - 1))
             {
                 for (int intEAbbr = intStartIndex; intEAbbr <= destList.Count - 1; intEAbbr++)
                 {
@@ -84,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV32.Address
                 // first slot, the second to the next, and so on.
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr EAbbr in sourceList)
                 {
+                    if (intEditIndexCount >= intCount) break;
                     DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag eEditFlag = EAbbr.EditFlag;
                     if (eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Appended ||
                         eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Modified ||
@@ -91,9 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV32.Address
                     {
                         if (IsEnableSendMode(EAbbr))
                         {
-                            // intEditIndexCount is not checked against intCount, so the pairing
-                            // depends on there being at least as many edit slots as matching
-                            // source entries.
+                            // Matching source entries beyond the edit slots are not
+                            // written.
                             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr dest = destList[intEditIndex[intEditIndexCount]];
 
                             // 変更対象を変更する
