@@ -75,10 +75,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.Address
 
 			CAbbrCollection destination = destList;
 
-			// Nothing is done unless at least two destination entries lie at or after
-			// intStartIndex; an empty list, or a start index at or past the last position, returns
-			// zero.
-			if (intStartIndex < (destination.Count - 1)) // Loads the converted information if the start index less than old (destination) size. 
+			// Nothing is done when the start index is past the last position; an empty list
+			// returns zero.
+			if (intStartIndex <= (destination.Count - 1)) // Loads the converted information if the start index less than old (destination) size. 
 			{ // 開始の索引が(変換先の)従来の大きさより小さければ、変更された情報を詰め込む。
 
 				// The upper bound is inclusive, so the last destination entry is examined too.
@@ -112,6 +111,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV512s.Address
 					// overwrites the second, and so on.
 					foreach (DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr sourceItem in sourceList) // Converts the changed information from 7190 version. 
 					{ // 変更された情報を7190バージョンからコンバートします。
+						if (sourceIndex >= theChangedInfoCount) break;
 						DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag theEditFlag = sourceItem.EditFlag;
 
 						// The flag test uses the source item's own edit flag, which is a separate
