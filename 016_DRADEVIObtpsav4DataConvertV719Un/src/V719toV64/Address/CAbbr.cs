@@ -49,7 +49,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV64.Address
             int n = 0; 
 
             // 変換先から、未処理の差分があるアイテムを抜き出す
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in order, the destination positions from intStartIndex onward whose
                 // EditFlag is ADD or UPDATE; source entries are later matched to these positions
@@ -75,10 +75,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV64.Address
             if (i > 0)
             {
                 // Source entries with DELETE, ADD or UPDATE and a send mode the older format can
-                // hold are paired in order with the collected positions. The count of such entries
-                // must not be larger than i, or indexList[n] goes past the end.
+                // hold are paired in order with the collected positions. Such entries beyond i are
+                // not written.
                 foreach (DataObjectV719.Device.Address.CAbbr cAbbr in sourceList)
                 {
+                    if (n >= i) break;
                     switch (cAbbr.EditFlag)
                     {
                         case DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
