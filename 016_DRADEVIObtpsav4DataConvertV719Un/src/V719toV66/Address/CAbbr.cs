@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV66.Address
             int intMoveCounts = 0;
 
             // 転送元データ件数と同数以上のお気に入りキー情報が登録されているオブジェクトリストか
-            if (intStartIndex < (destList.Count - 1))
+            if (intStartIndex <= (destList.Count - 1))
             {
                 // 登録が可能なFavoritAttributeのインデックスを配列に格納
                 for (int intIndex = intStartIndex; intIndex <= (destList.Count - 1); intIndex++)
@@ -89,6 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV66.Address
                     // 短縮件数分ループする
                     foreach (V719.Address.CAbbr cAbbr in sourceList)
                     {
+                        if (intMoveCounts >= intElementCounts) break;
                         // Source entries flagged None, Edit or Delete are moved; other flags are
                         // skipped without taking up a target slot.
                         switch (cAbbr.EditFlag)
@@ -99,10 +100,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV66.Address
                                 // 送信モードが不正でない場合のみ変換
                                 if (IsEnableSendMode(cAbbr))
                                 {
-                                    // The n-th moved entry overwrites the n-th free slot. More
-                                    // movable source entries than free slots pushes intMoveCounts
-                                    // past the end of intIndeces, and indexing it throws
-                                    // IndexOutOfRangeException.
+                                    // The n-th moved entry overwrites the n-th free slot. Movable
+                                    // source entries beyond the free slots are not written.
                                     V66.Address.CAbbr destAbbr = destList[intIndeces[intMoveCounts]];
                                     // Overwrites the existing destination object in place. Its
                                     // EditFlag is replaced by the value mapped from the source.
