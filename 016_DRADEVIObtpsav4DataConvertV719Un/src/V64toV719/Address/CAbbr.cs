@@ -61,9 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V64toV719.Address
             DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbrCollection destCollection
                 = destList as DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbrCollection;
 
-            // Nothing is refilled unless the start index comes before the last destination slot. A
-            // start index equal to Count - 1 returns 0 and leaves that final slot alone.
-            if (intStartIndex < destCollection.Count - 1)
+            // Nothing is refilled when the start index is past the last destination slot. A
+            // start index equal to Count - 1 still refills that final slot.
+            if (intStartIndex <= destCollection.Count - 1)
             {
                 // MIPS対応毎 [Edit(3)]と[Delete(2)]を消去しリストを作り直すので、該当以外のインデックス取得
                 for (int i = intStartIndex; i <= destCollection.Count - 1; i++)
@@ -102,6 +102,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V64toV719.Address
                     // sourceList.EditFlag == [New(1)]と[None(0)]申請書の変更分を取得
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV64.Device.Address.CAbbr item in sourceList)
                     {
+                        if (dest_counter >= counter) break;
 
                         DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag sourceEditFlag = item.EditFlag;
                         if (sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -114,9 +115,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V64toV719.Address
                             if (IsEnableSendMode(item))
                             {
                                 // The nth accepted source entry overwrites the nth recorded slot.
-                                // If more entries are accepted than slots were recorded, the array
-                                // index goes out of range. Callers must deal with the capacity
-                                // overrun, as the header says.
+                                // Entries accepted beyond the recorded slots are not written; the
+                                // returned count shows callers the capacity overrun the header
+                                // speaks of.
                                 DRADEVIO.bt.psa.v4.DataObjectV719.Device.Address.CAbbr dest = destList[arrWork[dest_counter]];
                                 // Because dest is not null, ConvertItem fills the existing V719
                                 // object in place. The collection keeps the same reference at that
