@@ -61,9 +61,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV401.Address
             int indexCount = 0;
             int count = 0;
 
-            // Nothing is written unless the start index is below the last index; a start equal to
-            // Count - 1, or a destination with one entry or none, returns zero.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is written when the start index is past the last index; an empty
+            // destination returns zero.
+            if (intStartIndex <= destList.Count - 1)
             {
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
@@ -86,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV401.Address
                 {
                     foreach (DataObject79.CAbbr source in sourceList)
                     {
+                        if (count >= indexCount) break;
                         // Only NEW, REQUEST and INVALID source entries are moved; every other flag
                         // is skipped without using a slot.
                         switch (source.EditFlag)
@@ -93,9 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV401.Address
                             case DataObjectCommon79.CEnumDefine.EEditFlag.Appended:
                             case DataObjectCommon79.CEnumDefine.EEditFlag.Registered:
                                 // Each source entry that passes this filter takes the next free
-                                // slot, so the first free slot gets the first such entry. When
-                                // accepted entries outnumber the free slots, indexList[count] runs
-                                // past the array and throws IndexOutOfRangeException.
+                                // slot, so the first free slot gets the first such entry. Accepted
+                                // entries beyond the free slots are not written.
                                 if (IsEnableSendMode(source))
                                 {
                                     DataObject401.CAbbr dest = destList[indexList[count]];
