@@ -63,7 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV79.Address
              V79Dest.CAbbrCollection LowestBasedList = destList;
 
              //変更可能な残りがあり、保存情報がある場合 新規作成か上書き保存の場合
-             if (intStartIndex < LowestBasedList.Count - 1)
+             if (intStartIndex <= LowestBasedList.Count - 1)
              {
                  //変更したいものを探す。
                  //変更後の最大値までLOOP
@@ -86,6 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV79.Address
                  {
                      foreach (V719Src.CAbbr source in sourceList)
                      {
+                         if (intChangedListCount >= intChangedNoCount) break;
                          // Any source flag other than Add, Update or Delete is skipped and uses no
                          // slot. Each converted source then takes the next collected slot in
                          // order.
@@ -96,10 +97,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV79.Address
                              case DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                  if (IsEnableSendMode(source))
                                  {
-                                     // This assumes there are at least as many convertible sources
-                                     // as collected slots. One more convertible source than slots
-                                     // makes the index run past the end of changedArrayNo and
-                                     // throws.
+                                     // Convertible sources beyond the collected slots are not
+                                     // written.
                                      V79Dest.CAbbr changedItem = LowestBasedList[changedArrayNo[intChangedListCount]];
                                      // Overwrites the existing destination object in place, so
                                      // destList sees the change without the element being
