@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.Address
 
             var tmpDestList = destList;
             // 移動先のカウントが、ゼロ以上の場合
-            if (intStartIndex < tmpDestList.Count - 1)
+            if (intStartIndex <= tmpDestList.Count - 1)
             {
                 // ソースの件数分ループ
                 for (int i = intStartIndex; i <= tmpDestList.Count - 1; i++)
@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.Address
                     // ソースの件数分ループ
                     foreach (DataObjectV30.Device.Address.CAbbr source in sourceList)
                     {
+                        if (intCount >= intSize) break;
                         // ソースの編集フラグ
                         DataObjectV30.Device.Common.CEnumDefine.EEditFlag enumEdit = source.EditFlag;
 
