@@ -43,9 +43,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V42toV722.Address
             int[] arrCheckIndex = null;
             int iCheck_Counter = 0;
             int iMatch_Counter = 0;
-            // Nothing is moved unless intStartIndex is below the last index; with four entries, a
-            // start of 3 or more returns 0 and leaves destList untouched.
-            if (intStartIndex < destList.Count - 1)
+            // Nothing is moved when intStartIndex is past the last index; with four entries, a
+            // start of 4 or more returns 0 and leaves destList untouched.
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Collects, in order, the indexes at or after intStartIndex whose flag is Edit or
                 // Add; other flags are passed over and keep their data.
