@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.Address
             int iCountSucceed = 0;
 
             // In the Transfer-Destination Index Number, Search all Index numbers that become [Add or Edit].
-            if (intStartIndex < destList.Count - 1)
+            if (intStartIndex <= destList.Count - 1)
             {
                 // Only destination rows from intStartIndex onward count, and only ADD or EDT rows.
                 // Their positions are gathered in order so source entries can be written into them
@@ -94,6 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.Address
                 {
                     foreach (DataObjectV716.Device.Address.CAbbr source in (System.Collections.CollectionBase)sourceList)
                     {
+                        if (iCountSucceed >= iCountIndex) break;
                         DataObjectV716.Device.Common.CEnumDefine.EEditFlag editFlag = source.EditFlag;
                         // If it is [Add or Edit], it will execute the transferring process
                         if (editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended
@@ -105,9 +106,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.Address
                             if (true == IsEnableSendMode(source))
                             {
                                 // The n-th accepted source entry fills the n-th gathered
-                                // destination row. Nothing checks iCountSucceed against
-                                // iCountIndex, so more accepted sources than slots indexes past
-                                // the end of iIndex.
+                                // destination row. Accepted sources beyond iCountIndex are not
+                                // written.
                                 DataObjectV722.Device.Address.CAbbr dest = destList[iIndex[iCountSucceed]];
                                 // The existing destination object is overwritten in place. Fields
                                 // that ConvertItem does not set keep their old values.
@@ -120,7 +120,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V716toV722.Address
                 }
             }
 
-            // The source loop and the slot matching run only when intStartIndex is below
+            // The source loop and the slot matching run only when intStartIndex is not past
             // destList.Count - 1. Otherwise, including on an empty destList, the result is 0 and
             // nothing is changed.
             return iCountSucceed;
