@@ -42,9 +42,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV31.Address {
 			int intReturnValue = 0;
 				
 			V3Device.Address.CAbbrCollection CollectionTmp = destList;
-			// With intStartIndex at or past the last index the method returns 0 and leaves
-			// destList untouched, so a one-element list is never written.
-			if (intStartIndex < CollectionTmp.Count - 1) {
+			// With intStartIndex past the last index the method returns 0 and leaves
+			// destList untouched.
+			if (intStartIndex <= CollectionTmp.Count - 1) {
 				// まず、コピー先の編集フラグ変更可能項目を調べ、
 				// arryDestIndexListに、このIndexを列挙する。
 				for(int intIndex = intStartIndex; intIndex <= CollectionTmp.Count - 1; intIndex++) {
@@ -72,6 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV31.Address {
 					// item that is Edit, Add or Delete and has a usable send mode goes into the
 					// k-th collected slot.
 					foreach (V4Device.Address.CAbbr sourceItem in sourceList) {
+						if (intCnt >= intDestCnt) break;
 						V4Device.Common.CEnumDefine.EEditFlag flag = sourceItem.EditFlag;
 						if (flag == V4Device.Common.CEnumDefine.EEditFlag.Modified || flag == V4Device.Common.CEnumDefine.EEditFlag.Appended || flag == V4Device.Common.CEnumDefine.EEditFlag.Deleted) {
 							// Only items that pass here consume a destination slot, so filtered
