@@ -6,6 +6,7 @@ using V722 = DRADEVIO.bt.psa.v4.DataObjectV722.Device;
 using V20toV722 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V20toV722;
 using V722toV20 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20;
 using V31toV722 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722;
+using V722toV31 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV31;
 
 namespace DataConvertCs.Tests
 {
@@ -54,6 +55,23 @@ namespace DataConvertCs.Tests
 
             Assert.Equal("All", limit.EnablePrintSend2);
             Assert.Equal("Off", limit.EnablePrint2);
+        }
+
+        [Fact]
+        public void SpeedDialsMovedDownToV31FillAStartOnTheLastSlotAndStopWhenTheSlotsRunOut()
+        {
+            // The V3.1 list's last entry is its only free slot: the first of two qualifying V7.22
+            // entries fills it, and the second finds no slot left.
+            var abbrs = V20toV722.CConvertDevice.DataDatatoV722(V20Sample.NewData(fax: true), new CAppOption(), false).Address.AbbrCollection;
+            abbrs[0].EditFlag = V722.Common.CEnumDefine.EEditFlag.Modified;
+            abbrs.Add(abbrs[0]);
+            V31.Address.CAbbrCollection dest = V722toV31.Address.CAbbr.CreateCollection(abbrs);
+            dest[0].EditFlag = V31.Common.CEnumDefine.EEditFlag.Registered;
+            dest[1].EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified;
+            dest[1].Name = "free";
+
+            Assert.Equal(1, V722toV31.Address.CAbbr.MoveCollection(abbrs, ref dest, 1));
+            Assert.Equal("Sales", dest[1].Name);
         }
     }
 }
