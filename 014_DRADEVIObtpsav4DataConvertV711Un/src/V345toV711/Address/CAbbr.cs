@@ -40,9 +40,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V345toV711.Address
             int[] intChangeIndexs = null;
             int intRecordCount = 0;
             int intSetCount = 0;
-            // Nothing is done unless at least two entries remain at or after the start index; with
-            // Count 5, a start index of 3 proceeds and 4 returns 0.
-            if (intStartIndex < ((System.Collections.CollectionBase)destList).Count - 1)
+            // Nothing is done when the start index is past the last entry; with Count 5, a start
+            // index of 4 proceeds and 5 returns 0.
+            if (intStartIndex <= ((System.Collections.CollectionBase)destList).Count - 1)
             {
                 for (int i = intStartIndex; i <= ((System.Collections.CollectionBase)destList).Count - 1; i++)
                 {
