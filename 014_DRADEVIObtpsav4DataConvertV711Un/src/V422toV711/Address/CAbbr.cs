@@ -49,9 +49,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V422toV711.Address
             int iCount = 0;
             int intSize = 0;
 
-            // Nothing is written unless at least two entries lie at or after the start index; with
-            // the start on the last entry, past the end, or an empty list, the method returns 0.
-            if (intStartIndex < (destList.Count) - 1)
+            // Nothing is written when the start index is past the last entry; with the start past
+            // the end, or an empty list, the method returns 0.
+            if (intStartIndex <= (destList.Count) - 1)
             {
                 {
                     // Scans from the start index to the end, collecting Dirty and
