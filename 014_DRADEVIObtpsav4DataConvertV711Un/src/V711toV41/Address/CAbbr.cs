@@ -83,6 +83,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV41.Address
                     //変更分を処理
                     foreach (DataObjectV711.Device.Address.CAbbr source in sourceList)
                     {
+                        if (count >= intindex) break;
                         // Entries with any other edit flag, such as a deleted one, are skipped and
                         // do not use up a destination slot.
                         if (source.EditFlag == DataObjectV711.Device.Common.CEnumDefine.EEditFlag.Registered ||
@@ -94,8 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV711.UnityToUnity.V711toV41.Address
                             {
                                 // Qualifying sources fill the recorded slots in order: the first
                                 // one goes to arrIndexNo[0], the second to arrIndexNo[1], and so
-                                // on. The number of qualifying sources must not exceed the slots
-                                // found, or this indexing throws.
+                                // on. Qualifying sources beyond the slots found are not written.
                                 DataObjectV41.Device.Address.CAbbr dest = destList[arrIndexNo[count]];
                                 // The existing destination object is overwritten in place, so
                                 // fields that ConvertItem does not assign keep their earlier
