@@ -53,9 +53,9 @@ public class CAbbr
             int[] arrayList = null;
             int intCount = 0;
             int i = 0;
-            // Returns 0 when intStartIndex is the last index or beyond. For example, with Count 5
-            // and start 4, slot 4 is never examined.
-            if (destList.Count - 1 <= intStartIndex)
+            // Returns 0 when intStartIndex is past the last index. For example, with Count 5
+            // and start 4, slot 4 is still examined.
+            if (destList.Count - 1 < intStartIndex)
             {
                 return intDestListIndex;
             }
@@ -83,14 +83,14 @@ public class CAbbr
             // sourceListの有効なアイテムのみ、destListに上書き
             foreach (V3.DataObjectV32.Device.Address.CAbbr sourceItem in sourceList)
             {
+                if (intDestListIndex >= intCount) break;
                 switch (sourceItem.EditFlag)
                 {
                     case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
                     case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:
                     case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
-                        // Deleted source entries and unsupported send modes consume no slot. The
-                        // eligible entries must not outnumber the collected slots, or indexing
-                        // arrayList throws IndexOutOfRangeException.
+                        // Deleted source entries and unsupported send modes consume no slot.
+                        // Eligible entries beyond the collected slots are not written.
                         if (CAbbr.IsEnableSendMode(sourceItem))
                         {
                             // The existing destination entry is overwritten in place, including
