@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V422toV722.Address
             int iCount = 0;
             int intSize = 0;
 
-            // Nothing is written unless at least two entries lie at or after the start index; with
-            // the start on the last entry, past the end, or an empty list, the method returns 0.
-            if (intStartIndex < (destList.Count) - 1)
+            // Nothing is written when the start index is past the last entry; with the start past
+            // the end, or an empty list, the method returns 0.
+            if (intStartIndex <= (destList.Count) - 1)
             {
                 {
                     // Scans from the start index to the end, collecting Dirty and
@@ -77,6 +77,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V422toV722.Address
                         {
                             // Only Clean, New and Dirty source entries are candidates; any other
                             // flag is skipped without using a slot.
+                            if (iCount >= intSize) break;
                             switch (oItem.EditFlag)
                             {
                                 case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered:
@@ -86,9 +87,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V422toV722.Address
                                     {
                                         // Source entries fill target slots in order: the first
                                         // accepted entry goes to the first collected index, the
-                                        // second to the second, and so on. Each accepted entry
-                                        // takes the next slot, so more accepted entries than
-                                        // collected slots run past the end of the ids array.
+                                        // second to the second, and so on. Accepted entries beyond
+                                        // the collected slots are not written.
                                         V722.Device.Address.CAbbr oDest = destList[ids[iCount]];
                                         // The existing object is updated in place, so the entry
                                         // already held by destList changes and no new object is
