@@ -522,6 +522,7 @@ Public Class Plugin170Tests
         Assert.Equal("Support dial", key.Name)
         Assert.Equal(CEnumDefine.SendModeType.Abbr, key.WhatIsMySendMode())
         Assert.Equal("0002", key.SendConfiguration.AddressInfo.DispAbbrNo)
+        Assert.Equal("2", key.SendConfiguration.AddressInfo.AbbrNo)
     End Sub
 
     <Fact>
