@@ -4,7 +4,7 @@ Imports V62 = DRADEVIO.bt.psa.v4.DataObjectV62.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity
 
-''' <summary>Part 080: an empty domain Entry and a move onto the last slot (issue 98).</summary>
+''' <summary>Part 080: an empty domain Entry and a move onto the last slot.</summary>
 Public Class V62MoveAndDomainTests
 
     <Fact>

@@ -1,4 +1,4 @@
-' Written for the build (issue 66): the auth-server page's type choice and editors, which no part
+' Written for the build: the auth-server page's type choice and editors, which no part
 ' holds (169's NDS over TCP/IP editor aside, whose V3.45 check and definitions differ), in the
 ' shortest form the page calls. FSelectMode chooses the type of a new server; each editor shows the
 ' server's number, edits its name and the fields of its type, and on OK registers the entry and checks

@@ -1,4 +1,4 @@
-' Written for the build (issue 66): the auth-server page's list of permitted functions, in the form
+' Written for the build: the auth-server page's list of permitted functions, in the form
 ' its page calls (no part holds this control under this name; 171's, 174's and 176's take a check box
 ' and raise no event). Each item is a resource key shown checked or not; DataChanged is raised when
 ' the user changes an item.
