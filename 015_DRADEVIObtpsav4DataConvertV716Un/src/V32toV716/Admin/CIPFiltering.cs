@@ -21,26 +21,25 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Admin
 			if (dest == null) {
 				dest = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.AdminSetting.Network.CIPFiltering();
 			}
-			DRADEVIO.bt.psa.v4.DataObjectV716.Device.AdminSetting.Network.CIPFiltering Item002 = dest;
 
 			// CAdmission
 			//--------------
-			CAdmission Item003 = Item002.Admission;
-			Item003.IsEnable = source.Admission.IsEnable;
+			CAdmission admission = dest.Admission;
+			admission.IsEnable = source.Admission.IsEnable;
 			// Admission ranges are appended to the existing destination list, so converting into a
 			// reused object duplicates its entries.
 			for (i = 0; i <= source.Admission.AddressRangeList.Count - 1; i++) {
-				Item003.AddressRangeList.Add(ConvertList(source.Admission.AddressRangeList[i]));
+				admission.AddressRangeList.Add(ConvertList(source.Admission.AddressRangeList[i]));
 			}
 
 			// CRejection
 			//--------------
-			CRejection Item004 = Item002.Rejection;
-			Item004.IsEnable = source.Rejection.IsEnable;
+			CRejection rejection = dest.Rejection;
+			rejection.IsEnable = source.Rejection.IsEnable;
 			// Rejection ranges follow the same rule: appended in source order, never cleared
 			// first.
 			for (i = 0; i <= source.Rejection.AddressRangeList.Count - 1; i++) {
-				Item004.AddressRangeList.Add(ConvertList(source.Rejection.AddressRangeList[i]));
+				rejection.AddressRangeList.Add(ConvertList(source.Rejection.AddressRangeList[i]));
 			}
 
 			return dest;

@@ -19,32 +19,31 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Admin
 			if (dest == null) {
 				dest = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.AdminSetting.Permanent.CWeeklyTimer();
 			}
-			DRADEVIO.bt.psa.v4.DataObjectV716.Device.AdminSetting.Permanent.CWeeklyTimer Item002 = dest;
 
 			//[ Is Enable ]
-			Item002.IsEnable = source.IsEnable;
+			dest.IsEnable = source.IsEnable;
 
 			//[ Weekly Timer Setting List ]
 			if (source.WeeklyTimerSettingList.Count == 0) {
 				// An empty source still yields a new empty collection, so the result never keeps
 				// old entries.
-				Item002.WeeklyTimerSettingList = new CWeeklyTimerSettingCollection();
+				dest.WeeklyTimerSettingList = new CWeeklyTimerSettingCollection();
 			}
 			else {
-				Item002.WeeklyTimerSettingList = ConvertList(source.WeeklyTimerSettingList);
+				dest.WeeklyTimerSettingList = ConvertList(source.WeeklyTimerSettingList);
 			}
 
 			//[ Lunch Time ]
-			{ var refLunchTime = Item002.LunchTime; Item002.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); Item002.LunchTime = refLunchTime; }
+			{ var refLunchTime = dest.LunchTime; dest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest.LunchTime = refLunchTime; }
 
 			//[ Over Time ]
-			{ var refOverTime = Item002.OverTime; Item002.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); Item002.OverTime = refOverTime; }
+			{ var refOverTime = dest.OverTime; dest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest.OverTime = refOverTime; }
 
 			//[ Permission ]
-			CPermission Item008 = Item002.Permission;
+			CPermission permission = dest.Permission;
 			// Only the fax-print and PC-print permissions are carried over.
-			Item008.FaxPrint = source.Permission.FaxPrint;
-			Item008.PcPrint = source.Permission.PcPrint;
+			permission.FaxPrint = source.Permission.FaxPrint;
+			permission.PcPrint = source.Permission.PcPrint;
 			
 			return dest;
 		}
@@ -56,35 +55,34 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Admin
 		/// <returns>バージョンタイプ【V716】WeeklyTimerSettingCollection</returns>
 		public static CWeeklyTimerSettingCollection ConvertList(DRADEVIO.bt.psa.v3.DataObjectV32.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection source) {
 
-			var Item002 = new CWeeklyTimerSettingCollection();
+			var settingList = new CWeeklyTimerSettingCollection();
 
 			// One new setting per source entry, in source order; the on and off time fields are
 			// copied with no range check on the hours and minutes.
 			for (int i = 0; i <= source.Count - 1; i++)
 			{
-				CWeeklyTimerSetting Item003 = new CWeeklyTimerSetting();
-				Item003.IsEnable = source[i].IsEnable;
-				Item003.Week = source[i].Week;
-				CWeeklyTimerSetting Item006 = Item003;
+				CWeeklyTimerSetting setting = new CWeeklyTimerSetting();
+				setting.IsEnable = source[i].IsEnable;
+				setting.Week = source[i].Week;
 
 				//[ On Time ]
-				CCommonTimeAccessValue Item007 = Item003.OnTime;
-				Item007.Enable = source[i].OnTime.Enable;
-				Item007.GmtDirection = source[i].OnTime.GmtDirection;
-				Item007.Hour = source[i].OnTime.Hour;
-				Item007.Minute = source[i].OnTime.Minute;
+				CCommonTimeAccessValue onTime = setting.OnTime;
+				onTime.Enable = source[i].OnTime.Enable;
+				onTime.GmtDirection = source[i].OnTime.GmtDirection;
+				onTime.Hour = source[i].OnTime.Hour;
+				onTime.Minute = source[i].OnTime.Minute;
 
 				//[ Off Time ]
-				CCommonTimeAccessValue Item011 = Item006.OffTime;
-				Item011.Enable = source[i].OffTime.Enable;
-				Item011.GmtDirection = source[i].OffTime.GmtDirection;
-				Item011.Hour = source[i].OffTime.Hour;
-				Item011.Minute = source[i].OffTime.Minute;
+				CCommonTimeAccessValue offTime = setting.OffTime;
+				offTime.Enable = source[i].OffTime.Enable;
+				offTime.GmtDirection = source[i].OffTime.GmtDirection;
+				offTime.Hour = source[i].OffTime.Hour;
+				offTime.Minute = source[i].OffTime.Minute;
 
-				Item002.Add(Item003);
+				settingList.Add(setting);
 			}
 
-			return Item002;
+			return settingList;
 		}
 
 		/// <summary>
@@ -99,23 +97,22 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Admin
 			if (dest == null) {
 				dest = new CLunchTime();
 			}
-			CLunchTime Item009 = dest;
 
-			Item009.IsEnable = source.IsEnable;
+			dest.IsEnable = source.IsEnable;
 
 			//[ On Time ]
-			CCommonTimeAccessValue Item010 = Item009.OnTime;
-			Item010.Enable = source.OnTime.Enable;
-			Item010.GmtDirection = source.OnTime.GmtDirection;
-			Item010.Hour = source.OnTime.Hour;
-			Item010.Minute = source.OnTime.Minute;
+			CCommonTimeAccessValue onTime = dest.OnTime;
+			onTime.Enable = source.OnTime.Enable;
+			onTime.GmtDirection = source.OnTime.GmtDirection;
+			onTime.Hour = source.OnTime.Hour;
+			onTime.Minute = source.OnTime.Minute;
 
 			//[ Off Time ]
-			CCommonTimeAccessValue Item011 = Item009.OffTime;
-			Item011.Enable = source.OffTime.Enable;
-			Item011.GmtDirection = source.OffTime.GmtDirection;
-			Item011.Hour = source.OffTime.Hour;
-			Item011.Minute = source.OffTime.Minute;
+			CCommonTimeAccessValue offTime = dest.OffTime;
+			offTime.Enable = source.OffTime.Enable;
+			offTime.GmtDirection = source.OffTime.GmtDirection;
+			offTime.Hour = source.OffTime.Hour;
+			offTime.Minute = source.OffTime.Minute;
 
 			return dest;
 		}
@@ -131,16 +128,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Admin
 			if (dest == null) {
 				dest = new COverTime();
 			}
-			COverTime Item007 = dest;
 
 			//[ Is Enable ]
-			Item007.IsEnable = source.IsEnable;
+			dest.IsEnable = source.IsEnable;
 
 			//[ Password ]
-			Item007.Password = source.Password;
+			dest.Password = source.Password;
 
 			//[ Is Password Enable ]
-			Item007.IsPasswordEnable = source.IsPasswordEnable;
+			dest.IsPasswordEnable = source.IsPasswordEnable;
 
 			return dest;
 		}

@@ -132,7 +132,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             }
 
             DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthUserSetting objAuthUserSetting = null;
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CUserInfo Item001 = dest;
 
             // ★必須★
             #region CAuthUserSetting
@@ -140,7 +139,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 // A fresh settings object is passed by ref each call, so no settings instance is
                 // shared between users.
-                Item001.AuthUserSetting = ConvertAuthUserSetting(
+                dest.AuthUserSetting = ConvertAuthUserSetting(
                     source.AuthUserSetting,
                     ref objAuthUserSetting,
                     oAppOption);
@@ -151,16 +150,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             #region CUserAuthData
             if (source.UserAuthData != null)
             {
-                DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserAuthData Item010 = Item001.UserAuthData;
+                DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserAuthData objUserAuthData = dest.UserAuthData;
                 // Biometric auth data is not carried over; for that method every UserAuthData
                 // field and the card data keep the destination's defaults.
                 if (source.UserAuthData.DeviceAuthMethod != "BiometricAuth")
                 {
-                    Item010.DeviceAuthMethod = source.UserAuthData.DeviceAuthMethod;
-                    Item010.AuthNo = source.UserAuthData.AuthNo;
-                    Item010.AuthDataSize = source.UserAuthData.AuthDataSize;
-                    Item010.AuthData = source.UserAuthData.AuthData;
-                    Item010.CardType = source.UserAuthData.CardType;
+                    objUserAuthData.DeviceAuthMethod = source.UserAuthData.DeviceAuthMethod;
+                    objUserAuthData.AuthNo = source.UserAuthData.AuthNo;
+                    objUserAuthData.AuthDataSize = source.UserAuthData.AuthDataSize;
+                    objUserAuthData.AuthData = source.UserAuthData.AuthData;
+                    objUserAuthData.CardType = source.UserAuthData.CardType;
                     // This step dereferences both AuthUserSetting objects, so it needs the source
                     // settings to be non-null, unlike the guarded block above.
                     dest.AuthUserSetting.CardAuthData = source.AuthUserSetting.CardAuthData;
@@ -174,63 +173,63 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 // The counter block is always replaced, never merged, so counters already on a
                 // reused destination are dropped.
-                Item001.AuthCounter = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthCounter();
-                DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthCounter Item007 = Item001.AuthCounter;
-                Item007.AuthNo = source.AuthCounter.AuthNo; //★必須★
-                Item007.UserType = source.AuthCounter.UserType;
+                dest.AuthCounter = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthCounter();
+                DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthCounter objAuthCounter = dest.AuthCounter;
+                objAuthCounter.AuthNo = source.AuthCounter.AuthNo; //★必須★
+                objAuthCounter.UserType = source.AuthCounter.UserType;
 
                 int i = 0;
 
 
                 // Total Counter List
-                Item007.TotalCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
+                objAuthCounter.TotalCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
                 // All five counter lists are copied element by element in source order; an empty
                 // source list gives an empty destination list.
                 i = 0; //★必須★
                 for (i = 0; i <= source.AuthCounter.TotalCounterList.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounter objTypeCounter = null;
-                    Item007.TotalCounterList.Add(ConvertTypeCounter(
+                    objAuthCounter.TotalCounterList.Add(ConvertTypeCounter(
                         source.AuthCounter.TotalCounterList[i],
                         ref objTypeCounter));
                 }
 
                 // Copy Counter List
-                Item007.CopyCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
+                objAuthCounter.CopyCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
                 for (i = 0; i <= source.AuthCounter.CopyCounterList.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounter objTypeCounter = null;
-                    Item007.CopyCounterList.Add(CUser.ConvertTypeCounter(
+                    objAuthCounter.CopyCounterList.Add(CUser.ConvertTypeCounter(
                         source.AuthCounter.CopyCounterList[i],
                         ref objTypeCounter));
                 }
 
                 //Print Counter List
-                Item007.PrintCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
+                objAuthCounter.PrintCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
                 for (i = 0; i <= source.AuthCounter.PrintCounterList.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounter objTypeCounter = null;
-                    Item007.PrintCounterList.Add(CUser.ConvertTypeCounter(
+                    objAuthCounter.PrintCounterList.Add(CUser.ConvertTypeCounter(
                         source.AuthCounter.PrintCounterList[i],
                         ref objTypeCounter));
                 }
 
                 //ScanFax Counter List
-                Item007.ScanFaxCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
+                objAuthCounter.ScanFaxCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounterCollection();
                 for (i = 0; i <= source.AuthCounter.ScanFaxCounterList.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounter objTypeCounter = null;
-                    Item007.ScanFaxCounterList.Add(CUser.ConvertTypeCounter(
+                    objAuthCounter.ScanFaxCounterList.Add(CUser.ConvertTypeCounter(
                         source.AuthCounter.ScanFaxCounterList[i],
                         ref objTypeCounter));
                 }
 
                 // TotalSize Counter List
-                Item007.TotalSizeCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CSizeCounterCollection();
+                objAuthCounter.TotalSizeCounterList = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CSizeCounterCollection();
                 for (i = 0; i <= source.AuthCounter.TotalSizeCounterList.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CSizeCounter objSizeCounter = null;
-                    Item007.TotalSizeCounterList.Add(ConvertSizeCounter(
+                    objAuthCounter.TotalSizeCounterList.Add(ConvertSizeCounter(
                         source.AuthCounter.TotalSizeCounterList[i],
                         ref objSizeCounter));
                 }
@@ -240,17 +239,17 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             #region CUserReferLevelSetting
 
             // 省略可
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserReferLevelSetting Item015 = Item001.AuthUserSetting.ReferLicence.ReferLevelSetting;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserReferLevelSetting objReferLevelSetting = dest.AuthUserSetting.ReferLicence.ReferLevelSetting;
             // Runs without a null check, so the source must carry
             // AuthUserSetting.ReferLicence.ReferLevelSetting.
-            Item015.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel;
-            Item015.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel;
+            objReferLevelSetting.IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel;
+            objReferLevelSetting.ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel;
 
             #endregion
 
             #region CUserReferGroupSetting
 
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserReferGroupSetting objReferGroupSetting = Item001.AuthUserSetting.ReferLicence.ReferGroupSetting;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserReferGroupSetting objReferGroupSetting = dest.AuthUserSetting.ReferLicence.ReferGroupSetting;
             DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserReferLicenceGroup objLicenceGroup ;
 
             // Adds 20 refer groups numbered "1" through "20" no matter what the source holds; a
@@ -265,8 +264,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             #endregion
 
             // Empty maps to None; any value not listed in GetEditFlag also falls back to None.
-            Item001.EditFlag = CCommon.GetEditFlag(source.EditFlag);
-            Item001.IsExecuteCounterClear = source.IsExecuteCounterClear;
+            dest.EditFlag = CCommon.GetEditFlag(source.EditFlag);
+            dest.IsExecuteCounterClear = source.IsExecuteCounterClear;
 
             return dest;
         }
@@ -286,41 +285,40 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                 dest = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthUserSetting();
             }
 
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CAuthUserSetting Item002 = dest;
             // Plain field copies; the password and its overwrite flag move unchanged.
-            Item002.AuthNo = source.AuthNo;
-            Item002.UserType = source.UserType;
-            Item002.Address = source.Address;
-            Item002.UserName = source.UserName;
-            Item002.OverWritePassword = source.OverWritePassword;
-            Item002.Password = source.Password;
+            dest.AuthNo = source.AuthNo;
+            dest.UserType = source.UserType;
+            dest.Address = source.Address;
+            dest.UserName = source.UserName;
+            dest.OverWritePassword = source.OverWritePassword;
+            dest.Password = source.Password;
 
             #region CTrackID
             // 省略可
-            Item002.TargetTrackType = source.TargetTrackType;
-            Item002.TrackID = source.TrackID;
-            Item002.TrackName = source.TrackName;
+            dest.TargetTrackType = source.TargetTrackType;
+            dest.TrackID = source.TrackID;
+            dest.TrackName = source.TrackName;
             // The V716 sync flag is derived from the track name: "On" when a name is present,
             // "Off" when it is null or empty.
-            if(!String.IsNullOrEmpty(Item002.TrackName))
+            if(!String.IsNullOrEmpty(dest.TrackName))
             {
-                Item002.SynchronizedTrack = "On";
+                dest.SynchronizedTrack = "On";
             }
             else
             {
-                Item002.SynchronizedTrack = "Off";
+                dest.SynchronizedTrack = "Off";
             }
             #endregion
 
             #region CFunctionLimit
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CFunctionLimit Item003 = Item002.FunctionLimit;
-            Item003.IsEnablePrint = source.FunctionLimit.IsEnablePrint;
-            Item003.IsEnableScan = source.FunctionLimit.IsEnableScan;
-            Item003.IsEnablePrintSend = source.FunctionLimit.IsEnablePrintSend;
-            Item003.IsEnableCopy = source.FunctionLimit.IsEnableCopy;
-            Item003.IsEnableFaxSend = source.FunctionLimit.IsEnableFaxSend;
-            Item003.IsEnableBox = source.FunctionLimit.IsEnableBox;
-            Item003.IsEnableScanToUsb = source.FunctionLimit.IsEnableScanToUsb;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CFunctionLimit objFunctionLimit = dest.FunctionLimit;
+            objFunctionLimit.IsEnablePrint = source.FunctionLimit.IsEnablePrint;
+            objFunctionLimit.IsEnableScan = source.FunctionLimit.IsEnableScan;
+            objFunctionLimit.IsEnablePrintSend = source.FunctionLimit.IsEnablePrintSend;
+            objFunctionLimit.IsEnableCopy = source.FunctionLimit.IsEnableCopy;
+            objFunctionLimit.IsEnableFaxSend = source.FunctionLimit.IsEnableFaxSend;
+            objFunctionLimit.IsEnableBox = source.FunctionLimit.IsEnableBox;
+            objFunctionLimit.IsEnableScanToUsb = source.FunctionLimit.IsEnableScanToUsb;
 
             #region Print
             if (source.FunctionLimit.IsEnablePrint)
@@ -330,19 +328,19 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                 // allowed; if it is not, the V716 field keeps its existing value.
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    Item003.EnablePrint2 = "All";
+                    objFunctionLimit.EnablePrint2 = "All";
                 }
                 else
                 {
                     if (source.BwPrint.IsPrint)
                     {
-                        Item003.EnablePrint2 = "BlackOnly";
+                        objFunctionLimit.EnablePrint2 = "BlackOnly";
                     }
                 }
             }
             else
             {
-                Item003.EnablePrint2 = "Off";
+                objFunctionLimit.EnablePrint2 = "Off";
             }
             #endregion
 
@@ -351,19 +349,19 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    Item003.EnablePrintSend2 = "All";
+                    objFunctionLimit.EnablePrintSend2 = "All";
                 }
                 else
                 {
                     if (source.BwPrint.IsPrint)
                     {
-                        Item003.EnablePrintSend2 = "BlackOnly";
+                        objFunctionLimit.EnablePrintSend2 = "BlackOnly";
                     }
                 }
             }
             else
             {
-                Item003.EnablePrintSend2 = "Off";
+                objFunctionLimit.EnablePrintSend2 = "Off";
             }
             #endregion
 
@@ -373,18 +371,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    Item003.EnableScan2 = "All";
+                    objFunctionLimit.EnableScan2 = "All";
                 }
                 else
                 {
                     // Unlike Print and Copy, Scan and FaxSend become "BlackOnly" without checking
                     // the black-and-white print flag.
-                    Item003.EnableScan2 = "BlackOnly";
+                    objFunctionLimit.EnableScan2 = "BlackOnly";
                 }
             }
             else
             {
-                Item003.EnableScan2 = "Off";
+                objFunctionLimit.EnableScan2 = "Off";
             }
             #endregion
 
@@ -393,19 +391,19 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    Item003.EnableCopy2 = "All";
+                    objFunctionLimit.EnableCopy2 = "All";
                 }
                 else
                 {
                     if (source.BwPrint.IsPrint)
                     {
-                        Item003.EnableCopy2 = "BlackOnly";
+                        objFunctionLimit.EnableCopy2 = "BlackOnly";
                     }
                 }
             }
             else
             {
-                Item003.EnableCopy2 = "Off";
+                objFunctionLimit.EnableCopy2 = "Off";
             }
             #endregion
 
@@ -414,50 +412,50 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    Item003.EnableFaxSend2 = "All";
+                    objFunctionLimit.EnableFaxSend2 = "All";
                 }
                 else
                 {
-                    Item003.EnableFaxSend2 = "BlackOnly";
+                    objFunctionLimit.EnableFaxSend2 = "BlackOnly";
                 }
             }
             else
             {
-                Item003.EnableFaxSend2 = "Off";
+                objFunctionLimit.EnableFaxSend2 = "Off";
             }
             #endregion
             #endregion
 
             #region CTotalPrint
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTotalPrint Item004 = Item002.TotalPrint;
-            Item004.Limit = source.TotalPrint.Limit;
-            Item004.IsLimitOn = source.TotalPrint.IsLimitOn;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTotalPrint objTotalPrint = dest.TotalPrint;
+            objTotalPrint.Limit = source.TotalPrint.Limit;
+            objTotalPrint.IsLimitOn = source.TotalPrint.IsLimitOn;
             #endregion
 
             #region CBWPrint
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CBwPrint Item005 = Item002.BwPrint;
-            Item005.IsLimitOn = source.BwPrint.IsLimitOn;
-            Item005.IsPrint = source.BwPrint.IsPrint;
-            Item005.Limit = source.BwPrint.Limit;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CBwPrint objBwPrint = dest.BwPrint;
+            objBwPrint.IsLimitOn = source.BwPrint.IsLimitOn;
+            objBwPrint.IsPrint = source.BwPrint.IsPrint;
+            objBwPrint.Limit = source.BwPrint.Limit;
             #endregion
 
             #region CColorPrint
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CColorPrint Item006 = Item002.ColorPrint;
-            Item006.IsLimitOn = source.ColorPrint.IsLimitOn;
-            Item006.IsPrint = source.ColorPrint.IsPrint;
-            Item006.Limit = source.ColorPrint.Limit;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CColorPrint objColorPrint = dest.ColorPrint;
+            objColorPrint.IsLimitOn = source.ColorPrint.IsLimitOn;
+            objColorPrint.IsPrint = source.ColorPrint.IsPrint;
+            objColorPrint.Limit = source.ColorPrint.Limit;
             #endregion
 
             #region CColorSend
-            Item002.ColorSend.IsSend = source.ColorSend.IsSend;
+            dest.ColorSend.IsSend = source.ColorSend.IsSend;
             #endregion
 
             #region CUserBoxLimit
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserBoxLimit Item023 = Item002.BoxNumberLimit;
-            Item023.IsLimitOn = source.BoxNumberLimit.IsLimitOn;
-            Item023.Limit = source.BoxNumberLimit.Limit;
-            Item023.LimitOn = source.BoxNumberLimit.LimitOn;
-            Item023.LimitValue = source.BoxNumberLimit.LimitValue;
+            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CUserBoxLimit objBoxNumberLimit = dest.BoxNumberLimit;
+            objBoxNumberLimit.IsLimitOn = source.BoxNumberLimit.IsLimitOn;
+            objBoxNumberLimit.Limit = source.BoxNumberLimit.Limit;
+            objBoxNumberLimit.LimitOn = source.BoxNumberLimit.LimitOn;
+            objBoxNumberLimit.LimitValue = source.BoxNumberLimit.LimitValue;
             #endregion
 
             return dest;
@@ -477,10 +475,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 dest = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounter();
             }
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CTypeCounter Item008 = dest;
             // Counter type and count are copied unchanged; a null source throws.
-            Item008.CounterType = source.CounterType; //★必須★
-            Item008.Count = source.Count; //★必須★
+            dest.CounterType = source.CounterType; //★必須★
+            dest.Count = source.Count; //★必須★
 
             return dest;
         }
@@ -499,10 +496,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
             {
                 dest = new DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CSizeCounter();
             }
-            DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter.CSizeCounter Item009 = dest;
             // Size code and count are copied unchanged; a null source throws.
-            Item009.SizeCode = source.SizeCode;//★必須★
-            Item009.Count = source.Count; //★必須★
+            dest.SizeCode = source.SizeCode;//★必須★
+            dest.Count = source.Count; //★必須★
 
             return dest;
         }
