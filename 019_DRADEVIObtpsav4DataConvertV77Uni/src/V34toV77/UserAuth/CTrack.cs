@@ -125,58 +125,58 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
 
                 dest.TrackCounter = new CTrackCounter();
 
-                var task280 = dest.TrackCounter;
-                task280.TrackID = source.TrackCounter.TrackID;
-                task280.TrackType = source.TrackCounter.TrackType;
+                var trackCounter = dest.TrackCounter;
+                trackCounter.TrackID = source.TrackCounter.TrackID;
+                trackCounter.TrackType = source.TrackCounter.TrackType;
                 
                 // TotalCounterList
-                task280.TotalCounterList = new CTypeCounterCollection();
+                trackCounter.TotalCounterList = new CTypeCounterCollection();
 
                 var loopTo = source.TrackCounter.TotalCounterList.Count - 1;
                 for (int i = 0; i <= loopTo; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.TotalCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.TotalCounterList[i], ref tmpCounter));
+                    trackCounter.TotalCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.TotalCounterList[i], ref tmpCounter));
                 }
                 
                 // CopyCounterList
-                task280.CopyCounterList = new CTypeCounterCollection();
+                trackCounter.CopyCounterList = new CTypeCounterCollection();
 
                 var loopTo1 = source.TrackCounter.CopyCounterList.Count - 1;
                 for (int i = 0; i <= loopTo1; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.CopyCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.CopyCounterList[i], ref tmpCounter));
+                    trackCounter.CopyCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.CopyCounterList[i], ref tmpCounter));
                 }
                 
                 // PrintCounterList
-                task280.PrintCounterList = new CTypeCounterCollection();
+                trackCounter.PrintCounterList = new CTypeCounterCollection();
 
                 var loopTo2 = source.TrackCounter.PrintCounterList.Count - 1;
                 for (int i = 0; i <= loopTo2; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.PrintCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.PrintCounterList[i], ref tmpCounter));
+                    trackCounter.PrintCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.PrintCounterList[i], ref tmpCounter));
                 }
 
                 // ScanFaxCounterList
-                task280.ScanFaxCounterList = new CTypeCounterCollection();
+                trackCounter.ScanFaxCounterList = new CTypeCounterCollection();
 
                 var loopTo3 = source.TrackCounter.ScanFaxCounterList.Count - 1;
                 for (int i = 0; i <= loopTo3; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.ScanFaxCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.ScanFaxCounterList[i], ref tmpCounter));
+                    trackCounter.ScanFaxCounterList.Add(CTrack.ConvertTypeCounter(source.TrackCounter.ScanFaxCounterList[i], ref tmpCounter));
                 }
                 
                 // TotalSizeCounterList
-                task280.TotalSizeCounterList = new CSizeCounterCollection();
+                trackCounter.TotalSizeCounterList = new CSizeCounterCollection();
 
                 var loopTo4 = source.TrackCounter.TotalSizeCounterList.Count - 1;
                 for (int i = 0; i <= loopTo4; i++)
                 {
                     CSizeCounter tmpCounter = null;
-                    task280.TotalSizeCounterList.Add(CTrack.ConvertSizeCounter(source.TrackCounter.TotalSizeCounterList[i], ref tmpCounter));
+                    trackCounter.TotalSizeCounterList.Add(CTrack.ConvertSizeCounter(source.TrackCounter.TotalSizeCounterList[i], ref tmpCounter));
                 }
             }
             
@@ -198,39 +198,38 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 dest = new CTrackSetting();
             }
 
-            var task281 = dest;
-            task281.TrackID = source.TrackID;
-            task281.TrackType = source.TrackType;
-            task281.TrackName = source.TrackName;
-            task281.TrackInfo = source.TrackInfo;
-            task281.EnableTrackPassword = source.EnableTrackPassword;
-            task281.TrackPassword = source.TrackPassword;
+            dest.TrackID = source.TrackID;
+            dest.TrackType = source.TrackType;
+            dest.TrackName = source.TrackName;
+            dest.TrackInfo = source.TrackInfo;
+            dest.EnableTrackPassword = source.EnableTrackPassword;
+            dest.TrackPassword = source.TrackPassword;
 
-            var task282 = task281.TotalPrint;
-            task282.Limit = source.TotalPrint.Limit;
-            task282.IsLimitOn = source.TotalPrint.IsLimitOn;
+            var totalPrint = dest.TotalPrint;
+            totalPrint.Limit = source.TotalPrint.Limit;
+            totalPrint.IsLimitOn = source.TotalPrint.IsLimitOn;
 
-            var task283 = task281.BwPrint;
-            task283.IsLimitOn = source.BwPrint.IsLimitOn;
-            task283.IsPrint = source.BwPrint.IsPrint;
-            task283.Limit = source.BwPrint.Limit;
+            var bwPrint = dest.BwPrint;
+            bwPrint.IsLimitOn = source.BwPrint.IsLimitOn;
+            bwPrint.IsPrint = source.BwPrint.IsPrint;
+            bwPrint.Limit = source.BwPrint.Limit;
 
-            var task284 = task281.ColorPrint;
-            task284.IsLimitOn = source.ColorPrint.IsLimitOn;
-            task284.IsPrint = source.ColorPrint.IsPrint;
-            task284.Limit = source.ColorPrint.Limit;
+            var colorPrint = dest.ColorPrint;
+            colorPrint.IsLimitOn = source.ColorPrint.IsLimitOn;
+            colorPrint.IsPrint = source.ColorPrint.IsPrint;
+            colorPrint.Limit = source.ColorPrint.Limit;
             
-            task281.ColorSend.IsSend = source.ColorSend.IsSend;
+            dest.ColorSend.IsSend = source.ColorSend.IsSend;
 
-            var task285 = task281.BoxNumberLimit;
-            task285.IsLimitOn = source.BoxNumberLimit.IsLimitOn;
-            task285.Limit = source.BoxNumberLimit.Limit;
-            task285.LimitOn = source.BoxNumberLimit.LimitOn;
-            task285.LimitValue = source.BoxNumberLimit.LimitValue;
+            var boxNumberLimit = dest.BoxNumberLimit;
+            boxNumberLimit.IsLimitOn = source.BoxNumberLimit.IsLimitOn;
+            boxNumberLimit.Limit = source.BoxNumberLimit.Limit;
+            boxNumberLimit.LimitOn = source.BoxNumberLimit.LimitOn;
+            boxNumberLimit.LimitValue = source.BoxNumberLimit.LimitValue;
 
             // The newer format has no separate color and black-and-white print flags. The two
             // flags become one three-way level for copy, print and print-send.
-            CFunctionLimit tmp_FunctionLimit = task281.FunctionLimit;
+            CFunctionLimit tmp_FunctionLimit = dest.FunctionLimit;
 
             // Color
             if (source.ColorPrint.IsPrint && source.BwPrint.IsPrint)
@@ -277,8 +276,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             }
 
             // CopyCustomPattern, ScanCustomPattern
-            task281.CopyCustomPattern.IsEnable = false;
-            task281.ScanCustomPattern.IsEnable = false;
+            dest.CopyCustomPattern.IsEnable = false;
+            dest.ScanCustomPattern.IsEnable = false;
 
             return dest;
         }
@@ -294,9 +293,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 dest = new CTypeCounter();
             }
 
-            var task286 = dest;
-            task286.CounterType = source.CounterType;
-            task286.Count = source.Count;
+            dest.CounterType = source.CounterType;
+            dest.Count = source.Count;
 
             return dest;
         }
@@ -311,9 +309,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 dest = new CSizeCounter();
             }
 
-            var task287 = dest;
-            task287.SizeCode = source.SizeCode;
-            task287.Count = source.Count;
+            dest.SizeCode = source.SizeCode;
+            dest.Count = source.Count;
 
             return dest;
         }

@@ -118,7 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             // カードリーダーアカウントの存在確認
             if (source.UserAuthData != null)
             {
-                var task276 = dest.UserAuthData;
+                var userAuthData = dest.UserAuthData;
 
                 // Biometric data is not carried over. The destination keeps its existing auth data
                 // and card data for such users.
@@ -127,11 +127,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                     // 生体情報は認証情報に出力しない
                 } else {
 
-                    task276.DeviceAuthMethod = source.UserAuthData.DeviceAuthMethod;
-                    task276.AuthNo = source.UserAuthData.AuthNo;
-                    task276.AuthDataSize = source.UserAuthData.AuthDataSize;
-                    task276.AuthData = source.UserAuthData.AuthData;
-                    task276.CardType = source.UserAuthData.CardType;
+                    userAuthData.DeviceAuthMethod = source.UserAuthData.DeviceAuthMethod;
+                    userAuthData.AuthNo = source.UserAuthData.AuthNo;
+                    userAuthData.AuthDataSize = source.UserAuthData.AuthDataSize;
+                    userAuthData.AuthData = source.UserAuthData.AuthData;
+                    userAuthData.CardType = source.UserAuthData.CardType;
                     // This reads source.AuthUserSetting and writes dest.AuthUserSetting even
                     // though only UserAuthData was checked for null above.
                     dest.AuthUserSetting.CardAuthData = source.AuthUserSetting.CardAuthData;
@@ -147,58 +147,58 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
 
                 dest.AuthCounter = new CAuthCounter();
 
-                var task280 = dest.AuthCounter;
-                task280.AuthNo = source.AuthCounter.AuthNo;
-                task280.UserType = source.AuthCounter.UserType;
+                var authCounter = dest.AuthCounter;
+                authCounter.AuthNo = source.AuthCounter.AuthNo;
+                authCounter.UserType = source.AuthCounter.UserType;
 
                 // TotalCounterList
-                task280.TotalCounterList = new CTypeCounterCollection();
+                authCounter.TotalCounterList = new CTypeCounterCollection();
 
                 var loopTo = source.AuthCounter.TotalCounterList.Count - 1;
                 for (int i = 0; i <= loopTo; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.TotalCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.TotalCounterList[i], ref tmpCounter));
+                    authCounter.TotalCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.TotalCounterList[i], ref tmpCounter));
                 }
 
                 // CopyCounterList
-                task280.CopyCounterList = new CTypeCounterCollection();
+                authCounter.CopyCounterList = new CTypeCounterCollection();
 
                 var loopTo1 = source.AuthCounter.CopyCounterList.Count - 1;
                 for (int i = 0; i <= loopTo1; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.CopyCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.CopyCounterList[i], ref tmpCounter));
+                    authCounter.CopyCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.CopyCounterList[i], ref tmpCounter));
                 }
                 
                 // PrintCounterList
-                task280.PrintCounterList = new CTypeCounterCollection();
+                authCounter.PrintCounterList = new CTypeCounterCollection();
 
                 var loopTo2 = source.AuthCounter.PrintCounterList.Count - 1;
                 for (int i = 0; i <= loopTo2; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.PrintCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.PrintCounterList[i], ref tmpCounter));
+                    authCounter.PrintCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.PrintCounterList[i], ref tmpCounter));
                 }
                 
                 // ScanFaxCounterList
-                task280.ScanFaxCounterList = new CTypeCounterCollection();
+                authCounter.ScanFaxCounterList = new CTypeCounterCollection();
 
                 var loopTo3 = source.AuthCounter.ScanFaxCounterList.Count - 1;
                 for (int i = 0; i <= loopTo3; i++)
                 {
                     CTypeCounter tmpCounter = null;
-                    task280.ScanFaxCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.ScanFaxCounterList[i], ref tmpCounter));
+                    authCounter.ScanFaxCounterList.Add(CUser.ConvertTypeCounter(source.AuthCounter.ScanFaxCounterList[i], ref tmpCounter));
                 }
 
                 // TotalSizeCounterList
-                task280.TotalSizeCounterList = new CSizeCounterCollection();
+                authCounter.TotalSizeCounterList = new CSizeCounterCollection();
 
                 var loopTo4 = source.AuthCounter.TotalSizeCounterList.Count - 1;
                 for (int i = 0; i <= loopTo4; i++)
                 {
                     CSizeCounter tmpCounter = null;
-                    task280.TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList[i], ref tmpCounter));
+                    authCounter.TotalSizeCounterList.Add(CUser.ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList[i], ref tmpCounter));
                 }
             }
 
@@ -240,40 +240,39 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 dest = new CAuthUserSetting();
             }
 
-            var task281 = dest;
-            task281.AuthNo = source.AuthNo;
-            task281.UserType = source.UserType;
-            task281.Address = source.Address;
-            task281.UserName = source.UserName;
-            task281.OverWritePassword = source.OverWritePassword;
-            task281.Password = source.Password;
+            dest.AuthNo = source.AuthNo;
+            dest.UserType = source.UserType;
+            dest.Address = source.Address;
+            dest.UserName = source.UserName;
+            dest.OverWritePassword = source.OverWritePassword;
+            dest.Password = source.Password;
 
-            task281.TargetTrackType = source.TargetTrackType;
+            dest.TargetTrackType = source.TargetTrackType;
 
-            task281.TrackID = source.TrackID;
-            task281.TrackName = source.TrackName;
-            task281.IconID = source.IconID;
+            dest.TrackID = source.TrackID;
+            dest.TrackName = source.TrackName;
+            dest.IconID = source.IconID;
 
             // A user is linked to a department exactly when it has a non-empty TrackName. A null
             // or empty name gives Off.
-            if (!string.IsNullOrEmpty(task281.TrackName))
+            if (!string.IsNullOrEmpty(dest.TrackName))
             {
-                task281.SynchronizedTrack = "On";
+                dest.SynchronizedTrack = "On";
             }
             else
             {
-                task281.SynchronizedTrack = "Off";
+                dest.SynchronizedTrack = "Off";
             }
 
-            var task282 = task281.FunctionLimit;
-            task282.IsEnablePrint = source.FunctionLimit.IsEnablePrint;
-            task282.IsEnableScan = source.FunctionLimit.IsEnableScan;
-            task282.IsEnablePrintSend = source.FunctionLimit.IsEnablePrintSend;
-            task282.IsEnableCopy = source.FunctionLimit.IsEnableCopy;
-            task282.IsEnableFaxSend = source.FunctionLimit.IsEnableFaxSend;
-            task282.IsEnableBox = source.FunctionLimit.IsEnableBox;
-            task282.IsEnableAddressManualInput = source.FunctionLimit.IsEnableAddressManualInput;
-            task282.IsEnableScanToUsb = source.FunctionLimit.IsEnableScanToUsb;
+            var functionLimit = dest.FunctionLimit;
+            functionLimit.IsEnablePrint = source.FunctionLimit.IsEnablePrint;
+            functionLimit.IsEnableScan = source.FunctionLimit.IsEnableScan;
+            functionLimit.IsEnablePrintSend = source.FunctionLimit.IsEnablePrintSend;
+            functionLimit.IsEnableCopy = source.FunctionLimit.IsEnableCopy;
+            functionLimit.IsEnableFaxSend = source.FunctionLimit.IsEnableFaxSend;
+            functionLimit.IsEnableBox = source.FunctionLimit.IsEnableBox;
+            functionLimit.IsEnableAddressManualInput = source.FunctionLimit.IsEnableAddressManualInput;
+            functionLimit.IsEnableScanToUsb = source.FunctionLimit.IsEnableScanToUsb;
 
             // Each enabled function becomes All when the option treats enabled as color, and
             // BlackOnly otherwise. A disabled function is always Off. Box, manual address input
@@ -282,103 +281,103 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    task282.EnablePrint2 = "All";
+                    functionLimit.EnablePrint2 = "All";
                 }
                 else
                 {
-                    task282.EnablePrint2 = "BlackOnly";
+                    functionLimit.EnablePrint2 = "BlackOnly";
                 }
             }
             else
             {
-                task282.EnablePrint2 = "Off";
+                functionLimit.EnablePrint2 = "Off";
             }
 
             if (source.FunctionLimit.IsEnablePrintSend)
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    task282.EnablePrintSend2 = "All";
+                    functionLimit.EnablePrintSend2 = "All";
                 }
                 else
                 {
-                    task282.EnablePrintSend2 = "BlackOnly";
+                    functionLimit.EnablePrintSend2 = "BlackOnly";
                 }
             }
             else
             {
-                task282.EnablePrintSend2 = "Off";
+                functionLimit.EnablePrintSend2 = "Off";
             }
 
             if (source.FunctionLimit.IsEnableScan)
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    task282.EnableScan2 = "All";
+                    functionLimit.EnableScan2 = "All";
                 }
                 else
                 {
-                    task282.EnableScan2 = "BlackOnly";
+                    functionLimit.EnableScan2 = "BlackOnly";
                 }
             }
             else
             {
-                task282.EnableScan2 = "Off";
+                functionLimit.EnableScan2 = "Off";
             }
 
             if (source.FunctionLimit.IsEnableCopy)
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    task282.EnableCopy2 = "All";
+                    functionLimit.EnableCopy2 = "All";
                 }
                 else
                 {
-                    task282.EnableCopy2 = "BlackOnly";
+                    functionLimit.EnableCopy2 = "BlackOnly";
                 }
             }
             else
             {
-                task282.EnableCopy2 = "Off";
+                functionLimit.EnableCopy2 = "Off";
             }
 
             if (source.FunctionLimit.IsEnableFaxSend)
             {
                 if (oAppOption.BulkFunctionConvertTrueIsColor)
                 {
-                    task282.EnableFaxSend2 = "All";
+                    functionLimit.EnableFaxSend2 = "All";
                 }
                 else
                 {
-                    task282.EnableFaxSend2 = "BlackOnly";
+                    functionLimit.EnableFaxSend2 = "BlackOnly";
                 }
             }
             else
             {
-                task282.EnableFaxSend2 = "Off";
+                functionLimit.EnableFaxSend2 = "Off";
             }
 
-            var task283 = task281.TotalPrint;
-            task283.Limit = source.TotalPrint.Limit;
-            task283.IsLimitOn = source.TotalPrint.IsLimitOn;
+            var totalPrint = dest.TotalPrint;
+            totalPrint.Limit = source.TotalPrint.Limit;
+            totalPrint.IsLimitOn = source.TotalPrint.IsLimitOn;
 
-            var task284 = task281.BwPrint;
-            task284.IsLimitOn = source.BwPrint.IsLimitOn;
-            task284.IsPrint = source.BwPrint.IsPrint;
-            task284.Limit = source.BwPrint.Limit;
+            var bwPrint = dest.BwPrint;
+            bwPrint.IsLimitOn = source.BwPrint.IsLimitOn;
+            bwPrint.IsPrint = source.BwPrint.IsPrint;
+            bwPrint.Limit = source.BwPrint.Limit;
 
-            var task285 = task281.ColorPrint;
-            task285.IsLimitOn = source.ColorPrint.IsLimitOn;
-            task285.IsPrint = source.ColorPrint.IsPrint;
-            task285.Limit = source.ColorPrint.Limit;
+            var colorPrint = dest.ColorPrint;
+            colorPrint.IsLimitOn = source.ColorPrint.IsLimitOn;
+            colorPrint.IsPrint = source.ColorPrint.IsPrint;
+            colorPrint.Limit = source.ColorPrint.Limit;
 
-            task281.ColorSend.IsSend = source.ColorSend.IsSend;
+            dest.ColorSend.IsSend = source.ColorSend.IsSend;
 
-            var task286 = task281.BoxNumberLimit;
-            task286.IsLimitOn = source.BoxNumberLimit.IsLimitOn;
-            task286.Limit = source.BoxNumberLimit.Limit;
-            task286.LimitOn = source.BoxNumberLimit.LimitOn;
-            task286.LimitValue = source.BoxNumberLimit.LimitValue;
+            var boxNumberLimit = dest.BoxNumberLimit;
+            boxNumberLimit.IsLimitOn = source.BoxNumberLimit.IsLimitOn;
+            boxNumberLimit.Limit = source.BoxNumberLimit.Limit;
+            boxNumberLimit.LimitOn = source.BoxNumberLimit.LimitOn;
+            boxNumberLimit.LimitValue = source.BoxNumberLimit.LimitValue;
             
             return dest;
         }
@@ -393,9 +392,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 dest = new CTypeCounter();
             }
 
-            var task286 = dest;
-            task286.CounterType = source.CounterType;
-            task286.Count = source.Count;
+            dest.CounterType = source.CounterType;
+            dest.Count = source.Count;
 
             return dest;
         }
@@ -410,9 +408,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 dest = new CSizeCounter();
             }
 
-            var task287 = dest;
-            task287.SizeCode = source.SizeCode;
-            task287.Count = source.Count;
+            dest.SizeCode = source.SizeCode;
+            dest.Count = source.Count;
 
             return dest;
         }
