@@ -11,8 +11,8 @@ Namespace v5211tov511s
         ''' object ID).
         ''' </summary>
         Public Shared Function Devicetov511s(ByVal _Device As DataObjectV5211.CDevice) As DataObjectV511s.CDevice
-            Dim object1 As New DataObjectV511s.CDevice
-            With object1
+            Dim objDevice As New DataObjectV511s.CDevice
+            With objDevice
                 .FWVersion = _Device.FWVersion
                 .HostAddress = _Device.HostAddress
                 .MacAddress = _Device.MacAddress
@@ -20,7 +20,7 @@ Namespace v5211tov511s
                 .SysName = _Device.SysName
                 .SysObjectId = _Device.SysObjectId
             End With
-            Return object1
+            Return objDevice
         End Function
 
 
@@ -29,40 +29,40 @@ Namespace v5211tov511s
         ''' option controls the user-select tracking rule and the user conversion.
         ''' </summary>
         Public Shared Function DataDatatov511s(ByVal _DeviceData As DataObjectV5211.Device.CDeviceData, ByVal _AppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As DataObjectV511s.Device.CDeviceData
-            Dim object1 As New DataObjectV511s.Device.CDeviceData
+            Dim dest As New DataObjectV511s.Device.CDeviceData
             ' Address is always created, even when the source has none. Each collection is
             ' converted only when present, otherwise it stays as the new object has it.
-            object1.Address = New DataObjectV511s.Device.CAddress
+            dest.Address = New DataObjectV511s.Device.CAddress
             If _DeviceData.Address IsNot Nothing Then
                 If _DeviceData.Address.AbbrCollection IsNot Nothing Then
-                    object1.Address.AbbrCollection = CAbbr.CreateCollection(_DeviceData.Address.AbbrCollection)
+                    dest.Address.AbbrCollection = CAbbr.CreateCollection(_DeviceData.Address.AbbrCollection)
                 End If
                 If _DeviceData.Address.GroupAbbrCollection IsNot Nothing Then
-                    object1.Address.GroupAbbrCollection = CGroupAbbr.Convert(_DeviceData.Address.GroupAbbrCollection)
+                    dest.Address.GroupAbbrCollection = CGroupAbbr.Convert(_DeviceData.Address.GroupAbbrCollection)
                 End If
                 If _DeviceData.Address.ProgramKeyCollection IsNot Nothing Then
-                    object1.Address.ProgramKeyCollection = CProgramKey.Convert(_DeviceData.Address.ProgramKeyCollection)
+                    dest.Address.ProgramKeyCollection = CProgramKey.Convert(_DeviceData.Address.ProgramKeyCollection)
                 End If
             End If
 
             ' Authentication is created only when the source has it. In that case AuthSetting is
             ' read without a check, so it must be present.
             If _DeviceData.Authentication IsNot Nothing Then
-                object1.Authentication = New DataObjectV511s.Device.CAuthentication
+                dest.Authentication = New DataObjectV511s.Device.CAuthentication
                 ' When True, a "UserSelect" track type becomes "OnWithUserAuthentication",
                 ' otherwise "None".
                 Dim bool As Boolean = _AppOption.BulkFunctionConvertUserSelect
                 ' Passing Nothing makes ConvertItem create a fresh setting.
-                object1.Authentication.AuthSetting = CAuthSetting.ConvertItem(_DeviceData.Authentication.AuthSetting, Nothing, bool)
+                dest.Authentication.AuthSetting = CAuthSetting.ConvertItem(_DeviceData.Authentication.AuthSetting, Nothing, bool)
                 If _DeviceData.Authentication.UserCollection IsNot Nothing Then
-                    object1.Authentication.UserCollection = CUser.CreateCollection(_DeviceData.Authentication.UserCollection, _AppOption)
+                    dest.Authentication.UserCollection = CUser.CreateCollection(_DeviceData.Authentication.UserCollection, _AppOption)
                 End If
                 If _DeviceData.Authentication.TrackCollection IsNot Nothing Then
-                    object1.Authentication.TrackCollection = CTrack.CreateCollection(_DeviceData.Authentication.TrackCollection)
+                    dest.Authentication.TrackCollection = CTrack.CreateCollection(_DeviceData.Authentication.TrackCollection)
                 End If
             End If
 
-            Return object1
+            Return dest
         End Function
 
 

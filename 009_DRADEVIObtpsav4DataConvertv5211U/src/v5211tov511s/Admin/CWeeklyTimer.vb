@@ -10,10 +10,10 @@ Namespace v5211tov511s.Admin
             Dim i As Integer = 0
             Dim result As New DataObjectV511s.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
-            Dim object1 As DataObjectV511s.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+            Dim destItem As DataObjectV511s.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
             For i = 0 To sourceList.Count - 1
-                object1 = New DataObjectV511s.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
-                With object1
+                destItem = New DataObjectV511s.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+                With destItem
                     .IsEnable = sourceList.Item(i).IsEnable
                     .Week = sourceList.Item(i).Week
                     ' Hour, minute and GMT direction are copied as they are, with no time-zone or
@@ -31,7 +31,7 @@ Namespace v5211tov511s.Admin
                         .Minute = sourceList.Item(i).OffTime.Minute
                     End With
                 End With
-                result.Add(object1)
+                result.Add(destItem)
             Next i
             Return result
         End Function
