@@ -6,14 +6,14 @@ Namespace V64toV612.UserAuth
         ''' </summary>
         Public Shared Function CreateCollection(ByVal sourceList As DataObjectV64.Device.UserAuth.CTrackInfoCollection, ByVal IsMonochrome As Boolean) As DataObjectV612.Device.UserAuth.CTrackInfoCollection
 
-            Dim object1 As New DataObjectV612.Device.UserAuth.CTrackInfoCollection
-            For Each object2 As DataObjectV64.Device.UserAuth.CTrackInfo In sourceList
+            Dim destList As New DataObjectV612.Device.UserAuth.CTrackInfoCollection
+            For Each sourceItem As DataObjectV64.Device.UserAuth.CTrackInfo In sourceList
                 ' A Nothing source item is added as a Nothing entry, since ConvertItem returns
                 ' Nothing for it.
-                object1.Add(ConvertItem(object2, Nothing, IsMonochrome))
+                destList.Add(ConvertItem(sourceItem, Nothing, IsMonochrome))
             Next
 
-            CreateCollection = object1
+            CreateCollection = destList
 
         End Function
 
@@ -26,7 +26,7 @@ Namespace V64toV612.UserAuth
 
             iCount = 0
             Dim sourceCount As Integer = 0
-            Dim object1 As DataObjectV64.Device.UserAuth.CTrackInfo
+            Dim sourceItem As DataObjectV64.Device.UserAuth.CTrackInfo
 
             With destList
                 ' Scanning happens only when intStartIndex is at or below the last index. With 5
@@ -48,13 +48,13 @@ Namespace V64toV612.UserAuth
                         ' Source items flagged Non, Added or Deleted are paired in order with the
                         ' collected indexes: the first such item overwrites the first target, and
                         ' so on. Source items with any other flag are skipped and use no slot.
-                        For Each object1 In sourceList
-                            Select Case object1.EditFlag
+                        For Each sourceItem In sourceList
+                            Select Case sourceItem.EditFlag
                                 Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Qualifying source items beyond the collected indexes are
                                     ' not moved.
                                     If sourceCount >= iCount Then Exit For
-                                    ConvertItem(object1, .Item(iIndex(sourceCount)), IsMonochrome)
+                                    ConvertItem(sourceItem, .Item(iIndex(sourceCount)), IsMonochrome)
                                     sourceCount += 1
                             End Select
                         Next
