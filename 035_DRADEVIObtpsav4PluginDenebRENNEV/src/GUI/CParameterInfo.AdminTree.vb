@@ -2,7 +2,7 @@ Namespace GUI
     Partial Public Class CParameterInfo
 
         ''' <summary>
-        ''' The admin nodes' edit flags while the admin pages (CParameterInfo.7 with the admin windows
+        ''' The admin nodes' edit flags while the admin pages (CParameterInfo.AdminNodeUpdate with the admin windows
         ''' it casts to) are out of the build: no admin node has a window or an error, so each node
         ''' is NotRegistered, which UpdateAdminTree skips as a function that is not set.
         ''' </summary>
