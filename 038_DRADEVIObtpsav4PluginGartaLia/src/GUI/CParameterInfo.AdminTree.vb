@@ -2,8 +2,8 @@ Namespace GUI
     Partial Public Class CParameterInfo
 
         ''' <summary>
-        ''' The admin tree's state while the admin pages (CParameterInfo.5 and .6 with the admin
-        ''' windows they cast to) are out of the build: no admin node has a window, so nothing in
+        ''' The admin tree's state while the admin pages (CParameterInfo.AdminNodeUpdate with the admin
+        ''' windows it casts to) are out of the build: no admin node has a window, so nothing in
         ''' the admin settings is edited or in error (the same flag as admin settings not loaded).
         ''' </summary>
         Private Sub UpdateAdminTree(ByRef enmParentEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag, ByVal objDevice As DataObjectV42.CDevice)
