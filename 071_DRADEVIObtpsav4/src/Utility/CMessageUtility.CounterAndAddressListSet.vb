@@ -1,4 +1,4 @@
-' A piece of CMessageUtility that this copy calls and lacks (the address book, counter, box, parts, audit log and refer licence parsers), made from SdkLibV42's (086) CMessageUtility.5 with V4.2.2's types.
+' A piece of CMessageUtility that this copy calls and lacks (the address book, counter, box, parts, audit log and refer licence parsers), made from SdkLibV42's (086) CMessageUtility.CounterAndAddressListSet with V4.2.2's types.
 Option Explicit On
 Option Strict On
 
