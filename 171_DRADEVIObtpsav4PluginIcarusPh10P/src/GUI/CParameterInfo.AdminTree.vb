@@ -2,7 +2,7 @@ Namespace GUI
     Partial Public Class CParameterInfo
 
         ''' <summary>
-        ''' The admin nodes' state while the admin pages (CParameterInfo.7 with the admin windows it
+        ''' The admin nodes' state while the admin pages (CParameterInfo.AdminNodeUpdate with the admin windows it
         ''' casts to) are out of the build: no admin node has a window, so nothing in the admin
         ''' settings is edited or in error (the same flag as admin settings not loaded).
         ''' </summary>
