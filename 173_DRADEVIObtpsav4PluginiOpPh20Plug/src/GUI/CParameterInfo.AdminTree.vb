@@ -2,7 +2,7 @@ Namespace GUI
     Partial Public Class CParameterInfo
 
         ''' <summary>
-        ''' The admin tree's state while the admin pages (CParameterInfo.5 and .6 with the admin
+        ''' The admin tree's state while the admin pages (CParameterInfo.AdminTreeUpdate and .AdminNodeUpdate with the admin
         ''' windows they cast to) are out of the build: no admin node has a window, so nothing in
         ''' the admin settings is edited or in error (the same flag as admin settings not loaded).
         ''' </summary>
