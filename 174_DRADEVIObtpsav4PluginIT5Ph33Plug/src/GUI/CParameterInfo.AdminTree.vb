@@ -2,7 +2,7 @@ Namespace GUI
     Partial Public Class CParameterInfo
 
         ''' <summary>
-        ''' The admin nodes' flags while the admin pages (CParameterInfo.7 with the admin windows it
+        ''' The admin nodes' flags while the admin pages (CParameterInfo.AdminNodeUpdate with the admin windows it
         ''' casts to) are out of the build: no admin node has a window, so every node is left out of
         ''' the tree's state (the flag UpdateAdminTree skips).
         ''' </summary>
