@@ -2,7 +2,7 @@ Namespace GUI
     Partial Public Class CParameterInfo
 
         ''' <summary>
-        ''' The admin nodes' edit flags while the admin pages but the weekly timer's (CParameterInfo.7
+        ''' The admin nodes' edit flags while the admin pages but the weekly timer's (CParameterInfo.AdminNodeUpdate
         ''' with the admin windows it casts to) are out of the build. The weekly timer's node is
         ''' Modified when its page (or, with none open, the device data) differs from what was read
         ''' from the device, else Registered; the admin root and the power-management root above it
