@@ -1,4 +1,4 @@
-' A piece of CSdkSequence that this copy names and lacks (WriteAdminData and its isModified checks), made from SdkLibV55's (074) CSdkSequence.24 with V6.2's types.
+' A piece of CSdkSequence that this copy names and lacks (WriteAdminData and its isModified checks), made from SdkLibV55's (074) CSdkSequence.AdminDataWrite with V6.2's types.
 Imports System.IO
 Imports System.Xml.Schema
 Imports System.Xml.Serialization

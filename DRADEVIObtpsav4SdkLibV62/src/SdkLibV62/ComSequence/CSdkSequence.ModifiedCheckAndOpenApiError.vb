@@ -1,4 +1,4 @@
-' A piece of CSdkSequence that this copy names and lacks (GetOpenApiError, GetLastOpenApiError, the isModified checks, WriteOperationLevelSetting, IsV6Address, ...), made from SdkLibV55's (074) CSdkSequence.20 with V6.2's types.
+' A piece of CSdkSequence that this copy names and lacks (GetOpenApiError, GetLastOpenApiError, the isModified checks, WriteOperationLevelSetting, IsV6Address, ...), made from SdkLibV55's (074) CSdkSequence.ModifiedCheckAndOpenApiError with V6.2's types.
 Imports System.Net
 Imports System.Collections.Specialized
 
