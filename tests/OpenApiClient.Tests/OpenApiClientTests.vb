@@ -91,4 +91,21 @@ Public Class OpenApiClientTests
         Assert.Null(controller.Fault)
     End Sub
 
+    <Fact>
+    Public Sub GetCertificateLeavesOtherRequestsToTheConfirmPolicy()
+        ' While GetCertificate's request waits on the device, a request on another thread still
+        ' accepts only the certificates the user confirmed.
+        Dim device As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        device.Start()
+        Dim port As Integer = CType(device.LocalEndpoint, Net.IPEndPoint).Port
+        Dim controller As New OpenAPIController("127.0.0.1", port, "/OpenAPI-1-0", 1, 1, "openapi", "openapi", True)
+        Dim reader As New Threading.Thread(Sub() controller.GetCertificate())
+        reader.Start()
+        Using client As Net.Sockets.TcpClient = device.AcceptTcpClient()
+            Assert.IsType(Of CAcceptConfirmPolicy)(Net.ServicePointManager.CertificatePolicy)
+        End Using
+        reader.Join()
+        device.Stop()
+    End Sub
+
 End Class

@@ -358,14 +358,14 @@ Public Class SoapController
         Dim response As System.Net.HttpWebResponse = Nothing
         Dim postMessage As String = "SSL"
         Dim sBuf As Byte() = System.Text.Encoding.UTF8.GetBytes(postMessage)
-        Dim previousPolicy As ICertificatePolicy = ServicePointManager.CertificatePolicy
-        ServicePointManager.CertificatePolicy = New CAcceptAllCertificatesPolicy
         LastErrorCode = ErrorCode.NoError
         Dim strResponse As String = ""
 
         Try
             Dim SoapAction As String = SoapActionHeader & m_OpenAPIPath & "#" & SoapActionMethod
             request = WebRequest.Create(m_URL)
+            'accept any certificate on this request only, to read the device's certificate
+            request.ServerCertificateValidationCallback = Function(sender, certificate, chain, sslPolicyErrors) True
             request.ClientCertificates.AddRange(CAcceptConfirmPolicy.CertCol)
             If (UseProxy) Then
                 Dim proxy As WebProxy = New WebProxy(ProxyIP, ProxyPort)
@@ -434,7 +434,6 @@ Public Class SoapController
             If Not response Is Nothing Then
                 response.Close()
             End If
-            ServicePointManager.CertificatePolicy = previousPolicy
         End Try
 
         Return Nothing
