@@ -249,10 +249,10 @@ Namespace Library
             End If
 
             targetHelpProvider = CType(propInfoHelpProvider1.GetValue(frm, Nothing), HelpProvider)
-            ' The help path is rebuilt on every click from CConst.HELP_FOLDER, replacing whatever
-            ' HelpNamespace the form had.
-            targetHelpProvider.HelpNamespace = CConst.HELP_FOLDER & Path.DirectorySeparatorChar & HELP_NAMESPACE
             If targetHelpProvider IsNot Nothing Then
+                ' The help path is rebuilt on every click from CConst.HELP_FOLDER, replacing whatever
+                ' HelpNamespace the form had.
+                targetHelpProvider.HelpNamespace = CConst.HELP_FOLDER & Path.DirectorySeparatorChar & HELP_NAMESPACE
                 DoShowHelp(frm, targetHelpProvider)
             End If
         End Sub
