@@ -219,8 +219,8 @@ Public Class CFormUtility
             Exit Sub
         End If
         formHelp = prop.GetValue(findForm, Nothing)
-        formHelp.HelpNamespace = CConst.HELP_FOLDER
         If Not formHelp Is Nothing Then
+            formHelp.HelpNamespace = CConst.HELP_FOLDER
             DoShowHelp(findForm, formHelp)
         End If
 
