@@ -296,8 +296,8 @@ Namespace RTUAFileLib.Utility
                 Exit Sub
             End If
             Dim _provider As HelpProvider = DirectCast(pi.GetValue(parentFrm, Nothing), HelpProvider)
-            _provider.HelpNamespace = RTUAFileLibConst.HELP_FOLDER
             If _provider IsNot Nothing Then
+                _provider.HelpNamespace = RTUAFileLibConst.HELP_FOLDER
                 DoShowHelp(parentFrm, _provider)
             End If
         End Sub
