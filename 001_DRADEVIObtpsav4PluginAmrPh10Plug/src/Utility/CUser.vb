@@ -814,7 +814,7 @@ Public Class CUser
             ' The source EditFlag is kept here. Callers that need Added must set it themselves.
             .EditFlag = objClipUserInfo.EditFlag
             .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-            .UserAuthData = objClipUserInfo.UserAuthData
+            .UserAuthData = objClipUserInfo.UserAuthData.Copy
 
         End With
 
