@@ -1296,7 +1296,7 @@ Namespace Utility
                 ' The counter-clear flag is copied unchanged.
                 .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
                 ' The card data comes from the clipboard row.
-                .UserAuthData = objClipUserInfo.UserAuthData
+                .UserAuthData = objClipUserInfo.UserAuthData.Copy
             End With
             ' The result is a new user object, not the clipboard row.
             Return objNewUserInfo
