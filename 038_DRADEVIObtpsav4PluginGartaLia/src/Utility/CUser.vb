@@ -1189,8 +1189,8 @@ Namespace Utility
         ''' <remarks></remarks>
         Private Shared Function PasteItem(ByVal objClipUserInfo As CUserInfo) As CUserInfo
             ' Builds a new row from the clip item. It takes the user setting through Copy(), only
-            ' AuthNo and UserType from the counter, and EditFlag, ExecuteCounterClear and
-            ' UserAuthData by assignment. The clip item's other counter values are not carried
+            ' AuthNo and UserType from the counter, UserAuthData through Copy(), and EditFlag and
+            ' ExecuteCounterClear by assignment. The clip item's other counter values are not carried
             ' over.
             Dim objPasteUserInfo As CUserInfo
 
@@ -1209,7 +1209,7 @@ Namespace Utility
 
                 .EditFlag = objClipUserInfo.EditFlag
                 .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-                .UserAuthData = objClipUserInfo.UserAuthData
+                .UserAuthData = objClipUserInfo.UserAuthData.Copy()
 
             End With
 
