@@ -338,6 +338,24 @@ Public Class Plugin169Tests
         Next
     End Sub
 
+    <Fact>
+    Public Sub PastingACardUserOntoADeviceOfAnotherCardTypeLeavesTheCopiedUsersCardAlone()
+        Dim copied As New CUserInfo
+        copied.AuthUserSetting.UserName = "carol"
+        copied.UserAuthData.DeviceAuthMethod = "CardAuth"
+        copied.UserAuthData.CardType = "Felica"
+        copied.UserAuthData.AuthData = "0123456789ABCDEF"
+        Dim clipboard As New CUserInfoCollection
+        clipboard.Add(copied)
+        Dim device As New DRADEVIO.bt.psa.v4.DataObjectV345.CDevice
+        device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod = "CardAuth"
+        device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType = "Mifare"
+
+        Dim pasted As CUserInfo = Assert.Single(Utility.CUser.GetPasteEnableData(Nothing, clipboard, device, Nothing).Cast(Of CUserInfo))
+        Assert.Equal("", pasted.UserAuthData.AuthData)
+        Assert.Equal({"CardAuth", "Felica", "0123456789ABCDEF"}, {copied.UserAuthData.DeviceAuthMethod, copied.UserAuthData.CardType, copied.UserAuthData.AuthData})
+    End Sub
+
     ''' <summary>
     ''' Users imported from the LDAP test server (.ci/setup-ldap.sh) from the user page's menu, as a user
     ''' does it: the wizard's password page as it opens, the directory registered through its server

@@ -935,7 +935,7 @@ Namespace Utility
 		''' <remarks></remarks>
 		Private Shared Function PasteItem(ByVal objClipUserInfo As DataObjectV345.Device.UserAuth.CUserInfo) As DataObjectV345.Device.UserAuth.CUserInfo
 
-			' AuthUserSetting goes through Copy, while UserAuthData is assigned as it stands. Of
+			' AuthUserSetting and UserAuthData go through Copy. Of
 			' the counters, only AuthNo and UserType are carried over; the rest keep the defaults
 			' of a new CUserInfo.
 			Dim objUserInfo As New DataObjectV345.Device.UserAuth.CUserInfo
@@ -962,7 +962,7 @@ Namespace Utility
 				'－－－
 				.EditFlag = objClipUserInfo.EditFlag
 				.ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-				.UserAuthData = objClipUserInfo.UserAuthData
+				.UserAuthData = objClipUserInfo.UserAuthData.Copy
 
 			End With
 
