@@ -1131,7 +1131,7 @@ Namespace Utility
                 .AuthCounter.UserType = objClipUserInfo.AuthCounter.UserType
                 .EditFlag = objClipUserInfo.EditFlag
                 .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-                .UserAuthData = objClipUserInfo.UserAuthData
+                .UserAuthData = objClipUserInfo.UserAuthData.Copy
             End With
             Return objUserInfo
         End Function
