@@ -918,8 +918,8 @@ Namespace Utility
         ''' <remarks></remarks>
         Private Shared Function PasteItem(ByVal objClipUserInfo As CUserInfo) As CUserInfo
             ' AuthUserSetting goes through Copy(). From the counter, only AuthNo and UserType are
-            ' carried, so other counter values start as in a new CUserInfo. UserAuthData is
-            ' assigned directly rather than through Copy().
+            ' carried, so other counter values start as in a new CUserInfo. UserAuthData also
+            ' goes through Copy().
             Dim objRet As New CUserInfo
             With objRet
                 .AuthUserSetting = objClipUserInfo.AuthUserSetting.Copy()
@@ -929,7 +929,7 @@ Namespace Utility
                 End With
                 .EditFlag = objClipUserInfo.EditFlag
                 .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-                .UserAuthData = objClipUserInfo.UserAuthData
+                .UserAuthData = objClipUserInfo.UserAuthData.Copy()
             End With
             Return objRet
         End Function
