@@ -914,7 +914,7 @@ Namespace Utility
                 End With
                 .EditFlag = objClipUserInfo.EditFlag
                 .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-                .UserAuthData = objClipUserInfo.UserAuthData
+                .UserAuthData = objClipUserInfo.UserAuthData.Copy
             End With
 
             Return (objNewUserInfo)
