@@ -343,6 +343,24 @@ Public Class Plugin174Tests
     End Sub
 
     <Fact>
+    Public Sub PastingACardUserOntoADeviceOfAnotherCardTypeLeavesTheCopiedUsersCardAlone()
+        Dim copied As New CUserInfo
+        copied.AuthUserSetting.UserName = "carol"
+        copied.UserAuthData.DeviceAuthMethod = "CardAuth"
+        copied.UserAuthData.CardType = "Felica"
+        copied.UserAuthData.AuthData = "0123456789ABCDEF"
+        Dim clipboard As New CUserInfoCollection
+        clipboard.Add(copied)
+        Dim device As New DRADEVIO.bt.psa.v4.DataObjectV67.CDevice
+        device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod = "CardAuth"
+        device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType = "Mifare"
+
+        Dim pasted As CUserInfo = Assert.Single(Utility.CUser.GetPasteEnableData(Nothing, clipboard, device, Nothing).Cast(Of CUserInfo))
+        Assert.Equal("", pasted.UserAuthData.AuthData)
+        Assert.Equal({"CardAuth", "Felica", "0123456789ABCDEF"}, {copied.UserAuthData.DeviceAuthMethod, copied.UserAuthData.CardType, copied.UserAuthData.AuthData})
+    End Sub
+
+    <Fact>
     Public Sub UserOfATrackRenamedAndWrittenReadsItsNewNameAndTheWindowCanWrite()
         WithTracks()
         Dim rename As Action(Of FDeviceView, String, String) =

@@ -942,7 +942,7 @@ Namespace Utility
 
 				.EditFlag = objClipUserInfo.EditFlag
 				.ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-				.UserAuthData = objClipUserInfo.UserAuthData
+				.UserAuthData = objClipUserInfo.UserAuthData.Copy
 
 			End With
 
