@@ -407,6 +407,24 @@ Public Class Plugin176Tests
     End Sub
 
     <Fact>
+    Public Sub PastingACardUserOntoADeviceOfAnotherCardTypeLeavesTheCopiedUsersCardAlone()
+        Dim copied As New CUserInfo
+        copied.AuthUserSetting.UserName = "carol"
+        copied.UserAuthData.DeviceAuthMethod = "CardAuth"
+        copied.UserAuthData.CardType = "Felica"
+        copied.UserAuthData.AuthData = "0123456789ABCDEF"
+        Dim clipboard As New CUserInfoCollection
+        clipboard.Add(copied)
+        Dim device As New DRADEVIO.bt.psa.v4.DataObjectV613.CDevice
+        device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod = "CardAuth"
+        device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType = "Mifare"
+
+        Dim pasted As CUserInfo = Assert.Single(Utility.CUser.GetPasteEnableData(Nothing, clipboard, device, Nothing).Cast(Of CUserInfo))
+        Assert.Equal("", pasted.UserAuthData.AuthData)
+        Assert.Equal({"CardAuth", "Felica", "0123456789ABCDEF"}, {copied.UserAuthData.DeviceAuthMethod, copied.UserAuthData.CardType, copied.UserAuthData.AuthData})
+    End Sub
+
+    <Fact>
     Public Sub WeeklyTimerChangedInItsPageIsWrittenAndOnTheDeviceWhenOpenedAgain()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, GUI.CIT5Ph42PluginTypes.FunctionTreeNodeType.AdminWeeklySettingType, "MfpWeeklyTimerSetting")

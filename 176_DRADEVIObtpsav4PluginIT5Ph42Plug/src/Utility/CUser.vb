@@ -1186,7 +1186,7 @@ Namespace Utility
                 End With
                 .EditFlag = objClipUserInfo.EditFlag
                 .ExecuteCounterClear = objClipUserInfo.ExecuteCounterClear
-                .UserAuthData = objClipUserInfo.UserAuthData
+                .UserAuthData = objClipUserInfo.UserAuthData.Copy
             End With
             Return objPasteUserInfo
         End Function
