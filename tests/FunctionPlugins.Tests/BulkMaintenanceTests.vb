@@ -207,6 +207,46 @@ Public Class BulkMaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub ThePasswordAppliedToOthersLeavesADeviceWithASavedPasswordAsItWas()
+        ' three devices: the first and the last without a saved password, the one between with one
+        Dim third As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-maintenance.xml"))
+        third.Start(0)
+        m_Devices.Add(third)
+        For Each wizardPage As Tuple(Of Type, String) In {Tuple.Create(GetType(CTrackMaintenanceWizard), "LoadTrackDataResult"), Tuple.Create(GetType(CUserMaintenanceWizard), "LoadUserDataResult"), Tuple.Create(GetType(CAbbrMaintenanceWizard), "LoadAbbrDataResult")}
+            Dim list As CDeviceManagementInfoCollection = DeviceList()
+            For Each info As CDeviceManagementInfo In {list(0), list(2)}
+                info.AdminInfo.SavePassword = False
+                info.AdminInfo.Password = ""
+            Next
+            Dim wizard As Object = Activator.CreateInstance(wizardPage.Item1, list, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption With {.BulkFunctionLogNearFullGoNext = True})
+            Using driver As New WizardDriver With {.AdminPassword = BulkConfigFileSettingTests.ADMIN_PASSWORD, .ApplyOther = True, .CancelOn = wizardPage.Item2}
+                wizard.Execute()
+                Dim devices As CDeviceManagementInfoCollection = wizard.DeviceManagementInfoCollection
+                Assert.True(driver.Pages.Contains(wizardPage.Item2) AndAlso devices(1).AdminInfo.SavePassword AndAlso devices(2).AdminInfo.Password = BulkConfigFileSettingTests.ADMIN_PASSWORD, wizardPage.Item1.Name & ": " & String.Join(",", driver.Pages) & " | " & String.Join(" | ", driver.Messages))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AnOlderUserTemplateIsConvertedWithTheOptionsOfTheUsersOptionFile()
+        ' the program's option file in the user's data folder: a permitted function converts to colour
+        Dim optionFile As String = Path.Combine(m_Folder, "DRADEVIO", "PSDA", "Systemdata", "AppOption.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(optionFile))
+        File.WriteAllText(optionFile, "<CAppOption><BulkFunctionConvertTrueIsColor>true</BulkFunctionConvertTrueIsColor></CAppOption>")
+        ' a template file that holds the older user list alone
+        Dim templateFile As String = Path.Combine(m_Folder, "Template.xml")
+        Dim older As Template.CTemplate = Template.CTemplate.CreateInstance(templateFile)
+        Dim user As New Template.CUserSettingTemplate With {.IsDefault = True}
+        user.Template.AuthUserSetting.FunctionLimit.IsEnablePrint = True
+        older.UserTemplateList.Add(user)
+        older.Save()
+        Using form As New DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user.editor.FSelectTemplate With {.TemplateFileName = templateFile}
+            form.loadTemplate()
+        End Using
+        Assert.Equal("All", Template.CTemplate.CreateInstance(templateFile).UserTemplateListV50(0).Template.AuthUserSetting.FunctionLimit.EnablePrint2)
+    End Sub
+
+    <Fact>
     Public Sub TheCustomPatternBoxesEnableAndDisableTheirPatternLists()
         Using editor As New DRADEVIO.bt.psa.PluginFunction.BulkMaintenance.Wizard.user.editor.FUserEdit
             Dim copyBox = CType(editor.Controls.Find("chkCopyCustomPatternEnable", True)(0), Windows.Forms.CheckBox)

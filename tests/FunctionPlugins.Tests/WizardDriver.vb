@@ -18,6 +18,8 @@ Friend Class WizardDriver
     Public FilePath As String = ""
     Public Password As String = ""
     Public AdminPassword As String = ""
+    ''' <summary>Whether the administrator password dialog's apply-to-others box is ticked.</summary>
+    Public ApplyOther As Boolean
     Public ReadOnly Messages As New List(Of String)
     ''' <summary>The wizard pages seen, in order.</summary>
     Public ReadOnly Pages As New List(Of String)
@@ -179,6 +181,7 @@ Friend Class WizardDriver
             Case "FAdminPassword"
                 If Not m_Done.Add(dialog) Then Return
                 Find(dialog, "txtPassword").Text = AdminPassword
+                If ApplyOther Then CType(Find(dialog, "chkApplyForOtherMFP_Acs"), CheckBox).Checked = True
                 Click(dialog, Find(dialog, "btnOK_Acs"))
             Case "FFileImportFileSelecter"
                 ' the file-import library's pages (165): the first send mode, the header row

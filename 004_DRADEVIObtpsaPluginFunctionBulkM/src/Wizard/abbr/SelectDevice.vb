@@ -220,6 +220,8 @@ Public Class SelectDevice
         Dim applyOtherMfp As Boolean = False
         Dim savePassword As Boolean = False
         Dim lastAdminPassword As String = ""
+        Dim lastOpenApiUserName As String = ""
+        Dim lastOpenApiPassword As String = ""
 
         ' Counts ahead how many highlighted, unselected devices without a saved password will
         ' raise a dialog. After each decrement, the count tells whether any prompt is still to
@@ -275,12 +277,16 @@ Public Class SelectDevice
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
                                 lastAdminPassword = objDMI.AdminInfo.Password
+                                lastOpenApiUserName = objDMI.OpenApiInfo.OpenApiUserName
+                                lastOpenApiPassword = objDMI.OpenApiInfo.OpenApiPassword
                             End If
                         End If
                     Else
-                        If applyOtherMfp Then
+                        If applyOtherMfp AndAlso Not objDMI.AdminInfo.SavePassword Then
                             objDMI.AdminInfo.SavePassword = savePassword
                             objDMI.AdminInfo.Password = lastAdminPassword
+                            objDMI.OpenApiInfo.OpenApiUserName = lastOpenApiUserName
+                            objDMI.OpenApiInfo.OpenApiPassword = lastOpenApiPassword
                         End If
                     End If
 
@@ -317,12 +323,16 @@ Public Class SelectDevice
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
                                 lastAdminPassword = objDMI.AdminInfo.Password
+                                lastOpenApiUserName = objDMI.OpenApiInfo.OpenApiUserName
+                                lastOpenApiPassword = objDMI.OpenApiInfo.OpenApiPassword
                             End If
                         End If
                     Else
-                        If applyOtherMfp Then
+                        If applyOtherMfp AndAlso Not objDMI.AdminInfo.SavePassword Then
                             objDMI.AdminInfo.SavePassword = savePassword
                             objDMI.AdminInfo.Password = lastAdminPassword
+                            objDMI.OpenApiInfo.OpenApiUserName = lastOpenApiUserName
+                            objDMI.OpenApiInfo.OpenApiPassword = lastOpenApiPassword
                         End If
                     End If
 
@@ -357,12 +367,16 @@ Public Class SelectDevice
                             If applyOtherMfp Then
                                 savePassword = objDMI.AdminInfo.SavePassword
                                 lastAdminPassword = objDMI.AdminInfo.Password
+                                lastOpenApiUserName = objDMI.OpenApiInfo.OpenApiUserName
+                                lastOpenApiPassword = objDMI.OpenApiInfo.OpenApiPassword
                             End If
                         End If
                     Else
-                        If applyOtherMfp Then
+                        If applyOtherMfp AndAlso Not objDMI.AdminInfo.SavePassword Then
                             objDMI.AdminInfo.SavePassword = savePassword
                             objDMI.AdminInfo.Password = lastAdminPassword
+                            objDMI.OpenApiInfo.OpenApiUserName = lastOpenApiUserName
+                            objDMI.OpenApiInfo.OpenApiPassword = lastOpenApiPassword
                         End If
                     End If
 

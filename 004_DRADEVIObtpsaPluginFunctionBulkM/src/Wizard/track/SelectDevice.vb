@@ -187,6 +187,8 @@ Public Class SelectDevice
         Dim isApplyOther As Boolean = False                                 '今回の設定を他デバイスにも適用するかどうか
         Dim isApplyOtherPasswordOnlySave As Boolean                         '今回の設定(「情報を保存する」にチェック時)を他デバイスにも適用するかどうか
         Dim isApplyOtherPasswordOnly As String = String.Empty                      '今回の設定(パスワードのみ)を他デバイスにも適用するかどうか
+        Dim applyOtherOpenApiUserName As String = String.Empty
+        Dim applyOtherOpenApiPassword As String = String.Empty
 
         For Each show As ListViewItem In ltvDeviceList.SelectedItems
             selectedList.Add(Convert.ToString(show.Tag))
@@ -212,8 +214,9 @@ Public Class SelectDevice
         For Each deviceManagementInfo As CDeviceManagementInfo In Me.m_DeviceManagementInfoCollection
             If selectedList.Contains(deviceManagementInfo.HostAddress) AndAlso Not deviceManagementInfo.IsSelected1 Then
                 ' Once the operator chooses apply-to-others, no further dialogs open. Every
-                ' remaining newly selected device then gets the first entry's password and save
-                ' flag, including devices that already had a saved password.
+                ' remaining newly selected device without a saved password then gets the first
+                ' entry's password, save flag and OpenApi user name and password; a device with a
+                ' saved password keeps its own.
                 If isApplyOther = False AndAlso deviceManagementInfo.AdminInfo.SavePassword = False Then
                     'パスワード保存デバイス以外を選択した時は残りのパスワード保存無デバイス数を更新
                     unselectedCount = unselectedCount - 1
@@ -249,16 +252,18 @@ Public Class SelectDevice
                             isApplyOtherPasswordOnlySave = deviceManagementInfo.AdminInfo.SavePassword
                             'パスワードを取得
                             isApplyOtherPasswordOnly = deviceManagementInfo.AdminInfo.Password
+                            applyOtherOpenApiUserName = deviceManagementInfo.OpenApiInfo.OpenApiUserName
+                            applyOtherOpenApiPassword = deviceManagementInfo.OpenApiInfo.OpenApiPassword
                         End If
                     End Using
                 Else
-                    ' Only the save flag and admin password are carried to other devices here.
-                    ' OpenApi user name and password are not carried.
-                    If isApplyOther = True Then
+                    If isApplyOther = True AndAlso deviceManagementInfo.AdminInfo.SavePassword = False Then
                         '他のASデバイスに適用する時    0607
                         '保存する有無と入力されたパスワードを、選択したASデバイスに適用する
                         deviceManagementInfo.AdminInfo.SavePassword = isApplyOtherPasswordOnlySave
                         deviceManagementInfo.AdminInfo.Password = isApplyOtherPasswordOnly
+                        deviceManagementInfo.OpenApiInfo.OpenApiUserName = applyOtherOpenApiUserName
+                        deviceManagementInfo.OpenApiInfo.OpenApiPassword = applyOtherOpenApiPassword
                     End If
                 End If
 

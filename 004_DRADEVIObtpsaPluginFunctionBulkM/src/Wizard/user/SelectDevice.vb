@@ -279,6 +279,8 @@ Public Class SelectDevice
         ' applying the entry to the other devices.
         Dim nw2Offset As Integer = 0
         Dim passwd As String = ""
+        Dim openApiUserName As String = ""
+        Dim openApiPassword As String = ""
 
         '選択項目の操作対象が選択されているか否か
 
@@ -336,23 +338,27 @@ Public Class SelectDevice
                                     device.OpenApiInfo.OpenApiPassword = AdminPasswordDialog.TargetDeviceManagementInfo.OpenApiInfo.OpenApiPassword
 
                                     ' Once true, no further dialog is shown and every later matching
-                                    ' device receives this password and SavePassword flag.
+                                    ' device without a saved password receives this entry.
                                     changePasswd = AdminPasswordDialog.ApplyOther
 
                                     If changePasswd = True Then
-                                        ' Only the admin password and SavePassword are carried to the
-                                        ' other devices here. The API user name and password are not.
+                                        ' The admin password, SavePassword and the API user name and
+                                        ' password are carried to the other devices here.
                                         changePasswdValue = device.AdminInfo.SavePassword
                                         passwd = device.AdminInfo.Password
+                                        openApiUserName = device.OpenApiInfo.OpenApiUserName
+                                        openApiPassword = device.OpenApiInfo.OpenApiPassword
                                     End If
                                 End If
                             End Using
                         Else
-                            ' This also overwrites devices that already had a saved password, once
-                            ' apply-to-others was chosen.
-                            If changePasswd = True Then
+                            ' Once apply-to-others was chosen, a device without a saved password
+                            ' takes the entry; one with a saved password keeps its own.
+                            If changePasswd = True AndAlso device.AdminInfo.SavePassword = False Then
                                 device.AdminInfo.SavePassword = changePasswdValue
                                 device.AdminInfo.Password = passwd
+                                device.OpenApiInfo.OpenApiUserName = openApiUserName
+                                device.OpenApiInfo.OpenApiPassword = openApiPassword
                             End If
                         End If
                         ' Marks the device whether or not a dialog was shown. A device with a
@@ -387,13 +393,17 @@ Public Class SelectDevice
                                     If changePasswd = True Then
                                         changePasswdValue = device.AdminInfo.SavePassword
                                         passwd = device.AdminInfo.Password
+                                        openApiUserName = device.OpenApiInfo.OpenApiUserName
+                                        openApiPassword = device.OpenApiInfo.OpenApiPassword
                                     End If
                                 End If
                             End Using
                         Else
-                            If changePasswd = True Then
+                            If changePasswd = True AndAlso device.AdminInfo.SavePassword = False Then
                                 device.AdminInfo.SavePassword = changePasswdValue
                                 device.AdminInfo.Password = passwd
+                                device.OpenApiInfo.OpenApiUserName = openApiUserName
+                                device.OpenApiInfo.OpenApiPassword = openApiPassword
                             End If
                         End If
                         device.IsSelected1 = True
@@ -426,13 +436,17 @@ Public Class SelectDevice
                                     If changePasswd = True Then
                                         changePasswdValue = device.AdminInfo.SavePassword
                                         passwd = device.AdminInfo.Password
+                                        openApiUserName = device.OpenApiInfo.OpenApiUserName
+                                        openApiPassword = device.OpenApiInfo.OpenApiPassword
                                     End If
                                 End If
                             End Using
                         Else
-                            If changePasswd = True Then
+                            If changePasswd = True AndAlso device.AdminInfo.SavePassword = False Then
                                 device.AdminInfo.SavePassword = changePasswdValue
                                 device.AdminInfo.Password = passwd
+                                device.OpenApiInfo.OpenApiUserName = openApiUserName
+                                device.OpenApiInfo.OpenApiPassword = openApiPassword
                             End If
                         End If
                         device.IsSelected1 = True

@@ -64,7 +64,7 @@ Public Class FSelectTemplate
     Public Sub loadTemplate()
         ' テンプレート読み込み
         Me.m_Template = v2.Plugin.InterfaceDefine.Template.CTemplate.CreateInstance(TemplateFileName)
-        Dim appOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption = v2.Plugin.InterfaceDefine.AppOption.CAppOption.CreateInstance(APPOPTION_FILE_NAME)
+        Dim appOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption = v2.Plugin.InterfaceDefine.AppOption.CAppOption.CreateInstance(String.Format(APPOPTION_FILE_NAME, Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\DRADEVIO\PSDA"))
 
         ' 新規時の処理
         If (Me.m_Template.UserTemplateListV50 Is Nothing) = True Then
