@@ -100,6 +100,26 @@ Public Class BulkConfigFileSettingTests
     End Sub
 
     <Fact>
+    Public Sub ThePasswordAppliedToOthersLeavesADeviceWithASavedPasswordAsItWas()
+        ' three devices: the first and the last without a saved password, the one between with one
+        Dim third As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-certificates.xml"))
+        third.Start(0)
+        m_Devices.Add(third)
+        Dim list As CDeviceManagementInfoCollection = DeviceList(m_Devices)
+        For Each info As CDeviceManagementInfo In {list(0), list(2)}
+            info.AdminInfo.SavePassword = False
+            info.AdminInfo.Password = ""
+        Next
+        Dim filePath As String = Path.Combine(m_Folder, "cards.bin")
+        File.WriteAllBytes(filePath, UserFile({10, 20}, "file-pass"))
+        Dim wizard As New CWizardControl(list, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+        Using driver As New WizardDriver With {.FilePath = filePath, .Password = "file-pass", .AdminPassword = ADMIN_PASSWORD, .ApplyOther = True}
+            Assert.True(wizard.Execute(), String.Join(",", driver.Pages))
+        End Using
+        Assert.True(list(1).AdminInfo.SavePassword AndAlso list(2).AdminInfo.Password = ADMIN_PASSWORD)
+    End Sub
+
+    <Fact>
     Public Sub CancelAsksOnceAndEndsTheWizard()
         Dim wizard As New CWizardControl(DeviceList(m_Devices), Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
         Using driver As New WizardDriver With {.CancelOn = "SelectConfigFilePanel"}

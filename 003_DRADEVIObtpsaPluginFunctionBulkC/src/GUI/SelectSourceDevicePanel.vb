@@ -549,6 +549,8 @@ Partial Public Class SelectSourceDevicePanel
         ' devices with no saved password.
         Dim remind As Integer = 0
         Dim adminPassword As String = ""
+        Dim openApiUserName As String = ""
+        Dim openApiPassword As String = ""
         For Each info As CDeviceManagementInfo In m_WizardSetting.TargetDeviceManagementInfoList
             If hosts.Contains(info.HostAddress) AndAlso Not info.IsSelected1 AndAlso Not info.AdminInfo.SavePassword Then
                 remind = remind + 1
@@ -583,11 +585,15 @@ Partial Public Class SelectSourceDevicePanel
                         If applyForAll Then
                             savePassword = info.AdminInfo.SavePassword
                             adminPassword = info.AdminInfo.Password
+                            openApiUserName = info.OpenApiInfo.OpenApiUserName
+                            openApiPassword = info.OpenApiInfo.OpenApiPassword
                         End If
                     End If
-                ElseIf applyForAll Then
+                ElseIf applyForAll AndAlso Not info.AdminInfo.SavePassword Then
                     info.AdminInfo.SavePassword = savePassword
                     info.AdminInfo.Password = adminPassword
+                    info.OpenApiInfo.OpenApiUserName = openApiUserName
+                    info.OpenApiInfo.OpenApiPassword = openApiPassword
                 End If
                 info.IsSelected1 = True
             End If
