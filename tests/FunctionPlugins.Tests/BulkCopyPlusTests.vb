@@ -136,6 +136,29 @@ Public Class BulkCopyPlusTests
     End Sub
 
     <Fact>
+    Public Sub ThePasswordAppliedToOtherDestinationsLeavesOneWithASavedPasswordAsItWas()
+        ' three destinations: the first and the last without a saved password, the one between with one
+        For i As Integer = 1 To 3
+            Dim device As New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "destination.xml"))
+            device.Start(0)
+            m_V2Destinations.Add(device, "")
+        Next
+        Dim list As CDeviceManagementInfoCollection = DeviceList(Date.Today)
+        For Each info As CDeviceManagementInfo In {list(1), list(3)}
+            info.AdminInfo.SavePassword = False
+            info.AdminInfo.Password = ""
+        Next
+        Dim wizard As New CWizardControl(list, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+        AddHandler wizard.OnGetPlugin, Sub(info As CDeviceManagementInfo, ByRef plugin As AbstractDevicePlugin)
+                                           plugin = New CiOpPh20Plugin With {.DataFolderPath = m_Folder & Path.DirectorySeparatorChar, .LogFolderPath = m_Folder, .CryptoKey = "bulk-copy-tests", .TargetDeviceManagementInfo = info}
+                                       End Sub
+        Using driver As New WizardDriver With {.AdminPassword = ADMIN_PASSWORD, .ApplyOther = True}
+            Assert.True(wizard.Execute(), String.Join(",", driver.Pages) & String.Join(",", driver.Messages))
+        End Using
+        Assert.True(list(2).AdminInfo.SavePassword AndAlso list(3).AdminInfo.Password = ADMIN_PASSWORD)
+    End Sub
+
+    <Fact>
     Public Sub ASourceOpenedBeforeOrNeverPassesTheSourcePage()
         For Each lastAccess As Date In {Date.Today, New Date}
             Using driver As New WizardDriver

@@ -351,6 +351,8 @@ Public Class SelectDestinationDevicePanel
         ' first dialog sees 2 (offered), the second 1 (offered), the third 0 (not offered).
         Dim notSavePasswordCount As Integer = getNotSavePasswordCount()
         Dim pass As String = ""
+        Dim openApiUserName As String = ""
+        Dim openApiPassword As String = ""
         For Each lvItem As ListViewItem In Me.lstDevice.SelectedItems
             lvIndex = CInt(lvItem.Tag)
             Dim deviceMgmtInfo As DeviceManagement.CDeviceManagementInfo = m_WizardSetting.TargetDeviceManagementInfoList(lvIndex)
@@ -376,10 +378,14 @@ Public Class SelectDestinationDevicePanel
                 If applyOther Then
                     enablePass = deviceMgmtInfo.AdminInfo.SavePassword
                     pass = deviceMgmtInfo.AdminInfo.Password
+                    openApiUserName = deviceMgmtInfo.OpenApiInfo.OpenApiUserName
+                    openApiPassword = deviceMgmtInfo.OpenApiInfo.OpenApiPassword
                 End If
-            ElseIf applyOther Then
+            ElseIf applyOther AndAlso Not deviceMgmtInfo.AdminInfo.SavePassword Then
                 deviceMgmtInfo.AdminInfo.SavePassword = enablePass
                 deviceMgmtInfo.AdminInfo.Password = pass
+                deviceMgmtInfo.OpenApiInfo.OpenApiUserName = openApiUserName
+                deviceMgmtInfo.OpenApiInfo.OpenApiPassword = openApiPassword
             End If
 
             ' Select one device '
