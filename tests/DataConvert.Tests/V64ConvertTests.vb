@@ -49,6 +49,21 @@ Public Class V64ConvertTests
     End Sub
 
     <Fact>
+    Public Sub NewAndUnchangedUsersMovedDownToV62FillItsNewAndModifiedSlots()
+        ' A new and an unchanged V6.4 user onto a V6.2 list with a new and a modified slot.
+        Dim opt As New CAppOption
+        Dim users = V20toV64.CConvertDevice.DataDatatoV64(V23ConvertTests.NewV20Data(), opt, False).Authentication.UserCollection
+        users(0).EditFlag = V64.Common.CEnumDefine.EEditFlag.Appended
+        users(1).EditFlag = V64.Common.CEnumDefine.EEditFlag.Registered
+        Dim v62Users As New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CUserInfoCollection
+        v62Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended})
+        v62Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(2, V64toV62.UserAuth.CUser.MoveCollection(users, v62Users, 0, opt))
+        Assert.Equal("alice", v62Users(0).AuthUserSetting.UserName)
+        Assert.Equal("bob", v62Users(1).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
     Public Sub BlackOnlyPublicUserPrintsNoColourDownToV322()
         Dim opt As New CAppOption
         Dim v64Data As V64.CDeviceData = V20toV64.CConvertDevice.DataDatatoV64(V23ConvertTests.NewV20Data(), opt, False)

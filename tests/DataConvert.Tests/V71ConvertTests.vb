@@ -114,6 +114,21 @@ Public Class V71ConvertTests
     End Sub
 
     <Fact>
+    Public Sub NewAndUnchangedUsersMovedDownToV62FillItsNewAndModifiedSlots()
+        ' A new and an unchanged V7.1 user onto a V6.2 list with a new and a modified slot.
+        Dim opt As New CAppOption
+        Dim users = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), opt, False).Authentication.UserCollection
+        users(0).EditFlag = V71.Common.CEnumDefine.EEditFlag.Appended
+        users(1).EditFlag = V71.Common.CEnumDefine.EEditFlag.Registered
+        Dim v62Users As New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CUserInfoCollection
+        v62Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended})
+        v62Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(2, V71toV62.UserAuth.CUser.MoveCollection(users, v62Users, 0, opt))
+        Assert.Equal("alice", v62Users(0).AuthUserSetting.UserName)
+        Assert.Equal("bob", v62Users(1).AuthUserSetting.UserName)
+    End Sub
+
+    <Fact>
     Public Sub PublicUserGetsNoColourPrintFromBlackOnlyOrAllOffLimitsBelowV71()
         ' Black-only copying gives black-and-white printing and no colour; all print-type limits off give neither.
         Dim opt As New CAppOption

@@ -28,7 +28,7 @@ Public Class CUser
 					Select Case .Item(index).EditFlag
 						' Only items flagged modified or new are collected as slots to overwrite;
 						' items with any other flag keep their data.
-						Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered	'無条件に転送可能（変更フラグが"なし"の項目を除外）
+						Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended	'無条件に転送可能（変更フラグが"なし"の項目を除外）
 							' The slot array grows by one for each match, so its length always
 							' equals intIndexListCount.
 							ReDim Preserve intIndexList(intIndexListCount)
@@ -40,7 +40,7 @@ Public Class CUser
 				If intIndexListCount > 0 Then
 					For Each sourcePart As DataObjectV64.Device.UserAuth.CUserInfo In sourceList
 						Select Case sourcePart.EditFlag
-							Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+							Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 								' Each source item flagged modified, new or unchanged fills the
 								' next collected slot in order, until all intIndexListCount slots
 								' are filled.
