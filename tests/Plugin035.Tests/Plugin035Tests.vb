@@ -439,6 +439,33 @@ Public Class Plugin035Tests
     End Sub
 
     <Fact>
+    Public Sub IcCardServerGroupDeletedOnItsPageIsGoneFromTheDeviceWhenOpenedAgain()
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthICCServerGroupInfoList, "MfpICCServerGroupInfo")
+        Dim list As ListView = Find(Of ListView)(page, "lstTitle")
+        list.SelectedItems.Clear()
+        list.Items(0).Selected = True
+        CObj(page).SetButtonsEnabled()
+        ' The user deletes the loaded group and answers Yes.
+        Answering(Sub() Find(Of Button)(page, "btnDelete_Acs").PerformClick())
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Assert.False(reopened.TargetDevice.DeviceData.Authentication.AuthSetting.ServerGroupSetting.IccServerGroupInfoList(0).IsEntry())
+    End Sub
+
+    <Fact>
+    Public Sub ServerSettingsAreOfferedForDeviceAndServerAuthWithTracksOnWithTheUser()
+        ' The device and server authentication with account tracks on with the user authentication.
+        Dim setting As New CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndServer"
+        setting.TrackMode.TrackType = "OnWithUserAuthentication"
+        Dim info As New GUI.CParameterInfo(NewPlugin().TargetDeviceManagementInfo, "Plugin035Tests", m_Folder, m_Folder, New DRADEVIO.bt.psa.v4.DataObjectV71.CDevice)
+
+        Assert.True(info.IsServerSetting(setting))
+    End Sub
+
+    <Fact>
     Public Sub SimpleServerGroupEditedOnItsPageIsWrittenAndReadBack()
         Dim view As FDeviceView = Open(NewPlugin())
         Dim page As Form = ShowFunction(view, CDenebRENNEVOPh10PluginTypes.FunctionTreeNodeType.AuthSimpleServerGroupInfoList, "MfpSimpleServerGroupInfo")

@@ -584,9 +584,7 @@ Namespace GUI
         Public Function IsServerSetting(ByVal objAuthSetting As DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
             Dim bFlg As Boolean = False
 
-            ' Both case groups give True and differ only in the kind of server. DeviceServerTrackWith
-            ' is not listed, so it returns False here, although DoAuthLdapServerSetting and
-            ' DoPrintEasyAuthentication accept it.
+            ' Both case groups give True and differ only in the kind of server.
             Select Case objAuthSetting.AuthenticateMode
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.Server, _
                 DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.ServerTrack, _
@@ -594,7 +592,8 @@ Namespace GUI
                     bFlg = True
                 Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.MiddleServer, _
                 DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServer, _
-                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrack, _
+                DataObjectV71.Device.UserAuth.CAuthSetting.EAuthMode.DeviceServerTrackWith
                     bFlg = True
                 Case Else
                     bFlg = False

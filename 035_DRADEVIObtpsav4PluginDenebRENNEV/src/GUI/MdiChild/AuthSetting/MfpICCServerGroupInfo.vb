@@ -417,8 +417,9 @@ Public Class MfpICCServerGroupInfo
             Dim intSelectedIndex As Integer
             For intSelectedIndex = 0 To Me.lstTitle.SelectedItems.Count - 1
                 Dim objData As CIccServerGroupInfo = Me.SelectedObject(intSelectedIndex)
-                ' Insert and Init go to Delete. Update, Invalid and Unknown go to Valid. Valid and
-                ' Delete are left as they are. The contents are cleared afterwards in every case.
+                ' Modified and Registered go to Deleted. Appended, OnError and OnErrorDuplicate go to
+                ' NotRegistered. NotRegistered and Deleted are left as they are. The contents are
+                ' cleared afterwards in every case.
                 Select Case (objData.EditFlag)
                     Case EEditFlag.Modified, EEditFlag.Registered
                         objData.EditFlag = EEditFlag.Deleted
@@ -521,8 +522,8 @@ Public Class MfpICCServerGroupInfo
             objIccServerGroupInfo.EditFlag = objEditFlag
 
         Else
-            ' Init becomes Insert and Valid becomes Update, both marked as entered. Any other flag
-            ' is left as the dialog's copy holds it.
+            ' Registered becomes Modified and NotRegistered becomes Appended, both marked as
+            ' entered. Any other flag is left as the dialog's copy holds it.
             Select Case objEditFlag
                 Case EEditFlag.Registered
                     objIccServerGroupInfo.EditFlag = EEditFlag.Modified
