@@ -624,4 +624,15 @@ Public Class Plugin170Tests
         Assert.Equal({"ldap2", "ldap2.psa.test"}, {server.ServerName, server.LdapServerInfo.ServerAddress})
     End Sub
 
+    <Fact>
+    Public Sub ServerSettingsAreOfferedForDeviceAndServerAuthWithTracksOnWithTheUser()
+        ' The device and server authentication with account tracks on with the user authentication.
+        Dim setting As New CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndServer"
+        setting.TrackMode.TrackType = "OnWithUserAuthentication"
+        Dim info As New GUI.CParameterInfo(NewPlugin().TargetDeviceManagementInfo, "Plugin170Tests", m_Folder, m_Folder, New DRADEVIO.bt.psa.v4.DataObjectV62.CDevice)
+
+        Assert.True(info.IsServerSetting(setting))
+    End Sub
+
 End Class

@@ -531,4 +531,15 @@ Public Class Plugin174Tests
         Assert.Equal({"Office", "Lab"}, reopened.TargetDevice.DeviceData.Authentication.TrackCollection.Cast(Of CTrackInfo).Where(Function(t) t.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(t) t.TrackSetting.TrackName))
     End Sub
 
+    <Fact>
+    Public Sub ServerSettingsAreOfferedForDeviceAndServerAuthWithTracksOnWithTheUser()
+        ' The device and server authentication with account tracks on with the user authentication.
+        Dim setting As New CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndServer"
+        setting.TrackMode.TrackType = "OnWithUserAuthentication"
+        Dim info As New GUI.CParameterInfo(NewPlugin().TargetDeviceManagementInfo, "Plugin174Tests", m_Folder, m_Folder, New DRADEVIO.bt.psa.v4.DataObjectV67.CDevice)
+
+        Assert.True(info.IsServerSetting(setting))
+    End Sub
+
 End Class

@@ -101,8 +101,8 @@ Namespace GUI
 
                 End With
                 ' This overwrites the text CheckExtensionServerUpdate just gave the same node, so
-                ' the final text follows only the job execution flags. The node's own flag from
-                ' that earlier check still counts in IsAuthSettingError.
+                ' the final text follows the job execution flags and the node's own error flag. The
+                ' node's own flag from that earlier check still counts in IsAuthSettingError.
                 If IsExtensionServerSettingError() = True Then
                     Call SetNodeText(NodeType.OnError, TreeItem_ExtensionServer_Setting)
                     ' Copying the job execution state into this node's flag is how a job execution
@@ -269,7 +269,7 @@ Namespace GUI
 
         'Check if a Extension Server Setting Error.
         Private Function IsExtensionServerSettingError() As Boolean
-            If myIsErrorNode(TreeItem_JobExecution) = True Then
+            If myIsErrorNode(TreeItem_JobExecution) = True OrElse myIsErrorNode(TreeItem_ExtensionServer_Setting) = True Then
                 Return True
             Else
                 Return False

@@ -162,7 +162,7 @@ Partial Public Class CParameterInfo
                  CAuthSetting.EAuthMode.DeviceServer
                 Return True
             Case CAuthSetting.EAuthMode.ServerTrack, CAuthSetting.EAuthMode.ServerTrackWith _
-                 , CAuthSetting.EAuthMode.DeviceServerTrack
+                 , CAuthSetting.EAuthMode.DeviceServerTrack, CAuthSetting.EAuthMode.DeviceServerTrackWith
                 Return True
             Case Else
                 Return False

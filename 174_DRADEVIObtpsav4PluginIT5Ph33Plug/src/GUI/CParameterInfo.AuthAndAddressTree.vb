@@ -71,9 +71,9 @@ Partial Public Class CParameterInfo
             Call RunTreeCheck(Sub() CheckAuthExServerSettingUpdateDetail(objDevice.DeviceData.Authentication.AuthSetting))
             Call RunTreeCheck(Sub() CheckAuthExServerSettingUpdateDownLimit(objDevice.DeviceData.Authentication.AuthSetting))
 
-            ' Node 89's text is decided only by flag 96. It replaces the text
-            ' CheckExtensionServerUpdate wrote, but flag 89 set there stays and still counts in
-            ' IsAuthSettingError.
+            ' Node 89's text is decided by flag 96 and by the error flag CheckExtensionServerUpdate
+            ' set on 89. It replaces the text CheckExtensionServerUpdate wrote, but flag 89 set there
+            ' stays and still counts in IsAuthSettingError.
             If IsExtensionServerSettingError() Then
                 Call SetNodeText(CParameterInfo.NodeType.OnError, CParameterInfo.TreeItem_ExtensionServer_Setting)
                 myIsErrorNode(CParameterInfo.TreeItem_ExtensionServer_Setting) = True
@@ -223,7 +223,7 @@ Partial Public Class CParameterInfo
     End Function
 
     ''' <summary>
-    ''' Only node 96 is read. Flag 89's own value does not affect node 89's text.
+    ''' Only node 96 is read. Flag 89's own edited value does not affect node 89's text.
     ''' </summary>
     Private Function IsExtensionServerSettingEdited() As Boolean
         If (Me.myIsEditedNode(CParameterInfo.TreeItem_JobExecution) = True) Then
@@ -234,7 +234,7 @@ Partial Public Class CParameterInfo
     End Function
 
     Private Function IsExtensionServerSettingError() As Boolean
-        If (Me.myIsErrorNode(CParameterInfo.TreeItem_JobExecution) = True) Then
+        If (Me.myIsErrorNode(CParameterInfo.TreeItem_JobExecution) = True OrElse Me.myIsErrorNode(CParameterInfo.TreeItem_ExtensionServer_Setting) = True) Then
             Return True
         Else
             Return False

@@ -150,8 +150,8 @@ Namespace GUI
         ''' </returns>
         Public Function IsServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
 
-            ' Six modes return True across the two Case branches. ServerUserPrintIDCard is not
-            ' among them, unlike in DoAuthLdapServerSetting and DoPrintEasyAuthentication.
+            ' Seven modes return True across the two Case branches: MiddleServer and the six server
+            ' modes that DoAuthLdapServerSetting and DoPrintEasyAuthentication accept.
             Select Case objAuthSetting.AuthenticateMode
                 Case Is = CAuthSetting.EAuthMode.Server _
                     , CAuthSetting.EAuthMode.ServerTrack _
@@ -159,7 +159,8 @@ Namespace GUI
                     Return True
                 Case CAuthSetting.EAuthMode.MiddleServer _
                     , CAuthSetting.EAuthMode.DeviceServer _
-                    , CAuthSetting.EAuthMode.DeviceServerTrack
+                    , CAuthSetting.EAuthMode.DeviceServerTrack _
+                    , CAuthSetting.EAuthMode.DeviceServerTrackWith
                     Return True
                 Case Else
                     Return False
