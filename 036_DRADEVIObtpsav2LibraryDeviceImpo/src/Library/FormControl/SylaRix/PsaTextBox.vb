@@ -63,7 +63,8 @@ Public Class PsaTextBox
         MaxValue = 0
         MinValue = 0
         Necessary = False
-        ' NoOperation makes the inner box strip prohibited characters as they are typed.
+        ' NoOperation makes the inner box keep prohibited characters as they are typed and only
+        ' flag them.
         CheckType = Check.Status.Type.NoOperation
         With Me
             .lblText.Text = ""
@@ -142,9 +143,9 @@ Public Class PsaTextBox
             Return txtText.Text
         End Get
         Set(ByVal value As String)
-            ' Switching to NoOperation for the assignment makes the inner box strip prohibited
-            ' characters from the assigned value even when CheckType is Change. The caller's
-            ' CheckType is then put back.
+            ' Switching to NoOperation for the assignment keeps the inner box from stripping
+            ' prohibited characters from the assigned value even when CheckType is Change. The
+            ' caller's CheckType is then put back.
             Dim savedCheckType As Check.Status.Type = CheckType
             CheckType = Check.Status.Type.NoOperation
             txtText.Text = value

@@ -82,11 +82,11 @@ Public Class PsaTextBoxComponent
             myIsError = False
         End If
 
-        ' Only NoOperation rewrites the text. Change and any other type keep the text and only
+        ' Only Change rewrites the text. NoOperation and any other type keep the text and only
         ' flag it.
         Select Case myCheckType
-            Case Check.Status.Type.Change
             Case Check.Status.Type.NoOperation
+            Case Check.Status.Type.Change
                 ' This assignment re-enters the handler, which recomputes myIsError from the
                 ' stripped text.
                 Me.Text = strExcText
