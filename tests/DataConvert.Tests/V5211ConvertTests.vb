@@ -147,4 +147,27 @@ Public Class V5211ConvertTests
         Assert.Equal("Accounting", v30Slots(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub ScanSettingsResetClearsAChangedFaxResolution()
+        Dim scan As New V5211.Address.Parameter.CScanConfiguration
+        scan.FaxResolution.Type = V5211.Address.Parameter.CFaxResolution.Type_UltraSuperFine
+        scan.SetDefault()
+        Assert.Equal(V5211.Address.Parameter.CFaxResolution.Type_Normal, scan.FaxResolution.Type)
+    End Sub
+
+    <Fact>
+    Public Sub NewFaxTimersCompareEqual()
+        ' A timer whose Enable was never set, as after reading XML without it.
+        Assert.True(New V5211.Address.Parameter.CTimer().Equals(New V5211.Address.Parameter.CTimer()))
+    End Sub
+
+    <Fact>
+    Public Sub EditingACopiedIpsecErrorLeavesTheOriginal()
+        Dim errors As New V5211.AdminSetting.Network.Parameter.CIpsecError
+        errors.IpsecErrorList.Add(New V5211.AdminSetting.Network.Parameter.CIpsecErrorInfo With {.RemoteIpAddr = "192.0.2.1"})
+        Dim copied As V5211.AdminSetting.Network.Parameter.CIpsecError = errors.Copy()
+        copied.IpsecErrorList(0).RemoteIpAddr = "192.0.2.2"
+        Assert.Equal("192.0.2.1", errors.IpsecErrorList(0).RemoteIpAddr)
+    End Sub
+
 End Class

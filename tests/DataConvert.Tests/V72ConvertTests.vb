@@ -95,4 +95,29 @@ Public Class V72ConvertTests
         Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
     End Sub
 
+    <Fact>
+    Public Sub AddressEntriesMovedUpToV72StopWhenTheSlotsRunOut()
+        ' One destination slot and several qualifying source entries: the first fills the slot, the others are left.
+        Dim opt As New CAppOption
+        Dim v72Data As V72.CDeviceData = V20toV72.CConvertDevice.DataDatatoV72(V23ConvertTests.NewV20Data(), opt, False)
+
+        Dim v40Abbrs = V72toV40.CConvertDevice.DataDataToV40(v72Data, opt).Address.AbbrCollection
+        For Each abbr As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr In v40Abbrs
+            abbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim abbrs As New V72.Address.CAbbrCollection
+        abbrs.Add(New V72.Address.CAbbr With {.EditFlag = V72.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V40toV72.Address.CAbbr.MoveCollection(v40Abbrs, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+
+        Dim v422Abbrs = V72toV422.CConvertDevice.DataDataToV422(v72Data, opt).Address.AbbrCollection
+        For Each abbr As DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CAbbr In v422Abbrs
+            abbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        abbrs = New V72.Address.CAbbrCollection
+        abbrs.Add(New V72.Address.CAbbr With {.EditFlag = V72.Common.CEnumDefine.EEditFlag.Changed})
+        Assert.Equal(1, V422toV72.Address.CAbbr.MoveCollection(v422Abbrs, abbrs, 0))
+        Assert.Equal("Sales", abbrs(0).Name)
+    End Sub
+
 End Class

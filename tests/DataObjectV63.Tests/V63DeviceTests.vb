@@ -74,6 +74,15 @@ Public Class V63DeviceTests
         Assert.False(level.Equals(other))
     End Sub
 
+    <Fact>
+    Public Sub DeviceAndExtensionServerAuthWithAccountTrackingIsADeviceServerTrackMode()
+        Dim setting As New CAuthSetting
+        setting.AuthMode.AuthType = "DeviceAndExtServer"
+        setting.TrackMode.TrackType = "AccountPassword"
+
+        Assert.Equal(CAuthSetting.EAuthMode.DeviceServerTrack, setting.AuthenticateMode)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(myFile)
     End Sub

@@ -38,7 +38,7 @@ Namespace V51toV72.UserAuth
         ''' <summary>Move TrackInfoCollection Item source to dest</summary>
         ''' <param name="sourceList">Source CTrackInfoCollection</param>
         ''' <param name="destList">Dest CTrackInfoCollection</param>
-        ''' <returns>next index of destList to convert</returns>
+        ''' <returns>number of items moved to destList</returns>
         Public Shared Function MoveCollection(sourceList As DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.CTrackInfoCollection,
                                                  ByRef destList As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CTrackInfoCollection,
                                                  intStartIndex As Integer, IsMonochrome As Boolean) As Integer
