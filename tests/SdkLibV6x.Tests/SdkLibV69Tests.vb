@@ -133,4 +133,33 @@ Public Class SdkLibV69Tests
         Assert.True(restore.Device.DeviceData.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Single().IsExecuteCounterClear)
     End Sub
 
+    <Fact>
+    Public Sub LoadWithAccountTracksOnFillsTheTracks()
+        ' V6.9's track mode on, and the tracks' fields in DataObjectV69's UserAuth.Parameter namespace, as V6.9 writes them.
+        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
+        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<TrackType xmlns=""DataObjectV69.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV69.Device.UserAuth.Parameter"">AccountPassword<")
+        For Each name As String In {"Office", "Lab"}
+            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV69.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
+        Next
+        File.WriteAllText(data, text)
+        Using device As New StandInDevice(data)
+            Dim info As CDeviceManagementInfo = device.DeviceInfo("12345678")
+            info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
+            Dim controller As CLoadController = Load(info, device)
+
+            Assert.True(controller.LoadResult, controller.LastError.ToString())
+            Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReadingTheUnsetIeee8021xSwitchLeavesTheNetworkSettingUnmodified()
+        ' As a device plug-in holds a device whose network settings were not loaded: the edit and the state before it.
+        Dim device As New CDevice
+        device.DeviceDataB01 = device.DeviceData.Copy()
+
+        Assert.False(device.DeviceData.DeviceAdminSetting.NetworkSetting.Ieee8021x.IsEnable)
+        Assert.True(device.DeviceData.DeviceAdminSetting.NetworkSetting.Equals(device.DeviceDataB01.DeviceAdminSetting.NetworkSetting))
+    End Sub
+
 End Class

@@ -55,7 +55,7 @@ Partial Public Class CMessageUtility
         
         TrackInfo.TrackSetting.FunctionLimit.SetDefault()
         ''TrackSetting関連
-        oSerializerTrackSetting = New System.Xml.Serialization.XmlSerializer(GetType(DataObjectV69.Device.UserAuth.Parameter.CTrackSetting))
+        oSerializerTrackSetting = New System.Xml.Serialization.XmlSerializer(GetType(DataObjectV69.Device.UserAuth.Parameter.CTrackSetting), New System.Xml.Serialization.XmlRootAttribute("Track"))
         oParaTrackSetting = oSerializerTrackSetting.Deserialize(New System.IO.StringReader(xmlMessage))
         
         If Not oParaTrackSetting Is Nothing Then

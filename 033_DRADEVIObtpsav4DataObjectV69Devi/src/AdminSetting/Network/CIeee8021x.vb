@@ -121,10 +121,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading this property writes "Off" into an empty Enable. A read alone therefore
-                ' changes the record, and an unread copy stops comparing Equal.
+                ' An empty Enable reads as Off and is left as it is.
                 If Me.myEnable Is Nothing OrElse Me.myEnable.Length = 0 Then
-                    Me.myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 If Me.myEnable.Equals(COMMON_ON) Then
