@@ -426,4 +426,22 @@ Public Class Plugin037Tests
         End With
     End Sub
 
+    <Fact>
+    Public Sub GroupAddedHereThatLosesADeletedSpeedDialStaysAdded()
+        ' A group added in this session holds speed dials 1 and 2; speed dial 1 is deleted.
+        Dim group As New CGroupAbbr With {.GroupAbbrNo = "1", .EditFlag = CEnumDefine.EEditFlag.Appended}
+        group.AbbrNoList.Add("1")
+        group.AbbrNoList.Add("2")
+        Dim groups As New CGroupAbbrCollection
+        groups.Add(group)
+        Dim keys As New CProgramKeyCollection
+        Dim tsi As New DRADEVIO.bt.psa.v4.DataObjectV401.Device.AdminSetting.Permanent.CTsi
+        Utility.CGroupAbbr.RemoveAbbrData(groups, New ArrayList From {"1"}, keys, tsi)
+        Assert.Equal({"2"}, group.AbbrNoList.Cast(Of String))
+        Assert.Equal(CEnumDefine.EEditFlag.Appended, group.EditFlag)
+        ' Its last member deleted too, it goes as a group never written, not as one to delete on the device.
+        Utility.CGroupAbbr.RemoveAbbrData(groups, New ArrayList From {"2"}, keys, tsi)
+        Assert.Equal(CEnumDefine.EEditFlag.NotRegistered, group.EditFlag)
+    End Sub
+
 End Class

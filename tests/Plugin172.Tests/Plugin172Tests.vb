@@ -150,6 +150,31 @@ Public Class Plugin172Tests
     End Sub
 
     <Fact>
+    Public Sub SpeedDialDeletedFromAGroupWithOtherMembersIsGoneFromTheGroupWhenOpenedAgain()
+        ' A group of Sales (1) and Support (2) on the device.
+        m_Device.Stop()
+        Dim data As New Xml.XmlDocument
+        data.Load(Path.Combine(m_Folder, "device.xml"))
+        data.SelectSingleNode("/Device/Items/GroupAbbr").InnerXml = "<GroupAbbr><GroupAbbrNo>1</GroupAbbrNo><Name>Team</Name><SendGroup>Scan</SendGroup><AbbrNoList><AbbrNo>1</AbbrNo><AbbrNo>2</AbbrNo></AbbrNoList></GroupAbbr>"
+        data.Save(Path.Combine(m_Folder, "device.xml"))
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(m_Folder, "device.xml"))
+        m_Device.Start(0)
+
+        Dim view As FDeviceView = Open(NewPlugin())
+        Dim abbrView As Form = ShowFunction(view, CiOpPh10PluginTypes.FunctionTreeNodeType.AddressSpeedDialType, "MfpAbbrSetting")
+        Dim list As ListView = Find(Of ListView)(abbrView, "lstDial")
+        list.Items(0).Selected = False
+        list.Items(1).Selected = True
+        ' The delete is confirmed, then its removal from the group.
+        Assert.Equal(2, Answering(Sub() Find(Of Button)(abbrView, "btnDelete_Acs").PerformClick()).Count)
+        Answering(Sub() Find(Of Button)(view, "btnWrite_AcsD").PerformClick())
+
+        Dim reopened As FDeviceView = Open(NewPlugin())
+        Dim team As CGroupAbbr = Assert.Single(reopened.TargetDevice.DeviceData.Address.GroupAbbrCollection.Cast(Of CGroupAbbr), Function(g) g.Name = "Team")
+        Assert.Equal({"1"}, team.AbbrNoList.Cast(Of String))
+    End Sub
+
+    <Fact>
     Public Sub SpeedDialsOfAnOldDeviceAreAddedToTheFreeNumbersAndWritten()
         ' The old device (stubs/OldDeviceImport): a PI3502 at 127.0.0.1 whose export holds two entries.
         Dim oldDevices As String = Path.Combine(m_Folder, "old")

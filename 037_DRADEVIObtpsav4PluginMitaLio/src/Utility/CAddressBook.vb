@@ -163,11 +163,14 @@ Namespace Utility
 
                     If blnEdited Then
                         With objGroupAbbr
-                            ' A group that still has members is marked Modified. A group left with
-                            ' no members is reset to defaults and marked deleted: an Appended group
-                            ' becomes NotRegistered, and any other becomes Deleted.
+                            ' A group that still has members is marked Modified, and an Appended
+                            ' one stays Appended. A group left with no members is reset to defaults
+                            ' and marked deleted: an Appended group becomes NotRegistered, and any
+                            ' other becomes Deleted.
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                                If .EditFlag <> DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                                    .EditFlag = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                                End If
                             Else
                                 ' The flag is read before SetDefault(False) so the branch below
                                 ' decides by the state the group had before the reset.

@@ -87,10 +87,12 @@ Namespace Utility
 
                     If bCheckFlg Then
                         With objTempGroupAbbr
-                            ' A group that still has members is kept and set back to Registered,
-                            ' whatever its flag was before.
+                            ' A group that still has members is kept and marked Modified; an
+                            ' Appended one stays Appended.
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                                If .EditFlag <> DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                                    .EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                                End If
                             Else
                                 ' The flag is read before SetDefault, so the choice below uses the
                                 ' state the entry had before it was cleared.

@@ -95,8 +95,10 @@ Namespace Utility
                     If isEditAbbrNoList Then
                         With objGroupAbbr
                             If .AbbrNoList.Count > 0 Then
-                                ' Any earlier flag, including Appended or Modified, is replaced by Registered.
-                                .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                                ' Marked Modified; an Appended group stays Appended.
+                                If .EditFlag <> DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended Then
+                                    .EditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                                End If
                             Else
 
                                 ' The flag is saved before SetDefault so the choice below uses the

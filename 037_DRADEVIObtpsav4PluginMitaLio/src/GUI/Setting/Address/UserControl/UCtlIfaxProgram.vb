@@ -204,7 +204,7 @@ Public Class UCtlIfaxProgram
 
         ' Controls and tooltips must be set up before ObjectToGUI, whose SelectedValue keys have
         ' to match the values loaded here.
-        txtAddress.InitControl(objDefine.ToInfo, PsaInputText.ControlType.IPAddress, lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
+        txtAddress.InitControl(objDefine.ToInfo, PsaInputText.ControlType.Text, lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
 
         CCheckBox.InitControl(chkIfaxSetting, objToolTip)
 

@@ -235,7 +235,7 @@ Public Class UCtlIfaxProgram
                            ByRef objLabelNecessary As Label, _
                            ByRef objToolTip As ToolTip)
 
-        Me.txtAddress.InitControl(objDefine.ToInfo, UserComponent.PsaInputText.ControlType.IpAddress, Me.lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
+        Me.txtAddress.InitControl(objDefine.ToInfo, UserComponent.PsaInputText.ControlType.ctString, Me.lblIfaxAddress_Acs, objLabelNecessary, objToolTip)
         Call UserComponent.CCheckBox.InitControl(chkIfaxSetting, objToolTip)
         Call UserComponent.CComboBox.InitControl(Nothing, Me.cmbComp, Me.lblComp_Acs, objToolTip)
         Call UserComponent.CComboBox.InitControl(Nothing, Me.cmbSize, Me.lblSize_Acs, objToolTip)
