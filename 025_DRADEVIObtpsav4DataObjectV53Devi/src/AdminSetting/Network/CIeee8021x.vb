@@ -118,10 +118,9 @@ Namespace AdminSetting.Network
     <XmlIgnoreAttribute()> _
     Public Property IsEnable() As Boolean
         Get
-            ' Reading the flag writes "Off" into an empty or Nothing Enable. A plain read can
-            ' therefore change what Equals and the XML output see: "" becomes "Off".
+            ' An empty Enable reads as Off and is left as it is.
             If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                myEnable = COMMON_OFF
+                Return False
             End If
             ' Only the exact, case-sensitive "On" counts as enabled. "on" or "True" read as False.
             If myEnable.Equals(COMMON_ON) Then
