@@ -129,10 +129,9 @@ Public Class CIeee8021x
             End If
         End Set
         Get
-            ' Reading writes "Off" back when the value is empty or Nothing. After that, Enable no
-            ' longer equals a copy taken before the read.
+            ' An empty Enable reads as Off and is left as it is.
             If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                myEnable = COMMON_OFF
+                Return False
             End If
 
             ' Only the exact text "On" reads as true.
