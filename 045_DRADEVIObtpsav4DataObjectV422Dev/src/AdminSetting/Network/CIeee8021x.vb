@@ -16,7 +16,7 @@ Namespace AdminSetting.Network
         Public Const COMMON_OFF As String = "Off" ' Specify the value when Off.
 
         ''' <summary>
-        ''' Defaults to "". IsEnable treats that as off and rewrites it to "Off" when read.
+        ''' Defaults to "". IsEnable treats that as off and leaves it as it is.
         ''' </summary>
         Private myEnable As String = ""
         Public Property Enable() As String
@@ -109,10 +109,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading has a side effect: an empty or Nothing Enable becomes "Off". After that,
-                ' Equals against a fresh instance holding "" returns False.
+                ' An empty Enable reads as Off and is left as it is.
                 If Me.myEnable Is Nothing OrElse Me.myEnable.Length = 0 Then
-                    Me.myEnable = COMMON_OFF
+                    Return False
                 End If
                 ' Only the exact text "On" is true. "on" or "True" read as False.
                 If Me.myEnable.Equals(COMMON_ON) Then
