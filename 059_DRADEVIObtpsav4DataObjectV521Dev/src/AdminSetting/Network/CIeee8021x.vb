@@ -107,10 +107,9 @@ Public Class CIeee8021x
     <System.Xml.Serialization.XmlIgnore()> _
     Public Property IsEnable() As Boolean
         Get
-            ' Reading writes "Off" into an empty Enable. Equals against a copy made before this
-            ' read, still holding "", then returns False.
+            ' An empty Enable reads as Off and is left as it is.
             If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                myEnable = COMMON_OFF
+                Return False
             End If
 
             ' Only the exact, case-sensitive "On" reads as True.
