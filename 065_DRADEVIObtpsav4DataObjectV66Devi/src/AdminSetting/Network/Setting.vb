@@ -740,12 +740,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading IsEnable writes back. A Nothing or empty Enable is replaced by "Off"
-                ' before the test, so a later Equals or XML write sees "Off" where it saw "". For
-                ' example, a new instance has Enable "", and after one IsEnable read its Enable is
-                ' "Off" and no longer equals a fresh instance.
+                ' An empty Enable reads as Off and is left as it is.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
                 ' Only the exact, case-sensitive "On" counts as enabled; any other text, including
                 ' "True", reads as False.
@@ -772,7 +769,7 @@ Namespace AdminSetting.Network
         Public Sub New()
             'POD NVの初期値と合わせる
             myEnable = ""
-            ' Enable starts as "" rather than "Off", so the first IsEnable read rewrites it.
+            ' Enable starts as "" rather than "Off", which IsEnable reads as off.
             ' LanStop starts as "" so that Equals can compare it.
             mySupplicant = New Parameter.CSupplicant
             myLanStop = ""
@@ -890,7 +887,7 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Same write-back as CIeee8021x.IsEnable. A Nothing or empty Enable becomes "Off"
+                ' A Nothing or empty Enable becomes "Off"
                 ' on read, which changes what Equals compares and what is serialized.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
                     myEnable = COMMON_OFF
