@@ -123,11 +123,10 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Nothing or zero length becomes Off and is stored, so a read can change what
-                ' Equals and serialization see.
+                ' An empty Enable reads as Off and is left as it is.
                 If Me.myEnable Is Nothing _
                 OrElse Me.myEnable.Length = 0 Then
-                    Me.myEnable = CIeee8021x.COMMON_OFF
+                    Return False
                 End If
                 ' Only the exact text On returns True. Any other text reads as False.
                 If Me.myEnable.Equals(CIeee8021x.COMMON_ON) Then
