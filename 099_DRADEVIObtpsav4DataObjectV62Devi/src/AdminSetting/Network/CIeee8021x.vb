@@ -106,10 +106,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading IsEnable writes "Off" into an empty Enable. This changes the result of
-                ' Equals against a fresh instance and what the next save stores.
+                ' An empty Enable reads as Off and is left as it is.
                 If Me.myEnable Is Nothing OrElse Me.myEnable.Length = 0 Then
-                    Me.myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 If Me.myEnable.Equals(COMMON_ON) Then
