@@ -104,11 +104,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading IsEnable also writes. A Nothing or empty Enable is replaced by "Off"
-                ' here, so after the first read, Enable, Equals and the serialized XML all see
-                ' "Off" rather than the empty string the constructor set.
+                ' An empty Enable reads as Off and is left as it is.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
                 ' The String.Equals match is ordinal and case-sensitive, so only the exact text
                 ' "On" reads as True. "on", "True" or any other text reads as False.
