@@ -99,10 +99,9 @@ Namespace AdminSetting.Network
 		<System.Xml.Serialization.XmlIgnore()>
 		Public Property IsEnable() As Boolean
 			Get
-				' Nothing or empty counts as Off and is stored as COMMON_OFF, so reading IsEnable
-				' changes Enable from empty to "Off".
+				' An empty Enable reads as Off and is left as it is.
 				If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-					myEnable = COMMON_OFF
+					Return False
 				End If
 				' Only the exact text "On" is true.
 				If myEnable.Equals(COMMON_ON) Then
