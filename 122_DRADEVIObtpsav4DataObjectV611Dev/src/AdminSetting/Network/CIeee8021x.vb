@@ -117,9 +117,8 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading IsEnable replaces a Nothing or empty Enable with "Off". A read therefore
-                ' makes this instance unequal to a fresh one.
-                If myEnable Is Nothing OrElse myEnable.Length = 0 Then myEnable = COMMON_OFF
+                ' An empty Enable reads as Off and is left as it is.
+                If myEnable Is Nothing OrElse myEnable.Length = 0 Then Return False
                 ' Only the exact text "On" reads as True.
                 If myEnable.Equals(COMMON_ON) Then
                     Return True
