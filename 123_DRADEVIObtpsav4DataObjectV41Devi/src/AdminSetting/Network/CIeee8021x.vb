@@ -122,10 +122,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading IsEnable also writes: an empty or Nothing Enable becomes "Off". After
-                ' such a read, Equals against an instance still holding "" returns False.
+                ' An empty Enable reads as Off and is left as it is.
                 If (myEnable Is Nothing) OrElse (myEnable.Length = 0) Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 ' Only an exact, case-sensitive "On" reads as True. Any other value, such as "on",
