@@ -1261,11 +1261,9 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading this property writes "Off" into an empty or missing Enable. A fresh
-                ' instance read this way no longer equals a fresh instance that has not been read,
-                ' because "Off" differs from "".
+                ' An empty Enable reads as Off and is left as it is.
                 If (myEnable Is Nothing) OrElse (myEnable.Length = 0) Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
                 ' Only the exact text "On" gives True; any other value, including "on" or "True",
                 ' reads as False.
