@@ -441,11 +441,9 @@ Namespace AdminSetting.Network
         <System.Xml.Serialization.XmlIgnoreAttribute()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading has a side effect: empty or Nothing is replaced with "Off" in the field.
-                ' Example: a new object holds ""; after one read of IsEnable it holds "Off", and
-                ' it no longer equals an unread copy, although both read False.
+                ' An empty Enable reads as Off and is left as it is.
                 If ((Me.myEnable Is Nothing) OrElse (Me.myEnable.Length = 0)) Then
-                    Me.myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 ' Only the exact text "On" is True. "True", "on" or any other text reads False
