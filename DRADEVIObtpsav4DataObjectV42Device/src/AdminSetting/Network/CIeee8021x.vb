@@ -19,7 +19,7 @@ Namespace AdminSetting.Network
 		' Public Const
 		Public Const COMMON_ON As String = "On"
 		''' <summary>
-		''' Enable starts empty and becomes "On" or "Off" only when IsEnable is written or read.
+		''' Enable starts empty and becomes "On" or "Off" only when IsEnable is written.
 		''' </summary>
 		Public Const COMMON_OFF As String = "Off"
 
@@ -159,10 +159,9 @@ Namespace AdminSetting.Network
 		<XmlIgnore()> _
 		Public Property IsEnable() As Boolean
 			Get
-				' Reading IsEnable writes "Off" into an empty or null Enable. A later Equals may
-				' therefore see a different value than it would have before the read.
+				' An empty Enable reads as Off and is left as it is.
 				If (Me.myEnable Is Nothing OrElse Me.myEnable.Length = 0) Then
-					myEnable = COMMON_OFF
+					Return False
 				End If
 				' Only the exact text "On" reads as True.
 				If (myEnable.Equals(COMMON_ON)) Then
