@@ -96,10 +96,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading rewrites an empty Enable to "Off". After that, Equals against a copy
-                ' made before the read returns False.
+                ' An empty Enable reads as Off and is left as it is.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
 
                 If myEnable.Equals(COMMON_ON) Then
