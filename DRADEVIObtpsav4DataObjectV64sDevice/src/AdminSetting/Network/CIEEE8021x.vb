@@ -124,10 +124,9 @@ Namespace AdminSetting.Network
         <XmlIgnore()> _
         Public Property IsEnable() As Boolean
             Get
-                ' Reading turns a Nothing or empty Enable into "Off" in place. A read therefore
-                ' changes what Equals and the serialized XML see.
+                ' An empty Enable reads as Off and is left as it is.
                 If myEnable Is Nothing OrElse myEnable.Length = 0 Then
-                    myEnable = COMMON_OFF
+                    Return False
                 End If
                 ' Only the exact text "On" gives True. "on" or "True" reads as False without
                 ' error.
