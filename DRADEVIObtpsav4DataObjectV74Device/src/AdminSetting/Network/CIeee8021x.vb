@@ -85,9 +85,8 @@ Namespace AdminSetting.Network
 		<XmlIgnore()> _
 		Public Property IsEnable() As Boolean
 			Get
-				' Reading replaces an empty or Nothing Enable with "Off", so the stored text can
-				' change on a read and then affect Equals.
-				If myEnable Is Nothing OrElse myEnable.Length = 0 Then myEnable = COMMON_OFF
+				' An empty Enable reads as Off and is left as it is.
+				If myEnable Is Nothing OrElse myEnable.Length = 0 Then Return False
 				If myEnable.Equals(COMMON_ON) Then Return True Else Return False
 			End Get
 			Set(ByVal value As Boolean)
