@@ -56,7 +56,7 @@ Namespace Utility
         Public Shared Function SetTrackInfo(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef TrackInfo As DataObjectV66.Device.UserAuth.CTrackInfo) As Boolean
             'function制限をデフォルトに初期化
             TrackInfo.TrackSetting.FunctionLimit.SetDefault()
-            Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(DataObjectV66.Device.UserAuth.Parameter.CTrackSetting))
+            Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(DataObjectV66.Device.UserAuth.Parameter.CTrackSetting), New System.Xml.Serialization.XmlRootAttribute("Track"))
             Dim XmlTrackInfo As Object = serializer.Deserialize(New System.IO.StringReader(xmlMessage))
             If Not XmlTrackInfo Is Nothing Then
                 ' The whole TrackSetting is replaced by the deserialized object, so FunctionLimit
