@@ -130,4 +130,25 @@ Public Class SdkLibV64Tests
         Assert.False(level.Equals(other))
     End Sub
 
+    <Fact>
+    Public Sub LoadWithAccountTracksOnFillsTheTracks()
+        ' V6.4's track mode on, and the tracks' fields in DataObjectV64's UserAuth.Parameter namespace, as V6.4 writes them.
+        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
+        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<TrackType xmlns=""DataObjectV64.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV64.Device.UserAuth.Parameter"">AccountPassword<")
+        For Each name As String In {"Office", "Lab"}
+            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV64.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
+        Next
+        File.WriteAllText(data, text)
+        Using device As New StandInDevice(data)
+            Dim controller As CLoadController = Nothing
+            StandInDevice.OnUiThread(Sub()
+                                         controller = New CLoadController(device.Folder, device.Folder, "key", device.DeviceInfo("12345678"), Nothing, False, False, True)
+                                         controller.Execute()
+                                     End Sub)
+
+            Assert.True(controller.LoadResult, controller.LastError.ToString())
+            Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())
+        End Using
+    End Sub
+
 End Class
