@@ -69,7 +69,7 @@ Namespace Utility
 
             ' Xmlのデシリアライズを行う
             Dim xs As XmlSerializer
-            xs = New XmlSerializer(GetType(DataObjectV64s.Device.UserAuth.Parameter.CTrackSetting))
+            xs = New XmlSerializer(GetType(DataObjectV64s.Device.UserAuth.Parameter.CTrackSetting), New XmlRootAttribute("Track"))
             ' As in SetUserInfo, invalid XML throws; False is returned only for a null result.
             Dim obj As Object = xs.Deserialize(New IO.StringReader(xmlMessage))
             If obj IsNot Nothing Then
