@@ -126,4 +126,27 @@ Public Class SdkLibV521Tests
         Assert.Contains("SingleSignOnService", message)
     End Sub
 
+    <Fact>
+    Public Sub LoadWithAccountTracksOnFillsTheTracks()
+        ' V5.2.1's track mode on, and the tracks' fields in DataObjectV521's UserAuth.Parameter namespace, as V5.2.1 writes them.
+        Dim data As String = Path.Combine(m_Folder, "device-tracks.xml")
+        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device521.xml")).Replace("<TrackMode><TrackType>None<", "<TrackMode><TrackType>AccountPassword<")
+        For Each name As String In {"Office", "Lab"}
+            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV521.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
+        Next
+        File.WriteAllText(data, text)
+        Dim device As New OpenApiDevice.DeviceServer(data)
+        device.Start(0)
+        Try
+            Dim info As CDeviceManagementInfo = NewDeviceInfo("12345678")
+            info.HostAddress = "127.0.0.1:" & device.Port
+            Dim controller As CLoadController = Load(info)
+
+            Assert.True(controller.LoadResult, controller.LastError.ToString())
+            Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())
+        Finally
+            device.Stop()
+        End Try
+    End Sub
+
 End Class

@@ -515,13 +515,13 @@ Namespace Utility
             ' Requires TrackSetting and FunctionLimit to be non-null on entry. The deserialized
             ' object then replaces TrackSetting as a whole.
             TrackInfo.TrackSetting.FunctionLimit.SetDefault() ' 一旦すべてtrueでセット
-            Dim ser As New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CTrackSetting))
+            Dim ser As New XmlSerializer(GetType(DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CTrackSetting), New XmlRootAttribute("Track"))
             Dim obj As Object
             obj = ser.Deserialize(New IO.StringReader(xmlMessage))
 
             If obj IsNot Nothing Then
 
-                ' A root element that does not match CTrackSetting throws from Deserialize and is
+                ' A root element other than Track throws from Deserialize and is
                 ' not caught here. SetTrackList's Catch handles it for list loads.
                 TrackInfo.TrackSetting = DirectCast(obj, DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CTrackSetting)
                 TrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
