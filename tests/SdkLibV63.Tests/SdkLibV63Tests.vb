@@ -101,4 +101,27 @@ Public Class SdkLibV63Tests
         Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(NewDeviceInfo("12345678")).Device.DeviceDataB02))
     End Sub
 
+    <Fact>
+    Public Sub LoadWithAccountTracksOnFillsTheTracks()
+        ' V6.3's track mode on, and the tracks' fields in DataObjectV63's UserAuth.Parameter namespace, as V6.3 writes them.
+        Dim data As String = Path.Combine(m_Folder, "device-tracks.xml")
+        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device63.xml")).Replace("<TrackType xmlns=""DataObjectV63.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV63.Device.UserAuth.Parameter"">AccountPassword<")
+        For Each name As String In {"Office", "Lab"}
+            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV63.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
+        Next
+        File.WriteAllText(data, text)
+        Dim device As New OpenApiDevice.DeviceServer(data)
+        device.Start(0)
+        Try
+            Dim info As CDeviceManagementInfo = NewDeviceInfo("12345678")
+            info.HostAddress = "127.0.0.1:" & device.Port
+            Dim controller As CLoadController = Load(info)
+
+            Assert.True(controller.LoadResult, controller.LastError.ToString())
+            Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())
+        Finally
+            device.Stop()
+        End Try
+    End Sub
+
 End Class

@@ -40,7 +40,7 @@ Namespace Utility
             ' Nothing. TrackSetting and FunctionLimit must not be Nothing on entry.
             TrackInfo.TrackSetting.FunctionLimit.SetDefault() 'CODE REVIEW #5547 CODE REVIEW時にバグが発見された為 2014/08/22 CHANGE
 
-            Dim xmlSrl As New XmlSerializer(GetType(CTrackSetting))
+            Dim xmlSrl As New XmlSerializer(GetType(CTrackSetting), New XmlRootAttribute("Track"))
             Dim objTrackSetting As Object = xmlSrl.Deserialize(New StringReader(xmlMessage))
 
             If objTrackSetting IsNot Nothing Then
