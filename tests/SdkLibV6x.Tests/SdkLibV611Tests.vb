@@ -84,4 +84,25 @@ Public Class SdkLibV611Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LoadWithAccountTracksOnFillsTheTracks()
+        ' V6.11's track mode on, and the tracks' fields in DataObjectV611's UserAuth.Parameter namespace, as V6.11 writes them.
+        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
+        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<TrackType xmlns=""DataObjectV611.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV611.Device.UserAuth.Parameter"">AccountPassword<")
+        For Each name As String In {"Office", "Lab"}
+            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV611.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
+        Next
+        File.WriteAllText(data, text)
+        Using device As New StandInDevice(data)
+            Dim controller As CLoadController = Nothing
+            StandInDevice.OnUiThread(Sub()
+                                         controller = New CLoadController(device.Folder, device.Folder, "key", device.DeviceInfo("12345678"), Nothing, False, False, True)
+                                         controller.Execute()
+                                     End Sub)
+
+            Assert.True(controller.LoadResult, controller.LastError.ToString())
+            Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())
+        End Using
+    End Sub
+
 End Class

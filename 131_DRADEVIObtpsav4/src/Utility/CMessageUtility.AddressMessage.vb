@@ -57,7 +57,7 @@ Partial Public Class CMessageUtility
     Public Shared Function SetTrackInfo(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef TrackInfo As CTrackInfo) As Boolean
         TrackInfo.TrackSetting.FunctionLimit.SetDefault()
 
-        Dim obj As New XmlSerializer(GetType(CTrackSetting))
+        Dim obj As New XmlSerializer(GetType(CTrackSetting), New XmlRootAttribute("Track"))
         Dim ResultObj As Object = obj.Deserialize(New StringReader(xmlMessage))
 
         If Not ResultObj Is Nothing Then
