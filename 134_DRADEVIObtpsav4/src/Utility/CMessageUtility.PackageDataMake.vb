@@ -670,7 +670,7 @@ Partial Public Class CMessageUtility
         ' Requires TrackInfo.TrackSetting to be non-Nothing on entry.
         TrackInfo.TrackSetting.FunctionLimit.SetDefault()
 
-        Dim xmlSerializer As New XmlSerializer(GetType(DataObjectV74.Device.UserAuth.Parameter.CTrackSetting))
+        Dim xmlSerializer As New XmlSerializer(GetType(DataObjectV74.Device.UserAuth.Parameter.CTrackSetting), New XmlRootAttribute("Track"))
         Dim TrackSetting As Object
 
         ' Malformed XML throws from Deserialize instead of returning False.
