@@ -12,10 +12,11 @@ Public Class SdkLibV611Tests
         m_Device.Dispose()
     End Sub
 
-    Private Function Load() As CLoadController
+    Private Function Load(Optional ByVal device As StandInDevice = Nothing) As CLoadController
+        If device Is Nothing Then device = m_Device
         Dim controller As CLoadController = Nothing
         StandInDevice.OnUiThread(Sub()
-                                     controller = New CLoadController(m_Device.Folder, m_Device.Folder, "key", m_Device.DeviceInfo("12345678"), Nothing, False, False, True)
+                                     controller = New CLoadController(device.Folder, device.Folder, "key", device.DeviceInfo("12345678"), Nothing, False, False, True)
                                      controller.Execute()
                                  End Sub)
         Return controller
@@ -86,19 +87,8 @@ Public Class SdkLibV611Tests
 
     <Fact>
     Public Sub LoadWithAccountTracksOnFillsTheTracks()
-        ' V6.11's track mode on, and the tracks' fields in DataObjectV611's UserAuth.Parameter namespace, as V6.11 writes them.
-        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
-        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<TrackType xmlns=""DataObjectV611.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV611.Device.UserAuth.Parameter"">AccountPassword<")
-        For Each name As String In {"Office", "Lab"}
-            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV611.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
-        Next
-        File.WriteAllText(data, text)
-        Using device As New StandInDevice(data)
-            Dim controller As CLoadController = Nothing
-            StandInDevice.OnUiThread(Sub()
-                                         controller = New CLoadController(device.Folder, device.Folder, "key", device.DeviceInfo("12345678"), Nothing, False, False, True)
-                                         controller.Execute()
-                                     End Sub)
+        Using device As New StandInDevice(StandInDevice.WithTracksOn("device6x.xml", "V611", m_Device.Folder))
+            Dim controller As CLoadController = Load(device)
 
             Assert.True(controller.LoadResult, controller.LastError.ToString())
             Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())

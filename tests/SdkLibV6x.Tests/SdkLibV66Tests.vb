@@ -93,14 +93,7 @@ Public Class SdkLibV66Tests
 
     <Fact>
     Public Sub LoadWithAccountTracksOnFillsTheTracks()
-        ' V6.6's track mode on, and the tracks' fields in DataObjectV66's UserAuth.Parameter namespace, as V6.6 writes them.
-        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
-        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<TrackType xmlns=""DataObjectV66.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV66.Device.UserAuth.Parameter"">AccountPassword<")
-        For Each name As String In {"Office", "Lab"}
-            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV66.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
-        Next
-        File.WriteAllText(data, text)
-        Using device As New StandInDevice(data)
+        Using device As New StandInDevice(StandInDevice.WithTracksOn("device6x.xml", "V66", m_Device.Folder))
             Dim controller As CLoadController = Load(device)
 
             Assert.True(controller.LoadResult, controller.LastError.ToString())

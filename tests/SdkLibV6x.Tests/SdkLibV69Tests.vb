@@ -135,14 +135,7 @@ Public Class SdkLibV69Tests
 
     <Fact>
     Public Sub LoadWithAccountTracksOnFillsTheTracks()
-        ' V6.9's track mode on, and the tracks' fields in DataObjectV69's UserAuth.Parameter namespace, as V6.9 writes them.
-        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
-        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<TrackType xmlns=""DataObjectV69.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV69.Device.UserAuth.Parameter"">AccountPassword<")
-        For Each name As String In {"Office", "Lab"}
-            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV69.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
-        Next
-        File.WriteAllText(data, text)
-        Using device As New StandInDevice(data)
+        Using device As New StandInDevice(StandInDevice.WithTracksOn("device6x.xml", "V69", m_Device.Folder))
             Dim info As CDeviceManagementInfo = device.DeviceInfo("12345678")
             info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
             Dim controller As CLoadController = Load(info, device)

@@ -99,14 +99,7 @@ Public Class SdkLibV74Tests
 
     <Fact>
     Public Sub LoadWithAccountTracksOnFillsTheTracks()
-        ' V7.4's track mode on, and the tracks' fields in DataObjectV74's UserAuth.Parameter namespace, as V7.4 writes them.
-        Dim data As String = Path.Combine(m_Device.Folder, "device-tracks.xml")
-        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v74.xml")).Replace("<TrackType xmlns=""DataObjectV74.Device.UserAuth.Parameter"">None<", "<TrackType xmlns=""DataObjectV74.Device.UserAuth.Parameter"">AccountPassword<")
-        For Each name As String In {"Office", "Lab"}
-            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""DataObjectV74.Device.UserAuth.Parameter"">" & name & "</TrackName><EnableTrackPassword>")
-        Next
-        File.WriteAllText(data, text)
-        Using device As New StandInDevice(data)
+        Using device As New StandInDevice(StandInDevice.WithTracksOn("device-v74.xml", "V74", m_Device.Folder))
             Dim controller As CLoadController = Load(device.DeviceInfo("12345678"))
 
             Assert.True(controller.LoadResult, controller.LastError.ToString())

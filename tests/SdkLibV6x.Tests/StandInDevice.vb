@@ -36,6 +36,21 @@ Public Class StandInDevice
         Return info
     End Function
 
+    ''' <summary>
+    ''' A copy of one of this folder's data files, written to folder, with the version's track mode on and the
+    ''' tracks' names (Office, Lab) in its UserAuth.Parameter namespace, as that version writes them.
+    ''' </summary>
+    Public Shared Function WithTracksOn(ByVal dataFile As String, ByVal version As String, ByVal folder As String) As String
+        Dim ns As String = "DataObject" & version & ".Device.UserAuth.Parameter"
+        Dim text As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dataFile)).Replace("<TrackType xmlns=""" & ns & """>None<", "<TrackType xmlns=""" & ns & """>AccountPassword<")
+        For Each name As String In {"Office", "Lab"}
+            text = text.Replace("<TrackName>" & name & "</TrackName><EnableTrackPassword>", "<TrackName xmlns=""" & ns & """>" & name & "</TrackName><EnableTrackPassword>")
+        Next
+        Dim data As String = Path.Combine(folder, "device-tracks.xml")
+        File.WriteAllText(data, text)
+        Return data
+    End Function
+
     Public Shared Sub OnUiThread(ByVal action As Action)
         Dim failure As Exception = Nothing
         Dim ui As New Thread(Sub()
