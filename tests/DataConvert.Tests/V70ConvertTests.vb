@@ -72,4 +72,21 @@ Public Class V70ConvertTests
         Assert.Equal("alice", users(0).AuthUserSetting.UserName)
     End Sub
 
+    <Fact>
+    Public Sub AUserWithCardDataOnlyInTheSecondAreaGivesAnAuthDataRecord()
+        Dim user As V70.UserAuth.CUserInfo = V20toV70.CConvertDevice.DataDatatoV70(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.UserCollection(0)
+        With user.UserAuthData
+            .AuthDataType = V70.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
+            .AuthData = Nothing
+            .AuthData2 = "0123456789ABCDEF"
+            .AuthDataArea = V70.UserAuth.Parameter.CUserAuthData.BIO_AuthDataArea_SecondArea
+        End With
+        Dim felica = V70.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+        Assert.True(user.HasAuthData(felica))
+
+        Dim record As String = user.GetAuthDataPackageDataRecord("CardAuth", felica, "")
+        Assert.Contains(vbTab & "8" & vbTab & "ASNFZ4mrze8=" & vbTab, record)
+        Assert.EndsWith("SecondArea", record)
+    End Sub
+
 End Class

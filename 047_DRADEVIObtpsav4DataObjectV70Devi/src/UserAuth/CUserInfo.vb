@@ -627,9 +627,11 @@ Public Class CUserInfo
         ' Pads AuthData with "F" up to twice the byte count, because the data is hex text with two
         ' characters per byte. Example: Felica data "0123" with 16 bytes becomes "0123" followed
         ' by 28 "F" characters, 32 in all. PadRight never shortens, so longer data is kept whole.
-        ' With no matching case, adjustLength stays 0 and the length is unchanged. AuthData must
-        ' be set before this runs. AuthData2 is never padded.
-        Me.UserAuthData.AuthData = Me.UserAuthData.AuthData.PadRight(adjustLength * 2, "F"c)
+        ' With no matching case, adjustLength stays 0 and the length is unchanged. A Nothing
+        ' AuthData (data only in the second area) is left as Nothing. AuthData2 is never padded.
+        If Not (Me.UserAuthData.AuthData Is Nothing) Then
+            Me.UserAuthData.AuthData = Me.UserAuthData.AuthData.PadRight(adjustLength * 2, "F"c)
+        End If
     End Sub
 
     ''' <summary>
