@@ -89,6 +89,15 @@ Public Class SdkLibV521Tests
     End Sub
 
     <Fact>
+    Public Sub TsiWithoutPrintAfterReceiveEqualsTheDevicesOffSetting()
+        Dim tsi As New Device.AdminSetting.Permanent.CTsi
+        tsi.IsPrintAfterReceived = False
+        Dim fromDevice = tsi.Copy()
+        fromDevice.PrintAfterReceived = "Off"
+        Assert.True(tsi.Equals(fromDevice))
+    End Sub
+
+    <Fact>
     Public Sub IdAndPasswordListLeavesTheDeviceEntryItComparesWithAsItWas()
         ' An edited user whose name changed goes on the ID&PW list, and the device's entry
         ' (DeviceDataB02) keeps its card data for the IC card lists that compare with it.
