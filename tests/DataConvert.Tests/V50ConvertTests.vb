@@ -2,7 +2,12 @@ Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
 Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device
+Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42.Device
 Imports V50 = DRADEVIO.bt.psa.v4.DataObjectV50.Device
+Imports V511s = DRADEVIO.bt.psa.v4.DataObjectV511s.Device
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity
 
@@ -105,6 +110,53 @@ Public Class V50ConvertTests
         v31Abbrs(2).Name = "Old"
         Assert.Equal(1, V50toV31.Address.CAbbr.MoveCollection(v50Abbrs, v31Abbrs, 2))
         Assert.Equal("Sales", v31Abbrs(2).Name)
+    End Sub
+
+    <Fact>
+    Public Sub UsersAndTracksMovedFromTheLastEntryFillItsSlotAndNoFurther()
+        ' Each move starts on the destination's last entry, its only slot, and both source
+        ' entries qualify for it: the first fills it, the second finds no slot left.
+        Dim opt As New CAppOption
+        Dim v50Data As V50.CDeviceData = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), opt)
+        Dim tracks = v50Data.Authentication.TrackCollection
+        tracks.Add(tracks(0).Copy())
+        Dim v322Tracks = V50toV322.UserAuth.CTrack.CreateCollection(tracks)
+        v322Tracks(0).EditFlag = V322.Common.CEnumDefine.EEditFlag.Registered
+        v322Tracks(1).EditFlag = V322.Common.CEnumDefine.EEditFlag.Registered
+        Dim v401Tracks = V50toV401.UserAuth.CTrack.CreateCollection(tracks)
+        v401Tracks(0).EditFlag = V401.Common.CEnumDefine.EEditFlag.Appended
+        v401Tracks(1).EditFlag = V401.Common.CEnumDefine.EEditFlag.Appended
+        tracks(1).EditFlag = V50.Common.CEnumDefine.EEditFlag.Modified
+        tracks(1).TrackSetting.TrackName = ""
+        Assert.Equal(1, V322toV50.UserAuth.CTrack.MoveCollection(v322Tracks, tracks, 1))
+        Assert.Equal("Accounting", tracks(1).TrackSetting.TrackName)
+        tracks(1).EditFlag = V50.Common.CEnumDefine.EEditFlag.Modified
+        tracks(1).TrackSetting.TrackName = ""
+        Assert.Equal(1, V401toV50.UserAuth.CTrack.MoveCollection(v401Tracks, tracks, 1))
+        Assert.Equal("Accounting", tracks(1).TrackSetting.TrackName)
+
+        ' Users up from V3.4 and V4.2, and down to V5.1.1s.
+        Dim users = v50Data.Authentication.UserCollection
+        users(0).EditFlag = V50.Common.CEnumDefine.EEditFlag.Registered
+        users(1).EditFlag = V50.Common.CEnumDefine.EEditFlag.Registered
+        Dim v511sUsers = V50toV511s.UserAuth.CUser.CreateCollection(users, opt)
+        v511sUsers(1).EditFlag = V511s.Common.CEnumDefine.EEditFlag.Modified
+        Assert.Equal(1, V50toV511s.UserAuth.CUser.MoveCollection(users, v511sUsers, 1, opt))
+        Assert.Equal("alice", v511sUsers(1).AuthUserSetting.UserName)
+        Dim v34Users = V50toV34.UserAuth.CUser.CreateCollection(users, opt)
+        v34Users(0).EditFlag = V34.Common.CEnumDefine.EEditFlag.Registered
+        v34Users(1).EditFlag = V34.Common.CEnumDefine.EEditFlag.Registered
+        Dim v42Users = V50toV42.UserAuth.CUser.CreateCollection(users, opt)
+        v42Users(0).EditFlag = V42.Common.CEnumDefine.EEditFlag.Registered
+        v42Users(1).EditFlag = V42.Common.CEnumDefine.EEditFlag.Registered
+        users(1).EditFlag = V50.Common.CEnumDefine.EEditFlag.Modified
+        users(1).AuthUserSetting.UserName = "free"
+        Assert.Equal(1, V34toV50.UserAuth.CUser.MoveCollection(v34Users, users, 1, opt))
+        Assert.Equal("alice", users(1).AuthUserSetting.UserName)
+        users(1).EditFlag = V50.Common.CEnumDefine.EEditFlag.Modified
+        users(1).AuthUserSetting.UserName = "free"
+        Assert.Equal(1, V42toV50.UserAuth.CUser.MoveCollection(v42Users, users, 1, opt))
+        Assert.Equal("alice", users(1).AuthUserSetting.UserName)
     End Sub
 
     <Fact>
