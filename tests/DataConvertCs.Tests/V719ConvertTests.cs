@@ -3,6 +3,8 @@ using Xunit;
 using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
 using V719 = DRADEVIO.bt.psa.v4.DataObjectV719.Device;
 using V20toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V20toV719;
+using V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device;
+using V34toV719 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719;
 using V719toV20 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV20;
 
 namespace DataConvertCs.Tests
@@ -70,6 +72,26 @@ namespace DataConvertCs.Tests
             Assert.Equal("None", v422.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
             var v50 = DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V719toV50.CConvertDevice.DataDataToV50(v719, new CAppOption(), false);
             Assert.Equal("None", v50.Address.AbbrCollection[0].FaxConfiguration.FaxCommonMode.CommLine.Line);
+        }
+
+        [Fact]
+        public void V34TracksMovedUpToV719StopWhenTheSlotsRunOut()
+        {
+            // Two V3.4 tracks to move, one free slot (the second entry) in the V7.19 list.
+            var v34Tracks = new V34.UserAuth.CTrackInfoCollection();
+            foreach (string name in new[] { "Sales", "Support" })
+            {
+                var track = new V34.UserAuth.CTrackInfo { EditFlag = V34.Common.CEnumDefine.EEditFlag.Appended };
+                track.TrackSetting.TrackName = name;
+                v34Tracks.Add(track);
+            }
+            var tracks = V20toV719.CConvertDevice.DataDatatoV719(V20Sample.NewData(), new CAppOption(), false).Authentication.TrackCollection;
+            tracks.Add(tracks[0].Copy());
+            tracks[1].EditFlag = V719.Common.CEnumDefine.EEditFlag.Registered;
+
+            Assert.Equal(1, V34toV719.UserAuth.CTrack.MoveCollection(v34Tracks, ref tracks, 0));
+            Assert.Equal("Accounting", tracks[0].TrackSetting.TrackName);
+            Assert.Equal("Sales", tracks[1].TrackSetting.TrackName);
         }
     }
 }

@@ -87,6 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.V34toV719.UserAuth
                         // next to arr[1], and so on.
                         if (sourceItem.EditFlag <= DevCommon34.CEnumDefine.EEditFlag.Appended || sourceItem.EditFlag == DevCommon34.CEnumDefine.EEditFlag.Modified)
                         {
+                            if (returnValue >= intIdx) break;
                             //Index×EditFlag(1単位)を指定IndexのObjectに変換
                             ConvertItem(sourceItem, _with1[(arr[returnValue])]);
                             // returnValue is both the count of items written and the position of
