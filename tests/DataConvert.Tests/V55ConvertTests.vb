@@ -74,6 +74,30 @@ Public Class V55ConvertTests
         v41Users(1).EditFlag = v41Users(0).EditFlag
         users(0).EditFlag = V55.Common.CEnumDefine.EEditFlag.Modified
         Assert.Equal(1, V41toV55.UserAuth.CUser.MoveCollection(v41Users, users, 0, New CAppOption))
+
+        ' V3.1 and V5.0 entries and two V3.1 tracks, all edited, onto one slot each.
+        Dim v55Data As V55.CDeviceData = NewV55Data()
+        Dim v31Data As V31.CDeviceData = V55toV31.CConvertDevice.DataDataToV31(v55Data, New CAppOption)
+        For Each abbr As V31.Address.CAbbr In v31Data.Address.AbbrCollection
+            abbr.EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        abbrs(0).EditFlag = V55.Common.CEnumDefine.EEditFlag.Appended
+        Assert.Equal(1, V31toV55.Address.CAbbr.MoveCollection(v31Data.Address.AbbrCollection, abbrs, 0))
+        Dim v50Abbrs As V50.Address.CAbbrCollection = V55toV50.CConvertDevice.DataDataToV50(v55Data, New CAppOption, False).Address.AbbrCollection
+        For Each abbr As V50.Address.CAbbr In v50Abbrs
+            abbr.EditFlag = V50.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Assert.Equal(1, V50toV55.Address.CAbbr.MoveCollection(v50Abbrs, fromV40, 0))
+
+        Dim v31Tracks As V31.UserAuth.CTrackInfoCollection = v31Data.Authentication.TrackCollection
+        v31Tracks.Add(New V31.UserAuth.CTrackInfo)
+        For Each track As V31.UserAuth.CTrackInfo In v31Tracks
+            track.EditFlag = V31.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim tracks As New V55.UserAuth.CTrackInfoCollection
+        tracks.Add(New V55.UserAuth.CTrackInfo With {.EditFlag = V55.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V31toV55.UserAuth.CTrack.MoveCollection(v31Tracks, tracks, 0))
+        Assert.Equal("Accounting", tracks(0).TrackSetting.TrackName)
     End Sub
 
     <Fact>
@@ -99,6 +123,46 @@ Public Class V55ConvertTests
         v51Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV51.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified})
         Assert.Equal(1, V53toV51.UserAuth.CUser.MoveCollection(v53Users, v51Users, 0, New CAppOption))
         Assert.Equal("alice", v51Users(0).AuthUserSetting.UserName)
+
+        ' V5.5 users and entries, all edited, onto one V3.4, V3.4.5, V4.0 and V4.2.1 slot each.
+        For Each user As V55.UserAuth.CUserInfo In v55Data.Authentication.UserCollection
+            user.EditFlag = V55.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim v34Users As New DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfoCollection
+        v34Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V55toV34.UserAuth.CUser.MoveCollection(v55Data.Authentication.UserCollection, v34Users, 0, New CAppOption))
+        Assert.Equal("alice", v34Users(0).AuthUserSetting.UserName)
+        Dim v345Users As New DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CUserInfoCollection
+        v345Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V55toV345.UserAuth.CUser.MoveCollection(v55Data.Authentication.UserCollection, v345Users, 0, New CAppOption))
+
+        For Each abbr As V55.Address.CAbbr In v55Data.Address.AbbrCollection
+            abbr.EditFlag = V55.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim v40Abbrs As New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbrCollection
+        v40Abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V55toV40.Address.CAbbr.MoveCollection(v55Data.Address.AbbrCollection, v40Abbrs, 0))
+        Assert.Equal("Sales", v40Abbrs(0).Name)
+        Dim v421Abbrs As New DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbrCollection
+        v421Abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V55toV421.Address.CAbbr.MoveCollection(v55Data.Address.AbbrCollection, v421Abbrs, 0))
+
+        ' Two V5.3 tracks onto one V4.01 and one V5.2 slot.
+        Dim v53Tracks = V20toV53.CConvertDevice.DataDatatoV53(V23ConvertTests.NewV20Data(), New CAppOption, False).Authentication.TrackCollection
+        v53Tracks.Add(New DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo)
+        For Each track As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo In v53Tracks
+            track.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Next
+        Dim v401Tracks As New DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.CTrackInfoCollection
+        v401Tracks.Add(New DRADEVIO.bt.psa.v4.DataObjectV401.Device.UserAuth.CTrackInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V53toV401.UserAuth.CTrack.MoveCollection(v53Tracks, v401Tracks, 0))
+        Assert.Equal("Accounting", v401Tracks(0).TrackSetting.TrackName)
+        For Each track As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo In v53Tracks
+            track.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim v52Tracks As New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CTrackInfoCollection
+        v52Tracks.Add(New DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CTrackInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified})
+        Assert.Equal(1, V53toV52.UserAuth.CTrack.MoveCollection(v53Tracks, v52Tracks, 0, New CAppOption, False))
     End Sub
 
     <Fact>
