@@ -111,6 +111,16 @@ Public Class V71ConvertTests
         v66Users.Add(New DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CUserInfo With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended})
         Assert.Equal(1, V71toV66.UserAuth.CUser.MoveCollection(v71UsersToV66, v66Users, 0, New CAppOption))
         Assert.Equal("alice", v66Users(0).AuthUserSetting.UserName)
+        ' Addresses down to V6.3: one destination slot, the start on it, two V7.1 entries.
+        Dim v71Abbrs = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), New CAppOption, False).Address.AbbrCollection
+        v71Abbrs.Add(v71Abbrs(0).Copy())
+        For Each abbr As V71.Address.CAbbr In v71Abbrs
+            abbr.EditFlag = V71.Common.CEnumDefine.EEditFlag.Registered
+        Next
+        Dim v63Abbrs As New DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbrCollection
+        v63Abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered})
+        Assert.Equal(1, V71toV63.Address.CAbbr.MoveCollection(v71Abbrs, v63Abbrs, 0))
+        Assert.Equal("Sales", v63Abbrs(0).Name)
     End Sub
 
     <Fact>
