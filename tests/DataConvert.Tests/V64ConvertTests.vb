@@ -49,6 +49,20 @@ Public Class V64ConvertTests
     End Sub
 
     <Fact>
+    Public Sub AddressesMovedDownToV63StopWhenTheSlotsRunOut()
+        ' One destination slot, the start on it: two qualifying V6.4 entries, the first fills it.
+        Dim v64Abbrs = V20toV64.CConvertDevice.DataDatatoV64(V23ConvertTests.NewV20Data(), New CAppOption, False).Address.AbbrCollection
+        v64Abbrs.Add(v64Abbrs(0).Copy())
+        For Each abbr As V64.Address.CAbbr In v64Abbrs
+            abbr.EditFlag = V64.Common.CEnumDefine.EEditFlag.Modified
+        Next
+        Dim v63Abbrs As New DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbrCollection
+        v63Abbrs.Add(New DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr With {.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended})
+        Assert.Equal(1, V64toV63.Address.CAbbr.MoveCollection(v64Abbrs, v63Abbrs, 0))
+        Assert.Equal("Sales", v63Abbrs(0).Name)
+    End Sub
+
+    <Fact>
     Public Sub NewAndUnchangedUsersMovedDownToV62FillItsNewAndModifiedSlots()
         ' A new and an unchanged V6.4 user onto a V6.2 list with a new and a modified slot.
         Dim opt As New CAppOption

@@ -59,10 +59,10 @@ Namespace V64toV63.Address
                                     ' converted delete flag instead of being skipped.
                                     Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                         ' Each qualifying source item takes the next slot index in
-                                        ' order; the slot array holds only as many indexes as
-                                        ' slots were found.
+                                        ' order, until the slots found run out.
                                         If IsEnableSendMode(sourceListItem) = True _
                                         Then
+                                            If intAbbrCount >= intTotalAbbrCount Then Exit For
                                             ' 指定された位置にデータを入れていく
                                             ConvertItem(sourceListItem, destList(aryDestOrignalAbbrList(intAbbrCount)))
                                             intAbbrCount += 1
