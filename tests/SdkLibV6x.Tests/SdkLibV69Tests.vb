@@ -155,4 +155,53 @@ Public Class SdkLibV69Tests
         Assert.True(device.DeviceData.DeviceAdminSetting.NetworkSetting.Equals(device.DeviceDataB01.DeviceAdminSetting.NetworkSetting))
     End Sub
 
+    <Fact>
+    Public Sub CardConfigCodesFillADiscriminationCodeListThatIsNotSet()
+        Dim target As New Device.AdminSetting.Permanent.Parameter.CCardAuthAttributeSetting
+        target.Ssfc.DiscriminationCodeList = Nothing
+        Dim config As New Dictionary(Of String, String) From {{"CODE01", "A1"}, {"CODE10", "B9"}}
+        GetType(CLoadController).Assembly.GetType("DRADEVIO.bt.psa.v4.Utility.CMessageUtility").GetMethod("SetConfigToCardAuthAttributeSetting").Invoke(Nothing, {config, target})
+
+        Assert.Equal(10, target.Ssfc.DiscriminationCodeList.Count)
+        Assert.Equal("A1 B9", target.Ssfc.DiscriminationCodeList(0).DiscriminationCode & " " & target.Ssfc.DiscriminationCodeList(9).DiscriminationCode)
+    End Sub
+
+    <Fact>
+    Public Sub LoadReadsTheIpv6DnsServersAndEachTemporaryRescueIntoItsOwnField()
+        Dim data As String = Path.Combine(m_Device.Folder, "device-dns-rescue.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")) _
+            .Replace("<TcpipGeneral />", "<TcpipGeneral><Dns><ServerList><Server><Index>1</Index><IpAddress>192.168.0.10</IpAddress></Server></ServerList><Ipv6ServerList><Server><Index>1</Index><IpAddress>fd00::10</IpAddress></Server><Server><Index>2</Index><IpAddress>fd00::11</IpAddress></Server></Ipv6ServerList></Dns></TcpipGeneral>") _
+            .Replace("</PowerStatus>", "</PowerStatus><TemporaryRescue><Tray1>Off</Tray1><Tray2>On</Tray2></TemporaryRescue>"))
+        Using device As New StandInDevice(data)
+            Dim info As CDeviceManagementInfo = device.DeviceInfo("12345678")
+            info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
+            Dim loaded As CDevice = Load(info, device).Device
+
+            Assert.Equal({"fd00::10", "fd00::11"}, loaded.DeviceDataB02.DeviceAdminSetting.NetworkSetting.TcpipGeneral.Dns.DNSIpv6ServerList.Cast(Of Device.AdminSetting.Network.Parameter.CDnsServer)().Select(Function(s) s.IpAddress).ToArray())
+            Assert.Equal("Off On", loaded.AdminDeviceInfo.StatusInfo.TemporaryRescue.Tray1 & " " & loaded.AdminDeviceInfo.StatusInfo.TemporaryRescue.Tray2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AuthRestoreOnAFullAuditLogEndsWithAnErrorCode()
+        Dim data As String = Path.Combine(m_Device.Folder, "device-log-full.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<AuditLog>Normal<", "<AuditLog>Full<"))
+        Using device As New StandInDevice(data)
+            Dim info As CDeviceManagementInfo = device.DeviceInfo("12345678")
+            info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
+            Dim target As CDevice = Load(info, device).Device
+            target.DeviceData = target.DeviceDataB02.Copy()
+            target.DeviceDataB01 = target.DeviceDataB02.Copy()
+            Dim restore As New DRADEVIO.bt.psa.v4.SdkLibV69.ComSequence.CAuthRestoreWriteSequence(target, device.Folder, device.Folder, "key", False, False, False, False)
+            restore.DeviceManagementInfo = info
+            StandInDevice.OverParent(Sub(parent)
+                                         restore.Parent = parent
+                                         restore.Execute()
+                                     End Sub)
+
+            Assert.False(restore.ExecuteResult)
+            Assert.Equal(DRADEVIO.bt.psa.v4.SdkLibV69.ComSequence.CSdkSequence.ESDKLIBERROR.USER_CANCEL, restore.LastErrorInfo)
+        End Using
+    End Sub
+
 End Class

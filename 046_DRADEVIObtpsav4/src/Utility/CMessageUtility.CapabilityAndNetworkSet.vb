@@ -83,12 +83,12 @@ Partial Public Class CMessageUtility
 
                     .DNSIpv6ServerList = Nothing '省略対応
                     .DNSIpv6ServerList = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
-                    For Each xmlNode In xmlNodeList
+                    For Each xmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                         dsi = New DataObjectV69.Device.AdminSetting.Network.Parameter.CDnsServer
-                        dsi.Index = isNullStr(xmlNode.SelectNodes("//Server/Index/text()", nsmgr).Item(intDnsi))
-                        dsi.IpAddress = isNullStr(xmlNode.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(intDnsi))
-                        If xmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intDnsi) IsNot Nothing Then
-                            dsi.Priority = isNullStr(xmlNode.SelectNodes("//Server/Priority/text()", nsmgr).Item(intDnsi))
+                        dsi.Index = isNullStr(xmlNode.SelectSingleNode("Index/text()", nsmgr))
+                        dsi.IpAddress = isNullStr(xmlNode.SelectSingleNode("IpAddress/text()", nsmgr))
+                        If xmlNode.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            dsi.Priority = isNullStr(xmlNode.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSIpv6ServerList.Add(dsi.Copy)
                         intDnsi += 1

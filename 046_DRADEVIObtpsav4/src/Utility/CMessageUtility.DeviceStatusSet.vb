@@ -502,73 +502,73 @@ Namespace Utility
             If node IsNot Nothing Then
                 StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myTray2")
+            node = doc.SelectSingleNode("//TemporaryRescue/Tray2")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray2 = doc.SelectSingleNode("//TemporaryRescue/Tray2/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myTray3")
+            node = doc.SelectSingleNode("//TemporaryRescue/Tray3")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray3 = doc.SelectSingleNode("//TemporaryRescue/Tray3/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myTray4")
+            node = doc.SelectSingleNode("//TemporaryRescue/Tray4")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray4 = doc.SelectSingleNode("//TemporaryRescue/Tray4/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myLct")
+            node = doc.SelectSingleNode("//TemporaryRescue/Lct")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myLct/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Lct = doc.SelectSingleNode("//TemporaryRescue/Lct/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            node = doc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.IrEdh = doc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            node = doc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.ManualTray = doc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            node = doc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.YMCUnit = doc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myAdf")
+            node = doc.SelectSingleNode("//TemporaryRescue/Adf")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Adf = doc.SelectSingleNode("//TemporaryRescue/Adf/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myHdd")
+            node = doc.SelectSingleNode("//TemporaryRescue/Hdd")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Hdd = doc.SelectSingleNode("//TemporaryRescue/Hdd/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            node = doc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = doc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myPunch")
+            node = doc.SelectSingleNode("//TemporaryRescue/Punch")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Punch = doc.SelectSingleNode("//TemporaryRescue/Punch/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            node = doc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.PZFolder = doc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myFolder")
+            node = doc.SelectSingleNode("//TemporaryRescue/Folder")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Folder = doc.SelectSingleNode("//TemporaryRescue/Folder/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myFax")
+            node = doc.SelectSingleNode("//TemporaryRescue/Fax")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFax/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Fax = doc.SelectSingleNode("//TemporaryRescue/Fax/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            node = doc.SelectSingleNode("//TemporaryRescue/Network")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Network = doc.SelectSingleNode("//TemporaryRescue/Network/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myParallel")
+            node = doc.SelectSingleNode("//TemporaryRescue/Parallel")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Parallel = doc.SelectSingleNode("//TemporaryRescue/Parallel/text()", nsmgr).Value
             End If
-            node = doc.SelectSingleNode("//TemporaryRescue/myUsb")
+            node = doc.SelectSingleNode("//TemporaryRescue/Usb")
             If node IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Usb = doc.SelectSingleNode("//TemporaryRescue/Usb/text()", nsmgr).Value
             End If
 
             Return True

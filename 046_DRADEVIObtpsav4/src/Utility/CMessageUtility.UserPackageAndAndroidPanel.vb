@@ -387,6 +387,9 @@ Namespace Utility
                 ' that already has entries is used as it is, so it must already hold ten entries
                 ' for CODE10 to be stored.
                 If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New DataObjectV69.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList()
+                    End If
                     For i As Integer = 0 To 9
                         target.Ssfc.DiscriminationCodeList.Add(New DataObjectV69.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeinf())
                     Next i

@@ -377,6 +377,7 @@ Namespace SdkLibV69.ComSequence
                     RaiseEvent PauseProgress(True)
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf auditLogStatus = ComSequence.CSdkSequence.EAuditLogStatus.NearFull Then
                     Dim msgbox = New CMessageBox()
