@@ -83,6 +83,16 @@ Public Class SdkLibV66Tests
     End Sub
 
     <Fact>
+    Public Sub CardConfigCodesFillADiscriminationCodeListThatIsNotSet()
+        Dim target As New Device.AdminSetting.Permanent.Parameter.CCardAuthAttributeSetting
+        target.Ssfc.DiscriminationCodeList = Nothing
+        Read("SetConfigToCardAuthAttributeSetting", {New Dictionary(Of String, String) From {{"CODE01", "A1"}, {"CODE10", "B9"}}, target})
+
+        Assert.Equal(10, target.Ssfc.DiscriminationCodeList.Count)
+        Assert.Equal("A1 B9", target.Ssfc.DiscriminationCodeList(0).DiscriminationCode & " " & target.Ssfc.DiscriminationCodeList(9).DiscriminationCode)
+    End Sub
+
+    <Fact>
     Public Sub PoseidonOnTheSecondBranchIsMonochrome()
         Dim device As New CDevice
         device.SysObjectId = "1.3.6.1.4.1.18334.1.2.1.2.1.123.2.1"
@@ -99,6 +109,51 @@ Public Class SdkLibV66Tests
             Assert.True(controller.LoadResult, controller.LastError.ToString())
             Assert.Equal({"Office", "Lab"}, controller.Device.DeviceDataB02.Authentication.TrackCollection.Cast(Of Device.UserAuth.CTrackInfo)().Select(Function(t) t.TrackSetting.TrackName).ToArray())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoadReadsTheIpv6DnsServersAndEachTemporaryRescueIntoItsOwnField()
+        Dim data As String = Path.Combine(m_Device.Folder, "device-dns-rescue.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")) _
+            .Replace("<TcpipGeneral />", "<TcpipGeneral><Dns><ServerList><Server><Index>1</Index><IpAddress>192.168.0.10</IpAddress></Server></ServerList><Ipv6ServerList><Server><Index>1</Index><IpAddress>fd00::10</IpAddress></Server><Server><Index>2</Index><IpAddress>fd00::11</IpAddress></Server></Ipv6ServerList></Dns></TcpipGeneral>") _
+            .Replace("</PowerStatus>", "</PowerStatus><TemporaryRescue><Tray1>Off</Tray1><Tray2>On</Tray2></TemporaryRescue>"))
+        Using device As New StandInDevice(data)
+            Dim loaded As CDevice = Load(device).Device
+
+            Assert.Equal({"fd00::10", "fd00::11"}, loaded.DeviceDataB02.DeviceAdminSetting.NetworkSetting.TcpipGeneral.Dns.DNSIpv6ServerList.Cast(Of Device.AdminSetting.Network.Parameter.CDnsServer)().Select(Function(s) s.IpAddress).ToArray())
+            Assert.Equal("Off On", loaded.AdminDeviceInfo.StatusInfo.TemporaryRescue.Tray1 & " " & loaded.AdminDeviceInfo.StatusInfo.TemporaryRescue.Tray2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SuperRestoreOnAFullAuditLogEndsWithAnErrorCode()
+        Dim data As String = Path.Combine(m_Device.Folder, "device-log-full.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")).Replace("<AuditLog>Normal<", "<AuditLog>Full<"))
+        Using device As New StandInDevice(data)
+            Dim target As CDevice = Load(device).Device
+            target.DeviceData = target.DeviceDataB02.Copy()
+            target.DeviceDataB01 = target.DeviceDataB02.Copy()
+            Dim restore As New DRADEVIO.bt.psa.v4.SdkLibV66.ComSequence.CSuperRestoreSequence(device.Folder, "restore.log", device.Folder)
+            restore.Device = target
+            restore.DeviceManagementInfo = device.DeviceInfo("12345678")
+            StandInDevice.OverParent(Sub(parent)
+                                         restore.Parent = parent
+                                         restore.Execute()
+                                     End Sub)
+
+            Assert.False(restore.ExecuteResult)
+            Assert.Equal(DRADEVIO.bt.psa.v4.SdkLibV66.ComSequence.CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION, restore.LastErrorInfo)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WebServiceMessageWithoutProxiesKeepsTheSettingsAndTheCertificateName()
+        Dim network As New Device.AdminSetting.CDeviceNetworkSetting
+        network.WebService.WebService.VerificationStrength.CN = "On"
+        Dim message As String = CStr(Read("GetDeviceNetworkSetting_WebService", {network, "urn:m"}))
+
+        Assert.Contains("<PrintService", message)
+        Assert.Equal("On", network.WebService.WebService.VerificationStrength.CN)
     End Sub
 
 End Class

@@ -66,4 +66,32 @@ Public Class StandInDevice
         If failure IsNot Nothing Then Throw New Exception("UI thread failed", failure)
     End Sub
 
+    ''' <summary>
+    ''' Runs a sequence over a shown parent form, as a plug-in's progress page gives it one, while a
+    ''' timer closes each message box that the sequence shows over that form.
+    ''' </summary>
+    Public Shared Sub OverParent(ByVal action As Action(Of System.Windows.Forms.Form))
+        OnUiThread(Sub()
+                       Using parent As New System.Windows.Forms.Form With {.ShowInTaskbar = False}
+                           Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+                           AddHandler closer.Tick, Sub() System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(f) f IsNot parent).ToList().ForEach(Sub(f) f.Close())
+                           Dim failure As Exception = Nothing
+                           AddHandler parent.Shown, Sub()
+                                                        closer.Start()
+                                                        Try
+                                                            action(parent)
+                                                        Catch ex As Exception
+                                                            failure = ex
+                                                        Finally
+                                                            closer.Stop()
+                                                            parent.Close()
+                                                        End Try
+                                                    End Sub
+                           System.Windows.Forms.Application.Run(parent)
+                           closer.Dispose()
+                           If failure IsNot Nothing Then Throw failure
+                       End Using
+                   End Sub)
+    End Sub
+
 End Class

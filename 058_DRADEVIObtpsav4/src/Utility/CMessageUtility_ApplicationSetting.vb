@@ -561,17 +561,14 @@ Namespace Utility
                         .DNSIpv6ServerList = New Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList()
 
 
-                        ' This loop walks the same Server nodes again, with i continuing from
-                        ' where the first loop stopped, so the document-wide lookups reach the
-                        ' Server elements of Ipv6ServerList, which follow those of ServerList.
-                        For Each x As XmlNode In xmlNodeList
+                        For Each x As XmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                             dnsServer = New Device.AdminSetting.Network.Parameter.CDnsServer
-                            dnsServer.Index = isNullStr(x.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            dnsServer.IpAddress = isNullStr(x.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            If x.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing Then
+                            dnsServer.Index = isNullStr(x.SelectSingleNode("Index/text()", nsmgr))
+                            dnsServer.IpAddress = isNullStr(x.SelectSingleNode("IpAddress/text()", nsmgr))
+                            If x.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
                                 'Priorityが送られてこない場合があるのでその場合は何もしない
                             Else
-                                dnsServer.Priority = isNullStr(x.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                                dnsServer.Priority = isNullStr(x.SelectSingleNode("Priority/text()", nsmgr))
                             End If
 
                             .DNSIpv6ServerList.Add(dnsServer.Copy)
