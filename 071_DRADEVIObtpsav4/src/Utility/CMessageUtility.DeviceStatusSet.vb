@@ -57,73 +57,73 @@ Namespace Utility
             If nTemporaryRescue IsNot Nothing Then
                 StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myTray2")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Tray2")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray2 = xd.SelectSingleNode("//TemporaryRescue/Tray2/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myTray3")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Tray3")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray3 = xd.SelectSingleNode("//TemporaryRescue/Tray3/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myTray4")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Tray4")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray4 = xd.SelectSingleNode("//TemporaryRescue/Tray4/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myLct")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Lct")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myLct/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Lct = xd.SelectSingleNode("//TemporaryRescue/Lct/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/IrEdh")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.IrEdh = xd.SelectSingleNode("//TemporaryRescue/IrEdh/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myManualTray")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/ManualTray")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.ManualTray = xd.SelectSingleNode("//TemporaryRescue/ManualTray/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xd.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myAdf")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Adf")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Adf = xd.SelectSingleNode("//TemporaryRescue/Adf/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myHdd")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Hdd")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Hdd = xd.SelectSingleNode("//TemporaryRescue/Hdd/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xd.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myPunch")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Punch")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Punch = xd.SelectSingleNode("//TemporaryRescue/Punch/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/PZFolder")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.PZFolder = xd.SelectSingleNode("//TemporaryRescue/PZFolder/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myFolder")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Folder")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Folder = xd.SelectSingleNode("//TemporaryRescue/Folder/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myFax")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Fax")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myFax/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Fax = xd.SelectSingleNode("//TemporaryRescue/Fax/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myNetwork")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Network")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Network = xd.SelectSingleNode("//TemporaryRescue/Network/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myParallel")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Parallel")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Parallel = xd.SelectSingleNode("//TemporaryRescue/Parallel/text()", nsmgr).Value
             End If
-            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/myUsb")
+            nTemporaryRescue = xd.SelectSingleNode("//TemporaryRescue/Usb")
             If nTemporaryRescue IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xd.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Usb = xd.SelectSingleNode("//TemporaryRescue/Usb/text()", nsmgr).Value
             End If
             ' True only means every required status element had text.
             Return True

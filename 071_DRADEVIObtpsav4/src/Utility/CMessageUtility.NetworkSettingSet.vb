@@ -704,12 +704,12 @@ Namespace Utility
             ' IPv6の DNSサーバー設定
             .DNSIpv6ServerList = Nothing
             .DNSIpv6ServerList = New Network.Parameter.CDNSIpv6ServerList
-            For Each XmlNodeIpv6 In nodeList
+            For Each XmlNodeIpv6 In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
               DnsServer = New Network.Parameter.CDnsServer
-              DnsServer.Index = isNullStr(XmlNodeIpv6.SelectNodes("//Server/Index/text()", xmlNs).Item(list))
-              DnsServer.IpAddress = isNullStr(XmlNodeIpv6.SelectNodes("//Server/IpAddress/text()", xmlNs).Item(list))
-              If XmlNodeIpv6.SelectNodes("//Server/Priority/text()", xmlNs).Item(list) IsNot Nothing Then
-                DnsServer.Priority = isNullStr(XmlNodeIpv6.SelectNodes("//Server/Priority/text()", xmlNs).Item(list))
+              DnsServer.Index = isNullStr(XmlNodeIpv6.SelectSingleNode("Index/text()", xmlNs))
+              DnsServer.IpAddress = isNullStr(XmlNodeIpv6.SelectSingleNode("IpAddress/text()", xmlNs))
+              If XmlNodeIpv6.SelectSingleNode("Priority/text()", xmlNs) IsNot Nothing Then
+                DnsServer.Priority = isNullStr(XmlNodeIpv6.SelectSingleNode("Priority/text()", xmlNs))
               End If
               .DNSIpv6ServerList.Add(DnsServer.Copy)
               list = list + 1

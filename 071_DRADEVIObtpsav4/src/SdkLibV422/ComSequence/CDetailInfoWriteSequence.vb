@@ -149,12 +149,12 @@ Namespace SdkLibV422.ComSequence
                     LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 Else
-                    ' A full audit log stops the write with LastError still NO_ERROR, so Finally
-                    ' does not fetch an OpenAPI error for it.
+                    ' A full audit log stops the write with GET_SUPPORTFUNCTION.
                     If auditLogStatus = CSdkSequence.EAuditLogStatus.Full Then
                         Dim Dlg As New CMessageBox
                         progressResume()
                         CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                        LastError = CSdkSequence.ESDKLIBERROR.GET_SUPPORTFUNCTION
                         Return False
                     ElseIf auditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then
                         Dim dlgNearFull As New CMessageBox
