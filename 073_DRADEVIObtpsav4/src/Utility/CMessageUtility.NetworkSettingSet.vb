@@ -591,7 +591,7 @@ Namespace Utility
 
                         'DNSServerListと合わせてる
                         Index = 0
-                        For Each Node As Xml.XmlNode In DNSNodeList
+                        For Each Node As Xml.XmlNode In oDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
 
                             DNSServer = New DRADEVIO.bt.psa.v4.DataObjectV64.Device.AdminSetting.Network.Parameter.CDnsServer
 
