@@ -153,6 +153,9 @@ Namespace Utility
                 ' An empty list gets ten entries so that CODE01 to CODE10 map to indexes 0 to 9. A
                 ' list that already has entries is used as it is.
                 If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New DataObjectV55.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList()
+                    End If
                     For i As Integer = 0 To 9
                         target.Ssfc.DiscriminationCodeList.Add(
                             New DataObjectV55.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeinf())

@@ -54,73 +54,73 @@ Namespace Utility
             If (Not (node) Is Nothing) Then
                 StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", name).Value
+                StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", name).Value
+                StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", name).Value
+                StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", name).Value
+                StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", name).Value
+                StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", name).Value
+                StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", name).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", name).Value
+                StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", name).Value
+                StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", name).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", name).Value
+                StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", name).Value
+                StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", name).Value
+                StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", name).Value
+                StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Network")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", name).Value
+                StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", name).Value
+                StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", name).Value
             End If
-            node = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+            node = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
             If (Not (node) Is Nothing) Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", name).Value
+                StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", name).Value
             End If
             ' Whenever this method returns, it returns True. Every failure surfaces as an
             ' exception instead.

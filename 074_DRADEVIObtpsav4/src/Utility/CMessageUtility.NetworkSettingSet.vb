@@ -462,16 +462,13 @@ Partial Public Class CMessageUtility
                     .DNSIpv6ServerList = _
                         New DRADEVIO.bt.psa.v4.DataObjectV55.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
 
-                    ' This pass walks the same serverList, but index continues from the first
-                    ' pass. With N servers it reads text nodes N to 2N-1, and XmlNodeList.Item
-                    ' returns Nothing for positions past the end of the list.
-                    For Each Item As XmlNode In serverList
+                    For Each Item As XmlNode In objDocumentElement.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                         serveritem = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.AdminSetting.Network.Parameter.CDnsServer
-                        serveritem.Index = isNullStr(Item.SelectNodes("//Server/Index/text()", namespaceMngr).Item(index))
-                        serveritem.IpAddress = isNullStr(Item.SelectNodes("//Server/IpAddress/text()", namespaceMngr).Item(index))
+                        serveritem.Index = isNullStr(Item.SelectSingleNode("Index/text()", namespaceMngr))
+                        serveritem.IpAddress = isNullStr(Item.SelectSingleNode("IpAddress/text()", namespaceMngr))
 
-                        If Not Item.SelectNodes("//Server/Priority/text()", namespaceMngr).Item(index) Is Nothing Then
-                            serveritem.Priority = isNullStr(Item.SelectNodes("//Server/Priority/text()", namespaceMngr).Item(index))
+                        If Not Item.SelectSingleNode("Priority/text()", namespaceMngr) Is Nothing Then
+                            serveritem.Priority = isNullStr(Item.SelectSingleNode("Priority/text()", namespaceMngr))
                         End If
 
                         .DNSIpv6ServerList.Add(serveritem.Copy)
