@@ -138,6 +138,7 @@ Public Class CChangeAuthModeWriteSequence
                 oMessageBox = New CMessageBox()
                 progressResume()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             ElseIf eALStatus = EAuditLogStatus.NearFull Then
                 oMessageBox = New CMessageBox()
