@@ -592,14 +592,12 @@ Namespace Utility
 
                         .DNSIpv6ServerList = Nothing
                         .DNSIpv6ServerList = New CDNSIpv6ServerList
-                        ' Walks the same Server node list as the loop above, with i continuing
-                        ' from where that loop stopped.
-                        For Each xNodeIpv6 In nodeListIpv4
+                        For Each xNodeIpv6 In xd.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                             dns = New CDnsServer
-                            dns.Index = isNullStr(xNodeIpv6.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            dns.IpAddress = isNullStr(xNodeIpv6.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            If Not xNodeIpv6.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing Then
-                                dns.Priority = isNullStr(xNodeIpv6.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                            dns.Index = isNullStr(xNodeIpv6.SelectSingleNode("Index/text()", nsmgr))
+                            dns.IpAddress = isNullStr(xNodeIpv6.SelectSingleNode("IpAddress/text()", nsmgr))
+                            If Not xNodeIpv6.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
+                                dns.Priority = isNullStr(xNodeIpv6.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             .DNSIpv6ServerList.Add(dns.Copy)
                             i = i + 1

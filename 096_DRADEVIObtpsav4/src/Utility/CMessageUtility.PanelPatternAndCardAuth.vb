@@ -481,6 +481,9 @@ Partial Public Class CMessageUtility
             ' An empty list is filled with ten entries so that indices 0 to 9 exist. A non-empty
             ' list is used as it is and must already hold at least ten entries.
             If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count() = 0 Then
+                If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                    target.Ssfc.DiscriminationCodeList = New CDiscriminationCodeList()
+                End If
                 For index As Integer = 0 To 9
                     target.Ssfc.DiscriminationCodeList.Add(New CDiscriminationCodeinf())
                 Next
