@@ -823,73 +823,73 @@ Partial Public Class CMessageUtility
         If myXmlNode IsNot Nothing Then
             StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Tray2 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Tray3 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Tray4 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Lct = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.IrEdh = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.ManualTray = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.YMCUnit = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Adf = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Hdd = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.PaperInputTray = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Punch = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.PZFolder = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Folder = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Fax = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Network")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Network = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Parallel = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", nsm).Value)
         End If
-        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+        myXmlNode = currentXmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
         If myXmlNode IsNot Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsm).Value)
+            StatusInfo.TemporaryRescue.Usb = (currentXmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", nsm).Value)
         End If
 
         Return True

@@ -383,6 +383,7 @@ Namespace SdkLibV322.ComSequence
                     RaiseEvent PauseProgress(True)
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf rBackupStatus = EAuditLogStatus.NearFull Then
                     '警告(継続かどうか選択) WARNING_LOG_NEARFULL

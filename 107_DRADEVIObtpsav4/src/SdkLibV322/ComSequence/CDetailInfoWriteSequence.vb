@@ -169,6 +169,7 @@ Public Class CDetailInfoWriteSequence
                 Dim ErrDialog As New Gui.Utility.CMessageBox
                 progressResume()
                 Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             End If
             ' The parent form stays disabled while the Yes/No warning is open. Answering No sets

@@ -425,6 +425,7 @@ Namespace SdkLibV322.ComSequence
                     Dim msg As New Gui.Utility.CMessageBox
                     Me.progressResume()
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Me.m_result = False
                     Return
                 End If
