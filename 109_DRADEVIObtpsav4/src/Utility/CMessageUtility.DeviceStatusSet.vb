@@ -62,89 +62,89 @@ Namespace Utility
                 StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myTray2")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Tray2")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray2 = doc.SelectSingleNode("//TemporaryRescue/Tray2/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myTray3")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Tray3")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray3 = doc.SelectSingleNode("//TemporaryRescue/Tray3/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myTray4")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Tray4")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Tray4 = doc.SelectSingleNode("//TemporaryRescue/Tray4/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myLct")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Lct")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myLct/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Lct = doc.SelectSingleNode("//TemporaryRescue/Lct/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.IrEdh = doc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.ManualTray = doc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.YMCUnit = doc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myAdf")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Adf")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Adf = doc.SelectSingleNode("//TemporaryRescue/Adf/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myHdd")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Hdd")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Hdd = doc.SelectSingleNode("//TemporaryRescue/Hdd/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = doc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myPunch")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Punch")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Punch = doc.SelectSingleNode("//TemporaryRescue/Punch/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.PZFolder = doc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myFolder")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Folder")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Folder = doc.SelectSingleNode("//TemporaryRescue/Folder/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myFax")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Fax")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFax/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Fax = doc.SelectSingleNode("//TemporaryRescue/Fax/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Network")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Network = doc.SelectSingleNode("//TemporaryRescue/Network/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myParallel")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Parallel")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Parallel = doc.SelectSingleNode("//TemporaryRescue/Parallel/text()", nsmgr).Value
             End If
 
-            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myUsb")
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Usb")
             If Not tmpNode Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsmgr).Value
+                StatusInfo.TemporaryRescue.Usb = doc.SelectSingleNode("//TemporaryRescue/Usb/text()", nsmgr).Value
             End If
 
             ' True is returned only when every required read succeeded. Any failure throws instead

@@ -359,12 +359,12 @@ Partial Public Class CMessageUtility
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New CDNSIpv6ServerList()
 
-                    For Each node As XmlNode In seachNodes
+                    For Each node As XmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                         element = New CDnsServer()
-                        element.Index = isNullStr(node.SelectNodes("//Server/Index/text()", namespaceManager).Item(Cnt))
-                        element.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", namespaceManager).Item(Cnt))
-                        If node.SelectNodes("//Server/Priority/text()", namespaceManager).Item(Cnt) IsNot Nothing Then
-                            element.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", namespaceManager).Item(Cnt))
+                        element.Index = isNullStr(node.SelectSingleNode("Index/text()", namespaceManager))
+                        element.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", namespaceManager))
+                        If node.SelectSingleNode("Priority/text()", namespaceManager) IsNot Nothing Then
+                            element.Priority = isNullStr(node.SelectSingleNode("Priority/text()", namespaceManager))
                         End If
                         .DNSIpv6ServerList.Add(element.Copy())
                         Cnt += 1

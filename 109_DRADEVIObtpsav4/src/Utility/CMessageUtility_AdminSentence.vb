@@ -643,6 +643,9 @@ Partial Public Class CMessageUtility
       ' 配列0-9を初期化
 
       If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+        If target.Ssfc.DiscriminationCodeList Is Nothing Then
+          target.Ssfc.DiscriminationCodeList = New DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList()
+        End If
         ' Ten empty entries are added only when the list has none. This lets CODEnn be written at
         ' index nn-1, so CODE01 goes to 0 and CODE10 to 9.
         For i As Integer = 0 To 9
