@@ -178,6 +178,7 @@ Namespace SdkLibV611.ComSequence
 
                     ProgressResume()
 
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
 
                 ElseIf _status = EAuditLogStatus.NearFull Then
