@@ -76,12 +76,12 @@ Namespace Utility
 
                         .DNSIpv6ServerList = Nothing
                         .DNSIpv6ServerList = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
-                        For Each dXmlNode As XmlNode In dXmlNodeList
+                        For Each dXmlNode As XmlNode In xmlDocument.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                             dns = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Network.Parameter.CDnsServer
-                            dns.Index = isNullStr(dXmlNode.SelectNodes("//Server/Index/text()", tmp_nsmgr).Item(col))
-                            dns.IpAddress = isNullStr(dXmlNode.SelectNodes("//Server/IpAddress/text()", tmp_nsmgr).Item(col))
-                            If Not dXmlNode.SelectNodes("//Server/Priority/text()", tmp_nsmgr).Item(col) Is Nothing Then
-                                dns.Priority = isNullStr(dXmlNode.SelectNodes("//Server/Priority/text()", tmp_nsmgr).Item(col))
+                            dns.Index = isNullStr(dXmlNode.SelectSingleNode("Index/text()", tmp_nsmgr))
+                            dns.IpAddress = isNullStr(dXmlNode.SelectSingleNode("IpAddress/text()", tmp_nsmgr))
+                            If Not dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr) Is Nothing Then
+                                dns.Priority = isNullStr(dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr))
                             End If
                             .DNSIpv6ServerList.Add(dns.Copy)
                             col += 1

@@ -385,72 +385,72 @@ Namespace Utility
             If Not doc.SelectSingleNode("//TemporaryRescue/Tray1") Is Nothing Then
                 StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsmgr).Value
             End If
-            If Not doc.SelectSingleNode("//TemporaryRescue/myTray2") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Tray2") Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray2 = doc.SelectSingleNode("//TemporaryRescue/Tray2/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myTray3") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Tray3") Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray3 = doc.SelectSingleNode("//TemporaryRescue/Tray3/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myTray4") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Tray4") Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray4 = doc.SelectSingleNode("//TemporaryRescue/Tray4/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myLct") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myLct/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Lct") Is Nothing Then
+                StatusInfo.TemporaryRescue.Lct = doc.SelectSingleNode("//TemporaryRescue/Lct/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myIrEdh") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/IrEdh") Is Nothing Then
+                StatusInfo.TemporaryRescue.IrEdh = doc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myManualTray") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/ManualTray") Is Nothing Then
+                StatusInfo.TemporaryRescue.ManualTray = doc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myYMCUnit") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/YMCUnit") Is Nothing Then
+                StatusInfo.TemporaryRescue.YMCUnit = doc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myAdf") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Adf") Is Nothing Then
+                StatusInfo.TemporaryRescue.Adf = doc.SelectSingleNode("//TemporaryRescue/Adf/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myHdd") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Hdd") Is Nothing Then
+                StatusInfo.TemporaryRescue.Hdd = doc.SelectSingleNode("//TemporaryRescue/Hdd/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/PaperInputTray") Is Nothing Then
+                StatusInfo.TemporaryRescue.PaperInputTray = doc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myPunch") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Punch") Is Nothing Then
+                StatusInfo.TemporaryRescue.Punch = doc.SelectSingleNode("//TemporaryRescue/Punch/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myPZFolder") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/PZFolder") Is Nothing Then
+                StatusInfo.TemporaryRescue.PZFolder = doc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myFolder") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Folder") Is Nothing Then
+                StatusInfo.TemporaryRescue.Folder = doc.SelectSingleNode("//TemporaryRescue/Folder/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myFax") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFax/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Fax") Is Nothing Then
+                StatusInfo.TemporaryRescue.Fax = doc.SelectSingleNode("//TemporaryRescue/Fax/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myNetwork") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Network") Is Nothing Then
+                StatusInfo.TemporaryRescue.Network = doc.SelectSingleNode("//TemporaryRescue/Network/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myParallel") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Parallel") Is Nothing Then
+                StatusInfo.TemporaryRescue.Parallel = doc.SelectSingleNode("//TemporaryRescue/Parallel/text()", nsmgr).Value
             End If
 
-            If Not doc.SelectSingleNode("//TemporaryRescue/myUsb") Is Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsmgr).Value
+            If Not doc.SelectSingleNode("//TemporaryRescue/Usb") Is Nothing Then
+                StatusInfo.TemporaryRescue.Usb = doc.SelectSingleNode("//TemporaryRescue/Usb/text()", nsmgr).Value
             End If
 
             ' This line is reached only when every unguarded read succeeded.

@@ -419,14 +419,15 @@ Namespace SdkLibV74.ComSequence
                 End If
 
                 ' A full audit log aborts the run. The error dialog is wrapped in PauseProgress so
-                ' the caller stops its progress display while the dialog is open. No error code is
-                ' set for this return.
+                ' the caller stops its progress display while the dialog is open. The return
+                ' carries GET_SUPPORTFUNCTION.
                 If CurrentAuditStatus = EAuditLogStatus.Full Then
                     'Audit Log Fullの場合、Audit Logを削除してもらうために、エラーとする
                     Dim msgbox As New Gui.Utility.CMessageBox
                     RaiseEvent PauseProgress(True)
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 
@@ -945,6 +946,7 @@ Namespace SdkLibV74.ComSequence
                     RaiseEvent PauseProgress(True)
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 

@@ -222,6 +222,7 @@ Namespace SdkLibV74.ComSequence
                     Dim msg As CMessageBox = New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf auditLogStat = EAuditLogStatus.NearFull Then
                     Dim msg As CMessageBox = New CMessageBox

@@ -333,6 +333,7 @@ Namespace SdkLibV74.ComSequence
 					Dim oMessageBox As New Gui.Utility.CMessageBox()
 					progressResume()
 					Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+					LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
 					Return False
 				End If
 

@@ -208,9 +208,8 @@ Public Class CDeviceRestartSequence
 
                 progressResume()
 
-                ' LastError is left unchanged here, so the cleanup does not query the OpenAPI
-                ' error for this case.
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 Return False
             ElseIf EAuditLogStatus.NearFull = lStatus Then
                 Dim mess As New CMessageBox()
