@@ -352,6 +352,7 @@ Namespace SdkLibV50.ComSequence
                     RaiseEvent PauseProgress(True)
                     Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    Me.LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 

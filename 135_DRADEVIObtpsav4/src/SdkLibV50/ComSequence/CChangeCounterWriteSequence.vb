@@ -158,6 +158,7 @@ Namespace SdkLibV50.ComSequence
                     Dim msgBox As New Gui.Utility.CMessageBox
                     Me.progressResume()
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 ElseIf logStatus = EAuditLogStatus.NearFull Then
                     Dim msgBox As New Gui.Utility.CMessageBox

@@ -209,6 +209,7 @@ Namespace SdkLibV50.ComSequence
                     Dim objMessage As New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 End If
 

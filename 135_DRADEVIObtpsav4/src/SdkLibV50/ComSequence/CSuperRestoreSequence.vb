@@ -544,6 +544,7 @@ Public Class CSuperRestoreSequence
                 progressResume()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
 
+                LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                 m_result = False
                 Exit Sub
             ElseIf Status = EAuditLogStatus.NearFull Then
