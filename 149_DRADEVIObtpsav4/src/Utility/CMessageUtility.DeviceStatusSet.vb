@@ -64,82 +64,82 @@ Namespace Utility
             If (xmlNode Is Nothing) = False Then
                 StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", xmlNSManager).Value
             End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", xmlNSManager).Value
-            End If
-
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
-            If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", xmlNSManager).Value
-            End If
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
-            If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", xmlNSManager).Value
+            End If
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
+            If (xmlNode Is Nothing) = False Then
+                StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Network")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", xmlNSManager).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
             If (xmlNode Is Nothing) = False Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", xmlNSManager).Value
+                StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", xmlNSManager).Value
+            End If
+
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
+            If (xmlNode Is Nothing) = False Then
+                StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", xmlNSManager).Value
             End If
 
             ' The method never returns False; every failure above surfaces as an exception

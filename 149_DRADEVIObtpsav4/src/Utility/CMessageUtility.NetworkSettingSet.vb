@@ -424,12 +424,12 @@ Partial Public Class CMessageUtility
                 Dim dnsIpv4Count As Integer = Count
                 dns.DNSIpv6ServerList = Nothing
                 dns.DNSIpv6ServerList = New CDNSIpv6ServerList()
-                For Each server_elm As XmlNode In NodeList_servers
+                For Each server_elm As XmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                     DNSServer = New CDnsServer
-                    DNSServer.Index = isNullStr(server_elm.SelectNodes("//Server/Index/text()", xmlNSMngr).Item(Count))
-                    DNSServer.IpAddress = isNullStr(server_elm.SelectNodes("//Server/IpAddress/text()", xmlNSMngr).Item(Count))
-                    If Not server_elm.SelectNodes("//Server/Priority/text()", xmlNSMngr).Item(Count) Is Nothing Then
-                        DNSServer.Priority = isNullStr(server_elm.SelectNodes("//Server/Priority/text()", xmlNSMngr).Item(Count))
+                    DNSServer.Index = isNullStr(server_elm.SelectSingleNode("Index/text()", xmlNSMngr))
+                    DNSServer.IpAddress = isNullStr(server_elm.SelectSingleNode("IpAddress/text()", xmlNSMngr))
+                    If Not server_elm.SelectSingleNode("Priority/text()", xmlNSMngr) Is Nothing Then
+                        DNSServer.Priority = isNullStr(server_elm.SelectSingleNode("Priority/text()", xmlNSMngr))
                     End If
                     dns.DNSIpv6ServerList.Add(DNSServer.Copy)
                     Count = Count + 1

@@ -550,6 +550,9 @@ Partial Public Class CMessageUtility
             ' entries must hold at least ten, because indexes 0 to 9 are written below.
             If target.Ssfc.DiscriminationCodeList Is Nothing _
                 OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                    target.Ssfc.DiscriminationCodeList = New CDiscriminationCodeList
+                End If
                 For n As Integer = 0 To 9
                     target.Ssfc.DiscriminationCodeList.Add(New CDiscriminationCodeinf)
                 Next

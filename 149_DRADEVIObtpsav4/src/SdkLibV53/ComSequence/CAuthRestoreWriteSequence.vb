@@ -284,6 +284,7 @@ Namespace SdkLibV53.ComSequence
                     RaiseEvent PauseProgress(True)
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf strAuditLogStatus = EAuditLogStatus.NearFull Then
                     Dim msgbox As New CMessageBox

@@ -152,6 +152,7 @@ Namespace SdkLibV53.ComSequence
                     Dim msgBox As New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 

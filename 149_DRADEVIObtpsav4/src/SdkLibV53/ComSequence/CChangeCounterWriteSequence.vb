@@ -292,6 +292,7 @@ Namespace SdkLibV53.ComSequence
                     Dim oMsgBox As New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf oAuditLogStatus = EAuditLogStatus.NearFull Then
                     Dim oMsgBox As New CMessageBox

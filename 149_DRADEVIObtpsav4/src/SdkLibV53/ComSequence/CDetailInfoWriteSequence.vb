@@ -249,6 +249,7 @@ Public Class CDetailInfoWriteSequence
                 Dim message As New Gui.Utility.CMessageBox
                 progressResume()
                 Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                Me.LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             End If
 

@@ -486,6 +486,7 @@ Namespace SdkLibV53.ComSequence
                     progressResume()
                     msg.ShowError(m_Parent, "ERROR_LOG_FULL")
 
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     m_result = False
                     Exit Sub
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
