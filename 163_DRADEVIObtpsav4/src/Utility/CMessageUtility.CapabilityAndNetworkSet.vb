@@ -102,12 +102,12 @@ Partial Public Class CMessageUtility
                 'DnsIPv6ServerList
                 DNS.DNSIpv6ServerList = Nothing
                 DNS.DNSIpv6ServerList = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
-                For Each dnsServerNodes In DNSServerNodeList
+                For Each dnsServerNodes In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                     dnsServer = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Network.Parameter.CDnsServer
-                    dnsServer.Index = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                    dnsServer.IpAddress = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                    If Not (dnsServerNodes.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing) Then
-                        dnsServer.Priority = CMessageUtility.isNullStr(dnsServerNodes.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                    dnsServer.Index = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("Index/text()", nsmgr))
+                    dnsServer.IpAddress = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("IpAddress/text()", nsmgr))
+                    If Not (dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr) Is Nothing) Then
+                        dnsServer.Priority = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr))
                     End If
                     DNS.DNSIpv6ServerList.Add(dnsServer.Copy)
                     i = i + 1

@@ -336,61 +336,61 @@ Namespace Utility
                 StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", xmlNsmgr).Value
             End If
             'ペーパーフィニッシャー減設時の一時救護
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myLct") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Lct") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", xmlNsmgr).Value
             End If
 
             'CarePoint ADD START
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", xmlNsmgr).Value
             End If
             'CarePoint ADD END
 
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", xmlNsmgr).Value
             End If
 
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Adf") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Punch") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Folder") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myFax") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Fax") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Network") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", xmlNsmgr).Value
             End If
-            If xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb") IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", xmlNsmgr).Value
+            If xmlDoc.SelectSingleNode("//TemporaryRescue/Usb") IsNot Nothing Then
+                StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", xmlNsmgr).Value
             End If
             'V40(T-005-133) 2012/8/8 ADD END (NextCS)
             Return True

@@ -544,6 +544,9 @@ Namespace Utility
             ' CODE02 to CODE10 are applied only when CODE01 is present.
             If config.ContainsKey("CODE01") Then
                 If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New CDiscriminationCodeList
+                    End If
                     ' An empty list is filled with ten entries so that indexes 0 to 9 exist before
                     ' any codes are assigned.
                     For i As Integer = 0 To 9
