@@ -493,6 +493,7 @@ Namespace SdkLibV345.ComSequence
                         Dim msg As New Gui.Utility.CMessageBox
                         progressResume()
                         Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                        Me.LastError = ESDKLIBERROR.USER_CANCEL
                         m_result = False
                         Exit Sub
 
