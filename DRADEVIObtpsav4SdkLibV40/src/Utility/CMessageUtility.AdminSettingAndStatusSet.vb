@@ -810,89 +810,89 @@ Namespace Utility
                 StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Network")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", xmlNsMgr).Value
             End If
 
-            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+            xmlnode = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
             If xmlnode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", xmlNsMgr).Value
+                StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", xmlNsMgr).Value
             End If
 
             Return True

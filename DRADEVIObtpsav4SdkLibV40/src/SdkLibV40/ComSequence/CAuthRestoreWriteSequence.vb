@@ -310,6 +310,7 @@ Namespace SdkLibV40.ComSequence
                         RaiseEvent PauseProgress(True)
                         CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                         RaiseEvent PauseProgress(False)
+                        Me.LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     ElseIf AuditLogStatus = EAuditLogStatus.NearFull Then
                         'ニアフルの場合は警告
