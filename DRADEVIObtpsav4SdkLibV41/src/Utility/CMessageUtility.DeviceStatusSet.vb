@@ -75,73 +75,73 @@ Namespace Utility
             If xmlElement IsNot Nothing Then
                 StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Network")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", xmlNameSpace).Value
             End If
-            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+            xmlElement = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
             If xmlElement IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", xmlNameSpace).Value
+                StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", xmlNameSpace).Value
             End If
             '-----------------------------------------------------------
 

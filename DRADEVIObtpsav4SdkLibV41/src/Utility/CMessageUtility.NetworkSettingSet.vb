@@ -494,16 +494,14 @@ Namespace Utility
 
                         Next
 
-                        ' This loop walks the same xmlNodeList again, and i carries on from the
-                        ' count the first loop reached instead of starting at zero.
                         .DNSIpv6ServerList = Nothing
                         .DNSIpv6ServerList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
-                        For Each node As System.Xml.XmlNode In xmlNodeList
+                        For Each node As System.Xml.XmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                             Value = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Network.Parameter.CDnsServer
-                            Value.Index = isNullStr(node.SelectNodes("//Server/Index/text()", mgr).Item(i))
-                            Value.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", mgr).Item(i))
-                            If node.SelectNodes("//Server/Priority/text()", mgr).Item(i) IsNot Nothing Then
-                                Value.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", mgr).Item(i))
+                            Value.Index = isNullStr(node.SelectSingleNode("Index/text()", mgr))
+                            Value.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", mgr))
+                            If node.SelectSingleNode("Priority/text()", mgr) IsNot Nothing Then
+                                Value.Priority = isNullStr(node.SelectSingleNode("Priority/text()", mgr))
                             End If
 
 

@@ -268,6 +268,7 @@ Namespace SdkLibV41.ComSequence
 					RaiseEvent PauseProgress(True)
 					omb.ShowError(m_Parent, "ERROR_LOG_FULL")
 					RaiseEvent PauseProgress(False)
+					Me.LastError = ESDKLIBERROR.USER_CANCEL
 					Return False
 				ElseIf eStatus = EAuditLogStatus.NearFull Then
 					Dim omb As CMessageBox = New CMessageBox

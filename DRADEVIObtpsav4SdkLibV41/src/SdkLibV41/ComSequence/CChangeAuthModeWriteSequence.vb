@@ -123,6 +123,7 @@ Namespace SdkLibV41.ComSequence
                     Dim _errorBox As New CMessageBox()
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
                 If _auditLogStatus = CSdkSequence.EAuditLogStatus.NearFull Then

@@ -124,6 +124,7 @@ Namespace SdkLibV41.ComSequence
                     Dim _message_Eror As New CMessageBox
                     Me.progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf LogStatus = EAuditLogStatus.NearFull Then
                     Dim _message As New CMessageBox

@@ -255,6 +255,7 @@ Namespace SdkLibV41.ComSequence
                     ' never left disabled.
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf tLogStatus = EAuditLogStatus.NearFull Then
                     '' ログ満杯間近

@@ -521,6 +521,7 @@ Namespace SdkLibV41.ComSequence
                     progressResume()
                     Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
 
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     m_result = False
                     Return
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
