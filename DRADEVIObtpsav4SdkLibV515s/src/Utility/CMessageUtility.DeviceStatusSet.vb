@@ -324,90 +324,90 @@ Partial Public Class CMessageUtility
         If Not pNode Is Nothing Then
             StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsmgr).Value
         End If
-        'myTray2 用紙トレイ2
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+        'Tray2 用紙トレイ2
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", nsmgr).Value
         End If
-        'myTray3 用紙トレイ3
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+        'Tray3 用紙トレイ3
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", nsmgr).Value
         End If
-        'myTray4 用紙トレイ4
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+        'Tray4 用紙トレイ4
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", nsmgr).Value
         End If
-        'myLct ブレットフィーダー
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+        'Lct ブレットフィーダー
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", nsmgr).Value
         End If
-        'myIrEdh ラージフェースダウントレイ
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+        'IrEdh ラージフェースダウントレイ
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", nsmgr).Value
         End If
-        'myManualTray マルチパスフィーダー
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+        'ManualTray マルチパスフィーダー
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", nsmgr).Value
         End If
-        'myYMCUnit YMCユニット?
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+        'YMCUnit YMCユニット?
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", nsmgr).Value
         End If
-        'myAdf ADF
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+        'Adf ADF
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", nsmgr).Value
         End If
-        'myHdd ハードディスク
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+        'Hdd ハードディスク
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", nsmgr).Value
         End If
-        'myPaperInputTray バイパストレイ
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+        'PaperInputTray バイパストレイ
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", nsmgr).Value
         End If
-        'myPunch パンチユニット
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+        'Punch パンチユニット
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", nsmgr).Value
         End If
-        'myPZFolder パウチフォルダ
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+        'PZFolder パウチフォルダ
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", nsmgr).Value
         End If
-        'myFolder フォルダー
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+        'Folder フォルダー
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", nsmgr).Value
         End If
-        'myFax FAX
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+        'Fax FAX
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", nsmgr).Value
         End If
-        'myNetwork ネットワーク
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+        'Network ネットワーク
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Network")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", nsmgr).Value
         End If
-        'myParallel パラレル（IEEE1284)
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+        'Parallel パラレル（IEEE1284)
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", nsmgr).Value
         End If
-        'myUsb USB
-        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+        'Usb USB
+        pNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
         If Not pNode Is Nothing Then
-            StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsmgr).Value
+            StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", nsmgr).Value
         End If
 
         Return True

@@ -399,12 +399,12 @@ Partial Public Class CMessageUtility
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New Network.Parameter.CDNSIpv6ServerList()
                     'Add DnsIpv6Server
-                    For Each dnsIpv6ServerNode As XmlNode In dnsServerList
+                    For Each dnsIpv6ServerNode As XmlNode In doc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                         dnsServer = New Network.Parameter.CDnsServer
-                        dnsServer.Index = isNullStr(dnsIpv6ServerNode.SelectNodes("//Server/Index/text()", _nameSpace).Item(index))
-                        dnsServer.IpAddress = isNullStr(dnsIpv6ServerNode.SelectNodes("//Server/IpAddress/text()", _nameSpace).Item(index))
-                        If dnsIpv6ServerNode.SelectNodes("//Server/Priority/text()", _nameSpace).Item(index) IsNot Nothing Then
-                            dnsServer.Priority = isNullStr(dnsIpv6ServerNode.SelectNodes("//Server/Priority/text()", _nameSpace).Item(index))
+                        dnsServer.Index = isNullStr(dnsIpv6ServerNode.SelectSingleNode("Index/text()", _nameSpace))
+                        dnsServer.IpAddress = isNullStr(dnsIpv6ServerNode.SelectSingleNode("IpAddress/text()", _nameSpace))
+                        If dnsIpv6ServerNode.SelectSingleNode("Priority/text()", _nameSpace) IsNot Nothing Then
+                            dnsServer.Priority = isNullStr(dnsIpv6ServerNode.SelectSingleNode("Priority/text()", _nameSpace))
                         End If
                         .DNSIpv6ServerList.Add(dnsServer.Copy())
                         index += 1

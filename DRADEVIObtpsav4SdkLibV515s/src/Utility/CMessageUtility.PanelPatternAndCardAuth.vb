@@ -469,6 +469,9 @@ Namespace Utility
                 ' when the list is empty. A list that already has entries is used as it is, and it
                 ' must already hold an entry for every code given, or indexing it throws.
                 If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList()
+                    End If
                     For i As Integer = 0 To 9
                         target.Ssfc.DiscriminationCodeList.Add(New DRADEVIO.bt.psa.v4.DataObjectV515s.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeinf())
                     Next

@@ -209,6 +209,7 @@ Namespace SdkLibV515s.ComSequence
                     Dim objMessage As New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 
