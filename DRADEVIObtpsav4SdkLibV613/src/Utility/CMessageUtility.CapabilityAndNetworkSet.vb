@@ -102,13 +102,13 @@ Partial Public Class CMessageUtility
                     '-----------DNSServerIpv6List設定
                     .DNSIpv6ServerList = Nothing
                     .DNSIpv6ServerList = New DataObjectV613.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
-                    For Each elm As System.Xml.XmlNode In RetNodeList
+                    For Each elm As System.Xml.XmlNode In xdoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                         DNSServerData = New DataObjectV613.Device.AdminSetting.Network.Parameter.CDnsServer
 
-                        DNSServerData.Index = isNullStr(elm.SelectNodes("//Server/Index/text()", nsmgr).Item(DNSNamelist))
-                        DNSServerData.IpAddress = isNullStr(elm.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(DNSNamelist))
-                        If elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(DNSNamelist) IsNot Nothing Then
-                            DNSServerData.Priority = isNullStr(elm.SelectNodes("//Server/Priority/text()", nsmgr).Item(DNSNamelist))
+                        DNSServerData.Index = isNullStr(elm.SelectSingleNode("Index/text()", nsmgr))
+                        DNSServerData.IpAddress = isNullStr(elm.SelectSingleNode("IpAddress/text()", nsmgr))
+                        If elm.SelectSingleNode("Priority/text()", nsmgr) IsNot Nothing Then
+                            DNSServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSIpv6ServerList.Add(DNSServerData.Copy)
                         DNSNamelist += 1

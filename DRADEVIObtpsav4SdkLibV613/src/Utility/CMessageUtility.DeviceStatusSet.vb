@@ -584,89 +584,89 @@ Namespace Utility
                 StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray1/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myTray2")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray2")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myTray2/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Tray2 = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray2/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myTray3")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray3")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myTray3/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Tray3 = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray3/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myTray4")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray4")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myTray4/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Tray4 = xmlDocument.SelectSingleNode("//TemporaryRescue/Tray4/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myLct")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Lct")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myLct/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Lct = xmlDocument.SelectSingleNode("//TemporaryRescue/Lct/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/IrEdh")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.IrEdh = xmlDocument.SelectSingleNode("//TemporaryRescue/IrEdh/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myManualTray")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/ManualTray")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myManualTray/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.ManualTray = xmlDocument.SelectSingleNode("//TemporaryRescue/ManualTray/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDocument.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myAdf")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Adf")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myAdf/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Adf = xmlDocument.SelectSingleNode("//TemporaryRescue/Adf/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myHdd")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Hdd")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myHdd/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Hdd = xmlDocument.SelectSingleNode("//TemporaryRescue/Hdd/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDocument.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myPunch")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Punch")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myPunch/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Punch = xmlDocument.SelectSingleNode("//TemporaryRescue/Punch/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/PZFolder")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.PZFolder = xmlDocument.SelectSingleNode("//TemporaryRescue/PZFolder/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myFolder")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Folder")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myFolder/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Folder = xmlDocument.SelectSingleNode("//TemporaryRescue/Folder/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myFax")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Fax")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myFax/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Fax = xmlDocument.SelectSingleNode("//TemporaryRescue/Fax/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myNetwork")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Network")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myNetwork/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Network = xmlDocument.SelectSingleNode("//TemporaryRescue/Network/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myParallel")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Parallel")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myParallel/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Parallel = xmlDocument.SelectSingleNode("//TemporaryRescue/Parallel/text()", namespaceMGR).Value
             End If
 
-            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/myUsb")
+            xmlNode = xmlDocument.SelectSingleNode("//TemporaryRescue/Usb")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDocument.SelectSingleNode("//TemporaryRescue/myUsb/text()", namespaceMGR).Value
+                StatusInfo.TemporaryRescue.Usb = xmlDocument.SelectSingleNode("//TemporaryRescue/Usb/text()", namespaceMGR).Value
             End If
 
             Return True

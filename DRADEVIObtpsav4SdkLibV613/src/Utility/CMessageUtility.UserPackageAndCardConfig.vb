@@ -606,6 +606,9 @@ Namespace Utility
                 ' A list that already holds entries is used as it is, so it must hold at least ten
                 ' for CODE02 to CODE10. Only an empty list is filled with ten new entries.
                 If (target.Ssfc.DiscriminationCodeList Is Nothing) OrElse (target.Ssfc.DiscriminationCodeList.Count = 0) Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList()
+                    End If
                     For i As Integer = 0 To 9 Step 1
                         target.Ssfc.DiscriminationCodeList.Add(New DataObjectV613.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeinf())
                     Next

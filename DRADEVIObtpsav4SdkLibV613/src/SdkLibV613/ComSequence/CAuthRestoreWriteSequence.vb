@@ -323,6 +323,7 @@ Namespace SdkLibV613.ComSequence
                     'ダイアログの表示
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 

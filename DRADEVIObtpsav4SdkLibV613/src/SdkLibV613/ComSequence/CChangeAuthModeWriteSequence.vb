@@ -129,6 +129,7 @@ Public Class CChangeAuthModeWriteSequence
                 Me.progressSuspend()
                 CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                 Me.progressResume()
+                LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             ElseIf auditlogStatus = EAuditLogStatus.NearFull Then
                 Dim msg As CMessageBox = New CMessageBox()

@@ -175,6 +175,7 @@ Namespace SdkLibV613.ComSequence
 
                     ProgressResume()
 
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
 
                 ElseIf _status = EAuditLogStatus.NearFull Then

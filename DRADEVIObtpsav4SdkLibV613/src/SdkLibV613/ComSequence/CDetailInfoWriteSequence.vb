@@ -320,6 +320,7 @@ Public Class CDetailInfoWriteSequence
                 ' stops before any data is sent.
                 Me.progressResume()
                 CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                 'エラーログニア
