@@ -697,14 +697,14 @@ Namespace Utility
             .DNSIpv6ServerList = New Parameter.CDnsIpv6ServerList
 
             'Loop to add xmlNodeList data to IPV6 server list
-            For Each node As XmlNode In xmlNodeList
+            For Each node As XmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
               DNSServer = New Parameter.CDnsServer
 
               'Set the "CDnsIpv6Server" data
-              DNSServer.Index = isNullStr(node.SelectNodes("//Server/Index/text()", ns).Item(intCount))
-              DNSServer.IpAddress = isNullStr(node.SelectNodes("//Server/IpAddress/text()", ns).Item(intCount))
-              If node.SelectNodes("//Server/Priority/text()", ns).Item(intCount) IsNot Nothing Then
-                DNSServer.Priority = isNullStr(node.SelectNodes("//Server/Priority/text()", ns).Item(intCount))
+              DNSServer.Index = isNullStr(node.SelectSingleNode("Index/text()", ns))
+              DNSServer.IpAddress = isNullStr(node.SelectSingleNode("IpAddress/text()", ns))
+              If node.SelectSingleNode("Priority/text()", ns) IsNot Nothing Then
+                DNSServer.Priority = isNullStr(node.SelectSingleNode("Priority/text()", ns))
               End If
               .DNSIpv6ServerList.Add(DNSServer.Copy)
               intCount += 1

@@ -451,6 +451,9 @@ Namespace Utility
                 ' Ten empty entries are added only when the list is empty, so that indexes 0 to 9
                 ' exist for CODE01 to CODE10. A list that already holds entries is used as it is.
                 If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                    If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                        target.Ssfc.DiscriminationCodeList = New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList()
+                    End If
                     For index As Integer = 0 To 9
                         target.Ssfc.DiscriminationCodeList.Add(New DataObjectV62.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeinf())
                     Next index
