@@ -389,89 +389,89 @@ Namespace Utility
                 StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray1/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray2/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Tray2 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray2/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray3/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Tray3 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray3/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myTray4/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Tray4 = xmlDoc.SelectSingleNode("//TemporaryRescue/Tray4/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myLct/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Lct = xmlDoc.SelectSingleNode("//TemporaryRescue/Lct/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.IrEdh = xmlDoc.SelectSingleNode("//TemporaryRescue/IrEdh/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.ManualTray = xmlDoc.SelectSingleNode("//TemporaryRescue/ManualTray/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.YMCUnit = xmlDoc.SelectSingleNode("//TemporaryRescue/YMCUnit/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myAdf/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Adf = xmlDoc.SelectSingleNode("//TemporaryRescue/Adf/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myHdd/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Hdd = xmlDoc.SelectSingleNode("//TemporaryRescue/Hdd/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.PaperInputTray = xmlDoc.SelectSingleNode("//TemporaryRescue/PaperInputTray/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPunch/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Punch = xmlDoc.SelectSingleNode("//TemporaryRescue/Punch/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.PZFolder = xmlDoc.SelectSingleNode("//TemporaryRescue/PZFolder/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFolder/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Folder = xmlDoc.SelectSingleNode("//TemporaryRescue/Folder/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myFax/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Fax = xmlDoc.SelectSingleNode("//TemporaryRescue/Fax/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Network")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Network = xmlDoc.SelectSingleNode("//TemporaryRescue/Network/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myParallel/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Parallel = xmlDoc.SelectSingleNode("//TemporaryRescue/Parallel/text()", xmlNnm).Value
             End If
 
-            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb")
+            xmlNode = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb")
             If xmlNode IsNot Nothing Then
-                StatusInfo.TemporaryRescue.Tray1 = xmlDoc.SelectSingleNode("//TemporaryRescue/myUsb/text()", xmlNnm).Value
+                StatusInfo.TemporaryRescue.Usb = xmlDoc.SelectSingleNode("//TemporaryRescue/Usb/text()", xmlNnm).Value
             End If
 
             Return True

@@ -591,17 +591,14 @@ Namespace Utility
 
                         'DNSServerListと合わせてる
                         Index = 0
-                        ' Index must start again at 0 here because Item(Index) counts Server nodes
-                        ' from the start of the document. After this loop Index equals the number
-                        ' of Server nodes, and the padding loop below starts from that value.
-                        For Each Node As Xml.XmlNode In DNSNodeList
+                        For Each Node As Xml.XmlNode In oDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
 
                             DNSServer = New DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Network.Parameter.CDnsServer
 
-                            DNSServer.Index = isNullStr(Node.SelectNodes("//Server/Index/text()", oNsmgr).Item(Index))
-                            DNSServer.IpAddress = isNullStr(Node.SelectNodes("//Server/IpAddress/text()", oNsmgr).Item(Index))
-                            If Not Node.SelectNodes("//Server/Priority/text()", oNsmgr).Item(Index) Is Nothing Then
-                                DNSServer.Priority = isNullStr(Node.SelectNodes("//Server/Priority/text()", oNsmgr).Item(Index))
+                            DNSServer.Index = isNullStr(Node.SelectSingleNode("Index/text()", oNsmgr))
+                            DNSServer.IpAddress = isNullStr(Node.SelectSingleNode("IpAddress/text()", oNsmgr))
+                            If Not Node.SelectSingleNode("Priority/text()", oNsmgr) Is Nothing Then
+                                DNSServer.Priority = isNullStr(Node.SelectSingleNode("Priority/text()", oNsmgr))
                             End If
 
                             .DNSIpv6ServerList.Add(DNSServer.Copy)

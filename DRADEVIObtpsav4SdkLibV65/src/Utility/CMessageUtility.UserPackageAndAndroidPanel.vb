@@ -417,6 +417,9 @@ Partial Public Class CMessageUtility
             ' already hold an entry for every CODEnn key present; CODE10 needs index 9, that is
             ' ten entries. Only an empty list is filled with the ten new entries.
             If target.Ssfc.DiscriminationCodeList Is Nothing OrElse target.Ssfc.DiscriminationCodeList.Count = 0 Then
+                If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                    target.Ssfc.DiscriminationCodeList = New DataObjectV65.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList
+                End If
                 For i As Integer = 0 To 9
                     target.Ssfc.DiscriminationCodeList.Add(New DataObjectV65.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeinf)
                 Next

@@ -318,6 +318,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
                 Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                 RaiseEvent PauseProgress(False)
+                Me.LastError = ESDKLIBERROR.USER_CANCEL
                 Return False
             ElseIf _obj = EAuditLogStatus.NearFull Then
                 Dim _msgbox As New Gui.Utility.CMessageBox

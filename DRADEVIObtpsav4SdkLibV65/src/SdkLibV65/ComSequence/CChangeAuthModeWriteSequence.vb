@@ -122,6 +122,7 @@ Namespace SdkLibV65.ComSequence
                         Dim cErrorMessage As New CMessageBox()
                         Me.progressResume()
                         CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+                        LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     Case EAuditLogStatus.NearFull
                         Dim cWarning As New CMessageBox()

@@ -213,6 +213,7 @@ Namespace SdkLibV65.ComSequence
           Dim oMessage As New Gui.Utility.CMessageBox
           Me.progressResume()
           Gui.Utility.CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
+          LastError = ESDKLIBERROR.USER_CANCEL
           Return False
         ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
           Dim oMessage As New Gui.Utility.CMessageBox

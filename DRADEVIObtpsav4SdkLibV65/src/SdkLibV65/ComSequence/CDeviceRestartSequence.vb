@@ -205,14 +205,14 @@ Namespace SdkLibV65.ComSequence
                     LastError = ESDKLIBERROR.GET_SUPPORTFUNCTION
                     Return False
                 Else
-                    ' When the log is full the sequence stops with LastError still NO_ERROR, so
-                    ' Finally does not fetch an OpenAPI error.
+                    ' When the log is full the sequence stops with USER_CANCEL.
                     If auditLogStatus = EAuditLogStatus.Full Then
                         '取得した最新の情報のログ状態が「満杯」だったら、
                         Dim mymsg As New CMessageBox()
                         '「ERROR_LOG_FULL」というmessagebox(error1)をだす
                         progressResume()
                         CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                        LastError = ESDKLIBERROR.USER_CANCEL
                         Return False
                     ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                         Dim mymsg As New CMessageBox()

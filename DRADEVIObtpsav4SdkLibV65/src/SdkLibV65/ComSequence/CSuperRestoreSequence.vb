@@ -519,6 +519,7 @@ Public Class CSuperRestoreSequence
                 Dim msgbox As Gui.Utility.CMessageBox = New Gui.Utility.CMessageBox()
                 progressResume()
                 Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                Me.LastError = ESDKLIBERROR.USER_CANCEL
                 m_result = False
                 Exit Sub
             ElseIf currentStatus = EAuditLogStatus.NearFull Then
