@@ -74,4 +74,26 @@ Public Class SdkLibV67Tests
         Assert.Equal({"Sales", "Service desk", "Accounts"}, names)
     End Sub
 
+    <Fact>
+    Public Sub LoadReadsBothDnsListsAndEachTemporaryRescueIntoItsOwnField()
+        Dim data As String = Path.Combine(m_Folder, "device-dns-rescue.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-v67.xml")) _
+            .Replace("<TcpipGeneral />", "<TcpipGeneral><Dns><ServerList><Server><Index>1</Index><IpAddress>192.168.0.10</IpAddress></Server></ServerList><Ipv6ServerList><Server><Index>1</Index><IpAddress>fd00::10</IpAddress></Server><Server><Index>2</Index><IpAddress>fd00::11</IpAddress></Server></Ipv6ServerList></Dns></TcpipGeneral>") _
+            .Replace("</PowerStatus>", "</PowerStatus><TemporaryRescue><Tray1>Off</Tray1><Tray2>On</Tray2></TemporaryRescue>"))
+        Dim stand As New OpenApiDevice.DeviceServer(data)
+        stand.Start(0)
+        Try
+            Dim dmi As CDeviceManagementInfo = MakeDeviceInfo("12345678")
+            dmi.HostAddress = "127.0.0.1:" & stand.Port
+            Dim device As DRADEVIO.bt.psa.v4.DataObjectV67.CDevice = Load(dmi).Device
+            Dim dns As DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.Parameter.CDns = device.DeviceDataB02.DeviceAdminSetting.NetworkSetting.TcpipGeneral.Dns
+
+            Assert.Equal({"fd00::10", "fd00::11"}, dns.DNSIpv6ServerList.Cast(Of DRADEVIO.bt.psa.v4.DataObjectV67.Device.AdminSetting.Network.Parameter.CDnsServer).Select(Function(s) s.IpAddress))
+            Assert.Equal(8, dns.DNSServerList.Count)
+            Assert.Equal("Off On", device.AdminDeviceInfo.StatusInfo.TemporaryRescue.Tray1 & " " & device.AdminDeviceInfo.StatusInfo.TemporaryRescue.Tray2)
+        Finally
+            stand.Stop()
+        End Try
+    End Sub
+
 End Class

@@ -456,7 +456,8 @@ Partial Public Class CMessageUtility
         Dim xml As New XmlDocument
         Try
 
-            ' This clears CN on the caller's target, not on a copy.
+            ' This clears CN on a copy, not on the caller's target.
+            target = target.Copy()
             target.WebService.WebService.VerificationStrength.CN =
                 Nothing
 
@@ -466,13 +467,15 @@ Partial Public Class CMessageUtility
 
             xml.LoadXml(serializedWebService)
 
-            ' nodes(0) needs at least one ProxySetting. With none, the Catch returns Nothing.
+            ' ArraySize is added only when at least one ProxySetting exists.
             Dim nodes As XmlNodeList = xml.SelectNodes("//ProxySettingList/ProxySetting")
-            Dim parentNode As XmlNode = nodes(0).ParentNode
-            Dim v As XmlElement = xml.CreateElement("ArraySize")
-            v.InnerText = nodes.Count.ToString
+            If nodes.Count > 0 Then
+                Dim parentNode As XmlNode = nodes(0).ParentNode
+                Dim v As XmlElement = xml.CreateElement("ArraySize")
+                v.InnerText = nodes.Count.ToString
 
-            parentNode.InsertBefore(v, parentNode.FirstChild)
+                parentNode.InsertBefore(v, parentNode.FirstChild)
+            End If
 
             ' The whole document is kept here, root element included, unlike in the TcpipGeneral
             ' builders.

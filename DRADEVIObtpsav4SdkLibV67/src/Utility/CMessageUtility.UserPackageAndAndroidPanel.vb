@@ -516,6 +516,9 @@ Partial Public Class CMessageUtility
         If config.ContainsKey("CODE01") Then
             'コレクションが新規生成されたケースには要素を追加
             If (target.Ssfc.DiscriminationCodeList Is Nothing) OrElse (target.Ssfc.DiscriminationCodeList.Count = 0) Then
+                If target.Ssfc.DiscriminationCodeList Is Nothing Then
+                    target.Ssfc.DiscriminationCodeList = New DataObjectV67.Device.AdminSetting.Permanent.Parameter.CDiscriminationCodeList
+                End If
                 ' Ten empty entries are added so that indexes 0 to 9 exist before CODE01 to CODE10
                 ' are assigned. This happens only when the list is empty. A list that already
                 ' holds entries is reused as it is, so its existing entries are overwritten by

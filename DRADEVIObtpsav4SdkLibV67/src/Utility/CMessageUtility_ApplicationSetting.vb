@@ -508,8 +508,8 @@ Namespace Utility
 
             Dim xmlDoc As New XmlDocument
             xmlDoc.XmlResolver = Nothing
-            ' i is shared by both DNS loops and the padding loop below, and it is never reset
-            ' between them.
+            ' i is shared by both DNS loops and the padding loop below. The IPv6 loop goes on
+            ' from where the IPv4 loop stopped.
             Dim i As Integer = 0
 
             Dim dhi As New Device.AdminSetting.Network.Parameter.CDiffieHellmanInfo
@@ -561,27 +561,25 @@ Namespace Utility
                         .DNSIpv6ServerList = New Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList()
 
 
-                        ' This loop walks the same Server nodes again, with i continuing from
-                        ' where the first loop stopped.
-                        For Each x As XmlNode In xmlNodeList
+                        For Each x As XmlNode In xmlDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
                             dnsServer = New Device.AdminSetting.Network.Parameter.CDnsServer
-                            dnsServer.Index = isNullStr(x.SelectNodes("//Server/Index/text()", nsmgr).Item(i))
-                            dnsServer.IpAddress = isNullStr(x.SelectNodes("//Server/IpAddress/text()", nsmgr).Item(i))
-                            If x.SelectNodes("//Server/Priority/text()", nsmgr).Item(i) Is Nothing Then
+                            dnsServer.Index = isNullStr(x.SelectSingleNode("Index/text()", nsmgr))
+                            dnsServer.IpAddress = isNullStr(x.SelectSingleNode("IpAddress/text()", nsmgr))
+                            If x.SelectSingleNode("Priority/text()", nsmgr) Is Nothing Then
                                 'Priorityが送られてこない場合があるのでその場合は何もしない
                             Else
-                                dnsServer.Priority = isNullStr(x.SelectNodes("//Server/Priority/text()", nsmgr).Item(i))
+                                dnsServer.Priority = isNullStr(x.SelectSingleNode("Priority/text()", nsmgr))
                             End If
 
                             .DNSIpv6ServerList.Add(dnsServer.Copy)
                             i += 1
                         Next
 
-                        i = i
+                        i = .DNSServerList.Count
                         ' Pads DNSServerList with empty entries until i reaches 8. Example: with 2
-                        ' Server elements, both loops leave i at 4, so entries are added for i =
-                        ' 4, 5, 6 and 7, giving 6 in DNSServerList. With 4 or more Server
-                        ' elements, nothing is added.
+                        ' Server elements, i starts at 2, so entries are added for i = 2 to 7,
+                        ' giving 8 in DNSServerList. With 8 or more Server elements, nothing is
+                        ' added.
                         Do While i <= 7
                             dnsServer = New Device.AdminSetting.Network.Parameter.CDnsServer()
                             .DNSServerList.Add(dnsServer.Copy)

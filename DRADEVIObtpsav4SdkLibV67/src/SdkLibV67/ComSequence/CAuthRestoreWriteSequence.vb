@@ -305,6 +305,7 @@ Namespace SdkLibV67.ComSequence
                     CMessageBox.ShowError(Me.m_Parent, "ERROR_LOG_FULL")
                     RaiseEvent PauseProgress(False)
                     '//++++DefectNo.018 2016.03.18 MODIFINISH
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 Else
                     If auditLogStatus = EAuditLogStatus.NearFull Then

@@ -120,6 +120,7 @@ Namespace SdkLibV67.ComSequence
                     Dim fullMessageBox As New CMessageBox()
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = CSdkSequence.ESDKLIBERROR.USER_CANCEL
                     Return False
                 End If
 

@@ -184,6 +184,7 @@ Namespace SdkLibV67.ComSequence
                     Dim msg As New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf auditLogStatus = EAuditLogStatus.NearFull Then
                     Dim msg As New CMessageBox

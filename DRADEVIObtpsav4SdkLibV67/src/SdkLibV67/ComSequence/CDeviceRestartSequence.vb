@@ -267,6 +267,7 @@ Namespace SdkLibV67.ComSequence
                     progressResume()
                     DRADEVIO.bt.psa.v4.SdkLibV67.Gui.Utility.CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
                     ' 777 Update for support multi-language: 20130709, end
+                    Me.LastError = ESDKLIBERROR.USER_CANCEL
                     Return False
                 ElseIf BERASE_LOGStatus = EAuditLogStatus.NearFull Then
                     ' 777 Update for support multi-language: 20130709, start

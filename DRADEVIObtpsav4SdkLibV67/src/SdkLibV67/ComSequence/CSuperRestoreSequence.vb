@@ -528,6 +528,7 @@ Public Class CSuperRestoreSequence
                     Dim _error As New CMessageBox
                     progressResume()
                     CMessageBox.ShowError(m_Parent, "ERROR_LOG_FULL")
+                    LastError = ESDKLIBERROR.USER_CANCEL
                     m_result = False
                     Exit Sub
                 Case EAuditLogStatus.NearFull
