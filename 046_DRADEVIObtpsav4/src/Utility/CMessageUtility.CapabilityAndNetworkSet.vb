@@ -91,7 +91,6 @@ Partial Public Class CMessageUtility
                             dsi.Priority = isNullStr(xmlNode.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSIpv6ServerList.Add(dsi.Copy)
-                        intDnsi += 1
                     Next xmlNode
                     ' Pads DNSServerList with empty servers for each counter value still at or
                     ' below 7, starting from the number of servers the first loop read. For example,
