@@ -663,7 +663,7 @@ Namespace Utility
       Dim obj As Object
       Dim DnsServer As Network.Parameter.CDnsServer
       Dim TcpipGeneralSerializer As System.Xml.Serialization.XmlSerializer
-      ' The loops below share list as a running position, and it is not reset between them.
+      ' list counts the IPv4 DNS servers read below; the padding loop runs on from that count.
       Dim list As Integer = 0
 
       xmlDoc.XmlResolver = Nothing
@@ -712,7 +712,6 @@ Namespace Utility
                 DnsServer.Priority = isNullStr(XmlNodeIpv6.SelectSingleNode("Priority/text()", xmlNs))
               End If
               .DNSIpv6ServerList.Add(DnsServer.Copy)
-              list = list + 1
             Next
 
             ' リストが8に満たない場合、補完する。
