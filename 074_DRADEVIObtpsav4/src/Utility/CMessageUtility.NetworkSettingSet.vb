@@ -399,8 +399,7 @@ Partial Public Class CMessageUtility
                                                                ByRef DeviceNetworkSetting As CDeviceNetworkSetting) As Boolean
 
         Dim objDocumentElement As New XmlDocument
-        ' index is shared by both DNS loops and the padding loop, and it is never reset between
-        ' them.
+        ' index counts the IPv4 DNS servers read below; the padding loop runs on from that count.
         Dim index As Integer = 0
 
         Dim hellmanInfo As New DRADEVIO.bt.psa.v4.DataObjectV55.Device.AdminSetting.Network.Parameter.CDiffieHellmanInfo
@@ -472,7 +471,6 @@ Partial Public Class CMessageUtility
                         End If
 
                         .DNSIpv6ServerList.Add(serveritem.Copy)
-                        index += 1
                     Next Item
 
                     '（既存動作踏襲）リストの歯抜け分を設定する
