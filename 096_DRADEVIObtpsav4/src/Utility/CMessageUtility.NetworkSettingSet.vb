@@ -540,8 +540,7 @@ Namespace Utility
 
             Dim xd As XmlDocument = New XmlDocument()
             xd.XmlResolver = Nothing
-            ' Position counter shared by both Server loops and the padding loop, and never reset
-            ' between them.
+            ' Counts the IPv4 DNS servers read below; the padding loop runs on from that count.
             Dim i As Integer = 0
             Dim diffieHellman As CDiffieHellmanInfo = New CDiffieHellmanInfo()
             ' Outside the Try, so malformed XML throws to the caller instead of returning False.
@@ -600,7 +599,6 @@ Namespace Utility
                                 dns.Priority = isNullStr(xNodeIpv6.SelectSingleNode("Priority/text()", nsmgr))
                             End If
                             .DNSIpv6ServerList.Add(dns.Copy)
-                            i = i + 1
                         Next
                         ' Adds one empty server to DNSServerList for each value from the number of IPv4
                         ' servers up to 7. With two Server elements six entries are added. At 8 or more
