@@ -367,7 +367,6 @@ Partial Public Class CMessageUtility
                             element.Priority = isNullStr(node.SelectSingleNode("Priority/text()", namespaceManager))
                         End If
                         .DNSIpv6ServerList.Add(element.Copy())
-                        Cnt += 1
                     Next
 
                     ' The loop starts from the number of IPv4 servers read above, so it adds 8 minus
