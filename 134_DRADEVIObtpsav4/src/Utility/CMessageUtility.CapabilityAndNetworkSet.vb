@@ -84,7 +84,6 @@ Namespace Utility
                                 dns.Priority = isNullStr(dXmlNode.SelectSingleNode("Priority/text()", tmp_nsmgr))
                             End If
                             .DNSIpv6ServerList.Add(dns.Copy)
-                            col += 1
                         Next
 
                         ' dnsIpv4Count is the number of servers the first loop read. Empty servers are
