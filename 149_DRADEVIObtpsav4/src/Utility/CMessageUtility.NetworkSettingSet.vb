@@ -432,7 +432,6 @@ Partial Public Class CMessageUtility
                         DNSServer.Priority = isNullStr(server_elm.SelectSingleNode("Priority/text()", xmlNSMngr))
                     End If
                     dns.DNSIpv6ServerList.Add(DNSServer.Copy)
-                    Count = Count + 1
                 Next
                 ' Adds one empty CDnsServer to DNSServerList for each value from the number of IPv4
                 ' servers through 7, and none when it is already above 7. Example: with 6 servers,
