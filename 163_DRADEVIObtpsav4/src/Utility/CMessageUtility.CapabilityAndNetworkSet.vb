@@ -110,7 +110,6 @@ Partial Public Class CMessageUtility
                         dnsServer.Priority = CMessageUtility.isNullStr(dnsServerNodes.SelectSingleNode("Priority/text()", nsmgr))
                     End If
                     DNS.DNSIpv6ServerList.Add(dnsServer.Copy)
-                    i = i + 1
                 Next
 
                 'DnsServerList8までは上で追加している
