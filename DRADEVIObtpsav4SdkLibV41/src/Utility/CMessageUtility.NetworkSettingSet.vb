@@ -439,7 +439,6 @@ Namespace Utility
         ''' </summary>
         Public Shared Function SetDeviceNetworkSetting_TcpipGeneral(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef DeviceNetworkSetting As DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.CDeviceNetworkSetting) As Boolean
             Dim xmlDoc As New XmlDocument
-            Dim i As Integer = 0
             xmlDoc.LoadXml(xmlMessage)
             Dim mgr As New XmlNamespaceManager(xmlDoc.NameTable)
             mgr.AddNamespace("m", MessageNamespace)
@@ -474,8 +473,7 @@ Namespace Utility
                         ' deserialization put into them are dropped.
                         .DNSServerList = Nothing
                         .DNSServerList = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Network.Parameter.CDNSServerList
-                        ' Entry i of DNSServerList takes its values from the i-th Server in
-                        ' document order. i is not reset anywhere inside the With block.
+                        ' Each Server, in document order, adds one entry to DNSServerList.
                         For Each node As System.Xml.XmlNode In xmlNodeList
                             Value = New DRADEVIO.bt.psa.v4.DataObjectV41.Device.AdminSetting.Network.Parameter.CDnsServer
                             ' The paths are relative, so they are evaluated from node and read
@@ -489,8 +487,6 @@ Namespace Utility
                             End If
 
                             .DNSServerList.Add(Value.Copy)
-
-                            i = i + 1
 
                         Next
 
@@ -506,8 +502,6 @@ Namespace Utility
 
 
                             .DNSIpv6ServerList.Add(Value.Copy)
-
-                            i = i + 1
 
                         Next
 
