@@ -407,7 +407,6 @@ Partial Public Class CMessageUtility
                             dnsServer.Priority = isNullStr(dnsIpv6ServerNode.SelectSingleNode("Priority/text()", _nameSpace))
                         End If
                         .DNSIpv6ServerList.Add(dnsServer.Copy())
-                        index += 1
                     Next dnsIpv6ServerNode
 
                     ' Pads DNSServerList with empty entries from the number of IPv4 servers through 7.
