@@ -111,7 +111,6 @@ Partial Public Class CMessageUtility
                             DNSServerData.Priority = isNullStr(elm.SelectSingleNode("Priority/text()", nsmgr))
                         End If
                         .DNSIpv6ServerList.Add(DNSServerData.Copy)
-                        DNSNamelist += 1
                     Next
                     For DNSNamelist = dnsIpv4Count To 7
                         DNSServerData = New DataObjectV613.Device.AdminSetting.Network.Parameter.CDnsServer
