@@ -631,7 +631,7 @@ Namespace Utility
     ''' <returns></returns>
     ''' <remarks>return value is true or false</remarks>
     Public Shared Function SetDeviceNetworkSetting_TcpipGeneral(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef DeviceNetworkSetting As CDeviceNetworkSetting) As Boolean
-      ' One counter serves the DNS loops and the padding loop that follow.
+      ' Counts the IPv4 DNS servers read below; the padding loop runs on from that count.
       Dim intCount As Integer = 0
       'create instance of XmlDocument class
       Dim xmlDoc As New XmlDocument
@@ -707,7 +707,6 @@ Namespace Utility
                 DNSServer.Priority = isNullStr(node.SelectSingleNode("Priority/text()", ns))
               End If
               .DNSIpv6ServerList.Add(DNSServer.Copy)
-              intCount += 1
             Next
             For intCount = dnsIpv4Count To 7
               DNSServer = New Parameter.CDnsServer
