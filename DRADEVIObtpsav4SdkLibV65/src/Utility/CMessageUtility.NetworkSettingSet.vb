@@ -590,7 +590,6 @@ Namespace Utility
                         .DNSIpv6ServerList = New DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Network.Parameter.CDNSIpv6ServerList
 
                         'DNSServerListと合わせてる
-                        Index = 0
                         For Each Node As Xml.XmlNode In oDoc.SelectNodes("//TcpipGeneral/Dns/Ipv6ServerList/Server")
 
                             DNSServer = New DRADEVIO.bt.psa.v4.DataObjectV65.Device.AdminSetting.Network.Parameter.CDnsServer
@@ -602,7 +601,6 @@ Namespace Utility
                             End If
 
                             .DNSIpv6ServerList.Add(DNSServer.Copy)
-                            Index = Index + 1
                         Next
 
 
