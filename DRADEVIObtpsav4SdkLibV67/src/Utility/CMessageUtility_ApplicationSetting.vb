@@ -572,7 +572,6 @@ Namespace Utility
                             End If
 
                             .DNSIpv6ServerList.Add(dnsServer.Copy)
-                            i += 1
                         Next
 
                         i = .DNSServerList.Count
