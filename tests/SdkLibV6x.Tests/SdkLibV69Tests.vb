@@ -168,11 +168,7 @@ Public Class SdkLibV69Tests
 
     <Fact>
     Public Sub LoadReadsTheIpv6DnsServersAndEachTemporaryRescueIntoItsOwnField()
-        Dim data As String = Path.Combine(m_Device.Folder, "device-dns-rescue.xml")
-        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device6x.xml")) _
-            .Replace("<TcpipGeneral />", "<TcpipGeneral><Dns><ServerList><Server><Index>1</Index><IpAddress>192.168.0.10</IpAddress></Server></ServerList><Ipv6ServerList><Server><Index>1</Index><IpAddress>fd00::10</IpAddress></Server><Server><Index>2</Index><IpAddress>fd00::11</IpAddress></Server></Ipv6ServerList></Dns></TcpipGeneral>") _
-            .Replace("</PowerStatus>", "</PowerStatus><TemporaryRescue><Tray1>Off</Tray1><Tray2>On</Tray2></TemporaryRescue>"))
-        Using device As New StandInDevice(data)
+        Using device As New StandInDevice(StandInDevice.WithDnsAndRescue("device6x.xml", m_Device.Folder))
             Dim info As CDeviceManagementInfo = device.DeviceInfo("12345678")
             info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
             Dim loaded As CDevice = Load(info, device).Device

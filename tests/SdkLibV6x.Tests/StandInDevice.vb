@@ -51,6 +51,18 @@ Public Class StandInDevice
         Return data
     End Function
 
+    ''' <summary>
+    ''' A copy of one of this folder's data files, written to folder, with an IPv4 and two IPv6 DNS servers
+    ''' (fd00::10, fd00::11) and a temporary rescue status (Tray1 Off, Tray2 On).
+    ''' </summary>
+    Public Shared Function WithDnsAndRescue(ByVal dataFile As String, ByVal folder As String) As String
+        Dim data As String = Path.Combine(folder, "device-dns-rescue.xml")
+        File.WriteAllText(data, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dataFile)) _
+            .Replace("<TcpipGeneral />", "<TcpipGeneral><Dns><ServerList><Server><Index>1</Index><IpAddress>192.168.0.10</IpAddress></Server></ServerList><Ipv6ServerList><Server><Index>1</Index><IpAddress>fd00::10</IpAddress></Server><Server><Index>2</Index><IpAddress>fd00::11</IpAddress></Server></Ipv6ServerList></Dns></TcpipGeneral>") _
+            .Replace("</PowerStatus>", "</PowerStatus><TemporaryRescue><Tray1>Off</Tray1><Tray2>On</Tray2></TemporaryRescue>"))
+        Return data
+    End Function
+
     Public Shared Sub OnUiThread(ByVal action As Action)
         Dim failure As Exception = Nothing
         Dim ui As New Thread(Sub()
